@@ -1,0 +1,4 @@
+Partial Class frmEditorInstruction
+    Inherits System.Windows.Forms.Form
+
+End Class

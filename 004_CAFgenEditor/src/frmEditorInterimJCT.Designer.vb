@@ -1,0 +1,468 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmEditorInterimJCT
+    Inherits System.Windows.Forms.Form
+#Region "Windows Form Designer generated code "
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+
+	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmEditorInterimJCT))
+        Me.pnlTop = New System.Windows.Forms.Panel()
+        Me.UcPaymentHeader1 = New CAFgenEditor.ucPaymentHeader()
+        Me.pnlMiddle = New System.Windows.Forms.Panel()
+        Me.pnlBottom = New System.Windows.Forms.Panel()
+        Me.pnlSum = New System.Windows.Forms.Panel()
+        Me.UcPaymentFooter1 = New CAFgenEditor.ucPaymentFooter()
+        Me.pnlPaymentFooter2 = New System.Windows.Forms.Panel()
+        Me.txtAssociatedDoc = New System.Windows.Forms.TextBox()
+        Me.Label4 = New System.Windows.Forms.Label()
+        Me.UcPaymentBodyBottom1 = New CAFgenEditor.ucPaymentBodyBottom()
+        Me.UcPaymentBodyTop1 = New CAFgenEditor.ucPaymentBodyTop()
+        Me.pnlMiddleTop = New System.Windows.Forms.Panel()
+        Me.dtePeriodDate = New System.Windows.Forms.DateTimePicker()
+        Me.txtStageReached = New System.Windows.Forms.TextBox()
+        Me.lblStageOrPeriodDesc = New System.Windows.Forms.Label()
+        Me.txtMyClauseNumber = New System.Windows.Forms.TextBox()
+        Me.Panel1 = New System.Windows.Forms.Panel()
+        Me.txtFldRetention = New SynoNia.CAFgen_Button()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.txtFldSubTotal = New System.Windows.Forms.Label()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.Label7 = New System.Windows.Forms.Label()
+        Me.txtFldGrossValuation = New System.Windows.Forms.Label()
+        Me.TextBox4 = New System.Windows.Forms.Label()
+        Me.txtRetention = New System.Windows.Forms.Label()
+        Me.TextBox3 = New System.Windows.Forms.Label()
+        Me.TextBox2 = New System.Windows.Forms.Label()
+        Me.txtCertificate = New System.Windows.Forms.Label()
+        Me.pnlMain = New System.Windows.Forms.Panel()
+        Me.pnlTop.SuspendLayout()
+        Me.pnlMiddle.SuspendLayout()
+        Me.pnlBottom.SuspendLayout()
+        Me.pnlSum.SuspendLayout()
+        Me.pnlPaymentFooter2.SuspendLayout()
+        Me.pnlMiddleTop.SuspendLayout()
+        Me.Panel1.SuspendLayout()
+        Me.pnlMain.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'pnlTop
+        '
+        Me.pnlTop.BackColor = System.Drawing.Color.White
+        Me.pnlTop.Controls.Add(Me.UcPaymentHeader1)
+        Me.pnlTop.Dock = System.Windows.Forms.DockStyle.Top
+        Me.pnlTop.Location = New System.Drawing.Point(0, 0)
+        Me.pnlTop.Name = "pnlTop"
+        Me.pnlTop.Size = New System.Drawing.Size(774, 264)
+        Me.pnlTop.TabIndex = 0
+        '
+        'UcPaymentHeader1
+        '
+        Me.UcPaymentHeader1.BackColor = System.Drawing.Color.FromArgb(CType(CType(244, Byte), Integer), CType(CType(243, Byte), Integer), CType(CType(242, Byte), Integer))
+        Me.UcPaymentHeader1.CertificateText = ":Certificate no"
+        Me.UcPaymentHeader1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.UcPaymentHeader1.Heading = "Progress Payment"
+        Me.UcPaymentHeader1.HeadingBottom = "and Direction"
+        Me.UcPaymentHeader1.HeadingBottomVisible = True
+        Me.UcPaymentHeader1.HeadingTop = "Certificate of"
+        Me.UcPaymentHeader1.HeadingTopVisible = True
+        Me.UcPaymentHeader1.HeadingVisible = True
+        Me.UcPaymentHeader1.Location = New System.Drawing.Point(0, 0)
+        Me.UcPaymentHeader1.Name = "UcPaymentHeader1"
+        Me.UcPaymentHeader1.Size = New System.Drawing.Size(774, 264)
+        Me.UcPaymentHeader1.TabIndex = 0
+        '
+        'pnlMiddle
+        '
+        Me.pnlMiddle.BackColor = System.Drawing.Color.White
+        Me.pnlMiddle.Controls.Add(Me.pnlBottom)
+        Me.pnlMiddle.Controls.Add(Me.UcPaymentBodyBottom1)
+        Me.pnlMiddle.Controls.Add(Me.UcPaymentBodyTop1)
+        Me.pnlMiddle.Controls.Add(Me.pnlMiddleTop)
+        Me.pnlMiddle.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.pnlMiddle.Location = New System.Drawing.Point(0, 264)
+        Me.pnlMiddle.Name = "pnlMiddle"
+        Me.pnlMiddle.Size = New System.Drawing.Size(774, 627)
+        Me.pnlMiddle.TabIndex = 1
+        '
+        'pnlBottom
+        '
+        Me.pnlBottom.BackColor = System.Drawing.Color.White
+        Me.pnlBottom.Controls.Add(Me.pnlSum)
+        Me.pnlBottom.Controls.Add(Me.pnlPaymentFooter2)
+        Me.pnlBottom.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.pnlBottom.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Underline, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.pnlBottom.Location = New System.Drawing.Point(0, 456)
+        Me.pnlBottom.Name = "pnlBottom"
+        Me.pnlBottom.Padding = New System.Windows.Forms.Padding(1, 0, 1, 0)
+        Me.pnlBottom.Size = New System.Drawing.Size(774, 171)
+        Me.pnlBottom.TabIndex = 3
+        '
+        'pnlSum
+        '
+        Me.pnlSum.BackColor = System.Drawing.Color.Transparent
+        Me.pnlSum.Controls.Add(Me.UcPaymentFooter1)
+        Me.pnlSum.Dock = System.Windows.Forms.DockStyle.Top
+        Me.pnlSum.Location = New System.Drawing.Point(1, 0)
+        Me.pnlSum.Name = "pnlSum"
+        Me.pnlSum.Size = New System.Drawing.Size(772, 112)
+        Me.pnlSum.TabIndex = 67
+        '
+        'UcPaymentFooter1
+        '
+        Me.UcPaymentFooter1.BackColor = System.Drawing.Color.White
+        Me.UcPaymentFooter1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.UcPaymentFooter1.Location = New System.Drawing.Point(0, 0)
+        Me.UcPaymentFooter1.Name = "UcPaymentFooter1"
+        Me.UcPaymentFooter1.Size = New System.Drawing.Size(772, 112)
+        Me.UcPaymentFooter1.TabIndex = 0
+        Me.UcPaymentFooter1.TabStop = False
+        '
+        'pnlPaymentFooter2
+        '
+        Me.pnlPaymentFooter2.BackColor = System.Drawing.Color.White
+        Me.pnlPaymentFooter2.Controls.Add(Me.txtAssociatedDoc)
+        Me.pnlPaymentFooter2.Controls.Add(Me.Label4)
+        Me.pnlPaymentFooter2.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.pnlPaymentFooter2.Location = New System.Drawing.Point(1, 59)
+        Me.pnlPaymentFooter2.Name = "pnlPaymentFooter2"
+        Me.pnlPaymentFooter2.Size = New System.Drawing.Size(772, 112)
+        Me.pnlPaymentFooter2.TabIndex = 68
+        Me.pnlPaymentFooter2.Visible = False
+        '
+        'txtAssociatedDoc
+        '
+        Me.txtAssociatedDoc.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtAssociatedDoc.Location = New System.Drawing.Point(19, 30)
+        Me.txtAssociatedDoc.Multiline = True
+        Me.txtAssociatedDoc.Name = "txtAssociatedDoc"
+        Me.txtAssociatedDoc.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
+        Me.txtAssociatedDoc.Size = New System.Drawing.Size(367, 46)
+        Me.txtAssociatedDoc.TabIndex = 1
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.Font = New System.Drawing.Font("Times New Roman", 10.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label4.ForeColor = System.Drawing.Color.Black
+        Me.Label4.Location = New System.Drawing.Point(16, 14)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(559, 16)
+        Me.Label4.TabIndex = 0
+        Me.Label4.Text = "The basis on which the above amounts have been calculated is set out in the follo" & _
+    "wing document:"
+        '
+        'UcPaymentBodyBottom1
+        '
+        Me.UcPaymentBodyBottom1.BackColor = System.Drawing.Color.White
+        Me.UcPaymentBodyBottom1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.UcPaymentBodyBottom1.Location = New System.Drawing.Point(0, 291)
+        Me.UcPaymentBodyBottom1.Name = "UcPaymentBodyBottom1"
+        Me.UcPaymentBodyBottom1.Size = New System.Drawing.Size(774, 155)
+        Me.UcPaymentBodyBottom1.TabIndex = 2
+        Me.UcPaymentBodyBottom1.TabStop = False
+        '
+        'UcPaymentBodyTop1
+        '
+        Me.UcPaymentBodyTop1.BackColor = System.Drawing.Color.White
+        Me.UcPaymentBodyTop1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.UcPaymentBodyTop1.Location = New System.Drawing.Point(0, 174)
+        Me.UcPaymentBodyTop1.Name = "UcPaymentBodyTop1"
+        Me.UcPaymentBodyTop1.Size = New System.Drawing.Size(774, 117)
+        Me.UcPaymentBodyTop1.TabIndex = 1
+        Me.UcPaymentBodyTop1.TabStop = False
+        '
+        'pnlMiddleTop
+        '
+        Me.pnlMiddleTop.BackColor = System.Drawing.Color.White
+        Me.pnlMiddleTop.Controls.Add(Me.dtePeriodDate)
+        Me.pnlMiddleTop.Controls.Add(Me.txtStageReached)
+        Me.pnlMiddleTop.Controls.Add(Me.lblStageOrPeriodDesc)
+        Me.pnlMiddleTop.Controls.Add(Me.txtMyClauseNumber)
+        Me.pnlMiddleTop.Controls.Add(Me.Panel1)
+        Me.pnlMiddleTop.Controls.Add(Me.TextBox4)
+        Me.pnlMiddleTop.Controls.Add(Me.txtRetention)
+        Me.pnlMiddleTop.Controls.Add(Me.TextBox3)
+        Me.pnlMiddleTop.Controls.Add(Me.TextBox2)
+        Me.pnlMiddleTop.Controls.Add(Me.txtCertificate)
+        Me.pnlMiddleTop.Dock = System.Windows.Forms.DockStyle.Top
+        Me.pnlMiddleTop.Location = New System.Drawing.Point(0, 0)
+        Me.pnlMiddleTop.Name = "pnlMiddleTop"
+        Me.pnlMiddleTop.Size = New System.Drawing.Size(774, 174)
+        Me.pnlMiddleTop.TabIndex = 0
+        '
+        'dtePeriodDate
+        '
+        Me.dtePeriodDate.CustomFormat = " "
+        Me.dtePeriodDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
+        Me.dtePeriodDate.Location = New System.Drawing.Point(328, 58)
+        Me.dtePeriodDate.Name = "dtePeriodDate"
+        Me.dtePeriodDate.Size = New System.Drawing.Size(144, 20)
+        Me.dtePeriodDate.TabIndex = 166
+        Me.dtePeriodDate.Value = New Date(2009, 7, 10, 0, 0, 0, 0)
+        '
+        'txtStageReached
+        '
+        Me.txtStageReached.BackColor = System.Drawing.Color.White
+        Me.txtStageReached.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.txtStageReached.Font = New System.Drawing.Font("Arial", 9.0!)
+        Me.txtStageReached.ForeColor = System.Drawing.Color.Black
+        Me.txtStageReached.Location = New System.Drawing.Point(301, 58)
+        Me.txtStageReached.MaxLength = 20
+        Me.txtStageReached.Name = "txtStageReached"
+        Me.txtStageReached.Size = New System.Drawing.Size(172, 21)
+        Me.txtStageReached.TabIndex = 165
+        '
+        'lblStageOrPeriodDesc
+        '
+        Me.lblStageOrPeriodDesc.BackColor = System.Drawing.Color.White
+        Me.lblStageOrPeriodDesc.Font = New System.Drawing.Font("Times New Roman", 10.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblStageOrPeriodDesc.ForeColor = System.Drawing.Color.Black
+        Me.lblStageOrPeriodDesc.Location = New System.Drawing.Point(32, 61)
+        Me.lblStageOrPeriodDesc.Name = "lblStageOrPeriodDesc"
+        Me.lblStageOrPeriodDesc.Size = New System.Drawing.Size(263, 19)
+        Me.lblStageOrPeriodDesc.TabIndex = 164
+        Me.lblStageOrPeriodDesc.Text = "Stage Reached: "
+        '
+        'txtMyClauseNumber
+        '
+        Me.txtMyClauseNumber.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.txtMyClauseNumber.Font = New System.Drawing.Font("Times New Roman", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtMyClauseNumber.Location = New System.Drawing.Point(330, 13)
+        Me.txtMyClauseNumber.MaxLength = 6
+        Me.txtMyClauseNumber.Name = "txtMyClauseNumber"
+        Me.txtMyClauseNumber.Size = New System.Drawing.Size(44, 21)
+        Me.txtMyClauseNumber.TabIndex = 163
+        Me.txtMyClauseNumber.Visible = False
+        '
+        'Panel1
+        '
+        Me.Panel1.BackColor = System.Drawing.Color.White
+        Me.Panel1.Controls.Add(Me.txtFldRetention)
+        Me.Panel1.Controls.Add(Me.Label3)
+        Me.Panel1.Controls.Add(Me.Label2)
+        Me.Panel1.Controls.Add(Me.txtFldSubTotal)
+        Me.Panel1.Controls.Add(Me.Label1)
+        Me.Panel1.Controls.Add(Me.Label7)
+        Me.Panel1.Controls.Add(Me.txtFldGrossValuation)
+        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Right
+        Me.Panel1.Location = New System.Drawing.Point(646, 0)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(128, 174)
+        Me.Panel1.TabIndex = 0
+        '
+        'txtFldRetention
+        '
+        Me.txtFldRetention.BackColor = System.Drawing.Color.White
+        Me.txtFldRetention.ButtonType = SynoNia.CAFgen_Button.button_type.us
+        Me.txtFldRetention.Caption = "0.00"
+        Me.txtFldRetention.Elipses = True
+        Me.txtFldRetention.IsForMainContractor = False
+        Me.txtFldRetention.IsReallyIssued = True
+        Me.txtFldRetention.Issued = False
+        Me.txtFldRetention.Location = New System.Drawing.Point(16, 116)
+        Me.txtFldRetention.Name = "txtFldRetention"
+        Me.txtFldRetention.Size = New System.Drawing.Size(88, 21)
+        Me.txtFldRetention.TabIndex = 0
+        '
+        'Label3
+        '
+        Me.Label3.BackColor = System.Drawing.Color.Black
+        Me.Label3.Location = New System.Drawing.Point(0, 140)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(111, 1)
+        Me.Label3.TabIndex = 162
+        '
+        'Label2
+        '
+        Me.Label2.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label2.ForeColor = System.Drawing.Color.Black
+        Me.Label2.Location = New System.Drawing.Point(0, 151)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(16, 16)
+        Me.Label2.TabIndex = 161
+        Me.Label2.Text = "£"
+        Me.Label2.TextAlign = System.Drawing.ContentAlignment.BottomLeft
+        '
+        'txtFldSubTotal
+        '
+        Me.txtFldSubTotal.BackColor = System.Drawing.Color.White
+        Me.txtFldSubTotal.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold)
+        Me.txtFldSubTotal.ForeColor = System.Drawing.Color.Black
+        Me.txtFldSubTotal.Location = New System.Drawing.Point(16, 151)
+        Me.txtFldSubTotal.Name = "txtFldSubTotal"
+        Me.txtFldSubTotal.Size = New System.Drawing.Size(88, 14)
+        Me.txtFldSubTotal.TabIndex = 160
+        Me.txtFldSubTotal.Text = "0.00"
+        Me.txtFldSubTotal.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'Label1
+        '
+        Me.Label1.BackColor = System.Drawing.Color.White
+        Me.Label1.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.ForeColor = System.Drawing.Color.Black
+        Me.Label1.Location = New System.Drawing.Point(0, 116)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(16, 16)
+        Me.Label1.TabIndex = 159
+        Me.Label1.Text = "£"
+        Me.Label1.TextAlign = System.Drawing.ContentAlignment.BottomLeft
+        '
+        'Label7
+        '
+        Me.Label7.BackColor = System.Drawing.Color.White
+        Me.Label7.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label7.ForeColor = System.Drawing.Color.Black
+        Me.Label7.Location = New System.Drawing.Point(0, 89)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(16, 16)
+        Me.Label7.TabIndex = 1
+        Me.Label7.Text = "£"
+        Me.Label7.TextAlign = System.Drawing.ContentAlignment.BottomLeft
+        '
+        'txtFldGrossValuation
+        '
+        Me.txtFldGrossValuation.BackColor = System.Drawing.Color.White
+        Me.txtFldGrossValuation.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold)
+        Me.txtFldGrossValuation.ForeColor = System.Drawing.Color.Black
+        Me.txtFldGrossValuation.Location = New System.Drawing.Point(16, 89)
+        Me.txtFldGrossValuation.Name = "txtFldGrossValuation"
+        Me.txtFldGrossValuation.Size = New System.Drawing.Size(88, 14)
+        Me.txtFldGrossValuation.TabIndex = 156
+        Me.txtFldGrossValuation.Text = "0.00"
+        Me.txtFldGrossValuation.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'TextBox4
+        '
+        Me.TextBox4.BackColor = System.Drawing.Color.White
+        Me.TextBox4.Font = New System.Drawing.Font("Times New Roman", 10.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TextBox4.ForeColor = System.Drawing.Color.Black
+        Me.TextBox4.Location = New System.Drawing.Point(313, 151)
+        Me.TextBox4.Name = "TextBox4"
+        Me.TextBox4.RightToLeft = System.Windows.Forms.RightToLeft.Yes
+        Me.TextBox4.Size = New System.Drawing.Size(69, 16)
+        Me.TextBox4.TabIndex = 162
+        Me.TextBox4.Text = "Sub-total"
+        Me.TextBox4.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'txtRetention
+        '
+        Me.txtRetention.BackColor = System.Drawing.Color.White
+        Me.txtRetention.Font = New System.Drawing.Font("Times New Roman", 10.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtRetention.ForeColor = System.Drawing.Color.Black
+        Me.txtRetention.Location = New System.Drawing.Point(64, 116)
+        Me.txtRetention.Name = "txtRetention"
+        Me.txtRetention.Size = New System.Drawing.Size(323, 16)
+        Me.txtRetention.TabIndex = 3
+        Me.txtRetention.Text = "Retention as detailed on the Statement of Retention ............"
+        '
+        'TextBox3
+        '
+        Me.TextBox3.BackColor = System.Drawing.Color.White
+        Me.TextBox3.Font = New System.Drawing.Font("Times New Roman", 10.0!, System.Drawing.FontStyle.Italic, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TextBox3.ForeColor = System.Drawing.Color.Black
+        Me.TextBox3.Location = New System.Drawing.Point(32, 116)
+        Me.TextBox3.Name = "TextBox3"
+        Me.TextBox3.Size = New System.Drawing.Size(32, 16)
+        Me.TextBox3.TabIndex = 2
+        Me.TextBox3.Text = "Less"
+        '
+        'TextBox2
+        '
+        Me.TextBox2.BackColor = System.Drawing.Color.White
+        Me.TextBox2.Font = New System.Drawing.Font("Times New Roman", 10.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TextBox2.ForeColor = System.Drawing.Color.Black
+        Me.TextBox2.Location = New System.Drawing.Point(32, 89)
+        Me.TextBox2.Name = "TextBox2"
+        Me.TextBox2.Size = New System.Drawing.Size(363, 19)
+        Me.TextBox2.TabIndex = 1
+        Me.TextBox2.Text = "Gross valuation ............................................................................................................................."
+        '
+        'txtCertificate
+        '
+        Me.txtCertificate.BackColor = System.Drawing.Color.White
+        Me.txtCertificate.Font = New System.Drawing.Font("Times New Roman", 10.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtCertificate.ForeColor = System.Drawing.Color.Black
+        Me.txtCertificate.Location = New System.Drawing.Point(16, 16)
+        Me.txtCertificate.Name = "txtCertificate"
+        Me.txtCertificate.Size = New System.Drawing.Size(352, 32)
+        Me.txtCertificate.TabIndex = 1
+        Me.txtCertificate.Text = "This Interim Certificate is issued under clause 30.1 of the above-mentioned Contr" & _
+    "act."
+        '
+        'pnlMain
+        '
+        Me.pnlMain.Controls.Add(Me.pnlMiddle)
+        Me.pnlMain.Controls.Add(Me.pnlTop)
+        Me.pnlMain.Dock = System.Windows.Forms.DockStyle.Top
+        Me.pnlMain.Location = New System.Drawing.Point(2, 2)
+        Me.pnlMain.Name = "pnlMain"
+        Me.pnlMain.Size = New System.Drawing.Size(774, 891)
+        Me.pnlMain.TabIndex = 76
+        '
+        'frmEditorInterimJCT
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.BackColor = System.Drawing.Color.White
+        Me.ClientSize = New System.Drawing.Size(784, 847)
+        Me.Controls.Add(Me.pnlMain)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.MinimumSize = New System.Drawing.Size(520, 0)
+        Me.Name = "frmEditorInterimJCT"
+        Me.Padding = New System.Windows.Forms.Padding(2, 2, 8, 8)
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
+        Me.Text = "Editor"
+        Me.pnlTop.ResumeLayout(False)
+        Me.pnlMiddle.ResumeLayout(False)
+        Me.pnlBottom.ResumeLayout(False)
+        Me.pnlSum.ResumeLayout(False)
+        Me.pnlPaymentFooter2.ResumeLayout(False)
+        Me.pnlPaymentFooter2.PerformLayout()
+        Me.pnlMiddleTop.ResumeLayout(False)
+        Me.pnlMiddleTop.PerformLayout()
+        Me.Panel1.ResumeLayout(False)
+        Me.pnlMain.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+	End Sub
+	Friend WithEvents pnlTop As System.Windows.Forms.Panel
+    Friend WithEvents UcPaymentHeader1 As ucPaymentHeader
+    Friend WithEvents pnlMiddle As System.Windows.Forms.Panel
+    Friend WithEvents pnlMiddleTop As System.Windows.Forms.Panel
+    Friend WithEvents UcPaymentBodyTop1 As ucPaymentBodyTop
+    Friend WithEvents UcPaymentBodyBottom1 As ucPaymentBodyBottom
+    Friend WithEvents TextBox4 As System.Windows.Forms.Label
+	Friend WithEvents txtRetention As System.Windows.Forms.Label
+	Friend WithEvents TextBox3 As System.Windows.Forms.Label
+	Friend WithEvents TextBox2 As System.Windows.Forms.Label
+	Friend WithEvents txtCertificate As System.Windows.Forms.Label
+	Friend WithEvents Panel1 As System.Windows.Forms.Panel
+	Friend WithEvents Label3 As System.Windows.Forms.Label
+	Friend WithEvents Label2 As System.Windows.Forms.Label
+    Public WithEvents txtFldSubTotal As System.Windows.Forms.Label
+	Friend WithEvents Label1 As System.Windows.Forms.Label
+	Friend WithEvents Label7 As System.Windows.Forms.Label
+    Public WithEvents txtFldGrossValuation As System.Windows.Forms.Label
+	Friend WithEvents txtFldRetention As SynoNia.CAFgen_Button
+	Friend WithEvents txtMyClauseNumber As System.Windows.Forms.TextBox
+	Friend WithEvents dtePeriodDate As System.Windows.Forms.DateTimePicker
+    Public WithEvents txtStageReached As System.Windows.Forms.TextBox
+	Friend WithEvents lblStageOrPeriodDesc As System.Windows.Forms.Label
+    Friend WithEvents pnlBottom As System.Windows.Forms.Panel
+    Friend WithEvents pnlSum As System.Windows.Forms.Panel
+	Friend WithEvents UcPaymentFooter1 As ucPaymentFooter
+	Friend WithEvents pnlPaymentFooter2 As System.Windows.Forms.Panel
+	Friend WithEvents txtAssociatedDoc As System.Windows.Forms.TextBox
+	Friend WithEvents Label4 As System.Windows.Forms.Label
+	Public WithEvents pnlMain As System.Windows.Forms.Panel
+#End Region 
+End Class

@@ -1,0 +1,53 @@
+Partial Class frmEditorJobDetails
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lblContractConditionsHeading As System.Windows.Forms.Label
+    Friend WithEvents lblCurrentStatusHeading As System.Windows.Forms.Label
+    Public WithEvents pnlMain As System.Windows.Forms.Panel
+    Friend WithEvents pnlWorksInner As System.Windows.Forms.Panel
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Public WithEvents pnlMainInner As System.Windows.Forms.Panel
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents cmdPickEmployer As VistaStyle.ToolTipComboBox
+    Friend WithEvents pnlToolBar As System.Windows.Forms.Panel
+    Friend WithEvents cmdSave As System.Windows.Forms.Button
+    Friend WithEvents cmdClose As System.Windows.Forms.Button
+    Friend WithEvents cmdPickContractor As VistaStyle.ToolTipComboBox
+    Friend WithEvents cboPickDefectsPeriod As System.Windows.Forms.ComboBox
+    Friend WithEvents cboPickDamagesPeriod As System.Windows.Forms.ComboBox
+    Friend WithEvents pnlContractConditionsInner As System.Windows.Forms.Panel
+    Friend WithEvents lblMonetarySymbol7 As System.Windows.Forms.Label
+    Friend WithEvents lblMonetarySymbol6 As System.Windows.Forms.Label
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents lblAdvancePayment As System.Windows.Forms.Label
+    Friend WithEvents lblMonetarySymbol8 As System.Windows.Forms.Label
+    Friend WithEvents lblFinalPaymentHint As System.Windows.Forms.Label
+    Friend WithEvents lblDays As System.Windows.Forms.Label
+    Friend WithEvents txtPeriodFinalPayment As System.Windows.Forms.TextBox
+    Friend WithEvents pbContactsEditContractor As System.Windows.Forms.PictureBox
+    Friend WithEvents pbContactsEditEmployer As System.Windows.Forms.PictureBox
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents ttToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents lblVAT1 As System.Windows.Forms.Label
+    Friend WithEvents lblVAT3 As System.Windows.Forms.Label
+    Friend WithEvents lblVAT2 As System.Windows.Forms.Label
+    Friend WithEvents lblProRata As System.Windows.Forms.Label
+    Friend WithEvents lblDefectsPeriod As System.Windows.Forms.Label
+    Friend WithEvents lblNA As System.Windows.Forms.Label
+    Friend WithEvents pnlOptionsInner As System.Windows.Forms.Panel
+    Friend WithEvents cmdFormLogoPath As System.Windows.Forms.Button
+    Friend WithEvents cboLogoOption As System.Windows.Forms.ComboBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents cboCurrency As System.Windows.Forms.ComboBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents cmdOutputLocation As System.Windows.Forms.Button
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents ofdLogoLocation As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents cmdContractDated As System.Windows.Forms.DateTimePicker
+    Friend WithEvents cmdCommissionDate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents cmdOrigCompletionDate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents cmdDateOfPossession As System.Windows.Forms.DateTimePicker
+End Class

@@ -1,0 +1,114 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmEditorPartialPossession16
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+    Friend WithEvents pnlTop As System.Windows.Forms.Panel
+    Friend WithEvents UcPaymentHeader1 As CAFgenEditor.ucPaymentHeader16
+    Friend WithEvents pnlMiddle As System.Windows.Forms.Panel
+    Public WithEvents pnlMain As System.Windows.Forms.Panel
+    Friend WithEvents UcPartialPossession1 As ucPartialPossession16
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmEditorPartialPossession))
+        Me.pnlTop = New System.Windows.Forms.Panel()
+        Me.UcPaymentHeader1 = New CAFgenEditor.ucPaymentHeader16()
+        Me.pnlMiddle = New System.Windows.Forms.Panel()
+        Me.UcPartialPossession1 = New CAFgenEditor.ucPartialPossession16()
+        Me.pnlMain = New System.Windows.Forms.Panel()
+        Me.pnlTop.SuspendLayout()
+        Me.pnlMiddle.SuspendLayout()
+        Me.pnlMain.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'pnlTop
+        '
+        Me.pnlTop.BackColor = System.Drawing.Color.WhiteSmoke
+        Me.pnlTop.Controls.Add(Me.UcPaymentHeader1)
+        Me.pnlTop.Dock = System.Windows.Forms.DockStyle.Top
+        Me.pnlTop.Location = New System.Drawing.Point(0, 0)
+        Me.pnlTop.Name = "pnlTop"
+        Me.pnlTop.Size = New System.Drawing.Size(542, 264)
+        Me.pnlTop.TabIndex = 0
+        '
+        'UcPaymentHeader1
+        '
+        Me.UcPaymentHeader1.BackColor = System.Drawing.Color.FromArgb(CType(CType(244, Byte), Integer), CType(CType(243, Byte), Integer), CType(CType(242, Byte), Integer))
+        Me.UcPaymentHeader1.CertificateText = ":Statement no"
+        Me.UcPaymentHeader1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.UcPaymentHeader1.Heading = "Partial Possession"
+        Me.UcPaymentHeader1.HeadingBottom = "by the Employer"
+        Me.UcPaymentHeader1.HeadingBottomVisible = True
+        Me.UcPaymentHeader1.HeadingTop = "Statement of"
+        Me.UcPaymentHeader1.HeadingTopVisible = True
+        Me.UcPaymentHeader1.HeadingVisible = True
+        Me.UcPaymentHeader1.Location = New System.Drawing.Point(0, 0)
+        Me.UcPaymentHeader1.Name = "UcPaymentHeader1"
+        Me.UcPaymentHeader1.Size = New System.Drawing.Size(542, 264)
+        Me.UcPaymentHeader1.TabIndex = 1
+        Me.UcPaymentHeader1.TabStop = False
+        '
+        'pnlMiddle
+        '
+        Me.pnlMiddle.BackColor = System.Drawing.Color.White
+        Me.pnlMiddle.Controls.Add(Me.UcPartialPossession1)
+        Me.pnlMiddle.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.pnlMiddle.Location = New System.Drawing.Point(0, 264)
+        Me.pnlMiddle.Name = "pnlMiddle"
+        Me.pnlMiddle.Size = New System.Drawing.Size(542, 268)
+        Me.pnlMiddle.TabIndex = 2
+        '
+        'UcPartialPossession1
+        '
+        Me.UcPartialPossession1.BackColor = System.Drawing.Color.WhiteSmoke
+        Me.UcPartialPossession1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.UcPartialPossession1.Location = New System.Drawing.Point(0, 0)
+        Me.UcPartialPossession1.Name = "UcPartialPossession1"
+        Me.UcPartialPossession1.Size = New System.Drawing.Size(542, 264)
+        Me.UcPartialPossession1.TabIndex = 0
+        '
+        'pnlMain
+        '
+        Me.pnlMain.Controls.Add(Me.pnlMiddle)
+        Me.pnlMain.Controls.Add(Me.pnlTop)
+        Me.pnlMain.Dock = System.Windows.Forms.DockStyle.Top
+        Me.pnlMain.Location = New System.Drawing.Point(2, 2)
+        Me.pnlMain.Name = "pnlMain"
+        Me.pnlMain.Size = New System.Drawing.Size(542, 532)
+        Me.pnlMain.TabIndex = 0
+        '
+        'frmEditorPartialPossession
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.BackColor = System.Drawing.Color.White
+        Me.ClientSize = New System.Drawing.Size(552, 584)
+        Me.Controls.Add(Me.pnlMain)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.MinimumSize = New System.Drawing.Size(520, 0)
+        Me.Name = "frmEditorPartialPossession"
+        Me.Padding = New System.Windows.Forms.Padding(2, 2, 8, 8)
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
+        Me.Text = "Editor"
+        Me.pnlTop.ResumeLayout(False)
+        Me.pnlMiddle.ResumeLayout(False)
+        Me.pnlMain.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+
+End Class

@@ -1,0 +1,12 @@
+Public Module modPublicValues
+#Region "Menu selection"
+Public Enum GuidanceType
+    ''' <summary>
+    ''' An unset GuidanceType defaults to Undefined, meaning nothing chosen yet.
+    ''' </summary>
+    Undefined = 0
+    Form = 1
+    Field = 2
+End Enum
+#End Region
+End Module

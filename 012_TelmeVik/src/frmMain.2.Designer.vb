@@ -1,0 +1,49 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuFileMoveJobToArchivedJobsView2 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents mnuFileJobInProgress2 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As ToolStripSeparator
+    Friend WithEvents mnuFileExit2 As ToolStripMenuItem
+    Friend WithEvents mnuViewNavigator2 As ToolStripMenuItem
+    Friend WithEvents mnuViewGuidance2 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As ToolStripSeparator
+    Friend WithEvents mnuViewShowRealJobs2 As ToolStripMenuItem
+    Friend WithEvents mnuViewGuidanceSearchMWSCOT2 As ToolStripMenuItem
+    Friend WithEvents mnuViewShowDemoJobs2 As ToolStripMenuItem
+    Friend WithEvents mnuViewShowArchivedJobs2 As ToolStripMenuItem
+    Friend WithEvents mnuViewGuidanceJCT982 As ToolStripMenuItem
+    Friend WithEvents mnuViewGuidanceSearchIFC982 As ToolStripMenuItem
+    Friend WithEvents mnuViewGuidanceSearchMW982 As ToolStripMenuItem
+    Friend WithEvents mnuViewGuidanceSearchSBC2 As ToolStripMenuItem
+    Friend WithEvents mnuViewGuidanceSearchIC2 As ToolStripMenuItem
+    Friend WithEvents mnuViewGuidanceSearchMW2 As ToolStripMenuItem
+    Friend WithEvents mnuViewGuidanceSearchGen072 As ToolStripMenuItem
+    Friend WithEvents mnuViewGuidanceSearchSBCSCOT2 As ToolStripMenuItem
+    Friend WithEvents mnuJobAddForm2 As ToolStripMenuItem
+    Friend WithEvents mnuJobOpenForm2 As ToolStripMenuItem
+    Friend WithEvents mnuJobCloseForm2 As ToolStripMenuItem
+    Friend WithEvents mnuJobRecallLastIssuedForm2 As ToolStripMenuItem
+    Friend WithEvents mnuJobDeleteForm2 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As ToolStripSeparator
+    Friend WithEvents mnuJobATM2 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator10 As ToolStripSeparator
+    Friend WithEvents mnuJobPrintPreview2 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator11 As ToolStripSeparator
+    Friend WithEvents mnuJobCostTracking2 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator12 As ToolStripSeparator
+    Friend WithEvents mnuJobJobCostTrackingReport2 As ToolStripMenuItem
+    Friend WithEvents mnuJobJobInstructionsReport2 As ToolStripMenuItem
+    Friend WithEvents mnuJobJobActivityReport2 As ToolStripMenuItem
+    Friend WithEvents mnuJobJobValuationReport2 As ToolStripMenuItem
+    Friend WithEvents mnuJobJobFinancialStatement2 As ToolStripMenuItem
+    Friend WithEvents AIToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ETCToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents mnuToolsSpellCheck2 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator14 As ToolStripSeparator
+    Friend WithEvents mnuToolsOptions2 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator15 As ToolStripSeparator
+    Friend WithEvents mnuToolsAddressBook2 As ToolStripMenuItem
+    Friend WithEvents mnuToolsDistributionList2 As ToolStripMenuItem
+End Class

@@ -1,0 +1,49 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents SplitContainer1 As SynoNia.telmeBexSplitContainer
+    Friend WithEvents ucbJobAction As SynoNia.ucBlendTitleBar
+    Friend WithEvents pnlOperations As System.Windows.Forms.Panel
+    Friend WithEvents ucbActiveJobExplorer As SynoNia.ucBlendTitleBar
+    Friend WithEvents pnlJobAction As System.Windows.Forms.Panel
+    Friend WithEvents ucbCAF As SynoNia.ucBlendTitleBar
+    Friend WithEvents dgvJobs As System.Windows.Forms.DataGridView
+    Friend WithEvents imlJobs As System.Windows.Forms.ImageList
+    Friend WithEvents UcActiveJobExplorer1 As CAFgenNavigator.ucActiveJobExplorer
+    Friend WithEvents tmrExpandLeft As System.Windows.Forms.Timer
+    Friend WithEvents tmrCollapseLeft As System.Windows.Forms.Timer
+    Friend WithEvents pnlLeftSlug As System.Windows.Forms.Panel
+    Friend WithEvents pnlMain As System.Windows.Forms.Panel
+    Friend WithEvents pnlToolBar As System.Windows.Forms.Panel
+    Friend WithEvents pnlTitle As System.Windows.Forms.Panel
+    Friend WithEvents lblTitle As System.Windows.Forms.Label
+    Friend WithEvents tstForms As System.Windows.Forms.ToolStrip
+    Friend WithEvents PnlTools As System.Windows.Forms.Panel
+    Friend WithEvents tstJobs As System.Windows.Forms.ToolStrip
+    Friend WithEvents imlTools As System.Windows.Forms.ImageList
+    Friend WithEvents tsbNewJob As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbArchive As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbNewForm As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents tsbPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbPrintPreview As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbissue As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbSpellCheck As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator21 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tmrExpandBottom As System.Windows.Forms.Timer
+    Friend WithEvents tmrCollapseBottom As System.Windows.Forms.Timer
+    Friend WithEvents pnlBottomSlug As System.Windows.Forms.Panel
+    Friend WithEvents tmrCursorDefault As System.Windows.Forms.Timer
+    Friend WithEvents Splitter1 As System.Windows.Forms.Splitter
+    Friend WithEvents pnlRightSlug As System.Windows.Forms.Panel
+    Friend WithEvents tmrExpandRight As System.Windows.Forms.Timer
+    Friend WithEvents tmrCollapseRight As System.Windows.Forms.Timer
+    Friend WithEvents colJobsImage As System.Windows.Forms.DataGridViewImageColumn
+    Friend WithEvents JobsText As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Arrow1 As System.Windows.Forms.DataGridViewImageColumn
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents tsbNewJobInProgress As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbRecall As System.Windows.Forms.ToolStripButton
+    Friend WithEvents mnuViewGuidanceNBSGuidance2 As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,38 @@
+Option Compare Text
+Imports System.Drawing.Text
+Public Class frmSplashScreen
+
+    Protected Overrides Sub OnPaintBackground(ByVal e As System.Windows.Forms.PaintEventArgs)
+        Dim g As Graphics = e.Graphics
+        Dim myImage As Bitmap = My.Resources.SplashScreen
+        ' Draw the copyright notice
+        Dim fntVersion As Font = New Font("Arial", CType(8.25, Single), FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
+        ' 16 and 302 are bitmap pixels, set before the image is stretched to the form.
+        myImage = DrawTextOnBitmap(myImage, "© Northwind Software Co 2017", 16, 302, fntVersion, System.Drawing.Color.Gainsboro, g)
+        ' Copy the bitmap to the form 
+        g.DrawImage(myImage, New Rectangle(0, 0, Me.Width, Me.Height))
+        myImage.Dispose()
+        g.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Draws onto the passed bitmap itself and returns that same object.
+    ''' </summary>
+    Private Function DrawTextOnBitmap(ByRef objImage As Bitmap, ByVal [text] As String, ByVal Left As Integer, ByVal Top As Integer, ByVal font As Font, ByVal ForeColour As Color, ByVal gForm As Graphics) As Bitmap
+        Using g As Graphics = Graphics.FromImage(objImage)
+            g.TextRenderingHint = TextRenderingHint.ClearTypeGridFit
+
+            Dim sze As SizeF
+            Dim flags As TextFormatFlags = TextFormatFlags.HorizontalCenter Or _
+                                          TextFormatFlags.SingleLine
+
+            sze = gForm.MeasureString([text], font, objImage.PhysicalDimension, StringFormat.GenericTypographic)
+
+            ' Background colour is sampled from the bitmap at the text origin to blend with the
+            ' picture; Left and Top must lie inside the bitmap.
+            TextRenderer.DrawText(g, [text], font, New Rectangle(Left, Top, CInt(sze.Width + Left), CInt(sze.Height)), ForeColour, objImage.GetPixel(Left, Top), flags)
+
+        End Using
+        Return objImage
+    End Function
+End Class
