@@ -194,6 +194,7 @@ Partial Public Module modPublicValues
         ImportJobTitleAlpha
         ImportContactTitleAlpha
         JobExpFormOfContractAlpha
+        DraftNumber
     End Enum
 
     Public Enum ShowingJobsType

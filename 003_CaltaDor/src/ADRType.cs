@@ -33,7 +33,7 @@ namespace CaltaDor
 		nCount = DomChildCount(NodeType.Attribute, "", "AdrTYPE");
 		for (int i = 0; i < nCount; i++)
 		{
-			Altova.Node domNode = GetDomChildAt(NodeType.Attribute, "", "AdrTYPE", i);
+			System.Xml.XmlNode domNode = GetDomChildAt(NodeType.Attribute, "", "AdrTYPE", i);
 			// False marks an attribute, true an element, matching the node kind passed to the
 			// lookup.
 			InternalAdjustPrefix(domNode, false);
@@ -42,49 +42,49 @@ namespace CaltaDor
 		nCount = DomChildCount(NodeType.Element, "", "Pobox");
 		for (int i = 0; i < nCount; i++)
 		{
-			Altova.Node domNode = GetDomChildAt(NodeType.Element, "", "Pobox", i);
+			System.Xml.XmlNode domNode = GetDomChildAt(NodeType.Element, "", "Pobox", i);
 			InternalAdjustPrefix(domNode, true);
 		}
 
 		nCount = DomChildCount(NodeType.Element, "", "Extadd");
 		for (int i = 0; i < nCount; i++)
 		{
-			Altova.Node domNode = GetDomChildAt(NodeType.Element, "", "Extadd", i);
+			System.Xml.XmlNode domNode = GetDomChildAt(NodeType.Element, "", "Extadd", i);
 			InternalAdjustPrefix(domNode, true);
 		}
 
 		nCount = DomChildCount(NodeType.Element, "", "Street");
 		for (int i = 0; i < nCount; i++)
 		{
-			Altova.Node domNode = GetDomChildAt(NodeType.Element, "", "Street", i);
+			System.Xml.XmlNode domNode = GetDomChildAt(NodeType.Element, "", "Street", i);
 			InternalAdjustPrefix(domNode, true);
 		}
 
 		nCount = DomChildCount(NodeType.Element, "", "Locality");
 		for (int i = 0; i < nCount; i++)
 		{
-			Altova.Node domNode = GetDomChildAt(NodeType.Element, "", "Locality", i);
+			System.Xml.XmlNode domNode = GetDomChildAt(NodeType.Element, "", "Locality", i);
 			InternalAdjustPrefix(domNode, true);
 		}
 
 		nCount = DomChildCount(NodeType.Element, "", "Region");
 		for (int i = 0; i < nCount; i++)
 		{
-			Altova.Node domNode = GetDomChildAt(NodeType.Element, "", "Region", i);
+			System.Xml.XmlNode domNode = GetDomChildAt(NodeType.Element, "", "Region", i);
 			InternalAdjustPrefix(domNode, true);
 		}
 
 		nCount = DomChildCount(NodeType.Element, "", "Pcode");
 		for (int i = 0; i < nCount; i++)
 		{
-			Altova.Node domNode = GetDomChildAt(NodeType.Element, "", "Pcode", i);
+			System.Xml.XmlNode domNode = GetDomChildAt(NodeType.Element, "", "Pcode", i);
 			InternalAdjustPrefix(domNode, true);
 		}
 
 		nCount = DomChildCount(NodeType.Element, "", "Country");
 		for (int i = 0; i < nCount; i++)
 		{
-			Altova.Node domNode = GetDomChildAt(NodeType.Element, "", "Country", i);
+			System.Xml.XmlNode domNode = GetDomChildAt(NodeType.Element, "", "Country", i);
 			InternalAdjustPrefix(domNode, true);
 		}
 
