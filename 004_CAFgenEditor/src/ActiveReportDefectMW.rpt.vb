@@ -116,13 +116,13 @@ Public Class ActiveReportDefectMW16
         ' Each label is padded to eight characters so the box keeps the same width. Form types not
         ' listed leave TextBox2 as laid out.
         Select Case formType
-            Case CAFgenConsts.modPublicValues.FormType.CertificateOfCompletionOfMakingGoodDefects              '//MW - PCC Version A
+            Case CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMW16              '//MW - PCC Version A
                 TextBox2.Text = "  MW    "
-            Case CAFgenConsts.modPublicValues.FormType.CertificateOfCompletionOfMakingGoodDefectsWithDesign    '//MW/D - PCC Version D
+            Case CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMWD16    '//MW/D - PCC Version D
                 TextBox2.Text = "  MWD   "
-            Case CAFgenConsts.modPublicValues.FormType.CertificateOfCompletionOfMakingGoodDefF                 '//MW/SCOT - SCOT CE Civil Engineering Contract
+            Case CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMWSCOT16                 '//MW/SCOT - SCOT CE Civil Engineering Contract
                 TextBox2.Text = "MW/SCOT "
-            Case CAFgenConsts.modPublicValues.FormType.CertificateOfCompletionOfMakingGoodDefectsWithDesF      '//MWD/SCOT - SCOT DB Design Build Contract
+            Case CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMWDSCOT16      '//MWD/SCOT - SCOT DB Design Build Contract
                 TextBox2.Text = "MWD/SCOT"
         End Select
 

@@ -117,28 +117,28 @@ Public Class ActiveReportDefectMW
         '   Form 87 = Certificate of Making Good Defects - Small Works
         '   Form 85 = Certificate of Making Good Defect - Minor Works
 
-        If formType = FormType.Certificate_of_MakingGoodDefects_2003_JCT Then
+        If formType = FormType.MakingGoodDefectMW05 Then
             txtFormHeading2.Text = "Certificate of"
             txtFormHeading.Text = "Making Good"
             txtDateContract.Text = "Contract dated:"
             txtNote3.Text = "the Contractor's obligations to make good any defects, shrinkages or other faults" & _
                                 " which have appeared within the Rectification Period and have been notified to the Contractor"
             txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
-        ElseIf formType = FormType.Certificate_of_MakingGoodDefects_2005_Intermediate Then
+        ElseIf formType = FormType.MakingGoodDefectMWD05 Then
             txtFormHeading2.Text = "Certificate of"
             txtFormHeading.Text = "Making Good"
             txtDateContract.Text = "Contract dated:"
             txtNote3.Text = "the Contractor's obligations to make good any defects, shrinkages or other faults" & _
                                 " which have appeared within the Rectification Period and have been notified to the Contractor"
             txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
-        ElseIf formType = FormType.Certificate_of_MakingGoodDefects_2005_Major Then
+        ElseIf formType = FormType.MakingGoodDefectMWSCOT05 Then
             txtFormHeading2.Text = "Certificate of"
             txtFormHeading.Text = "Making Good"
             txtDateContract.Text = "Contract dated:"
             txtNote3.Text = "the Contractor's obligations to make good any defects, shrinkages or other faults" & _
                                 " which have appeared within the Rectification Period and have been notified to the Contractor"
             txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2007"
-        ElseIf formType = FormType.Certificate_of_MakingGoodDefects_2005_Minor Then
+        ElseIf formType = FormType.MakingGoodDefectMWDSCOT05 Then
             txtFormHeading2.Text = "Certificate of"
             txtFormHeading.Text = "Making Good"
             txtDateContract.Text = "Contract dated:"

@@ -149,30 +149,30 @@ Public Class ActiveReportDirection
         ' JCT80 prints its closing block once, in the group footer after the items, and hides
         ' the per-page footer. The distribution boxes live in the page footer, so they do not
         ' show for this form.
-        If (formType = FormType.JCT80sbcdirection) Then
+        If (formType = FormType.ClerkDirectionJCT80) Then
             GroupFooterJCT80.Visible = True
             PageFooter.Visible = False
             txtNote2.Text = "This direction shall be of no effect unless confirmed in writing by the " & _
             "Architect/the Contract Administrator within 2 working days, and does not authorise any " & _
             "extra payment."
             SetCustomLogo(True)
-        ElseIf (formType = FormType.JCT98clerkOfWorks) Then
+        ElseIf (formType = FormType.ClerkDirectionJCT) Then
             GroupFooterJCT80.Visible = False
             PageFooter.Visible = True
-        ElseIf ((formType = FormType.JCT89sbcdirection) Or (formType = FormType.JCT89sbcScotdirectio)) Then
+        ElseIf ((formType = FormType.ClerkDirectionSBC05) Or (formType = FormType.ClerkDirectionSBCSCOT05)) Then
             GroupFooterJCT80.Visible = False
             PageFooter.Visible = True
             ' The 2011 version footer note carries no form code. Older versions get a form
             ' code that depends on whether the form is the Scottish variant.
             If (strForm = "2011") Then
-                If (formType = FormType.JCT89sbcScotdirectio) Then
+                If (formType = FormType.ClerkDirectionSBCSCOT05) Then
                     txtFooterNote.Text = "          for SBC/SCOT   "
                     txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2011"
                 Else
                     txtFooterNote.Text = "          for SBC   "
                     txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2011"
                 End If
-            ElseIf (formType = FormType.JCT89sbcdirection) Then
+            ElseIf (formType = FormType.ClerkDirectionSBC05) Then
                 txtFooterNote.Text = "F510A    for SBC 05"
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
             Else

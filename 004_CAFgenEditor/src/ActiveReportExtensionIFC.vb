@@ -41,13 +41,13 @@ Public Class ActiveReportExtensionIFC
         ' hidden. The other form types keep the layout's default section visibility and use Detail
         ' and PageFooter. Each path therefore has its own copies of the fields and checkboxes.
         Select Case formType
-            Case modPublicValues.FormType.INSTRUCTION_EXTEND_COMPLETION_80_CONTRACT
+            Case modPublicValues.FormType.ExtensionOfTimeIFCMW80
                 GroupHeaderIFC84.Visible = True
                 GroupFooterIFC84.Visible = True
                 Detail.Visible = False
                 PageFooter.Visible = False
                 SetCustomLogo(True)
-            Case modPublicValues.FormType.INSTRUCTION_EXTEND_COMPLETION_05
+            Case modPublicValues.FormType.ExtensionOfTimeIC05
                 ' Only the exact version "2011" gets the 2011 texts. Any other value, including an
                 ' empty one, falls back to the 2006 wording.
                 If strFormVersion <> "2011" Then
@@ -65,7 +65,7 @@ Public Class ActiveReportExtensionIFC
                 Me.txtNote6.Text = "is extended beyond the Completion Date of as to expire on"
                 Me.txtFldPrevCompletionDate.Visible = True
                 Me.Line29.Visible = True
-            Case modPublicValues.FormType.INSTRUCTION_EXTEND_COMPLETION_05_DB
+            Case modPublicValues.FormType.ExtensionOfTimeICD05
                 If strFormVersion <> "2011" Then
                     Me.txtNote.Text = "Under clause 2.19.1 of the above-mentioned Contract,"
                     Me.txtFooterNote.Text = "F555B     for ICD 05"
@@ -379,7 +379,7 @@ Public Class ActiveReportExtensionIFC
             For nli = 0 To sttDistriList.GetUpperBound(0)
                 If sttDistriList(nli).IsSend Then
                     'set correct checkboxes for given role
-                    If m_enuFormType = modPublicValues.FormType.INSTRUCTION_EXTEND_COMPLETION_80_CONTRACT Then
+                    If m_enuFormType = modPublicValues.FormType.ExtensionOfTimeIFCMW80 Then
                         ' Option Compare Text makes these role matches case-insensitive.
                         Select Case sttDistriList(nli).Role
                             Case modPublicValues.STR_ROLENAME_ISSUER : chkCurrent = chkFile80

@@ -37,23 +37,23 @@ Public Class ActiveReportExtensionMW
         ' Any version other than "2011" takes the per-type wording. If formType matches none of
         ' the four types, these labels keep their layout text.
         If strVersion <> "2011" Then
-            If formType = FormType.Form_RevisionToCompletionDate_Employer Then
+            If formType = FormType.ExtensionOfTimeMW05 Then
                 txtDateContract.Text = "Contract dated:"
                 txtNote.Text = "Under clause 2.7 of the above-mentioned Contract,"
                 txtNote3.Text = "is extended beyond the Date for Completion stated in the Contract or any later date previously fixed so as to expire on"
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
-            ElseIf formType = FormType.Form_RevisionToCompletionDate_Contractor Then
+            ElseIf formType = FormType.ExtensionOfTimeMWD05 Then
                 txtDateContract.Text = "Contract dated:"
                 txtNote.Text = "Under clause 2.8 of the above-mentioned Contract,"
                 txtNote3.Text = "is extended beyond the Date for Completion stated in the Contract or any later date previously fixed so as to expire on"
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
 
-            ElseIf formType = FormType.Form_RevisionToCompletionDate_Employer_MW Then
+            ElseIf formType = FormType.ExtensionOfTimeMWSCOT05 Then
                 txtDateContract.Text = "Contract dated:"
                 txtNote.Text = "Under clause 2.7 of the above-mentioned Contract,"
                 txtNote3.Text = "is extended beyond the Date for Completion stated in the Contract or any later date previously fixed so as to expire on"
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2007"
-            ElseIf formType = FormType.Form_RevisionToCompletionDate_Contractor_MW Then
+            ElseIf formType = FormType.ExtensionOfTimeMWDSCOT05 Then
                 txtDateContract.Text = "Contract dated:"
                 txtNote.Text = "Under clause 2.8 of the above-mentioned Contract,"
                 txtNote3.Text = "is extended beyond the Date for Completion stated in the Contract or any later date previously fixed so as to expire on"

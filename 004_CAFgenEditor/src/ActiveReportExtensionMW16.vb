@@ -117,17 +117,17 @@ Public Class ActiveReportExtensionMW16
 
         Dim IsPreviousVersionForm As Boolean = m_clsData.FormVersion
         'changed form heading
-        If formType = FormType.CompletionDateType11 Then
+        If formType = FormType.AdjustmentToCompletionDateMW16 Then
             ' Form types not matched here keep the heading text from the layout.
             TextBox2.Text = "MW"
-        ElseIf formType = FormType.CompletionDateType12 Then
+        ElseIf formType = FormType.AdjustmentToCompletionDateMWD16 Then
             TextBox2.Text = "MWD"
-        ElseIf formType = FormType.CompletionDateType17 Then
+        ElseIf formType = FormType.AdjustmentToCompletionDateMWSCOT16 Then
             TextBox2.Text = "MW/SCOT"
             ' Only the SCOT form types change the footer note. The other types keep the text from
             ' the layout.
             txtFooterNote.Text = "for MW/SCOT 16 / MWD/SCOT 16 Contracts"
-        ElseIf formType = FormType.CompletionDateType18 Then
+        ElseIf formType = FormType.AdjustmentToCompletionDateMWDSCOT16 Then
             TextBox2.Text = "MWD/SCOT"
             txtFooterNote.Text = "for MW/SCOT 16 / MWD/SCOT 16 Contracts"
             Exit Sub

@@ -134,7 +134,7 @@ Public Class ActiveReportFailComplete
         m_enuFormType = formType
 
         'hide depending on form type
-        If formType = FormType.JCT80Form Then
+        If formType = FormType.FailToCompleteJCT80 Then
             ' The JCT80 layout carries its distribution list and logo in the group footer. The
             ' page footer is hidden so only one list prints.
             Me.GroupFooterJCT80.Visible = True
@@ -306,7 +306,7 @@ Public Class ActiveReportFailComplete
                 ' Entries not marked to be sent leave their box as the layout draws it.
                 If sttDistList(i).IsSend = True Then
                     Select Case m_enuFormType
-                        Case FormType.JCT80Form
+                        Case FormType.FailToCompleteJCT80
                             Select Case sttDistList(i).Role
                                 Case STR_ROLENAME_ISSUER : chk = chkFile80
                                 Case STR_ROLENAME_CONTRACTOR : chk = chkContractor80

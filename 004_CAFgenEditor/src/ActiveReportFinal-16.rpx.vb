@@ -38,20 +38,20 @@ Public Class ActiveReportFinal16
 
 		' Any other form type keeps the footer and contract labels from the layout. Only DB
 		' changes the headings from certificate to statement wording.
-		If formType = FormType.kSBC_STANDARD_FORM_16 _
+		If formType = FormType.FinalCertSBC16 _
 		Then
 			txtFooterNote.Text = "for SBC 16"
 			formOfContract.Text = "SBC"
-		ElseIf formType = FormType.kSBC_SCOT_16 Then
+		ElseIf formType = FormType.FinalCertSBCSCOT16 Then
 			txtFooterNote.Text = "for SBC/SCOT 16"
 			formOfContract.Text = "SBC/SCOT"
-		ElseIf formType = FormType.kIC_STANDARD_FORM_16 Then
+		ElseIf formType = FormType.FinalCertIC16 Then
 			txtFooterNote.Text = "for IC 16"
 			formOfContract.Text = "IC"
-		ElseIf formType = FormType.kICD_INTERNATIONAL_16 Then
+		ElseIf formType = FormType.FinalCertICD16 Then
 			txtFooterNote.Text = "for ICD 16"
 			formOfContract.Text = "ICD"
-	  ElseIf formType = FormType.kDB_STANDARD_FORM_16 Then
+	  ElseIf formType = FormType.FinalStatementDB16 Then
 			txtFooterNote.Text = "for DB 16"
 			formOfContract.Text = "DB"
 			txtJCT98.Text = " DB "

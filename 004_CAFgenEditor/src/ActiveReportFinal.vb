@@ -72,7 +72,7 @@ Public Class ActiveReportFinal
 
         ' JCT80 swaps the Detail section for GroupHeaderJCT80. FetchData writes each amount into
         ' both sets of controls, so whichever section is visible is filled.
-        If formType = FormType.eJCT80Final Then
+        If formType = FormType.FinalCertJCT80 Then
             SetCustomLogo(True)
             lineJCT98.Visible = False
             txtFooterNote80.Visible = True
@@ -88,12 +88,12 @@ Public Class ActiveReportFinal
 
         End If
 
-        If formType = FormType.eJCT98Final Or formType = FormType.eJCT05Final Then
+        If formType = FormType.FinalCertSBC05 Or formType = FormType.FinalCertSBCSCOT05 Then
             txtFooterNote80.Visible = False
             txtFooterNote98.Visible = True
             txtRIBA80.Visible = False
             txtRIBA98.Visible = True
-            If formType = FormType.eJCT05Final Then
+            If formType = FormType.FinalCertSBCSCOT05 Then
                 txtFooterNote98.Text = "F852A     for SBC/SCOT 05"
                 txtRIBA98.Text = "© RIBA Enterprises Ltd 2007"
             Else
@@ -107,12 +107,12 @@ Public Class ActiveReportFinal
         End If
 
         ' Same as the 2005 final certificate block, except for the footer codes.
-        If formType = FormType.eJCT11FinalA Or formType = FormType.eJCT11FinalB Then
+        If formType = FormType.FinalCertSBC11 Or formType = FormType.FinalCertSBCSCOT11 Then
             txtFooterNote80.Visible = False
             txtFooterNote98.Visible = True
             txtRIBA80.Visible = False
             txtRIBA98.Visible = True
-            If formType = FormType.eJCT11FinalB Then
+            If formType = FormType.FinalCertSBCSCOT11 Then
                 txtFooterNote98.Text = "F852A     for SBC/SCOT 11"
                 txtRIBA98.Text = "© RIBA Enterprises Ltd 2007"
             Else
@@ -127,7 +127,7 @@ Public Class ActiveReportFinal
 
         ' Design and build forms print a Final Statement rather than a certificate. They relabel
         ' the date and show the serial number, which other forms leave at the layout default.
-        If formType = FormType.eJCT05DB Or formType = FormType.eJCT05DBb Then
+        If formType = FormType.FinalStatementDB05 Or formType = FormType.FinalStatementContractorDB05 Then
             txtFooterNote80.Visible = False
             txtFooterNote98.Visible = True
             txtRIBA80.Visible = False
@@ -144,7 +144,7 @@ Public Class ActiveReportFinal
 
             ' The first variant runs from the employer to the contractor and is signed for the
             ' employer. The b variant is the contractor's statement, with the direction reversed.
-            If formType = FormType.eJCT05DB Then
+            If formType = FormType.FinalStatementDB05 Then
                 txtIssuedBy.Text = "Employer's Agent:"
                 txtEmployer.Text = "From Employer:"
                 txtContractor.Text = "To Contractor:"
@@ -170,7 +170,7 @@ Public Class ActiveReportFinal
         End If
 
         ' Mirrors the DB 2005 block for the 2011 edition. Only the heading and footer code differ.
-        If formType = FormType.eJCT11DBa Or formType = FormType.eJCT11DBb Then
+        If formType = FormType.FinalStatementDB11 Or formType = FormType.FinalStatementContractorDB11 Then
             txtFooterNote80.Visible = False
             txtFooterNote98.Visible = True
             txtRIBA80.Visible = False
@@ -183,7 +183,7 @@ Public Class ActiveReportFinal
             txtSerial.Visible = True
             txtFldSerialNo.Visible = True
 
-            If formType = FormType.eJCT11DBa Then
+            If formType = FormType.FinalStatementDB11 Then
                 txtIssuedBy.Text = "Employer's Agent:"
                 txtEmployer.Text = "From Employer:"
                 txtContractor.Text = "To Contractor:"
@@ -220,7 +220,7 @@ Public Class ActiveReportFinal
             txtFinalPaymentHint.Visible = True
             ' JCT98 and JCT05 final certificates state 28 days to the final date for payment.
             ' Every other form under this version states 14 days.
-            If formType = FormType.eJCT98Final OrElse m_enuFormType = FormType.eJCT05Final Then
+            If formType = FormType.FinalCertSBC05 OrElse m_enuFormType = FormType.FinalCertSBCSCOT05 Then
                 txtFinalPaymentHint.Text = "The final date for payment is 28 days after the due date."
             Else
                 txtFinalPaymentHint.Text = "The final date for payment is 14 days after the due date."
@@ -522,7 +522,7 @@ Public Class ActiveReportFinal
         txtFldSerialNo.Text = m_clsData.SerialNo
         txtFldJobRef.Text = m_clsData.ContractReference
         txtFldIssueDate.Text = m_clsData.GetIssueDate(clsCAFgenData.DateType.LongDate)
-        If m_enuFormType = FormType.eJCT80Final Then
+        If m_enuFormType = FormType.FinalCertJCT80 Then
             txtFldFinalDate.Text = m_clsData.GetCurrency() & FormatValue(m_clsData.ContractSum)
         Else
             txtFldFinalDate.Text = m_clsData.GetFinalDateOfPayment(clsCAFgenData.DateType.LongDate)
@@ -544,10 +544,10 @@ Public Class ActiveReportFinal
         ' JCT80 and the DB 2005 forms count certified amounts only. Every other form, including
         ' the DB 2011 ones, adds the advance payment. Example: 90,000 certified plus a 5,000
         ' advance gives 95,000 already certified.
-        If m_enuFormType = FormType.eJCT80Final Then
+        If m_enuFormType = FormType.FinalCertJCT80 Then
             decPrevCertdAmt = m_clsData.GetTotalCertifiedAmountInJob()
         Else
-            If m_enuFormType = FormType.eJCT05DB OrElse m_enuFormType = FormType.eJCT05DBb Then
+            If m_enuFormType = FormType.FinalStatementDB05 OrElse m_enuFormType = FormType.FinalStatementContractorDB05 Then
                 decPrevCertdAmt = m_clsData.GetTotalCertifiedAmountInJob()
             Else
                 decPrevCertdAmt = m_clsData.GetTotalCertifiedAmountInJob() + m_clsData.AdvancePayment

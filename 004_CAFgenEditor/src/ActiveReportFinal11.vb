@@ -46,7 +46,7 @@ Public Class ActiveReportFinal11
         Call SetCustomLogo(False)
         ' JCT80 shows its amounts in GroupHeaderJCT80 and hides Detail. The other editions keep
         ' Detail and use the 98 footer set.
-        If formType = FormType.FinalCertificateJCT80 Then
+        If formType = FormType.FinalCertJCT80 Then
             Call SetCustomLogo(True)
             Me.lineJCT98.Visible = False
             Me.txtFooterNote80.Visible = True
@@ -62,13 +62,13 @@ Public Class ActiveReportFinal11
 
         ' The form-type blocks test different values, so at most one of them applies. The 80 and
         ' 98 footer sets are switched so that only one edition's footer prints.
-        If formType = FormType.FinalCertificateJCT98 Or formType = FormType.FinalCertificateWithAmendments Then
+        If formType = FormType.FinalCertSBC05 Or formType = FormType.FinalCertSBCSCOT05 Then
             Me.txtFooterNote80.Visible = False
             Me.txtFooterNote98.Visible = True
             Me.txtRIBA80.Visible = False
             Me.txtRIBA98.Visible = True
 
-            If formType = FormType.FinalCertificateWithAmendments Then
+            If formType = FormType.FinalCertSBCSCOT05 Then
                 Me.txtFooterNote98.Text = "F852A     for SBC/SCOT 05"
                 Me.txtRIBA98.Text = "© RIBA Enterprises Ltd 2007"
             Else
@@ -81,13 +81,13 @@ Public Class ActiveReportFinal11
             Me.TextBox80.Visible = True
         End If
 
-        If formType = FormType.FinalCertificateSBC11 Or formType = FormType.FinalCertificateSBCWithAmendments11 Then
+        If formType = FormType.FinalCertSBC11 Or formType = FormType.FinalCertSBCSCOT11 Then
             Me.txtFooterNote80.Visible = False
             Me.txtFooterNote98.Visible = True
             Me.txtRIBA80.Visible = False
             Me.txtRIBA98.Visible = True
 
-            If formType = FormType.FinalCertificateSBCWithAmendments11 Then
+            If formType = FormType.FinalCertSBCSCOT11 Then
                 Me.txtFooterNote98.Text = "          for SBC/SCOT"
                 Me.txtRIBA98.Text = "© RIBA Enterprises Ltd 2011"
             Else
@@ -103,7 +103,7 @@ Public Class ActiveReportFinal11
         ' DB forms become a Final Statement with a serial number. The base form runs from Employer
         ' to Contractor and is signed by or for the Employer. The amendments variant reverses the
         ' direction and is signed by the Contractor.
-        If (formType = FormType.FinalCertificateIDB05) Or (formType = FormType.FinalCertificateDBWithAmendments) Then
+        If (formType = FormType.FinalStatementDB05) Or (formType = FormType.FinalStatementContractorDB05) Then
             Me.txtFooterNote80.Visible = False
             Me.txtFooterNote98.Visible = True
             Me.txtRIBA80.Visible = False
@@ -115,7 +115,7 @@ Public Class ActiveReportFinal11
             Me.txtDateIssue.Text = "Date of submission:"
             Me.txtSerial.Visible = True
             Me.txtFldSerialNo.Visible = True
-            If formType = FormType.FinalCertificateIDB05 Then
+            If formType = FormType.FinalStatementDB05 Then
                 Me.txtIssuedBy.Text = "Employer's Agent:"
                 Me.txtEmployer.Text = "From Employer:"
                 Me.txtContractor.Text = "To Contractor:"
@@ -140,7 +140,7 @@ Public Class ActiveReportFinal11
             Me.TextBox80.Visible = True
         End If
 
-        If (formType = FormType.FinalCertificateDB11) Or (formType = FormType.FinalCertificateDBWithAmendments11) Then
+        If (formType = FormType.FinalStatementDB11) Or (formType = FormType.FinalStatementContractorDB11) Then
             Me.txtFooterNote80.Visible = False
             Me.txtFooterNote98.Visible = True
             Me.txtRIBA80.Visible = False
@@ -154,7 +154,7 @@ Public Class ActiveReportFinal11
             Me.txtDateIssue.Text = "Date of submission:"
             Me.txtSerial.Visible = True
             Me.txtFldSerialNo.Visible = True
-            If formType = FormType.FinalCertificateDB11 Then
+            If formType = FormType.FinalStatementDB11 Then
                 Me.txtIssuedBy.Text = "Employer's Agent:"
                 Me.txtEmployer.Text = "From Employer:"
                 Me.txtContractor.Text = "To Contractor:"
@@ -193,7 +193,7 @@ Public Class ActiveReportFinal11
             ' format used by the other date fields.
             Me.txtFinalPaymentHint.Visible = True
 
-            If formType = FormType.FinalCertificateJCT98 OrElse Me.m_enuFormType = FormType.FinalCertificateWithAmendments Then
+            If formType = FormType.FinalCertSBC05 OrElse Me.m_enuFormType = FormType.FinalCertSBCSCOT05 Then
                 Me.txtFinalPaymentHint.Text = Me.m_clsData.GetFinalDateOfPayment(clsCAFgenData.DateType.RawString)
 
             Else
@@ -497,10 +497,10 @@ Public Class ActiveReportFinal11
         ' certified total alone. Every other type, including both DB 2011 variants, adds the
         ' advance payment. Example: certified 90,000, advance 10,000, contract sum 105,000. With
         ' the advance added the balance is 5,000; without it the balance is 15,000.
-        If m_enuFormType = FormType.FinalCertificateJCT80 Then
+        If m_enuFormType = FormType.FinalCertJCT80 Then
             decAmountPreviouslyCertified = m_clsData.GetTotalCertifiedAmountInJob()
         Else
-            If (Me.m_enuFormType = FormType.FinalCertificateIDB05) OrElse (Me.m_enuFormType = FormType.FinalCertificateDBWithAmendments) Then
+            If (Me.m_enuFormType = FormType.FinalStatementDB05) OrElse (Me.m_enuFormType = FormType.FinalStatementContractorDB05) Then
                 decAmountPreviouslyCertified = m_clsData.GetTotalCertifiedAmountInJob()
             Else
                 decAmountPreviouslyCertified = m_clsData.GetTotalCertifiedAmountInJob() + m_clsData.AdvancePayment

@@ -73,8 +73,8 @@ Public Class ActiveReportFinalDB
                 '---------------------------------------------------------------------
                 '//For Form DB
                 '---------------------------------------------------------------------
-                If formType = CAFgenConsts.modPublicValues.FormType.FinalStatement_Employer _
-                Or formType = CAFgenConsts.modPublicValues.FormType.FinalStatement_Contractor Then
+                If (formType = CAFgenConsts.modPublicValues.FormType.FinalStatementDB05 OrElse formType = CAFgenConsts.modPublicValues.FormType.FinalStatementDB11) _
+                Or (formType = CAFgenConsts.modPublicValues.FormType.FinalStatementContractorDB05 OrElse formType = CAFgenConsts.modPublicValues.FormType.FinalStatementContractorDB11) Then
                     '-------------------------------------------------------------------
                     '//Show the text items common to the form version
                     '//and for this form
@@ -100,7 +100,7 @@ Public Class ActiveReportFinalDB
                     ' The Employer version reads From Employer, To Contractor. Any other type
                     ' reaching this point is the Contractor version, because the outer test only
                     ' admits these two.
-                    If formType = CAFgenConsts.modPublicValues.FormType.FinalStatement_Employer Then
+                    If (formType = CAFgenConsts.modPublicValues.FormType.FinalStatementDB05 OrElse formType = CAFgenConsts.modPublicValues.FormType.FinalStatementDB11) Then
                         txtIssuedBy.Text = "Employer's Agent:"
                         txtEmployer.Text = "From Employer:"
                         txtContractor.Text = "To Contractor:"
@@ -147,8 +147,8 @@ Public Class ActiveReportFinalDB
                 '---------------------------------------------------------------------
                 '//For Form DB
                 '---------------------------------------------------------------------
-                If formType = CAFgenConsts.modPublicValues.FormType.FinalStatement_Employer _
-                Or formType = CAFgenConsts.modPublicValues.FormType.FinalStatement_Contractor Then
+                If (formType = CAFgenConsts.modPublicValues.FormType.FinalStatementDB05 OrElse formType = CAFgenConsts.modPublicValues.FormType.FinalStatementDB11) _
+                Or (formType = CAFgenConsts.modPublicValues.FormType.FinalStatementContractorDB05 OrElse formType = CAFgenConsts.modPublicValues.FormType.FinalStatementContractorDB11) Then
 
                     '-------------------------------------------------------------------------------
                     '//Initializing Report specific properties
@@ -167,7 +167,7 @@ Public Class ActiveReportFinalDB
                     txtSerial.Visible = True
                     txtFldSerialNo.Visible = True
 
-                    If formType = CAFgenConsts.modPublicValues.FormType.FinalStatement_Employer Then
+                    If (formType = CAFgenConsts.modPublicValues.FormType.FinalStatementDB05 OrElse formType = CAFgenConsts.modPublicValues.FormType.FinalStatementDB11) Then
                         txtIssuedBy.Text = "Employer's Agent:"
                         txtEmployer.Text = "From Employer:"
                         txtContractor.Text = "To Contractor:"
@@ -415,7 +415,7 @@ Public Class ActiveReportFinalDB
         ' For the Persons form type the final date box holds the contract sum with a currency
         ' prefix, not a date. The three amount rows take their currency from the separate pound
         ' boxes instead.
-        If m_enuFormType = FormType.FinalStatement_Persons Then
+        If m_enuFormType = FormType.FinalCertJCT80 Then
             '------Binding optional fields for DB-PM
             txtFldFinalDate.Text = m_clsData.GetCurrency() & FormatValue(m_clsData.ContractSum)
         Else
@@ -436,11 +436,11 @@ Public Class ActiveReportFinalDB
         ' Persons, Employer and Contractor forms all use the job's certified total alone. Only
         ' other form types add AdvancePayment, so the balance for those is reduced by the advance
         ' as well.
-        If m_enuFormType = FormType.FinalStatement_Persons Then
+        If m_enuFormType = FormType.FinalCertJCT80 Then
             decPreviouslyCertifiedAmount = m_clsData.GetTotalCertifiedAmountInJob()
         Else
-            If m_enuFormType = FormType.FinalStatement_Employer _
-            OrElse m_enuFormType = FormType.FinalStatement_Contractor Then
+            If (m_enuFormType = FormType.FinalStatementDB05 OrElse m_enuFormType = FormType.FinalStatementDB11) _
+            OrElse (m_enuFormType = FormType.FinalStatementContractorDB05 OrElse m_enuFormType = FormType.FinalStatementContractorDB11) Then
                 decPreviouslyCertifiedAmount = m_clsData.GetTotalCertifiedAmountInJob()
             Else
                 ' For form types other than the three above, the advance payment counts as already

@@ -30,11 +30,11 @@ Public Class ActiveReportInstruction
         Select Case formType
             ' The 98 editions set only the heading and footer, keeping the layout's amount label
             ' and distribution boxes.
-            Case FormType.JCT98
+            Case FormType.ArchitectsInstructionJCT
                 txtFormHeading.Text = "Architect's Instruction"
                 txtFooterNote.Text = "F809A     for JCT 98"
-            Case FormType.SBC, FormType.SBCSCOTLAND
-                If formType = FormType.SBCSCOTLAND Then
+            Case FormType.ArchitectsInstructionSBC05, FormType.ArchitectsInstructionSBCSCOT05
+                If formType = FormType.ArchitectsInstructionSBCSCOT05 Then
                     txtFooterNote.Text = "F809A     for SBC/SCOT 05"
                     txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2007"
                 Else
@@ -51,8 +51,8 @@ Public Class ActiveReportInstruction
                 chkEmpty3.Visible = True
 
                 'Start version 2011
-            Case FormType.SBC2011, FormType.SBCSCOTLAND2011
-                If formType = FormType.SBCSCOTLAND2011 Then
+            Case FormType.ArchitectsInstructionSBC11, FormType.ArchitectsInstructionSBCSCOT11
+                If formType = FormType.ArchitectsInstructionSBCSCOT11 Then
                     txtFooterNote.Text = "F809A     for SBC/SCOT 11"
                     txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2007"
                 Else
@@ -67,7 +67,7 @@ Public Class ActiveReportInstruction
                 chkEmpty3.Visible = True
 
                 'Start version 2013
-            Case FormType.GC2013
+            Case FormType.ArchitectsInstructionOther
                 txtFooterNote.Text = "G509A     for " & contract.GetContractForm.GetGenericContractName.ToString
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
 
@@ -78,13 +78,13 @@ Public Class ActiveReportInstruction
 
                 chkEmpty3.Visible = True
 
-            Case FormType.IFC98
+            Case FormType.ArchitectsInstructionIFC
                 txtFormHeading.Text = "Architect's Instruction"
                 txtFooterNote.Text = "F809B     for IFC 98"
-            Case FormType.MW98
+            Case FormType.ArchitectsInstructionMW
                 txtFormHeading.Text = "Architect's Instruction"
                 txtFooterNote.Text = "F809C     for MW 98"
-            Case FormType.MW
+            Case FormType.ArchitectsInstructionMW05
                 txtFooterNote.Text = "F509C     for MW 05"
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
 
@@ -96,7 +96,7 @@ Public Class ActiveReportInstruction
                 chkEmpty3.Visible = True
 
                 'start version 2011
-            Case FormType.MW2011
+            Case FormType.ArchitectsInstructionMW11
                 txtFooterNote.Text = "F509C     for MW 11"
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
 
@@ -107,7 +107,7 @@ Public Class ActiveReportInstruction
 
                 chkEmpty3.Visible = True
 
-            Case FormType.MWD
+            Case FormType.ArchitectsInstructionMWD05
                 txtFooterNote.Text = "F509C     for MWD 05"
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
 
@@ -119,7 +119,7 @@ Public Class ActiveReportInstruction
                 chkEmpty3.Visible = True
 
                 'Start version 2011
-            Case FormType.MWD2011
+            Case FormType.ArchitectsInstructionMWD11
                 txtFooterNote.Text = "F509C     for MWD 11"
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
 
@@ -130,7 +130,7 @@ Public Class ActiveReportInstruction
 
                 chkEmpty3.Visible = True
 
-            Case FormType.MWSCOT
+            Case FormType.ArchitectsInstructionMWSCOT05
                 txtFooterNote.Text = "F809C     for MW/SCOT 05"
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2007"
 
@@ -142,7 +142,7 @@ Public Class ActiveReportInstruction
                 chkEmpty3.Visible = True
 
                 'Start version 2011
-            Case FormType.MWSCOT2011
+            Case FormType.ArchitectsInstructionMWSCOT11
                 txtFooterNote.Text = "F809C     for MW/SCOT 11"
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2007"
 
@@ -153,7 +153,7 @@ Public Class ActiveReportInstruction
 
                 chkEmpty3.Visible = True
 
-            Case FormType.MWDSCOT
+            Case FormType.ArchitectsInstructionMWDSCOT05
                 txtFooterNote.Text = "F809C     for MWD/SCOT 05"
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2007"
 
@@ -165,7 +165,7 @@ Public Class ActiveReportInstruction
                 chkEmpty3.Visible = True
 
                 'Start version 2011
-            Case FormType.MWDSCOT2011
+            Case FormType.ArchitectsInstructionMWDSCOT11
                 txtFooterNote.Text = "F809C     for MWD/SCOT 11"
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2007"
 
@@ -176,7 +176,7 @@ Public Class ActiveReportInstruction
 
                 chkEmpty3.Visible = True
 
-            Case FormType.IC
+            Case FormType.ArchitectsInstructionIC05
                 txtFooterNote.Text = "F509B     for IC 05"
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
 
@@ -188,7 +188,7 @@ Public Class ActiveReportInstruction
                 chkEmpty3.Visible = True
 
                 'Start version 2011
-            Case FormType.IC2011
+            Case FormType.ArchitectsInstructionIC11
                 txtFooterNote.Text = "F509B     for IC 11"
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
 
@@ -199,7 +199,7 @@ Public Class ActiveReportInstruction
 
                 chkEmpty3.Visible = True
 
-            Case FormType.ICD
+            Case FormType.ArchitectsInstructionICD05
                 txtFooterNote.Text = "F509B     for ICD 05"
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
 
@@ -211,7 +211,7 @@ Public Class ActiveReportInstruction
                 chkEmpty3.Visible = True
 
                 'Start version 2011
-            Case FormType.ICD2011
+            Case FormType.ArchitectsInstructionICD11
                 txtFooterNote.Text = "F509B     for ICD 11"
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
 
@@ -224,13 +224,13 @@ Public Class ActiveReportInstruction
 
             ' From here down to the SBC cases no heading is set, so the layout's own heading
             ' stays.
-            Case FormType.IAC98SCE
+            Case FormType.CAInstructionJCT
                 txtFooterNote.Text = "F821A     for JCT 98"
-            Case FormType.IFC98SCE
+            Case FormType.CAInstructionIFC
                 txtFooterNote.Text = "F821B     for IFC 98"
-            Case FormType.MW98SCE
+            Case FormType.CAInstructionMW
                 txtFooterNote.Text = "F821C     for MW 98"
-            Case FormType.MWSCE
+            Case FormType.CAInstructionMW05
                 txtFooterNote.Text = "F521C     for MW 05"
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
 
@@ -241,7 +241,7 @@ Public Class ActiveReportInstruction
                 chkEmpty3.Visible = True
 
                 'start version 2011
-            Case FormType.MWSCE2011
+            Case FormType.CAInstructionMW11
                 txtFooterNote.Text = "F521C     for MW 11"
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
 
@@ -251,7 +251,7 @@ Public Class ActiveReportInstruction
 
                 chkEmpty3.Visible = True
 
-            Case FormType.MWDSCE
+            Case FormType.CAInstructionMWD05
                 txtFooterNote.Text = "F521C     for MWD 05"
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
 
@@ -262,7 +262,7 @@ Public Class ActiveReportInstruction
                 chkEmpty3.Visible = True
 
                 'start version 2011
-            Case FormType.MWDSCE2011
+            Case FormType.CAInstructionMWD11
                 txtFooterNote.Text = "F521C     for MWD 11"
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
 
@@ -272,7 +272,7 @@ Public Class ActiveReportInstruction
 
                 chkEmpty3.Visible = True
 
-            Case FormType.MWSCSCE
+            Case FormType.CAInstructionMWSCOT05
                 txtFooterNote.Text = "8921C     for MW/SCOT 05"
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
 
@@ -282,7 +282,7 @@ Public Class ActiveReportInstruction
 
                 chkEmpty3.Visible = True
 
-            Case FormType.MWDSCSCE
+            Case FormType.CAInstructionMWDSCOT05
                 txtFooterNote.Text = "F821C     for MWD/SCOT 05"
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2007"
 
@@ -293,7 +293,7 @@ Public Class ActiveReportInstruction
                 chkEmpty3.Visible = True
 
                 'start version 2011
-            Case FormType.MWSCSCE2011
+            Case FormType.CAInstructionMWSCOT11
                 txtFooterNote.Text = "8921C     for MW/SCOT 11"
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
 
@@ -303,7 +303,7 @@ Public Class ActiveReportInstruction
 
                 chkEmpty3.Visible = True
 
-            Case FormType.MWDSCSCE2011
+            Case FormType.CAInstructionMWDSCOT11
                 txtFooterNote.Text = "F821C     for MWD/SCOT 11"
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2007"
 
@@ -313,7 +313,7 @@ Public Class ActiveReportInstruction
 
                 chkEmpty3.Visible = True
 
-            Case FormType.IC2011_SCE
+            Case FormType.CAInstructionIC11
                 txtFooterNote.Text = "F521B     for IC 11"
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
 
@@ -323,7 +323,7 @@ Public Class ActiveReportInstruction
 
                 chkEmpty3.Visible = True
 
-            Case FormType.ICD2011_SCE
+            Case FormType.CAInstructionICD11
                 txtFooterNote.Text = "F521B     for ICD 11"
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
 
@@ -333,7 +333,7 @@ Public Class ActiveReportInstruction
 
                 chkEmpty3.Visible = True
 
-            Case FormType.ICSCE
+            Case FormType.CAInstructionIC05
                 txtFooterNote.Text = "F521B     for IC 05"
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
 
@@ -343,7 +343,7 @@ Public Class ActiveReportInstruction
 
                 chkEmpty3.Visible = True
 
-            Case FormType.ICDSCE
+            Case FormType.CAInstructionICD05
                 txtFooterNote.Text = "F521B     for ICD 05"
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
 
@@ -352,8 +352,8 @@ Public Class ActiveReportInstruction
                 chkSupervisor.Location = New System.Drawing.PointF(1.188, 2.125)
 
                 chkEmpty3.Visible = True
-            Case FormType.SBCSCE, FormType.SBCSCOTLANDSCE
-                If formType = FormType.SBCSCOTLANDSCE Then
+            Case FormType.CAInstructionSBC05, FormType.CAInstructionSBCSCOT05
+                If formType = FormType.CAInstructionSBCSCOT05 Then
                     txtFooterNote.Text = "F821A     for SBC/SCOT 05"
                     txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2007"
                 Else
@@ -367,8 +367,8 @@ Public Class ActiveReportInstruction
                 chkEmpty3.Visible = True
 
                 'Start version 2011
-            Case FormType.SBCSCE2011, FormType.SBCSCOTLANDSCE2011
-                If formType = FormType.SBCSCOTLANDSCE2011 Then
+            Case FormType.CAInstructionSBC11, FormType.CAInstructionSBCSCOT11
+                If formType = FormType.CAInstructionSBCSCOT11 Then
                     txtFooterNote.Text = "F821A     for SBC/SCOT 11"
                     txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2007"
                 Else
@@ -381,18 +381,8 @@ Public Class ActiveReportInstruction
 
                 chkEmpty3.Visible = True
 
-            Case FormType.ACA
-            Case FormType.EO
-            Case FormType.subletter
-            Case FormType.GRWndw
-            Case FormType.Validation
-            Case FormType.RIBAPD
-            Case FormType.RIBASD
-            Case FormType.RIBACD
-            ' Visual Basic cases never fall through, so the empty cases above do nothing. ACA, EO,
-            ' subletter, GRWndw, Validation and the three BRIROVIO types keep the layout's own
-            ' heading, footer and distribution boxes. Only NEC runs this block.
-            Case FormType.NEC
+            ' Types not listed keep the layout's own heading, footer and distribution boxes.
+            Case FormType.InstructionDB05, FormType.InstructionDB11
                 txtIssuedBy.Text = "Employer's Agent:"
                 txtEmployer.Text = "From Employer:"
                 txtContractor.Text = "To Contractor:"
@@ -454,24 +444,24 @@ Public Class ActiveReportInstruction
         If m_clsData.FormVersion = "2011" Then
             txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2011"
             Select Case m_enuFormType
-                Case FormType.IFC98, FormType.MW98, FormType.GRWndw, FormType.GC2013, FormType.IAC98SCE, FormType.IFC98SCE, FormType.MW98SCE
-                Case FormType.SBC, FormType.SBCSCE
+                Case FormType.ArchitectsInstructionIFC, FormType.ArchitectsInstructionMW, FormType.ArchitectsInstructionOther, FormType.CAInstructionJCT, FormType.CAInstructionIFC, FormType.CAInstructionMW
+                Case FormType.ArchitectsInstructionSBC05, FormType.CAInstructionSBC05
                     txtFooterNote.Text = "          for SBC   "
-                Case FormType.MW, FormType.MWSCE
+                Case FormType.ArchitectsInstructionMW05, FormType.CAInstructionMW05
                     txtFooterNote.Text = "          for MW   "
-                Case FormType.MWD, FormType.MWDSCE
+                Case FormType.ArchitectsInstructionMWD05, FormType.CAInstructionMWD05
                     txtFooterNote.Text = "          for MWD   "
-                Case FormType.SBCSCOTLAND, FormType.SBCSCOTLANDSCE
+                Case FormType.ArchitectsInstructionSBCSCOT05, FormType.CAInstructionSBCSCOT05
                     txtFooterNote.Text = "          for SBC/SCOT   "
-                Case FormType.MWSCOT, FormType.MWSCSCE
+                Case FormType.ArchitectsInstructionMWSCOT05, FormType.CAInstructionMWSCOT05
                     txtFooterNote.Text = "          for MW/SCOT   "
-                Case FormType.MWDSCOT, FormType.MWDSCSCE
+                Case FormType.ArchitectsInstructionMWDSCOT05, FormType.CAInstructionMWDSCOT05
                     txtFooterNote.Text = "          for MWD/SCOT   "
-                Case FormType.IC, FormType.ICSCE
+                Case FormType.ArchitectsInstructionIC05, FormType.CAInstructionIC05
                     txtFooterNote.Text = "          for IC   "
-                Case FormType.ICD, FormType.ICDSCE
+                Case FormType.ArchitectsInstructionICD05, FormType.CAInstructionICD05
                     txtFooterNote.Text = "          for ICD   "
-                Case FormType.NEC
+                Case FormType.InstructionDB05, FormType.InstructionDB11
                     txtFooterNote.Text = "          for DB    "
                     txtContractName.Text = "DB"
             End Select
@@ -945,57 +935,57 @@ Public Class ActiveReportInstruction
             ' both lists, NEC among them, keep the footer set in the constructor.
             If m_clsData.FormVersion <> "2011" Then
                 Select Case m_enuFormType
-                    Case FormType.GRWndw, FormType.GC2013
-                    Case FormType.JCT98, FormType.IAC98SCE
+                    Case FormType.ArchitectsInstructionOther
+                    Case FormType.ArchitectsInstructionJCT, FormType.CAInstructionJCT
                         txtFooterNote.Text = "F820A     for JCT 98"
-                    Case FormType.IFC98, FormType.IFC98SCE
+                    Case FormType.ArchitectsInstructionIFC, FormType.CAInstructionIFC
                         txtFooterNote.Text = "F820B     for IFC 98"
-                    Case FormType.MW98, FormType.MW98SCE
+                    Case FormType.ArchitectsInstructionMW, FormType.CAInstructionMW
                         txtFooterNote.Text = "F820C     for MW 98"
-                    Case FormType.MW, FormType.MWSCE
+                    Case FormType.ArchitectsInstructionMW05, FormType.CAInstructionMW05
                         txtFooterNote.Text = "F520C     for MW 05"
                         txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
-                    Case FormType.MWD, FormType.MWDSCE
+                    Case FormType.ArchitectsInstructionMWD05, FormType.CAInstructionMWD05
                         txtFooterNote.Text = "F520C     for MWD 05"
                         txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
-                    Case FormType.IC, FormType.ICSCE
+                    Case FormType.ArchitectsInstructionIC05, FormType.CAInstructionIC05
                         txtFooterNote.Text = "F520B     for IC 05"
                         txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
-                    Case FormType.ICD, FormType.ICDSCE
+                    Case FormType.ArchitectsInstructionICD05, FormType.CAInstructionICD05
                         txtFooterNote.Text = "F520B     for ICD 05"
                         txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
-                    Case FormType.SBC, FormType.SBCSCE
+                    Case FormType.ArchitectsInstructionSBC05, FormType.CAInstructionSBC05
                         txtFooterNote.Text = "F520A     for SBC 05"
                         txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
-                    Case FormType.SBCSCOTLAND, FormType.SBCSCOTLANDSCE
+                    Case FormType.ArchitectsInstructionSBCSCOT05, FormType.CAInstructionSBCSCOT05
                         txtFooterNote.Text = "F520A     for SBC/SCOT 05"
                         txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
-                    Case FormType.MWSCOT, FormType.MWSCSCE
+                    Case FormType.ArchitectsInstructionMWSCOT05, FormType.CAInstructionMWSCOT05
                         txtFooterNote.Text = "F520C     for MW/SCOT 05"
                         txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
-                    Case FormType.MWDSCOT, FormType.MWDSCSCE
+                    Case FormType.ArchitectsInstructionMWDSCOT05, FormType.CAInstructionMWDSCOT05
                         txtFooterNote.Text = "F520C     for MWD/SCOT 05"
                         txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
                 End Select
             Else
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2011"
                 Select Case m_enuFormType
-                    Case FormType.IFC98, FormType.MW98, FormType.GC2013, FormType.GRWndw, FormType.IAC98SCE, FormType.IFC98SCE, FormType.MW98SCE
-                    Case FormType.MW, FormType.MWSCE
+                    Case FormType.ArchitectsInstructionIFC, FormType.ArchitectsInstructionMW, FormType.ArchitectsInstructionOther, FormType.CAInstructionJCT, FormType.CAInstructionIFC, FormType.CAInstructionMW
+                    Case FormType.ArchitectsInstructionMW05, FormType.CAInstructionMW05
                         txtFooterNote.Text = "          for MW   "
-                    Case FormType.MWD, FormType.MWDSCE
+                    Case FormType.ArchitectsInstructionMWD05, FormType.CAInstructionMWD05
                         txtFooterNote.Text = "          for MWD   "
-                    Case FormType.IC, FormType.ICSCE
+                    Case FormType.ArchitectsInstructionIC05, FormType.CAInstructionIC05
                         txtFooterNote.Text = "          for IC   "
-                    Case FormType.ICD, FormType.ICDSCE
+                    Case FormType.ArchitectsInstructionICD05, FormType.CAInstructionICD05
                         txtFooterNote.Text = "          for ICD   "
-                    Case FormType.SBC, FormType.SBCSCE
+                    Case FormType.ArchitectsInstructionSBC05, FormType.CAInstructionSBC05
                         txtFooterNote.Text = "          for SBC   "
-                    Case FormType.SBCSCOTLAND, FormType.SBCSCOTLANDSCE
+                    Case FormType.ArchitectsInstructionSBCSCOT05, FormType.CAInstructionSBCSCOT05
                         txtFooterNote.Text = "          for SBC/SCOT   "
-                    Case FormType.MWSCOT, FormType.MWSCSCE
+                    Case FormType.ArchitectsInstructionMWSCOT05, FormType.CAInstructionMWSCOT05
                         txtFooterNote.Text = "          for MW/SCOT   "
-                    Case FormType.MWDSCOT, FormType.MWDSCSCE
+                    Case FormType.ArchitectsInstructionMWDSCOT05, FormType.CAInstructionMWDSCOT05
                         txtFooterNote.Text = "          for MWD/SCOT   "
                 End Select
             End If

@@ -76,7 +76,7 @@ Public Class ActiveReportInstruction80
 
         ' Other form types keep the heading from the layout. Page 2 onwards replaces it in
         ' PageHeader_Format.
-        If formType = CAFgenConsts.modPublicValues.FormType.ArchitectsInstruction Then
+        If formType = CAFgenConsts.modPublicValues.FormType.ArchitectsInstruction80 Then
             txtFormHeading.Text = "Architect's Instruction"
         End If
 

@@ -213,7 +213,7 @@ Public Class ActiveReportInterim
         ' The JCT80 labels are deliberately swapped: the valuation-date caption says "Issue date:"
         ' and the issue-date caption says "Valuation date:". FetchData swaps the matching values
         ' the same way, so the two branches must be changed together.
-        If formType = FormType.JCT80InterimCertificate Then
+        If formType = FormType.InterimJCT80 Then
             txtNote.Text = "This Interim Certificate is issued under the terms of the above-mentioned Contract."
             txtValuationDate.Text = "Issue date:"
             txtIssueDate.Text = "Valuation date:"
@@ -232,7 +232,7 @@ Public Class ActiveReportInterim
             txtFooterNoteJCT98.Visible = False
             txtRIBA.Text = "© RIBA Publications Ltd 1990"
             SetCustomLogo(True)
-        ElseIf formType = FormType.JCT05InterimCertificate Then
+        ElseIf formType = FormType.InterimSBC05 Then
             txtGross.Text = "Gross Valuation"
             txtNote.Text = "This Interim Certificate is issued under the terms of the above-mentioned Contract."
             txtFormHeading2.Visible = False
@@ -245,7 +245,7 @@ Public Class ActiveReportInterim
             txtCertify3.Visible = False
             txtCertify4.Visible = False
             TextBox46.Visible = True
-        ElseIf formType = FormType.JCT05SCOTInterimCertificate Then
+        ElseIf formType = FormType.InterimSBCSCOT05 Then
             txtGross.Text = "Gross Valuation"
             txtNote.Text = "This Interim Certificate is issued under the terms of the above-mentioned Contract."
             txtFormHeading2.Visible = False
@@ -257,7 +257,7 @@ Public Class ActiveReportInterim
             txtCertify3.Visible = False
             txtCertify4.Visible = False
             TextBox46.Visible = True
-        ElseIf formType = FormType.JCT05PPCReceipt Then
+        ElseIf formType = FormType.StagePaymentCertificateOther Then
             txtGross.Text = "Gross Valuation"
             ' The clause number is placed inside the sentence. The 2011 step further down rewrites
             ' "clause 4.9" only in this note, because no other note text contains "clause".
@@ -533,7 +533,7 @@ Public Class ActiveReportInterim
         ' Matches the swapped JCT80 captions: the issue date goes in the box labelled "Issue
         ' date:" and the valuation date in the one labelled "Valuation date:". The third box holds
         ' the contract sum instead of a final payment date.
-        If m_enuFormType = FormType.JCT80InterimCertificate Then
+        If m_enuFormType = FormType.InterimJCT80 Then
             txtFldValuationDate.Text = m_clsData.GetIssueDate(clsCAFgenData.DateType.LongDate)
             txtFldIssueDate.Text = m_clsData.GetValuationDate(clsCAFgenData.DateType.LongDate)
             ' The currency symbol is put into the text here. The money columns get it from the
@@ -560,7 +560,7 @@ Public Class ActiveReportInterim
         curNetAmount = curNetAmountSubTotal - curPrevContractAmount
         ' Only one set of figure fields is written. The other set keeps its layout text and is
         ' hidden along with its section.
-        If m_enuFormType = FormType.JCT80InterimCertificate Then
+        If m_enuFormType = FormType.InterimJCT80 Then
             txtFldGrossValuation80.Text = CAFgenConsts.modPublicValues.FormatValue(curGrossValuation)
             txtFldRetention80.Text = CAFgenConsts.modPublicValues.FormatValue(curRetention)
             txtFldSubTotal80.Text = CAFgenConsts.modPublicValues.FormatValue(curSubTotal)

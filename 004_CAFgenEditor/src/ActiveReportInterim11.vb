@@ -32,7 +32,7 @@ Public Class ActiveReportInterim11
         ' The standard logo slot is set up first. The JCT Short Form branch below calls this again
         ' with True, which hides this slot and uses picBRIROVIO80 instead.
         SetCustomLogo(False)
-        If formType = FormType.JCTShortForm Then
+        If formType = FormType.InterimJCT80 Then
 
             txtNote.Text = "This Interim Certificate is issued under the terms of the above-mentioned Contract."
 
@@ -46,7 +46,7 @@ Public Class ActiveReportInterim11
             txtBRIROVIO.Text = "© BRIROVIO Publications Ltd 1990"
             SetCustomLogo(True)
 
-        ElseIf formType = FormType.SBC Then
+        ElseIf (formType = FormType.InterimSBC05 OrElse formType = FormType.InterimSBC11) Then
             txtFormHeading2.Visible = False
             txtFooterNoteJCT98.Text = "F501A     for SBC 05"
             txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
@@ -59,7 +59,7 @@ Public Class ActiveReportInterim11
             TextBox46.Visible = True
 
 
-        ElseIf formType = FormType.SBCSCOT Then
+        ElseIf (formType = FormType.InterimSBCSCOT05 OrElse formType = FormType.InterimSBCSCOT11) Then
             txtFormHeading2.Visible = False
             txtFooterNoteJCT98.Text = "F801A     for SBC/SCOT 05"
             txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2007"
@@ -71,7 +71,7 @@ Public Class ActiveReportInterim11
 
             TextBox46.Visible = True
 
-        ElseIf formType = FormType.NEC3 Then
+        ElseIf formType = FormType.StagePaymentCertificateOther Then
 
             txtFormHeading2.Visible = False
             ' The footer code is fixed, but the contract name after it comes from the contract
@@ -410,7 +410,7 @@ Public Class ActiveReportInterim11
 
         ' Amounts are computed for every form type but only written when the Detail section is
         ' visible, which excludes the short form.
-        If m_enuFormType <> FormType.JCTShortForm Then
+        If m_enuFormType <> FormType.InterimJCT80 Then
             txtFldGrossValuation.Text = FormatValue(grossValuation)
             txtFldRetention.Text = FormatValue(decRetentionAmount)
             txtFldSubTotal.Text = FormatValue(decSubTotal)

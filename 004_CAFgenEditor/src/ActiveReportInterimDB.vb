@@ -29,7 +29,7 @@ Public Class ActiveReportInterimDB
 
         ' Only the 2009 and 2011 versions of IssueCertificate relabel the layout. Any other type
         ' or version prints the captions stored in the rpx layout.
-        If formType = FormType.IssueCertificate AndAlso v = "2009" Then
+        If formType = FormType.InterimDB05 AndAlso v = "2009" Then
 
             txtIssuedBy.Text = "Employer's Agent:"
             txtEmployer.Text = "To Employer:"
@@ -91,7 +91,7 @@ Public Class ActiveReportInterimDB
             Me.txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2009"
             SetCustomLogo(False)
 
-        ElseIf formType = FormType.IssueCertificate AndAlso v = "2011" Then
+        ElseIf formType = FormType.InterimDB05 AndAlso v = "2011" Then
             ' FetchData reassigns the valuation, final and issue date texts, so the printed values
             ' come from there. Visibility set here is overridden a few lines below.
             Me.txtFldValuationDate.Visible = True

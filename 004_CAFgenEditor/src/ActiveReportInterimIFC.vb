@@ -289,7 +289,7 @@ Public Class ActiveReportInterimIFC
         Select Case formType
             ' The earlier call with False sets up picRIBA for every layout. These two editions
             ' call again with True, which hides picRIBA and uses picRIBA80 instead.
-            Case FormType.InterimIFC80, FormType.InterimIFC84
+            Case FormType.InterimMW80, FormType.InterimIFC84
                 'Text
                 txtFormHeading.Text = "Interim/ Progress Payment"
                 ' The 80 and 84 forms swap the two date labels and reuse the final-date row for
@@ -317,7 +317,7 @@ Public Class ActiveReportInterimIFC
 
                 SetCustomLogo(True)
             ' The 98 and 02 branches differ only in the form code written to the footer.
-            Case FormType.InterimIFC98
+            Case FormType.InterimIC05
                 txtFooterNoteIFC98.Text = "F501B     for IC 05"
                 txtRIBA.Text = "© RIBA Enterprises Ltd 2006"
                 txtNote.Text = "This Interim Certificate is issued under clause 4.6.1 of the above-mentioned Contract."
@@ -327,7 +327,7 @@ Public Class ActiveReportInterimIFC
                 txtFormHeading.Text = "Interim Certificate"
                 Me.TextBox80.Visible = True
 
-            Case FormType.InterimIFC02
+            Case FormType.InterimICD05
                 txtFooterNoteIFC98.Text = "F501B     for ICD 05"
                 txtRIBA.Text = "© RIBA Enterprises Ltd 2006"
                 txtNote.Text = "This Interim Certificate is issued under clause 4.6.1 of the above-mentioned Contract."
@@ -656,7 +656,7 @@ Public Class ActiveReportInterimIFC
         ' lookup of amounts certified earlier.
         intCertificateNo = m_clsData.InstructionNo
         txtFldInstructionNo.Text = intCertificateNo
-        If m_enuFormType = FormType.InterimIFC80 Or m_enuFormType = FormType.InterimIFC84 Then
+        If m_enuFormType = FormType.InterimMW80 Or m_enuFormType = FormType.InterimIFC84 Then
             ' These are crossed on purpose to match the swapped labels set in the constructor: the
             ' row labelled "Issue date:" is txtFldValuationDate.
             txtFldValuationDate.Text = m_clsData.GetIssueDate(clsCAFgenData.DateType.LongDate) 'Change value date to issue date
@@ -691,7 +691,7 @@ Public Class ActiveReportInterimIFC
         Dim CVpaymentGoodsValue As Decimal 'from complete. decimal
         Dim CVpayableAmountValue As Decimal
 
-        If m_enuFormType = FormType.InterimIFC80 Or _
+        If m_enuFormType = FormType.InterimMW80 Or _
         m_enuFormType = FormType.InterimIFC84 Then
             ' A part that is excluded keeps the Decimal default of 0 and its row is struck
             ' through, so it adds nothing to the subtotal.
@@ -747,7 +747,7 @@ Public Class ActiveReportInterimIFC
         ' give a negative net amount, which then flows into the words and the VAT.
         CVnetAmount = CVsubTotal2 - (CVpreviousTotal + CVpaymentNotices) 'get value
 
-        If m_enuFormType = FormType.InterimIFC80 Or m_enuFormType = FormType.InterimIFC84 Then
+        If m_enuFormType = FormType.InterimMW80 Or m_enuFormType = FormType.InterimIFC84 Then
             txtFldGrossValuation84.Text = CAFgenConsts.modPublicValues.FormatValue(CVgrosstotal)
             txtFldRetentionPercent84.Text = m_clsData.RetentionPercentage
             txtFldGrossAfterDeduct84.Text = CAFgenConsts.modPublicValues.FormatValue(CVamountPayable)

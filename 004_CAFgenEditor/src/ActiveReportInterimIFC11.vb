@@ -34,7 +34,7 @@ Public Class ActiveReportInterimIFC11
         SetCustomLogo(False)
 
         Select Case formType
-            Case CAFgenConsts.modPublicValues.FormType.IC11, CAFgenConsts.modPublicValues.FormType.IC11Draft
+            Case CAFgenConsts.modPublicValues.FormType.InterimIFC84, CAFgenConsts.modPublicValues.FormType.InterimMW80
                 txtFormHeading.Text = "Interim/ Progress Payment"
                 txtDateValuation.Text = "Issue date:"
                 txtDateIssue.Text = "Valuation Date:"
@@ -46,11 +46,11 @@ Public Class ActiveReportInterimIFC11
                 txtBRIROVIO.Text = "© BRIROVIO Publications Ltd 1990"
                 SetCustomLogo(True)
             ' The two 80 variants get identical layout changes here.
-            Case CAFgenConsts.modPublicValues.FormType.IC11_80Repetitive
+            Case CAFgenConsts.modPublicValues.FormType.InterimIC05, CAFgenConsts.modPublicValues.FormType.InterimIC11
                 Me.txtFormHeading2.Visible = False
                 txtFormHeading.Text = "Interim Certificate"
                 Me.TextBox80.Visible = True
-            Case CAFgenConsts.modPublicValues.FormType.IC11_80Approximate
+            Case CAFgenConsts.modPublicValues.FormType.InterimICD05, CAFgenConsts.modPublicValues.FormType.InterimICD11
                 Me.txtFormHeading2.Visible = False
                 txtFormHeading.Text = "Interim Certificate"
                 Me.TextBox80.Visible = True
@@ -380,8 +380,8 @@ Public Class ActiveReportInterimIFC11
         Dim decGrossValuation As Decimal = m_clsData.GrossValuation
         Dim decAmountPayable As Decimal = m_clsData.GetAmountPayable
         ' This is true only for the IC11 and IC11Draft forms. Or evaluates both comparisons.
-        Dim BlnIFC05 As Boolean = (m_enuFormType = CAFgenConsts.modPublicValues.FormType.IC11 Or
-                                       m_enuFormType = CAFgenConsts.modPublicValues.FormType.IC11Draft)
+        Dim BlnIFC05 As Boolean = (m_enuFormType = CAFgenConsts.modPublicValues.FormType.InterimIFC84 Or
+                                       m_enuFormType = CAFgenConsts.modPublicValues.FormType.InterimMW80)
         Dim decPaymentOfGood As Decimal = 0
         Dim decReleaseAmount As Decimal = 0
         ' Decimal locals start at 0, so a component that isn't included contributes nothing to the
@@ -428,8 +428,8 @@ Public Class ActiveReportInterimIFC11
 
         ' These fields sit in Detail, which the constructor hides for IC11 forms, so they are
         ' filled only for the other types.
-        If m_enuFormType <> CAFgenConsts.modPublicValues.FormType.IC11 And _
-            m_enuFormType <> CAFgenConsts.modPublicValues.FormType.IC11Draft Then
+        If m_enuFormType <> CAFgenConsts.modPublicValues.FormType.InterimIFC84 And _
+            m_enuFormType <> CAFgenConsts.modPublicValues.FormType.InterimMW80 Then
             txtFldGrossValuation.Text = CAFgenConsts.modPublicValues.FormatValue(decGrossValuation)
             txtFldRetentionPercent.Text = m_clsData.RetentionPercentage
             txtFldGrossAfterDeduct.Text = CAFgenConsts.modPublicValues.FormatValue(decAmountPayable)

@@ -39,24 +39,24 @@ Public Class ActiveReportInterimMW16
 		'Form type decides the title
 		m_enuFormType = formType
 		' Any other form type keeps the titles and footer text from the layout file.
-		If formType = CAFgenConsts.modPublicValues.FormType.frmInterimMW16_MWD16 Or formType = CAFgenConsts.modPublicValues.FormType.frmInterimMWD16 Then
+		If formType = CAFgenConsts.modPublicValues.FormType.InterimMW16 Or formType = CAFgenConsts.modPublicValues.FormType.InterimMWD16 Then
 			Select Case formType
-				Case CAFgenConsts.modPublicValues.FormType.frmInterimMW16_MWD16
+				Case CAFgenConsts.modPublicValues.FormType.InterimMW16
                     Me.TextBox1.Text = " MW "
 					Me.txtFooterNote.Text = "for MW16 Contracts"
 					Me.txtJCT98.Text = " MW "
-				Case CAFgenConsts.modPublicValues.FormType.frmInterimMWD16
+				Case CAFgenConsts.modPublicValues.FormType.InterimMWD16
                     Me.TextBox1.Text = " MWD  "
 					Me.txtFooterNote.Text = "for MWD16 Contracts"
 					Me.txtJCT98.Text = " MWD "
 			End Select
-		ElseIf formType = CAFgenConsts.modPublicValues.FormType.frmInterimMW16_MWD16_Sct_Rev8 Or formType = CAFgenConsts.modPublicValues.FormType.frmInterimMWD16_Sct_Rev8 Then
+		ElseIf formType = CAFgenConsts.modPublicValues.FormType.InterimMWSCOT16 Or formType = CAFgenConsts.modPublicValues.FormType.InterimMWDSCOT16 Then
 			Select Case formType
-				Case CAFgenConsts.modPublicValues.FormType.frmInterimMW16_MWD16_Sct_Rev8
+				Case CAFgenConsts.modPublicValues.FormType.InterimMWSCOT16
                     Me.TextBox1.Text = "    MW/SCOT        "
 					Me.txtFooterNote.Text = "for MW/SCOT16 Contracts"
 					Me.txtJCT98.Text = "MW/SCOT  "
-				Case CAFgenConsts.modPublicValues.FormType.frmInterimMWD16_Sct_Rev8
+				Case CAFgenConsts.modPublicValues.FormType.InterimMWDSCOT16
                     Me.TextBox1.Text = "MWD/SCOT "
 					Me.txtFooterNote.Text = "for MWD/SCOT16 Contracts"
 					Me.txtJCT98.Text = "MWD/SCOT"

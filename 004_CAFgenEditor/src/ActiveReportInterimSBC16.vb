@@ -150,11 +150,11 @@ Public Class ActiveReportInterimSBC16
         m_enuFormType = enuFormType
 
         ' Any other form type keeps the footer note and contract labels from the layout.
-        If enuFormType = FormType.JCTInterimSBC16 Then
+        If enuFormType = FormType.InterimSBC16 Then
             txtFooterNote.Text = "for SBC16 Contracts   "
             txtJCT98.Text = "SBC"
             formOfContract.Text = "    SBC            "
-        ElseIf enuFormType = FormType.JCTInterimSBC_SCOT16 Then
+        ElseIf enuFormType = FormType.InterimSBCSCOT16 Then
             txtFooterNote.Text = "for SBC/SCOT16 "
             txtJCT98.Text = "SBC/SCOT"
             formOfContract.Text = "    SBC/SCOT       "

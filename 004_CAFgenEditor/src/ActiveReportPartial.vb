@@ -143,14 +143,14 @@ Public Class ActiveReportPartial
 
             ' JCT80 prints its distribution list and logo in the group footer instead of the page
             ' footer. SetDistributionList therefore uses the chk...80 boxes for this type.
-            Case FormType.JCT80
+            Case FormType.PartialPossessionJCT80
                 Me.GroupFooterJCT80.Visible = True
                 Me.PageFooter.Visible = False
                 SetCustomLogo(True)
-            Case FormType.JCT98
+            Case FormType.PartialPossessionJCT
                 txtNote.Text = "Under clause 18.1 of the above-mentioned Contract,"
                 txtFooterNote.Text = "F812A     for JCT 98"
-            Case FormType.JCT05_SBC, FormType.JCT05_SBC_wQ
+            Case FormType.PartialPossessionSBC05, FormType.PartialPossessionSBCSCOT05
                 ' The two replacements keep this order and work on the wording already loaded from
                 ' the layout. If a phrase is not in that text, the text is left unchanged. For
                 ' example, "Defects Liability Period will therefore end on" becomes "Rectification
@@ -158,7 +158,7 @@ Public Class ActiveReportPartial
                 txtNote4.Text = Replace(txtNote4.Text, "Defects Liability Period", "Rectification Period", Compare:=CompareMethod.Text)
                 txtNote4.Text = Replace(txtNote4.Text, " will therefore end on", " is", Compare:=CompareMethod.Text)
                 If strFormVersion <> "2011" Then
-                    If formType = FormType.JCT05_SBC_wQ Then  'issue #157
+                    If formType = FormType.PartialPossessionSBCSCOT05 Then  'issue #157
                         txtFooterNote.Text = "F812A     for SBC/SCOT 05"
                         txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2007"
                     Else
@@ -169,7 +169,7 @@ Public Class ActiveReportPartial
                 Else
                     txtFormHeading2.Text = "Notice of"
                     txtCertNo.Text = "Notice number:"
-                    If formType = FormType.JCT05_SBC_wQ Then  'issue #157
+                    If formType = FormType.PartialPossessionSBCSCOT05 Then  'issue #157
                         txtFooterNote.Text = "          for SBC/SCOT   "
                     Else
                         txtFooterNote.Text = "          for SBC   "
@@ -183,10 +183,10 @@ Public Class ActiveReportPartial
                 chkSubContractors.Visible = False
                 chkSupervisor.Location = New PointF(1.188F, 1.25F)
                 chkBlank.Visible = True
-            Case FormType.JCT98_IFC
+            Case FormType.PartialPossessionIFC
                 txtNote.Text = "Under clause 2.11 of the above-mentioned Contract,"
                 txtFooterNote.Text = "F812B     for IFC 98"
-            Case FormType.JCT05_IC
+            Case FormType.PartialPossessionIC05
                 ' Same wording change and order as for the SBC types.
                 txtNote4.Text = Replace(txtNote4.Text, "Defects Liability Period", "Rectification Period", Compare:=CompareMethod.Text)
                 txtNote4.Text = Replace(txtNote4.Text, " will therefore end on", " is", Compare:=CompareMethod.Text)
@@ -202,7 +202,7 @@ Public Class ActiveReportPartial
                     txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2011"
                 End If
 
-            Case FormType.JCT05_ICD
+            Case FormType.PartialPossessionICD05
                 ' Same wording change and order as for the SBC types.
                 txtNote4.Text = Replace(txtNote4.Text, "Defects Liability Period", "Rectification Period", Compare:=CompareMethod.Text)
                 txtNote4.Text = Replace(txtNote4.Text, " will therefore end on", " is", Compare:=CompareMethod.Text)
@@ -220,7 +220,7 @@ Public Class ActiveReportPartial
 
             ' DB hides the defects wording, its date field and the whole page-footer distribution
             ' block. SetDistributionList still sets these boxes, but they stay hidden.
-            Case FormType.JCT05_DB
+            Case FormType.PartialPossessionDB05
                 txtIssuedBy.Text = "Employer's Agent:"
                 txtEmployer.Text = "To Employer:"
                 txtContractor.Text = "From Contractor:"
@@ -391,8 +391,8 @@ Public Class ActiveReportPartial
         ' The 2005 editions print the rectification period from DefectsLiabilityPeriod. This
         ' matches the "Rectification Period ... is" wording set in the constructor. The other
         ' types print a defects end date instead.
-        If (m_enuFormType = FormType.JCT05_SBC OrElse m_enuFormType = FormType.JCT05_SBC_wQ OrElse
-            m_enuFormType = FormType.JCT05_IC OrElse m_enuFormType = FormType.JCT05_ICD) Then
+        If (m_enuFormType = FormType.PartialPossessionSBC05 OrElse m_enuFormType = FormType.PartialPossessionSBCSCOT05 OrElse
+            m_enuFormType = FormType.PartialPossessionIC05 OrElse m_enuFormType = FormType.PartialPossessionICD05) Then
             txtFldDefectsEndDate.Text = m_clsData.DefectsLiabilityPeriod("")
         Else
             txtFldDefectsEndDate.Text = m_clsData.PartialDefectsLiabilityDate
@@ -419,7 +419,7 @@ Public Class ActiveReportPartial
             If rows(i).IsSend Then
                 ' The JCT80 map has no supervisor, engineer or others box. Roles that do not match
                 ' are skipped there, while the other types count them under Others.
-                If m_enuFormType = FormType.JCT80 Then
+                If m_enuFormType = FormType.PartialPossessionJCT80 Then
                     Select Case rows(i).Role
                         Case STR_ROLENAME_ISSUER
                             objChk = Me.chkFile80

@@ -40,11 +40,11 @@ Public Class ActiveReportPartial16
 
         ' Form types not listed here keep the labels and layout from the designer file.
         Select Case formType
-            Case FormType.SBC16_NoticePartialPossessionByEmployer, FormType.SCOT16_NoticePartialPossessionByEmployer
+            Case FormType.PartialPossessionSBC16, FormType.PartialPossessionSBCSCOT16
                 ' Title of form
                 txtFormHeading2.Text = "Notice of"
                 txtCertNo.Text = "Notice number:"
-                If formType = FormType.SCOT16_NoticePartialPossessionByEmployer Then
+                If formType = FormType.PartialPossessionSBCSCOT16 Then
                     txtFooterNote.Text = "for SBC/SCOT16 Contracts"
                     TextBox2.Text = "     SBC/SCOT     "
                 Else
@@ -57,13 +57,13 @@ Public Class ActiveReportPartial16
                 ' is moved to a fixed position and chkBlank is shown.
                 chkSupervisor.Location = New System.Drawing.PointF(1.188!, 1.25!)
                 chkBlank.Visible = True
-            Case FormType.IC16_NoticePartialPossessionByEmployer
+            Case FormType.PartialPossessionIC16
                 ' Title of form
                 txtFormHeading2.Text = "Notice of"
                 txtCertNo.Text = "Notice number:"
                 TextBox2.Text = "    IC             "
                 txtFooterNote.Text = "for IC16 Contracts"
-            Case FormType.ICD16_NoticePartialPossessionByEmployer
+            Case FormType.PartialPossessionICD16
                 ' Title of form
                 txtFormHeading2.Text = "Notice of"
                 txtCertNo.Text = "Notice number:"
@@ -71,7 +71,7 @@ Public Class ActiveReportPartial16
                 txtFooterNote.Text = "for ICD16 Contracts"
             ' DB notices are addressed from the Employer to the Contractor and print no
             ' distribution block, so every distribution box and its label are hidden.
-            Case FormType.DB16_NoticePartialPossessionByEmployer
+            Case FormType.PartialPossessionDB16
                 ' Title of form
                 txtIssuedBy.Text = "Employer's Agent:"
                 txtEmployer.Text = "From Employer:"

@@ -110,8 +110,8 @@ Public Class ActiveReportPractical16
         ' Only the heading, the form abbreviation, the labels and the footer text vary by form
         ' type. The data fields are filled the same way for every type in FetchData.
         Select Case formType
-            Case FormType.PRACTCERT16, FormType.PRACTCERT16_IC, FormType.PRACTCERT16_ICD, FormType.PRACTCERT16_MW, FormType.PRACTCERT16_MWD,
-                 FormType.PRACTCERT16_MWS, FormType.PRACTCERT16_MWDS
+            Case FormType.PracticalCompletionSBC16, FormType.PracticalCompletionIC16, FormType.PracticalCompletionICD16, FormType.PracticalCompletionMW16, FormType.PracticalCompletionMWD16,
+                 FormType.PracticalCompletionMWSCOT16, FormType.PracticalCompletionMWDSCOT16
                 txtJCT98.Visible = True
                 txtJCT98.Text = "SBC / IC / ICD / MW / MWD "
                 txtFormHeading.Text = "Practical Completion Certificate"
@@ -119,37 +119,37 @@ Public Class ActiveReportPractical16
                 ' Every type listed in the outer Case has its own branch here, so these per-form
                 ' texts replace the combined text set just above.
                 Select Case formType
-                    Case FormType.PRACTCERT16
+                    Case FormType.PracticalCompletionSBC16
                         txtJCT98.Text = " SBC "
                         TextBox3.Text = " SBC "
                         txtFooterNote.Text = "for SBC16 Contracts"
 
-                    Case FormType.PRACTCERT16_IC
+                    Case FormType.PracticalCompletionIC16
                         txtJCT98.Text = " IC  "
                         TextBox3.Text = " IC  "
                         txtFooterNote.Text = "for IC16 Contracts"
 
-                    Case FormType.PRACTCERT16_ICD
+                    Case FormType.PracticalCompletionICD16
                         txtJCT98.Text = " ICD "
                         TextBox3.Text = " ICD "
                         txtFooterNote.Text = "for ICD16 Contracts"
 
-                    Case FormType.PRACTCERT16_MW
+                    Case FormType.PracticalCompletionMW16
                         txtJCT98.Text = " MW "
                         TextBox3.Text = " MW  "
                         txtFooterNote.Text = "for MW16 Contracts"
 
-                    Case FormType.PRACTCERT16_MWD
+                    Case FormType.PracticalCompletionMWD16
                         txtJCT98.Text = " MWD "
                         TextBox3.Text = " MWD "
                         txtFooterNote.Text = "for MWD16 Contracts"
 
-                    Case FormType.PRACTCERT16_MWS
+                    Case FormType.PracticalCompletionMWSCOT16
                         txtJCT98.Text = " MW/SCOT "
                         TextBox3.Text = " MW/SCOT "
                         txtFooterNote.Text = "for MW/SCOT16 Contracts"
 
-                    Case FormType.PRACTCERT16_MWDS
+                    Case FormType.PracticalCompletionMWDSCOT16
                         txtJCT98.Text = " MWD/SCOT "
                         TextBox3.Text = "MWD/SCOT"
                         txtFooterNote.Text = "for MWD/SCOT16 Contracts"
@@ -159,7 +159,7 @@ Public Class ActiveReportPractical16
                 txtBRIROVIO.Text = "© BRIROVIO Publishing 2017"
 
 '*****************************************
-            Case FormType.PRACTCERT16_DB
+            Case FormType.PracticalCompletionDB16
 
                 txtJCT98.Visible = True
                 txtJCT98.Text = " DB "
@@ -175,8 +175,7 @@ Public Class ActiveReportPractical16
                 txtBRIROVIO.Text = "© BRIROVIO Publishing 2017"
                 txtFooterNote.Text = "for DB16 Contracts"
 '*****************************************
-            Case FormType.PRACTCERT16_PCC, FormType.PRACTCERT16_IFC
-            Case FormType.PRACTCERT16_ICDS, FormType.PACTCERT16_NTC, FormType.ICALET16
+            Case FormType.PracticalCompletionSBCSCOT16
 
         End Select
 

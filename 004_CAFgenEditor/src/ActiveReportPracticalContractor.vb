@@ -31,7 +31,7 @@ Public Class ActiveReportPracticalContractor
         ' picRIBA, so the order of the two calls decides which picture box ends up hidden.
         SetCustomLogo(False)
 
-        If formType = CAFgenConsts.modPublicValues.FormType.JCT80_PCnoteSchork Then
+        If formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletionConJCT80 Then
             'JCT 80 - Practical Completion
             GroupHeaderJCT80.Visible = True
             GroupFooterJCT80.Visible = True
@@ -245,7 +245,7 @@ Public Class ActiveReportPracticalContractor
                     ' The JCT80 footer has no planning supervisor, structural engineer or others
                     ' box. Those roles get Nothing there and are skipped, while the other layout
                     ' sends unlisted roles to chkOthers.
-                    If m_enuFormType = FormType.JCT80_PCnoteSchork Then
+                    If m_enuFormType = FormType.PracticalCompletionConJCT80 Then
                         'this is the practical completion report
                         'it has a subtley different option list
                         'so tick the boxes needed

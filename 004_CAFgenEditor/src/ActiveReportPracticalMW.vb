@@ -106,7 +106,7 @@ Public Class ActiveReportPracticalMW
 
         ' CompletionBS gets fixed clause wording with a user-defined clause number. Every other
         ' type takes its clause text from GetClauseWords.
-        If formType = CAFgenConsts.modPublicValues.FormType.CompletionBS Then
+        If formType = CAFgenConsts.modPublicValues.FormType.CompletionCertificateOther Then
             txtNote.Text = "Under clause " & m_clsData.UserDefinedClauseNumber(True) & " of the above mentioned Contract."
             txtNote4.Text = "completion of the Works has been achieved"
             txtSupplied.Text = "and the Contractor has supplied the specified documents and drawings relating to the Contractor's Design"
@@ -114,7 +114,7 @@ Public Class ActiveReportPracticalMW
             txtNote.Text = m_clsData.GetClauseWords(formType, False, "")
         End If
 
-        If formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletion_MW Then
+        If formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletionMW05 Then
             txtFormHeading.Text = "Practical Completion Certificate"
             txtFormHeading2.Visible = False
             txtDateContract.Text = "Contract dated:"
@@ -124,7 +124,7 @@ Public Class ActiveReportPracticalMW
 
             txtOn.Text = "is"
 
-        ElseIf formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletion_MWD Then
+        ElseIf formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletionMWD05 Then
             txtFormHeading.Text = "Practical Completion Certificate"
             txtFormHeading2.Visible = False
             txtDateContract.Text = "Contract dated:"
@@ -134,7 +134,7 @@ Public Class ActiveReportPracticalMW
             txtSupplied.Visible = False
             txtOn.Text = "is"
 
-        ElseIf formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletion_MW_Scott Then
+        ElseIf formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletionMWSCOT05 Then
             txtFormHeading.Text = "Practical Completion Certificate"
             txtFormHeading2.Visible = False
             txtDateContract.Text = "Contract dated:"
@@ -144,7 +144,7 @@ Public Class ActiveReportPracticalMW
             txtOn.Text = "is"
             txtSupplied.Visible = False
 
-        ElseIf formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletion_MWD_Scott Then
+        ElseIf formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletionMWDSCOT05 Then
             txtFormHeading.Text = "Practical Completion Certificate"
             txtFormHeading2.Visible = False
             txtDateContract.Text = "Contract dated:"
@@ -155,7 +155,7 @@ Public Class ActiveReportPracticalMW
             txtOn.Text = "is"
 
 
-        ElseIf formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletion_SBC Then
+        ElseIf formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletionSBC05 Then
             txtFormHeading.Text = "Practical Completion Certificate"
             txtFormHeading2.Visible = False
             txtDateContract.Text = "Contract dated:"
@@ -174,7 +174,7 @@ Public Class ActiveReportPracticalMW
 
             txtOn.Text = "is"
 
-        ElseIf formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletion_SBC_Scott Then
+        ElseIf formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletionSBCSCOT05 Then
             txtFormHeading.Text = "Practical Completion Certificate"
             txtFormHeading2.Visible = False
             txtDateContract.Text = "Contract dated:"
@@ -191,7 +191,7 @@ Public Class ActiveReportPracticalMW
 
             txtOn.Text = "is"
 
-        ElseIf formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletion_ICD Then
+        ElseIf formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletionICD05 Then
             txtFormHeading.Text = "Practical Completion Certificate"
             txtFormHeading2.Visible = False
             txtJCT98.Visible = False
@@ -207,7 +207,7 @@ Public Class ActiveReportPracticalMW
 
             txtOn.Text = "is"
 
-        ElseIf formType = CAFgenConsts.modPublicValues.FormType.CompletionBS Then
+        ElseIf formType = CAFgenConsts.modPublicValues.FormType.CompletionCertificateOther Then
             txtFormHeading.Text = "Completion Certificate"
             txtFormHeading2.Visible = False
             txtDateContract.Text = "Contract dated:"
@@ -352,15 +352,15 @@ Public Class ActiveReportPracticalMW
 
         ' changed defect liability date to period
 
-        If m_formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletion_IFC2005 _
-            OrElse m_formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletion_SBC _
-            OrElse m_formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletion_SBC_Scott _
-            OrElse m_formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletion_IDC _
-            OrElse m_formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletion_ICD _
-            OrElse m_formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletion_MW _
-            OrElse m_formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletion_MW_Scott _
-            OrElse m_formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletion_MWD _
-            OrElse m_formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletion_MWD_Scott Then
+        If m_formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletionIC05 _
+            OrElse m_formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletionSBC05 _
+            OrElse m_formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletionSBCSCOT05 _
+            OrElse m_formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletionICD05 _
+            OrElse m_formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletionICD05 _
+            OrElse m_formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletionMW05 _
+            OrElse m_formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletionMWSCOT05 _
+            OrElse m_formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletionMWD05 _
+            OrElse m_formType = CAFgenConsts.modPublicValues.FormType.PracticalCompletionMWDSCOT05 Then
             txtFldDefectsDate.Text = m_clsData.DefectsLiabilityPeriod("")
 
         Else

@@ -58,13 +58,13 @@ Public Class ActiveReportProgress
         ' These edition blocks run after the VAT choice above and hide the VAT footer for all four
         ' editions, whatever IsVATApplied returned. txtVAT2 is shown instead. The signature footer
         ' keeps the visibility the VAT check gave it.
-        If formType = CAFgenConsts.modPublicValues.FormType.NCA Then
+        If formType = CAFgenConsts.modPublicValues.FormType.InterimMW05 Then
             Me.txtDateContract.Text = "Contract dated:"
             Me.txtFooterNote.Text = "F551C     for MW 05"
             Me.txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
             Me.txtVAT2.Visible = True
             Me.GroupFooterVAT.Visible = False
-        ElseIf formType = CAFgenConsts.modPublicValues.FormType.NCB Then
+        ElseIf formType = CAFgenConsts.modPublicValues.FormType.InterimMWD05 Then
 
             Me.txtDateContract.Text = "Contract dated:"
             Me.txtFooterNote.Text = "F551C     for MWD 05"
@@ -76,13 +76,13 @@ Public Class ActiveReportProgress
         ' This is a separate If rather than a continuation of the chain above. An edition matching
         ' none of the four keeps the layout's contract label, footer note, notice text and VAT
         ' footer choice.
-        If formType = CAFgenConsts.modPublicValues.FormType.NTA Then
+        If formType = CAFgenConsts.modPublicValues.FormType.InterimMWSCOT05 Then
             Me.txtDateContract.Text = "Contract dated:"
             Me.txtFooterNote.Text = "F851C     for MW/SCOT 05"
             Me.txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2007"
             Me.txtVAT2.Visible = True
             Me.GroupFooterVAT.Visible = False
-        ElseIf formType = CAFgenConsts.modPublicValues.FormType.NTAB Then
+        ElseIf formType = CAFgenConsts.modPublicValues.FormType.InterimMWDSCOT05 Then
             Me.txtDateContract.Text = "Contract dated:"
             Me.txtFooterNote.Text = "F851C     for MWD/SCOT 05"
             Me.txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2007"

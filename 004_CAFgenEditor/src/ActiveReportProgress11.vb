@@ -170,13 +170,13 @@ Public Class ActiveReportProgress11
         m_enuFormType = formType
 
         ' The leading and trailing spaces in the footer notes are part of the printed text.
-        If formType = FormType.Progress11Major Then
+        If (formType = FormType.InterimMW05 OrElse formType = FormType.InterimMW11) Then
             Me.txtDateContract.Text = "Agreement Dated:"
             Me.txtFooterNote.Text = "          for MW   "
             Me.txtBRIROVIO.Text = ("© BRIROVIO Enterprises Ltd 2006")
             Me.txtVAT2.Visible = True
             Me.GroupFooterVAT.Visible = False
-        ElseIf formType = FormType.Progress11Minor Then
+        ElseIf (formType = FormType.InterimMWD05 OrElse formType = FormType.InterimMWD11) Then
             Me.txtDateContract.Text = "Agreement Dated:"
             Me.txtFooterNote.Text = "          for MWD   "
             Me.txtBRIROVIO.Text = ("© BRIROVIO Enterprises Ltd 2011")
@@ -186,13 +186,13 @@ Public Class ActiveReportProgress11
 
         ' This is a separate If rather than a further ElseIf. Each form type still matches at most
         ' one of the two blocks.
-        If formType = FormType.Progress11MajorSCOT Then
+        If (formType = FormType.InterimMWSCOT05 OrElse formType = FormType.InterimMWSCOT11) Then
             Me.txtDateContract.Text = "Agreement Dated:"
             Me.txtFooterNote.Text = "          for MW/SCOT   "
             Me.txtBRIROVIO.Text = ("© BRIROVIO Enterprises Ltd 2011")
             Me.txtVAT2.Visible = True
             Me.GroupFooterVAT.Visible = False
-        ElseIf formType = FormType.Progress11MinorSCOT Then
+        ElseIf (formType = FormType.InterimMWDSCOT05 OrElse formType = FormType.InterimMWDSCOT11) Then
             Me.txtDateContract.Text = "Agreement Dated:"
             Me.txtFooterNote.Text = "          for MWD/SCOT   "
             Me.txtBRIROVIO.Text = ("© BRIROVIO Enterprises Ltd 2011")

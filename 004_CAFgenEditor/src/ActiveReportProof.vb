@@ -59,7 +59,7 @@ Public Class ActiveReportProof
         m_enuFormType = formType
 
         'declaration text (still named from JCT 80)
-        If formType = FormType.F_FORM_REPORT_80 Then
+        If formType = FormType.FailToProofJCT80 Then
             ' For the 1980 form the group header and footer replace Detail and PageFooter.
             ' FetchData still fills the fields of both layouts, and only the visible sections
             ' print.
@@ -396,7 +396,7 @@ Public Class ActiveReportProof
 
                     'get the checkbox matching the role
                     'set separate boxes for JCT80
-                    If m_enuFormType = FormType.F_FORM_REPORT_80 Then
+                    If m_enuFormType = FormType.FailToProofJCT80 Then
                         Select Case stDistribution(intLoop).Role
                             Case STR_ROLENAME_ISSUER
                                 chkDistributionControl = chkFile80

@@ -60,13 +60,13 @@ Public Class ActiveReportReimburseIFC
 
         Select Case formType
 
-            Case FormType.DB91
+            Case FormType.ReimbursementIC05
                 Me.txtBRIROVIO.Text = ("© BRIROVIO Enterprises Ltd 2006")
 
-            Case FormType.DB90
+            Case FormType.ReimbursementICD05
                 Me.txtBRIROVIO.Text = ("© BRIROVIO Enterprises Ltd 2006")
 
-            Case FormType.DB89
+            Case FormType.ReimbursementSBC05
                 ' DB89, DB88, SBC16 and SBCSCOT16 show no application number or issue date in the
                 ' header, so the certificate date column is headed "Issue date".
                 With Me
@@ -84,7 +84,7 @@ Public Class ActiveReportReimburseIFC
                     .txtCertDate.Text = ("Issue date")
                 End With
 
-            Case FormType.DB88
+            Case FormType.ReimbursementSBCSCOT05
                 With Me
                     .txtBRIROVIO.Text = ("© BRIROVIO Enterprises Ltd 2007")
                     .txtFormHeading.Text = ("Statement of Reimbursement")
@@ -100,7 +100,7 @@ Public Class ActiveReportReimburseIFC
                     .txtCertDate.Text = ("Issue date")
                 End With
 
-            Case CAFgenConsts.modPublicValues.FormType.DB95
+            Case CAFgenConsts.modPublicValues.FormType.ReimbursementDB05, CAFgenConsts.modPublicValues.FormType.ReimbursementDB11
                 With Me
 
                     .txtIssuedBy.Text = ("From Contractor:")
@@ -129,7 +129,7 @@ Public Class ActiveReportReimburseIFC
 
             ' Moving txtFormHeading2 to the heading's left edge keeps it aligned once
             ' PageHeader_BeforePrint puts it directly below.
-            Case CAFgenConsts.modPublicValues.FormType.ICD16, CAFgenConsts.modPublicValues.FormType.IC16
+            Case CAFgenConsts.modPublicValues.FormType.ReimbursementICD16, CAFgenConsts.modPublicValues.FormType.ReimbursementIC16
                 With Me
                     .txtFooterNote.Text = "for IC16 / ICD16"
 
@@ -139,7 +139,7 @@ Public Class ActiveReportReimburseIFC
                     .txtFormHeading1.Visible = False
                 End With
 
-            Case CAFgenConsts.modPublicValues.FormType.SBC16
+            Case CAFgenConsts.modPublicValues.FormType.ReimbursementSBC16
                 With Me
                     .txtFooterNote.Text = "for SBC16"
 
@@ -158,7 +158,7 @@ Public Class ActiveReportReimburseIFC
                     .txtCertDate.Text = ("Issue date")
                 End With
 
-            Case CAFgenConsts.modPublicValues.FormType.SBCSCOT16
+            Case CAFgenConsts.modPublicValues.FormType.ReimbursementSBCSCOT16
                 With Me
                     .txtFooterNote.Text = "for SBC/SCOT16"
 
@@ -177,7 +177,7 @@ Public Class ActiveReportReimburseIFC
                     .txtCertDate.Text = ("Issue date")
                 End With
 
-            Case CAFgenConsts.modPublicValues.FormType.DB2016
+            Case CAFgenConsts.modPublicValues.FormType.ReimbursementDB16
                 With Me
                     .txtIssuedBy.Text = ("Issued by:")
                     .txtFormHeading1.Text = ("Statement of")
@@ -190,11 +190,11 @@ Public Class ActiveReportReimburseIFC
                 End With
 
             ' These form types keep the layout as loaded, with the defaults set above.
-            Case CAFgenConsts.modPublicValues.FormType.CDPO17, _
-                    CAFgenConsts.modPublicValues.FormType.BC17, _
-                    CAFgenConsts.modPublicValues.FormType.IFC17, _
-                    CAFgenConsts.modPublicValues.FormType.MWC17, _
-                    CAFgenConsts.modPublicValues.FormType.ICD17
+            Case CAFgenConsts.modPublicValues.FormType.ReimbursementIFC, _
+                    CAFgenConsts.modPublicValues.FormType.ReimbursementSBC11, _
+                    CAFgenConsts.modPublicValues.FormType.ReimbursementSBCSCOT11, _
+                    CAFgenConsts.modPublicValues.FormType.ReimbursementIC11, _
+                    CAFgenConsts.modPublicValues.FormType.ReimbursementICD11
             Case Else
 
 
@@ -216,7 +216,7 @@ Public Class ActiveReportReimburseIFC
             End If
 
             'set the fixed data
-            If m_formType = FormType.DB95 Then
+            If (m_formType = FormType.ReimbursementDB05 OrElse m_formType = FormType.ReimbursementDB11) Then
                 txtFldIssuedBy.Text = m_clsData.ContractorName()
                 txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.From_Contractor, False)
             Else

@@ -37,22 +37,22 @@ Public Class ActiveReportSection16
         m_enuFormType = formType
         ' Form types not listed here keep the headings and labels from the layout file.
         Select Case formType
-            Case modPublicValues.FormType.frmSectionCertificate, modPublicValues.FormType.frmICSectionCertificate, modPublicValues.FormType.frmIDCSectionCertificate
+            Case modPublicValues.FormType.SectionCompletionSBC16, modPublicValues.FormType.SectionCompletionSBCSCOT16, modPublicValues.FormType.SectionCompletionIC16, modPublicValues.FormType.SectionCompletionICD16
                 txtJCT98.Visible = True
                 txtJCT98.Text = " SBC / IC / ICD "
                 txtFormHeading.Text = "Section Completion Certificate"
                 Select Case formType
-                    Case modPublicValues.FormType.frmSectionCertificate
+                    Case modPublicValues.FormType.SectionCompletionSBC16, modPublicValues.FormType.SectionCompletionSBCSCOT16
                         TextBox3.Text = "    SBC            "
-                    Case modPublicValues.FormType.frmICSectionCertificate
+                    Case modPublicValues.FormType.SectionCompletionIC16
                         TextBox3.Text = "    IC             "
-                    Case modPublicValues.FormType.frmIDCSectionCertificate
+                    Case modPublicValues.FormType.SectionCompletionICD16
                         TextBox3.Text = "    ICD            "
                 End Select
                 txtSupplied.Visible = False
                 txtBRIROVIO.Text = "© BRIROVIO Publishing 2017"
                 txtFooterNote.Text = "for SBC16 / IC16 / ICD16 Contracts"
-            Case modPublicValues.FormType.frmPractical
+            Case modPublicValues.FormType.SectionCompletionDB16
                 txtJCT98.Visible = True
                 txtJCT98.Text = " DB "
                 txtIssuedBy.Text = "Employer's Agent:"

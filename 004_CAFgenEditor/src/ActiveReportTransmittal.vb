@@ -83,7 +83,7 @@ Partial Public Class ActiveReportTransmittal
 
             If m_blnHasRetention Then
 
-                If m_enuFormType = FormType.StatementOfDeductionsGeneric Then
+                If m_enuFormType = FormType.StatementOfDeductionsOther Then
                     txtFldFormCode2.Text = GetShortFormCode("OTHER", STR_FORMCODE_STATEMENT_OF_DEDUCTIONS_GENERIC)
                     txtFldFormTitle2.Text = STR_FORMNAME_STATEMENT_OF_DEDUCTIONS_GENERIC
                     txtFldFormNumber2.Text = m_strInstructionNo

@@ -326,7 +326,7 @@ Public Class ucJobExplorer
 
     Private Function CheckDemoRealFilter(ByVal objContract As CaltaDor.ContractType) As Boolean
         Dim blnIsValidJob As Boolean
-        If m_intShowingJobsType = ShowingJobsType.Archived Then
+        If m_intShowingJobsType = ShowingJobsType.Archive Then
             If objContract.GetIsArchivedJob.Value Then
                 blnIsValidJob = True
             Else
@@ -338,7 +338,7 @@ Public Class ucJobExplorer
             Else
                 blnIsValidJob = False
             End If
-        ElseIf m_intShowingJobsType = ShowingJobsType.All Then
+        ElseIf m_intShowingJobsType = ShowingJobsType.Real Then
             If objContract.GetIsDemoJob.Value = False Then
                 blnIsValidJob = True
             Else
@@ -547,11 +547,11 @@ Public Class ucJobExplorer
 
         Set(ByVal value As CAFgenConsts.modPublicValues.ShowingJobsType)
             Select Case value
-                Case CAFgenConsts.modPublicValues.ShowingJobsType.Archived
+                Case CAFgenConsts.modPublicValues.ShowingJobsType.Archive
                     Me.Label1.Text = "There are currently no Archived jobs in this datastore."
                 Case CAFgenConsts.modPublicValues.ShowingJobsType.Demo
                     Me.Label1.Text = "There are currently no Demo jobs in this datastore."
-                Case CAFgenConsts.modPublicValues.ShowingJobsType.All
+                Case CAFgenConsts.modPublicValues.ShowingJobsType.Real
                     Me.Label1.Text = "There are currently no jobs in this datastore."
             End Select
         End Set

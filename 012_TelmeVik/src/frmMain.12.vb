@@ -400,7 +400,7 @@ Partial Public Class frmMain
         ' Any other showing type leaves the titles and view menu checks as they were.
         Select Case g_intShowingJobsType
 
-            Case CAFgenConsts.modPublicValues.ShowingJobsType.midOpen
+            Case CAFgenConsts.modPublicValues.ShowingJobsType.Real
 
                 UpdateTopPanelTitle("Jobs")
                 UpdateAllJobsRow("All jobs")
@@ -413,7 +413,7 @@ Partial Public Class frmMain
 
                 UpdateTitle("Jobs - QUAVOVEX Contract Administrator")
 
-            Case CAFgenConsts.modPublicValues.ShowingJobsType.midDemo
+            Case CAFgenConsts.modPublicValues.ShowingJobsType.Demo
 
                 UpdateTopPanelTitle("Demos")
                 UpdateAllJobsRow("All demos")
@@ -426,7 +426,7 @@ Partial Public Class frmMain
 
                 UpdateTitle("Demos - QUAVOVEX Contract Administrator")
 
-            Case CAFgenConsts.modPublicValues.ShowingJobsType.midArchive
+            Case CAFgenConsts.modPublicValues.ShowingJobsType.Archive
 
                 UpdateTopPanelTitle("Archive")
                 UpdateAllJobsRow("Whole archive")

@@ -29,90 +29,90 @@ Partial Public Class frmMain
 			Dim intCount As Integer
 			Dim objCollection As FormLibType = CType(m_objActiveProject.GetContract, ContractType).GetDraftForms
 			Select Case enuFormType
-				Case FormType.StagePaymentCertificateAA, FormType.StagePaymentCertificateProvisionalSum, FormType.StagePaymentCertificatePrimeCost, FormType.StagePaymentCertificateAC, FormType.StagePaymentCertificateProvisionalsClerkOfWorks, FormType.InterimCertificate, _
-					FormType.StagePaymentCertificateNominatedSub, FormType.FinalInterimCertificate, FormType.StagePaymentCertificateNonPcSbc, FormType.StagePaymentCertificateNamedSub, FormType.FixFluctInterimPayCert, FormType.FixFluctInterimPayCertNamedSub, FormType.StagePaymentCertificateRevComp, _
-					FormType.StagePaymentCertificateSSMUC12, FormType.StagePaymentCertificateSSMUC14, FormType.StagePaymentCertificateSSMUC32, FormType.FinalInterimFixFluctPayCert, FormType.StagePaymentCertificateGeneric, FormType.PartialPossessionPrimeCostPayCert, FormType.PartialPossessionInterimPayCert, FormType.PartialPossessionFixedFluctuationsInterimPayCert, _
-					FormType.StagePaymentCertificateCCDC5A
+				Case FormType.InterimJCT, FormType.InterimSBC05, FormType.InterimSBCSCOT05, FormType.InterimJCT80, FormType.InterimIFC, FormType.InterimIC05, FormType.InterimICD05, FormType.InterimIFC84, _
+					FormType.InterimMW, FormType.InterimMW80, FormType.InterimMW05, FormType.InterimMWSCOT05, FormType.InterimMWD05, FormType.InterimMWDSCOT05, FormType.InterimDB05, FormType.InterimSBC11, FormType.InterimSBCSCOT11, _
+					FormType.InterimIC11, FormType.InterimICD11, FormType.InterimMW11, FormType.InterimMWSCOT11, FormType.InterimMWD11, FormType.InterimMWDSCOT11, FormType.InterimDB11, FormType.InterimSBC16, _
+					FormType.InterimSBCSCOT16, FormType.InterimIC16, FormType.InterimICD16, FormType.InterimMW16, FormType.InterimMWSCOT16, FormType.InterimMWD16, FormType.InterimMWDSCOT16, FormType.PaymentNoticeDB16, FormType.StagePaymentCertificateOther
 					' All stage payment and interim certificate variants share the interim
 					' certificate count.
 					intCount = objCollection.GetInterimCertificateCount
-				Case FormType.StatementOfRetention, FormType.StatementOfRetentionPP, FormType.StatementOfRetentionFF, FormType.StatementOfRetentionPrimeCost
+				Case FormType.Retention, FormType.RetentionSBC05, FormType.RetentionSBCSCOT05, FormType.RetentionJCT80, FormType.RetentionDB05, FormType.RetentionSBC11, FormType.RetentionSBCSCOT11, FormType.RetentionDB11, FormType.RetentionSBC16, FormType.RetentionSBCSCOT16, FormType.RetentionDB16, FormType.StatementOfDeductionsOther
 					intCount = objCollection.GetStatementOfRetentionCount
-				Case FormType.RecordOfReimbursement, FormType.StatementOfReimbursement, FormType.StatementOfReimbursementPartialSection, FormType.RecordOfReimbursementPc, FormType.StatementOfReimbursementPartialSectionPc, FormType.JudiciaryCommitteeCostReport
+				Case FormType.ReimbursementJCT, FormType.ReimbursementSBC05, FormType.ReimbursementSBCSCOT05, FormType.ReimbursementIFC, FormType.ReimbursementIC05, FormType.ReimbursementICD05, FormType.ReimbursementDB05, FormType.ReimbursementSBC11, FormType.ReimbursementSBCSCOT11, FormType.ReimbursementIC11, FormType.ReimbursementICD11, FormType.ReimbursementDB11, FormType.ReimbursementSBC16, FormType.ReimbursementSBCSCOT16, FormType.ReimbursementIC16, FormType.ReimbursementICD16, FormType.ReimbursementDB16
 					intCount = objCollection.GetStatementOfReimbursementCount
-				Case FormType.NotificationToNSC
+				Case FormType.Notification, FormType.NotificationJCT80
 					intCount = objCollection.GetNotificationToNSCCount
-				Case FormType.ClerkOfWorksDirectionAC, FormType.ClerkOfWorksDirectionPrimeCost, FormType.ClerkOfWorksDirection
+				Case FormType.ClerkDirectionJCT, FormType.ClerkDirectionSBC05, FormType.ClerkDirectionSBCSCOT05, FormType.ClerkDirectionJCT80, FormType.ClerkDirectionSBC11, FormType.ClerkDirectionSBCSCOT11, FormType.ClerkDirectionSBC16, FormType.ClerkDirectionSBCSCOT16
 					intCount = objCollection.GetClerkOfWorksDirectionCount
-				Case FormType.FailureProofOfPaymentToNSC
+				Case FormType.FailToProof, FormType.FailToProofJCT80
 					intCount = objCollection.GetFailureToProvideProofOfPaymentToNSCCount
-				Case FormType.CertificateOfSubstantialCompletionAA, FormType.CertificateSubstantialCompletion, FormType.CertificateOfSubstantialCompletionPP, FormType.CertificateSubstantialCompletionAC, FormType.CertificateSubstantialCompletionPrimeCost, FormType.CertificateOfSubstantialCompletionContractor, FormType.CertificateOfSubstantialCompletionClerkOfWorks, FormType.CertificateOfSubstantialCompletionContractorPartialSection, FormType.CertificateOfSubstantialCompletionClerkOfWorksDesigner, FormType.CertificateOfSubstantialCompletionNominatedSub, FormType.CertificateOfSubstantialCompletionNamedSub, _
-					FormType.CertificateOfSubstantialCompletionRevComp, FormType.CertificateOfSubstantialCompletionFixFluct, _
-					FormType.CertificateSubstantialCompletionGeneric, FormType.CertificateSubstantialCompletionPrimeCostGeneric, FormType.CertificateSubstantialCompletionSSMUC12, FormType.CertificateSubstantialCompletionSSMUC14, FormType.CertificateSubstantialCompletionSSMUC32, FormType.CertificateSubstantialCompletionPartialPossessionGeneric, FormType.CertificateSubstantialCompletionLienRep, FormType.CertificateSubstantialCompletionPartialPossessionLienRep, _
-					FormType.CertificateSubstantialCompletionCCDC5A
+				Case FormType.FinalCertJCT, FormType.FinalCertJCT80, FormType.FinalCertSBC05, FormType.FinalCertSBCSCOT05, FormType.FinalCertIFC, FormType.FinalCertIC05, FormType.FinalCertICD05, FormType.FinalCertMW, _
+					FormType.FinalCertMW05, FormType.FinalCertMWSCOT05, FormType.FinalCertMWD05, FormType.FinalCertMWDSCOT05, FormType.FinalCertSBC11, FormType.FinalCertSBCSCOT11, FormType.FinalCertIC11, FormType.FinalCertICD11, _
+					FormType.FinalCertMW11, FormType.FinalCertMWSCOT11, FormType.FinalCertMWD11, FormType.FinalCertMWDSCOT11, FormType.FinalCertSBC16, FormType.FinalCertSBCSCOT16, FormType.FinalCertIC16, FormType.FinalCertICD16, _
+					FormType.FinalCertMW16, FormType.FinalCertMWSCOT16, FormType.FinalCertMWD16, FormType.FinalCertMWDSCOT16, FormType.FinalStatementDB05, FormType.FinalStatementContractorDB05, FormType.FinalStatementDB11, FormType.FinalStatementContractorDB11, FormType.FinalStatementDB16
 					' Substantial completion variants are counted with GetFinalCertificateCount.
 					intCount = objCollection.GetFinalCertificateCount
-				Case FormType.FailureNSCperformOwnWork
+				Case FormType.FailToComplete, FormType.FailToCompleteJCT80
 					intCount = objCollection.GetFailureToCompleteNSCWorksCount
-				Case FormType.CertificateOfNonSCAA, FormType.CertificateOfNonSC, FormType.CertificateOfNonSCPP, FormType.CertificateOfNonSCClerkOfWorks, FormType.CertificateOfNonSCClerkOfWorksPartialSection, FormType.CertificateOfNonSCAC, FormType.CertificateOfNonSCCC, FormType.OwnerContractorDesignerPartialPossessionNonSC, FormType.CertificateOfNonSCPrimeCost, FormType.CertificateOfNonSCNominatedSub, FormType.CertificateOfNonSCNamedSub, _
-					FormType.CertificateOfNonSCRevComp, _
-					FormType.CertificateOfNonSCGeneric, FormType.CertificateOfNonSCSSMUC12, FormType.CertificateOfNonSCSSMUC14, FormType.CertificateOfNonSCSSMUC32, FormType.CertificateOfNonSCLienRep, FormType.CertificateOfNonSCPartialPossessionGeneric, FormType.CertificateOfNonSCPartialPossessionLienRep, FormType.CertificateOfNonSCPrimeCostGeneric, _
-					FormType.CertificateOfNonSCCCDC5A
+				Case FormType.NonCompletionJCT, FormType.NonCompletionSBC05, FormType.NonCompletionSBCSCOT05, FormType.NonCompletionIFC, FormType.NonCompletionIC05, FormType.NonCompletionICD05, FormType.NonCompletionMW, FormType.NonCompletionMW05, _
+					FormType.NonCompletionMWSCOT05, FormType.NonCompletionMWD05, FormType.NonCompletionMWDSCOT05, FormType.NonCompletionJCT80, FormType.NonCompletionIFCMW80, FormType.NonCompletionDB05, FormType.NonCompletionSBC11, FormType.NonCompletionSBCSCOT11, _
+					FormType.NonCompletionIC11, FormType.NonCompletionICD11, FormType.NonCompletionMW11, FormType.NonCompletionMWSCOT11, FormType.NonCompletionMWD11, FormType.NonCompletionMWDSCOT11, FormType.NonCompletionDB11, FormType.NonCompletionSBC16, _
+					FormType.NonCompletionSBCSCOT16, FormType.NonCompletionIC16, FormType.NonCompletionICD16, FormType.NonCompletionMW16, FormType.NonCompletionMWSCOT16, FormType.NonCompletionMWD16, FormType.NonCompletionMWDSCOT16, FormType.NonCompletionDB16
 					intCount = objCollection.GetCertificateOfNonCompletionCount
-				Case FormType.SitePossessionCertificate, FormType.CertificateOfSubstantialPerformanceOfWork, FormType.CertificateOfSubstantialCompletionOfWork, FormType.CertificateOfSubstantialPerformanceOfWorkPartPossession, FormType.CertificateOfSubstantialCompletionOfWorkPartPossession, FormType.PartialPossessionSitePossessionCertificate, FormType.PartialPossessionSiteReleaseCertificate, FormType.CertificateOfPracticalCompletionAC, FormType.CertificateOfPracticalCompletionPrimeCost, FormType.CertificateOfPracticalCompletionClerkOfWorks, FormType.CertificateOfPracticalCompletionNominatedSub, FormType.CertificateOfPracticalCompletionNamedSub, _
-					FormType.CertificateOfPracticalCompletionRevComp, _
-					FormType.PartialPossessionCertGeneric, FormType.PartialPossessionCertSSMUC14, FormType.PartialPossessionCertSSMUC32, FormType.PartialPossessionCertSSMUC14LienRep, FormType.SitePossessionCertificateGeneric, FormType.SiteReleaseCertificateGeneric, FormType.CertificateOfSubstantialPerformanceGeneric, FormType.CertificateOfSubstantialPerformanceSSMUC32, _
-					FormType.SitePossessionCertificateCCDC5A
+				Case FormType.PracticalCompletionJCT, FormType.PracticalCompletionSBC05, FormType.PracticalCompletionSBCSCOT05, FormType.PracticalCompletionIFC, FormType.PracticalCompletionIC05, FormType.PracticalCompletionICD05, FormType.PracticalCompletionMW, FormType.PracticalCompletionMW05, FormType.PracticalCompletionMWSCOT05, FormType.PracticalCompletionMWD05, FormType.PracticalCompletionMWDSCOT05, _
+					FormType.PracticalCompletionJCT80, FormType.PracticalCompletionDB05, FormType.PracticalCompletionSBC11, FormType.PracticalCompletionSBCSCOT11, FormType.PracticalCompletionIC11, FormType.PracticalCompletionICD11, FormType.PracticalCompletionMW11, FormType.PracticalCompletionMWSCOT11, FormType.PracticalCompletionMWD11, FormType.PracticalCompletionMWDSCOT11, FormType.PracticalCompletionDB11, FormType.PracticalCompletionSBC16, _
+					FormType.PracticalCompletionSBCSCOT16, FormType.PracticalCompletionIC16, FormType.PracticalCompletionICD16, FormType.PracticalCompletionMW16, FormType.PracticalCompletionMWSCOT16, FormType.PracticalCompletionMWD16, FormType.PracticalCompletionMWDSCOT16, FormType.PracticalCompletionDB16, FormType.SectionCompletionSBC05, FormType.SectionCompletionSBCSCOT05, FormType.SectionCompletionIC05, FormType.SectionCompletionICD05, _
+					FormType.SectionCompletionDB05, FormType.SectionCompletionSBC11, FormType.SectionCompletionSBCSCOT11, FormType.SectionCompletionIC11, FormType.SectionCompletionICD11, FormType.SectionCompletionDB11, FormType.SectionCompletionSBC16, FormType.SectionCompletionSBCSCOT16, FormType.SectionCompletionIC16, FormType.SectionCompletionICD16, FormType.SectionCompletionDB16, FormType.CompletionCertificateOther
 					intCount = objCollection.GetCertificateOfPracticalCompletionCount
-				Case FormType.CertificateOfPracticalCompletionAA, FormType.CertificateOfPracticalCompletionNSCWorksAA, FormType.ClerkOfWorksCertificateCompletionNSCWork, FormType.CertificateOfPracticalCompletion, FormType.OwnerContractorPartialPossessionPracticalCompletionNSCWork, FormType.CertificateOfPracticalCompletionNSCWorks, FormType.CertificateOfPracticalCompletionPP, FormType.CertificateOfPracticalCompletionNSCWorksPPartialSection, FormType.CertificateOfPracticalCompletionGeneric, FormType.CertificateOfPracticalCompletionCCDC5A
+				Case FormType.PracticalCompletionCon, FormType.PracticalCompletionConJCT80
 					intCount = objCollection.GetPracticalCompletionNSCWorksCount
-				Case FormType.CertificateOfRectificationAA, FormType.CertificateOfRectificationCC, FormType.CertificateOfRectificationNonSC, FormType.CertificateOfRectificationNominatedSub, FormType.ClerkOfWorksCertRectificationNSCWorks, FormType.CertificateOfRectification, FormType.CertificateCompletionRCAC, FormType.CCOfWorksRectificationCertAC, FormType.CertificateCompletionRCPcbc, FormType.CCOfWorksRectificationCertPC, FormType.CertificateOfRectificationPP, _
-					FormType.CertificateOfRectificationRevComp, _
-					FormType.CertificateCompletionRectificationGeneric, FormType.CertificateCompletionDefectGeneric, FormType.CertificateOfRectificationSSMUC12, FormType.CertificateOfRectificationSSMUC14, FormType.CertificateOfRectificationSSMUC32, FormType.CertificateOfRectificationLienRep, FormType.CertificateOfRectificationPartialPossessionGeneric, FormType.CertificateOfRectificationPartialPossessionLienRep, _
-					FormType.CertDefectsCC_DC5B
+				Case FormType.MakingGoodDefect, FormType.MakingGoodDefectJCT80, FormType.MakingGoodDefectSBC05, FormType.MakingGoodDefectSBCSCOT05, FormType.MakingGoodDefectIFC, FormType.MakingGoodDefectIC05, FormType.MakingGoodDefectICD05, _
+					FormType.MakingGoodDefectMW, FormType.MakingGoodDefectMW05, FormType.MakingGoodDefectMWSCOT05, FormType.MakingGoodDefectMWD05, FormType.MakingGoodDefectMWDSCOT05, FormType.MakingGoodDefectDB05, FormType.MakingGoodDefectSBC11, FormType.MakingGoodDefectSBCSCOT11, _
+					FormType.MakingGoodDefectIC11, FormType.MakingGoodDefectICD11, FormType.MakingGoodDefectMW11, FormType.MakingGoodDefectMWSCOT11, FormType.MakingGoodDefectMWD11, FormType.MakingGoodDefectMWDSCOT11, FormType.MakingGoodDefectDB11, FormType.MakingGoodDefectSBC16, _
+					FormType.MakingGoodDefectSBCSCOT16, FormType.MakingGoodDefectIC16, FormType.MakingGoodDefectICD16, FormType.MakingGoodDefectMW16, FormType.MakingGoodDefectMWSCOT16, FormType.MakingGoodDefectMWD16, FormType.MakingGoodDefectMWDSCOT16, FormType.MakingGoodDefectDB16
 					intCount = objCollection.GetCertificateOfCompletionOfMakingGoodDefectsCount
-				Case FormType.RevisionToCompletionDate, FormType.RevisionToCompletionDatePP, FormType.RevisionToCompletionDateAA, FormType.RevisionToCompletionDateAC, FormType.RevisionToCompletionDatePrimeCost, FormType.RevisionToCompletionDateClerkOfWorks, FormType.NotificationOfNonCompliance, FormType.AveragingNotice, FormType.ContractAmendment, FormType.RevisionToCompletionDateNominatedSub, FormType.RevisionToCompletionDateNamedSub, _
-					FormType.RevisionToCompletionDateRevComp, _
-					FormType.NotificationOfNonComplianceGeneric, FormType.AveragingNoticeGeneric, FormType.RevisionToCompletionDateCertSSMUC12, FormType.RevisionToCompletionDateGeneric, FormType.RevisionToCompletionDateSSMUC12FailureDefinePDD, FormType.ContractAmendmentGeneric, FormType.RevisionToCompletionDateSSMUC14, FormType.RevisionToCompletionDateSSMUC32, _
-					FormType.ContractAmendmentCCDC5A
+				Case FormType.CompletionDate, FormType.CompletionDateSBC05, FormType.CompletionDateSBCSCOT05, FormType.CompletionDateJCT80, FormType.CompletionDateSBC11, FormType.CompletionDateSBCSCOT11, FormType.CompletionDateSBC16, FormType.CompletionDateSBCSCOT16, _
+					FormType.RevisionToCompletionDateDB05, FormType.RevisionToCompletionDateDB11, FormType.ExtensionOfTimeIFC, FormType.ExtensionOfTimeIC05, FormType.ExtensionOfTimeICD05, FormType.ExtensionOfTimeIFCMW80, FormType.ExtensionOfTimeMW, FormType.ExtensionOfTimeMW05, _
+					FormType.ExtensionOfTimeMWSCOT05, FormType.ExtensionOfTimeMWD05, FormType.ExtensionOfTimeMWDSCOT05, FormType.ExtensionOfTimeIC11, FormType.ExtensionOfTimeICD11, FormType.ExtensionOfTimeMW11, FormType.ExtensionOfTimeMWSCOT11, FormType.ExtensionOfTimeMWD11, _
+					FormType.ExtensionOfTimeMWDSCOT11, FormType.AdjustmentToCompletionDateIC16, FormType.AdjustmentToCompletionDateICD16, FormType.AdjustmentToCompletionDateMW16, FormType.AdjustmentToCompletionDateMWSCOT16, FormType.AdjustmentToCompletionDateMWD16, FormType.AdjustmentToCompletionDateMWDSCOT16, FormType.AdjustmentToCompletionDateDB16
 					intCount = objCollection.GetRevisionToCompletionDateCount
-				Case FormType.PartialPossessionNotice, FormType.PartialPossessionNoticePP, FormType.PartialPossessionWorkStoppageNotice, FormType.ClerkOfWorksWorkStoppageDirection, FormType.PartialPossessionNoticeAC, FormType.PartialPossessionNoticePrimeCost, _
-					FormType.PartialPOssessionNoticeGeneric, FormType.PartialPossessionWorkStoppageNoticeGeneric, FormType.ClerkOfWorksWorkStoppageDirectionGeneric, FormType.PartialPossessionWorkStoppageDirectionCCDC5A
+				Case FormType.PartialPossessionJCT, FormType.PartialPossessionSBC05, FormType.PartialPossessionSBCSCOT05, FormType.PartialPossessionIFC, FormType.PartialPossessionIC05, FormType.PartialPossessionICD05, FormType.PartialPossessionJCT80, FormType.PartialPossessionDB05, FormType.PartialPossessionSBC11, _
+					FormType.PartialPossessionSBCSCOT11, FormType.PartialPossessionIC11, FormType.PartialPossessionICD11, FormType.PartialPossessionDB11, FormType.PartialPossessionSBC16, FormType.PartialPossessionSBCSCOT16, FormType.PartialPossessionIC16, FormType.PartialPossessionICD16, FormType.PartialPossessionDB16
 					intCount = objCollection.GetPartialPossessionByEmployerCount
-				Case FormType.RevisionToCompletionDateSchedule
+				Case FormType.RevisionToCompletionDateSectionDB05, FormType.RevisionToCompletionDateSectionDB11
 					intCount = objCollection.GetRevisionToCompletionDateSectionCount
-				Case FormType.JudiciaryCommitteeBulletin, FormType.JudiciaryCommitteeBulletin1 _
-				  , FormType.JudiciaryCommitteeBulletin2 _
-				  , FormType.JudiciaryCommitteeBulletin3 _
-				  , FormType.JudiciaryCommitteeBulletin4 _
-				  , FormType.JudiciaryCommitteeBulletin5 _
-				  , FormType.JudiciaryCommitteeBulletin6 _
-				  , FormType.JudiciaryCommitteeBulletin7 _
-				  , FormType.JudiciaryCommitteeBulletin8 _
-				  , FormType.JudiciaryCommitteeBulletin9 _
-				  , FormType.JudiciaryCommitteeBulletin10 _
-				  , FormType.JudiciaryCommitteeBulletin11 _
-				  , FormType.JudiciaryCommitteeBulletin13 _
-				  , FormType.JudiciaryCommitteeBulletin14 _
-				  , FormType.JudiciaryCommitteeBulletin15 _
-				  , FormType.JudiciaryCommitteeBulletin16 _
-				  , FormType.JudiciaryCommitteeBulletin17 _
-				  , FormType.JudiciaryCommitteeBulletin18 _
-				  , FormType.JudiciaryCommitteeBulletin19 _
-				  , FormType.JudiciaryCommitteeBulletin20 _
-				  , FormType.JudiciaryCommitteeBulletin21 _
-				  , FormType.JudiciaryCommitteeBulletin22 _
-				  , FormType.JudiciaryCommitteeBulletin23 _
-				  , FormType.JudiciaryCommitteeBulletin24 _
-				  , FormType.JudiciaryCommitteeBulletin25 _
-				  , FormType.JudiciaryCommitteeBulletin26 _
-				  , FormType.JudiciaryCommitteeBulletin27 _
-				  , FormType.JudiciaryCommitteeBulletin28 _
-				  , FormType.JudiciaryCommitteeBulletin29 _
-				  , FormType.JudiciaryCommitteeBulletin30 _
-				  , FormType.JudiciaryCommitteeBulletin31 _
-				  , FormType.JudiciaryCommitteeBulletin32 _
-				  , FormType.JudiciaryCommitteeBulletin33
+				Case FormType.ArchitectsInstructionJCT, _
+				  FormType.ArchitectsInstructionSBC05, FormType.ArchitectsInstructionSBCSCOT05, _
+				  FormType.ArchitectsInstructionIFC, FormType.ArchitectsInstructionIC05, _
+				  FormType.ArchitectsInstructionICD05, _
+				  FormType.ArchitectsInstructionMW, FormType.ArchitectsInstructionMW05, _
+				  FormType.ArchitectsInstructionMWSCOT05, FormType.ArchitectsInstructionMWD05, _
+				  FormType.ArchitectsInstructionMWDSCOT05, _
+				  FormType.ArchitectsInstruction80, FormType.ArchitectsInstructionOther, _
+				  FormType.ArchitectsInstructionSBC11, FormType.ArchitectsInstructionSBCSCOT11, _
+				  FormType.ArchitectsInstructionIC11, _
+				  FormType.ArchitectsInstructionICD11, FormType.ArchitectsInstructionMW11, _
+				  FormType.ArchitectsInstructionMWSCOT11, FormType.ArchitectsInstructionMWD11, _
+				  FormType.ArchitectsInstructionMWDSCOT11, _
+				  FormType.CAInstructionJCT, FormType.CAInstructionSBC05, _
+				  FormType.CAInstructionSBCSCOT05, FormType.CAInstructionIFC, _
+				  FormType.CAInstructionIC05, FormType.CAInstructionICD05, _
+				  FormType.CAInstructionMW, _
+				  FormType.CAInstructionMW05, FormType.CAInstructionMWSCOT05, _
+				  FormType.CAInstructionMWD05, FormType.CAInstructionMWDSCOT05, _
+				  FormType.CAInstruction80, _
+				  FormType.CAInstructionSBC11, FormType.CAInstructionSBCSCOT11, _
+				  FormType.CAInstructionIC11, FormType.CAInstructionICD11, _
+				  FormType.CAInstructionMW11, _
+				  FormType.CAInstructionMWSCOT11, FormType.CAInstructionMWD11, _
+				  FormType.CAInstructionMWDSCOT11, FormType.ACAInstructionSBC16, _
+				  FormType.ACAInstructionSBCSCOT16, _
+				  FormType.ACAInstructionIC16, FormType.ACAInstructionICD16, _
+				  FormType.ACAInstructionMW16, FormType.ACAInstructionMWSCOT16, _
+				  FormType.ACAInstructionMWD16, _
+				  FormType.ACAInstructionMWDSCOT16, FormType.InstructionDB05, _
+				  FormType.InstructionDB11, FormType.InstructionDB16, _
+				  FormType.CancellationJCT80, FormType.CancellationIFC84
 				Case Else
 					intCount = 0
 			End Select
@@ -284,15 +284,15 @@ Partial Public Class frmMain
 	''' </summary>
 	Private Function HasSerialNumber(ByVal objForm As Object, ByVal enuFormType As FormType) As Boolean
 		Select Case enuFormType
-			Case FormType.CertificateOfSubstantialCompletionAA, FormType.CertificateSubstantialCompletion, FormType.CertificateOfSubstantialCompletionPP, FormType.CertificateSubstantialCompletionAC, FormType.CertificateSubstantialCompletionPrimeCost, FormType.CertificateOfSubstantialCompletionContractor, _
-				FormType.CertificateOfSubstantialCompletionClerkOfWorks, FormType.CertificateOfSubstantialCompletionContractorPartialSection, FormType.CertificateOfSubstantialCompletionClerkOfWorksDesigner, FormType.CertificateOfSubstantialCompletionNominatedSub, FormType.CertificateOfSubstantialCompletionNamedSub, _
-				FormType.StagePaymentCertificateAA, FormType.StagePaymentCertificateProvisionalSum, FormType.StagePaymentCertificatePrimeCost, _
-				FormType.StagePaymentCertificateAC, FormType.StagePaymentCertificateProvisionalsClerkOfWorks, FormType.InterimCertificate, FormType.StagePaymentCertificateNominatedSub, FormType.FinalInterimCertificate, FormType.StagePaymentCertificateNonPcSbc, _
-				FormType.StagePaymentCertificateNamedSub, FormType.FixFluctInterimPayCert, FormType.FixFluctInterimPayCertNamedSub, FormType.FinalAccountCertificate, _
-				FormType.CertificateOfSubstantialCompletionRevComp, FormType.CertificateOfSubstantialCompletionFixFluct, FormType.StagePaymentCertificateRevComp, _
-				FormType.CertificateSubstantialCompletionGeneric, FormType.CertificateSubstantialCompletionSSMUC12, FormType.CertificateSubstantialCompletionSSMUC14, FormType.CertificateSubstantialCompletionSSMUC32, FormType.CertificateSubstantialCompletionLienRep, _
-				FormType.StagePaymentCertificateGeneric, FormType.PartialPossessionInterimPayCert, FormType.PartialPossessionFixedFluctuationsInterimPayCert, _
-				FormType.FormOfTender, FormType.CertificateSubstantialCompletionCCDC5A, FormType.StagePaymentCertificateCCDC5A
+			Case FormType.InterimJCT, FormType.InterimSBC05, FormType.InterimSBCSCOT05, FormType.InterimJCT80, FormType.InterimIFC, FormType.InterimIC05, FormType.InterimICD05, _
+				FormType.InterimIFC84, FormType.InterimMW, FormType.InterimMW80, FormType.InterimMW05, FormType.InterimMWSCOT05, FormType.InterimMWD05, FormType.InterimMWDSCOT05, _
+				FormType.InterimDB05, FormType.InterimSBC11, FormType.InterimSBCSCOT11, FormType.InterimIC11, FormType.InterimICD11, FormType.InterimMW11, FormType.InterimMWSCOT11, FormType.InterimMWD11, _
+				FormType.InterimMWDSCOT11, FormType.InterimDB11, FormType.InterimSBC16, FormType.InterimSBCSCOT16, FormType.InterimIC16, FormType.InterimICD16, FormType.InterimMW16, _
+				FormType.InterimMWSCOT16, FormType.InterimMWD16, FormType.InterimMWDSCOT16, FormType.PaymentNoticeDB16, FormType.StagePaymentCertificateOther, FormType.FinalCertJCT, FormType.FinalCertJCT80, FormType.FinalCertSBC05, _
+				FormType.FinalCertSBCSCOT05, FormType.FinalCertIFC, FormType.FinalCertIC05, FormType.FinalCertICD05, FormType.FinalCertMW, FormType.FinalCertMW05, FormType.FinalCertMWSCOT05, _
+				FormType.FinalCertMWD05, FormType.FinalCertMWDSCOT05, FormType.FinalCertSBC11, FormType.FinalCertSBCSCOT11, FormType.FinalCertIC11, FormType.FinalCertICD11, FormType.FinalCertMW11, FormType.FinalCertMWSCOT11, _
+				FormType.FinalCertMWD11, FormType.FinalCertMWDSCOT11, FormType.FinalCertSBC16, FormType.FinalCertSBCSCOT16, FormType.FinalCertIC16, FormType.FinalCertICD16, FormType.FinalCertMW16, _
+				FormType.FinalCertMWSCOT16, FormType.FinalCertMWD16, FormType.FinalCertMWDSCOT16, FormType.FinalStatementDB05, FormType.FinalStatementContractorDB05, FormType.FinalStatementDB11, FormType.FinalStatementContractorDB11, FormType.FinalStatementDB16
 				' AndAlso means GetPayment is only called when the form has a payment. The calls
 				' are late bound on objForm.
 				If objForm.HasPayment = True AndAlso _

@@ -58,29 +58,29 @@ Partial Public Class frmMain
         Dim arrDependens As String() = Nothing
         ' Each label reads "sequence. form name", for example "4. " followed by the statement
         ' name, all using the recalled form's own sequence number.
-        If enuFormType = FormType.InterimCertificate Then
+        If enuFormType = FormType.InterimJCT OrElse enuFormType = FormType.InterimJCT80 OrElse enuFormType = FormType.InterimSBC05 OrElse enuFormType = FormType.InterimSBCSCOT05 OrElse enuFormType = FormType.InterimIC05 OrElse enuFormType = FormType.InterimICD05 OrElse enuFormType = FormType.InterimSBC11 OrElse enuFormType = FormType.InterimSBCSCOT11 OrElse enuFormType = FormType.InterimIC11 OrElse enuFormType = FormType.InterimICD11 OrElse enuFormType = FormType.InterimSBC16 OrElse enuFormType = FormType.InterimSBCSCOT16 OrElse enuFormType = FormType.InterimIC16 OrElse enuFormType = FormType.InterimICD16 Then
             'Check for possibly unissued forms
-            If CType(FindAForm(m_objActiveProject.GetContract(), FormType.StatementOfRetention, CInt(strSeq)), StatementOfRetentionType) IsNot Nothing Then
+            If CType(FindAForm(m_objActiveProject.GetContract(), FormType.Retention, CInt(strSeq)), StatementOfRetentionType) IsNot Nothing Then
                 ' A plain ReDim is enough here because this is always the first entry in this
                 ' branch.
                 ReDim arrDependens(iCount)
                 arrDependens(iCount) = strSeq & ". " & STR_FORMNAME_STATEMENT_OF_RETENTION
                 iCount += 1
             End If
-            If CType(FindAForm(m_objActiveProject.GetContract(), FormType.StatementOfReimbursement, CInt(strSeq)), StatementOfReimbursementType) IsNot Nothing Then
+            If CType(FindAForm(m_objActiveProject.GetContract(), FormType.ReimbursementJCT, CInt(strSeq)), StatementOfReimbursementType) IsNot Nothing Then
                 ' Preserve is needed because the retention entry may already be in slot 0.
                 ReDim Preserve arrDependens(iCount)
                 arrDependens(iCount) = strSeq & ". " & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
                 iCount += 1
             End If
-        ElseIf enuFormType = FormType.FinalCertificate Then
-            If CType(FindAForm(m_objActiveProject.GetContract(), FormType.RecordOfReimbursement, CInt(strSeq)), StatementOfReimbursementType) IsNot Nothing Then
+        ElseIf enuFormType = FormType.FinalCertIFC OrElse enuFormType = FormType.FinalCertIC05 OrElse enuFormType = FormType.FinalCertICD05 OrElse enuFormType = FormType.FinalCertIC11 OrElse enuFormType = FormType.FinalCertICD11 OrElse enuFormType = FormType.FinalCertIC16 OrElse enuFormType = FormType.FinalCertICD16 Then
+            If CType(FindAForm(m_objActiveProject.GetContract(), FormType.ReimbursementIFC, CInt(strSeq)), StatementOfReimbursementType) IsNot Nothing Then
                 ReDim Preserve arrDependens(iCount)
                 arrDependens(iCount) = strSeq & ". " & STR_FORMNAME_RECORD_OF_REIMBURSEMENT
             End If
-        ElseIf enuFormType = FormType.NoticeOfSuspension Then
+        ElseIf enuFormType = FormType.StagePaymentCertificateOther Then
             'Check for possibly unissued forms
-            If CType(FindAForm(m_objActiveProject.GetContract(), FormType.StatementOfDeductionsGeneric, CInt(strSeq)), StatementOfRetentionType) IsNot Nothing Then
+            If CType(FindAForm(m_objActiveProject.GetContract(), FormType.StatementOfDeductionsOther, CInt(strSeq)), StatementOfRetentionType) IsNot Nothing Then
                 ' This is the only possible entry for a suspension notice, so a plain ReDim starts
                 ' the array.
                 ReDim arrDependens(iCount)
@@ -359,7 +359,7 @@ Partial Public Class frmMain
     Private Sub m_frmEditor_FormIssued(objForm As [Object])
         RefreshEditorAfterIssue(objForm)
         Dim FormType As FormType = GetFormType(objForm.GetForm.GetFormCode.ToString)
-        If FormType = FormType.InterimCertificate Then
+        If FormType = FormType.InterimJCT OrElse FormType = FormType.InterimJCT80 OrElse FormType = FormType.InterimSBC05 OrElse FormType = FormType.InterimSBCSCOT05 OrElse FormType = FormType.InterimIC05 OrElse FormType = FormType.InterimICD05 OrElse FormType = FormType.InterimSBC11 OrElse FormType = FormType.InterimSBCSCOT11 OrElse FormType = FormType.InterimIC11 OrElse FormType = FormType.InterimICD11 OrElse FormType = FormType.InterimSBC16 OrElse FormType = FormType.InterimSBCSCOT16 OrElse FormType = FormType.InterimIC16 OrElse FormType = FormType.InterimICD16 Then
             Dim iSeq As Integer
             If objForm.HasDraftNumber() = True Then
                 If objForm.GetDraftNumber.Value <> 0 Then
@@ -384,7 +384,7 @@ Partial Public Class frmMain
         UcActiveJob1.Populate(m_strSelectedJobID, m_objActiveProject, "")
         UcActiveJob1.LoadImages()
         Dim FormType As FormType = GetFormType(objForm.GetForm.GetFormCode.ToString)
-        If FormType = FormType.InterimCertificate Then
+        If FormType = FormType.InterimJCT OrElse FormType = FormType.InterimJCT80 OrElse FormType = FormType.InterimSBC05 OrElse FormType = FormType.InterimSBCSCOT05 OrElse FormType = FormType.InterimIC05 OrElse FormType = FormType.InterimICD05 OrElse FormType = FormType.InterimSBC11 OrElse FormType = FormType.InterimSBCSCOT11 OrElse FormType = FormType.InterimIC11 OrElse FormType = FormType.InterimICD11 OrElse FormType = FormType.InterimSBC16 OrElse FormType = FormType.InterimSBCSCOT16 OrElse FormType = FormType.InterimIC16 OrElse FormType = FormType.InterimICD16 Then
             Dim iSeq As Integer
             If objForm.HasDraftNumber() = True Then
                 If objForm.GetDraftNumber.Value <> 0 Then
@@ -490,7 +490,7 @@ Partial Public Class frmMain
     'Notification to NSC will need a link to NSC-ID.  Pass this to the routine to add the ID
     Private Sub InsertNotificationToNSC(interimCertNo As Integer)
         Try
-            Dim objStatementOfretention As StatementOfRetentionType = FindAForm(m_objActiveProject.GetContract(), FormType.StatementOfRetention, interimCertNo)
+            Dim objStatementOfretention As StatementOfRetentionType = FindAForm(m_objActiveProject.GetContract(), FormType.Retention, interimCertNo)
 
             Dim objNavWrapper As clsNavWrapper = Nothing
             Dim strInsertCAFFilter As String = ""

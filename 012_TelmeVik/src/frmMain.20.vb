@@ -290,7 +290,7 @@ Partial Public Class frmMain
 	Public Overloads Sub RunCostTrackingReport()
 		Try
 			SetActiveProject(True)
-			RunReport(CAFgenConsts.modPublicValues.FormType.JOB_COST_TRACKING, Nothing, False, False, False, False, False, False)
+			RunReport(CAFgenConsts.modPublicValues.FormType.JobCostTrackingReport, Nothing, False, False, False, False, False, False)
 		Catch ex As Exception
 			UndoCheckoutProject(False)
 			' The original exception is kept as the inner exception under a message that names the
@@ -499,7 +499,7 @@ Partial Public Class frmMain
 
 				' The second argument is True in the AI explorer view; the first is True only for
 				' row 2.
-				If g_intShowingJobsType = JobExpViewType.JE_AIExplorer Then
+				If g_intShowingJobsType = ShowingJobsType.Demo Then
 					CreateNewJob(False, True)
 				Else
 					CreateNewJob(False, False)
@@ -520,7 +520,7 @@ Partial Public Class frmMain
 				' Change image to selected and select the first row'
 				dgvJobs.Rows(0).Cells(2).Value = Arrow
 
-				If g_intShowingJobsType = JobExpViewType.JE_AIExplorer Then
+				If g_intShowingJobsType = ShowingJobsType.Demo Then
 					CreateNewJob(True, True)
 				Else
 					CreateNewJob(True, False)
@@ -735,7 +735,7 @@ Partial Public Class frmMain
 #Region "Toolstrip New Job"
 	Private Sub tsbNewJob_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsbNewJob.Click
 
-		If g_intShowingJobsType = JobExpViewType.JE_AIExplorer Then
+		If g_intShowingJobsType = ShowingJobsType.Demo Then
 			CreateNewJob(False, True)
 		Else
 			CreateNewJob(False, False)

@@ -381,7 +381,7 @@ Partial Public Class frmMain
         ' Only AllJobs and Demos add an in-progress row; other job types add none.
         Select Case g_intShowingJobsType
 
-            Case Is = JobsType.AllJobs
+            Case Is = CAFgenConsts.modPublicValues.ShowingJobsType.Real
 
                 dgvJobs.Rows.Add() 'Adds a new empty row to the grid
 
@@ -394,7 +394,7 @@ Partial Public Class frmMain
                 dgvJobs.Columns(1).Resizable = DataGridViewTriState.False
                 Me.tsbNewJob.ToolTipText = "New job"
 
-            Case Is = JobsType.Demos
+            Case Is = CAFgenConsts.modPublicValues.ShowingJobsType.Demo
 
                 dgvJobs.Rows.Add() 'Adds a new empty row to the grid
 
@@ -492,7 +492,7 @@ Partial Public Class frmMain
 
     Private Sub tsbNewJobInProgress_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbNewJobInProgress.Click
         ' The second argument is True only while demo jobs are showing.
-        If modPublicValues.g_intShowingJobsType = JobsType.Demos Then
+        If modPublicValues.g_intShowingJobsType = CAFgenConsts.modPublicValues.ShowingJobsType.Demo Then
             Call CreateNewJob(True, True)
         Else
             Call CreateNewJob(True, False)

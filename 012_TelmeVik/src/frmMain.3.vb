@@ -656,8 +656,8 @@ Partial Public Class frmMain
         Dim objEditor As frmEditorTab = Nothing
         Dim blnShow As Boolean
         ' if showing real jobs or archived jobs then true
-        If g_intShowingJobsType = CAFgenConsts.JobsType.RealJobs Or _
-            g_intShowingJobsType = CAFgenConsts.JobsType.ArchivedJobs Then
+        If g_intShowingJobsType = CAFgenConsts.modPublicValues.ShowingJobsType.Real Or _
+            g_intShowingJobsType = CAFgenConsts.modPublicValues.ShowingJobsType.Archive Then
             blnShow = True
         Else
             blnShow = False

@@ -144,7 +144,7 @@ Partial Public Class frmMain
 
         ' Archived jobs cannot be created from or archived again, so those buttons are disabled.
         Select Case modPublicValues.g_intShowingJobsType
-            Case modPublicValues.JobsType.EnJobTypeArchive
+            Case CAFgenConsts.modPublicValues.ShowingJobsType.Archive
                 Me.tsbNewJob.Enabled = False
                 Me.tsbNewJobInProgress.Enabled = False
                 Me.tsbArchive.Enabled = False
@@ -163,17 +163,17 @@ Partial Public Class frmMain
         Dim strPanelTitle As String = ""
         Select Case modPublicValues.g_intShowingJobsType
 
-            Case modPublicValues.JobsType.EnJobTypeLive
+            Case CAFgenConsts.modPublicValues.ShowingJobsType.Real
                 UpdateTitle("Jobs - QUAVOVEX Contract Administrator")
                 UpdateTopPanelTitle("Jobs")
                 strPanelTitle = "Jobs"
 
-            Case modPublicValues.JobsType.EnJobTypeDemo
+            Case CAFgenConsts.modPublicValues.ShowingJobsType.Demo
                 UpdateTitle("Demos - QUAVOVEX Contract Administrator")
                 UpdateTopPanelTitle("Demos")
                 strPanelTitle = "Demos"
 
-            Case modPublicValues.JobsType.EnJobTypeArchive
+            Case CAFgenConsts.modPublicValues.ShowingJobsType.Archive
                 UpdateTitle("Archive - QUAVOVEX Contract Administrator")
                 UpdateTopPanelTitle("Archive")
                 strPanelTitle = "Archive"
@@ -297,7 +297,7 @@ Partial Public Class frmMain
             Dim enFormType As FormType = CAFgenConsts.modPublicValues.GetFormType(objForm.GetForm().GetFormCode.ToString)
             Dim blnHideCreateTaskForm As Boolean = False
             ' Archived and demo jobs get an editor that hides the create-task form.
-            If (g_intShowingJobsType = JobsType.EnJobTypeArchive) Or (g_intShowingJobsType = JobsType.EnJobTypeDemo) Then
+            If (g_intShowingJobsType = ShowingJobsType.Archive) Or (g_intShowingJobsType = ShowingJobsType.Demo) Then
 
                 blnHideCreateTaskForm = True
             Else
@@ -417,7 +417,7 @@ Partial Public Class frmMain
             Dim enFormType As FormType = CAFgenConsts.modPublicValues.GetFormType(objForm.GetForm().GetFormCode.ToString)
 
             Dim blnHideCreateTaskForm As Boolean = False
-            If (g_intShowingJobsType = JobsType.EnJobTypeArchive) Or (g_intShowingJobsType = JobsType.EnJobTypeDemo) Then
+            If (g_intShowingJobsType = ShowingJobsType.Archive) Or (g_intShowingJobsType = ShowingJobsType.Demo) Then
 
                 blnHideCreateTaskForm = True
             Else

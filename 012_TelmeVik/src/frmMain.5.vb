@@ -138,15 +138,15 @@ Partial Public Class frmMain
             ' The move target matching the current view is disabled. The archived view allows
             ' moving only to real jobs. Any other value leaves the three items unchanged.
             Select Case g_intShowingJobsType
-                Case ShowingJobsType.SjtRealJobs
+                Case ShowingJobsType.Real
                     mnuFileMoveJobToRealJobsView2.Enabled = False
                     mnuFileMoveJobToDemoJobs2.Enabled = True
                     mnuFileMoveJobToArchivedJobsView2.Enabled = True
-                Case ShowingJobsType.SjtDemoJobs
+                Case ShowingJobsType.Demo
                     mnuFileMoveJobToRealJobsView2.Enabled = True
                     mnuFileMoveJobToDemoJobs2.Enabled = False
                     mnuFileMoveJobToArchivedJobsView2.Enabled = True
-                Case ShowingJobsType.SjtArchivedJobs
+                Case ShowingJobsType.Archive
                     mnuFileMoveJobToRealJobsView2.Enabled = True
                     mnuFileMoveJobToDemoJobs2.Enabled = False
                     mnuFileMoveJobToArchivedJobsView2.Enabled = False

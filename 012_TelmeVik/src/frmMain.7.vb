@@ -63,22 +63,22 @@ Partial Public Class frmMain
                     Select Case formType
                         ' A form type listed in no Case leaves rep as Nothing, so every new form
                         ' type needs an entry in this Select.
-                        Case FormType.frmArchitectsInstruction, FormType.frmNewAIFinal2011, FormType.frmNewAIPractical2011, FormType.frmTakeOverSC2011, FormType.frmNewAIFinalMW2011, FormType.frmNewAIPractical2011MW18, FormType.frmVoidRevision9C, FormType.frmNewAIFinalMW2011MW19, FormType.frmVoidRevision9D2, FormType.frmVoidRevision9D3, FormType.frmVoidRevision9D4, FormType.frmNewAIPracticalMW2011MW19, FormType.frmNewAIFinalMW2016, FormType.frmNewAIPracticalMW2016, FormType.frmNewAIFinal2019, FormType.frmNewAIFinal2019MW, FormType.frmNewAIFinal2019MWContractor, FormType.frmVoidRevision9D1
+                        Case FormType.ArchitectsInstructionJCT, FormType.ArchitectsInstructionSBC05, FormType.ArchitectsInstructionSBCSCOT05, FormType.ArchitectsInstructionIFC, FormType.ArchitectsInstructionIC05, FormType.ArchitectsInstructionICD05, FormType.ArchitectsInstructionMW, FormType.ArchitectsInstructionMW05, FormType.ArchitectsInstructionMWSCOT05, FormType.ArchitectsInstructionMWD05, FormType.ArchitectsInstructionMWDSCOT05, FormType.ArchitectsInstructionOther, FormType.ArchitectsInstructionSBC11, FormType.ArchitectsInstructionSBCSCOT11, FormType.ArchitectsInstructionIC11, FormType.ArchitectsInstructionICD11, FormType.ArchitectsInstructionMW11, FormType.ArchitectsInstructionMWSCOT11, FormType.ArchitectsInstructionMWD11, FormType.ArchitectsInstructionMWDSCOT11, FormType.CAInstructionJCT, FormType.CAInstructionSBC05, FormType.CAInstructionSBCSCOT05, FormType.CAInstructionIFC, FormType.CAInstructionIC05, FormType.CAInstructionICD05, FormType.CAInstructionMW, FormType.CAInstructionMW05, FormType.CAInstructionMWSCOT05, FormType.CAInstructionMWD05, FormType.CAInstructionMWDSCOT05, FormType.CAInstructionSBC11, FormType.CAInstructionSBCSCOT11, FormType.CAInstructionIC11, FormType.CAInstructionICD11, FormType.CAInstructionMW11, FormType.CAInstructionMWSCOT11, FormType.CAInstructionMWD11, FormType.CAInstructionMWDSCOT11, FormType.InstructionDB05, FormType.InstructionDB11
                             rep = New ActiveReportInstruction(formType, objForm, objContract, ProjectStore, blnIsShowContractSumOnly)
 
                             '18080-Support 2016 form
-                        Case FormType.frmNewAIFinal2016, FormType.frmNewAIPractical2016, FormType.frmNewAIPractical2016MW, FormType.frmNewAIFinalMW2016MW, FormType.frmNewAIPracticalMW2016MW, FormType.frmNewAIPractical2016TakeOverSC, FormType.frmNewAIPracticalMW2016MWTakeOverSub, FormType.frmNewAIPractical2019MW, FormType.frmNewAIPractical2019MWContractor, FormType.frmNewAIPractical2019
+                        Case FormType.ACAInstructionSBC16, FormType.ACAInstructionSBCSCOT16, FormType.ACAInstructionIC16, FormType.ACAInstructionICD16, FormType.ACAInstructionMW16, FormType.ACAInstructionMWSCOT16, FormType.ACAInstructionMWD16, FormType.ACAInstructionMWDSCOT16, FormType.InstructionDB16
                             ' The contract-sum-only flag is passed only to the two instruction
                             ' layouts; every other layout ignores it.
                             rep = New ActiveReportInstruction16(formType, objForm, objContract, ProjectStore, blnIsShowContractSumOnly)
 
-                        Case FormType.frmArchitectsOverallInstruction, FormType.frmInsertSectionalCompletionDate
+                        Case FormType.ArchitectsInstruction80, FormType.CAInstruction80
                             rep = New ActiveReportInstruction80(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmNewInterim, FormType.frmNewInterimMW, FormType.frmNewInterimMW2011
+                        Case FormType.InterimJCT, FormType.InterimJCT80
                             rep = New ActiveReportInterim(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmNewIPC, FormType.frmNewIPCMWVersion
+                        Case FormType.InterimSBC05, FormType.InterimSBCSCOT05, FormType.InterimSBC11, FormType.InterimSBCSCOT11, FormType.StagePaymentCertificateOther
                             ' The same split appears for the other paired layouts: "2011" gives
                             ' the *11 layout and every other revision gives the older one. Keep
                             ' these branches consistent when a new revision is added.
@@ -88,71 +88,71 @@ Partial Public Class frmMain
                                 rep = New ActiveReportInterim11(formType, objForm, objContract, ProjectStore)
                             End If
 
-                        Case FormType.frmNewInterimSBC2016, FormType.frmNewIPCSBC2016
+                        Case FormType.InterimSBC16, FormType.InterimSBCSCOT16
                             rep = New ActiveReportInterimSBC16(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmNewInterimDB
+                        Case FormType.InterimDB05, FormType.InterimDB11
                             If (strContractVersionNumber <> "2011") Then
                                 rep = New ActiveReportInterimDB(formType, objForm, objContract, ProjectStore)
                             Else
                                 rep = New ActiveReportInterimDB11(formType, objForm, objContract, ProjectStore)
                             End If
 
-                        Case FormType.frmNewInterimDB2016
+                        Case FormType.PaymentNoticeDB16
                             rep = New ActiveReportInterimDB16(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmNewInterimIFC
+                        Case FormType.InterimIFC
                             rep = New ActiveReportInterimIFC(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmNewIntIFCVersion, FormType.frmNewIPCIFCVersion
+                        Case FormType.InterimIC05, FormType.InterimICD05, FormType.InterimIC11, FormType.InterimICD11
                             If (strContractVersionNumber <> "2011") Then
                                 rep = New ActiveReportInterimIFC(formType, objForm, objContract, ProjectStore)
                             Else
                                 rep = New ActiveReportInterimIFC11(formType, objForm, objContract, ProjectStore)
                             End If
 
-                        Case FormType.frmNewIntIFCVersion2016, FormType.frmNewIPCIFCVersion2016
+                        Case FormType.InterimIC16, FormType.InterimICD16
                             rep = New ActiveReportInterimIC16(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmNewInterimJCT80
+                        Case FormType.InterimMW
                             rep = New ActiveReportProgress(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmNewIPCJCT16Version, FormType.frmNewInterimJCTVersion, FormType.frmNewInterimJCTVersionMW
+                        Case FormType.InterimMW05, FormType.InterimMWSCOT05, FormType.InterimMWD05, FormType.InterimMWDSCOT05, FormType.InterimMW11, FormType.InterimMWSCOT11, FormType.InterimMWD11, FormType.InterimMWDSCOT11
                             If (strContractVersionNumber <> "2011") Then
                                 rep = New ActiveReportProgress(formType, objForm, objContract, ProjectStore)
                             Else
                                 rep = New ActiveReportProgress11(formType, objForm, objContract, ProjectStore)
                             End If
 
-                        Case FormType.frmNewInterimJCT862016MW, FormType.frmNewInterimJCT862016MWTakeOverSC, FormType.frmNewIPC862016MWContractor, FormType.frmNewIPC862016MWTakeOverSC
+                        Case FormType.InterimMW16, FormType.InterimMWSCOT16, FormType.InterimMWD16, FormType.InterimMWDSCOT16
                             rep = New ActiveReportInterimMW16(formType, objForm, objContract, ProjectStore)
 
-                        ' These two form types share the IFC interim layout with frmNewInterimIFC.
-                        Case FormType.frmNewInterimFPC, FormType.frmNewProgressCertificate
+                        ' The IFC84 and MW80 interims share the IFC interim layout with InterimIFC.
+                        Case FormType.InterimIFC84, FormType.InterimMW80
                             rep = New ActiveReportInterimIFC(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmRetention, FormType.frmRetentionReleasePayment, FormType.frmRetentionHistory, FormType.frmNewRetention2011
+                        Case FormType.Retention, FormType.RetentionSBC05, FormType.RetentionSBCSCOT05, FormType.RetentionJCT80, FormType.RetentionDB05, FormType.RetentionSBC11, FormType.RetentionSBCSCOT11, FormType.RetentionDB11, FormType.RetentionSBC16, FormType.RetentionSBCSCOT16, FormType.RetentionDB16, FormType.StatementOfDeductionsOther
                             rep = New ActiveReportRetention(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmReimburse
+                        Case FormType.ReimbursementJCT
                             rep = New ActiveReportReimburse(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmReimburseYesReimbursementIFC, FormType.frmReimburseNoReimbursementIFC, FormType.frmNewAIReimburse2011IFC, FormType.frmReimburseYesReimbursementDB, FormType.frmReimburseNoReimbursementDB, FormType.frmNewNoReimbursementIFCMW, FormType.frmReimbursePayableGasDirect2011, FormType.frmReimburseNoReimbursementGasDirect2011, FormType.frmReimburseYesReimbursementSBC
+                        Case FormType.ReimbursementSBC05, FormType.ReimbursementSBCSCOT05, FormType.ReimbursementIFC, FormType.ReimbursementIC05, FormType.ReimbursementICD05, FormType.ReimbursementDB05, FormType.ReimbursementSBC11, FormType.ReimbursementSBCSCOT11, FormType.ReimbursementIC11, FormType.ReimbursementICD11, FormType.ReimbursementDB11, FormType.ReimbursementSBC16, FormType.ReimbursementSBCSCOT16, FormType.ReimbursementIC16, FormType.ReimbursementICD16, FormType.ReimbursementDB16
                             rep = New ActiveReportReimburseIFC(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmNotificationWithAIAndEMP99, FormType.frmNotificationWithAIAndEMP02
+                        Case FormType.Notification, FormType.NotificationJCT80
                             rep = New ActiveReportNotification(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmArchitectsInstructionWithNSCDirectionToCoWIFC, FormType.frmArchitectsInstructionWithNSCDirectionToCoWMW, FormType.frmArchitectsInstructionWithNSCDirectionToCoWDB, FormType.frmArchitectsInstructionWithNSCDirectionToCoWSBC
+                        Case FormType.ClerkDirectionJCT, FormType.ClerkDirectionSBC05, FormType.ClerkDirectionSBCSCOT05, FormType.ClerkDirectionJCT80, FormType.ClerkDirectionSBC11, FormType.ClerkDirectionSBCSCOT11, FormType.ClerkDirectionSBC16, FormType.ClerkDirectionSBCSCOT16
                             rep = New ActiveReportDirection(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.FrmFailureToProvideProofOfPayment87, FormType.FrmFailureToProvideProofOfPayment05
+                        Case FormType.FailToProof, FormType.FailToProofJCT80
                             rep = New ActiveReportProof(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmNewFinalCertificate
+                        Case FormType.FinalCertJCT
                             rep = New ActiveReportFinal(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmNewFinalCertificate2011, FormType.frmFinalCertificateSBC
+                        Case FormType.FinalCertSBC05, FormType.FinalCertSBCSCOT05, FormType.FinalCertSBC11, FormType.FinalCertSBCSCOT11
                             ' This tests the same rule as the "<> "2011"" checks, written the
                             ' other way round.
                             If Not (strContractVersionNumber = "2011") Then
@@ -161,38 +161,38 @@ Partial Public Class frmMain
                                 rep = New ActiveReportFinalSBC11(formType, objForm, objContract, ProjectStore)
                             End If
 
-                        Case FormType.frmFinalSBC2016, FormType.frmFinalSBC2016MW, FormType.frmNewFinalSBC2016TakeOverSC, FormType.frmNewFinalSBC2016MWTakeOverSC
+                        Case FormType.FinalCertSBC16, FormType.FinalCertSBCSCOT16
                             ' ActiveReportFinal16 is shared with the JCT SD 2016 final
                             ' certificates below.
                             rep = New ActiveReportFinal16(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmNewFinalCertificateJCT80
+                        Case FormType.FinalCertJCT80
                             rep = New ActiveReportFinalJCT80(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmNewJCT81FinalCertificate, FormType.frmNewJCT98FinalCertificate
+                        Case FormType.FinalStatementDB05, FormType.FinalStatementContractorDB05, FormType.FinalStatementDB11, FormType.FinalStatementContractorDB11
                             If (strContractVersionNumber <> "2011") Then
                                 rep = New ActiveReportFinalDB(formType, objForm, objContract, ProjectStore)
                             Else
                                 rep = New ActiveReportFinalDB11(formType, objForm, objContract, ProjectStore)
                             End If
 
-                        Case FormType.frmFinalJCTSD2016, FormType.frmFinalJCTSD2016MW
+                        Case FormType.FinalCertIC16, FormType.FinalCertICD16, FormType.FinalStatementDB16
                             rep = New ActiveReportFinal16(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmNewIFCWithNoTransactions
+                        Case FormType.FinalCertIFC
                             rep = New ActiveReportFinalIFC(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmNewMWPaymentContractorWithRetention, FormType.frmNewMWPaymentContractorNoRetention
+                        Case FormType.FinalCertIC05, FormType.FinalCertICD05, FormType.FinalCertIC11, FormType.FinalCertICD11
                             If (strContractVersionNumber <> "2011") Then
                                 rep = New ActiveReportFinalIFC(formType, objForm, objContract, ProjectStore)
                             Else
                                 rep = New ActiveReportFinalSBC11(formType, objForm, objContract, ProjectStore)
                             End If
 
-                        Case FormType.frmNewCertificateOfCompletion
+                        Case FormType.FinalCertMW
                             rep = New ActiveReportFinalMW(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmNewCertificateOfCompletionNoSummationSheetNoCwDoNotPay, FormType.frmNewCertificateOfCompletionNoSummationSheetCwPay, FormType.frmNewCertificateOfCompletionWithSummationSheetNoCwDoNotPay, FormType.frmNewCertificateOfCompletionWithSummationSheetCwPay
+                        Case FormType.FinalCertMW05, FormType.FinalCertMWSCOT05, FormType.FinalCertMWD05, FormType.FinalCertMWDSCOT05, FormType.FinalCertMW11, FormType.FinalCertMWSCOT11, FormType.FinalCertMWD11, FormType.FinalCertMWDSCOT11
                             rep = New ActiveReportFinalMW(formType, objForm, objContract, ProjectStore)
                             If Not (strContractVersionNumber = "2011") Then
                                 rep = New ActiveReportFinalMW(formType, objForm, objContract, ProjectStore)
@@ -200,85 +200,85 @@ Partial Public Class frmMain
                                 rep = New ActiveReportFinalMW11(formType, objForm, objContract, ProjectStore)
                             End If
 
-                        Case FormType.frmNewMWCertificateOfCompletion2016, FormType.frmNewMWCertificateOfCompletion2016MW, FormType.frmNewMWCertificateOfCompletion2016MWCw, FormType.frmNewMWCertificateOfCompletion3012016MW
+                        Case FormType.FinalCertMW16, FormType.FinalCertMWSCOT16, FormType.FinalCertMWD16, FormType.FinalCertMWDSCOT16
                             rep = New ActiveReportFinalMW16(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.FrmFailureToCompleteNSCWorksBySpecifiedDate87, FormType.FrmFailureToCompleteNSCWorksBySpecifiedDate05
+                        Case FormType.FailToComplete, FormType.FailToCompleteJCT80
                             rep = New ActiveReportFailComplete(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmNonCompletionJCT81, FormType.frmNonCompletionJCT98
+                        Case FormType.NonCompletionJCT, FormType.NonCompletionJCT80, FormType.NonCompletionSBC05, FormType.NonCompletionSBCSCOT05, FormType.NonCompletionIFC, FormType.NonCompletionIC05, FormType.NonCompletionICD05, FormType.NonCompletionIFCMW80, FormType.NonCompletionDB05, FormType.NonCompletionSBC11, FormType.NonCompletionSBCSCOT11, FormType.NonCompletionIC11, FormType.NonCompletionICD11, FormType.NonCompletionDB11
                             rep = New ActiveReportNonCompletion(formType, objForm, objContract, ProjectStore)
 
                         ' ActiveReportCompletion16 also serves the overall and SD 2016
                         ' non-completion types further down. A change to that layout affects all
                         ' of them.
-                        Case FormType.frmNonCompletionJCT2016
+                        Case FormType.NonCompletionSBC16, FormType.NonCompletionSBCSCOT16
                             rep = New ActiveReportCompletion16(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmNonCompletionMW03, FormType.frmNewWithholdCertificate, FormType.frmNewWithholdCertificateWithCwEmployer, FormType.frmNewWithholdCertificateWithoutCwEmployer, FormType.frmNewWithholdCertificateWithCwContractorWithRetentionWithMoneyPending, FormType.frmNewWithholdCertificateWithCwContractorWithRetentionNoMoneyPending
+                        Case FormType.NonCompletionMW, FormType.NonCompletionMW05, FormType.NonCompletionMWSCOT05, FormType.NonCompletionMWD05, FormType.NonCompletionMWDSCOT05, FormType.NonCompletionMW11, FormType.NonCompletionMWSCOT11, FormType.NonCompletionMWD11, FormType.NonCompletionMWDSCOT11
                             rep = New ActiveReportNonCompletionMW(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmNonCompletionMW2016, FormType.frmNonCompletionMW2016MW, FormType.frmNonCompletionMW2016MWTakeOverSub, FormType.frmNonCompletionMW2016MWTakeOverSC
+                        Case FormType.NonCompletionMW16, FormType.NonCompletionMWSCOT16, FormType.NonCompletionMWD16, FormType.NonCompletionMWDSCOT16
                             rep = New ActiveReportNonCompletionMW16(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmPracticalJCT98, FormType.frmPracticalMW03, FormType.frmPractical05, FormType.frmPractical05CAFMW, FormType.frmPractical16005mw9C, FormType.frmNewCWPracticalWithSectionalCompletion, FormType.frmNewCWPractical05WithSectionalCompletion, FormType.frmNewCWPracticalCAFMW05WithSectionalCompletion, FormType.frmNewCWPractical05CAFMW, FormType.frmNewCWPractical16005mw9C, FormType.frmNewCWPracticalJCT98, FormType.frmNewWorksContractor
+                        Case FormType.PracticalCompletionJCT, FormType.PracticalCompletionJCT80, FormType.PracticalCompletionIFC, FormType.PracticalCompletionDB05, FormType.PracticalCompletionDB11, FormType.SectionCompletionSBC05, FormType.SectionCompletionSBCSCOT05, FormType.SectionCompletionIC05, FormType.SectionCompletionICD05, FormType.SectionCompletionDB05, FormType.SectionCompletionSBC11, FormType.SectionCompletionSBCSCOT11, FormType.SectionCompletionIC11, FormType.SectionCompletionICD11, FormType.SectionCompletionDB11
                             rep = New ActiveReportPractical(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.FrmNewWorksContractor2016, FormType.FrmNewWorksContractor2016MW, FormType.frmNewWorksContractorNSC2016MWTakeOverSub, FormType.frmNewWorksContractorNSC2016TakeOverSC, FormType.frmNewWorksContractorNSC2016MWTakeOverSC, FormType.frmNewWorksContractor2016MWCw, FormType.frmNewWorksContractor2016CAF, FormType.frmNewCWWorksContractor2016, FormType.frmNewCWWorksContractor2016MWCw, FormType.frmNewWorksContractorNsc2016GD
+                        Case FormType.PracticalCompletionSBC16, FormType.PracticalCompletionSBCSCOT16, FormType.PracticalCompletionIC16, FormType.PracticalCompletionICD16, FormType.PracticalCompletionMW16, FormType.PracticalCompletionMWSCOT16, FormType.PracticalCompletionMWD16, FormType.PracticalCompletionMWDSCOT16, FormType.PracticalCompletionDB16
                             rep = New ActiveReportPractical16(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmWorksComplete2016, FormType.frmWorksComplete2016MWOutdated, FormType.frmWorksComplete2016MW, FormType.frmNewCWPractical2016WithSectionalCompletion
+                        Case FormType.SectionCompletionSBC16, FormType.SectionCompletionSBCSCOT16, FormType.SectionCompletionIC16, FormType.SectionCompletionICD16, FormType.SectionCompletionDB16
                             rep = New ActiveReportSection16(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmPracticalMW98, FormType.frmPracticalMW16Rev, FormType.frmPracticalMW16RevTakeOverSC, FormType.frmNewWorksContractorCAF16, FormType.frmNewWorksContractor98
+                        Case FormType.PracticalCompletionMW, FormType.PracticalCompletionMW05, FormType.PracticalCompletionMWSCOT05, FormType.PracticalCompletionMWD05, FormType.PracticalCompletionMWDSCOT05, FormType.PracticalCompletionSBC05, FormType.PracticalCompletionSBCSCOT05, FormType.PracticalCompletionIC05, FormType.PracticalCompletionICD05, FormType.PracticalCompletionSBC11, FormType.PracticalCompletionSBCSCOT11, FormType.PracticalCompletionIC11, FormType.PracticalCompletionICD11, FormType.PracticalCompletionMW11, FormType.PracticalCompletionMWSCOT11, FormType.PracticalCompletionMWD11, FormType.PracticalCompletionMWDSCOT11, FormType.CompletionCertificateOther
                             rep = New ActiveReportPracticalMW(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmPractical87, FormType.frmNewWorksContractor05
+                        Case FormType.PracticalCompletionCon, FormType.PracticalCompletionConJCT80
                             rep = New ActiveReportPracticalContractor(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmCoMG05, FormType.frmCoMG02, FormType.frmCoMG99, FormType.frmCoMGJct98, FormType.frmInsertGoodDefectsCerts
+                        Case FormType.MakingGoodDefect, FormType.MakingGoodDefectJCT80, FormType.MakingGoodDefectSBC05, FormType.MakingGoodDefectSBCSCOT05, FormType.MakingGoodDefectDB05, FormType.MakingGoodDefectSBC11, FormType.MakingGoodDefectSBCSCOT11, FormType.MakingGoodDefectDB11
                             rep = New ActiveReportDefect(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmCoMG02NSCIFC, FormType.frmCoMG99NSCIFC, FormType.frmCoMGJct98IFC
+                        Case FormType.MakingGoodDefectIFC, FormType.MakingGoodDefectIC05, FormType.MakingGoodDefectICD05, FormType.MakingGoodDefectIC11, FormType.MakingGoodDefectICD11
                             rep = New ActiveReportDefectIFC(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmRevised05CAFMW, FormType.frmRevised05MW, FormType.frmRevised02MW, FormType.frmRevised99MW, FormType.frmCoMG98MW
+                        Case FormType.MakingGoodDefectMW, FormType.MakingGoodDefectMW05, FormType.MakingGoodDefectMWSCOT05, FormType.MakingGoodDefectMWD05, FormType.MakingGoodDefectMWDSCOT05, FormType.MakingGoodDefectMW11, FormType.MakingGoodDefectMWSCOT11, FormType.MakingGoodDefectMWD11, FormType.MakingGoodDefectMWDSCOT11
                             rep = New ActiveReportDefectMW(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmCoMG16DT9C, FormType.frmCoMG16Jct9C, FormType.frmCoMG16JctPPP, FormType.frmCoMG16, FormType.frmCoMG16NSC9C
+                        Case FormType.MakingGoodDefectSBC16, FormType.MakingGoodDefectSBCSCOT16, FormType.MakingGoodDefectIC16, FormType.MakingGoodDefectICD16, FormType.MakingGoodDefectDB16
                             rep = New ActiveReportDefect16(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmCoMG16003mw18, FormType.frmCoMG16003outdated, FormType.frmCoMG16005mw9C, FormType.frmCoMG16005mw18
+                        Case FormType.MakingGoodDefectMW16, FormType.MakingGoodDefectMWSCOT16, FormType.MakingGoodDefectMWD16, FormType.MakingGoodDefectMWDSCOT16
                             rep = New ActiveReportDefectMW16(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmOverallCoP, FormType.frmOverallCoPContractor, FormType.frmOverallCoPNSC
+                        Case FormType.CompletionDateSBC16, FormType.CompletionDateSBCSCOT16, FormType.AdjustmentToCompletionDateIC16, FormType.AdjustmentToCompletionDateICD16, FormType.AdjustmentToCompletionDateDB16
                             rep = New ActiveReportCompletion16(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmExtToPracticalCAFIFC, FormType.frmExtToPracticalCompletionIFC
+                        Case FormType.ExtensionOfTimeIFC, FormType.ExtensionOfTimeIFCMW80
                             rep = New ActiveReportExtensionIFC(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmExtToPracticalCAFMW, FormType.frmExtToPracticalCompletionMW98, FormType.frmExtToPracticalCompletionMW02, FormType.frmExtToPracticalCompletionNsc02MW, FormType.frmExtToPracticalCompletionMW05MW
+                        Case FormType.ExtensionOfTimeMW, FormType.ExtensionOfTimeMW05, FormType.ExtensionOfTimeMWSCOT05, FormType.ExtensionOfTimeMWD05, FormType.ExtensionOfTimeMWDSCOT05, FormType.ExtensionOfTimeMW11, FormType.ExtensionOfTimeMWSCOT11, FormType.ExtensionOfTimeMWD11, FormType.ExtensionOfTimeMWDSCOT11
                             rep = New ActiveReportExtensionMW(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmRevision2016CAFMW3, FormType.frmRevision2016CAFMW9NSC, FormType.frmRevision2016CAFMW9C, FormType.frmRevision2016CAFMWNSC
+                        Case FormType.AdjustmentToCompletionDateMW16, FormType.AdjustmentToCompletionDateMWSCOT16, FormType.AdjustmentToCompletionDateMWD16, FormType.AdjustmentToCompletionDateMWDSCOT16
                             rep = New ActiveReportExtensionMW16(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmExtensionToCompletionIFC
+                        Case FormType.ExtensionOfTimeIC05, FormType.ExtensionOfTimeICD05, FormType.ExtensionOfTimeIC11, FormType.ExtensionOfTimeICD11
                             rep = New ActiveReportExtensionIFC(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.FrmCoCRevision9C, FormType.FrmCoCRevision9Cligester, FormType.frmNewCertificateOfPracticalCompletionAfterPartialPossession, FormType.frmNewCertificateOfPracticalCompletionAfterPartialPossession80
+                        Case FormType.CompletionDate, FormType.CompletionDateJCT80, FormType.CompletionDateSBC05, FormType.CompletionDateSBCSCOT05, FormType.CompletionDateSBC11, FormType.CompletionDateSBCSCOT11, FormType.RevisionToCompletionDateDB05, FormType.RevisionToCompletionDateSectionDB05, FormType.RevisionToCompletionDateDB11, FormType.RevisionToCompletionDateSectionDB11
                             rep = New ActiveReportCompletion(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmNonCompletionJCTSD2016, FormType.frmNonCompletionJCTSD2016MW
+                        Case FormType.NonCompletionIC16, FormType.NonCompletionICD16, FormType.NonCompletionDB16
                             rep = New ActiveReportCompletion16(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmCertificateOfCancellation, FormType.frmCertificateOfCancellationMW
+                        Case FormType.CancellationJCT80, FormType.CancellationIFC84
                             rep = New ActiveReportCancellation(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.FrmCoPPossCoPpartial, FormType.FrmCoPPossPartialmw9C, FormType.FrmCoPPossPartial679, FormType.FrmCoPPossCoPpartial679, FormType.FrmCoPPossPartialmw9ANsc, FormType.FrmCoPPossPartial87, FormType.FrmCoPPossPartial98, FormType.FrmCoPPossPartial686
+                        Case FormType.PartialPossessionJCT, FormType.PartialPossessionJCT80, FormType.PartialPossessionSBC05, FormType.PartialPossessionSBCSCOT05, FormType.PartialPossessionIFC, FormType.PartialPossessionIC05, FormType.PartialPossessionICD05, FormType.PartialPossessionDB05, FormType.PartialPossessionSBC11, FormType.PartialPossessionSBCSCOT11, FormType.PartialPossessionIC11, FormType.PartialPossessionICD11, FormType.PartialPossessionDB11
                             rep = New ActiveReportPartial(formType, objForm, objContract, ProjectStore)
 
-                        Case FormType.frmCoPPosParBeneOccNsc16, FormType.frmCoPPosParBeneOcc16, FormType.FrmCoPPosParBeneOcc16MW, FormType.frmCoPPosParBeneOccMw16Nsc, FormType.frmCoPPosParBeneOccMw16
+                        Case FormType.PartialPossessionSBC16, FormType.PartialPossessionSBCSCOT16, FormType.PartialPossessionIC16, FormType.PartialPossessionICD16, FormType.PartialPossessionDB16
                             rep = New ActiveReportPartial16(formType, objForm, objContract, ProjectStore)
                     End Select
                 End If
@@ -287,19 +287,19 @@ Partial Public Class frmMain
                 ' These job reports have no form, so the title set here is the only title they
                 ' get.
                 Select Case formType
-                    Case FormType.frmGenerateJobValuation
+                    Case FormType.JobInstructionReport
                         rep = New ActiveReportJobInstructions(objContract)
                         strTitle = STR_JOB_INSTRUCTIONS_REPORT
-                    Case FormType.frmGenerateJobInstructionList
+                    Case FormType.JobActivityReport
                         rep = New ActiveReportJobActivity(objContract)
                         strTitle = STR_JOB_ACTIVITY_REPORT
-                    Case FormType.mnuJobValuation
+                    Case FormType.JobValuationReport
                         rep = New ActiveReportJobValuation(objContract)
                         strTitle = STR_JOB_VALUATION_REPORT
-                    Case FormType.frmJobProjectSummary
+                    Case FormType.JobFinancialStatement
                         rep = New ActiveReportJobFinancial(objContract)
                         strTitle = STR_JOB_FINANCIAL_REPORT
-                    Case FormType.frmJobCostTracking
+                    Case FormType.JobCostTrackingReport
                         ' This is the only layout built from the whole project rather than the
                         ' contract. The project is known to exist here, because objContract can
                         ' only come from it.
@@ -307,7 +307,7 @@ Partial Public Class frmMain
                         strTitle = STR_JOB_COST_TRACKING_REPORT
                     ' This case is reached only when objForm is Nothing, so the instruction layout
                     ' receives Nothing for its form.
-                    Case FormType.frmArchitectsInstruction, FormType.frmNewAIFinal2011
+                    Case FormType.ArchitectsInstructionJCT, FormType.ArchitectsInstructionSBC05, FormType.ArchitectsInstructionSBCSCOT05, FormType.ArchitectsInstructionIFC, FormType.ArchitectsInstructionIC05, FormType.ArchitectsInstructionICD05, FormType.ArchitectsInstructionMW, FormType.ArchitectsInstructionMW05, FormType.ArchitectsInstructionMWSCOT05, FormType.ArchitectsInstructionMWD05, FormType.ArchitectsInstructionMWDSCOT05, FormType.ArchitectsInstructionOther, FormType.ArchitectsInstructionSBC11, FormType.ArchitectsInstructionSBCSCOT11, FormType.ArchitectsInstructionIC11, FormType.ArchitectsInstructionICD11, FormType.ArchitectsInstructionMW11, FormType.ArchitectsInstructionMWSCOT11, FormType.ArchitectsInstructionMWD11, FormType.ArchitectsInstructionMWDSCOT11, FormType.CAInstructionJCT, FormType.CAInstructionSBC05, FormType.CAInstructionSBCSCOT05, FormType.CAInstructionIFC, FormType.CAInstructionIC05, FormType.CAInstructionICD05, FormType.CAInstructionMW, FormType.CAInstructionMW05, FormType.CAInstructionMWSCOT05, FormType.CAInstructionMWD05, FormType.CAInstructionMWDSCOT05, FormType.CAInstructionSBC11, FormType.CAInstructionSBCSCOT11, FormType.CAInstructionIC11, FormType.CAInstructionICD11, FormType.CAInstructionMW11, FormType.CAInstructionMWSCOT11, FormType.CAInstructionMWD11, FormType.CAInstructionMWDSCOT11, FormType.InstructionDB05, FormType.InstructionDB11
                         rep = New ActiveReportInstruction(formType, objForm, objContract, ProjectStore, blnIsShowContractSumOnly)
                 End Select
             End If

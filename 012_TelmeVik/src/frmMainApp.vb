@@ -390,9 +390,9 @@ Partial Public Class frmMain
 
             ' This early exit stops the explorer from reloading. To force a refresh,
             ' g_intShowingJobsType must change first.
-            If g_intShowingJobsType = modPublicValues.IJobView.DemoJobs Then Exit Sub
+            If g_intShowingJobsType = CAFgenConsts.modPublicValues.ShowingJobsType.Demo Then Exit Sub
 
-            g_intShowingJobsType = modPublicValues.IJobView.DemoJobs
+            g_intShowingJobsType = CAFgenConsts.modPublicValues.ShowingJobsType.Demo
             UcJobExplorer1.ShowingJobType = g_intShowingJobsType
 
             With UcJobExplorer1
@@ -442,9 +442,9 @@ Partial Public Class frmMain
                 If Not CloseEditor(False, False, False) Then Exit Sub
             End If
 
-            If g_intShowingJobsType = modPublicValues.IJobView.Jobs Then Exit Sub
+            If g_intShowingJobsType = CAFgenConsts.modPublicValues.ShowingJobsType.Real Then Exit Sub
 
-            g_intShowingJobsType = modPublicValues.IJobView.Jobs
+            g_intShowingJobsType = CAFgenConsts.modPublicValues.ShowingJobsType.Real
             UcJobExplorer1.ShowingJobType = g_intShowingJobsType
 
             With UcJobExplorer1
@@ -489,9 +489,9 @@ Partial Public Class frmMain
                 If Not CloseEditor(False, False, False) Then Exit Sub
             End If
 
-            If g_intShowingJobsType = modPublicValues.IJobView.ArchivedJobs Then Exit Sub
+            If g_intShowingJobsType = CAFgenConsts.modPublicValues.ShowingJobsType.Archive Then Exit Sub
 
-            g_intShowingJobsType = modPublicValues.IJobView.ArchivedJobs
+            g_intShowingJobsType = CAFgenConsts.modPublicValues.ShowingJobsType.Archive
             UcJobExplorer1.ShowingJobType = g_intShowingJobsType
 
             With UcJobExplorer1
