@@ -35,7 +35,7 @@ Public Class clsLicenceManager
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    <ComponentModel.Browsable(False)>
+    <System.ComponentModel.Browsable(False)>
     Public ReadOnly Property LicenceManagerSettings() As clsLicenceManagerSettings
         Get
             Return m_objLicenceManagerSettings
@@ -1500,6 +1500,7 @@ Public Class clsLicenceManager
         Scheduler = 1
         ContractAdministrator = 2
         DefinIT = 3
+        TelmeVik = ContractAdministrator
     End Enum
 
 End Class

@@ -840,6 +840,11 @@ Public Class clsLicenceManagerSettings
                 Next j
                 ' Get the drive - strLicenceFileDirectory needs to contain a valid drive
                 m_strLicenceFileDrive = Left(strFullPathToFile, intSlashPos1 - 1)
+            ElseIf Left(strFullPathToFile, 1) = "/" Then
+                ' A path of this machine has no drive letter: its first folder stands as the drive.
+                strFullPathToFile = strFullPathToFile.Replace("/", "\")
+                intSlashPos1 = InStr(2, strFullPathToFile, "\")
+                m_strLicenceFileDrive = "/" & Mid$(strFullPathToFile, 2, intSlashPos1 - 2)
             Else
                 ' Get the drive - strLicenceFileDirectory needs to contain a valid drive
                 intSlashPos1 = 3

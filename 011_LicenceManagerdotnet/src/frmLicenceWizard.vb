@@ -518,8 +518,8 @@ Public Class frmLicenceWizard
         Dim i As Integer
 
         For i = 0 To System.Reflection.Assembly.GetExecutingAssembly.Location.Length - 1
-            iStartPos = System.Reflection.Assembly.GetExecutingAssembly.Location.IndexOf("\", i)
-            If iStartPos <= 0 Then
+            iStartPos = System.Reflection.Assembly.GetExecutingAssembly.Location.IndexOf(IO.Path.DirectorySeparatorChar, i)
+            If iStartPos < 0 Then
                 Exit For
             Else
                 i = iStartPos
@@ -529,7 +529,8 @@ Public Class frmLicenceWizard
         strFolder = System.Reflection.Assembly.GetExecutingAssembly.Location.Remove(iLastBackslashPos + 1, System.Reflection.Assembly.GetExecutingAssembly.Location.Length - iLastBackslashPos - 1)
 
         If m_bFirstNewLic Then
-            strFolder = strFolder.TrimEnd(New Char() {"\"c}) & "\Licences\LicStore" & STR_LICSTORE_EXTENSION
+            strFolder = strFolder.TrimEnd(New Char() {"\"c, "/"c}) & "\Licences\LicStore" & STR_LICSTORE_EXTENSION
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(strFolder))   ' the Licences folder an install makes beside the program
             m_objLicenceManagerSettingsCopy.ParseLicenceFilePath(strFolder)
             ' Get this back into our textbox as we use it for logic
             txtLocation.Text = m_objLicenceManagerSettingsCopy.LicenceFilePath
