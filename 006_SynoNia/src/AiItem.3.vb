@@ -26,10 +26,6 @@ Partial Public Class AiItem
     Private m_strWithContentStyle As String = "FONT-SIZE: x-small; MARGIN: 2px 0px 0px; OVERFLOW: visible; FONT-FAMILY: 'Arial'; FONT-STYLE:Normal; Color:Black; BORDER-RIGHT: gainsboro 1px solid; BORDER-TOP: gainsboro 1px solid; BORDER-LEFT: gainsboro 1px solid; BORDER-BOTTOM: gainsboro 1px solid;"
 #End Region
 #Region "Public Events"
-    Public Delegate Sub PrintPreviewContractSumOnlyEventHandler()
-    Public Delegate Sub MakeCleanEventHandler(ByVal isClean As Boolean)
-    Public Delegate Sub SaveFormEventHandler(ByVal isSave As Boolean, ByVal intLength As Integer)
-    Public Delegate Sub PrintFormEventHandler(ByVal isPrint As Boolean, ByVal intLength As Integer)
 
 #End Region
 #Region "spell check"
@@ -630,8 +626,8 @@ Partial Public Class AiItem
     ''' here.
     ''' </summary>
     Private Sub CanOnlyRead(ByVal isIssued As Boolean)
-        m_spnTitle.SetAttribute("contentEditable", (Not isIssued).ToString)
-        m_divDescription.SetAttribute("contentEditable", (Not isIssued).ToString)
+        rtfTitle.Enabled = Not isIssued ' was the unset HtmlElement m_spnTitle's contentEditable
+        rtfBody.Enabled = Not isIssued ' was the unset HtmlElement m_divDescription's contentEditable
         rtfNumber.ReadOnly = isIssued
         rtfAdd.ReadOnly = isIssued
         rtfOmit.ReadOnly = isIssued

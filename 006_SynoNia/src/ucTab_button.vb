@@ -38,7 +38,7 @@ Public Class ucTab_button
                 Me.DockPadding.Top = 1
                 Me.pnlBorder.DockPadding.Bottom = 0
             Else
-                Me.lblButtonArea.BackColor = myColourPalette.DORTALIX_Gray1
+                Me.lblButtonArea.BackColor = myColourPalette.CAF_Gray1
                 Me.DockPadding.Top = 2
                 Me.pnlBorder.DockPadding.Bottom = 1
             End If
@@ -84,7 +84,7 @@ Public Class ucTab_button
         Me.lblButtonArea.BackColor = Color.White
         Me.lblButtonArea.ForeColor = Color.Black
         If m_bIsMarked = False Then
-            Me.lblButtonArea.BackColor = myColourPalette.DORTALIX_Gray1
+            Me.lblButtonArea.BackColor = myColourPalette.CAF_Gray1
             Me.pnlBorder.DockPadding.Bottom = 1
         End If
 
@@ -93,11 +93,11 @@ Public Class ucTab_button
     ''' Uses the palette, so Load or Marked must have created it first.
     ''' </summary>
     Public Sub unloadSelectedTheme()
-        Me.BackColor = myColourPalette.DORTALIX_Gray2
+        Me.BackColor = myColourPalette.CAF_Gray2
         Me.lblButtonArea.BackColor = Color.White
         Me.lblButtonArea.ForeColor = Color.Black
         If m_bIsMarked = False Then
-            Me.lblButtonArea.BackColor = myColourPalette.DORTALIX_Gray1
+            Me.lblButtonArea.BackColor = myColourPalette.CAF_Gray1
             Me.pnlBorder.DockPadding.Bottom = 0
         End If
 
@@ -115,8 +115,8 @@ Public Class ucTab_button
     End Sub
     Private Sub unloadHoverTheme()
         If Me.m_bIsMarked = False Then
-            Me.pnlBorder.BackColor = myColourPalette.DORTALIX_Gray4
-            Me.lblButtonArea.BackColor = myColourPalette.DORTALIX_Gray1
+            Me.pnlBorder.BackColor = myColourPalette.CAF_Gray4
+            Me.lblButtonArea.BackColor = myColourPalette.CAF_Gray1
             Me.lblButtonArea.TextAlign = ContentAlignment.MiddleCenter
         End If
 

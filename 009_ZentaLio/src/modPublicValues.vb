@@ -5,8 +5,8 @@ Public Enum GuidanceType
     ''' An unset GuidanceType defaults to Undefined, meaning nothing chosen yet.
     ''' </summary>
     Undefined = 0
-    Form = 1
-    Field = 2
+    gtForm = 1
+    gtField = 2
 End Enum
 #End Region
 End Module
