@@ -88,7 +88,7 @@ Public Class frmEditorFinalCertificate
                 .BorderStyle = BorderStyle.FixedSingle
                 .BackColor = Color.White
             End With
-            If m_enuFormType = modPublicValues.FormType.frmFinalStatementEI OrElse m_enuFormType = modPublicValues.FormType.frmFinalStatementIE Then
+            If m_enuFormType = modPublicValues.FormType.FinalStatementDB05 OrElse m_enuFormType = modPublicValues.FormType.FinalStatementDB11 OrElse m_enuFormType = modPublicValues.FormType.FinalStatementContractorDB05 OrElse m_enuFormType = modPublicValues.FormType.FinalStatementContractorDB11 Then
                 With txtFldAmountPreviouslyCertified
                     .ReadOnly = False
                     .BorderStyle = BorderStyle.FixedSingle
@@ -198,17 +198,17 @@ Public Class frmEditorFinalCertificate
             .lblCertificateNumberLabel.Visible = False
         End With
 
-        If m_enuFormType = modPublicValues.FormType.frmFinalCertificateEI OrElse
-            m_enuFormType = modPublicValues.FormType.frmFinalCertificateIE OrElse
-            m_enuFormType = modPublicValues.FormType.frmFinalCertificateEI2 OrElse
-            m_enuFormType = modPublicValues.FormType.frmFinalCertificateIE2 Then
+        If m_enuFormType = modPublicValues.FormType.FinalCertSBC05 OrElse
+            m_enuFormType = modPublicValues.FormType.FinalCertSBCSCOT05 OrElse
+            m_enuFormType = modPublicValues.FormType.FinalCertSBC11 OrElse
+            m_enuFormType = modPublicValues.FormType.FinalCertSBCSCOT11 Then
             Me.txtCertificate.Text = "This Final Certificate is issued under clause 4.15.1 of the above-mentioned Contract."
             Me.txtDifference.Text = "Sum of amounts already stated as due in Interim Certificates plus amount of any advance payment"
             With Me.UcPaymentHeader1
                 .Heading = "Final Certificate"
                 If strFormVersion = "2009" Then
-                    If m_enuFormType = modPublicValues.FormType.frmFinalCertificateEI OrElse
-                        m_enuFormType = modPublicValues.FormType.frmFinalCertificateIE Then
+                    If m_enuFormType = modPublicValues.FormType.FinalCertSBC05 OrElse
+                        m_enuFormType = modPublicValues.FormType.FinalCertSBCSCOT05 Then
                         .HeadingBottom = ""
                         Me.txtCertificate.Text = "This Final Certificate is issued under the terms of the above-mentioned Contract."
                     End If
@@ -243,10 +243,10 @@ Public Class frmEditorFinalCertificate
             End With
         End If
 
-        If m_enuFormType = modPublicValues.FormType.frmFinalCertificateEI Or
-            m_enuFormType = modPublicValues.FormType.frmFinalCertificateEI2 Or
-            m_enuFormType = modPublicValues.FormType.frmPostFinalCertificateIE Or
-            m_enuFormType = modPublicValues.FormType.frmPostFinalCertificateEI Then
+        If m_enuFormType = modPublicValues.FormType.FinalCertSBC05 Or
+            m_enuFormType = modPublicValues.FormType.FinalCertSBC11 Or
+            m_enuFormType = modPublicValues.FormType.FinalCertJCT80 Or
+            m_enuFormType = modPublicValues.FormType.FinalCertJCT Then
             Me.UcFinalCertificateBody1.Label6.Visible = True
             With Me.UcPaymentHeader1
                 .Heading = "Final Certificate"
@@ -278,7 +278,7 @@ Public Class frmEditorFinalCertificate
         End If
 
         'When for Final Statement Use
-        If m_enuFormType = modPublicValues.FormType.frmFinalStatementEI Then
+        If m_enuFormType = modPublicValues.FormType.FinalStatementDB05 OrElse m_enuFormType = modPublicValues.FormType.FinalStatementDB11 Then
             Me.txtCertificate.Text = "This Final Statement is submitted under the terms of the above-mentioned Contract."
             With Me.UcPaymentHeader1
                 .HeadingTop = ""
@@ -326,7 +326,7 @@ Public Class frmEditorFinalCertificate
             ' Keeps pnlBottom visible for statements even when VAT is not applied.
             accompanyingDocument = True
             Me.txtAssociatedDoc.Text = m_clsData.GetAccompanyingDocument()
-        ElseIf m_enuFormType = modPublicValues.FormType.frmFinalStatementIE Then
+        ElseIf m_enuFormType = modPublicValues.FormType.FinalStatementContractorDB05 OrElse m_enuFormType = modPublicValues.FormType.FinalStatementContractorDB11 Then
             Me.txtCertificate.Text = "This Final Statement is submitted under the terms of the above-mentioned Contract."
             With Me.UcPaymentHeader1
                 .HeadingTop = ""
@@ -373,7 +373,7 @@ Public Class frmEditorFinalCertificate
 
         Dim AmntPrevCertified As Decimal
         ' Statements take the job's certified total with no advance payment adjustment.
-        If (m_enuFormType = modPublicValues.FormType.frmFinalStatementEI OrElse m_enuFormType = modPublicValues.FormType.frmFinalStatementIE) Then
+        If (m_enuFormType = modPublicValues.FormType.FinalStatementDB05 OrElse m_enuFormType = modPublicValues.FormType.FinalStatementDB11 OrElse m_enuFormType = modPublicValues.FormType.FinalStatementContractorDB05 OrElse m_enuFormType = modPublicValues.FormType.FinalStatementContractorDB11) Then
             AmntPrevCertified = m_clsData.GetTotalCertifiedAmountInJob
         Else
             If strFormVersion = "2011" Then

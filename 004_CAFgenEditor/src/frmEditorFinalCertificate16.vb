@@ -215,15 +215,15 @@ Public Class frmEditorFinalCertificate16
 
     ' Form types not listed keep the designer text "MW".
     Select Case Me.m_enuFormType
-      Case FormType.CertificateOfPracticalCompletionForSectionalCompletionSBC
+      Case FormType.FinalCertSBC16
         Me.FormOfContract.Text = "SBC"
-      Case FormType.CertificateOfPracticalCompletionForSectionalCompletionIC
+      Case FormType.FinalCertIC16
         Me.FormOfContract.Text = "IC"
-      Case FormType.CertificateOfPracticalCompletionForSectionalCompletionICD
+      Case FormType.FinalCertICD16
         Me.FormOfContract.Text = "ICD"
-      Case FormType.CertificateOfPracticalCompletionForSectionalCompletionSBCScot
+      Case FormType.FinalCertSBCSCOT16
         Me.FormOfContract.Text = "SBC/SCOT"
-      Case FormType.Final_Account_Payment_Notice_V09_Standard_246_251_2005_v01
+      Case FormType.FinalStatementDB16
         Me.FormOfContract.Text = "DB"
         With Me.UcPaymentHeader1
           .Heading = "Final Statement"

@@ -111,14 +111,14 @@ Public Class frmEditorFinalCertificateMW
             .HeadingTop = ""
             .Heading = "Final Certificate"
             If Version.ToUpper = "2011" Then
-                If m_enuFormType = modPublicValues.FormType.ProjectMatrix4 Then
+                If m_enuFormType = modPublicValues.FormType.FinalCertMW11 Then
                     .HeadingBottom = ""
-                ElseIf m_enuFormType = modPublicValues.FormType.ProjectMatrix2 Then
+                ElseIf m_enuFormType = modPublicValues.FormType.FinalCertMWSCOT11 Then
                     .HeadingBottom = ""
                 End If
-                If m_enuFormType = modPublicValues.FormType.ProjectMatrix3 Then
+                If m_enuFormType = modPublicValues.FormType.FinalCertMWDSCOT11 Then
                     .HeadingBottom = ""
-                ElseIf m_enuFormType = modPublicValues.FormType.ProjectMatrix5 Then
+                ElseIf m_enuFormType = modPublicValues.FormType.FinalCertMWD11 Then
                     .HeadingBottom = ""
                 End If
 
@@ -152,13 +152,13 @@ Public Class frmEditorFinalCertificateMW
             ElseIf Version = "2009" OrElse String.IsNullOrEmpty(Version) Then
                 .HeadingBottom = ""
                 .FinalDate = m_clsData.GetFinalDateOfPayment()
-                If m_enuFormType = modPublicValues.FormType.ProjectMatrix4 Or m_enuFormType = modPublicValues.FormType.ProjectMatrix4MW Then
+                If m_enuFormType = modPublicValues.FormType.FinalCertMW05 Or m_enuFormType = modPublicValues.FormType.FinalCertMWSCOT05 Then
                     txtCertificate.Text = "This Final Certificate is issued under clause 4.8 of the above-mentioned Contract."
                     txtNote2.Text = "Contract Sum adjusted as necessary ......................................................"
                     TextBox1.Text = "Amount due .................................................................................."
 
                     UcFinalCertificateBody1.Label6.Visible = True
-                ElseIf m_enuFormType = modPublicValues.FormType.ProjectMatrix5 Or m_enuFormType = modPublicValues.FormType.ProjectMatrix5MW Then
+                ElseIf m_enuFormType = modPublicValues.FormType.FinalCertMWD05 Or m_enuFormType = modPublicValues.FormType.FinalCertMWDSCOT05 Then
                     txtCertificate.Text = "This Final Certificate is issued under clause 5.8 of the above-mentioned Contract."
                     txtNote2.Text = "Contract Sum adjusted as necessary ......................................................"
                     TextBox1.Text = "Amount due .................................................................................."

@@ -118,13 +118,13 @@ Public Class frmEditorFinalCertificateMW16
             .Heading = "Final Certificate"
 
             Select Case m_enuFormType
-                Case FormType.MW2016
+                Case FormType.FinalCertMW16
                     FormOfContract.Text = "MW"
-                Case FormType.MWD2016
+                Case FormType.FinalCertMWD16
                     FormOfContract.Text = "MWD"
-                Case FormType.MWScot
+                Case FormType.FinalCertMWSCOT16
                     FormOfContract.Text = "MW/SCOT"
-                Case FormType.MWDScot
+                Case FormType.FinalCertMWDSCOT16
                     FormOfContract.Text = "MWD/SCOT"
             End Select
 

@@ -37,52 +37,52 @@ Partial Public Class frmEditorInstruction
 
         ' Form types not listed in any case keep the heading text set by InitializeComponent.
         Select Case formType
-            Case modPublicValues.FormType.ArchitectsInstruction_v2007, _
-                modPublicValues.FormType.ArchitectsInstruction_IC_v2005, _
-                modPublicValues.FormType.ArchitectsInstruction_ICD_v2006, _
-                modPublicValues.FormType.ArchitectsInstruction_MW_v2009, _
-                modPublicValues.FormType.ArchitectsInstruction_MWD_v2011, _
-                modPublicValues.FormType.ArchitectsInstruction_MW_SCOT_v2010, _
-                modPublicValues.FormType.ArchitectsInstruction_MWD_SCOT_v2012, _
-                modPublicValues.FormType.ArchitectsInstruction_MW_v2016, _
-                modPublicValues.FormType.ArchitectsInstruction_MWD_v2016, _
-                modPublicValues.FormType.ArchitectsInstruction_IC_v2016, _
-                modPublicValues.FormType.ArchitectsInstruction_DB_v2010, _
-                modPublicValues.FormType.ArchitectsInstruction_ICD_v2016
+            Case modPublicValues.FormType.ArchitectsInstructionJCT, modPublicValues.FormType.ArchitectsInstructionSBC05, _
+                modPublicValues.FormType.ArchitectsInstructionSBCSCOT05, modPublicValues.FormType.ArchitectsInstructionIFC, _
+                modPublicValues.FormType.ArchitectsInstructionIC05, modPublicValues.FormType.ArchitectsInstructionICD05, _
+                modPublicValues.FormType.ArchitectsInstructionMW, modPublicValues.FormType.ArchitectsInstructionMW05, _
+                modPublicValues.FormType.ArchitectsInstructionMWSCOT05, modPublicValues.FormType.ArchitectsInstructionMWD05, _
+                modPublicValues.FormType.ArchitectsInstructionMWDSCOT05, modPublicValues.FormType.ArchitectsInstruction80, _
+                modPublicValues.FormType.ArchitectsInstructionSBC11, modPublicValues.FormType.ArchitectsInstructionSBCSCOT11, _
+                modPublicValues.FormType.ArchitectsInstructionIC11, modPublicValues.FormType.ArchitectsInstructionICD11, _
+                modPublicValues.FormType.ArchitectsInstructionMW11, _
+                modPublicValues.FormType.ArchitectsInstructionMWSCOT11, _
+                modPublicValues.FormType.ArchitectsInstructionMWD11, _
+                modPublicValues.FormType.ArchitectsInstructionMWDSCOT11
 
                 Me.lblFormHeading.Text = modPublicValues.STR_FORMNAME_ARCHITECTS_INSTRUCTION
 
-            Case FormType.ContractAdministratorInstruction_v2005, _
-                 FormType.ContractAdministratorInstruction_v2007, _
-                FormType.ContractAdministratorInstruction_IC_v2005, _
-                FormType.ContractAdministratorInstruction_ICD_v2006, _
-                FormType.ContractAdministratorInstruction_MW_v2009, _
-                FormType.ContractAdministratorInstruction_MWD_v2011, _
-                FormType.ContractAdministratorInstruction_MW_SCOT_v2010, _
-                FormType.ContractAdministratorInstruction_MWD_SCOT_v2012, _
-                FormType.ContractAdministratorInstruction_GROUPB_v2010, _
-                FormType.ContractAdministratorInstruction_MW_v2016, _
-                FormType.ContractAdministratorInstruction_MWD_v2016, _
-                FormType.ContractAdministratorInstruction_IC_v2016
+            Case FormType.CAInstructionJCT, FormType.CAInstructionSBC05, _
+                 FormType.CAInstructionSBCSCOT05, FormType.CAInstructionIFC, _
+                FormType.CAInstructionIC05, FormType.CAInstructionICD05, _
+                FormType.CAInstructionMW, FormType.CAInstructionMW05, _
+                FormType.CAInstructionMWSCOT05, FormType.CAInstructionMWD05, _
+                FormType.CAInstructionMWDSCOT05, FormType.CAInstruction80, _
+                FormType.CAInstructionSBC11, FormType.CAInstructionSBCSCOT11, _
+                FormType.CAInstructionIC11, FormType.CAInstructionICD11, _
+                FormType.CAInstructionMW11, _
+                FormType.CAInstructionMWSCOT11, _
+                FormType.CAInstructionMWD11, _
+                FormType.CAInstructionMWDSCOT11
 
                 Me.lblFormHeading.Text = modPublicValues.STR_FORMNAME_CONTRACT_ADMINISTRATORS_INSTRUCTION
 
-            Case FormType.ArchitectsAndContractAdministratorsInstruction_SBC_v2011, _
-                FormType.ArchitectsAndContractAdministratorsInstruction_SBCa_v2016, _
-                FormType.ArchitectsAndContractAdministratorsInstruction_IC_v2011, _
-                FormType.ArchitectsAndContractAdministratorsInstruction_ICD_v2011, _
-                FormType.ArchitectsAndContractAdministratorsInstruction_MW_v2011, _
-                FormType.ArchitectsAndContractAdministratorsInstruction_MWD_v2011, _
-                FormType.ArchitectsAndContractAdministratorsInstruction_MW_SCOT_v2011, _
-                FormType.ArchitectsAndContractAdministratorsInstruction_MWD_SCOT_v2011
+            Case FormType.ACAInstructionSBC16, _
+                FormType.ACAInstructionSBCSCOT16, _
+                FormType.ACAInstructionIC16, _
+                FormType.ACAInstructionICD16, _
+                FormType.ACAInstructionMW16, _
+                FormType.ACAInstructionMWSCOT16, _
+                FormType.ACAInstructionMWD16, _
+                FormType.ACAInstructionMWDSCOT16
 
                 Me.lblFormHeading.Text = "Architect's / Contract Administrator's Instruction"
 
 
-            Case FormType.InstructionGeneric
+            Case FormType.ArchitectsInstructionOther
                 Me.lblFormHeading.Text = modPublicValues.STR_FORMNAME_INSTRUCTION_GENERIC
 
-            Case FormType.WarrantyArchitectsInstruction_v2009, FormType.ArchitectsInstruction_DB_WARRANTY_v2010
+            Case FormType.InstructionDB05, FormType.InstructionDB11, FormType.InstructionDB16
                 Me.lblFormHeading.Text = modPublicValues.STR_FORMNAME_INSTRUCTION_GENERIC
 
         End Select
@@ -310,40 +310,40 @@ Partial Public Class frmEditorInstruction
 
         Select Case m_enuFormType
 
-            Case FormType.ContractAdministratorInstruction_IC_v2005, _
-                FormType.ContractAdministratorInstruction_ICD_v2006, _
-                FormType.ContractAdministratorInstruction_MW_v2009, _
-                FormType.ContractAdministratorInstruction_MWD_v2011, _
-                FormType.ContractAdministratorInstruction_MW_SCOT_v2010, _
-                FormType.ContractAdministratorInstruction_MWD_SCOT_v2012, _
-                FormType.ContractAdministratorInstruction_GROUPB_v2010, _
-                FormType.ContractAdministratorInstruction_MW_v2016, _
-                FormType.ContractAdministratorInstruction_MWD_v2016, _
-                FormType.ContractAdministratorInstruction_IC_v2016, _
-                FormType.ArchitectsInstruction_IC_v2005, _
-                FormType.ArchitectsInstruction_ICD_v2006, _
-                FormType.ArchitectsInstruction_MW_v2009, _
-                FormType.ArchitectsInstruction_MWD_v2011, _
-                FormType.ArchitectsInstruction_MW_SCOT_v2010, _
-                FormType.ArchitectsInstruction_MWD_SCOT_v2012, _
-                FormType.ArchitectsInstruction_MW_v2016, _
-                FormType.ArchitectsInstruction_MWD_v2016, _
-                FormType.ArchitectsInstruction_IC_v2016, _
-                FormType.ArchitectsInstruction_DB_v2010, _
-                FormType.ArchitectsInstruction_ICD_v2016
+            Case FormType.CAInstructionIC05, FormType.CAInstructionICD05, _
+                FormType.CAInstructionMW05, FormType.CAInstructionMWSCOT05, _
+                FormType.CAInstructionMWD05, FormType.CAInstructionMWDSCOT05, _
+                FormType.CAInstructionIC11, _
+                FormType.CAInstructionICD11, _
+                FormType.CAInstructionMW11, _
+                FormType.CAInstructionMWSCOT11, _
+                FormType.CAInstructionMWD11, _
+                FormType.CAInstructionMWDSCOT11, _
+                FormType.ArchitectsInstructionIC05, _
+                FormType.ArchitectsInstructionICD05, _
+                FormType.ArchitectsInstructionMW05, _
+                FormType.ArchitectsInstructionMWSCOT05, _
+                FormType.ArchitectsInstructionMWD05, _
+                FormType.ArchitectsInstructionMWDSCOT05, _
+                FormType.ArchitectsInstructionIC11, _
+                FormType.ArchitectsInstructionICD11, _
+                FormType.ArchitectsInstructionMW11, _
+                FormType.ArchitectsInstructionMWSCOT11, _
+                FormType.ArchitectsInstructionMWD11, _
+                FormType.ArchitectsInstructionMWDSCOT11
 
                 Me.txtContractSum.Text = m_clsData.GetCurrency & "  Amount of Contract Sum/Tender Price "
 
-            Case FormType.ArchitectsAndContractAdministratorsInstruction_v2010, _
-                FormType.ArchitectsAndContractAdministratorsInstruction_SBC_v2011, _
-                FormType.ArchitectsAndContractAdministratorsInstruction_IC_v2011, _
-                FormType.ArchitectsAndContractAdministratorsInstruction_ICD_v2011, _
-                FormType.ArchitectsAndContractAdministratorsInstruction_MW_v2011, _
-                FormType.ArchitectsAndContractAdministratorsInstruction_MWD_v2011, _
-                FormType.ArchitectsAndContractAdministratorsInstruction_MW_SCOT_v2011, _
-                FormType.ArchitectsAndContractAdministratorsInstruction_MWD_SCOT_v2011, _
-                FormType.ArchitectsAndContractAdministratorsInstruction_SBCa_v2016, _
-                 FormType.ArchitectsInstruction_DB_WARRANTY_v2010
+            Case FormType.ACAInstructionSBC16, FormType.ACAInstructionSBCSCOT16, _
+                FormType.ACAInstructionIC16, _
+                FormType.ACAInstructionICD16, _
+                FormType.ACAInstructionMW16, _
+                FormType.ACAInstructionMWSCOT16, _
+                FormType.ACAInstructionMWD16, _
+                FormType.ACAInstructionMWDSCOT16, _
+                FormType.InstructionDB05, _
+                FormType.InstructionDB11, _
+                 FormType.InstructionDB16
 
                 Me.txtContractSum.Text = m_clsData.GetCurrency & "  Amount of Contract Sum/Tender Price "
                 lblSubtotal.Visible = False
@@ -358,28 +358,28 @@ Partial Public Class frmEditorInstruction
 
                 Select Case m_enuFormType
 
-                    Case FormType.ArchitectsAndContractAdministratorsInstruction_SBC_v2011
+                    Case FormType.ACAInstructionSBC16
                         strTerms &= CAFgenConsts.modPublicMethods.FixedWidth("SBC", 20)
 
-                    Case FormType.ArchitectsAndContractAdministratorsInstruction_IC_v2011
+                    Case FormType.ACAInstructionIC16
                         strTerms &= CAFgenConsts.modPublicMethods.FixedWidth("IC", 20)
 
-                    Case FormType.ArchitectsAndContractAdministratorsInstruction_ICD_v2011
+                    Case FormType.ACAInstructionICD16
                         strTerms &= CAFgenConsts.modPublicMethods.FixedWidth("ICD", 20)
 
-                    Case FormType.ArchitectsAndContractAdministratorsInstruction_MW_v2011
+                    Case FormType.ACAInstructionMW16
                         strTerms &= CAFgenConsts.modPublicMethods.FixedWidth("MW", 20)
 
-                    Case FormType.ArchitectsAndContractAdministratorsInstruction_MWD_v2011
+                    Case FormType.ACAInstructionMWD16
                         strTerms &= CAFgenConsts.modPublicMethods.FixedWidth("MWD", 20)
 
-                    Case FormType.ArchitectsAndContractAdministratorsInstruction_MW_SCOT_v2011
+                    Case FormType.ACAInstructionMWSCOT16
                         strTerms &= CAFgenConsts.modPublicMethods.FixedWidth("MW/SCOT", 20)
 
-                    Case FormType.ArchitectsAndContractAdministratorsInstruction_MWD_SCOT_v2011
+                    Case FormType.ACAInstructionMWDSCOT16
                         strTerms &= CAFgenConsts.modPublicMethods.FixedWidth("MWD/SCOT", 20)
 
-                    Case FormType.ArchitectsInstruction_DB_WARRANTY_v2010, FormType.ArchitectsInstruction_DB_v2010
+                    Case FormType.InstructionDB05, FormType.InstructionDB11, FormType.InstructionDB16
                         strTerms &= CAFgenConsts.modPublicMethods.FixedWidth("DB", 20)
                         txtFooterNote.Text = "For DB16 Contracts"
 
@@ -390,7 +390,7 @@ Partial Public Class frmEditorInstruction
                         txtContractSum.Text = m_clsData.GetCurrency & "  Amount of Contract Sum/Tender Price "
                     ' The SBCa terms line gets no contract abbreviation, only the prefix and
                     ' the contract date.
-                    Case FormType.ArchitectsAndContractAdministratorsInstruction_SBCa_v2016
+                    Case FormType.ACAInstructionSBCSCOT16
                         'do nothing
 
                 End Select
@@ -399,7 +399,7 @@ Partial Public Class frmEditorInstruction
                 strTerms = strTerms & "Building contract dated " & m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
                 lblTerms.Text = strTerms
 
-            Case FormType.InstructionGeneric
+            Case FormType.ArchitectsInstructionOther
 
                 ' The generic instruction has no distribution panel and uses employer's agent
                 ' wording in the captions.
@@ -420,10 +420,10 @@ Partial Public Class frmEditorInstruction
                     .Text = "Under the terms of the above-mentioned Contract, the following instruction is issued:"
                 End With
 
-            Case FormType.ContractAdministratorInstruction_v2005, _
-                FormType.ContractAdministratorInstruction_v2007, _
-                FormType.ArchitectsInstruction_v2007, _
-                FormType.WarrantyArchitectsInstruction_v2009
+            Case FormType.CAInstructionJCT, FormType.CAInstructionSBC05, FormType.CAInstructionSBCSCOT05, FormType.CAInstructionIFC, _
+                FormType.CAInstructionMW, FormType.CAInstruction80, FormType.CAInstructionSBC11, FormType.CAInstructionSBCSCOT11, _
+                FormType.ArchitectsInstructionJCT, FormType.ArchitectsInstructionSBC05, FormType.ArchitectsInstructionSBCSCOT05, FormType.ArchitectsInstructionIFC, _
+                FormType.ArchitectsInstructionMW, FormType.ArchitectsInstruction80, FormType.ArchitectsInstructionSBC11, FormType.ArchitectsInstructionSBCSCOT11
 
                 'do nothing
 

@@ -139,7 +139,7 @@ Public Class frmEditorInterimDB16
         End If
     End Sub
     Private Sub SetIsPeriodic(formType As FormType, StageorPeriodic As Boolean, strFormRevision As String)
-        If formType = Altova.MWConstruction.FormType.FormTypeInterimPayment Then
+        If formType = modPublicValues.FormType.PaymentNoticeDB16 Then
 
             If StageorPeriodic = True Then
                 lblStageOrPeriodDesc.Text = "Alternative B: Periodic payments."

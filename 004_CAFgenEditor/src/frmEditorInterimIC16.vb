@@ -197,9 +197,9 @@ Public Class frmEditorInterimIC16
             ' Only these two form types change the label. Any other type keeps the designer text
             ' "ICD".
             Select Case m_enuFormType
-                Case FormType.IC1981
+                Case FormType.InterimIC16
                     FormOfContract.Text = FixedWidth("IC", 10)
-                Case FormType.ICD1981
+                Case FormType.InterimICD16
                     FormOfContract.Text = FixedWidth("ICD", 10)
             End Select
         End With

@@ -250,7 +250,7 @@ Public Class frmEditorInterimJCT
 
         ' MW and C interim forms use contract-terms wording. The 2011 revision additionally shows
         ' the due date and final-payment label.
-        If (m_enuFormType = FormType.Interim_JCT_MW) OrElse m_enuFormType = FormType.Interim_C_JCT Then
+        If (m_enuFormType = FormType.InterimSBC05 OrElse m_enuFormType = FormType.InterimSBC11) OrElse m_enuFormType = FormType.InterimSBCSCOT05 OrElse m_enuFormType = FormType.InterimSBCSCOT11 Then
             TextBox2.Text = "Gross Valuation ........................................................" & _
     "...................................................................................."
             'Set text strings that are difference
@@ -443,7 +443,7 @@ Public Class frmEditorInterimJCT
         RecalculateSum()
 
         'MRPD-25, hide 'less previously certified'
-        If m_enuFormType = FormType.Interim_JCT_MW Then
+        If m_enuFormType = FormType.InterimSBC05 OrElse m_enuFormType = FormType.InterimSBC11 Then
             UcPaymentBodyBottom1.Label6.Visible = True
         End If
     End Sub
@@ -697,7 +697,7 @@ Public Class frmEditorInterimJCT
 
 
             ' Only MW interim and stage payment (138) forms omit the NSC warning.
-            If m_enuFormType = FormType.Interim_JCT_MW Or m_enuFormType = 138 Then
+            If m_enuFormType = FormType.InterimSBC05 OrElse m_enuFormType = FormType.InterimSBC11 Or m_enuFormType = 138 Then
                 strTabName = "Note: " & vbCrLf & strTabName
             Else
                 strTabName = "Note: " & vbCrLf & strTabName & vbCrLf & WARNING_NSC

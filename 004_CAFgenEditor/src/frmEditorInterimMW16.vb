@@ -170,13 +170,13 @@ Public Class frmEditorInterimMW16
             .ContractDated = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)                          'contract > date form of contract executed overide
 
             ' Any other form type leaves ContractType at whatever the control already holds.
-            If m_enuFormType = modPublicValues.FormType.MW16 Then
+            If m_enuFormType = modPublicValues.FormType.InterimMW16 Then
                 .ContractType = "MW"
-            ElseIf m_enuFormType = modPublicValues.FormType.MWD16 Then
+            ElseIf m_enuFormType = modPublicValues.FormType.InterimMWD16 Then
                 .ContractType = "MWD"
-            ElseIf m_enuFormType = modPublicValues.FormType.MW_SCOT16 Then
+            ElseIf m_enuFormType = modPublicValues.FormType.InterimMWSCOT16 Then
                 .ContractType = "MW/SCOT"
-            ElseIf m_enuFormType = modPublicValues.FormType.MWD_SCOT16 Then
+            ElseIf m_enuFormType = modPublicValues.FormType.InterimMWDSCOT16 Then
                 .ContractType = "MWD/SCOT"
             End If
 

@@ -182,7 +182,7 @@ Public Class frmEditorMakingGoodDefects16
 
             ' DB05 notices reuse the certificate header but override its wording and party labels,
             ' so this must run after the default headings above.
-            If (m_enuFormType = FormType.DB05SectionalCompletion_Notice) Then
+            If (m_enuFormType = FormType.MakingGoodDefectDB16) Then
                 'Making good default edits for DB05
                 With UcPaymentHeader1
                     .HeadingTop = "Notice of Completion of"
@@ -286,11 +286,11 @@ Public Class frmEditorMakingGoodDefects16
 
             Dim strMiddleWorksList() As String
             'THE COLLECTION REFERS TO COLUMN 0 , 1 and 2 with title set to True
-            If m_enuFormType = FormType.SectionalCompletion14_Certificate Or _
-               m_enuFormType = FormType.SectionalCompletion14_Notice Or _
-               m_enuFormType = FormType.SectionalCompletion14_Single_Notice Or _
-               m_enuFormType = FormType.SectionalCompletion14_Single_Certificate Or _
-               m_enuFormType = FormType.DB05SectionalCompletion_Notice Then
+            If m_enuFormType = FormType.MakingGoodDefectSBC16 Or _
+               m_enuFormType = FormType.MakingGoodDefectSBCSCOT16 Or _
+               m_enuFormType = FormType.MakingGoodDefectICD16 Or _
+               m_enuFormType = FormType.MakingGoodDefectIC16 Or _
+               m_enuFormType = FormType.MakingGoodDefectDB16 Then
 
                 strMiddleWorksList = m_clsData.GetIssuedSectionCompletion(sectionID)
 

@@ -106,11 +106,11 @@ Public Class frmEditorMakingGoodDefectsMW
         ' Structural and underpinning forms, and the forms applying the other contract or
         ' sub-contract, use Rectification Period wording and a shorter heading. All other types
         ' keep the designer text.
-        If Me.m_enuFormType = FormType.FOM_CertMaking_Good_Defects_MW_Structural_and_Underpin Or Me.m_enuFormType = FormType.FOM_CertMaking_Good_Defects_MW_Structural Then
+        If Me.m_enuFormType = FormType.MakingGoodDefectMW05 OrElse Me.m_enuFormType = FormType.MakingGoodDefectMW11 Or Me.m_enuFormType = FormType.MakingGoodDefectMWD05 OrElse Me.m_enuFormType = FormType.MakingGoodDefectMWD11 Then
             Me.UcPaymentHeader1.HeadingTop = "Certificate of"
             Me.UcPaymentHeader1.Heading = "Making Good"
             Me.txtCertificate3.Text = "the Contractor's obligation to make good any defects, shrinkages or other faults which have appeared within the Rectification Period and have been notified to the Contractor"
-        ElseIf Me.m_enuFormType = FormType.FOM_CertMaking_Good_Defects_MW_M_W_Apply_a_PSM_Contract Or Me.m_enuFormType = FormType.FOM_CertMaking_Good_Defects_MW_M_W_Apply_a_Sub_Cont_Mod Then
+        ElseIf Me.m_enuFormType = FormType.MakingGoodDefectMWSCOT05 OrElse Me.m_enuFormType = FormType.MakingGoodDefectMWSCOT11 Or Me.m_enuFormType = FormType.MakingGoodDefectMWDSCOT05 OrElse Me.m_enuFormType = FormType.MakingGoodDefectMWDSCOT11 Then
             Me.UcPaymentHeader1.HeadingTop = "Certificate of"
             Me.UcPaymentHeader1.Heading = "Making Good"
             Me.txtCertificate3.Text = "the Contractor's obligation to make good any defects, shrinkages or other faults which have appeared within the Rectification Period and have been notified to the Contractor"

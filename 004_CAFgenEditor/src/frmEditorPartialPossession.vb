@@ -62,7 +62,7 @@ Public Class frmEditorPartialPossession
 
         ' Notice forms replace the designer heading. Other types keep "Statement of ... by the
         ' Employer" unless the version is 2011.
-        If m_enuFormType = CAFgenConsts.modPublicValues.FormType.NoticeOfPartialPossession Then
+        If m_enuFormType = CAFgenConsts.modPublicValues.FormType.PartialPossessionDB05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.PartialPossessionDB11 Then
 
             With UcPaymentHeader1
                 'the payment header
@@ -106,7 +106,7 @@ Public Class frmEditorPartialPossession
                 .PartOfWorks = m_clsData.PartOfWorks
                 .PossessionDate = m_clsData.PossessionDate
 
-                If m_enuFormType = CAFgenConsts.modPublicValues.FormType.NoticeOfPartialPossession Then
+                If m_enuFormType = CAFgenConsts.modPublicValues.FormType.PartialPossessionDB05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.PartialPossessionDB11 Then
                     .DateDefects = m_clsData.PartialDefectsLiabilityDate
                 End If
                 .is2011Revision = (m_clsData.FormVersion = "2011")
@@ -152,11 +152,11 @@ Public Class frmEditorPartialPossession
 
                 ' Only PartialPossessionByEmployer gets a defects value here. Other types in this
                 ' branch leave DateDefects unset.
-                If m_enuFormType = CAFgenConsts.modPublicValues.FormType.PartialPossessionByEmployer Then
-                    If m_enuFormType = CAFgenConsts.modPublicValues.FormType.PartialPossessionByEmployer OrElse _
-                    m_enuFormType = CAFgenConsts.modPublicValues.FormType.NamedSubPartialPossessionByEmployer OrElse _
-                    m_enuFormType = CAFgenConsts.modPublicValues.FormType.NamedSubPartialPossessionByEmployer2011 OrElse _
-                    m_enuFormType = CAFgenConsts.modPublicValues.FormType.NamedSubPartialPossessionByEmployer98 Then
+                If m_enuFormType = CAFgenConsts.modPublicValues.FormType.PartialPossessionJCT OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.PartialPossessionJCT80 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.PartialPossessionSBC05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.PartialPossessionSBCSCOT05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.PartialPossessionSBC11 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.PartialPossessionSBCSCOT11 Then
+                    If m_enuFormType = CAFgenConsts.modPublicValues.FormType.PartialPossessionJCT OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.PartialPossessionJCT80 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.PartialPossessionSBC05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.PartialPossessionSBCSCOT05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.PartialPossessionSBC11 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.PartialPossessionSBCSCOT11 OrElse _
+                    m_enuFormType = CAFgenConsts.modPublicValues.FormType.PartialPossessionIC05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.PartialPossessionICD05 OrElse _
+                    m_enuFormType = CAFgenConsts.modPublicValues.FormType.PartialPossessionIC11 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.PartialPossessionICD11 OrElse _
+                    m_enuFormType = CAFgenConsts.modPublicValues.FormType.PartialPossessionIFC Then
                         .DateDefects = m_clsData.PeriodDefectsLiability
                     Else
                         .DateDefects = m_clsData.PartialDefectsLiabilityDate

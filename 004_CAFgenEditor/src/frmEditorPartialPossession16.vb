@@ -124,7 +124,7 @@ Public Class frmEditorPartialPossession16
     Private Sub SetData()
         ' Only the 2016 Employer's Agent type takes its labels and its JCT flag from here. Every
         ' other type keeps the designer labels and works out JCT from the form type itself.
-        If m_enuFormType = FormType.JCTPartialPossessionEmployerAgent_2016 Then
+        If m_enuFormType = FormType.PartialPossessionDB16 Then
             With UcPaymentHeader1
                 .HeadingTop = "Notice of "
                 .Heading = "Partial Possession"
@@ -218,8 +218,8 @@ Public Class frmEditorPartialPossession16
                 .ContractDate = m_clsData.GetContractDate()
                 ' JCT is true only for the Employer's Agent and Contractor's Agent partial
                 ' possession types.
-                .TrueIsJCT(m_enuFormType) = (m_enuFormType = FormType.JCTPartialPossessionEmployerAgent _
-                    Or m_enuFormType = FormType.JCTPartialPossessionContractorAgent)
+                .TrueIsJCT(m_enuFormType) = (m_enuFormType = FormType.PartialPossessionSBC16 _
+                    Or m_enuFormType = FormType.PartialPossessionSBCSCOT16)
             End With
         End If
 

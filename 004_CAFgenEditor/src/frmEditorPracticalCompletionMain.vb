@@ -134,7 +134,7 @@ Public Class frmEditorPracticalCompletionMain
         End With
 
         Select Case m_enuFormType
-            Case modPublicValues.FormType.frmCPCWorks, modPublicValues.FormType.frmCPCWorksNSC, modPublicValues.FormType.frmCPCWorksJCT05, modPublicValues.FormType.frmCPCWorksNSCJCT05
+            Case modPublicValues.FormType.PracticalCompletionJCT, modPublicValues.FormType.PracticalCompletionJCT80, modPublicValues.FormType.PracticalCompletionIFC, modPublicValues.FormType.PracticalCompletionSBC05, modPublicValues.FormType.PracticalCompletionSBCSCOT05, modPublicValues.FormType.PracticalCompletionIC05, modPublicValues.FormType.PracticalCompletionICD05, modPublicValues.FormType.PracticalCompletionSBC11, modPublicValues.FormType.PracticalCompletionSBCSCOT11, modPublicValues.FormType.PracticalCompletionIC11, modPublicValues.FormType.PracticalCompletionICD11, modPublicValues.FormType.PracticalCompletionCon, modPublicValues.FormType.PracticalCompletionConJCT80
                 UcPaymentHeader1.lblFormHeading.Text = "Practical Completion Certificate"
                 UcPaymentHeader1.lblHeadingTop.Visible = False
                 UcPaymentHeader1.lblHeadingBottom.Visible = False
@@ -150,7 +150,7 @@ Public Class frmEditorPracticalCompletionMain
 
                 UcPracticalCompletionBodyMain1.lblOutstanding.Visible = False
                 UcPracticalCompletionBodyMain1.pnlOutstandingItems.Visible = False
-            Case modPublicValues.FormType.frmCPCSection, modPublicValues.FormType.frmCPCSectionNSC, modPublicValues.FormType.frmCPCSectionJCT05, modPublicValues.FormType.frmCPCSectionNSCJCT05
+            Case modPublicValues.FormType.SectionCompletionSBC05, modPublicValues.FormType.SectionCompletionSBCSCOT05, modPublicValues.FormType.SectionCompletionIC05, modPublicValues.FormType.SectionCompletionICD05, modPublicValues.FormType.SectionCompletionSBC11, modPublicValues.FormType.SectionCompletionSBCSCOT11, modPublicValues.FormType.SectionCompletionIC11, modPublicValues.FormType.SectionCompletionICD11
                 UcPaymentHeader1.lblFormHeading.Text = "Section Completion Certificate"
                 UcPaymentHeader1.lblHeadingTop.Visible = False
                 UcPaymentHeader1.lblHeadingBottom.Visible = False
@@ -168,7 +168,7 @@ Public Class frmEditorPracticalCompletionMain
                 UcPracticalCompletionBodyMain1.pnlOutstandingItems.Visible = False
         End Select
 
-        If m_enuFormType = modPublicValues.FormType.frmSOPractCompl Then
+        If m_enuFormType = modPublicValues.FormType.PracticalCompletionDB05 OrElse m_enuFormType = modPublicValues.FormType.PracticalCompletionDB11 Then
             With UcPaymentHeader1
                 .HeadingTop = "Statement of"
                 .Heading = "Practical completion"
@@ -212,7 +212,7 @@ Public Class frmEditorPracticalCompletionMain
                 .lblContractorRequirements.Visible = False
             End With
 
-        ElseIf m_enuFormType = modPublicValues.FormType.frmSOSectionCompl Then
+        ElseIf m_enuFormType = modPublicValues.FormType.SectionCompletionDB05 OrElse m_enuFormType = modPublicValues.FormType.SectionCompletionDB11 Then
 
             With UcPaymentHeader1
                 .HeadingTop = "Statement of"
@@ -504,7 +504,7 @@ Public Class frmEditorPracticalCompletionMain
         ' including the NSC and JCT05 section types, is wrapped as
         ' CertificateOfPracticalCompletionType.
         Select Case m_enuFormType
-            Case modPublicValues.FormType.frmCPCSection
+            Case modPublicValues.FormType.PracticalCompletionCon, modPublicValues.FormType.PracticalCompletionConJCT80
                 frmDraft = New PracticalCompletionNSCWorksType(xmlData)
             Case Else
                 frmDraft = New CertificateOfPracticalCompletionType(xmlData)

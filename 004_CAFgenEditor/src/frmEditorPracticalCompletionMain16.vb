@@ -132,8 +132,8 @@ Public Class frmEditorPracticalCompletionMain16
         Select Case m_enuFormType
             ' Whole-works certificates lock the section radio button. Section certificates below
             ' lock the works radio button instead. The user can't switch level on either.
-            Case FormType.PracticalCompletionMain, FormType.PracticalCompletionMain08, _
-                  FormType.PracticalCompletionMainJCT11, FormType.PracticalCompletionMainJCT11a
+            Case FormType.PracticalCompletionSBC16, FormType.PracticalCompletionSBCSCOT16, _
+                  FormType.PracticalCompletionIC16, FormType.PracticalCompletionICD16
                 UcPaymentHeader1.lblFormHeading.Text = "Practical Completion Certificate"
                 UcPaymentHeader1.lblHeadingTop.Visible = False
                 UcPaymentHeader1.lblHeadingBottom.Visible = False
@@ -146,8 +146,8 @@ Public Class frmEditorPracticalCompletionMain16
                 UcPracticalCompletionBodyMain1.rdbWorks.Enabled = True
             ' For JCT16 types both radio buttons and the section number fields are hidden, and the
             ' clause reads as works completion.
-            Case FormType.PracticalCompletionMainJCT16, FormType.PracticalCompletionMainJCT16a, _
-                 FormType.PracticalCompletionSecJCT16, FormType.PracticalCompletionSectMainJCT16a
+            Case FormType.PracticalCompletionMW16, FormType.PracticalCompletionMWSCOT16, _
+                 FormType.PracticalCompletionMWD16, FormType.PracticalCompletionMWDSCOT16
                 UcPaymentHeader1.lblFormHeading.Text = "Practical Completion Certificate"
                 UcPaymentHeader1.lblHeadingTop.Visible = False
                 UcPaymentHeader1.lblHeadingBottom.Visible = False
@@ -164,8 +164,8 @@ Public Class frmEditorPracticalCompletionMain16
                 UcPracticalCompletionBodyMain1.lblSectionNum.Visible = False
                 UcPracticalCompletionBodyMain1.txtFldSectionNum.Visible = False
                 UcPracticalCompletionBodyMain1.lblClauseLine2d.Visible = False
-            Case FormType.PracticalCompletionSect, FormType.PracticalCompletionSect08, _
-                 FormType.PracticalCompletionSectJCT11, FormType.PracticalCompletionSectMainJCT11a
+            Case FormType.SectionCompletionSBC16, FormType.SectionCompletionSBCSCOT16, _
+                 FormType.SectionCompletionIC16, FormType.SectionCompletionICD16
                 UcPaymentHeader1.lblFormHeading.Text = "Section Completion Certificate"
                 UcPaymentHeader1.lblHeadingTop.Visible = False
                 UcPaymentHeader1.lblHeadingBottom.Visible = False
@@ -183,7 +183,7 @@ Public Class frmEditorPracticalCompletionMain16
 
         ' The statement types are not listed in the Select above. Only these If blocks set up
         ' their headings and clause text.
-        If m_enuFormType = FormType.PracticalCompletionMainStatement Then
+        If m_enuFormType = FormType.PracticalCompletionDB16 Then
             With UcPaymentHeader1
                 UcPaymentHeader1.lblFormHeading.Text = "Practical Completion Statement"
                 UcPaymentHeader1.lblHeadingTop.Visible = False
@@ -219,7 +219,7 @@ Public Class frmEditorPracticalCompletionMain16
                 .rdbWorks.Visible = False
             End With
         End If
-        If m_enuFormType = FormType.PracticalCompletionSectMainStatement Then
+        If m_enuFormType = FormType.SectionCompletionDB16 Then
             With UcPaymentHeader1
                 UcPaymentHeader1.lblFormHeading.Text = "Section Completion Statement"
                 UcPaymentHeader1.lblHeadingTop.Visible = False

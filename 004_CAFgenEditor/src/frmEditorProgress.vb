@@ -130,7 +130,7 @@ Public Class frmEditorProgress
         Dim strVer As String = m_clsData.FormVersion
 
         'Use the Version property to display the correct upper text and label
-        If (m_enuFormType = CAFgenConsts.modPublicValues.FormType.frmInterimPayCert) Then
+        If (m_enuFormType = CAFgenConsts.modPublicValues.FormType.InterimDB05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.InterimDB11) Then
             With UcPaymentHeader1
                 .HeadingTop = "Application for"
                 .Heading = "Interim Payment"

@@ -113,7 +113,7 @@ Public Class frmEditorReimburseJCT
   Private Sub SetData()
     'Add the heading from the document to the top of the editor
 
-      If m_enuFormType = modPublicValues.FormType.JCTReimbursmentJC05 Then
+      If m_enuFormType = modPublicValues.FormType.ReimbursementDB05 OrElse m_enuFormType = modPublicValues.FormType.ReimbursementDB11 Then
           With UcMiniHeader1
               .HeadingTop = "Record of"
               .Heading = "Reimbursement of advance Payment"

@@ -194,10 +194,10 @@ Public Class frmEditorRevisionToCompletion16
             cbNewDate.Top = Label9.Top + 20
             FixedLaterTicked = True
             DateNew = m_clsData.NewCompletionDate
-        ElseIf m_enuFormType = FormType.RemediesFailureToComplete99Notification OrElse _
-            m_enuFormType = FormType.RemediesFailureToComplete99Certificate OrElse _
-            m_enuFormType = FormType.RemediesFailureToComplete05Notification OrElse _
-            m_enuFormType = FormType.RemediesFailureToComplete05Certificate Then
+        ElseIf m_enuFormType = FormType.NonCompletionSBC16 OrElse _
+            m_enuFormType = FormType.NonCompletionSBCSCOT16 OrElse _
+            m_enuFormType = FormType.NonCompletionIC16 OrElse _
+            m_enuFormType = FormType.NonCompletionICD16 Then
             With UcPaymentHeader1
                 .lblHeadingTop.Visible = False
                 .lblFormHeading.Text = "Non-Completion Certificate"
@@ -212,7 +212,7 @@ Public Class frmEditorRevisionToCompletion16
             ' This flag switches SetCompletionDate to the current completion date, and SaveForm
             ' and IssueForm to the non-completion path. No new date is entered.
             m_IsNonCompletion = True
-        ElseIf m_enuFormType = FormType.NonCompletionNotice Then
+        ElseIf m_enuFormType = FormType.NonCompletionDB16 Then
             With UcPaymentHeader1
                 .lblHeadingTop.Visible = False
                 .lblFormHeading.Text = "Non-Completion Notice"
@@ -270,7 +270,7 @@ Public Class frmEditorRevisionToCompletion16
             ElseIf enuIsLaterOrWhat = clsCAFgenData.enuIsLaterOrWhat.IsConfirmed Then
                 ConfirmedTicked = True
             End If
-        ElseIf m_enuFormType = FormType.RevisionToCompletionDateSection Then
+        ElseIf m_enuFormType = FormType.RevisionToCompletionDateSectionDB05 OrElse m_enuFormType = FormType.RevisionToCompletionDateSectionDB11 Then
             With UcPaymentHeader1
                 .HeadingTop = "Notification of a"
                 .Heading = "Revision to Completion Date"
@@ -413,7 +413,7 @@ Public Class frmEditorRevisionToCompletion16
             End If
 
             ' Only the section revision form asks for the date to be shown in the results.
-            If m_enuFormType = FormType.RevisionToCompletionDateSection Then
+            If m_enuFormType = FormType.RevisionToCompletionDateSectionDB05 OrElse m_enuFormType = FormType.RevisionToCompletionDateSectionDB11 Then
                 blnShowDateInResults = True
             End If
 
@@ -571,7 +571,7 @@ Public Class frmEditorRevisionToCompletion16
         xmlForm.LoadXml(strForm)
 
         Dim tempForm_Revision As Object
-        If m_enuFormType = FormType.RevisionToCompletionDateSection Then
+        If m_enuFormType = FormType.RevisionToCompletionDateSectionDB05 OrElse m_enuFormType = FormType.RevisionToCompletionDateSectionDB11 Then
             tempForm_Revision = New RevisionToCompletionDateSectionType(xmlForm)
         Else
             tempForm_Revision = New RevisionToCompletionDateType(xmlForm)

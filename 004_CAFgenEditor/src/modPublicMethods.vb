@@ -668,14 +668,14 @@ Module modPublicMethods
             ' completion and making good defects types are looked up among the interim
             ' certificates. An unlisted type shows a message and returns Nothing.
             Select Case enFormType
-                Case FormType.m_enuFORM_TYPE_JCT80_STATEMENT_OF_RETENTION, _
-                     FormType.m_enuFORM_TYPE_JCT98_STATEMENT_OF_RETENTION, _
-                     FormType.m_enuFORM_TYPE_JCT11_STATEMENT_OF_RETENTION, _
-                     FormType.m_enuFORM_TYPE_JCT05_STATEMENT_OF_RETENTION, _
-                     FormType.m_enuFORM_TYPE_IFC_STATEMENT_OF_RETENTION, _
-                     FormType.m_enuFORM_TYPE_VALUE_ADDED_STATEMENT_OF_RETENTION, _
-                     FormType.m_enuFORM_TYPE_NSC_INTERIM_STATEMENT_OF_RETENTION, _
-                     FormType.m_enuFORM_TYPE_IC08_STATEMENT_OF_RETENTION
+                Case FormType.Retention, FormType.RetentionSBC05, _
+                     FormType.RetentionSBCSCOT05, FormType.RetentionJCT80, _
+                     FormType.RetentionDB05, FormType.RetentionSBC11, _
+                     FormType.RetentionSBCSCOT11, FormType.RetentionDB11, _
+                     FormType.RetentionSBC16, _
+                     FormType.RetentionSBCSCOT16, _
+                     FormType.RetentionDB16, _
+                     FormType.StatementOfDeductionsOther
 
                     '1. Interim Certificate Statement of Retention
                     If objContract.HasIssuedForms Then
@@ -700,17 +700,17 @@ Module modPublicMethods
                         End If
                     End If
 
-                Case FormType.m_enuFORM_TYPE_JCT80_STATEMENT_OF_REIMBURSEMENT, _
-                     FormType.m_enuFORM_TYPE_JCT98_STATEMENT_OF_REIMBURSEMENT, _
-                     FormType.m_enuFORM_TYPE_JCT11_STATEMENT_OF_REIMBURSEMENT, _
-                     FormType.m_enuFORM_TYPE_JCT05_STATEMENT_OF_REIMBURSEMENT, _
-                     FormType.m_enuFORM_TYPE_IFC_STATEMENT_OF_REIMBURSEMENT, _
-                     FormType.m_enuFORM_TYPE_VALUE_ADDED_STATEMENT_OF_REIMBURSEMENT, _
-                     FormType.m_enuFORM_TYPE_NSC_INTERIM_STATEMENT_OF_REIMBURSEMENT, _
-                     FormType.m_enuFORM_TYPE_IC05_STATEMENT_OF_REIMBURSEMENT, _
-                     FormType.m_enuFORM_TYPE_IFC05_STATEMENT_OF_REIMBURSEMENT, _
-                     FormType.m_enuFORM_TYPE_IC08_STATEMENT_OF_REIMBURSEMENT, _
-                     FormType.m_enuFORM_TYPE_IC11_STATEMENT_REIMBURSEMENT
+                Case FormType.ReimbursementJCT, FormType.ReimbursementSBC05, _
+                     FormType.ReimbursementSBCSCOT05, FormType.ReimbursementIFC, _
+                     FormType.ReimbursementIC05, FormType.ReimbursementICD05, _
+                     FormType.ReimbursementDB05, FormType.ReimbursementSBC11, _
+                     FormType.ReimbursementSBCSCOT11, FormType.ReimbursementIC11, _
+                     FormType.ReimbursementICD11, FormType.ReimbursementDB11, _
+                     FormType.ReimbursementSBC16, _
+                     FormType.ReimbursementSBCSCOT16, _
+                     FormType.ReimbursementIC16, _
+                     FormType.ReimbursementICD16, _
+                     FormType.ReimbursementDB16
 
                     '2. Interim Certificate Statement of Reimbursement 
                     If objContract.HasIssuedForms Then
@@ -733,26 +733,26 @@ Module modPublicMethods
                         End If
                     End If
 
-                Case FormType.m_enuFORM_TYPE_JCT80_INTERIM_CERTIFICATE, _
-                     FormType.m_enuFORM_TYPE_JCT98_INTERIM_CERTIFICATE, _
-                     FormType.m_enuFORM_TYPE_JCT11_INTERIM_CERTIFICATE, _
-                     FormType.m_enuFORM_TYPE_JCT05_INTERIM_CERTIFICATE, _
-                     FormType.m_enuFORM_TYPE_PRACTICAL_COMPLETION_CERTIFICATE, _
-                     FormType.m_enuFORM_TYPE_MAKING_GOOD_DEFECTS_CERTIFICATE, _
-                     FormType.m_enuFORM_TYPE_IFC_INTERIM_CERTIFICATE, _
-                     FormType.m_enuFORM_TYPE_IFC_VALUE_ADDED_INTERIM_CERTIFICATE, _
-                     FormType.m_enuFORM_TYPE_VALUE_ADDED_INTERIM_CERTIFICATE, _
-                     FormType.m_enuFORM_TYPE_NSC_INTERIM_CERTIFICATE, _
-                     FormType.m_enuFORM_TYPE_IC05_INTERIM_CERTIFICATE, _
-                     FormType.m_enuFORM_TYPE_IFC05_INTERIM_CERTIFICATE, _
-                     FormType.m_enuFORM_TYPE_IC11_INTERIM_CERTIFICATE, _
-                     FormType.m_enuFORM_TYPE_IFC11_INTERIM_CERTIFICATE, _
-                     FormType.m_enuFORM_TYPE_IC08_INTERIM_PAYMENT_CERTIFICATE, _
-                     FormType.m_enuFORM_TYPE_FR14_PRACTICAL_COMPLETION, _
-                     FormType.m_enuFORM_TYPE_WRC11_PRACTICAL_COMPLETION, _
-                     FormType.m_enuFORM_TYPE_IC_PRACTICAL_COMPLETION_CERTIFICATE, _
-                     FormType.m_enuFORM_TYPE_IC08_MAKING_GOOD_DEFECTS_CERTIFICATE, _
-            FormType.m_enuFORM_TYPE_IC_MAKING_GOOD_DEFECTS
+                Case FormType.InterimJCT, FormType.InterimSBC05, FormType.InterimSBCSCOT05, FormType.InterimJCT80, FormType.InterimIFC, _
+                     FormType.InterimIC05, FormType.InterimICD05, FormType.InterimIFC84, FormType.InterimMW, FormType.InterimMW80, _
+                     FormType.InterimMW05, FormType.InterimMWSCOT05, FormType.InterimMWD05, FormType.InterimMWDSCOT05, FormType.InterimDB05, _
+                     FormType.InterimSBC11, FormType.InterimSBCSCOT11, FormType.InterimIC11, FormType.InterimICD11, FormType.InterimMW11, _
+                     FormType.InterimMWSCOT11, FormType.InterimMWD11, FormType.InterimMWDSCOT11, FormType.InterimDB11, FormType.InterimSBC16, _
+                     FormType.InterimSBCSCOT16, FormType.InterimIC16, FormType.InterimICD16, FormType.InterimMW16, FormType.InterimMWSCOT16, _
+                     FormType.InterimMWD16, FormType.InterimMWDSCOT16, FormType.PaymentNoticeDB16, FormType.StagePaymentCertificateOther, FormType.PracticalCompletionJCT, _
+                     FormType.PracticalCompletionSBC05, FormType.PracticalCompletionSBCSCOT05, FormType.PracticalCompletionIFC, FormType.PracticalCompletionIC05, FormType.PracticalCompletionICD05, _
+                     FormType.PracticalCompletionMW, FormType.PracticalCompletionMW05, FormType.PracticalCompletionMWSCOT05, FormType.PracticalCompletionMWD05, FormType.PracticalCompletionMWDSCOT05, _
+                     FormType.PracticalCompletionJCT80, FormType.PracticalCompletionDB05, FormType.PracticalCompletionSBC11, FormType.PracticalCompletionSBCSCOT11, FormType.PracticalCompletionIC11, _
+                     FormType.PracticalCompletionICD11, FormType.PracticalCompletionMW11, FormType.PracticalCompletionMWSCOT11, FormType.PracticalCompletionMWD11, FormType.PracticalCompletionMWDSCOT11, _
+                     FormType.PracticalCompletionDB11, FormType.PracticalCompletionSBC16, FormType.PracticalCompletionSBCSCOT16, FormType.PracticalCompletionIC16, FormType.PracticalCompletionICD16, _
+                     FormType.PracticalCompletionMW16, FormType.PracticalCompletionMWSCOT16, FormType.PracticalCompletionMWD16, FormType.PracticalCompletionMWDSCOT16, FormType.PracticalCompletionDB16, _
+                     FormType.MakingGoodDefect, FormType.MakingGoodDefectJCT80, FormType.MakingGoodDefectSBC05, FormType.MakingGoodDefectSBCSCOT05, FormType.MakingGoodDefectIFC, _
+                     FormType.MakingGoodDefectIC05, FormType.MakingGoodDefectICD05, FormType.MakingGoodDefectMW, FormType.MakingGoodDefectMW05, FormType.MakingGoodDefectMWSCOT05, _
+                     FormType.MakingGoodDefectMWD05, FormType.MakingGoodDefectMWDSCOT05, FormType.MakingGoodDefectDB05, FormType.MakingGoodDefectSBC11, FormType.MakingGoodDefectSBCSCOT11, _
+                     FormType.MakingGoodDefectIC11, FormType.MakingGoodDefectICD11, FormType.MakingGoodDefectMW11, FormType.MakingGoodDefectMWSCOT11, _
+                     FormType.MakingGoodDefectMWD11, FormType.MakingGoodDefectMWDSCOT11, FormType.MakingGoodDefectDB11, FormType.MakingGoodDefectSBC16, _
+                     FormType.MakingGoodDefectSBCSCOT16, FormType.MakingGoodDefectIC16, FormType.MakingGoodDefectICD16, FormType.MakingGoodDefectMW16, _
+            FormType.MakingGoodDefectMWSCOT16, FormType.MakingGoodDefectMWD16, FormType.MakingGoodDefectMWDSCOT16, FormType.MakingGoodDefectDB16
 
                     '3. Interim Certificate Interim Certificate  
                     If objContract.HasIssuedForms Then

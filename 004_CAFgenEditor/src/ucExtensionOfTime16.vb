@@ -116,7 +116,7 @@ Public Class ucExtensionOfTime16
             If value Then
                 '**MW
                 Select Case formType 'Reason (if any)
-                    Case FormType.MWeoT, FormType.MWevtrv, FormType.MWevtrs
+                    Case FormType.AdjustmentToCompletionDateMW16, FormType.AdjustmentToCompletionDateMWSCOT16, FormType.AdjustmentToCompletionDateMWD16, FormType.AdjustmentToCompletionDateMWDSCOT16
                         'All 3 Forms
 
                 End Select
@@ -126,7 +126,7 @@ Public Class ucExtensionOfTime16
 
             Else
                 '**DB
-                If formType = FormType.eoT Or formType = FormType.eoTSC Then
+                If formType = FormType.AdjustmentToCompletionDateDB16 Then
                     Me.lblExtensionLine1.Text = "is extended beyond the Completion Date of"
                     Me.lblExtensionLine2.Text = "as to expire on"
                     pnlMiddle.Visible = True

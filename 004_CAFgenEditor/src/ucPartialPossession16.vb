@@ -80,24 +80,24 @@ Public Class ucPartialPossession16
             ' not listed here keep the designer heading.
             m_isJCT = Value
             If (Value) Then
-                If formType = modPublicValues.FormType.frmDB2011 Then
+                If formType = modPublicValues.FormType.PartialPossessionDB16 Then
 
                     lblClauseLine1.Text = String.Format("Under the terms of the {0} Building Contract dated {1}", FixedWidth("DB", 11), ContractDate)
                     lblClauseLine2.Visible = False
-                ElseIf formType = modPublicValues.FormType.frmSbc Then
+                ElseIf formType = modPublicValues.FormType.PartialPossessionSBC16 Then
 
                     lblClauseLine1.Text = String.Format("Under the terms of the {0} Building Contract dated {1}", FixedWidth("SBC", 11), ContractDate)
 
-                ElseIf formType = modPublicValues.FormType.frmSBCSCOT Then
+                ElseIf formType = modPublicValues.FormType.PartialPossessionSBCSCOT16 Then
 
                     lblClauseLine1.Text = String.Format("Under the terms of the {0} Building Contract dated {1}", FixedWidth("SBCSCOT", 11), ContractDate)
 
                 End If
             Else
-                If formType = modPublicValues.FormType.frmIC Or formType = modPublicValues.FormType.frmICD Then
-                    If formType = modPublicValues.FormType.frmIC Then
+                If formType = modPublicValues.FormType.PartialPossessionIC16 Or formType = modPublicValues.FormType.PartialPossessionICD16 Then
+                    If formType = modPublicValues.FormType.PartialPossessionIC16 Then
                         lblClauseLine1.Text = String.Format("Under the terms of the {0} Building Contract dated {1}", FixedWidth("IC", 11), ContractDate)
-                    ElseIf formType = modPublicValues.FormType.frmICD Then
+                    ElseIf formType = modPublicValues.FormType.PartialPossessionICD16 Then
                         lblClauseLine1.Text = String.Format("Under the terms of the {0} Building Contract dated {1}", FixedWidth("ICD", 11), ContractDate)
 
                     End If

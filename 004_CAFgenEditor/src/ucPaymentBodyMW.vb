@@ -26,8 +26,8 @@ Public Class ucPaymentBodyMW
             ' before this property or the old wording is chosen.
             If value = True And mbln_is2011Revision = False Then
                 txtCertificate.Text = "This penultimate certificate"
-                If formType = FormType.PenultimateCertificateMW Or
-                    formType = FormType.PenultimateWithSCPartBMW Then
+                If formType = FormType.InterimMW05 OrElse formType = FormType.InterimMWD05 OrElse formType = FormType.InterimMW11 OrElse formType = FormType.InterimMWD11 Or
+                    formType = FormType.InterimMWSCOT05 OrElse formType = FormType.InterimMWDSCOT05 OrElse formType = FormType.InterimMWSCOT11 OrElse formType = FormType.InterimMWDSCOT11 Then
 
                     txtClause.Text = clauseWords
                     Label6.Visible = True
@@ -40,7 +40,7 @@ Public Class ucPaymentBodyMW
 
                 ' An interim payment application exits here, before the revision check, so it
                 ' never gets the progress-payment wording.
-                If formType = FormType.ApplicationForInterimPaymentMW Then
+                If formType = FormType.InterimDB05 OrElse formType = FormType.InterimDB11 Then
                     txtCertificate.Text = "This application for Interim Payment for"
                     txtClause.Text = clauseWords
                     Label6.Visible = True
@@ -55,9 +55,9 @@ Public Class ucPaymentBodyMW
 
                 txtCertificate.Text = str
 
-                If formType = FormType.PenultimateCertificateMW Or _
-                    formType = FormType.PenultimateWithSCPartBMW Or _
-                    formType = FormType.ApplicationForInterimPaymentMW Then
+                If formType = FormType.InterimMW05 OrElse formType = FormType.InterimMWD05 OrElse formType = FormType.InterimMW11 OrElse formType = FormType.InterimMWD11 Or _
+                    formType = FormType.InterimMWSCOT05 OrElse formType = FormType.InterimMWDSCOT05 OrElse formType = FormType.InterimMWSCOT11 OrElse formType = FormType.InterimMWDSCOT11 Or _
+                    formType = FormType.InterimDB05 OrElse formType = FormType.InterimDB11 Then
 
                     txtClause.Text = clauseWords
                     Label6.Visible = True

@@ -79,8 +79,8 @@ Friend Module modPublicMethods
                 ' The instruction types in this group, the _min group and the _nsc group all share
                 ' the ArchitectsInstruction collection. Only the form title tells them apart, and
                 ' the match is on the draft number rather than a sequence number.
-                Case FormType.CAI, FormType.CAIA, FormType.CAIB, FormType.CAIC, FormType.CAII, FormType.CAC, FormType.CAD, FormType.CADA, FormType.CADB, FormType.CAE, FormType.CAEA, FormType.CA_CONTRACT, _
-                    FormType.CA_SUB_CONTRACT, FormType.CA_CLAUSE_11_8_OPTION_A, FormType.CA_MINC_108DA
+                Case FormType.ArchitectsInstructionJCT, FormType.ArchitectsInstructionSBC05, FormType.ArchitectsInstructionSBCSCOT05, FormType.ArchitectsInstructionIFC, FormType.ArchitectsInstructionIC05, FormType.ArchitectsInstructionICD05, FormType.ArchitectsInstructionMW, FormType.ArchitectsInstructionMW05, FormType.ArchitectsInstructionMWSCOT05, FormType.ArchitectsInstructionMWD05, FormType.ArchitectsInstructionMWDSCOT05, FormType.ArchitectsInstruction80, _
+                    FormType.ArchitectsInstructionSBC11, FormType.ArchitectsInstructionSBCSCOT11, FormType.ArchitectsInstructionIC11, FormType.ArchitectsInstructionICD11, FormType.ArchitectsInstructionMW11, FormType.ArchitectsInstructionMWSCOT11, FormType.ArchitectsInstructionMWD11, FormType.ArchitectsInstructionMWDSCOT11, FormType.ArchitectsInstructionOther, FormType.InstructionDB05, FormType.InstructionDB11, FormType.InstructionDB16
                     If objContract.HasIssuedForms() AndAlso objContract.GetIssuedForms().HasArchitectsInstruction() Then
                         For i As Integer = 0 To objContract.GetIssuedForms().GetArchitectsInstructionCount() - 1
                             If objContract.GetIssuedForms().GetArchitectsInstructionAt(i).HasDraftNumber() Then
@@ -113,7 +113,7 @@ Friend Module modPublicMethods
                         Next
                     End If
 
-                Case FormType.cai_min, FormType.caiA_min, FormType.caiB_min, FormType.caiC_min, FormType.caii_min, FormType.CAC_min, FormType.CAD_min, FormType.CADA_min
+                Case FormType.ACAInstructionSBC16, FormType.ACAInstructionSBCSCOT16, FormType.ACAInstructionIC16, FormType.ACAInstructionICD16, FormType.ACAInstructionMW16, FormType.ACAInstructionMWSCOT16, FormType.ACAInstructionMWD16, FormType.ACAInstructionMWDSCOT16
                     If objContract.HasIssuedForms() AndAlso objContract.GetIssuedForms().HasArchitectsInstruction() Then
                         For i As Integer = 0 To objContract.GetIssuedForms().GetArchitectsInstructionCount() - 1
                             If objContract.GetIssuedForms().GetArchitectsInstructionAt(i).HasDraftNumber() Then
@@ -141,7 +141,7 @@ Friend Module modPublicMethods
                         Next
                     End If
 
-                Case FormType.cai_nsc, FormType.caiA_nsc, FormType.caiB_nsc, FormType.caiC_nsc, FormType.caii_nsc, FormType.CAC_nsc, FormType.CAD_nsc, FormType.CADA_nsc, FormType.CADB_nsc, FormType.CAE_nsc, FormType.CAEA_nsc, FormType.CA_CONTRACT_NSC
+                Case FormType.CAInstructionJCT, FormType.CAInstructionSBC05, FormType.CAInstructionSBCSCOT05, FormType.CAInstructionIFC, FormType.CAInstructionIC05, FormType.CAInstructionICD05, FormType.CAInstructionMW, FormType.CAInstructionMW05, FormType.CAInstructionMWSCOT05, FormType.CAInstructionMWD05, FormType.CAInstructionMWDSCOT05, FormType.CAInstruction80, FormType.CAInstructionSBC11, FormType.CAInstructionSBCSCOT11, FormType.CAInstructionIC11, FormType.CAInstructionICD11, FormType.CAInstructionMW11, FormType.CAInstructionMWSCOT11, FormType.CAInstructionMWD11, FormType.CAInstructionMWDSCOT11
                     If objContract.HasIssuedForms() AndAlso objContract.GetIssuedForms().HasArchitectsInstruction() Then
                         For i As Integer = 0 To objContract.GetIssuedForms().GetArchitectsInstructionCount() - 1
                             If objContract.GetIssuedForms().GetArchitectsInstructionAt(i).HasDraftNumber() Then
@@ -166,8 +166,8 @@ Friend Module modPublicMethods
                 ' Every type in this group looks in the interim certificate collection by sequence
                 ' number with no title check. Any of them therefore returns the same certificate
                 ' for a given number.
-                Case FormType.AIA, FormType.AIB, FormType.AIC, FormType.AID, FormType.AIE, FormType.AIF, FormType.AIJ, FormType.AIG, FormType.AIH, FormType.ITT4, FormType.ITT6_1, FormType.ITT6_2, FormType.ITT9, FormType.VO, FormType.BACS_VO, FormType.CPD_OPTION_B, FormType.CPD_OPTION_C, FormType.CPD_OPTION_D, FormType.AGMA_OPTION_A, FormType.AGMA_OPTION_B, FormType.AGMA_OPTION_C, _
-                FormType.CA_CLAUSE_11_8_OPTION_A_K, FormType.IC_MINOR, FormType.COST_MEASURED
+                Case FormType.InterimJCT, FormType.InterimSBC05, FormType.InterimSBCSCOT05, FormType.InterimJCT80, FormType.InterimIFC, FormType.InterimIC05, FormType.InterimICD05, FormType.InterimIFC84, FormType.InterimMW, FormType.InterimMW80, FormType.InterimMW05, FormType.InterimMWSCOT05, FormType.InterimMWD05, FormType.InterimMWDSCOT05, FormType.InterimDB05, FormType.InterimSBC11, FormType.InterimSBCSCOT11, _
+                FormType.InterimIC11, FormType.InterimICD11, FormType.InterimMW11, FormType.InterimMWSCOT11, FormType.InterimMWD11, FormType.InterimMWDSCOT11, FormType.InterimDB11, FormType.InterimSBC16, FormType.InterimSBCSCOT16, FormType.InterimIC16, FormType.InterimICD16, FormType.InterimMW16, FormType.InterimMWSCOT16, FormType.InterimMWD16, FormType.InterimMWDSCOT16, FormType.PaymentNoticeDB16, FormType.StagePaymentCertificateOther
                     If objContract.HasIssuedForms() AndAlso objContract.GetIssuedForms().HasInterimCertificate() Then
                         For i As Integer = 0 To objContract.GetIssuedForms().GetInterimCertificateCount() - 1
                             If CDbl(objContract.GetIssuedForms().GetInterimCertificateAt(i).GetSeqNumber().ToString()) = intSeqNo Then
@@ -183,7 +183,7 @@ Friend Module modPublicMethods
                         Next
                     End If
 
-                Case FormType.SOR_DN, FormType.SOR_ES, FormType.SOR_IR, FormType.SOR_M, FormType.SOR_V, FormType.SOR_CA, FormType.SOR_CA10A, FormType.SOR_CPD_OptionC
+                Case FormType.Retention, FormType.RetentionSBC05, FormType.RetentionSBCSCOT05, FormType.RetentionJCT80, FormType.RetentionDB05, FormType.RetentionSBC11, FormType.RetentionSBCSCOT11, FormType.RetentionDB11, FormType.RetentionSBC16, FormType.RetentionSBCSCOT16, FormType.RetentionDB16, FormType.StatementOfDeductionsOther
                     If objContract.HasIssuedForms() AndAlso objContract.GetIssuedForms().HasStatementOfRetention() Then
                         For i As Integer = 0 To objContract.GetIssuedForms().GetStatementOfRetentionCount() - 1
                             If CDbl(objContract.GetIssuedForms().GetStatementOfRetentionAt(i).GetSeqNumber().ToString()) = intSeqNo Then
@@ -201,7 +201,7 @@ Friend Module modPublicMethods
 
                 ' The _MINOR retention types go to the reimbursement collection, not the retention
                 ' collection used by the group above.
-                Case FormType.SOR_DN_MINOR, FormType.SOR_ES_MINOR, FormType.SOR_IR_MINOR, FormType.SOR_M_MINOR, FormType.SOR_V_MINOR, FormType.SOR_CA_MINOR, FormType.SOR_CA10A_MINOR, FormType.COST_STATEMENT, FormType.SOR_WPB_1A, FormType.SOR_WPB_3B, FormType.SOR_WPB_3C
+                Case FormType.ReimbursementJCT, FormType.ReimbursementSBC05, FormType.ReimbursementSBCSCOT05, FormType.ReimbursementIFC, FormType.ReimbursementIC05, FormType.ReimbursementICD05, FormType.ReimbursementDB05, FormType.ReimbursementSBC11, FormType.ReimbursementSBCSCOT11, FormType.ReimbursementIC11, FormType.ReimbursementICD11, FormType.ReimbursementDB11, FormType.ReimbursementSBC16, FormType.ReimbursementSBCSCOT16, FormType.ReimbursementIC16, FormType.ReimbursementICD16, FormType.ReimbursementDB16
                     If objContract.HasIssuedForms() AndAlso objContract.GetIssuedForms().HasStatementOfReimbursement() Then
                         For i As Integer = 0 To objContract.GetIssuedForms().GetStatementOfReimbursementCount() - 1
                             If CDbl(objContract.GetIssuedForms().GetStatementOfReimbursementAt(i).GetSeqNumber().ToString()) = intSeqNo Then
@@ -217,7 +217,7 @@ Friend Module modPublicMethods
                         Next
                     End If
 
-                Case FormType.COD_1, FormType.COD_2, FormType.COD_3, FormType.COD_4
+                Case FormType.ClerkDirectionJCT, FormType.ClerkDirectionSBC05, FormType.ClerkDirectionSBCSCOT05, FormType.ClerkDirectionJCT80, FormType.ClerkDirectionSBC11, FormType.ClerkDirectionSBCSCOT11, FormType.ClerkDirectionSBC16, FormType.ClerkDirectionSBCSCOT16
                     If objContract.HasIssuedForms() AndAlso objContract.GetIssuedForms().HasClerkOfWorksDirection() Then
                         For i As Integer = 0 To objContract.GetIssuedForms().GetClerkOfWorksDirectionCount() - 1
                             If CDbl(objContract.GetIssuedForms().GetClerkOfWorksDirectionAt(i).GetSeqNumber().ToString()) = intSeqNo Then
@@ -233,10 +233,10 @@ Friend Module modPublicMethods
                         Next
                     End If
 
-                Case FormType.CPC, FormType.CPC_A1, FormType.CPC_A2, FormType.CPC_A3, _
-                     FormType.CPC11, FormType.CPC11A1, FormType.CPC11A2, FormType.CPC11A3, _
-                     FormType.CPC1113, FormType.CPC11A113, FormType.CPC11A213, FormType.CPC11A313, _
-                     FormType.CA_CLAUSE_11_8_OPTION_B, FormType.CA_CLAUSE_11_8_OPTION_D, FormType.ACA_REFORM_SEC1, FormType.ACA_REFORM_SEC2, FormType.ACA_REFORM_SEC1A1, FormType.ACA_REFORM_SEC1A2, FormType.ACA_REFORM_SEC1A3, FormType.ACA_REFORM_SEC2A1, FormType.ACA_REFORM_SEC2A2, FormType.ACA_REFORM_SEC2A3, FormType.IC_MINOR_CPC
+                Case FormType.PracticalCompletionJCT, FormType.PracticalCompletionSBC05, FormType.PracticalCompletionSBCSCOT05, FormType.PracticalCompletionIFC, FormType.PracticalCompletionIC05, FormType.PracticalCompletionICD05, FormType.PracticalCompletionMW, FormType.PracticalCompletionMW05, FormType.PracticalCompletionMWSCOT05, FormType.PracticalCompletionMWD05, FormType.PracticalCompletionMWDSCOT05, FormType.PracticalCompletionJCT80, _
+                     FormType.PracticalCompletionDB05, FormType.PracticalCompletionSBC11, FormType.PracticalCompletionSBCSCOT11, FormType.PracticalCompletionIC11, FormType.PracticalCompletionICD11, FormType.PracticalCompletionMW11, FormType.PracticalCompletionMWSCOT11, FormType.PracticalCompletionMWD11, FormType.PracticalCompletionMWDSCOT11, FormType.PracticalCompletionDB11, FormType.PracticalCompletionSBC16, FormType.PracticalCompletionSBCSCOT16, _
+                     FormType.PracticalCompletionIC16, FormType.PracticalCompletionICD16, FormType.PracticalCompletionMW16, FormType.PracticalCompletionMWSCOT16, FormType.PracticalCompletionMWD16, FormType.PracticalCompletionMWDSCOT16, FormType.PracticalCompletionDB16, FormType.SectionCompletionSBC05, FormType.SectionCompletionSBCSCOT05, FormType.SectionCompletionIC05, FormType.SectionCompletionICD05, FormType.SectionCompletionDB05, _
+                     FormType.SectionCompletionSBC11, FormType.SectionCompletionSBCSCOT11, FormType.SectionCompletionIC11, FormType.SectionCompletionICD11, FormType.SectionCompletionDB11, FormType.SectionCompletionSBC16, FormType.SectionCompletionSBCSCOT16, FormType.SectionCompletionIC16, FormType.SectionCompletionICD16, FormType.SectionCompletionDB16, FormType.CompletionCertificateOther
                     If objContract.HasIssuedForms() AndAlso objContract.GetIssuedForms().HasCertificateOfPracticalCompletion() Then
                         For i As Integer = 0 To objContract.GetIssuedForms().GetCertificateOfPracticalCompletionCount() - 1
                             If CDbl(objContract.GetIssuedForms().GetCertificateOfPracticalCompletionAt(i).GetSeqNumber().ToString()) = intSeqNo Then
@@ -254,7 +254,7 @@ Friend Module modPublicMethods
 
                 ' Notifications are matched on draft number, like instructions, but without a
                 ' title filter.
-                Case FormType.NTN, FormType.NTN_MINOR
+                Case FormType.Notification, FormType.NotificationJCT80
                     If objContract.HasIssuedForms() AndAlso objContract.GetIssuedForms().HasNotificationToNSC() Then
                         For i As Integer = 0 To objContract.GetIssuedForms().GetNotificationToNSCCount() - 1
                             If CDbl(objContract.GetIssuedForms().GetNotificationToNSCAt(i).GetDraftNumber().ToString()) = intSeqNo Then
@@ -270,7 +270,7 @@ Friend Module modPublicMethods
                         Next
                     End If
 
-                Case FormType.LOE_PAYMEMT_MAIN, FormType.LOE_PAYMEMT_NOMS
+                Case FormType.FailToProof, FormType.FailToProofJCT80
                     If objContract.HasIssuedForms() AndAlso objContract.GetIssuedForms().HasFailureToProvideProofOfPaymentToNSC() Then
                         For i As Integer = 0 To objContract.GetIssuedForms().GetFailureToProvideProofOfPaymentToNSCCount() - 1
                             If CDbl(objContract.GetIssuedForms().GetFailureToProvideProofOfPaymentToNSCAt(i).GetSeqNumber().ToString()) = intSeqNo Then
@@ -286,7 +286,7 @@ Friend Module modPublicMethods
                         Next
                     End If
 
-                Case FormType.LOE_WORKS_MAIN, FormType.LOE_WORKS_NOMS
+                Case FormType.FailToComplete, FormType.FailToCompleteJCT80
                     If objContract.HasIssuedForms() AndAlso objContract.GetIssuedForms().HasFailureToCompleteNSCWorks() Then
                         For i As Integer = 0 To objContract.GetIssuedForms().GetFailureToCompleteNSCWorksCount() - 1
                             If CDbl(objContract.GetIssuedForms().GetFailureToCompleteNSCWorksAt(i).GetSeqNumber().ToString()) = intSeqNo Then
@@ -302,9 +302,8 @@ Friend Module modPublicMethods
                         Next
                     End If
 
-                Case FormType.PC_APP_A, FormType.PC_APP_B, FormType.PC_APP_C, FormType.PC_APP_D, _
-                    FormType.PC_APP_A_NSC, FormType.PC_APP_B_NSC, FormType.PC_APP_C_NSC, FormType.PC_APP_D_NSC, _
-                    FormType.PC_APP_A_MINC, FormType.PC_APP_B_MINC, FormType.PC_APP_C_MINC
+                Case FormType.PracticalCompletionCon, _
+                    FormType.PracticalCompletionConJCT80
                     If objContract.HasIssuedForms() AndAlso objContract.GetIssuedForms().HasPracticalCompletionNSCWorks() Then
                         For i As Integer = 0 To objContract.GetIssuedForms().GetPracticalCompletionNSCWorksCount() - 1
                             If CDbl(objContract.GetIssuedForms().GetPracticalCompletionNSCWorksAt(i).GetSeqNumber().ToString()) = intSeqNo Then
@@ -320,7 +319,7 @@ Friend Module modPublicMethods
                         Next
                     End If
 
-                Case FormType.FC, FormType.FC_A1, FormType.FC_A2, FormType.FC_A3, FormType.FC_A4, FormType.FC_A5, FormType.FC_A6, FormType.FC_A7, FormType.FC_A8, FormType.FC11, FormType.FC11_A1, FormType.FC11_A2, FormType.FC11_A3, FormType.FC11_A4, FormType.FC11_A5, FormType.FC11_A6, FormType.FC11_A7, FormType.FC11_A8, FormType.ACA_REFORM_SEC3, FormType.ACA_REFORM_SEC3A1, FormType.FC_MINOR, FormType.IC_MINOR_FC, FormType.PAIA_PERIOD_FC
+                Case FormType.FinalCertJCT, FormType.FinalCertJCT80, FormType.FinalCertSBC05, FormType.FinalCertSBCSCOT05, FormType.FinalCertIFC, FormType.FinalCertIC05, FormType.FinalCertICD05, FormType.FinalCertMW, FormType.FinalCertMW05, FormType.FinalCertMWSCOT05, FormType.FinalCertMWD05, FormType.FinalCertMWDSCOT05, FormType.FinalCertSBC11, FormType.FinalCertSBCSCOT11, FormType.FinalCertIC11, FormType.FinalCertICD11, FormType.FinalCertMW11, FormType.FinalCertMWSCOT11, FormType.FinalCertMWD11, FormType.FinalCertMWDSCOT11, FormType.FinalCertSBC16, FormType.FinalCertSBCSCOT16, FormType.FinalCertIC16, FormType.FinalCertICD16, FormType.FinalCertMW16, FormType.FinalCertMWSCOT16, FormType.FinalCertMWD16, FormType.FinalCertMWDSCOT16, FormType.FinalStatementDB05, FormType.FinalStatementContractorDB05, FormType.FinalStatementDB11, FormType.FinalStatementContractorDB11, FormType.FinalStatementDB16
                     If objContract.HasIssuedForms() AndAlso objContract.GetIssuedForms().HasFinalCertificate() Then
                         For i As Integer = 0 To objContract.GetIssuedForms().GetFinalCertificateCount() - 1
                             If CDbl(objContract.GetIssuedForms().GetFinalCertificateAt(i).GetSeqNumber().ToString()) = intSeqNo Then
@@ -336,11 +335,11 @@ Friend Module modPublicMethods
                         Next
                     End If
 
-                Case FormType.NCC, FormType.NCC_A1, FormType.NCC_A2, FormType.NCC_A3, _
-                     FormType.NCC11, FormType.NCC11a1, FormType.NCC11a2, FormType.NCC11a3, _
-                     FormType.NCC11b, FormType.NCC11ca1, FormType.NCC11ca2, FormType.NCC11ca3, _
-                     FormType.NCC12, FormType.NCC12a1, FormType.NCC12a2, FormType.NCC12a3, _
-                     FormType.NCC13, FormType.NCC13a1, FormType.NCC13a2, FormType.NCC13a3, FormType.NCC_MINOR, FormType.NCC_MINOR_NSC, FormType.PAIA_PERIOD_NCC
+                Case FormType.NonCompletionJCT, FormType.NonCompletionSBC05, FormType.NonCompletionSBCSCOT05, FormType.NonCompletionIFC, FormType.NonCompletionIC05, FormType.NonCompletionICD05, FormType.NonCompletionMW, _
+                     FormType.NonCompletionMW05, FormType.NonCompletionMWSCOT05, FormType.NonCompletionMWD05, FormType.NonCompletionMWDSCOT05, FormType.NonCompletionJCT80, FormType.NonCompletionIFCMW80, FormType.NonCompletionDB05, _
+                     FormType.NonCompletionSBC11, FormType.NonCompletionSBCSCOT11, FormType.NonCompletionIC11, FormType.NonCompletionICD11, FormType.NonCompletionMW11, FormType.NonCompletionMWSCOT11, _
+                     FormType.NonCompletionMWD11, FormType.NonCompletionMWDSCOT11, FormType.NonCompletionDB11, FormType.NonCompletionSBC16, FormType.NonCompletionSBCSCOT16, FormType.NonCompletionIC16, _
+                     FormType.NonCompletionICD16, FormType.NonCompletionMW16, FormType.NonCompletionMWSCOT16, FormType.NonCompletionMWD16, FormType.NonCompletionMWDSCOT16, FormType.NonCompletionDB16
                     If objContract.HasIssuedForms() AndAlso objContract.GetIssuedForms().HasCertificateOfNonCompletion() Then
                         For i As Integer = 0 To objContract.GetIssuedForms().GetCertificateOfNonCompletionCount() - 1
                             If CDbl(objContract.GetIssuedForms().GetCertificateOfNonCompletionAt(i).GetSeqNumber().ToString()) = intSeqNo Then
@@ -356,7 +355,7 @@ Friend Module modPublicMethods
                         Next
                     End If
 
-                Case FormType.MDLP, FormType.MDLP_A1, FormType.MDLP_A2, FormType.MDLP_A3, FormType.MDLP_A4, FormType.MDLP_A5, FormType.MDLP_A6, FormType.MDLP_A7, FormType.MDLP_A8, FormType.MDLP11, FormType.MDLP11a1, FormType.MDLP11a2, FormType.MDLP11a3, FormType.MDLP11a4, FormType.MDLP11a5, FormType.ADDMDLP, FormType.ACA_REFORM_SEC4, FormType.ACA_REFORM_SEC4A1, FormType.FBOIC_1, FormType.FBIMP_1, FormType.FBOIC_2, FormType.IC_MINOR_MDLP
+                Case FormType.MakingGoodDefect, FormType.MakingGoodDefectJCT80, FormType.MakingGoodDefectSBC05, FormType.MakingGoodDefectSBCSCOT05, FormType.MakingGoodDefectIFC, FormType.MakingGoodDefectIC05, FormType.MakingGoodDefectICD05, FormType.MakingGoodDefectMW, FormType.MakingGoodDefectMW05, FormType.MakingGoodDefectMWSCOT05, FormType.MakingGoodDefectMWD05, FormType.MakingGoodDefectMWDSCOT05, FormType.MakingGoodDefectDB05, FormType.MakingGoodDefectSBC11, FormType.MakingGoodDefectSBCSCOT11, FormType.MakingGoodDefectIC11, FormType.MakingGoodDefectICD11, FormType.MakingGoodDefectMW11, FormType.MakingGoodDefectMWSCOT11, FormType.MakingGoodDefectMWD11, FormType.MakingGoodDefectMWDSCOT11, FormType.MakingGoodDefectDB11, FormType.MakingGoodDefectSBC16, FormType.MakingGoodDefectSBCSCOT16, FormType.MakingGoodDefectIC16, FormType.MakingGoodDefectICD16, FormType.MakingGoodDefectMW16, FormType.MakingGoodDefectMWSCOT16, FormType.MakingGoodDefectMWD16, FormType.MakingGoodDefectMWDSCOT16, FormType.MakingGoodDefectDB16
                     If objContract.HasIssuedForms() AndAlso objContract.GetIssuedForms().HasCertificateOfCompletionOfMakingGoodDefects() Then
                         For i As Integer = 0 To objContract.GetIssuedForms().GetCertificateOfCompletionOfMakingGoodDefectsCount() - 1
                             If CDbl(objContract.GetIssuedForms().GetCertificateOfCompletionOfMakingGoodDefectsAt(i).GetSeqNumber().ToString()) = intSeqNo Then
@@ -373,9 +372,9 @@ Friend Module modPublicMethods
                     End If
 
 
-                Case FormType.RCC, FormType.RCC_A1, FormType.RCC_A2, FormType.RCC_A3, FormType.RCC_A4, FormType.RCC_A5, FormType.RCC_A6, FormType.RCC_A13, _
-                     FormType.RCC1012, FormType.RCC1012_A1, FormType.RCC1012_A2, FormType.RCC1012_A3, FormType.RCC1012_A4, FormType.RCC1012_A5, FormType.RCC1012_A6, FormType.RCC1012_A13, _
-                     FormType.RCC11, FormType.RCC11_A1, FormType.RCC11_A2, FormType.RCC11_A3, FormType.ADD_RCC_MINOR, FormType.REV_TO_COMPLETION, FormType.PAIA_PERIOD_RCC
+                Case FormType.CompletionDate, FormType.CompletionDateSBC05, FormType.CompletionDateSBCSCOT05, FormType.CompletionDateJCT80, FormType.CompletionDateSBC11, FormType.CompletionDateSBCSCOT11, FormType.CompletionDateSBC16, FormType.CompletionDateSBCSCOT16, FormType.RevisionToCompletionDateDB05, FormType.RevisionToCompletionDateDB11, FormType.ExtensionOfTimeIFC, _
+                     FormType.ExtensionOfTimeIC05, FormType.ExtensionOfTimeICD05, FormType.ExtensionOfTimeIFCMW80, FormType.ExtensionOfTimeMW, FormType.ExtensionOfTimeMW05, FormType.ExtensionOfTimeMWSCOT05, FormType.ExtensionOfTimeMWD05, FormType.ExtensionOfTimeMWDSCOT05, FormType.ExtensionOfTimeIC11, FormType.ExtensionOfTimeICD11, FormType.ExtensionOfTimeMW11, _
+                     FormType.ExtensionOfTimeMWSCOT11, FormType.ExtensionOfTimeMWD11, FormType.ExtensionOfTimeMWDSCOT11, FormType.AdjustmentToCompletionDateIC16, FormType.AdjustmentToCompletionDateICD16, FormType.AdjustmentToCompletionDateMW16, FormType.AdjustmentToCompletionDateMWSCOT16, FormType.AdjustmentToCompletionDateMWD16, FormType.AdjustmentToCompletionDateMWDSCOT16, FormType.AdjustmentToCompletionDateDB16
                     If objContract.HasIssuedForms() AndAlso objContract.GetIssuedForms().HasRevisionToCompletionDate() Then
                         For i As Integer = 0 To objContract.GetIssuedForms().GetRevisionToCompletionDateCount() - 1
                             If CDbl(objContract.GetIssuedForms().GetRevisionToCompletionDateAt(i).GetSeqNumber().ToString()) = intSeqNo Then
@@ -391,7 +390,7 @@ Friend Module modPublicMethods
                         Next
                     End If
 
-                Case FormType.PPE_1, FormType.PPE_2, FormType.PPE_3, FormType.PPE_4, FormType.BAR_17, FormType.BAR_17A, FormType.POI_13F, FormType.POI_13F2, FormType.POI_13F3, FormType.BAR_17_MINOR, FormType.PPE_MINOR, FormType.POI_MINOR, FormType.PAIA_PARTIAL_POSSESSION
+                Case FormType.PartialPossessionJCT, FormType.PartialPossessionSBC05, FormType.PartialPossessionSBCSCOT05, FormType.PartialPossessionIFC, FormType.PartialPossessionIC05, FormType.PartialPossessionICD05, FormType.PartialPossessionJCT80, FormType.PartialPossessionDB05, FormType.PartialPossessionSBC11, FormType.PartialPossessionSBCSCOT11, FormType.PartialPossessionIC11, FormType.PartialPossessionICD11, FormType.PartialPossessionDB11, FormType.PartialPossessionSBC16, FormType.PartialPossessionSBCSCOT16, FormType.PartialPossessionIC16, FormType.PartialPossessionICD16, FormType.PartialPossessionDB16
                     If objContract.HasIssuedForms() AndAlso objContract.GetIssuedForms().HasPartialPossessionByEmployer() Then
                         For i As Integer = 0 To objContract.GetIssuedForms().GetPartialPossessionByEmployerCount() - 1
                             If CDbl(objContract.GetIssuedForms().GetPartialPossessionByEmployerAt(i).GetSeqNumber().ToString()) = intSeqNo Then
@@ -407,7 +406,7 @@ Friend Module modPublicMethods
                         Next
                     End If
 
-                Case FormType.COP_1, FormType.COP_2
+                Case FormType.CancellationJCT80, FormType.CancellationIFC84
                     If objContract.HasIssuedForms() AndAlso objContract.GetIssuedForms().HasCancellationNonCompletion() Then
                         For i As Integer = 0 To objContract.GetIssuedForms().GetCancellationNonCompletionCount() - 1
                             If CDbl(objContract.GetIssuedForms().GetCancellationNonCompletionAt(i).GetSeqNumber().ToString()) = intSeqNo Then
@@ -425,7 +424,7 @@ Friend Module modPublicMethods
 
                 ' This type uses the separate completion-date section collection, not the
                 ' revision-to-completion-date collection used by the RCC group.
-                Case FormType.MINC_RCNC
+                Case FormType.RevisionToCompletionDateSectionDB05, FormType.RevisionToCompletionDateSectionDB11
                     If objContract.HasIssuedForms() AndAlso objContract.GetIssuedForms().HasRevisionToCompletionDateSection() Then
                         For i As Integer = 0 To objContract.GetIssuedForms().GetRevisionToCompletionDateSectionCount() - 1
                             If CDbl(objContract.GetIssuedForms().GetRevisionToCompletionDateSectionAt(i).GetSeqNumber().ToString()) = intSeqNo Then
