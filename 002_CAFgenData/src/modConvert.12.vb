@@ -5,7 +5,6 @@ Imports CAFgenConsts
 
 Partial Public Module modConvert
 
-    Private STR_ISINTERIM As String
 
 #Region "Form and sub form setup in DOM from the database"
     ''' <summary>

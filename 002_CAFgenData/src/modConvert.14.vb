@@ -37,7 +37,7 @@ Partial Public Module modConvert
                  "FROM [Job Transactions] JT, [Completion Date] RTC " & _
                  "WHERE RTC.[Job Reference]  = """ & Replace(objContract.GetReference().ToString(), """", """""") & """ AND JT.[Form Reference] IN " & _
                      "(SELECT CFT.[Form Reference] " & _
-                         "FROM [CAFgen Form Types] CFT WHERE CFT.Description = """ & modPublicValues.STR_FORMNAME_REVISION_TO_COMPLETION_DATE & """)" _
+                         "FROM [CAFgen Form Types] CFT WHERE CFT.Description = """ & CAFgenConsts.modPublicValues.STR_FORMNAME_REVISION_TO_COMPLETION_DATE & """)" _
                 , False)
 
             While Not objRecordset.EOF() 'Step through the returned records and add each revision to completion date form to either the issued or draft lib.
@@ -56,7 +56,7 @@ Partial Public Module modConvert
                                 objRevisionToCompletionDate = New CaltaDor.RevisionToCompletionDateType
 
                                 'Assign all the values available in the database
-                                objRevisionToCompletionDate = BuildForm(objRecordset, objCurrentContractDOM, objContract, objRevisionToCompletionDate, modPublicValues.STR_FORMNAME_REVISION_TO_COMPLETION_DATE, GetCorrectFormCode(objCurrentContractDOM, modPublicValues.STR_FORMNAME_REVISION_TO_COMPLETION_DATE), True, False)
+                                objRevisionToCompletionDate = BuildForm(objRecordset, objCurrentContractDOM, objContract, objRevisionToCompletionDate, CAFgenConsts.modPublicValues.STR_FORMNAME_REVISION_TO_COMPLETION_DATE, GetCorrectFormCode(objCurrentContractDOM, CAFgenConsts.modPublicValues.STR_FORMNAME_REVISION_TO_COMPLETION_DATE), True, False)
 
                                 If objRevisionToCompletionDate IsNot Nothing Then
                                     objIssuedForms.AddRevisionToCompletionDate(objRevisionToCompletionDate)
@@ -67,7 +67,7 @@ Partial Public Module modConvert
                                 objRevisionToCompletionDate = New CaltaDor.RevisionToCompletionDateType
 
                                 'Assign all the values available in the database
-                                objRevisionToCompletionDate = BuildForm(objRecordset, objCurrentContractDOM, objContract, objRevisionToCompletionDate, modPublicValues.STR_FORMNAME_REVISION_TO_COMPLETION_DATE, GetCorrectFormCode(objCurrentContractDOM, modPublicValues.STR_FORMNAME_REVISION_TO_COMPLETION_DATE), False, False)
+                                objRevisionToCompletionDate = BuildForm(objRecordset, objCurrentContractDOM, objContract, objRevisionToCompletionDate, CAFgenConsts.modPublicValues.STR_FORMNAME_REVISION_TO_COMPLETION_DATE, GetCorrectFormCode(objCurrentContractDOM, CAFgenConsts.modPublicValues.STR_FORMNAME_REVISION_TO_COMPLETION_DATE), False, False)
 
                                 If objRevisionToCompletionDate IsNot Nothing Then
                                     objDraftForms.AddRevisionToCompletionDate(objRevisionToCompletionDate)
@@ -333,7 +333,7 @@ Partial Public Module modConvert
                  "FROM [Job Transactions] JT, [Extension of time] EOT " & _
                  "WHERE EOT.[Job Reference]  = """ & Replace(objContract.GetReference().ToString(), """", """""") & """ AND JT.[Form Reference] IN " & _
                      "(SELECT CFT.[Form Reference] " & _
-                         "FROM [CAFgen Form Types] CFT WHERE CFT.Description = """ & modPublicValues.STR_FORMNAME_EXTENSION_OF_TIME & """)" _
+                         "FROM [CAFgen Form Types] CFT WHERE CFT.Description = """ & CAFgenConsts.modPublicValues.STR_FORMNAME_EXTENSION_OF_TIME & """)" _
                 , False)
 
             While Not objRecordset.EOF() 'Step through the returned records and add each revision to completion date form to either the issued or draft lib.
@@ -348,7 +348,7 @@ Partial Public Module modConvert
                                 objRevisionToCompletionDate = New CaltaDor.RevisionToCompletionDateType
 
                                 'Assign all the values available in the database
-                                objRevisionToCompletionDate = BuildForm(objRecordset, objCurrentContractDOM, objContract, objRevisionToCompletionDate, modPublicValues.STR_FORMNAME_EXTENSION_OF_TIME, GetCorrectFormCode(objCurrentContractDOM, modPublicValues.STR_FORMNAME_EXTENSION_OF_TIME), True, False)
+                                objRevisionToCompletionDate = BuildForm(objRecordset, objCurrentContractDOM, objContract, objRevisionToCompletionDate, CAFgenConsts.modPublicValues.STR_FORMNAME_EXTENSION_OF_TIME, GetCorrectFormCode(objCurrentContractDOM, CAFgenConsts.modPublicValues.STR_FORMNAME_EXTENSION_OF_TIME), True, False)
 
                                 If objRevisionToCompletionDate IsNot Nothing Then
                                     objIssuedForms.AddRevisionToCompletionDate(objRevisionToCompletionDate)
@@ -359,7 +359,7 @@ Partial Public Module modConvert
                                 objRevisionToCompletionDate = New CaltaDor.RevisionToCompletionDateType
 
                                 'Assign all the values available in the database
-                                objRevisionToCompletionDate = BuildForm(objRecordset, objCurrentContractDOM, objContract, objRevisionToCompletionDate, modPublicValues.STR_FORMNAME_EXTENSION_OF_TIME, GetCorrectFormCode(objCurrentContractDOM, modPublicValues.STR_FORMNAME_EXTENSION_OF_TIME), False, False)
+                                objRevisionToCompletionDate = BuildForm(objRecordset, objCurrentContractDOM, objContract, objRevisionToCompletionDate, CAFgenConsts.modPublicValues.STR_FORMNAME_EXTENSION_OF_TIME, GetCorrectFormCode(objCurrentContractDOM, CAFgenConsts.modPublicValues.STR_FORMNAME_EXTENSION_OF_TIME), False, False)
 
                                 If objRevisionToCompletionDate IsNot Nothing Then
                                     objDraftForms.AddRevisionToCompletionDate(objRevisionToCompletionDate)

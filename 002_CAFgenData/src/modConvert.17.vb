@@ -4,11 +4,6 @@ Imports CaltaDor
 
 Partial Public Module modConvert
 
-    ''' <summary>
-    ''' This file only reads these three fields. STR_ISSUED and STR_DRAFT are compared against the
-    ''' Status column, and STR_SQL_CONVERT_GET_SUB_CONTRACTS is the query run by GetAllSubContracts.
-    ''' </summary>
-    Private STR_SQL_CONVERT_GET_SUB_CONTRACTS As String
 
     ''' <summary>
     ''' Find all the final certificates in the database for the given contract.

@@ -16,14 +16,7 @@ Partial Public Module modConvert
 
 #Region "  SQL Commands "
 
-  ''' <summary>
-  ''' These strings must be assigned before GetTheIssuer or GetAllContractForms run, because they
-  ''' are passed straight to Execute.
-  ''' </summary>
-  Private STR_SQL_CONVERT_GET_ISSUER As String
 
-  Private STR_SQL_CONVERT_GET_FORMSOFCONTRACTS As String
-  Private STR_SQL_CONVERT_GET_FORMS_CONTRACTFORMFORMS As String
 
 #End Region
 

@@ -7,23 +7,8 @@ Imports Altova.Types
 
 Partial Public Module modConvert
 
-    ''' <summary>
-    ''' The query used to list roles. Each row must supply a "Company Type" column.
-    ''' </summary>
-    Private STR_SQL_CONVERT_GET_ROLES As String
 
-    ''' <summary>
-    ''' The query used to list forms with their holders. Each row must supply the columns
-    ''' "Original", "Duplicate", "Copy 1" to "Copy 6", "Contract Form", "Form Reference" and
-    ''' "Description".
-    ''' </summary>
-    Private STR_SQL_CONVERT_GET_ROLEFORMS As String
 
-    ''' <summary>
-    ''' The query used to list forms that are not tied to roles. Each row must supply the columns
-    ''' "Contract Form", "Form Reference" and "Description".
-    ''' </summary>
-    Private STR_SQL_CONVERT_GET_ALLFORMS As String
 
     Friend Sub GetAllRoleForms(ByVal objDBConn As clsDatabaseConnection, ByVal objCaltaDor As CaltaDorType)
 

@@ -5,8 +5,6 @@ Imports Altova.Types
 
 Partial Public Module modConvert
 
-    Private STR_SQL_CONVERT_GET_COMPANIES As String
-    Private STR_TRUE As String
 
     ''' <summary>
     ''' Gets the project data from the project database and adds it to the project DOM.

@@ -16,17 +16,7 @@ Partial Public Module modConvert
 
 #Region "Constants"
 
-    ''' <summary>
-    ''' Each row of this query becomes one project. Every field read by name below must be a column
-    ''' of its result, and the names must match exactly.
-    ''' </summary>
-    Private STR_SQL_CONVERT_GET_CONTRACTS As String
 
-    ''' <summary>
-    ''' Each row must have a "Variation Types" column. Every row is added as it comes, with no check
-    ''' for duplicates, so the query alone decides whether the types are distinct.
-    ''' </summary>
-    Private STR_SQL_CONVERT_GET_VARIATION_TYPES As String
 
 #End Region
 

@@ -10,11 +10,9 @@ Imports CAFProjectStore.ProjectStore
 Imports CaltaDor.CAFEnumerations
 Imports Altova.Types.License
 
-Public Module modConvert
+Partial Public Module modConvert
 
 
-    Private STR_ISSUED As String
-    Private STR_DRAFT As String
 
 
 #Region "Payment"

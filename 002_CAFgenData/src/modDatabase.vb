@@ -61,10 +61,10 @@ Public Module modDatabase
                 .FileName = "CAFtab.cadb"
                 .ReadOnlyChecked = True
                 If .ShowDialog() = DialogResult.OK Then
-                    ' The last 12 characters are compared without regard to case against
-                    ' "\caftab.cadb" (a backslash plus the 11-character name). This accepts
+                    ' The file name (whatever the folder and separator) is compared without regard
+                    ' to case against "CAFtab.cadb". This accepts
                     ' only a file with exactly that name, whatever its folder.
-                    If .FileName.Substring(.FileName.Length - 12, 12).ToLower = ("\" & "CAFtab.cadb").ToLower Then
+                    If Path.GetFileName(.FileName).ToLower = "CAFtab.cadb".ToLower Then
                         strFilename = .FileName
                         strBrowsedTo = ConvertToUNC(strFilename)
                         Return True
@@ -356,7 +356,7 @@ Public Module modDatabase
                     .RemoveROLE()
                 Next
                 For intIterator = 0 To .GetCompanyRoleCount - 1
-                    .AddROLE(New Altova.Types.SchemaString(.GetCompanyRoleAt(intIterator)))
+                    .AddROLE(New Altova.Types.SchemaString(.GetCompanyRoleAt(intIterator).ToString))
                 Next
 
                 'Also for the main company, do the NOTES...
@@ -385,11 +385,11 @@ Public Module modDatabase
                     ' and fill nothing. Lines from the sixth onward are not carried over.
                     intLineCount = .GetPostalAddress.GetAddressLineCount - 1
 
-                    If intLineCount >= 0 Then objADDRXML.AddExtadd(New Altova.Types.SchemaString(.GetPostalAddress.GetAddressLineAt(0)))
-                    If intLineCount >= 1 Then objADDRXML.AddStreet(New Altova.Types.SchemaString(.GetPostalAddress.GetAddressLineAt(1)))
-                    If intLineCount >= 2 Then objADDRXML.AddLocality(New Altova.Types.SchemaString(.GetPostalAddress.GetAddressLineAt(2)))
-                    If intLineCount >= 3 Then objADDRXML.AddRegion(New Altova.Types.SchemaString(.GetPostalAddress.GetAddressLineAt(3)))
-                    If intLineCount >= 4 Then objADDRXML.AddCountry(New Altova.Types.SchemaString(.GetPostalAddress.GetAddressLineAt(4)))
+                    If intLineCount >= 0 Then objADDRXML.AddExtadd(New Altova.Types.SchemaString(.GetPostalAddress.GetAddressLineAt(0).ToString))
+                    If intLineCount >= 1 Then objADDRXML.AddStreet(New Altova.Types.SchemaString(.GetPostalAddress.GetAddressLineAt(1).ToString))
+                    If intLineCount >= 2 Then objADDRXML.AddLocality(New Altova.Types.SchemaString(.GetPostalAddress.GetAddressLineAt(2).ToString))
+                    If intLineCount >= 3 Then objADDRXML.AddRegion(New Altova.Types.SchemaString(.GetPostalAddress.GetAddressLineAt(3).ToString))
+                    If intLineCount >= 4 Then objADDRXML.AddCountry(New Altova.Types.SchemaString(.GetPostalAddress.GetAddressLineAt(4).ToString))
                     ' The postcode has its own field and is mapped whatever the number of
                     ' lines.
                     If .GetPostalAddress.HasPostCode Then objADDRXML.AddPcode(New Altova.Types.SchemaString(.GetPostalAddress.GetPostCode.ToString))

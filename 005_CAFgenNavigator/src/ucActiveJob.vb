@@ -44,13 +44,13 @@ Public Class ucActiveJob
     ''' <summary>
     ''' Carries the job ID, the form type from FormCode, and the FormNo of the selected row.
     ''' </summary>
-    Public Event EditForm(ByVal projID As String, ByVal enFormType As FormType, ByVal intSeqNo As Integer)  '80486
+    Public Event EditForm(ByVal projID As String, ByVal enFormType As CAFgenConsts.modPublicValues.FormType, ByVal intSeqNo As Integer)  '80486
     Public Event AddFormIntoJob(ByVal objWrapper As clsNavWrapper)
     Public Event AddCompanyIntoJob(ByVal objWrapper As clsNavWrapper)
     Public Event DeleteForm(ByVal blnDeleting As Boolean)
     Public Event RecallLastIssuedFormEvent()
     Public Event SelectedFormChanged()
-    Public Event PrintPreview(ByVal projID As String, ByVal enFormType As FormType, ByVal intSeqNo As Integer)  '80486
+    Public Event PrintPreview(ByVal projID As String, ByVal enFormType As CAFgenConsts.modPublicValues.FormType, ByVal intSeqNo As Integer)  '80486
     Public Event FormButtonEnable(ByVal bln As Boolean)
     Private IssuedIcon As Image = My.Resources.form_issued
     Private DraftIcon As Image = My.Resources.form_draft

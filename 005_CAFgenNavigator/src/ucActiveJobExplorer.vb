@@ -112,18 +112,18 @@ Public Class ucActiveJobExplorer
     Private Sub LoadTopGrid()
         dgvJobDetails.Rows.Clear()
         dgvJobDetails.Rows.Add()
-        Dim intJobDetailsRowIndex As Integer = dgvJobDetails.Rows.GetLastRow(DataGridViewElementStates.None)
+        Dim intJobDetailsRowIndex As Integer = dgvJobDetails.Rows.Count - 1
         dgvJobDetails.Rows(intJobDetailsRowIndex).Cells(0).Value = imlJobs.Images(0)
         dgvJobDetails.Rows(intJobDetailsRowIndex).Cells(1).Value = "Job Details"
 
         dgvJobDetails.Rows.Add()
-        intJobDetailsRowIndex = dgvJobDetails.Rows.GetLastRow(DataGridViewElementStates.None)
+        intJobDetailsRowIndex = dgvJobDetails.Rows.Count - 1
         dgvJobDetails.Rows(intJobDetailsRowIndex).Cells(0).Value = imlJobs.Images(5)
         dgvJobDetails.Rows(intJobDetailsRowIndex).Cells(1).Value = "Team"
         ' Clears the automatic first-row selection so no row looks chosen when first shown.
         dgvJobDetails.Rows(0).Selected = False
         dgvJobDetails.Rows.Add()
-        intJobDetailsRowIndex = dgvJobDetails.Rows.GetLastRow(DataGridViewElementStates.None)
+        intJobDetailsRowIndex = dgvJobDetails.Rows.Count - 1
         dgvJobDetails.Rows(intJobDetailsRowIndex).Cells(0).Value = imlJobs.Images(1)
         ' LoadMiddleGrid removes this row and appends it again after any optional rows.
         dgvJobDetails.Rows(intJobDetailsRowIndex).Cells(1).Value = "Forms (0)"
@@ -145,7 +145,7 @@ Public Class ucActiveJobExplorer
     ''' </summary>
     Sub AddNSCOption()
         dgvJobDetails.Rows.Add()
-        Dim intJobDetailsRowIndex As Int16 = dgvJobDetails.Rows.GetLastRow(DataGridViewElementStates.None)
+        Dim intJobDetailsRowIndex As Int16 = dgvJobDetails.Rows.Count - 1
         dgvJobDetails.Rows(intJobDetailsRowIndex).Cells(0).Value = imlJobs.Images(7)
         dgvJobDetails.Rows(intJobDetailsRowIndex).Cells(1).Value = "Nominated Sub Contracts"
         dgvJobDetails.Rows(intJobDetailsRowIndex).Cells(2).Value = NoArrow
@@ -153,7 +153,7 @@ Public Class ucActiveJobExplorer
     End Sub
     Sub AddFormsOption()
         dgvJobDetails.Rows.Add()
-        Dim rwIndex As Int16 = dgvJobDetails.Rows.GetLastRow(DataGridViewElementStates.None)
+        Dim rwIndex As Int16 = dgvJobDetails.Rows.Count - 1
         dgvJobDetails.Rows(rwIndex).Cells(0).Value = imlJobs.Images(1)
         dgvJobDetails.Rows(rwIndex).Cells(1).Value = "Forms (0)"
         dgvJobDetails.Rows(rwIndex).Cells(2).Value = NoArrow
@@ -161,7 +161,7 @@ Public Class ucActiveJobExplorer
     End Sub
     Sub AddSectionOption()
         dgvJobDetails.Rows.Add()
-        Dim rwIndex As Int16 = dgvJobDetails.Rows.GetLastRow(DataGridViewElementStates.None)
+        Dim rwIndex As Int16 = dgvJobDetails.Rows.Count - 1
         dgvJobDetails.Rows(rwIndex).Cells(0).Value = imlJobs.Images(6)
         dgvJobDetails.Rows(rwIndex).Cells(1).Value = "Sectional Completion"
         dgvJobDetails.Rows(rwIndex).Cells(2).Value = NoArrow
@@ -346,7 +346,7 @@ Public Class ucActiveJobExplorer
     Private Sub LoadBottomGrid()
         dgvCostTracking.Rows.Clear()
         dgvCostTracking.Rows.Add()
-        Dim intJobDetailsRowIndex As Integer = dgvCostTracking.Rows.GetLastRow(DataGridViewElementStates.None)
+        Dim intJobDetailsRowIndex As Integer = dgvCostTracking.Rows.Count - 1
         dgvCostTracking.Rows(intJobDetailsRowIndex).Cells(0).Value = imlJobs.Images(2)
         dgvCostTracking.Rows(intJobDetailsRowIndex).Cells(1).Value = "Cost tracking"
         dgvCostTracking.Rows(0).Selected = False
@@ -387,7 +387,7 @@ Public Class ucActiveJobExplorer
                 Next
                 If blnAddForm Then
                     dgvJobForms.Rows.Add()
-                    Dim intJobFormsRowIndex As Integer = dgvJobForms.Rows.GetLastRow(DataGridViewElementStates.None)
+                    Dim intJobFormsRowIndex As Integer = dgvJobForms.Rows.Count - 1
                     dgvJobForms.Rows(intJobFormsRowIndex).Cells(0).Value = imlJobs.Images(4)
                     ' One count query per distinct title. Single quotes are doubled so the values
                     ' stay inside their SQL string literals.

@@ -569,7 +569,7 @@ Public Class ucJobExplorer
 
             selItems = Me.dgv.CurrentRow
             Dim firstRow As System.Windows.Forms.DataGridViewRow = Me.dgv.Rows(Me.dgv.Rows.GetFirstRow(DataGridViewElementStates.None))
-            Dim lastRow As System.Windows.Forms.DataGridViewRow = Me.dgv.Rows(Me.dgv.Rows.GetLastRow(DataGridViewElementStates.None))
+            Dim lastRow As System.Windows.Forms.DataGridViewRow = Me.dgv.Rows(Me.dgv.Rows.Count - 1)
             If e.KeyCode = Keys.Up Then
                 If selItems.Cells("ID").Value <> firstRow.Cells("ID").Value Then
                     tempRow = dgv.Rows(selItems.Index - 1)

@@ -35,34 +35,34 @@ Partial Public Class ProjectStore
          strRole <> STR_ROLENAME_ARCHITECT AndAlso _
          strRole <> STR_ROLENAME_MECONSULTANT AndAlso _
          strRole <> STR_ROLENAME_SUBCONTRACTOR Then
-         objRoleForm.AddForm(formDescList:=BuildFormDesc(strFormcode:=STR_FORMCODE_INTERIM_PAYMENT_DB05, _
+         objRoleForm.AddForm(BuildFormDesc(strFormcode:=STR_FORMCODE_INTERIM_PAYMENT_DB05, _
                              strFormname:=STR_FORMNAME_INTERIM_PAYMENT, _
                              intHowMany:=GetHowMany(objRoleForm, STR_FORMCODE_INTERIM_PAYMENT_DB05)))
-         objRoleForm.AddForm(formDescList:=BuildFormDesc(strFormcode:=STR_FORMCODE_STATEMENT_OF_RETENTION_DB05, _
+         objRoleForm.AddForm(BuildFormDesc(strFormcode:=STR_FORMCODE_STATEMENT_OF_RETENTION_DB05, _
                              strFormname:=STR_FORMNAME_STATEMENT_OF_RETENTION, _
                              intHowMany:=GetHowMany(objRoleForm:=objRoleForm, _
                                                     strFormcode:=STR_FORMCODE_STATEMENT_OF_RETENTION_DB05)))
-         objRoleForm.AddForm(formDescList:=BuildFormDesc(strFormcode:=STR_FORMCODE_RECORD_OF_REIMBURSEMENT_DB05, _
+         objRoleForm.AddForm(BuildFormDesc(strFormcode:=STR_FORMCODE_RECORD_OF_REIMBURSEMENT_DB05, _
                              strFormname:=STR_FORMNAME_RECORD_OF_REIMBURSEMENT, _
                              intHowMany:=GetHowMany(objRoleForm:=objRoleForm, _
                                                     strFormcode:=STR_FORMCODE_RECORD_OF_REIMBURSEMENT_DB05)))
-         objRoleForm.AddForm(formDescList:=BuildFormDesc(strFormcode:=STR_FORMCODE_FINAL_STATEMENT_CONTRACTOR_DB05, _
+         objRoleForm.AddForm(BuildFormDesc(strFormcode:=STR_FORMCODE_FINAL_STATEMENT_CONTRACTOR_DB05, _
                              strFormname:=STR_FORMNAME_FINAL_STATEMENT_CONTRACTOR, _
                              intHowMany:=GetHowMany(objRoleForm:=objRoleForm, _
                                                     strFormcode:=STR_FORMCODE_FINAL_STATEMENT_CONTRACTOR_DB05)))
       Else
          ' Blocked forms are still added with a count of 0, so the list shape does not depend on
          ' the role.
-         objRoleForm.AddForm(formDescList:=BuildFormDesc(strFormcode:=STR_FORMCODE_INTERIM_PAYMENT_DB05, _
+         objRoleForm.AddForm(BuildFormDesc(strFormcode:=STR_FORMCODE_INTERIM_PAYMENT_DB05, _
                              strFormname:=STR_FORMNAME_INTERIM_PAYMENT, _
                              intHowMany:=0))
-         objRoleForm.AddForm(formDescList:=BuildFormDesc(strFormcode:=STR_FORMCODE_STATEMENT_OF_RETENTION_DB05, _
+         objRoleForm.AddForm(BuildFormDesc(strFormcode:=STR_FORMCODE_STATEMENT_OF_RETENTION_DB05, _
                              strFormname:=STR_FORMNAME_STATEMENT_OF_RETENTION, _
                              intHowMany:=0))
-         objRoleForm.AddForm(formDescList:=BuildFormDesc(strFormcode:=STR_FORMCODE_RECORD_OF_REIMBURSEMENT_DB05, _
+         objRoleForm.AddForm(BuildFormDesc(strFormcode:=STR_FORMCODE_RECORD_OF_REIMBURSEMENT_DB05, _
                              strFormname:=STR_FORMNAME_RECORD_OF_REIMBURSEMENT, _
                              intHowMany:=0))
-         objRoleForm.AddForm(formDescList:=BuildFormDesc(strFormcode:=STR_FORMCODE_FINAL_STATEMENT_CONTRACTOR_DB05, _
+         objRoleForm.AddForm(BuildFormDesc(strFormcode:=STR_FORMCODE_FINAL_STATEMENT_CONTRACTOR_DB05, _
                              strFormname:=STR_FORMNAME_FINAL_STATEMENT_CONTRACTOR, _
                              intHowMany:=0))
       End If
@@ -75,34 +75,34 @@ Partial Public Class ProjectStore
          strRole <> STR_ROLENAME_STRUCTURAL_ENGINEER AndAlso _
          strRole <> STR_ROLENAME_MECONSULTANT AndAlso _
          strRole <> STR_ROLENAME_SUBCONTRACTOR Then
-         objRoleForm.AddForm(formDescList:=BuildFormDesc(strFormcode:=STR_FORMCODE_STATEMENT_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_DB05, _
+         objRoleForm.AddForm(BuildFormDesc(strFormcode:=STR_FORMCODE_STATEMENT_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_DB05, _
                              strFormname:=STR_FORMNAME_CERTIFICATE_OF_MAKING_GOOD, _
                              intHowMany:=GetHowMany(objRoleForm, _
                                                     strFormcode:=STR_FORMCODE_STATEMENT_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_DB05)))
-         objRoleForm.AddForm(formDescList:=BuildFormDesc(strFormcode:=STR_FORMCODE_INSTRUCTION_DB05, _
+         objRoleForm.AddForm(BuildFormDesc(strFormcode:=STR_FORMCODE_INSTRUCTION_DB05, _
                              strFormname:=STR_FORMNAME_INSTRUCTION_GENERIC, _
                              intHowMany:=GetHowMany(objRoleForm, strFormcode:=STR_FORMCODE_INSTRUCTION_DB05)))
-         objRoleForm.AddForm(formDescList:=BuildFormDesc(strFormcode:=STR_FORMCODE_STATEMENT_OF_PRACTICAL_COMPLETION_DB05, _
+         objRoleForm.AddForm(BuildFormDesc(strFormcode:=STR_FORMCODE_STATEMENT_OF_PRACTICAL_COMPLETION_DB05, _
                              strFormname:=STR_FORMNAME_PRACTICAL_COMPLETION, _
                              intHowMany:=GetHowMany(objRoleForm, _
                                                     strFormcode:=STR_FORMCODE_STATEMENT_OF_PRACTICAL_COMPLETION_DB05)))
-         objRoleForm.AddForm(formDescList:=BuildFormDesc(strFormcode:=STR_FORMCODE_STATEMENT_OF_SECTION_COMPLETION_DB05, _
+         objRoleForm.AddForm(BuildFormDesc(strFormcode:=STR_FORMCODE_STATEMENT_OF_SECTION_COMPLETION_DB05, _
                              strFormname:=STR_FORMNAME_SECTION_COMPLETION, _
                              intHowMany:=GetHowMany(objRoleForm, _
                                                     strFormcode:=STR_FORMCODE_STATEMENT_OF_SECTION_COMPLETION_DB05)))
       Else
          ' The blocked entry uses a different form-name constant from the allowed entry above,
          ' although the form code is the same.
-         objRoleForm.AddForm(formDescList:=BuildFormDesc(strFormcode:=STR_FORMCODE_STATEMENT_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_DB05, _
+         objRoleForm.AddForm(BuildFormDesc(strFormcode:=STR_FORMCODE_STATEMENT_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_DB05, _
                              strFormname:=STR_FORMNAME_NOTICE_OF_MAKING_GOOD, _
                              intHowMany:=0))
-         objRoleForm.AddForm(formDescList:=BuildFormDesc(strFormcode:=STR_FORMCODE_INSTRUCTION_DB05, _
+         objRoleForm.AddForm(BuildFormDesc(strFormcode:=STR_FORMCODE_INSTRUCTION_DB05, _
                              strFormname:=STR_FORMNAME_INSTRUCTION_GENERIC, _
                              intHowMany:=0))
-         objRoleForm.AddForm(formDescList:=BuildFormDesc(strFormcode:=STR_FORMCODE_STATEMENT_OF_PRACTICAL_COMPLETION_DB05, _
+         objRoleForm.AddForm(BuildFormDesc(strFormcode:=STR_FORMCODE_STATEMENT_OF_PRACTICAL_COMPLETION_DB05, _
                              strFormname:=STR_FORMNAME_PRACTICAL_COMPLETION, _
                              intHowMany:=0))
-         objRoleForm.AddForm(formDescList:=BuildFormDesc(strFormcode:=STR_FORMCODE_STATEMENT_OF_SECTION_COMPLETION_DB05, _
+         objRoleForm.AddForm(BuildFormDesc(strFormcode:=STR_FORMCODE_STATEMENT_OF_SECTION_COMPLETION_DB05, _
                              strFormname:=STR_FORMNAME_SECTION_COMPLETION, _
                              intHowMany:=0))
       End If
@@ -116,23 +116,23 @@ Partial Public Class ProjectStore
          strRole <> STR_ROLENAME_ARCHITECT AndAlso _
          strRole <> STR_ROLENAME_MECONSULTANT AndAlso _
          strRole <> STR_ROLENAME_SUBCONTRACTOR Then
-         objRoleForm.AddForm(formDescList:=BuildFormDesc(strFormcode:=STR_FORMCODE_REVISION_TO_COMPLETION_DB05, _
+         objRoleForm.AddForm(BuildFormDesc(strFormcode:=STR_FORMCODE_REVISION_TO_COMPLETION_DB05, _
                              strFormname:=STR_FORMNAME_REVISION_TO_COMPLETION_DATE, _
                              intHowMany:=GetHowMany(objRoleForm, strFormcode:=STR_FORMCODE_REVISION_TO_COMPLETION_DB05)))
-         objRoleForm.AddForm(formDescList:=BuildFormDesc(strFormcode:=STR_FORMCODE_REVISION_TO_COMPLETION_SECTION_DB05, _
+         objRoleForm.AddForm(BuildFormDesc(strFormcode:=STR_FORMCODE_REVISION_TO_COMPLETION_SECTION_DB05, _
                              strFormname:=STR_FORMNAME_REVISION_TO_COMPLETION_DATE_SECTION, _
                              intHowMany:=GetHowMany(objRoleForm, strFormcode:=STR_FORMCODE_REVISION_TO_COMPLETION_SECTION_DB05)))
-         objRoleForm.AddForm(formDescList:=BuildFormDesc(strFormcode:=STR_FORMCODE_FINAL_STATEMENT_DB05, _
+         objRoleForm.AddForm(BuildFormDesc(strFormcode:=STR_FORMCODE_FINAL_STATEMENT_DB05, _
                              strFormname:=STR_FORMNAME_FINAL_STATEMENT_EMPLOYER, _
                              intHowMany:=GetHowMany(objRoleForm, strFormcode:=STR_FORMCODE_FINAL_STATEMENT_DB05)))
       Else
-         objRoleForm.AddForm(formDescList:=BuildFormDesc(strFormcode:=STR_FORMCODE_REVISION_TO_COMPLETION_DB05, _
+         objRoleForm.AddForm(BuildFormDesc(strFormcode:=STR_FORMCODE_REVISION_TO_COMPLETION_DB05, _
                              strFormname:=STR_FORMNAME_REVISION_TO_COMPLETION_DATE, _
                              intHowMany:=0))
-         objRoleForm.AddForm(formDescList:=BuildFormDesc(strFormcode:=STR_FORMCODE_REVISION_TO_COMPLETION_SECTION_DB05, _
+         objRoleForm.AddForm(BuildFormDesc(strFormcode:=STR_FORMCODE_REVISION_TO_COMPLETION_SECTION_DB05, _
                              strFormname:=STR_FORMNAME_REVISION_TO_COMPLETION_DATE_SECTION, _
                              intHowMany:=0))
-         objRoleForm.AddForm(formDescList:=BuildFormDesc(strFormcode:=STR_FORMCODE_FINAL_STATEMENT_DB05, _
+         objRoleForm.AddForm(BuildFormDesc(strFormcode:=STR_FORMCODE_FINAL_STATEMENT_DB05, _
                              strFormname:=STR_FORMNAME_FINAL_STATEMENT_EMPLOYER, _
                              intHowMany:=0))
       End If
@@ -146,12 +146,12 @@ Partial Public Class ProjectStore
          strRole <> STR_ROLENAME_MECONSULTANT AndAlso _
          strRole <> STR_ROLENAME_SUBCONTRACTOR AndAlso _
          strRole <> STR_ROLENAME_QUANTITY_SURVEYOR Then
-         objRoleForm.AddForm(formDescList:=BuildFormDesc(strFormcode:=STR_FORMCODE_STATEMENT_OF_PARTIAL_POSSESSION_BY_EMPLOYER_DB05, _
+         objRoleForm.AddForm(BuildFormDesc(strFormcode:=STR_FORMCODE_STATEMENT_OF_PARTIAL_POSSESSION_BY_EMPLOYER_DB05, _
                              strFormname:=STR_FORMNAME_PARTIAL_POSSESSION_BY_EMPLOYER, _
                              intHowMany:=GetHowMany(objRoleForm, _
                                                     strFormcode:=STR_FORMCODE_STATEMENT_OF_PARTIAL_POSSESSION_BY_EMPLOYER_DB05)))
       Else
-         objRoleForm.AddForm(formDescList:=BuildFormDesc(strFormcode:=STR_FORMCODE_STATEMENT_OF_PARTIAL_POSSESSION_BY_EMPLOYER_DB05, _
+         objRoleForm.AddForm(BuildFormDesc(strFormcode:=STR_FORMCODE_STATEMENT_OF_PARTIAL_POSSESSION_BY_EMPLOYER_DB05, _
                              strFormname:=STR_FORMNAME_PARTIAL_POSSESSION_BY_EMPLOYER, _
                              intHowMany:=0))
       End If
@@ -163,12 +163,12 @@ Partial Public Class ProjectStore
          strRole <> STR_ROLENAME_STRUCTURAL_ENGINEER AndAlso _
          strRole <> STR_ROLENAME_MECONSULTANT AndAlso _
          strRole <> STR_ROLENAME_SUBCONTRACTOR Then
-         objRoleForm.AddForm(formDescList:=BuildFormDesc(strFormcode:=STR_FORMCODE_NOTICE_OF_NON_COMPLETION_DB05, _
+         objRoleForm.AddForm(BuildFormDesc(strFormcode:=STR_FORMCODE_NOTICE_OF_NON_COMPLETION_DB05, _
                                               strFormname:=STR_FORMNAME_NON_COMPLETION, _
                              intHowMany:=GetHowMany(objRoleForm, _
                                                     strFormcode:=STR_FORMCODE_NOTICE_OF_NON_COMPLETION_DB05)))
       Else
-         objRoleForm.AddForm(formDescList:=BuildFormDesc(strFormcode:=STR_FORMCODE_NOTICE_OF_NON_COMPLETION_DB05, _
+         objRoleForm.AddForm(BuildFormDesc(strFormcode:=STR_FORMCODE_NOTICE_OF_NON_COMPLETION_DB05, _
                                               strFormname:=STR_FORMNAME_NON_COMPLETION, _
                              intHowMany:=0))
       End If

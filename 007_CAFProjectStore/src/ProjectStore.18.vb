@@ -15,7 +15,7 @@ Partial Public Class ProjectStore
     ''' </summary>
     Private Sub AddRoleFormFormsDB11(ByRef objRoleForm As RoleFormType)
 
-        Dim rfRole As CaltaDor.PROJECTSTOREROLEName
+        Dim rfRole As CaltaDor.Role
         Dim RoleName As String
 
         rfRole = objRoleForm.GetRole

@@ -336,7 +336,7 @@ Partial Public Class ProjectStore
     ''' <value>project id and formID located by the row[formRef] field of the Forms1 database.</value>
     ''' <returns>FormType object</returns>
     ''' <remarks></remarks>
-    Private ReadOnly Property GetForm(ByVal projectid As String, ByVal formID As String) As FormType
+    Private ReadOnly Property GetForm(ByVal projectid As String, ByVal formID As String) As CaltaDor.FormType
         Get
             ' GetFormsInProject refills one shared table, so a table it returned earlier for
             ' another project now holds this project's forms.
@@ -351,7 +351,7 @@ Partial Public Class ProjectStore
                 Dim strXml As String = dv.Item(0).Item(STR_DBFIELDNAME_CONTENT)
                 Dim doc As New XmlDocument
                 doc.LoadXml(strXml)
-                Return New FormType(doc.DocumentElement.FirstChild)
+                Return New CaltaDor.FormType(doc.DocumentElement.FirstChild)
             Else
                 Return Nothing
             End If

@@ -810,7 +810,7 @@ Partial Public Class ProjectStore
 
         Dim xmlFinalFormIssuedNode As Xml.XmlNode
         Dim xmlIssuedFormsNode As Xml.XmlNode
-        Dim objIssuedForms As IssuedFormsType
+        Dim objIssuedForms As FormLibType
 
         Try
 

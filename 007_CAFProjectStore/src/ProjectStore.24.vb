@@ -225,7 +225,7 @@ Partial Public Class ProjectStore
                     QUAVOVEXExists = False
                     v = CInt(QUAVOVEXRoleForm.GetFormAt(i).GetHowMany.Value)
                     For j As Integer = 0 To intUserFormCount  'Run through teh User roles
-                        If QUAVOVEXRoleForm.GetFormAt(i).GetFormCode = UserroleForm.GetFormAt(j).GetFormCode Then 'Are they the same form? If not go to the next
+                        If QUAVOVEXRoleForm.GetFormAt(i).GetFormCode.ToString = UserroleForm.GetFormAt(j).GetFormCode.ToString Then 'Are they the same form? If not go to the next
                             If CInt(UserroleForm.GetFormAt(j).GetHowMany.Value) >= v Then 'Yes, user is same or greater Keep
                                 QUAVOVEXExists = True
                                 Exit For

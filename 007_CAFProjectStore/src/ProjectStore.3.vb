@@ -125,7 +125,7 @@ Partial Public Class ProjectStore
 
         'Read the list from the database
 
-        Dim roleFormTable As DataTable = Me.RoleForms(True)
+        Dim roleFormTable As DataTable = Me.GetRoleForms(True)
         Dim roleFormString As String
         If Not roleFormTable Is Nothing Then
             For ctr = 0 To roleFormTable.Rows.Count - 1
@@ -169,7 +169,7 @@ Partial Public Class ProjectStore
 
     Public Sub AddRoleForm(ByVal roleName As String)
         Try
-            Dim roleFormsTable As DataTable = RoleForms(False)
+            Dim roleFormsTable As DataTable = GetRoleForms(False)
 
             'Create new Role
             Dim newRoleForm As New RoleFormType
@@ -207,7 +207,7 @@ Partial Public Class ProjectStore
 
     Public Sub DeleteRoleForm(ByVal roleName As String)
         Try
-            Dim dr As DataRow = Me.RoleForms(False).Rows.Find(roleName)
+            Dim dr As DataRow = Me.GetRoleForms(False).Rows.Find(roleName)
             If Not dr Is Nothing Then dr.Delete()
         Catch ex As Exception
             Throw New ProjectStoreException("Could not delete role" & roleName, ex)

@@ -236,11 +236,11 @@ Partial Public Class ProjectStore
             Dim strXML As String
             ' Demo takes precedence over Archived; a job with neither flag is Current.
             If CType(project.GetContract, ContractType).HasIsDemoJob AndAlso CType(project.GetContract, ContractType).GetIsDemoJob.Value Then
-                iProjectType = CInt(CAFgenConsts.modPublicValues.enProjectType.Demo)
+                iProjectType = CInt(JobType.Demo)
             ElseIf CType(project.GetContract, ContractType).HasIsArchivedJob AndAlso CType(project.GetContract, ContractType).GetIsArchivedJob.Value Then
-                iProjectType = CInt(CAFgenConsts.modPublicValues.enProjectType.Archived)
+                iProjectType = CInt(JobType.Archive)
             Else
-                iProjectType = CInt(CAFgenConsts.modPublicValues.enProjectType.Current)
+                iProjectType = CInt(JobType.Normal)
             End If
             projRow(Me.STR_DBFIELDNAME_PROJECTTYPE) = iProjectType
 
@@ -620,11 +620,11 @@ Partial Public Class ProjectStore
             projRow(Me.STR_DBFIELDNAME_CONTENT) = contentXML
 
             If CType(project.GetContract, ContractType).HasIsDemoJob AndAlso CType(project.GetContract, ContractType).GetIsDemoJob.Value Then
-                projectType = CInt(CAFgenConsts.modPublicValues.enProjectType.Demo)
+                projectType = CInt(JobType.Demo)
             ElseIf CType(project.GetContract, ContractType).HasIsArchivedJob AndAlso CType(project.GetContract, ContractType).GetIsArchivedJob.Value Then
-                projectType = CInt(CAFgenConsts.modPublicValues.enProjectType.Archived)
+                projectType = CInt(JobType.Archive)
             Else
-                projectType = CInt(CAFgenConsts.modPublicValues.enProjectType.Current)
+                projectType = CInt(JobType.Normal)
             End If
 
             projRow(Me.STR_DBFIELDNAME_PROJECTTYPE) = projectType

@@ -473,10 +473,10 @@ Partial Public Class ProjectStore
 #End Region
 
 
-    Private Function BuildFormDesc(ByVal strCode As String, ByVal strTitle As String, ByVal intHowMany As Integer) As FormDescriptor
+    Private Function BuildFormDesc(ByVal strFormcode As String, ByVal strFormname As String, ByVal intHowMany As Integer) As FormDescriptor
         Dim fd As New FormDescriptor
-        fd.AddFormCode(New SchemaString(strCode))
-        fd.AddFormTitle(New SchemaString(strTitle))
+        fd.AddFormCode(New SchemaString(strFormcode))
+        fd.AddFormTitle(New SchemaString(strFormname))
 
         fd.AddFormRef(New SchemaString(GetGuid))
         fd.AddHowMany(New SchemaLong(intHowMany))

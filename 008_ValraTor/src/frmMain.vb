@@ -165,7 +165,7 @@ Public Class frmMain
             For lngCount = 0 To Me.lvLocks.SelectedItems.Count - 1
                 objLock = Me.lvLocks.SelectedItems(lngCount).Tag
                 If objLock.TimeLastUsed > Now.AddMinutes(-1) Then
-                    If MessageBox.Show("The project " & objLock.ID & " may still be in use by " & objLock.MachineID & "\" & objLock.LockedBy & vbCrLf & vbCrLf & "Are you sure you want to remove this lock?", modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                    If MessageBox.Show("The project " & objLock.ID & " may still be in use by " & objLock.MachineID & "\" & objLock.LockedBy & vbCrLf & vbCrLf & "Are you sure you want to remove this lock?", CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
                         DeleteLockOnProject(m_objCAFTabDBConnection, objLock.ID)
                     End If
                 Else
@@ -192,7 +192,7 @@ Public Class frmMain
             Me.lblLicensing.BackColor = m_objColorPallette.BlueBackground
             Me.lblLANsettings.BackColor = m_objColorPallette.BlueBackground
             Me.txtDatasourceLocationLocks.Text = m_strDataSourceLocation
-            Me.lblLocksInfo.Text = "This tool allows unlocking of projects which are left checked out for editing as a result of an application crash or something similar." & vbCrLf & vbCrLf & "Please ensure that a user is logged off of " & modPublicValues.ProductName & " before removing locks associated with their username."
+            Me.lblLocksInfo.Text = "This tool allows unlocking of projects which are left checked out for editing as a result of an application crash or something similar." & vbCrLf & vbCrLf & "Please ensure that a user is logged off of " & CAFgenConsts.modPublicValues.ProductName & " before removing locks associated with their username."
             With Me.tmrRefresh
                 .Interval = 10000
                 .Enabled = True
@@ -368,7 +368,7 @@ Public Class frmMain
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         m_strDataSourceLocation = GetDataSourceLocationFromRegistry()
-        Me.Text = modPublicValues.ProductName & " Tools"
+        Me.Text = CAFgenConsts.modPublicValues.ProductName & " Tools"
         loadTheme()
         SetupLocksPanel()
 
@@ -377,7 +377,10 @@ Public Class frmMain
             pnlDev.Visible = False
         End If
 
-        PopulateLanSettings()
+        Try
+            PopulateLanSettings()
+        Catch ex As Exception
+        End Try
 
     End Sub
 
@@ -392,9 +395,7 @@ Public Class frmMain
             Dim pathAndArgs As String = RegKey.GetValue("")
             executablePath = pathAndArgs.Split(""""c)(1)
         Else
-            RegKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software\QUAVABEX ltd.\QUAVOVEX Contract Administrator\Install", False)
-            Dim installLocation As String = RegKey.GetValue("InstallLocation")
-            executablePath = installLocation & "\QUAVOVEX Contract Administrator\TelmeVik.exe"
+            executablePath = System.Reflection.Assembly.GetExecutingAssembly.Location
         End If
 
         Dim dirPath As String = System.IO.Path.GetDirectoryName(executablePath)
@@ -699,9 +700,7 @@ Public Class frmMain
             Dim pathAndArgs As String = RegKey.GetValue("")
             executablePath = pathAndArgs.Split(""""c)(1)
         Else
-            RegKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software\QUAVABEX ltd.\QUAVOVEX Contract Administrator\Install", False)
-            Dim installLocation As String = RegKey.GetValue("InstallLocation")
-            executablePath = installLocation & "\QUAVOVEX Contract Administrator\TelmeVik.exe"
+            executablePath = System.Reflection.Assembly.GetExecutingAssembly.Location
         End If
 
         Return executablePath

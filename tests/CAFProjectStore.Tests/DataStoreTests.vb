@@ -1,0 +1,55 @@
+Imports Xunit
+
+''' <summary>Creating, checking, opening and upgrading a data store.</summary>
+Public Class DataStoreTests
+
+    <Fact>
+    Public Sub CreateNewDatabase_MakesStoreWithIssuerAndReferenceData()
+        Using t As New TestStore()
+            Assert.True(IO.File.Exists(t.Path))
+            Assert.Equal(t.Issuer.GetCompanyName.ToString, t.Store.GlobalIssuer.GetCompanyName.ToString)
+            Assert.True(t.Store.GetForms().Rows.Count > 0)
+            Assert.True(t.Store.GetContractForms().Rows.Count > 0)
+            Assert.True(t.Store.GetRoleForms(True).Rows.Count > 0)
+            Assert.True(t.Store.GetInstructionItemTypes().Rows.Count > 0)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CheckDatabaseValidity_JudgesStoreFile()
+        Using t As New TestStore()
+            t.Store.Disconnect()
+            Dim ver As String = ""
+            Assert.Equal(CAFProjectStore.ProjectStore.ProjectStoreState.DatabaseUpToDate, t.Store.CheckDatabaseValidity(t.Path, ver))
+            Assert.Equal("2.3.0", ver)
+            Assert.Equal(CAFProjectStore.ProjectStore.ProjectStoreState.DatabaseFileDoesNotExist, t.Store.CheckDatabaseValidity(t.Path & ".none", ver))
+            Dim notAStore As String = IO.Path.Combine(t.Folder, "other.cadb")
+            IO.File.WriteAllText(notAStore, "not a data store")
+            Assert.Equal(CAFProjectStore.ProjectStore.ProjectStoreState.DatabaseInvalid, t.Store.CheckDatabaseValidity(notAStore, ver))
+            Assert.True(t.Store.Connect(t.Path))
+            Assert.True(t.Store.IsConnected())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UpgradeDatabaseTo2016Int_BringsOlderStoreToCurrentVersion()
+        Using t As New TestStore()
+            ' Make the store what a 2.2.5 store was: no 2016 forms, no IsDemo flag on companies.
+            t.Store.ExecuteScalar("DELETE FROM [Forms] WHERE [FormOfContractType] LIKE '% 16'")
+            t.Store.ExecuteScalar("ALTER TABLE [Companies] DROP COLUMN [IsDemo]")
+            t.Store.ExecuteScalar("UPDATE [Admin] SET [Version Number] = '2.2.5'")
+            t.Store.Disconnect()
+            Dim ver As String = ""
+            Assert.Equal(CAFProjectStore.ProjectStore.ProjectStoreState.DatabaseUpgradeRequired, t.Store.CheckDatabaseValidity(t.Path, ver))
+
+            t.Store.BackupDatabase(t.Path)
+            t.Store.UpgradeDatabaseTo2016Int(ver, Nothing, t.Path)
+
+            Assert.True(IO.File.Exists(t.Path & ".BAK"))
+            Assert.Equal(CAFProjectStore.ProjectStore.ProjectStoreState.DatabaseUpToDate, t.Store.CheckDatabaseValidity(t.Path, ver))
+            t.Store.Connect(t.Path)
+            Assert.NotEqual("0", t.Store.ExecuteScalar("SELECT COUNT(*) FROM [Forms] WHERE [FormOfContractType] LIKE '% 16'"))
+        End Using
+    End Sub
+
+End Class

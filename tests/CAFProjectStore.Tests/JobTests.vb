@@ -1,0 +1,71 @@
+Imports Altova.Types
+Imports Xunit
+Imports CAFProjectStore
+
+''' <summary>Jobs in the store: create and list, check out and undo, check in with forms, delete.</summary>
+Public Class JobTests
+
+    <Fact>
+    Public Sub CreateNewJob_IsListedUnderItsType()
+        Using t As New TestStore()
+            Dim p As CaltaDor.ProjectType = t.NewJob("Library")
+            Dim id As String = p.GetProjectID.ToString
+            Dim normal As DataView = t.Store.GetProjects(ProjectStore.JobType.Normal)
+            Assert.Contains(id, normal.Cast(Of DataRowView).Select(Function(r) CStr(r("ID"))))
+            Assert.Equal(0, t.Store.GetProjects(ProjectStore.JobType.Demo).Cast(Of DataRowView).Count(Function(r) CStr(r("ID")) = id))
+            Assert.Equal("Library", t.Store.GetProject(id).GetContract.GetWorks.GetCompanyName.ToString)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CheckOutProject_LocksUntilUndone()
+        Using t As New TestStore()
+            Dim id As String = t.NewJob("School").GetProjectID.ToString
+            Dim p As CaltaDor.ProjectType = t.Store.CheckOutProject(id, "anna", "pc1")
+            Assert.Equal(id, p.GetProjectID.ToString)
+            Dim holder As String = ""
+            Assert.True(t.Store.IsProjectCheckedOut(id, "anna"))
+            Assert.True(t.Store.IsProjectCheckedOut(id, "bob", holder))
+            t.Store.UndoCheckoutProject(id)
+            Assert.False(t.Store.IsProjectCheckedOut(id, "anna"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CheckInProject_SavesJobAndItsFormsThenFormAndJobDelete()
+        Using t As New TestStore()
+            Dim id As String = t.NewJob("Hall").GetProjectID.ToString
+            Dim p As CaltaDor.ProjectType = t.Store.CheckOutProject(id, "anna", "pc1")
+            ' One draft architect's instruction, as the editor adds it.
+            Dim form As New CaltaDor.FormDescriptor()
+            Dim formRef As String = Guid.NewGuid().ToString()
+            form.AddFormRef(New SchemaString(formRef))
+            form.AddFormCode(New SchemaString("MW 16 AI"))
+            form.AddFormTitle(New SchemaString("Architects Instruction"))
+            Dim ai As New CaltaDor.ArchitectsInstructionType()
+            ai.AddForm(form)
+            ai.AddDraftNumber(New SchemaLong("1"))
+            ai.AddDateCreated(New SchemaString(Date.Today.ToString("yyyy-MM-dd")))
+            Dim drafts As New CaltaDor.FormLibType()
+            drafts.AddArchitectsInstruction(ai)
+            CType(p.GetContract, CaltaDor.ContractType).AddDraftForms(drafts)
+            p.GetContract.GetWorks.RemoveCompanyName()
+            p.GetContract.GetWorks.AddCompanyName(New SchemaString("Town Hall"))
+
+            Assert.Equal(ProjectStore.SaveProjectState.Success, t.Store.CheckInProject(p, False, False, Nothing))
+
+            Assert.False(t.Store.IsProjectCheckedOut(id, "anna"))
+            Assert.Equal("Town Hall", t.Store.GetProject(id).GetContract.GetWorks.GetCompanyName.ToString)
+            Dim forms As DataTable = t.Store.GetFormsInProject(id)
+            Assert.Equal(1, forms.Rows.Count)
+            Assert.Equal("Draft", CStr(forms.Rows(0)("FormStatus")))
+            Assert.Equal(formRef, CStr(forms.Rows(0)("FormRef")))
+
+            t.Store.DeleteForm(formRef, id)
+            Assert.Equal(0, t.Store.GetFormsInProject(id).Rows.Count)
+            t.Store.DeleteJob(id)
+            Assert.Equal(0, t.Store.GetProjects(ProjectStore.JobType.Normal).Count)
+        End Using
+    End Sub
+
+End Class
