@@ -24,13 +24,14 @@ Namespace Global.System.Data.OleDb
 
         ''' <summary>The value of "Data Source=" in an OLE DB connection string.</summary>
         Friend Function DataSourceOf(ByVal connectionString As String) As String
+            ' As in OLE DB, the last Data Source named wins.
+            DataSourceOf = ""
             For Each part As String In connectionString.Split(";"c)
                 Dim i As Integer = part.IndexOf("="c)
                 If i > 0 AndAlso part.Substring(0, i).Trim().Equals("Data Source", StringComparison.OrdinalIgnoreCase) Then
-                    Return part.Substring(i + 1).Trim().Trim(""""c, "'"c)
+                    DataSourceOf = part.Substring(i + 1).Trim().Trim(""""c, "'"c)
                 End If
             Next
-            Return ""
         End Function
 
         ''' <summary>A Windows-style path as this machine writes it (the engine opens files itself).</summary>

@@ -94,6 +94,11 @@ Namespace Global.System.Data.OleDb
             m_Sqlite = Nothing
         End Sub
 
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            If disposing Then Close()
+            MyBase.Dispose(disposing)
+        End Sub
+
         Public Overrides Sub ChangeDatabase(ByVal databaseName As String)
             Throw New NotSupportedException()
         End Sub

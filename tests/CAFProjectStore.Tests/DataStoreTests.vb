@@ -34,7 +34,9 @@ Public Class DataStoreTests
     <Fact>
     Public Sub UpgradeDatabaseTo2016Int_BringsOlderStoreToCurrentVersion()
         Using t As New TestStore()
-            ' Make the store what a 2.2.5 store was: no 2016 forms, no IsDemo flag on companies.
+            ' Make the store what a 2.2.5 store was: no 2016 forms, no custom role forms (the
+            ' upgrade flags two), no IsDemo flag on companies.
+            t.Store.ExecuteScalar("UPDATE [Role Forms] SET IsCustom = 0")
             t.Store.ExecuteScalar("DELETE FROM [Forms] WHERE [FormOfContractType] LIKE '% 16'")
             t.Store.ExecuteScalar("ALTER TABLE [Companies] DROP COLUMN [IsDemo]")
             t.Store.ExecuteScalar("UPDATE [Admin] SET [Version Number] = '2.2.5'")

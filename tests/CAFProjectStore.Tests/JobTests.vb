@@ -24,10 +24,12 @@ Public Class JobTests
             Dim p As CaltaDor.ProjectType = t.Store.CheckOutProject(id, "anna", "pc1")
             Assert.Equal(id, p.GetProjectID.ToString)
             Dim holder As String = ""
-            Assert.True(t.Store.IsProjectCheckedOut(id, "anna"))
-            Assert.True(t.Store.IsProjectCheckedOut(id, "bob", holder))
-            t.Store.UndoCheckoutProject(id)
+            ' Checked out is reported to anyone but the holder.
             Assert.False(t.Store.IsProjectCheckedOut(id, "anna"))
+            Assert.True(t.Store.IsProjectCheckedOut(id, "bob", holder))
+            Assert.Equal("anna", holder)
+            t.Store.UndoCheckoutProject(id)
+            Assert.False(t.Store.IsProjectCheckedOut(id, "bob"))
         End Using
     End Sub
 

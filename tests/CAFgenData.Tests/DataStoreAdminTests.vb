@@ -1,0 +1,125 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Altova.Types
+Imports Xunit
+Imports CAFgenData
+Imports CAFgenData.modDatabase
+
+''' <summary>
+''' CAFgenData over a data store made by ProjectStore: the lock listing and lock removal and the
+''' compact and repair that ValraTor offers, and the company vCard sync TelmeVik does.
+''' </summary>
+Public Class DataStoreAdminTests
+    Implements IDisposable
+
+    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "cagen-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly m_Path As String
+    Private ReadOnly m_Store As New CAFProjectStore.ProjectStore()
+    Private ReadOnly m_Conn As New clsDatabaseConnection()
+
+    Public Sub New()
+        Directory.CreateDirectory(m_Folder)
+        m_Path = Path.Combine(m_Folder, "CAFtab.cadb")
+        Dim issuer As New CaltaDor.ContactType()
+        issuer.AddGlobalID(New SchemaString(Guid.NewGuid().ToString()))
+        issuer.AddCompanyName(New SchemaString("Test Practice"))
+        issuer.AddCompanyRole(New CaltaDor.Role("Architect"))
+        m_Store.CreateNewDatabase(m_Path, issuer)
+        m_Store.Connect(m_Path)
+        m_Store.GetProjects(CAFProjectStore.ProjectStore.JobType.Normal)
+    End Sub
+
+    Private Sub OpenAsValraTor()
+        m_Conn.ConnectionString = GetStandardConnectionString(m_Path)
+        m_Conn.Connect()
+        Assert.Equal(clsDatabaseConnection.dbConnectionState.Connected, m_Conn.ConnectionState)
+    End Sub
+
+    Private Function NewJobId(Optional ByVal notes As String = "") As String
+        Dim p As New CaltaDor.ProjectType()
+        Dim contract As New CaltaDor.ContractType2()
+        Dim works As New CaltaDor.ContactType()
+        p.AddProjectID(New SchemaString(Guid.NewGuid().ToString()))
+        contract.AddReference(New SchemaString("R1"))
+        contract.AddLastEdited(New SchemaDateTime(Now.ToLongTimeString))
+        works.AddCompanyName(New SchemaString("Works"))
+        works.AddNotes(New SchemaString(notes))
+        contract.AddWorks(works)
+        p.AddContract(contract)
+        m_Store.CreateNewJob(p)
+        Return p.GetProjectID.ToString
+    End Function
+
+    <Fact>
+    Public Sub RecordLocks_AreListedAndRemoved()
+        Dim id As String = NewJobId()
+        m_Store.CheckOutProject(id, "anna", "pc1")
+        OpenAsValraTor()
+
+        Dim locks As Microsoft.VisualBasic.Collection = GetRecordLockListing(m_Conn)
+        Assert.Equal(1, locks.Count)
+        Dim lock As DBLockListing = CType(locks(1), DBLockListing)
+        Assert.Equal(id, lock.ID)
+        Assert.Equal("anna", lock.LockedBy)
+        Assert.Equal("pc1", lock.MachineID)
+
+        DeleteLockOnProject(m_Conn, id)
+        Assert.Equal(0, GetRecordLockListing(m_Conn).Count)
+        Assert.False(m_Store.IsProjectCheckedOut(id, "bob"))
+    End Sub
+
+    <Fact>
+    Public Sub CompactAndRepairDatabase_ReplacesStoreWithCompactedCopy()
+        Dim id As String = NewJobId()
+        ' A large job deleted leaves free space in the file for compaction to give back.
+        m_Store.DeleteJob(NewJobId(New String("x"c, 200000)))
+        m_Store.Disconnect()
+        Dim sizeBefore As Long = New FileInfo(m_Path).Length
+        ' The routine reports its result in a message box; close it when it shows.
+        Dim closer As New Timer() With {.Interval = 200}
+        AddHandler closer.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                        f.Close()
+                                    Next
+                                End Sub
+        closer.Start()
+        CompactAndRepairDatabase(m_Path, m_Path)
+        closer.Stop()
+
+        Assert.False(File.Exists(m_Path & "CAR"))
+        Assert.True(New FileInfo(m_Path).Length < sizeBefore, "compacted: " & sizeBefore & " -> " & New FileInfo(m_Path).Length)
+        m_Store.Connect(m_Path)
+        Assert.Equal(id, m_Store.GetProject(id).GetProjectID.ToString)
+    End Sub
+
+    <Fact>
+    Public Sub SetCompanyVCardDetails_AddsVCardFieldsToCompany()
+        OpenAsValraTor()
+        Dim company As New CaltaDor.ContactType()
+        Dim id As String = Guid.NewGuid().ToString()
+        company.AddGlobalID(New SchemaString(id))
+        company.AddCompanyName(New SchemaString("Builders Ltd"))
+        company.AddCompanyRole(New CaltaDor.Role("Contractor"))
+        company.AddContactName(New SchemaString("Jo Smith"))
+
+        Dim card As CaltaDor.ContactType = SetCompanyVCardDetails(m_Conn, company)
+        m_Store.UpdateCompany(card, False)
+
+        Assert.Equal(id, card.GetUID.ToString)
+        Assert.Equal("Builders Ltd", card.GetORG.GetOrgname.ToString)
+        Assert.Equal("Contractor", card.GetROLE.ToString)
+        Assert.Equal("Jo Smith", card.GetNAME.ToString)
+        Dim all As CaltaDor.CaltaDorType = GetAllCompaniesFromDBAsNBSVCard(m_Conn)
+        Assert.Equal(2, all.GetCompanyCount)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_Conn.Disconnect()
+        m_Store.Disconnect()
+        m_Store.Dispose()
+        Try
+            Directory.Delete(m_Folder, True)
+        Catch
+        End Try
+    End Sub
+End Class
