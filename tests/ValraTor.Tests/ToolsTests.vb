@@ -132,4 +132,32 @@ Public Class ToolsTests
                      {saved.UseServer, saved.Address, saved.Port, saved.UseBasicAuth, saved.UserName, frmMain.SimpleCrypt(saved.Password)})
     End Sub
 
+    <Fact>
+    Public Sub LanSettings_TestConnection()
+        ' The service address (My.Settings, this machine) on a free port, where the stand-in answers.
+        Dim intPort As Integer = FreePort()
+        Dim settings As Configuration.ApplicationSettingsBase = GetType(frmMain).Assembly.GetType("ValraTor.My.MySettings").GetProperty("Default").GetValue(Nothing)
+        settings("ValraTor_VersionUpdateCheck_Service") = "http://127.0.0.1:" & intPort & "/Service.asmx"
+
+        SetSavedStore(NewStore())
+        Dim f As frmMain = OpenMain()
+        ClickTab(f, "lblLANsettings")
+        Ctl(Of CheckBox)(f, "chbUseProxy").Checked = True
+        Ctl(Of TextBox)(f, "txtProxyAddress").Text = "127.0.0.1"
+        Ctl(Of TextBox)(f, "txtProxyPort").Text = "3128"
+        Ctl(Of RadioButton)(f, "rdbIntegrated").Checked = True
+        Using server As New VersionServer(intPort, IO.Path.Combine(IO.Path.GetDirectoryName(GetType(VersionServer).Assembly.Location), "versions.xml")),
+              answer As New ModalAnswerer(Sub(w) ModalAnswerer.Press(w, "OK"))
+            Ctl(Of Button)(f, "cmdTest").PerformClick()
+            Assert.Equal("QUAVOVEX Contract Administrator: Connection test succeeded", Assert.Single(answer.Seen))
+        End Using
+        ' Nothing listens any more.
+        Using answer As New ModalAnswerer(Sub(w) ModalAnswerer.Press(w, "OK"))
+            Ctl(Of Button)(f, "cmdTest").PerformClick()
+            Assert.Equal("QUAVOVEX Contract Administrator: Unable to connect to remote server.", Assert.Single(answer.Seen))
+        End Using
+        Assert.Equal("Test Connection", Ctl(Of Button)(f, "cmdTest").Text)
+        f.Close()
+    End Sub
+
 End Class
