@@ -27,7 +27,7 @@ Public Class frmEditorClerkOfWorks
 #Region "Form Level Methods"
     <CLSCompliant(False)> _
     Public Sub New(ByVal form As CaltaDor.ClerkOfWorksDirectionType,
-                   ByVal formType As FormType, ByVal contract As CaltaDor.ContractType, ByVal objCP As ColourPalette, ByVal ps As ProjectStore)
+                   ByVal formType As modPublicValues.FormType, ByVal contract As CaltaDor.ContractType, ByVal objCP As ColourPalette, ByVal ps As ProjectStore)
 
         ' This call is required by the Windows Form Designer.
         InitializeComponent()

@@ -13,7 +13,7 @@ Public Class frmEditorExtensionOfTime16
 #Region "Constructor"
     <CLSCompliant(False)> _
     Public Sub New(ByVal form As RevisionToCompletionDateType, _
-                   ByVal formType As FormType, _
+                   ByVal formType As CAFgenConsts.modPublicValues.FormType, _
                    ByVal contract As ContractType, _
                    ByVal objCP As SynoNia.ColourPalette, _
                    ByVal isMW As Boolean, _
@@ -46,7 +46,7 @@ Public Class frmEditorExtensionOfTime16
 #End Region
 #Region "Fields"
     Private m_clsData As clsCAFgenData
-    Private m_enuFormType As FormType
+    Private m_enuFormType As CAFgenConsts.modPublicValues.FormType
     Private m_objCP As SynoNia.ColourPalette
     Private m_isMW As Boolean
     Private m_lbxSectionList As ListBox

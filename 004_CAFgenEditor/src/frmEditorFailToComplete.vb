@@ -20,7 +20,7 @@ Public Class frmEditorFailToComplete
 #Region " Constructors "
 
 	<CLSCompliant(False)>
-	Public Sub New(ByVal form As FailureToCompleteNSCWorksType, ByVal formType As FormType,
+	Public Sub New(ByVal form As FailureToCompleteNSCWorksType, ByVal formType As CAFgenConsts.modPublicValues.FormType,
 				   ByVal contract As ContractType, ByVal ps As ProjectStore, ByVal objCP As ColourPalette)
 
 		' This call is required by the Windows Form Designer.
@@ -56,7 +56,7 @@ Public Class frmEditorFailToComplete
 	Private m_clsData As clsCAFgenData
 	Private m_colDirection As Collection
 
-	Private m_enuFormType As FormType
+	Private m_enuFormType As CAFgenConsts.modPublicValues.FormType
 
 	Private m_bIsDirty As Boolean = True					' We are dirty by default so that when 
 	' we initialise the data on Me and all

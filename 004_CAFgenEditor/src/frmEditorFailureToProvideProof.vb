@@ -35,14 +35,14 @@ Public Class frmEditorFailureToProvideProof
     Private m_objCurrentActivatedDirection As ucClerkOfWorksDirection
 
     'form type
-    Private m_enuFormType As FormType
+    Private m_enuFormType As CAFgenConsts.modPublicValues.FormType
 
     'colour pallete
     Private m_objCP As ColourPalette
 
     Private WithEvents m_ProjectStore As CAFProjectStore.ProjectStore
 
-    <CLSCompliant(False)> Public Sub New(ByVal form As FailureToProvideProofOfPaymentToNSCType, ByVal formType As FormType, ByVal contract As ContractType, ByVal ps As CAFProjectStore.ProjectStore, ByVal objCP As ColourPalette)
+    <CLSCompliant(False)> Public Sub New(ByVal form As FailureToProvideProofOfPaymentToNSCType, ByVal formType As CAFgenConsts.modPublicValues.FormType, ByVal contract As ContractType, ByVal ps As CAFProjectStore.ProjectStore, ByVal objCP As ColourPalette)
         MyBase.New()
 
         'This call is required by the Windows Form Designer.

@@ -11,7 +11,7 @@ Public Class frmEditorFinalCertificateIFC
 
 #Region "DECLARATION"
   Private m_clsData As clsCAFgenData
-       Private m_enuFormType As FormType
+       Private m_enuFormType As CAFgenConsts.modPublicValues.FormType
     Private m_objCP As ColourPalette
 
     ' Holds the contract.
@@ -27,7 +27,7 @@ Public Class frmEditorFinalCertificateIFC
     ''' <param name="form">form data for the final certificate to display</param>
     ''' 
     <CLSCompliant(False)>
-    Public Sub New(ByVal form As FinalCertificateType, ByVal formType As FormType, ByVal contract As ContractType, ByVal objCP As ColourPalette, ByVal ps As ProjectStore)
+    Public Sub New(ByVal form As FinalCertificateType, ByVal formType As CAFgenConsts.modPublicValues.FormType, ByVal contract As ContractType, ByVal objCP As ColourPalette, ByVal ps As ProjectStore)
         MyBase.New()
         InitializeComponent()
         m_objCP = objCP

@@ -9,7 +9,7 @@ Imports CAFProjectStore
 Public Class frmEditorFinalCertificateMW16
     Public Event Dirty()
     Private m_clsData As clsCAFgenData
-    Private m_enuFormType As FormType
+    Private m_enuFormType As CAFgenConsts.modPublicValues.FormType
     Private m_objContract As ContractType
     Private m_objCP As ColourPalette
     Private m_blnIsVATApplied As Boolean = False
@@ -17,7 +17,7 @@ Public Class frmEditorFinalCertificateMW16
 
 #Region " Constructor"
     <System.CLSCompliant(False)> _
-    Public Sub New(ByVal form As FinalCertificateType, ByVal formType As FormType, ByVal contract As ContractType, ByVal objCP As ColourPalette, ByVal ps As ProjectStore)
+    Public Sub New(ByVal form As FinalCertificateType, ByVal formType As CAFgenConsts.modPublicValues.FormType, ByVal contract As ContractType, ByVal objCP As ColourPalette, ByVal ps As ProjectStore)
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
 

@@ -22,6 +22,7 @@ Imports System.Runtime.InteropServices
 
 Partial Public Class frmEditorInstruction
     Inherits System.Windows.Forms.Form
+    Implements iCAFGenEditor
 
 #Region " constructor "
 

@@ -138,7 +138,7 @@ Public Class frmEditorInterimDB16
             RecalculateSum()
         End If
     End Sub
-    Private Sub SetIsPeriodic(formType As FormType, StageorPeriodic As Boolean, strFormRevision As String)
+    Private Sub SetIsPeriodic(formType As modPublicValues.FormType, StageorPeriodic As Boolean, strFormRevision As String)
         If formType = modPublicValues.FormType.PaymentNoticeDB16 Then
 
             If StageorPeriodic = True Then

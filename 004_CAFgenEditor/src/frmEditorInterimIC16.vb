@@ -12,7 +12,7 @@ Imports CAFProjectStore
 Public Class frmEditorInterimIC16
     Private m_clsData As clsCAFgenData
     Private m_colAIItem As Collection
-    Private m_enuFormType As FormType
+    Private m_enuFormType As CAFgenConsts.modPublicValues.FormType
     Private m_objCP As SynoNia.ColourPalette
     Private m_frmReimburse As frmEditorReimburseIFC
     Private m_objContract As ContractType
@@ -25,7 +25,7 @@ Public Class frmEditorInterimIC16
     Private WithEvents m_ProjectStore As ProjectStore
 
     <CLSCompliant(False)>
-    Public Sub New(ByVal form As InterimCertificateType, ByVal formType As FormType, ByVal contract As ContractType, ByVal objCP As SynoNia.ColourPalette, ByVal ps As ProjectStore)
+    Public Sub New(ByVal form As InterimCertificateType, ByVal formType As CAFgenConsts.modPublicValues.FormType, ByVal contract As ContractType, ByVal objCP As SynoNia.ColourPalette, ByVal ps As ProjectStore)
 
         ' This call is required by the designer.
         InitializeComponent()

@@ -26,7 +26,7 @@ Public Class frmEditorInterimIFC
     ''' from them.
     ''' </summary>
     <CLSCompliant(False)>
-    Public Sub New(ByVal form As CaltaDor.InterimCertificateType, ByVal formType As FormType, ByVal contract As CaltaDor.ContractType, ByVal objCP As ColourPalette, ByVal ps As CAFProjectStore.ProjectStore)
+    Public Sub New(ByVal form As CaltaDor.InterimCertificateType, ByVal formType As CAFgenConsts.modPublicValues.FormType, ByVal contract As CaltaDor.ContractType, ByVal objCP As ColourPalette, ByVal ps As CAFProjectStore.ProjectStore)
 
         ' This call is required by the Windows Form Designer.
         InitializeComponent()

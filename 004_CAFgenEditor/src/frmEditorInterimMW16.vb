@@ -9,7 +9,7 @@ Imports CAFgenEditor.modPublicMethods
 
 Public Class frmEditorInterimMW16
     <CLSCompliant(False)>
-    Public Sub New(ByVal form As InterimCertificateType, ByVal formType As FormType, ByVal contract As ContractType, ByVal objCP As SynoNia.ColourPalette, ByVal ps As ProjectStore)
+    Public Sub New(ByVal form As InterimCertificateType, ByVal formType As modPublicValues.FormType, ByVal contract As ContractType, ByVal objCP As SynoNia.ColourPalette, ByVal ps As ProjectStore)
 
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
@@ -35,7 +35,7 @@ Public Class frmEditorInterimMW16
     Public Event Dirty()
     Public Event pnlMainHeightChange(ByVal height As Integer)
     Private m_clsData As clsCAFgenData
-    Private m_enuFormType As FormType
+    Private m_enuFormType As modPublicValues.FormType
     Private m_objCP As ColourPalette
     Private m_blnHasVAT As Boolean
     Private m_blnIsRetentionManual As Boolean

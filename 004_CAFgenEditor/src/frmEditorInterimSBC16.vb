@@ -8,7 +8,7 @@ Public Class frmEditorInterimSBC16
 #Region "Member Variables/Properties"
 	Private m_objContract As ContractType
 	Private m_clsData As clsCAFgenData
-	Private m_enuFormType As FormType
+	Private m_enuFormType As modPublicValues.FormType
 	Private m_objCP As SynoNia.ColourPalette
 
     Public Event Dirty()

@@ -11,12 +11,12 @@ Imports CAFProjectStore
 ''' Option Compare Text, every "=" and "&lt;&gt;" string test in this file, including role names and
 ''' "DB 05", ignores case.
 ''' </summary>
-Public Class frmEditorJobTeam
-    Private Enum WhichContactObject
+Public Enum WhichContactObject
         Issuer
         Employer
         Contractor
     End Enum
+Public Class frmEditorJobTeam
 
     Private WithEvents m_ProjectStore As ProjectStore
     Private m_objCurrentPickControl As CAFgen_Button

@@ -10,7 +10,7 @@ Imports CAFProjectStore
 Public Class frmEditorMakingGoodDefectsMW
     Public Event Dirty()
     Private m_clsData As clsCAFgenData
-    Private m_enuFormType As FormType
+    Private m_enuFormType As modPublicValues.FormType
     Private m_objCP As SynoNia.ColourPalette
     Private m_isJCT As Boolean
 
@@ -18,7 +18,7 @@ Public Class frmEditorMakingGoodDefectsMW
 
     <CLSCompliant(False)> _
     Public Sub New(ByVal form As CaltaDor.CertificateOfCompletionOfMakingGoodDefectsType, _
-                   ByVal formType As FormType, _
+                   ByVal formType As modPublicValues.FormType, _
                    ByVal contract As CaltaDor.ContractType, _
                    ByVal objCP As ColourPalette, ps As ProjectStore)
 

@@ -16,7 +16,7 @@ Public Class frmEditorMakingGoodDefectsMW16
 
         Private m_clsData As clsCAFgenData
 
-    Private m_enuFormType As FormType
+    Private m_enuFormType As CAFgenConsts.modPublicValues.FormType
 
     Private m_objCP As ColourPalette
 
@@ -25,7 +25,7 @@ Public Class frmEditorMakingGoodDefectsMW16
         Private WithEvents m_ProjectStore As ProjectStore
 
         <CLSCompliantAttribute(False)>
-        Public Sub New(ByVal form As CertificateOfCompletionOfMakingGoodDefectsType, ByVal formType As FormType, ByVal contract As ContractType, ByVal objCP As ColourPalette, ByVal ps As ProjectStore)
+        Public Sub New(ByVal form As CertificateOfCompletionOfMakingGoodDefectsType, ByVal formType As CAFgenConsts.modPublicValues.FormType, ByVal contract As ContractType, ByVal objCP As ColourPalette, ByVal ps As ProjectStore)
 
 
             '

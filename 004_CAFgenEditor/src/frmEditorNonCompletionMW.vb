@@ -10,7 +10,7 @@ Imports Altova
 Public Class frmEditorNonCompletionMW
     Event Dirty()
     Private m_clsData As clsCAFgenData
-    Private m_enuFormType As FormType
+    Private m_enuFormType As CAFgenConsts.modPublicValues.FormType
     Private m_objCP As ColourPalette
     Private WithEvents m_ProjectStore As CAFProjectStore.ProjectStore
 
@@ -20,7 +20,7 @@ Public Class frmEditorNonCompletionMW
     ''' <param name="form">The certificate of non-completion object</param>
     ''' <param name="formType">The formtype of the forms.  required so that the title on the form can be derived</param>
     ''' <param name="objCP">The colourpalette to be used in loading the form theme</param>
-    <CLSCompliant(False)> Public Sub New(ByVal form As CertificateOfNonCompletionType, ByVal formType As FormType, ByVal contract As ContractType, ByVal objCP As ColourPalette, ByVal ps As CAFProjectStore.ProjectStore)
+    <CLSCompliant(False)> Public Sub New(ByVal form As CertificateOfNonCompletionType, ByVal formType As CAFgenConsts.modPublicValues.FormType, ByVal contract As ContractType, ByVal objCP As ColourPalette, ByVal ps As CAFProjectStore.ProjectStore)
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
 

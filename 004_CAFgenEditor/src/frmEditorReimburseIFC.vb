@@ -19,14 +19,14 @@ Public Class frmEditorReimburseIFC
     Private m_colAIItem As Collection = New Collection
     Private m_objCP As ColourPalette
     Private m_objCurrentActivatedItem As ReimbursementRecord
-    Private m_enuFormType As FormType
+    Private m_enuFormType As CAFgenConsts.modPublicValues.FormType
     Private m_blnHasNullValues As Boolean
 #End Region
 
 #Region "Public Constructor"
     <CLSCompliant(False)>
     Public Sub New(ByVal form As StatementOfReimbursementType, _
-                   ByVal formType As FormType, _
+                   ByVal formType As CAFgenConsts.modPublicValues.FormType, _
                    ByVal contract As ContractType, _
                    ByVal ps As ProjectStore, _
                    ByVal objCP As ColourPalette)

@@ -16,7 +16,7 @@ Public Class frmEditorReimburseJCT
   Private m_colItem As New Collection
   Private m_objCP As ColourPalette
   Private m_objCurrentActivatedItem As ReimbursementItem
-  Private m_enuFormType As FormType
+  Private m_enuFormType As modPublicValues.FormType
   Private m_strExistingNSC() As String
   Private m_strAllContractors() As String
   'note: if there is a null value in the form a text on the pdf export should quickly inform 

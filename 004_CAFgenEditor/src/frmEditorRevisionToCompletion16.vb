@@ -16,7 +16,7 @@ Public Class frmEditorRevisionToCompletion16
     Public Event Dirty()
     Private m_clsData As clsCAFgenData
 
-    Private m_enuFormType As FormType
+    Private m_enuFormType As modPublicValues.FormType
     Private m_objCP As ColourPalette
 
     Private m_fsWorks As New Collection
@@ -38,7 +38,7 @@ Public Class frmEditorRevisionToCompletion16
     Private m_blnIsIssued As Boolean
 
     <CLSCompliant(False)>
-    Public Sub New(form As Object, formType As FormType, contract As ContractType, objCP As ColourPalette, ps As CAFProjectStore.ProjectStore)
+    Public Sub New(form As Object, formType As modPublicValues.FormType, contract As ContractType, objCP As ColourPalette, ps As CAFProjectStore.ProjectStore)
         MyBase.New()
 
         InitializeComponent()

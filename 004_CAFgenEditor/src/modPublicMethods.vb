@@ -659,7 +659,7 @@ Module modPublicMethods
     ''' <returns>Return instance of form</returns>
     ''' <remarks></remarks>
     Public Function FindPaymentForm(ByVal objContract As ContractType, _
-                                    ByVal enFormType As FormType, _
+                                    ByVal enFormType As CAFgenConsts.modPublicValues.FormType, _
                                     ByVal intSeqNo As Integer) As Object
         Try
             Dim i As Integer
