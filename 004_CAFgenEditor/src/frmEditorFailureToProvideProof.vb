@@ -164,7 +164,7 @@ Public Class frmEditorFailureToProvideProof
         With UcFailProofBody1
             If .CertificateNo <> "-" Then
                 'get the ior
-                objNSCPaymentCert = FindPaymentForm(m_objContract, FormType.Retention, CInt(.CertificateNo))
+                objNSCPaymentCert = FindPaymentForm(m_objContract, CAFgenConsts.modPublicValues.FormType.Retention, CInt(.CertificateNo))
                 'show the cert date
                 .CertificateDate = m_clsData.GetNSCInterimCertDate(CInt(.CertificateNo), clsCAFgenData.DateType.LongDate)
                 'add the nsc amount paid too if possible

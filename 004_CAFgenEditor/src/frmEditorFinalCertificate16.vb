@@ -215,15 +215,15 @@ Public Class frmEditorFinalCertificate16
 
     ' Form types not listed keep the designer text "MW".
     Select Case Me.m_enuFormType
-      Case FormType.FinalCertSBC16
+      Case CAFgenConsts.modPublicValues.FormType.FinalCertSBC16
         Me.FormOfContract.Text = "SBC"
-      Case FormType.FinalCertIC16
+      Case CAFgenConsts.modPublicValues.FormType.FinalCertIC16
         Me.FormOfContract.Text = "IC"
-      Case FormType.FinalCertICD16
+      Case CAFgenConsts.modPublicValues.FormType.FinalCertICD16
         Me.FormOfContract.Text = "ICD"
-      Case FormType.FinalCertSBCSCOT16
+      Case CAFgenConsts.modPublicValues.FormType.FinalCertSBCSCOT16
         Me.FormOfContract.Text = "SBC/SCOT"
-      Case FormType.FinalStatementDB16
+      Case CAFgenConsts.modPublicValues.FormType.FinalStatementDB16
         Me.FormOfContract.Text = "DB"
         With Me.UcPaymentHeader1
           .Heading = "Final Statement"

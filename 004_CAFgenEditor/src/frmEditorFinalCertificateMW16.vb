@@ -118,13 +118,13 @@ Public Class frmEditorFinalCertificateMW16
             .Heading = "Final Certificate"
 
             Select Case m_enuFormType
-                Case FormType.FinalCertMW16
+                Case CAFgenConsts.modPublicValues.FormType.FinalCertMW16
                     FormOfContract.Text = "MW"
-                Case FormType.FinalCertMWD16
+                Case CAFgenConsts.modPublicValues.FormType.FinalCertMWD16
                     FormOfContract.Text = "MWD"
-                Case FormType.FinalCertMWSCOT16
+                Case CAFgenConsts.modPublicValues.FormType.FinalCertMWSCOT16
                     FormOfContract.Text = "MW/SCOT"
-                Case FormType.FinalCertMWDSCOT16
+                Case CAFgenConsts.modPublicValues.FormType.FinalCertMWDSCOT16
                     FormOfContract.Text = "MWD/SCOT"
             End Select
 

@@ -311,40 +311,40 @@ Partial Public Class frmEditorInstruction
 
         Select Case m_enuFormType
 
-            Case FormType.CAInstructionIC05, FormType.CAInstructionICD05, _
-                FormType.CAInstructionMW05, FormType.CAInstructionMWSCOT05, _
-                FormType.CAInstructionMWD05, FormType.CAInstructionMWDSCOT05, _
-                FormType.CAInstructionIC11, _
-                FormType.CAInstructionICD11, _
-                FormType.CAInstructionMW11, _
-                FormType.CAInstructionMWSCOT11, _
-                FormType.CAInstructionMWD11, _
-                FormType.CAInstructionMWDSCOT11, _
-                FormType.ArchitectsInstructionIC05, _
-                FormType.ArchitectsInstructionICD05, _
-                FormType.ArchitectsInstructionMW05, _
-                FormType.ArchitectsInstructionMWSCOT05, _
-                FormType.ArchitectsInstructionMWD05, _
-                FormType.ArchitectsInstructionMWDSCOT05, _
-                FormType.ArchitectsInstructionIC11, _
-                FormType.ArchitectsInstructionICD11, _
-                FormType.ArchitectsInstructionMW11, _
-                FormType.ArchitectsInstructionMWSCOT11, _
-                FormType.ArchitectsInstructionMWD11, _
-                FormType.ArchitectsInstructionMWDSCOT11
+            Case modPublicValues.FormType.CAInstructionIC05, modPublicValues.FormType.CAInstructionICD05, _
+                modPublicValues.FormType.CAInstructionMW05, modPublicValues.FormType.CAInstructionMWSCOT05, _
+                modPublicValues.FormType.CAInstructionMWD05, modPublicValues.FormType.CAInstructionMWDSCOT05, _
+                modPublicValues.FormType.CAInstructionIC11, _
+                modPublicValues.FormType.CAInstructionICD11, _
+                modPublicValues.FormType.CAInstructionMW11, _
+                modPublicValues.FormType.CAInstructionMWSCOT11, _
+                modPublicValues.FormType.CAInstructionMWD11, _
+                modPublicValues.FormType.CAInstructionMWDSCOT11, _
+                modPublicValues.FormType.ArchitectsInstructionIC05, _
+                modPublicValues.FormType.ArchitectsInstructionICD05, _
+                modPublicValues.FormType.ArchitectsInstructionMW05, _
+                modPublicValues.FormType.ArchitectsInstructionMWSCOT05, _
+                modPublicValues.FormType.ArchitectsInstructionMWD05, _
+                modPublicValues.FormType.ArchitectsInstructionMWDSCOT05, _
+                modPublicValues.FormType.ArchitectsInstructionIC11, _
+                modPublicValues.FormType.ArchitectsInstructionICD11, _
+                modPublicValues.FormType.ArchitectsInstructionMW11, _
+                modPublicValues.FormType.ArchitectsInstructionMWSCOT11, _
+                modPublicValues.FormType.ArchitectsInstructionMWD11, _
+                modPublicValues.FormType.ArchitectsInstructionMWDSCOT11
 
                 Me.txtContractSum.Text = m_clsData.GetCurrency & "  Amount of Contract Sum/Tender Price "
 
-            Case FormType.ACAInstructionSBC16, FormType.ACAInstructionSBCSCOT16, _
-                FormType.ACAInstructionIC16, _
-                FormType.ACAInstructionICD16, _
-                FormType.ACAInstructionMW16, _
-                FormType.ACAInstructionMWSCOT16, _
-                FormType.ACAInstructionMWD16, _
-                FormType.ACAInstructionMWDSCOT16, _
-                FormType.InstructionDB05, _
-                FormType.InstructionDB11, _
-                 FormType.InstructionDB16
+            Case modPublicValues.FormType.ACAInstructionSBC16, modPublicValues.FormType.ACAInstructionSBCSCOT16, _
+                modPublicValues.FormType.ACAInstructionIC16, _
+                modPublicValues.FormType.ACAInstructionICD16, _
+                modPublicValues.FormType.ACAInstructionMW16, _
+                modPublicValues.FormType.ACAInstructionMWSCOT16, _
+                modPublicValues.FormType.ACAInstructionMWD16, _
+                modPublicValues.FormType.ACAInstructionMWDSCOT16, _
+                modPublicValues.FormType.InstructionDB05, _
+                modPublicValues.FormType.InstructionDB11, _
+                 modPublicValues.FormType.InstructionDB16
 
                 Me.txtContractSum.Text = m_clsData.GetCurrency & "  Amount of Contract Sum/Tender Price "
                 lblSubtotal.Visible = False
@@ -359,28 +359,28 @@ Partial Public Class frmEditorInstruction
 
                 Select Case m_enuFormType
 
-                    Case FormType.ACAInstructionSBC16
+                    Case modPublicValues.FormType.ACAInstructionSBC16
                         strTerms &= CAFgenConsts.modPublicMethods.FixedWidth("SBC", 20)
 
-                    Case FormType.ACAInstructionIC16
+                    Case modPublicValues.FormType.ACAInstructionIC16
                         strTerms &= CAFgenConsts.modPublicMethods.FixedWidth("IC", 20)
 
-                    Case FormType.ACAInstructionICD16
+                    Case modPublicValues.FormType.ACAInstructionICD16
                         strTerms &= CAFgenConsts.modPublicMethods.FixedWidth("ICD", 20)
 
-                    Case FormType.ACAInstructionMW16
+                    Case modPublicValues.FormType.ACAInstructionMW16
                         strTerms &= CAFgenConsts.modPublicMethods.FixedWidth("MW", 20)
 
-                    Case FormType.ACAInstructionMWD16
+                    Case modPublicValues.FormType.ACAInstructionMWD16
                         strTerms &= CAFgenConsts.modPublicMethods.FixedWidth("MWD", 20)
 
-                    Case FormType.ACAInstructionMWSCOT16
+                    Case modPublicValues.FormType.ACAInstructionMWSCOT16
                         strTerms &= CAFgenConsts.modPublicMethods.FixedWidth("MW/SCOT", 20)
 
-                    Case FormType.ACAInstructionMWDSCOT16
+                    Case modPublicValues.FormType.ACAInstructionMWDSCOT16
                         strTerms &= CAFgenConsts.modPublicMethods.FixedWidth("MWD/SCOT", 20)
 
-                    Case FormType.InstructionDB05, FormType.InstructionDB11, FormType.InstructionDB16
+                    Case modPublicValues.FormType.InstructionDB05, modPublicValues.FormType.InstructionDB11, modPublicValues.FormType.InstructionDB16
                         strTerms &= CAFgenConsts.modPublicMethods.FixedWidth("DB", 20)
                         txtFooterNote.Text = "For DB16 Contracts"
 
@@ -391,7 +391,7 @@ Partial Public Class frmEditorInstruction
                         txtContractSum.Text = m_clsData.GetCurrency & "  Amount of Contract Sum/Tender Price "
                     ' The SBCa terms line gets no contract abbreviation, only the prefix and
                     ' the contract date.
-                    Case FormType.ACAInstructionSBCSCOT16
+                    Case modPublicValues.FormType.ACAInstructionSBCSCOT16
                         'do nothing
 
                 End Select
@@ -400,7 +400,7 @@ Partial Public Class frmEditorInstruction
                 strTerms = strTerms & "Building contract dated " & m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
                 lblTerms.Text = strTerms
 
-            Case FormType.ArchitectsInstructionOther
+            Case modPublicValues.FormType.ArchitectsInstructionOther
 
                 ' The generic instruction has no distribution panel and uses employer's agent
                 ' wording in the captions.
@@ -421,10 +421,10 @@ Partial Public Class frmEditorInstruction
                     .Text = "Under the terms of the above-mentioned Contract, the following instruction is issued:"
                 End With
 
-            Case FormType.CAInstructionJCT, FormType.CAInstructionSBC05, FormType.CAInstructionSBCSCOT05, FormType.CAInstructionIFC, _
-                FormType.CAInstructionMW, FormType.CAInstruction80, FormType.CAInstructionSBC11, FormType.CAInstructionSBCSCOT11, _
-                FormType.ArchitectsInstructionJCT, FormType.ArchitectsInstructionSBC05, FormType.ArchitectsInstructionSBCSCOT05, FormType.ArchitectsInstructionIFC, _
-                FormType.ArchitectsInstructionMW, FormType.ArchitectsInstruction80, FormType.ArchitectsInstructionSBC11, FormType.ArchitectsInstructionSBCSCOT11
+            Case modPublicValues.FormType.CAInstructionJCT, modPublicValues.FormType.CAInstructionSBC05, modPublicValues.FormType.CAInstructionSBCSCOT05, modPublicValues.FormType.CAInstructionIFC, _
+                modPublicValues.FormType.CAInstructionMW, modPublicValues.FormType.CAInstruction80, modPublicValues.FormType.CAInstructionSBC11, modPublicValues.FormType.CAInstructionSBCSCOT11, _
+                modPublicValues.FormType.ArchitectsInstructionJCT, modPublicValues.FormType.ArchitectsInstructionSBC05, modPublicValues.FormType.ArchitectsInstructionSBCSCOT05, modPublicValues.FormType.ArchitectsInstructionIFC, _
+                modPublicValues.FormType.ArchitectsInstructionMW, modPublicValues.FormType.ArchitectsInstruction80, modPublicValues.FormType.ArchitectsInstructionSBC11, modPublicValues.FormType.ArchitectsInstructionSBCSCOT11
 
                 'do nothing
 

@@ -598,15 +598,15 @@ Partial Public Class frmEditorInstruction
         Select Case m_enuFormType
 
             ' 809A forms
-            Case FormType.ArchitectsInstructionJCT
+            Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionJCT
                 Me.txtFooterNote.Text = "F809A     for JCT 98"
-            Case FormType.ArchitectsInstructionSBC05, FormType.ArchitectsInstructionSBC11, FormType.ArchitectsInstructionSBCSCOT05, FormType.ArchitectsInstructionSBCSCOT11
+            Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionSBC05, CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionSBC11, CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionSBCSCOT05, CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionSBCSCOT11
                 ' In a "2011" version the form code is replaced by ten spaces. "F809A" plus five
                 ' spaces is also ten characters, so the "for ..." text starts in the same column
                 ' either way.
                 If strVersion <> "2011" Then
                     ' Left aligned for this version
-                    If m_enuFormType = FormType.ArchitectsInstructionSBCSCOT05 OrElse m_enuFormType = FormType.ArchitectsInstructionSBCSCOT11 Then
+                    If m_enuFormType = CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionSBCSCOT05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionSBCSCOT11 Then
                         Me.txtFooterNote.Text = "F809A     for SBC/SCOT 05"
                         Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2007"
                     Else
@@ -614,7 +614,7 @@ Partial Public Class frmEditorInstruction
                         Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
                     End If
                 Else
-                    If m_enuFormType = FormType.ArchitectsInstructionSBCSCOT05 OrElse m_enuFormType = FormType.ArchitectsInstructionSBCSCOT11 Then
+                    If m_enuFormType = CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionSBCSCOT05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionSBCSCOT11 Then
                         Me.txtFooterNote.Text = "          for SBC/SCOT   "
                     Else
                         Me.txtFooterNote.Text = "          for SBC   "
@@ -627,20 +627,20 @@ Partial Public Class frmEditorInstruction
                 Me.chkSupervisor.Location = New Point(87, 69)
                 Me.chkEmpty3.Visible = True
 
-            Case FormType.ArchitectsInstructionOther
+            Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionOther
                 Me.txtFooterNote.Text = "G509A     for " & m_objContract.GetContractForm().GetGenericContractName().ToString
 
                 Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
                 Me.chkSubContractors.Visible = False
                 Me.chkSupervisor.Location = New Point(87, 69)
                 Me.chkEmpty3.Visible = True
-            Case FormType.ArchitectsInstructionIFC
+            Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionIFC
                 Me.txtFooterNote.Text = "F809B     for IFC 98"
 
                 ' 809C forms 
-            Case FormType.ArchitectsInstructionMW
+            Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMW
                 Me.txtFooterNote.Text = "F809C     for MW 98"
-            Case FormType.ArchitectsInstructionMW05, FormType.ArchitectsInstructionMW11
+            Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMW05, CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMW11
                 If strVersion <> "2011" Then
                     ' Left aligned for this version
                     Me.txtFooterNote.Text = "F509C     for MW 05"
@@ -651,7 +651,7 @@ Partial Public Class frmEditorInstruction
                 Me.chkSubContractors.Visible = False
                 Me.chkSupervisor.Location = New Point(87, 69)
                 Me.chkEmpty3.Visible = True
-            Case FormType.ArchitectsInstructionMWD05, FormType.ArchitectsInstructionMWD11
+            Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMWD05, CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMWD11
                 If strVersion <> "2011" Then
                     ' Left aligned for this version
                     Me.txtFooterNote.Text = "F509C     for MWD 05"
@@ -662,7 +662,7 @@ Partial Public Class frmEditorInstruction
                 Me.chkSubContractors.Visible = False
                 Me.chkSupervisor.Location = New Point(87, 69)
                 Me.chkEmpty3.Visible = True
-            Case FormType.ArchitectsInstructionMWSCOT05, FormType.ArchitectsInstructionMWSCOT11
+            Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMWSCOT05, CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMWSCOT11
                 If strVersion <> "2011" Then
                     ' Left aligned for this version
                     Me.txtFooterNote.Text = "F809C     for MW/SCOT 05"
@@ -673,7 +673,7 @@ Partial Public Class frmEditorInstruction
                 Me.chkSubContractors.Visible = False
                 Me.chkSupervisor.Location = New Point(87, 69)
                 Me.chkEmpty3.Visible = True
-            Case FormType.ArchitectsInstructionMWDSCOT05, FormType.ArchitectsInstructionMWDSCOT11
+            Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMWDSCOT05, CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMWDSCOT11
                 If strVersion <> "2011" Then
                     ' Left aligned for this version
                     Me.txtFooterNote.Text = "F809C     for MWD/SCOT 05"
@@ -687,7 +687,7 @@ Partial Public Class frmEditorInstruction
                 Me.chkEmpty3.Visible = True
 
                 ' 809B forms
-            Case FormType.ArchitectsInstructionIC05, FormType.ArchitectsInstructionIC11
+            Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionIC05, CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionIC11
                 If strVersion <> "2011" Then
                     ' Left aligned for this version
                     Me.txtFooterNote.Text = "F509B     for IC 05"
@@ -698,7 +698,7 @@ Partial Public Class frmEditorInstruction
                 Me.chkSubContractors.Visible = False
                 Me.chkSupervisor.Location = New Point(87, 69)
                 Me.chkEmpty3.Visible = True
-            Case FormType.ArchitectsInstructionICD05, FormType.ArchitectsInstructionICD11
+            Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionICD05, CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionICD11
                 If strVersion <> "2011" Then
                     ' Left aligned for this version
                     Me.txtFooterNote.Text = "F509B     for ICD 05"
@@ -711,14 +711,14 @@ Partial Public Class frmEditorInstruction
                 Me.chkEmpty3.Visible = True
 
                 ' 821X forms
-            Case FormType.CAInstructionJCT
+            Case CAFgenConsts.modPublicValues.FormType.CAInstructionJCT
                 Me.txtFooterNote.Text = "F821A     for JCT 98"
-            Case FormType.CAInstructionIFC
+            Case CAFgenConsts.modPublicValues.FormType.CAInstructionIFC
                 Me.txtFooterNote.Text = "F821B     for IFC 98"
 
-            Case FormType.CAInstructionMW
+            Case CAFgenConsts.modPublicValues.FormType.CAInstructionMW
                 Me.txtFooterNote.Text = "F821C     for MW 98"
-            Case FormType.CAInstructionMW05, FormType.CAInstructionMW11
+            Case CAFgenConsts.modPublicValues.FormType.CAInstructionMW05, CAFgenConsts.modPublicValues.FormType.CAInstructionMW11
                 If strVersion <> "2011" Then
                     Me.txtFooterNote.Text = "F521C     for MW 05"
                     Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
@@ -728,7 +728,7 @@ Partial Public Class frmEditorInstruction
                 Me.chkSubContractors.Visible = False
                 Me.chkSupervisor.Location = New Point(87, 69)
                 Me.chkEmpty3.Visible = True
-            Case FormType.CAInstructionMWD05, FormType.CAInstructionMWD11
+            Case CAFgenConsts.modPublicValues.FormType.CAInstructionMWD05, CAFgenConsts.modPublicValues.FormType.CAInstructionMWD11
                 If strVersion <> "2011" Then
                     Me.txtFooterNote.Text = "F521C     for MWD 05"
                     Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
@@ -739,7 +739,7 @@ Partial Public Class frmEditorInstruction
                 Me.chkSupervisor.Location = New Point(87, 69)
                 Me.chkEmpty3.Visible = True
 
-            Case FormType.CAInstructionMWSCOT05, FormType.CAInstructionMWSCOT11
+            Case CAFgenConsts.modPublicValues.FormType.CAInstructionMWSCOT05, CAFgenConsts.modPublicValues.FormType.CAInstructionMWSCOT11
                 If strVersion <> "2011" Then
                     Me.txtFooterNote.Text = "F821C     for MW/SCOT 05"
                     Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
@@ -750,7 +750,7 @@ Partial Public Class frmEditorInstruction
                 Me.chkSupervisor.Location = New Point(87, 69)
                 Me.chkEmpty3.Visible = True
 
-            Case FormType.CAInstructionMWDSCOT05, FormType.CAInstructionMWDSCOT11
+            Case CAFgenConsts.modPublicValues.FormType.CAInstructionMWDSCOT05, CAFgenConsts.modPublicValues.FormType.CAInstructionMWDSCOT11
                 If strVersion <> "2011" Then
                     Me.txtFooterNote.Text = "F821C     for MWD/SCOT 05"
                     Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
@@ -762,7 +762,7 @@ Partial Public Class frmEditorInstruction
                 Me.chkEmpty3.Visible = True
 
                 ' 521X forms
-            Case FormType.CAInstructionIC05, FormType.CAInstructionIC11
+            Case CAFgenConsts.modPublicValues.FormType.CAInstructionIC05, CAFgenConsts.modPublicValues.FormType.CAInstructionIC11
                 If strVersion <> "2011" Then
                     Me.txtFooterNote.Text = "F521B     for IC 05"
                     Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
@@ -772,7 +772,7 @@ Partial Public Class frmEditorInstruction
                 Me.chkSubContractors.Visible = False
                 Me.chkSupervisor.Location = New Point(87, 69)
                 Me.chkEmpty3.Visible = True
-            Case FormType.CAInstructionICD05, FormType.CAInstructionICD11
+            Case CAFgenConsts.modPublicValues.FormType.CAInstructionICD05, CAFgenConsts.modPublicValues.FormType.CAInstructionICD11
                 If strVersion <> "2011" Then
                     Me.txtFooterNote.Text = "F521B     for ICD 05"
                     Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
@@ -783,9 +783,9 @@ Partial Public Class frmEditorInstruction
                 Me.chkSupervisor.Location = New Point(87, 69)
                 Me.chkEmpty3.Visible = True
 
-            Case FormType.CAInstructionSBC05, FormType.CAInstructionSBC11, FormType.CAInstructionSBCSCOT05, FormType.CAInstructionSBCSCOT11
+            Case CAFgenConsts.modPublicValues.FormType.CAInstructionSBC05, CAFgenConsts.modPublicValues.FormType.CAInstructionSBC11, CAFgenConsts.modPublicValues.FormType.CAInstructionSBCSCOT05, CAFgenConsts.modPublicValues.FormType.CAInstructionSBCSCOT11
                 If strVersion <> "2011" Then
-                    If m_enuFormType = FormType.CAInstructionSBCSCOT05 OrElse m_enuFormType = FormType.CAInstructionSBCSCOT11 Then
+                    If m_enuFormType = CAFgenConsts.modPublicValues.FormType.CAInstructionSBCSCOT05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.CAInstructionSBCSCOT11 Then
                         Me.txtFooterNote.Text = "F821A     for SBC/SCOT 05"
                         Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2007"
                     Else
@@ -793,7 +793,7 @@ Partial Public Class frmEditorInstruction
                         Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
                     End If
                 Else
-                    If m_enuFormType = FormType.CAInstructionSBCSCOT05 OrElse m_enuFormType = FormType.CAInstructionSBCSCOT11 Then
+                    If m_enuFormType = CAFgenConsts.modPublicValues.FormType.CAInstructionSBCSCOT05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.CAInstructionSBCSCOT11 Then
                         Me.txtFooterNote.Text = "          for SBC/SCOT "
                     Else
                         Me.txtFooterNote.Text = "          for SBC "
@@ -802,7 +802,7 @@ Partial Public Class frmEditorInstruction
                 Me.chkSubContractors.Visible = False
                 Me.chkSupervisor.Location = New Point(87, 69)
                 Me.chkEmpty3.Visible = True
-            Case FormType.InstructionDB05, FormType.InstructionDB11 ' Novation
+            Case CAFgenConsts.modPublicValues.FormType.InstructionDB05, CAFgenConsts.modPublicValues.FormType.InstructionDB11 ' Novation
                 If strVersion <> "2011" Then
                     Me.txtFooterNote.Text = "              DB 05"
                     Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2009"
@@ -817,7 +817,7 @@ Partial Public Class frmEditorInstruction
 
             Case 256, 257, 258, 259 ' PPC
                 Me.txtFooterNote.Text = "for MW/MWD   "
-            Case FormType.InstructionDB16 ' PPC
+            Case CAFgenConsts.modPublicValues.FormType.InstructionDB16 ' PPC
                 Me.txtFooterNote.Text = "for DB    "
 
         End Select

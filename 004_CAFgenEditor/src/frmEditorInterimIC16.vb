@@ -197,9 +197,9 @@ Public Class frmEditorInterimIC16
             ' Only these two form types change the label. Any other type keeps the designer text
             ' "ICD".
             Select Case m_enuFormType
-                Case FormType.InterimIC16
+                Case CAFgenConsts.modPublicValues.FormType.InterimIC16
                     FormOfContract.Text = FixedWidth("IC", 10)
-                Case FormType.InterimICD16
+                Case CAFgenConsts.modPublicValues.FormType.InterimICD16
                     FormOfContract.Text = FixedWidth("ICD", 10)
             End Select
         End With

@@ -191,7 +191,7 @@ Public Class frmEditorInterimIFC
             .HeadingBottom = ""
             .txtValuationDate.Visible = True
             .dpValuationDate.Visible = True
-            If m_enuFormType = FormType.InterimIC05 Or m_enuFormType = FormType.InterimIC11 Or FormType.InterimICD05 = m_enuFormType Or FormType.InterimICD11 = m_enuFormType Then
+            If m_enuFormType = CAFgenConsts.modPublicValues.FormType.InterimIC05 Or m_enuFormType = CAFgenConsts.modPublicValues.FormType.InterimIC11 Or CAFgenConsts.modPublicValues.FormType.InterimICD05 = m_enuFormType Or CAFgenConsts.modPublicValues.FormType.InterimICD11 = m_enuFormType Then
                 'PN
                 Me.UcPaymentHeader1.lblFormHeading.Text = "Interim Certificate"
                 txtCertificate.Text = "This Interim Certificate is issued under clause 4.6.1 of the above-mentioned Contract."
@@ -458,10 +458,10 @@ Public Class frmEditorInterimIFC
         Select Case enuTab
             Case EditorTab.eCurrentView
                 strMessage = modPublicMethods.WARNING_IFC_INTERIM_FORM
-                If m_enuFormType = FormType.InterimIC05 Or m_enuFormType = FormType.InterimIC11 Or FormType.InterimICD05 = m_enuFormType Or FormType.InterimICD11 = m_enuFormType Then strMessage = modPublicMethods.WARNING_IC05_INTERIM_FORM
+                If m_enuFormType = CAFgenConsts.modPublicValues.FormType.InterimIC05 Or m_enuFormType = CAFgenConsts.modPublicValues.FormType.InterimIC11 Or CAFgenConsts.modPublicValues.FormType.InterimICD05 = m_enuFormType Or CAFgenConsts.modPublicValues.FormType.InterimICD11 = m_enuFormType Then strMessage = modPublicMethods.WARNING_IC05_INTERIM_FORM
             Case EditorTab.eReimburse
                 strMessage = modPublicMethods.WARNING_IFC_REIMBURSEMENT_FORM
-                If m_enuFormType = FormType.InterimIC05 Or m_enuFormType = FormType.InterimIC11 Or FormType.InterimICD05 = m_enuFormType Or FormType.InterimICD11 = m_enuFormType Then strMessage = modPublicMethods.WARNING_IC05_REIMBURSEMENT_FORM
+                If m_enuFormType = CAFgenConsts.modPublicValues.FormType.InterimIC05 Or m_enuFormType = CAFgenConsts.modPublicValues.FormType.InterimIC11 Or CAFgenConsts.modPublicValues.FormType.InterimICD05 = m_enuFormType Or CAFgenConsts.modPublicValues.FormType.InterimICD11 = m_enuFormType Then strMessage = modPublicMethods.WARNING_IC05_REIMBURSEMENT_FORM
         End Select
         strMessage = "Note: " & vbNewLine & strMessage
 

@@ -21,7 +21,7 @@ Public Class frmEditorInterimJCT
     '############# VARIABLES
     Private m_objContract As ContractType
     Private m_clsData As clsCAFgenData
-    Private m_enuFormType As FormType
+    Private m_enuFormType As modPublicValues.FormType
     Private m_objCP As ColourPalette
     Private m_blnHasVAT As Boolean
     Private m_blnShowAssociatedDoc As Boolean = False
@@ -29,7 +29,7 @@ Public Class frmEditorInterimJCT
 
     '################### CONSTRUCTOR
     <CLSCompliantAttribute(False)>
-    Public Sub New(form As InterimCertificateType, formType As FormType, contract As ContractType, objCP As ColourPalette, ps As ProjectStore)
+    Public Sub New(form As InterimCertificateType, formType As modPublicValues.FormType, contract As ContractType, objCP As ColourPalette, ps As ProjectStore)
 
         MyBase.New()
 
@@ -157,7 +157,7 @@ Public Class frmEditorInterimJCT
     ''' answer on the 2009 or 2011 revision. Any other answer, including the default call with False
     ''' and "", shows the stage-reached text box.
     ''' </summary>
-    Private Sub SetIsPeriodic(formType As FormType, StageorPeriodic As Boolean, strFormRevision As String)
+    Private Sub SetIsPeriodic(formType As modPublicValues.FormType, StageorPeriodic As Boolean, strFormRevision As String)
         If formType = 154 Then
             If StageorPeriodic = True And strFormRevision = "2009" Then
                 lblStageOrPeriodDesc.Text = String.Format("Periodic payments: {0}Date payment due:", vbTab)
@@ -250,7 +250,7 @@ Public Class frmEditorInterimJCT
 
         ' MW and C interim forms use contract-terms wording. The 2011 revision additionally shows
         ' the due date and final-payment label.
-        If (m_enuFormType = FormType.InterimSBC05 OrElse m_enuFormType = FormType.InterimSBC11) OrElse m_enuFormType = FormType.InterimSBCSCOT05 OrElse m_enuFormType = FormType.InterimSBCSCOT11 Then
+        If (m_enuFormType = modPublicValues.FormType.InterimSBC05 OrElse m_enuFormType = modPublicValues.FormType.InterimSBC11) OrElse m_enuFormType = modPublicValues.FormType.InterimSBCSCOT05 OrElse m_enuFormType = modPublicValues.FormType.InterimSBCSCOT11 Then
             TextBox2.Text = "Gross Valuation ........................................................" & _
     "...................................................................................."
             'Set text strings that are difference
@@ -443,7 +443,7 @@ Public Class frmEditorInterimJCT
         RecalculateSum()
 
         'MRPD-25, hide 'less previously certified'
-        If m_enuFormType = FormType.InterimSBC05 OrElse m_enuFormType = FormType.InterimSBC11 Then
+        If m_enuFormType = modPublicValues.FormType.InterimSBC05 OrElse m_enuFormType = modPublicValues.FormType.InterimSBC11 Then
             UcPaymentBodyBottom1.Label6.Visible = True
         End If
     End Sub
@@ -697,7 +697,7 @@ Public Class frmEditorInterimJCT
 
 
             ' Only MW interim and stage payment (138) forms omit the NSC warning.
-            If m_enuFormType = FormType.InterimSBC05 OrElse m_enuFormType = FormType.InterimSBC11 Or m_enuFormType = 138 Then
+            If m_enuFormType = modPublicValues.FormType.InterimSBC05 OrElse m_enuFormType = modPublicValues.FormType.InterimSBC11 Or m_enuFormType = 138 Then
                 strTabName = "Note: " & vbCrLf & strTabName
             Else
                 strTabName = "Note: " & vbCrLf & strTabName & vbCrLf & WARNING_NSC

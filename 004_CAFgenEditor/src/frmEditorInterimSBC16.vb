@@ -180,7 +180,7 @@ Public Class frmEditorInterimSBC16
         'Set TOP MIDDDLE PANEL 
         txtCertificate.Text = "This Interim Certificate is issued under the terms of the"
         'PROG - SBC
-        If m_enuFormType = FormType.InterimSBC16 Then
+        If m_enuFormType = modPublicValues.FormType.InterimSBC16 Then
             ' IFCProg shows SBC and every other form type shows SBC/SCOT, both padded to a width
             ' of 10.
             FormOfContract.Text = FixedWidth("SBC", 10)
@@ -253,7 +253,7 @@ Public Class frmEditorInterimSBC16
         End With
         m_blnHasVAT = m_clsData.IsVATApplied(False)
         RecalculateSum()
-        If m_enuFormType = FormType.InterimSBC16 Then
+        If m_enuFormType = modPublicValues.FormType.InterimSBC16 Then
             UcPaymentBodyBottom1.Label6.Visible = True
         End If
 

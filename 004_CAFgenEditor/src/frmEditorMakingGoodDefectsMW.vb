@@ -106,11 +106,11 @@ Public Class frmEditorMakingGoodDefectsMW
         ' Structural and underpinning forms, and the forms applying the other contract or
         ' sub-contract, use Rectification Period wording and a shorter heading. All other types
         ' keep the designer text.
-        If Me.m_enuFormType = FormType.MakingGoodDefectMW05 OrElse Me.m_enuFormType = FormType.MakingGoodDefectMW11 Or Me.m_enuFormType = FormType.MakingGoodDefectMWD05 OrElse Me.m_enuFormType = FormType.MakingGoodDefectMWD11 Then
+        If Me.m_enuFormType = modPublicValues.FormType.MakingGoodDefectMW05 OrElse Me.m_enuFormType = modPublicValues.FormType.MakingGoodDefectMW11 Or Me.m_enuFormType = modPublicValues.FormType.MakingGoodDefectMWD05 OrElse Me.m_enuFormType = modPublicValues.FormType.MakingGoodDefectMWD11 Then
             Me.UcPaymentHeader1.HeadingTop = "Certificate of"
             Me.UcPaymentHeader1.Heading = "Making Good"
             Me.txtCertificate3.Text = "the Contractor's obligation to make good any defects, shrinkages or other faults which have appeared within the Rectification Period and have been notified to the Contractor"
-        ElseIf Me.m_enuFormType = FormType.MakingGoodDefectMWSCOT05 OrElse Me.m_enuFormType = FormType.MakingGoodDefectMWSCOT11 Or Me.m_enuFormType = FormType.MakingGoodDefectMWDSCOT05 OrElse Me.m_enuFormType = FormType.MakingGoodDefectMWDSCOT11 Then
+        ElseIf Me.m_enuFormType = modPublicValues.FormType.MakingGoodDefectMWSCOT05 OrElse Me.m_enuFormType = modPublicValues.FormType.MakingGoodDefectMWSCOT11 Or Me.m_enuFormType = modPublicValues.FormType.MakingGoodDefectMWDSCOT05 OrElse Me.m_enuFormType = modPublicValues.FormType.MakingGoodDefectMWDSCOT11 Then
             Me.UcPaymentHeader1.HeadingTop = "Certificate of"
             Me.UcPaymentHeader1.Heading = "Making Good"
             Me.txtCertificate3.Text = "the Contractor's obligation to make good any defects, shrinkages or other faults which have appeared within the Rectification Period and have been notified to the Contractor"

@@ -101,10 +101,10 @@ Public Class frmEditorNonCompletionMW
         End With
         ' These four form types use different certificate wording. The top and bottom heading
         ' lines are hidden and the main heading is given a fixed height instead.
-        If m_enuFormType = FormType.NonCompletionMW05 OrElse m_enuFormType = FormType.NonCompletionMW11 Or
-          m_enuFormType = FormType.NonCompletionMWD05 OrElse m_enuFormType = FormType.NonCompletionMWD11 Or
-          m_enuFormType = FormType.NonCompletionMWSCOT05 OrElse m_enuFormType = FormType.NonCompletionMWSCOT11 Or
-          m_enuFormType = FormType.NonCompletionMWDSCOT05 OrElse m_enuFormType = FormType.NonCompletionMWDSCOT11 Then
+        If m_enuFormType = CAFgenConsts.modPublicValues.FormType.NonCompletionMW05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.NonCompletionMW11 Or
+          m_enuFormType = CAFgenConsts.modPublicValues.FormType.NonCompletionMWD05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.NonCompletionMWD11 Or
+          m_enuFormType = CAFgenConsts.modPublicValues.FormType.NonCompletionMWSCOT05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.NonCompletionMWSCOT11 Or
+          m_enuFormType = CAFgenConsts.modPublicValues.FormType.NonCompletionMWDSCOT05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.NonCompletionMWDSCOT11 Then
             With Me.UcPaymentHeader1
 
                 .lblHeadingTop.Visible = False
@@ -222,7 +222,7 @@ Public Class frmEditorNonCompletionMW
 
     Private Sub frmEditorNonCompletionMW_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         m_clsData = Nothing
-        m_enuFormType = FormType.Undefined
+        m_enuFormType = CAFgenConsts.modPublicValues.FormType.Undefined
         m_objCP = Nothing
     End Sub
     Public Sub UpdateCompaniesOnInterface()

@@ -111,7 +111,7 @@ Public Class frmEditorReimburseIFC
         Dim intFormVersion As Integer = m_clsData.FormVersion
 
         ' DB05 and DB16 show the contractor as issuer. Every other type shows the architect.
-        If m_enuFormType = FormType.ReimbursementDB05 OrElse m_enuFormType = FormType.ReimbursementDB11 Or m_enuFormType = FormType.ReimbursementDB16 Then
+        If m_enuFormType = CAFgenConsts.modPublicValues.FormType.ReimbursementDB05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.ReimbursementDB11 Or m_enuFormType = CAFgenConsts.modPublicValues.FormType.ReimbursementDB16 Then
             With UcMiniHeader1
                 .lblHeadingTop.Visible = False
                 .lblFormHeading.Text = "Statement of Reimbursement"
@@ -119,8 +119,8 @@ Public Class frmEditorReimburseIFC
                 .lblFormHeading.Location = New Point(152, 6)
                 .lblHeadingBottom.Text = "of advance payment"
                 .lblHeadingBottom.Location = New Point(.lblFormHeading.Location.X, .lblHeadingBottom.Location.Y)
-                .IsDB05 = (m_enuFormType = FormType.ReimbursementDB05 OrElse m_enuFormType = FormType.ReimbursementDB11)
-                .IsDB16 = (m_enuFormType = FormType.ReimbursementDB16)
+                .IsDB05 = (m_enuFormType = CAFgenConsts.modPublicValues.FormType.ReimbursementDB05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.ReimbursementDB11)
+                .IsDB16 = (m_enuFormType = CAFgenConsts.modPublicValues.FormType.ReimbursementDB16)
                 .IssuerName = m_clsData.ContractorName
                 .IssuerAdd = m_clsData.GetFormAddress(AddressType.Contractor, False)
                 .WorksName = m_clsData.WorksName
@@ -145,7 +145,7 @@ Public Class frmEditorReimburseIFC
 
         ' This block runs after the one above and overrides its heading. It hides the issue date
         ' and certificate number, and relabels the date column.
-        If m_enuFormType = FormType.ReimbursementIC05 OrElse m_enuFormType = FormType.ReimbursementIC11 Or m_enuFormType = FormType.ReimbursementICD05 OrElse m_enuFormType = FormType.ReimbursementICD11 Or m_enuFormType = FormType.ReimbursementIFC Or m_enuFormType = FormType.ReimbursementIC16 Or m_enuFormType = FormType.ReimbursementICD16 Then
+        If m_enuFormType = CAFgenConsts.modPublicValues.FormType.ReimbursementIC05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.ReimbursementIC11 Or m_enuFormType = CAFgenConsts.modPublicValues.FormType.ReimbursementICD05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.ReimbursementICD11 Or m_enuFormType = CAFgenConsts.modPublicValues.FormType.ReimbursementIFC Or m_enuFormType = CAFgenConsts.modPublicValues.FormType.ReimbursementIC16 Or m_enuFormType = CAFgenConsts.modPublicValues.FormType.ReimbursementICD16 Then
             With UcMiniHeader1
                 .lblFormHeading.Text = "Statement of Reimbursement"
                 .lblFormHeading.Size = New Size(260, MeasureString(.lblFormHeading, .lblFormHeading.Text))
@@ -164,7 +164,7 @@ Public Class frmEditorReimburseIFC
 
         ' DB16 passes through the first block and DB39 and DB41 through the second, then all three
         ' are given the two-line heading here.
-        If m_enuFormType = FormType.ReimbursementIC16 Or m_enuFormType = FormType.ReimbursementICD16 Or m_enuFormType = FormType.ReimbursementDB16 Then
+        If m_enuFormType = CAFgenConsts.modPublicValues.FormType.ReimbursementIC16 Or m_enuFormType = CAFgenConsts.modPublicValues.FormType.ReimbursementICD16 Or m_enuFormType = CAFgenConsts.modPublicValues.FormType.ReimbursementDB16 Then
             UcMiniHeader1.lblFormHeading.Text = "Statement of" & vbCrLf & "Reimbursement"
             UcMiniHeader1.HeadingTop = ""
             UcMiniHeader1.lblHeadingBottom.Text = "of advance payment"

@@ -26,7 +26,7 @@ Public Class frmEditorRetention
     ''' on this item.
     ''' </summary>
     Private m_objCurrentActivatedItem As RetentionItem
-    Private m_enuFormType As FormType
+    Private m_enuFormType As modPublicValues.FormType
     ''' <summary>
     ''' Ids currently assigned to items, used to refuse a sub-contractor that is already listed.
     ''' </summary>
@@ -44,7 +44,7 @@ Public Class frmEditorRetention
 #Region "Constructors"
     <CLSCompliant(False)> _
     Public Sub New(ByVal form As StatementOfRetentionType, _
-                    ByVal formType As FormType, _
+                    ByVal formType As modPublicValues.FormType, _
                     ByVal contract As ContractType, _
                     ByVal ps As ProjectStore, _
                     ByVal objCP As ColourPalette)

@@ -19,7 +19,7 @@ Public Class frmEditorRevisionToCompletion
     ''' </summary>
     Private m_clsData As clsCAFgenData
 
-    Private m_enuFormType As FormType
+    Private m_enuFormType As modPublicValues.FormType
 
     'This is my color scheme for the form...
     Private m_objCP As SynoNia.ColourPalette
@@ -55,7 +55,7 @@ Public Class frmEditorRevisionToCompletion
 #Region " Constructor and Events "
 
     <CLSCompliant(False)> _
-    Public Sub New(ByVal form As Object, ByVal formType As FormType, ByVal contract As CaltaDor.ContractType, ByVal objCP As SynoNia.ColourPalette, ByVal ps As CAFProjectStore.ProjectStore)
+    Public Sub New(ByVal form As Object, ByVal formType As modPublicValues.FormType, ByVal contract As CaltaDor.ContractType, ByVal objCP As SynoNia.ColourPalette, ByVal ps As CAFProjectStore.ProjectStore)
 
         ' The order below matters. LoadTheme reads m_clsData, so the data must exist first.
         ' FormatSection needs the collections from CreateFormatSections. LoadTheme sets
@@ -336,8 +336,8 @@ Public Class frmEditorRevisionToCompletion
 
         ' These two extension-of-time form types replace the clause-based wording with general
         ' wording. They also reword the relevant events and omission lines.
-        If m_enuFormType = FormType.CompletionDateSBC05 OrElse m_enuFormType = FormType.CompletionDateSBC11 OrElse _
-           m_enuFormType = FormType.CompletionDateSBCSCOT05 OrElse m_enuFormType = FormType.CompletionDateSBCSCOT11 Then
+        If m_enuFormType = modPublicValues.FormType.CompletionDateSBC05 OrElse m_enuFormType = modPublicValues.FormType.CompletionDateSBC11 OrElse _
+           m_enuFormType = modPublicValues.FormType.CompletionDateSBCSCOT05 OrElse m_enuFormType = modPublicValues.FormType.CompletionDateSBCSCOT11 Then
             UcPaymentHeader1.HeadingTop = "Notification of"
             UcPaymentHeader1.Heading = "Revision to Completion Date"
             UcPaymentHeader1.HeadingBottomVisible = False
@@ -381,7 +381,7 @@ Public Class frmEditorRevisionToCompletion
 
         ' A decision form hides the whole works/section choice, including the section picker. The
         ' header becomes Employer-to-Contractor wording.
-        If m_enuFormType = FormType.RevisionToCompletionDateDB05 OrElse m_enuFormType = FormType.RevisionToCompletionDateDB11 Then
+        If m_enuFormType = modPublicValues.FormType.RevisionToCompletionDateDB05 OrElse m_enuFormType = modPublicValues.FormType.RevisionToCompletionDateDB11 Then
 
             With UcPaymentHeader1
                 .HeadingTop = "Notification of a"
@@ -403,7 +403,7 @@ Public Class frmEditorRevisionToCompletion
             cbSectionNum.Visible = False
             lblOfTheWorks.Visible = False
 
-        ElseIf m_enuFormType = FormType.RevisionToCompletionDateSectionDB05 OrElse m_enuFormType = FormType.RevisionToCompletionDateSectionDB11 Then
+        ElseIf m_enuFormType = modPublicValues.FormType.RevisionToCompletionDateSectionDB05 OrElse m_enuFormType = modPublicValues.FormType.RevisionToCompletionDateSectionDB11 Then
 
             With UcPaymentHeader1
                 .HeadingTop = "Notification of a"
@@ -531,7 +531,7 @@ Public Class frmEditorRevisionToCompletion
         End If
 
         ' Passed to the data layer unchanged. Only FormB early completion sets it.
-        If m_enuFormType = FormType.RevisionToCompletionDateSectionDB05 OrElse m_enuFormType = FormType.RevisionToCompletionDateSectionDB11 Then
+        If m_enuFormType = modPublicValues.FormType.RevisionToCompletionDateSectionDB05 OrElse m_enuFormType = modPublicValues.FormType.RevisionToCompletionDateSectionDB11 Then
             blnDontCheckDates = True
         End If
 
@@ -723,7 +723,7 @@ Public Class frmEditorRevisionToCompletion
 
         ' The wrapper type must match the form type: FormB early completion uses the section
         ' variant.
-        If m_enuFormType = FormType.RevisionToCompletionDateSectionDB05 OrElse m_enuFormType = FormType.RevisionToCompletionDateSectionDB11 Then
+        If m_enuFormType = modPublicValues.FormType.RevisionToCompletionDateSectionDB05 OrElse m_enuFormType = modPublicValues.FormType.RevisionToCompletionDateSectionDB11 Then
             form = New CaltaDor.RevisionToCompletionDateSectionType(formDoc)
         Else
             form = New CaltaDor.RevisionToCompletionDateType(formDoc)

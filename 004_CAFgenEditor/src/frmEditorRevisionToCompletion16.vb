@@ -186,7 +186,7 @@ Public Class frmEditorRevisionToCompletion16
 
         ' Extension-of-time determinations always extend, so the later/earlier/confirmed choice is
         ' hidden and forced to "later". The new-date line is moved up into its place.
-        If m_enuFormType = FormType.EOTDetermination OrElse m_enuFormType = FormType.EOTDetermination85 Then
+        If m_enuFormType = modPublicValues.FormType.EOTDetermination OrElse m_enuFormType = modPublicValues.FormType.EOTDetermination85 Then
             Panel2.Visible = False
             Label2.Text = "is extended beyond the Completion Date of"
             Label9.Text = "so as to expire on"
@@ -194,10 +194,10 @@ Public Class frmEditorRevisionToCompletion16
             cbNewDate.Top = Label9.Top + 20
             FixedLaterTicked = True
             DateNew = m_clsData.NewCompletionDate
-        ElseIf m_enuFormType = FormType.NonCompletionSBC16 OrElse _
-            m_enuFormType = FormType.NonCompletionSBCSCOT16 OrElse _
-            m_enuFormType = FormType.NonCompletionIC16 OrElse _
-            m_enuFormType = FormType.NonCompletionICD16 Then
+        ElseIf m_enuFormType = modPublicValues.FormType.NonCompletionSBC16 OrElse _
+            m_enuFormType = modPublicValues.FormType.NonCompletionSBCSCOT16 OrElse _
+            m_enuFormType = modPublicValues.FormType.NonCompletionIC16 OrElse _
+            m_enuFormType = modPublicValues.FormType.NonCompletionICD16 Then
             With UcPaymentHeader1
                 .lblHeadingTop.Visible = False
                 .lblFormHeading.Text = "Non-Completion Certificate"
@@ -212,7 +212,7 @@ Public Class frmEditorRevisionToCompletion16
             ' This flag switches SetCompletionDate to the current completion date, and SaveForm
             ' and IssueForm to the non-completion path. No new date is entered.
             m_IsNonCompletion = True
-        ElseIf m_enuFormType = FormType.NonCompletionDB16 Then
+        ElseIf m_enuFormType = modPublicValues.FormType.NonCompletionDB16 Then
             With UcPaymentHeader1
                 .lblHeadingTop.Visible = False
                 .lblFormHeading.Text = "Non-Completion Notice"
@@ -230,7 +230,7 @@ Public Class frmEditorRevisionToCompletion16
             Label2.Text = "by the relevant Completion Date, namely"
             m_IsNonCompletion = True
         Else
-            If m_enuFormType = FormType.EOTAcceptance OrElse m_enuFormType = FormType.EOTAcceptance85 Then
+            If m_enuFormType = modPublicValues.FormType.EOTAcceptance OrElse m_enuFormType = modPublicValues.FormType.EOTAcceptance85 Then
                 DateNew = m_clsData.NewCompletionDate
 
                 enuIsLaterOrWhat = m_clsData.GetIsLaterIsEarlierOrConfirmed
@@ -247,7 +247,7 @@ Public Class frmEditorRevisionToCompletion16
 
         ' This block runs after the chain above, so its headings replace the ones set at the top
         ' of this method.
-        If m_enuFormType = FormType.ReviseCompletionDate Then
+        If m_enuFormType = modPublicValues.FormType.ReviseCompletionDate Then
             With UcPaymentHeader1
                 .HeadingTop = "Notification of"
                 .Heading = "Adjustment of Completion Date"
@@ -270,7 +270,7 @@ Public Class frmEditorRevisionToCompletion16
             ElseIf enuIsLaterOrWhat = clsCAFgenData.enuIsLaterOrWhat.IsConfirmed Then
                 ConfirmedTicked = True
             End If
-        ElseIf m_enuFormType = FormType.RevisionToCompletionDateSectionDB05 OrElse m_enuFormType = FormType.RevisionToCompletionDateSectionDB11 Then
+        ElseIf m_enuFormType = modPublicValues.FormType.RevisionToCompletionDateSectionDB05 OrElse m_enuFormType = modPublicValues.FormType.RevisionToCompletionDateSectionDB11 Then
             With UcPaymentHeader1
                 .HeadingTop = "Notification of a"
                 .Heading = "Revision to Completion Date"
@@ -413,7 +413,7 @@ Public Class frmEditorRevisionToCompletion16
             End If
 
             ' Only the section revision form asks for the date to be shown in the results.
-            If m_enuFormType = FormType.RevisionToCompletionDateSectionDB05 OrElse m_enuFormType = FormType.RevisionToCompletionDateSectionDB11 Then
+            If m_enuFormType = modPublicValues.FormType.RevisionToCompletionDateSectionDB05 OrElse m_enuFormType = modPublicValues.FormType.RevisionToCompletionDateSectionDB11 Then
                 blnShowDateInResults = True
             End If
 
@@ -571,7 +571,7 @@ Public Class frmEditorRevisionToCompletion16
         xmlForm.LoadXml(strForm)
 
         Dim tempForm_Revision As Object
-        If m_enuFormType = FormType.RevisionToCompletionDateSectionDB05 OrElse m_enuFormType = FormType.RevisionToCompletionDateSectionDB11 Then
+        If m_enuFormType = modPublicValues.FormType.RevisionToCompletionDateSectionDB05 OrElse m_enuFormType = modPublicValues.FormType.RevisionToCompletionDateSectionDB11 Then
             tempForm_Revision = New RevisionToCompletionDateSectionType(xmlForm)
         Else
             tempForm_Revision = New RevisionToCompletionDateType(xmlForm)

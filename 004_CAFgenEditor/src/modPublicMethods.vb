@@ -668,14 +668,14 @@ Module modPublicMethods
             ' completion and making good defects types are looked up among the interim
             ' certificates. An unlisted type shows a message and returns Nothing.
             Select Case enFormType
-                Case FormType.Retention, FormType.RetentionSBC05, _
-                     FormType.RetentionSBCSCOT05, FormType.RetentionJCT80, _
-                     FormType.RetentionDB05, FormType.RetentionSBC11, _
-                     FormType.RetentionSBCSCOT11, FormType.RetentionDB11, _
-                     FormType.RetentionSBC16, _
-                     FormType.RetentionSBCSCOT16, _
-                     FormType.RetentionDB16, _
-                     FormType.StatementOfDeductionsOther
+                Case CAFgenConsts.modPublicValues.FormType.Retention, CAFgenConsts.modPublicValues.FormType.RetentionSBC05, _
+                     CAFgenConsts.modPublicValues.FormType.RetentionSBCSCOT05, CAFgenConsts.modPublicValues.FormType.RetentionJCT80, _
+                     CAFgenConsts.modPublicValues.FormType.RetentionDB05, CAFgenConsts.modPublicValues.FormType.RetentionSBC11, _
+                     CAFgenConsts.modPublicValues.FormType.RetentionSBCSCOT11, CAFgenConsts.modPublicValues.FormType.RetentionDB11, _
+                     CAFgenConsts.modPublicValues.FormType.RetentionSBC16, _
+                     CAFgenConsts.modPublicValues.FormType.RetentionSBCSCOT16, _
+                     CAFgenConsts.modPublicValues.FormType.RetentionDB16, _
+                     CAFgenConsts.modPublicValues.FormType.StatementOfDeductionsOther
 
                     '1. Interim Certificate Statement of Retention
                     If objContract.HasIssuedForms Then
@@ -700,17 +700,17 @@ Module modPublicMethods
                         End If
                     End If
 
-                Case FormType.ReimbursementJCT, FormType.ReimbursementSBC05, _
-                     FormType.ReimbursementSBCSCOT05, FormType.ReimbursementIFC, _
-                     FormType.ReimbursementIC05, FormType.ReimbursementICD05, _
-                     FormType.ReimbursementDB05, FormType.ReimbursementSBC11, _
-                     FormType.ReimbursementSBCSCOT11, FormType.ReimbursementIC11, _
-                     FormType.ReimbursementICD11, FormType.ReimbursementDB11, _
-                     FormType.ReimbursementSBC16, _
-                     FormType.ReimbursementSBCSCOT16, _
-                     FormType.ReimbursementIC16, _
-                     FormType.ReimbursementICD16, _
-                     FormType.ReimbursementDB16
+                Case CAFgenConsts.modPublicValues.FormType.ReimbursementJCT, CAFgenConsts.modPublicValues.FormType.ReimbursementSBC05, _
+                     CAFgenConsts.modPublicValues.FormType.ReimbursementSBCSCOT05, CAFgenConsts.modPublicValues.FormType.ReimbursementIFC, _
+                     CAFgenConsts.modPublicValues.FormType.ReimbursementIC05, CAFgenConsts.modPublicValues.FormType.ReimbursementICD05, _
+                     CAFgenConsts.modPublicValues.FormType.ReimbursementDB05, CAFgenConsts.modPublicValues.FormType.ReimbursementSBC11, _
+                     CAFgenConsts.modPublicValues.FormType.ReimbursementSBCSCOT11, CAFgenConsts.modPublicValues.FormType.ReimbursementIC11, _
+                     CAFgenConsts.modPublicValues.FormType.ReimbursementICD11, CAFgenConsts.modPublicValues.FormType.ReimbursementDB11, _
+                     CAFgenConsts.modPublicValues.FormType.ReimbursementSBC16, _
+                     CAFgenConsts.modPublicValues.FormType.ReimbursementSBCSCOT16, _
+                     CAFgenConsts.modPublicValues.FormType.ReimbursementIC16, _
+                     CAFgenConsts.modPublicValues.FormType.ReimbursementICD16, _
+                     CAFgenConsts.modPublicValues.FormType.ReimbursementDB16
 
                     '2. Interim Certificate Statement of Reimbursement 
                     If objContract.HasIssuedForms Then
@@ -733,26 +733,26 @@ Module modPublicMethods
                         End If
                     End If
 
-                Case FormType.InterimJCT, FormType.InterimSBC05, FormType.InterimSBCSCOT05, FormType.InterimJCT80, FormType.InterimIFC, _
-                     FormType.InterimIC05, FormType.InterimICD05, FormType.InterimIFC84, FormType.InterimMW, FormType.InterimMW80, _
-                     FormType.InterimMW05, FormType.InterimMWSCOT05, FormType.InterimMWD05, FormType.InterimMWDSCOT05, FormType.InterimDB05, _
-                     FormType.InterimSBC11, FormType.InterimSBCSCOT11, FormType.InterimIC11, FormType.InterimICD11, FormType.InterimMW11, _
-                     FormType.InterimMWSCOT11, FormType.InterimMWD11, FormType.InterimMWDSCOT11, FormType.InterimDB11, FormType.InterimSBC16, _
-                     FormType.InterimSBCSCOT16, FormType.InterimIC16, FormType.InterimICD16, FormType.InterimMW16, FormType.InterimMWSCOT16, _
-                     FormType.InterimMWD16, FormType.InterimMWDSCOT16, FormType.PaymentNoticeDB16, FormType.StagePaymentCertificateOther, FormType.PracticalCompletionJCT, _
-                     FormType.PracticalCompletionSBC05, FormType.PracticalCompletionSBCSCOT05, FormType.PracticalCompletionIFC, FormType.PracticalCompletionIC05, FormType.PracticalCompletionICD05, _
-                     FormType.PracticalCompletionMW, FormType.PracticalCompletionMW05, FormType.PracticalCompletionMWSCOT05, FormType.PracticalCompletionMWD05, FormType.PracticalCompletionMWDSCOT05, _
-                     FormType.PracticalCompletionJCT80, FormType.PracticalCompletionDB05, FormType.PracticalCompletionSBC11, FormType.PracticalCompletionSBCSCOT11, FormType.PracticalCompletionIC11, _
-                     FormType.PracticalCompletionICD11, FormType.PracticalCompletionMW11, FormType.PracticalCompletionMWSCOT11, FormType.PracticalCompletionMWD11, FormType.PracticalCompletionMWDSCOT11, _
-                     FormType.PracticalCompletionDB11, FormType.PracticalCompletionSBC16, FormType.PracticalCompletionSBCSCOT16, FormType.PracticalCompletionIC16, FormType.PracticalCompletionICD16, _
-                     FormType.PracticalCompletionMW16, FormType.PracticalCompletionMWSCOT16, FormType.PracticalCompletionMWD16, FormType.PracticalCompletionMWDSCOT16, FormType.PracticalCompletionDB16, _
-                     FormType.MakingGoodDefect, FormType.MakingGoodDefectJCT80, FormType.MakingGoodDefectSBC05, FormType.MakingGoodDefectSBCSCOT05, FormType.MakingGoodDefectIFC, _
-                     FormType.MakingGoodDefectIC05, FormType.MakingGoodDefectICD05, FormType.MakingGoodDefectMW, FormType.MakingGoodDefectMW05, FormType.MakingGoodDefectMWSCOT05, _
-                     FormType.MakingGoodDefectMWD05, FormType.MakingGoodDefectMWDSCOT05, FormType.MakingGoodDefectDB05, FormType.MakingGoodDefectSBC11, FormType.MakingGoodDefectSBCSCOT11, _
-                     FormType.MakingGoodDefectIC11, FormType.MakingGoodDefectICD11, FormType.MakingGoodDefectMW11, FormType.MakingGoodDefectMWSCOT11, _
-                     FormType.MakingGoodDefectMWD11, FormType.MakingGoodDefectMWDSCOT11, FormType.MakingGoodDefectDB11, FormType.MakingGoodDefectSBC16, _
-                     FormType.MakingGoodDefectSBCSCOT16, FormType.MakingGoodDefectIC16, FormType.MakingGoodDefectICD16, FormType.MakingGoodDefectMW16, _
-            FormType.MakingGoodDefectMWSCOT16, FormType.MakingGoodDefectMWD16, FormType.MakingGoodDefectMWDSCOT16, FormType.MakingGoodDefectDB16
+                Case CAFgenConsts.modPublicValues.FormType.InterimJCT, CAFgenConsts.modPublicValues.FormType.InterimSBC05, CAFgenConsts.modPublicValues.FormType.InterimSBCSCOT05, CAFgenConsts.modPublicValues.FormType.InterimJCT80, CAFgenConsts.modPublicValues.FormType.InterimIFC, _
+                     CAFgenConsts.modPublicValues.FormType.InterimIC05, CAFgenConsts.modPublicValues.FormType.InterimICD05, CAFgenConsts.modPublicValues.FormType.InterimIFC84, CAFgenConsts.modPublicValues.FormType.InterimMW, CAFgenConsts.modPublicValues.FormType.InterimMW80, _
+                     CAFgenConsts.modPublicValues.FormType.InterimMW05, CAFgenConsts.modPublicValues.FormType.InterimMWSCOT05, CAFgenConsts.modPublicValues.FormType.InterimMWD05, CAFgenConsts.modPublicValues.FormType.InterimMWDSCOT05, CAFgenConsts.modPublicValues.FormType.InterimDB05, _
+                     CAFgenConsts.modPublicValues.FormType.InterimSBC11, CAFgenConsts.modPublicValues.FormType.InterimSBCSCOT11, CAFgenConsts.modPublicValues.FormType.InterimIC11, CAFgenConsts.modPublicValues.FormType.InterimICD11, CAFgenConsts.modPublicValues.FormType.InterimMW11, _
+                     CAFgenConsts.modPublicValues.FormType.InterimMWSCOT11, CAFgenConsts.modPublicValues.FormType.InterimMWD11, CAFgenConsts.modPublicValues.FormType.InterimMWDSCOT11, CAFgenConsts.modPublicValues.FormType.InterimDB11, CAFgenConsts.modPublicValues.FormType.InterimSBC16, _
+                     CAFgenConsts.modPublicValues.FormType.InterimSBCSCOT16, CAFgenConsts.modPublicValues.FormType.InterimIC16, CAFgenConsts.modPublicValues.FormType.InterimICD16, CAFgenConsts.modPublicValues.FormType.InterimMW16, CAFgenConsts.modPublicValues.FormType.InterimMWSCOT16, _
+                     CAFgenConsts.modPublicValues.FormType.InterimMWD16, CAFgenConsts.modPublicValues.FormType.InterimMWDSCOT16, CAFgenConsts.modPublicValues.FormType.PaymentNoticeDB16, CAFgenConsts.modPublicValues.FormType.StagePaymentCertificateOther, CAFgenConsts.modPublicValues.FormType.PracticalCompletionJCT, _
+                     CAFgenConsts.modPublicValues.FormType.PracticalCompletionSBC05, CAFgenConsts.modPublicValues.FormType.PracticalCompletionSBCSCOT05, CAFgenConsts.modPublicValues.FormType.PracticalCompletionIFC, CAFgenConsts.modPublicValues.FormType.PracticalCompletionIC05, CAFgenConsts.modPublicValues.FormType.PracticalCompletionICD05, _
+                     CAFgenConsts.modPublicValues.FormType.PracticalCompletionMW, CAFgenConsts.modPublicValues.FormType.PracticalCompletionMW05, CAFgenConsts.modPublicValues.FormType.PracticalCompletionMWSCOT05, CAFgenConsts.modPublicValues.FormType.PracticalCompletionMWD05, CAFgenConsts.modPublicValues.FormType.PracticalCompletionMWDSCOT05, _
+                     CAFgenConsts.modPublicValues.FormType.PracticalCompletionJCT80, CAFgenConsts.modPublicValues.FormType.PracticalCompletionDB05, CAFgenConsts.modPublicValues.FormType.PracticalCompletionSBC11, CAFgenConsts.modPublicValues.FormType.PracticalCompletionSBCSCOT11, CAFgenConsts.modPublicValues.FormType.PracticalCompletionIC11, _
+                     CAFgenConsts.modPublicValues.FormType.PracticalCompletionICD11, CAFgenConsts.modPublicValues.FormType.PracticalCompletionMW11, CAFgenConsts.modPublicValues.FormType.PracticalCompletionMWSCOT11, CAFgenConsts.modPublicValues.FormType.PracticalCompletionMWD11, CAFgenConsts.modPublicValues.FormType.PracticalCompletionMWDSCOT11, _
+                     CAFgenConsts.modPublicValues.FormType.PracticalCompletionDB11, CAFgenConsts.modPublicValues.FormType.PracticalCompletionSBC16, CAFgenConsts.modPublicValues.FormType.PracticalCompletionSBCSCOT16, CAFgenConsts.modPublicValues.FormType.PracticalCompletionIC16, CAFgenConsts.modPublicValues.FormType.PracticalCompletionICD16, _
+                     CAFgenConsts.modPublicValues.FormType.PracticalCompletionMW16, CAFgenConsts.modPublicValues.FormType.PracticalCompletionMWSCOT16, CAFgenConsts.modPublicValues.FormType.PracticalCompletionMWD16, CAFgenConsts.modPublicValues.FormType.PracticalCompletionMWDSCOT16, CAFgenConsts.modPublicValues.FormType.PracticalCompletionDB16, _
+                     CAFgenConsts.modPublicValues.FormType.MakingGoodDefect, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectJCT80, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectSBC05, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectSBCSCOT05, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectIFC, _
+                     CAFgenConsts.modPublicValues.FormType.MakingGoodDefectIC05, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectICD05, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMW, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMW05, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMWSCOT05, _
+                     CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMWD05, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMWDSCOT05, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectDB05, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectSBC11, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectSBCSCOT11, _
+                     CAFgenConsts.modPublicValues.FormType.MakingGoodDefectIC11, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectICD11, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMW11, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMWSCOT11, _
+                     CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMWD11, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMWDSCOT11, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectDB11, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectSBC16, _
+                     CAFgenConsts.modPublicValues.FormType.MakingGoodDefectSBCSCOT16, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectIC16, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectICD16, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMW16, _
+            CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMWSCOT16, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMWD16, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMWDSCOT16, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectDB16
 
                     '3. Interim Certificate Interim Certificate  
                     If objContract.HasIssuedForms Then
