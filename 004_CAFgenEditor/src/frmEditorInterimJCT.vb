@@ -535,7 +535,7 @@ Public Class frmEditorInterimJCT
         SetMaximumHeight(pnlTop, 264)
     End Sub
 
-    Private Sub pnlBottom_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub pnlBottom_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pnlBottom.Resize
         SetMaximumHeight(pnlBottom, 145)
     End Sub
 

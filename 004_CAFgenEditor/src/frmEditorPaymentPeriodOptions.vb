@@ -115,7 +115,7 @@ Public Class frmEditorPaymentPeriodOptions
 
     End Sub
 
-    Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         'This routine seems to have no function.
     End Sub
 

@@ -151,7 +151,7 @@ Public Class ucPaymentBodyTop
 #End Region
 
 #Region "Procedures"
-    Private Sub txtFldReimbursement_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtFldReimbursement_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFldReimbursement.LostFocus
 
         RaiseEvent LostFocusOnTextBox()
 

@@ -116,7 +116,7 @@ Partial Public Class ucPaymentBodyTopDB16
         End Set
     End Property
    
-    Private Sub txtFldReimbursement_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtFldReimbursement_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtFldReimbursement.LostFocus
         RaiseEvent LostFocusOnTextBox()
     End Sub
 

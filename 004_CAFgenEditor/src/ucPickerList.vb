@@ -611,7 +611,7 @@ Public Class ucPickerList
 
     End Sub
 
-    Private Sub lvList_Move(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub lvList_Move(ByVal sender As Object, ByVal e As MouseEventArgs) Handles lvList.MouseMove
         Try
 
             m_intOldItemHovered = m_intNewItemHovered
