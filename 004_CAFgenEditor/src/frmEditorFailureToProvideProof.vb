@@ -35,14 +35,14 @@ Public Class frmEditorFailureToProvideProof
     Private m_objCurrentActivatedDirection As ucClerkOfWorksDirection
 
     'form type
-    Private m_enuFormType As FormType
+    Private m_enuFormType As CAFgenConsts.modPublicValues.FormType
 
     'colour pallete
     Private m_objCP As ColourPalette
 
     Private WithEvents m_ProjectStore As CAFProjectStore.ProjectStore
 
-    <CLSCompliant(False)> Public Sub New(ByVal form As FailureToProvideProofOfPaymentToNSCType, ByVal formType As FormType, ByVal contract As ContractType, ByVal ps As CAFProjectStore.ProjectStore, ByVal objCP As ColourPalette)
+    <CLSCompliant(False)> Public Sub New(ByVal form As FailureToProvideProofOfPaymentToNSCType, ByVal formType As CAFgenConsts.modPublicValues.FormType, ByVal contract As ContractType, ByVal ps As CAFProjectStore.ProjectStore, ByVal objCP As ColourPalette)
         MyBase.New()
 
         'This call is required by the Windows Form Designer.
@@ -164,7 +164,7 @@ Public Class frmEditorFailureToProvideProof
         With UcFailProofBody1
             If .CertificateNo <> "-" Then
                 'get the ior
-                objNSCPaymentCert = FindPaymentForm(m_objContract, FormType.Retention, CInt(.CertificateNo))
+                objNSCPaymentCert = FindPaymentForm(m_objContract, CAFgenConsts.modPublicValues.FormType.Retention, CInt(.CertificateNo))
                 'show the cert date
                 .CertificateDate = m_clsData.GetNSCInterimCertDate(CInt(.CertificateNo), clsCAFgenData.DateType.LongDate)
                 'add the nsc amount paid too if possible

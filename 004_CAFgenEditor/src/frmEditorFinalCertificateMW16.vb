@@ -9,7 +9,7 @@ Imports CAFProjectStore
 Public Class frmEditorFinalCertificateMW16
     Public Event Dirty()
     Private m_clsData As clsCAFgenData
-    Private m_enuFormType As FormType
+    Private m_enuFormType As CAFgenConsts.modPublicValues.FormType
     Private m_objContract As ContractType
     Private m_objCP As ColourPalette
     Private m_blnIsVATApplied As Boolean = False
@@ -17,7 +17,7 @@ Public Class frmEditorFinalCertificateMW16
 
 #Region " Constructor"
     <System.CLSCompliant(False)> _
-    Public Sub New(ByVal form As FinalCertificateType, ByVal formType As FormType, ByVal contract As ContractType, ByVal objCP As ColourPalette, ByVal ps As ProjectStore)
+    Public Sub New(ByVal form As FinalCertificateType, ByVal formType As CAFgenConsts.modPublicValues.FormType, ByVal contract As ContractType, ByVal objCP As ColourPalette, ByVal ps As ProjectStore)
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
 
@@ -118,13 +118,13 @@ Public Class frmEditorFinalCertificateMW16
             .Heading = "Final Certificate"
 
             Select Case m_enuFormType
-                Case FormType.FinalCertMW16
+                Case CAFgenConsts.modPublicValues.FormType.FinalCertMW16
                     FormOfContract.Text = "MW"
-                Case FormType.FinalCertMWD16
+                Case CAFgenConsts.modPublicValues.FormType.FinalCertMWD16
                     FormOfContract.Text = "MWD"
-                Case FormType.FinalCertMWSCOT16
+                Case CAFgenConsts.modPublicValues.FormType.FinalCertMWSCOT16
                     FormOfContract.Text = "MW/SCOT"
-                Case FormType.FinalCertMWDSCOT16
+                Case CAFgenConsts.modPublicValues.FormType.FinalCertMWDSCOT16
                     FormOfContract.Text = "MWD/SCOT"
             End Select
 

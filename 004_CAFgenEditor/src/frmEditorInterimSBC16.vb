@@ -8,7 +8,7 @@ Public Class frmEditorInterimSBC16
 #Region "Member Variables/Properties"
 	Private m_objContract As ContractType
 	Private m_clsData As clsCAFgenData
-	Private m_enuFormType As FormType
+	Private m_enuFormType As modPublicValues.FormType
 	Private m_objCP As SynoNia.ColourPalette
 
     Public Event Dirty()
@@ -180,7 +180,7 @@ Public Class frmEditorInterimSBC16
         'Set TOP MIDDDLE PANEL 
         txtCertificate.Text = "This Interim Certificate is issued under the terms of the"
         'PROG - SBC
-        If m_enuFormType = FormType.InterimSBC16 Then
+        If m_enuFormType = modPublicValues.FormType.InterimSBC16 Then
             ' IFCProg shows SBC and every other form type shows SBC/SCOT, both padded to a width
             ' of 10.
             FormOfContract.Text = FixedWidth("SBC", 10)
@@ -253,7 +253,7 @@ Public Class frmEditorInterimSBC16
         End With
         m_blnHasVAT = m_clsData.IsVATApplied(False)
         RecalculateSum()
-        If m_enuFormType = FormType.InterimSBC16 Then
+        If m_enuFormType = modPublicValues.FormType.InterimSBC16 Then
             UcPaymentBodyBottom1.Label6.Visible = True
         End If
 
