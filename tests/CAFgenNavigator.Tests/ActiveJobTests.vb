@@ -47,6 +47,12 @@ Public Class ActiveJobTests
             Assert.Equal({"Draft", "Recallable"}, tips)
             Assert.All(dgv.Rows.Cast(Of DataGridViewRow), Sub(r) Assert.IsAssignableFrom(Of Drawing.Image)(r.Cells("StatusIcon").Value))
 
+            ' The side menu's form filter (FilterForms) shows only forms of one title.
+            uc.Populate(id, p, "Interim Certificate")
+            Assert.Equal(0, dgv.Rows.Count)
+            uc.Populate(id, p, STR_FORMNAME_ACA_INSTRUCTION)
+            Assert.Equal(2, dgv.Rows.Count)
+
             Dim raised As New List(Of String)
             AddHandler uc.EditForm, Sub(job, ft, no) raised.Add("Edit " & job & " " & ft.ToString & " " & no)
             AddHandler uc.PrintPreview, Sub(job, ft, no) raised.Add("Preview " & ft.ToString & " " & no)
