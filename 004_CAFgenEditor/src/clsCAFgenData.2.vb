@@ -330,8 +330,9 @@ Partial Public Class clsCAFgenData
         Return GetInterimPreviousCertifiedAmount(intNo)
     End Function
 
-    ''' <summary>Reimbursements of advance payment on the interim certificates issued before this one.</summary>
+    ''' <summary>Reimbursements of advance payment on the interim certificates issued before this one (o2: a sub-contractor's id, on its issued statements).</summary>
     Public Function GetPreviousReimbursement(Optional ByVal blnUnused1 As Boolean = True, Optional ByVal o1 As Object = Nothing, Optional ByVal blnUnused2 As Boolean = False, Optional ByVal o2 As Object = Nothing) As Decimal
+        If TypeOf o2 Is String AndAlso CStr(o2) <> "" AndAlso CStr(o2) <> "Main" Then Return GetTotalReimbursementOfAdvancePaymentForJIP(CStr(o2))
         Dim dec As Decimal
         For Each f As Object In EarlierIssued("InterimCertificate", InstructionNo)
             dec += GetMoney(f, "ThisReimbursement")
