@@ -175,6 +175,7 @@ Partial Public Class clsCAFgenData
     Public ReadOnly Property InterimCertificateNo() As String
         Get
             Dim s As String = GetText(m_objForm, "InterimCertNo")
+            If s = "" AndAlso CanHold(m_objForm, "NSCPayment") Then s = GetText(GetNode(m_objForm, "NSCPayment"), "InterimCertNo") : If s = "" Then s = "-"
             If s = "" Then s = InstructionNo.ToString()
             Return s
         End Get
