@@ -134,7 +134,7 @@ Namespace DataDynamics.ActiveReports
                 sec.Name = Attr(se, "Name", "")
                 sec.Height = Num(se, "Height", 0)
                 sec.Visible = Attr(se, "Visible", "True") <> "False"
-                For Each ce As XmlElement In se.SelectNodes("Control")
+                For Each ce As XmlElement In se.SelectNodes("*")
                     sec.Controls.Add(ReadControl(ce))
                 Next
                 Sections.Add(sec)
@@ -143,7 +143,7 @@ Namespace DataDynamics.ActiveReports
 
         Private Shared Function ReadControl(ce As XmlElement) As ARControl
             Dim c As ARControl
-            Select Case Attr(ce, "Type", "")
+            Select Case ce.Name
                 Case "TextBox"
                     Dim t As New TextBox()
                     t.DataField = Attr(ce, "DataField", "")
@@ -160,7 +160,7 @@ Namespace DataDynamics.ActiveReports
                 Case "Shape" : c = New Shape()
                 Case "Picture" : c = New Picture()
                 Case "SubReport" : c = New SubReport()
-                Case Else : Throw New FormatException("Unknown control type in layout: " & Attr(ce, "Type", ""))
+                Case Else : Throw New FormatException("Unknown control type in layout: " & ce.Name)
             End Select
             c.Name = Attr(ce, "Name", "")
             If Not TypeOf c Is Line Then

@@ -109,8 +109,8 @@ Namespace DataDynamics.ActiveReports.Document
                 Dim index As Integer = 0
                 AddHandler pd.PrintPage,
                     Sub(sender As Object, e As PrintPageEventArgs)
-                        e.Graphics.PageUnit = GraphicsUnit.Inch
-                        GdiRenderer.Draw(e.Graphics, Pages(index))
+                        e.Graphics.PageUnit = GraphicsUnit.Display
+                        GdiRenderer.Draw(e.Graphics, Pages(index), 100)
                         index += 1
                         e.HasMorePages = index < Pages.Count
                     End Sub
@@ -119,43 +119,42 @@ Namespace DataDynamics.ActiveReports.Document
         End Sub
     End Class
 
-    ''' <summary>Draws a page with GDI+ on a Graphics whose unit is the inch (viewer and printer).</summary>
+    ''' <summary>Draws a page with GDI+; scale is the number of world units to the inch
+    ''' (96 for a screen bitmap in pixels, 100 for a printer page in hundredths of an inch).</summary>
     Friend NotInheritable Class GdiRenderer
-        Public Shared Sub Draw(g As Graphics, page As Page)
+        Public Shared Sub Draw(g As Graphics, page As Page, scale As Single)
             For Each it As PageItem In page.Items
-                Select Case it.Kind
-                    Case ItemKind.Text
-                        DrawString(g, it, it.X, it.W)
-                    Case ItemKind.Line
-                        Using pen As New Pen(it.Color, 1.0F / 96.0F)
-                            g.DrawLine(pen, it.X, it.Y, it.X + it.W, it.Y + it.H)
-                        End Using
-                    Case ItemKind.Box
-                        Using pen As New Pen(it.Color, 1.0F / 96.0F)
-                            g.DrawRectangle(pen, it.X, it.Y, it.W, it.H)
-                        End Using
-                    Case ItemKind.Check
-                        Using pen As New Pen(it.Color, 1.0F / 96.0F)
-                            g.DrawRectangle(pen, it.X, it.Y + 0.02F, 0.12F, 0.12F)
+                Dim x As Single = it.X * scale, y As Single = it.Y * scale, w As Single = it.W * scale, h As Single = it.H * scale
+                Using pen As New Pen(it.Color, 1)
+                    Select Case it.Kind
+                        Case ItemKind.Text
+                            DrawString(g, it, x, y, w, h, scale)
+                        Case ItemKind.Line
+                            g.DrawLine(pen, x, y, x + w, y + h)
+                        Case ItemKind.Box
+                            g.DrawRectangle(pen, x, y, w, h)
+                        Case ItemKind.Check
+                            Dim b As Single = 0.12F * scale, t As Single = y + 0.02F * scale
+                            g.DrawRectangle(pen, x, t, b, b)
                             If it.Checked Then
-                                g.DrawLine(pen, it.X, it.Y + 0.02F, it.X + 0.12F, it.Y + 0.14F)
-                                g.DrawLine(pen, it.X + 0.12F, it.Y + 0.02F, it.X, it.Y + 0.14F)
+                                g.DrawLine(pen, x, t, x + b, t + b)
+                                g.DrawLine(pen, x + b, t, x, t + b)
                             End If
-                        End Using
-                        DrawString(g, it, it.X + 0.17F, it.W - 0.17F)
-                    Case ItemKind.Picture
-                        If it.Image IsNot Nothing Then g.DrawImage(it.Image, it.X, it.Y, it.W, it.H)
-                End Select
+                            DrawString(g, it, x + 0.17F * scale, y, w - 0.17F * scale, h, scale)
+                        Case ItemKind.Picture
+                            If it.Image IsNot Nothing Then g.DrawImage(it.Image, x, y, w, h)
+                    End Select
+                End Using
             Next
         End Sub
 
-        Private Shared Sub DrawString(g As Graphics, it As PageItem, x As Single, w As Single)
+        Private Shared Sub DrawString(g As Graphics, it As PageItem, x As Single, y As Single, w As Single, h As Single, scale As Single)
             If String.IsNullOrEmpty(it.Text) Then Return
-            Using f As New Font("Arial", it.FontSize, If(it.Bold, FontStyle.Bold, FontStyle.Regular), GraphicsUnit.Point),
+            Using f As New Font(FontFamily.GenericSansSerif, it.FontSize * scale / 72.0F, If(it.Bold, FontStyle.Bold, FontStyle.Regular), GraphicsUnit.World),
                   b As New SolidBrush(it.Color),
                   sf As New StringFormat()
                 sf.Alignment = it.Align
-                g.DrawString(it.Text, f, b, New RectangleF(x, it.Y, Math.Max(w, 0.1F), Math.Max(it.H, 0.1F)), sf)
+                g.DrawString(it.Text, f, b, New RectangleF(x, y, Math.Max(w, 1), Math.Max(h, f.GetHeight(g))), sf)
             End Using
         End Sub
     End Class

@@ -211,15 +211,13 @@ Namespace DataDynamics.ActiveReports.Viewer
                 MyBase.OnPaint(e)
                 If m_doc Is Nothing Then Return
                 Dim g As Graphics = e.Graphics
-                g.PageUnit = GraphicsUnit.Inch
-                g.PageScale = 96.0F / g.DpiX
-                g.TranslateTransform(AutoScrollPosition.X / 96.0F, AutoScrollPosition.Y / 96.0F)
+                g.TranslateTransform(AutoScrollPosition.X, AutoScrollPosition.Y)
                 Dim y As Single = Gap
                 For Each p As Global.DataDynamics.ActiveReports.Document.Page In m_doc.Pages
                     Dim state = g.Save()
-                    g.TranslateTransform(Gap, y)
-                    g.FillRectangle(Brushes.White, 0, 0, p.Width, p.Height)
-                    Global.DataDynamics.ActiveReports.Document.GdiRenderer.Draw(g, p)
+                    g.TranslateTransform(Gap * 96, y * 96)
+                    g.FillRectangle(Brushes.White, 0, 0, p.Width * 96, p.Height * 96)
+                    Global.DataDynamics.ActiveReports.Document.GdiRenderer.Draw(g, p, 96)
                     g.Restore(state)
                     y += p.Height + Gap
                 Next
