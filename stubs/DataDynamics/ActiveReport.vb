@@ -3,6 +3,13 @@
 ' raises the events in the engine's order and lays the sections out on pages:
 ' ReportStart, DataInitialize, then FetchData until EOF with the group, detail and page sections
 ' (each: Format, BeforePrint, print), the last footers, and ReportEnd once the pages exist.
+' Layout form (sizes in inches): <Report Name PrintWidth><PageSettings Orientation PaperWidth
+' PaperHeight LeftMargin RightMargin TopMargin BottomMargin/><Sections><Section Type Name Height
+' [Visible] [DataField]> then one element per control, named by its type (TextBox, Label, CheckBox,
+' RichTextBox, Line, Shape, Picture, SubReport) with Name Left Top Width Height (X1 Y1 X2 Y2 for a
+' Line) and optional Text, DataField, OutputFormat, SummaryType, SummaryRunning, FontName, FontSize,
+' Bold, Align, Visible. A TextBox with SummaryType PageCount shows the page number when its
+' SummaryRunning is All, else the page count.
 Imports System.Globalization
 Imports System.IO
 Imports System.Xml
