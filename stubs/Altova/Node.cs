@@ -26,7 +26,8 @@ namespace Altova
 			doc.AppendChild(domNode);
 		}
 
-		protected Node(XmlDocument doc) { domNode = doc; }
+		/// <summary>Wraps the document's root element, the node the callers load to get a copy of.</summary>
+		protected Node(XmlDocument doc) { domNode = (XmlNode)doc.DocumentElement ?? doc; }
 		protected Node(XmlNode node) { domNode = node; }
 		protected Node(Node node) { domNode = node.domNode; }
 
