@@ -12,6 +12,14 @@ Public Class DataStoreTests
             Assert.True(t.Store.GetContractForms().Rows.Count > 0)
             Assert.True(t.Store.GetRoleForms(True).Rows.Count > 0)
             Assert.True(t.Store.GetInstructionItemTypes().Rows.Count > 0)
+            ' The demo job from Resources, with the store's issuer in place of its own.
+            Const demoId As String = "357e5287-a20f-4c54-9dd4-78132e065df2"
+            Assert.Contains(demoId, t.Store.GetProjects(CAFProjectStore.ProjectStore.JobType.Demo).Cast(Of DataRowView).Select(Function(r) CStr(r("ID"))))
+            Dim demo As CaltaDor.ProjectType = t.Store.GetProject(demoId)
+            Assert.Equal("DEMO-001", demo.GetContract.GetReference.ToString)
+            Assert.Equal(t.Issuer.GetCompanyName.ToString, demo.GetContract.GetIssuer.GetCompanyName.ToString)
+            Assert.Equal(2, t.Store.GetFormsInProject(demoId).Rows.Count)
+            Assert.NotNull(t.Store.GetAddressBook().Tables("Companies").Rows.Find("d6687cb4-245b-4ed2-a0dd-9d3f3deb522e"))
         End Using
     End Sub
 

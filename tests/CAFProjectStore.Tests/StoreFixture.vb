@@ -1,6 +1,10 @@
 Imports System.IO
 Imports Altova.Types
 
+' The program keeps the store's location in one shared setting (DataSourceLocation), so stores are
+' made one at a time.
+<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>A fresh data store in a folder of its own, made the way frmMain makes one.</summary>
 Public Class TestStore
     Implements IDisposable
@@ -16,6 +20,8 @@ Public Class TestStore
         Path = IO.Path.Combine(Folder, CAFProjectStore.ProjectStore.STR_DB_TITLE)
         Issuer = NewCompany("Test Practice", "Architect")
         If create Then
+            ' frmMainApp sets the location before creating the store; demo job folders go beside it.
+            CAFgenConsts.modPublicValues.DataSourceLocation = Path
             Store.CreateNewDatabase(Path, Issuer)
             Store.Connect(Path)
             ' frmMain lists the jobs once connected; new jobs are added to that list.
