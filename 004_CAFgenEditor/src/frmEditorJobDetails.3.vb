@@ -260,7 +260,12 @@ Partial Public Class frmEditorJobDetails
             End Set
         End Property
 
-        Private Sub MakeDirty()
+        Private Sub MakeDirty() Handles cboPickDamagesPeriod.SelectedValueChanged, cboPickDefectsPeriod.SelectedValueChanged,
+            rdbPeriodic.CheckedChanged, rdbStaged.CheckedChanged, txtAdvancePayment.TextChanged, txtContractSum.TextChanged,
+            txtDefectsPeriod.TextChanged, txtFullRetention.TextChanged, txtHalfRetention.TextChanged, txtOther.TextChanged,
+            txtPeriodFinalPayment.TextChanged, txtRateofDamages.TextChanged, txtVATRate.TextChanged, txtWorksAddr1.TextChanged,
+            txtWorksAddr2.TextChanged, txtWorksAddr3.TextChanged, txtWorksAddr4.TextChanged, txtWorksDesc.TextChanged,
+            txtWorksPostCode.TextChanged, txtWorksShortDesc.TextChanged
             If m_bPopulated = True Then
                 RaiseEvent Dirty()
             End If

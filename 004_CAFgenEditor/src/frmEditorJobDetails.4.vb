@@ -193,7 +193,7 @@ Partial Public Class frmEditorJobDetails
         Me.m_frmNew.Populate()
     End Sub
 
-    Private Sub ShowJobInProgressDialog()
+    Private Sub ShowJobInProgressDialog() Handles cmdJobInProgress.Click
         Try
             'Display an error if there is an IA101 form in draft
             If m_objContract.HasIssuedForms Then
