@@ -141,15 +141,13 @@ Partial Public Class clsCAFgenData
     End Function
 
     ''' <summary>Net value (additions less omissions) of the instructions issued before this one.</summary>
-    Public ReadOnly Property GetAITotalPreviousValue() As Decimal
-        Get
-            Dim dec As Decimal
-            For Each f As Object In EarlierIssued("ArchitectsInstruction", InstructionNo)
-                dec += SumItems(f, "Addition") - SumItems(f, "Omission")
-            Next
-            Return dec
-        End Get
-    End Property
+    Public Function GetAITotalPreviousValue(Optional ByVal objUnused As Object = Nothing) As Decimal
+        Dim dec As Decimal
+        For Each f As Object In EarlierIssued("ArchitectsInstruction", NumberOf(m_objForm))
+            dec += SumItems(f, "Addition") - SumItems(f, "Omission")
+        Next
+        Return dec
+    End Function
 
     Public ReadOnly Property HasCosting() As Boolean
         Get
@@ -334,7 +332,7 @@ Partial Public Class clsCAFgenData
     Public Function GetPreviousReimbursement(Optional ByVal blnUnused1 As Boolean = True, Optional ByVal o1 As Object = Nothing, Optional ByVal blnUnused2 As Boolean = False, Optional ByVal o2 As Object = Nothing) As Decimal
         If TypeOf o2 Is String AndAlso CStr(o2) <> "" AndAlso CStr(o2) <> "Main" Then Return GetTotalReimbursementOfAdvancePaymentForJIP(CStr(o2))
         Dim dec As Decimal
-        For Each f As Object In EarlierIssued("InterimCertificate", InstructionNo)
+        For Each f As Object In EarlierIssued("InterimCertificate", NumberOf(m_objForm))
             dec += GetMoney(f, "ThisReimbursement")
         Next
         Return dec

@@ -222,7 +222,7 @@ Partial Public Class clsCAFgenData
 
     ''' <summary>The latest issued statement of retention before this form.</summary>
     Private Function PreviousRetentionStatement() As Object
-        Dim lst As List(Of Object) = EarlierIssued("StatementOfRetention", If(m_objForm Is Nothing, Integer.MaxValue, InstructionNo))
+        Dim lst As List(Of Object) = EarlierIssued("StatementOfRetention", If(m_objForm Is Nothing, Integer.MaxValue, NumberOf(m_objForm)))
         If lst.Count = 0 Then Return Nothing
         Return lst(lst.Count - 1)
     End Function
@@ -280,7 +280,7 @@ Partial Public Class clsCAFgenData
     ''' cumulative) on the latest issued statement of retention before statement intNo (0: this form).
     ''' </summary>
     Public Function GetRetentionPreviousCertifiedAmount(ByVal strID As String, Optional ByVal intNo As Integer = 0) As Decimal
-        If intNo = 0 Then intNo = If(m_objForm Is Nothing, Integer.MaxValue, InstructionNo)
+        If intNo = 0 Then intNo = If(m_objForm Is Nothing, Integer.MaxValue, NumberOf(m_objForm))
         Dim lst As List(Of Object) = EarlierIssued("StatementOfRetention", intNo)
         For i As Integer = lst.Count - 1 To 0 Step -1
             Dim r As Object = RetentionEntry(lst(i), strID)
@@ -401,7 +401,7 @@ Partial Public Class clsCAFgenData
     End Function
 
     Private Function PreviousReimbursementStatement() As Object
-        Dim lst As List(Of Object) = EarlierIssued("StatementOfReimbursement", If(m_objForm Is Nothing, Integer.MaxValue, InstructionNo))
+        Dim lst As List(Of Object) = EarlierIssued("StatementOfReimbursement", If(m_objForm Is Nothing, Integer.MaxValue, NumberOf(m_objForm)))
         If lst.Count = 0 Then Return Nothing
         Return lst(lst.Count - 1)
     End Function

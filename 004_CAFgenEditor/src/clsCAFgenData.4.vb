@@ -437,11 +437,12 @@ Partial Public Class clsCAFgenData
     End Function
 
     ''' <summary>True and the picture when the issuer uses its own logo file and the file can be read.</summary>
-    Public Function GetIsCustomLogo(ByRef imgLogo As System.Drawing.Image) As Boolean
+    Public Function GetIsCustomLogo(ByRef imgLogo As System.Drawing.Image, Optional ByRef strFilePath As String = "") As Boolean
         Dim logo As Object = GetNode(Party(AddressType.IssuedBy), "IsCustomLogo")
         If logo Is Nothing OrElse Not GetFlag(Party(AddressType.IssuedBy), "IsCustomLogo") Then Return False
         Dim strFile As String = GetText(logo, "FileLocation")
         If strFile = "" OrElse Not IO.File.Exists(strFile) Then Return False
+        strFilePath = strFile
         Using fs As New IO.FileStream(strFile, IO.FileMode.Open, IO.FileAccess.Read)
             imgLogo = New System.Drawing.Bitmap(System.Drawing.Image.FromStream(fs))
         End Using

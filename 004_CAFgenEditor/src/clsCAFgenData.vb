@@ -157,18 +157,16 @@ Partial Public Class clsCAFgenData
         End Get
     End Property
 
-    ''' <summary>The form's number: its draft number when set, else its sequence number.</summary>
-    Public ReadOnly Property InstructionNo() As Integer
+    ''' <summary>The form's number as text: its draft number when set, else its sequence number.</summary>
+    Public ReadOnly Property InstructionNo() As String
         Get
-            Dim intDraft As Integer = CInt(ToDec(GetText(m_objForm, "DraftNumber")))
-            If intDraft <> 0 Then Return intDraft
-            Return CInt(ToDec(GetText(m_objForm, "SeqNumber")))
+            Return NumberOf(m_objForm).ToString()
         End Get
     End Property
 
     Public ReadOnly Property DraftNo() As Integer
         Get
-            Return InstructionNo
+            Return NumberOf(m_objForm)
         End Get
     End Property
 
@@ -192,6 +190,7 @@ Partial Public Class clsCAFgenData
 
     Public ReadOnly Property FormDescription() As String
         Get
+            If Not TypeOf m_objForm Is Altova.Node Then Return Nothing
             Return GetText(GetNode(m_objForm, "Form"), "FormTitle")
         End Get
     End Property
@@ -548,7 +547,7 @@ Partial Public Class clsCAFgenData
     End Function
 
     ''' <summary>The completion date a revision of the job (or a section) starts from.</summary>
-    Public Function GetPreviousCompletionDate(ByVal blnIsSection As Boolean, ByVal strSectionNo As String) As String
+    Public Function GetPreviousCompletionDate(ByVal blnIsSection As Boolean, Optional ByVal strSectionNo As String = "") As String
         If blnIsSection Then
             Dim sec As Object = FindSection(strSectionNo)
             Dim s As String = GetText(sec, "RevisedCompletion")
