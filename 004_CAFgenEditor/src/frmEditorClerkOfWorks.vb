@@ -51,13 +51,13 @@ Public Class frmEditorClerkOfWorks
         With UcPaymentHeader1
             .lblIssuerLabel.Text = ":Architect/CA"
             .IssuerName = m_clsData.Value(False)
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.atArchitect, False)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName
-            .EmployerAdd = m_clsData.GetFormAddress(AddressType.atEmployer, False)
+            .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName
-            .ContractorAdd = m_clsData.GetFormAddress(AddressType.atContractor, False)
+            .ContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor, False)
             .WorksName = m_clsData.WorksName
-            .WorksAdd = m_clsData.GetFormAddress(AddressType.atWorks, False)
+            .WorksAdd = m_clsData.GetFormAddress(AddressType.Works, False)
             .ContractDate = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
             .JobReference = m_clsData.ContractReference
             .InstructionNo = m_clsData.InstructionNo
@@ -463,11 +463,11 @@ Public Class frmEditorClerkOfWorks
     Public Sub UpdateCompaniesOnInterface()
         With UcPaymentHeader1
             .IssuerName = m_clsData.Value(False)
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.atArchitect, False)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName
-            .EmployerAdd = m_clsData.GetFormAddress(AddressType.atEmployer, False)
+            .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName
-            .ContractorAdd = m_clsData.GetFormAddress(AddressType.atContractor, False)
+            .ContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor, False)
         End With
     End Sub
 

@@ -102,13 +102,13 @@ Public Class frmEditorExtensionOfTime
             .is2011Revision = (m_clsData.FormVersion = "2011")
 
             .IssuerName = m_clsData.Issuer(False)
-            .IssuerAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.FromAddress, False)
+            .IssuerAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName
-            .EmployerAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.EmployerAddress, False)
+            .EmployerAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName
-            .ContractorAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.ContractorAddress, False)
+            .ContractorAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.Contractor, False)
             .WorksName = m_clsData.WorksName
-            .WorksAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.ServiceAddress, False)
+            .WorksAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.Works, False)
             .ContractDate = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
             .JobReference = m_clsData.ContractReference
             .InstructionNo = m_clsData.InstructionNo
@@ -481,11 +481,11 @@ Public Class frmEditorExtensionOfTime
     Public Sub UpdateCompaniesOnInterface()
         With UcPaymentHeader1
             .IssuerName = Me.m_clsData.Issuer(False)
-            .IssuerAdd = Me.m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.FromAddress, False)
+            .IssuerAdd = Me.m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.IssuedBy, False)
             .EmployerName = Me.m_clsData.EmployerName
-            .EmployerAdd = Me.m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.EmployerAddress, False)
+            .EmployerAdd = Me.m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.Employer, False)
             .ContractorName = Me.m_clsData.ContractorName
-            .ContractorAdd = Me.m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.ContractorAddress, False)
+            .ContractorAdd = Me.m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.Contractor, False)
         End With
     End Sub
 

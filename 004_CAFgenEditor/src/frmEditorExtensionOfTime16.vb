@@ -93,7 +93,7 @@ Public Class frmEditorExtensionOfTime16
             .HeadingBottom = ""
 
             .IssuerName = m_clsData.GetFormFrom(False)
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.Issuer, False)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName()
             .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName()
@@ -447,7 +447,7 @@ Public Class frmEditorExtensionOfTime16
     Public Sub UpdateCompaniesOnInterface()
         With Me.UcPaymentHeader1
             .IssuerName = m_clsData.GetFormFrom()
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.Issuer, False)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName()
             .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName()

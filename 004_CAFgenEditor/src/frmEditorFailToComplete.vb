@@ -141,7 +141,7 @@ Public Class frmEditorFailToComplete
 			.lblHeadingBottom.Size = New Size(New Point(130, 48))
 			.HeadingBottom = "Nominated Sub-Contractor Works"
 			.IssuerName = m_clsData.GetSubcontractObjectContractor(False)
-			.IssuerAdd = m_clsData.GetFormAddress(AddressType.Issuer, False)
+			.IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
 			.EmployerName = m_clsData.EmployerName
 			.EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
 			.ContractorName = m_clsData.ContractorName
@@ -473,7 +473,7 @@ Public Class frmEditorFailToComplete
 
 		With UcPaymentHeader1
 			.IssuerName = m_clsData.GetSubcontractObjectContractor(False)
-			.IssuerAdd = m_clsData.GetFormAddress(AddressType.Issuer, False)
+			.IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
 			.EmployerName = m_clsData.EmployerName
 			.EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
 			.ContractorName = m_clsData.ContractorName

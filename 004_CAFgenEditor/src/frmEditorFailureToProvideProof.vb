@@ -103,15 +103,15 @@ Public Class frmEditorFailureToProvideProof
 
             'address
             .IssuerName = m_clsData.Issuer(False)
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.atIssuer, False)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName
-            .EmployerAdd = m_clsData.GetFormAddress(AddressType.atEmployer, False)
+            .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName
-            .ContractorAdd = m_clsData.GetFormAddress(AddressType.atContractor, False)
+            .ContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor, False)
 
             'text
             .WorksName = m_clsData.WorksName
-            .WorksAdd = m_clsData.GetFormAddress(AddressType.atWorks, False)
+            .WorksAdd = m_clsData.GetFormAddress(AddressType.Works, False)
             .ContractDate = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
             .lblIssueDateLabel.Text = ":Issue date"
             .JobReference = m_clsData.ContractReference
@@ -466,11 +466,11 @@ Public Class frmEditorFailureToProvideProof
         ' Update company addresses
         With UcPaymentHeader1
             .IssuerName = m_clsData.Issuer(False)
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.atIssuer, False)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName
-            .EmployerAdd = m_clsData.GetFormAddress(AddressType.atEmployer, False)
+            .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName
-            .ContractorAdd = m_clsData.GetFormAddress(AddressType.atContractor, False)
+            .ContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor, False)
         End With
 
         Dim strTempNSC As String

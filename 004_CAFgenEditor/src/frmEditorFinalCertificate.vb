@@ -180,13 +180,13 @@ Public Class frmEditorFinalCertificate
             .Heading = "Final Certificate"
             .HeadingBottom = ""
             .IssuerName = Me.m_clsData(False)
-            .IssuerAdd = Me.m_clsData.GetFormAddress(modPublicValues.AddressType.frmAdjudicatorAddress, False)
+            .IssuerAdd = Me.m_clsData.GetFormAddress(modPublicValues.AddressType.IssuedBy, False)
             .EmployerName = Me.m_clsData.EmployerName
-            .EmployerAdd = Me.m_clsData.GetFormAddress(modPublicValues.AddressType.frmEmployerAddress, False)
+            .EmployerAdd = Me.m_clsData.GetFormAddress(modPublicValues.AddressType.Employer, False)
             .ContractorName = Me.m_clsData.ContractorName
-            .ContractorAdd = Me.m_clsData.GetFormAddress(modPublicValues.AddressType.frmContractorAddress, False)
+            .ContractorAdd = Me.m_clsData.GetFormAddress(modPublicValues.AddressType.Contractor, False)
             .WorksName = Me.m_clsData.WorksName
-            .WorksAdd = Me.m_clsData.GetFormAddress(modPublicValues.AddressType.frmWorksAddress, False)
+            .WorksAdd = Me.m_clsData.GetFormAddress(modPublicValues.AddressType.Works, False)
             .ContractDate = Me.m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
             .SerialNo = Me.m_clsData.SerialNo
             .JobReference = Me.m_clsData.ContractReference
@@ -580,11 +580,11 @@ Public Class frmEditorFinalCertificate
     Public Sub UpdateCompaniesOnInterface()
         With Me.UcPaymentHeader1
             .IssuerName = Me.m_clsData(False)
-            .IssuerAdd = Me.m_clsData.GetFormAddress(modPublicValues.AddressType.frmAdjudicatorAddress, False)
+            .IssuerAdd = Me.m_clsData.GetFormAddress(modPublicValues.AddressType.IssuedBy, False)
             .EmployerName = Me.m_clsData.EmployerName
-            .EmployerAdd = Me.m_clsData.GetFormAddress(modPublicValues.AddressType.frmEmployerAddress, False)
+            .EmployerAdd = Me.m_clsData.GetFormAddress(modPublicValues.AddressType.Employer, False)
             .ContractorName = Me.m_clsData.ContractorName
-            .ContractorAdd = Me.m_clsData.GetFormAddress(modPublicValues.AddressType.frmContractorAddress, False)
+            .ContractorAdd = Me.m_clsData.GetFormAddress(modPublicValues.AddressType.Contractor, False)
         End With
     End Sub
 

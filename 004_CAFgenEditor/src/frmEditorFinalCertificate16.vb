@@ -183,13 +183,13 @@ Public Class frmEditorFinalCertificate16
       .Heading = "Final Certificate"            'Title 2 
       .HeadingBottom = ""
       .IssuerName = m_clsData.IssuerName()
-      .IssuerAdd = m_clsData.GetFormAddress(AddressType.Issuer)
+      .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy)
       .EmployerName = m_clsData.EmployerName
       .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer)
       .ContractorName = m_clsData.ContractorName
       .ContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor)
       .WorksName = m_clsData.WorksName
-      .WorksAdd = m_clsData.GetFormAddress(AddressType.WorksLocation)
+      .WorksAdd = m_clsData.GetFormAddress(AddressType.Works)
       .SerialNo = m_clsData.SerialNo()
       .JobReference = m_clsData.ContractReference
       .InstructionNo = Me.m_clsData.InstructionNo
@@ -482,7 +482,7 @@ Public Class frmEditorFinalCertificate16
   Public Sub UpdateCompaniesOnInterface()
     With Me.UcPaymentHeader1
       .IssuerName = m_clsData.IssuerName()
-      .IssuerAdd = m_clsData.GetFormAddress(AddressType.Issuer)
+      .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy)
       .EmployerName = m_clsData.EmployerName
       .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer)
       .ContractorName = m_clsData.ContractorName

@@ -149,16 +149,16 @@ Public Class frmEditorFinalCertificateIFC
             .HeadingBottom = ""
 
             .IssuerName = m_clsData.GetFormIssuedByName(False)
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedByAddress, False)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
 
             .EmployerName = m_clsData.EmployerName
-            .EmployerAdd = m_clsData.GetFormAddress(AddressType.EmployerAddress, False)
+            .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
 
             .ContractorName = m_clsData.ContractorName
-            .ContractorAdd = m_clsData.GetFormAddress(AddressType.ContractorAddress, False)
+            .ContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor, False)
 
             .WorksName = m_clsData.WorksName
-            .WorksAdd = m_clsData.GetFormAddress(AddressType.WorksAddress, False)
+            .WorksAdd = m_clsData.GetFormAddress(AddressType.Works, False)
 
             .ContractDate = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
 
@@ -476,13 +476,13 @@ Public Class frmEditorFinalCertificateIFC
     ' Get the payment header object so it can be updated.
     With UcPaymentHeader1
             .IssuerName = m_clsData.GetFormIssuedByName(False)
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedByAddress, False)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
 
             .EmployerName = m_clsData.EmployerName
-            .EmployerAdd = m_clsData.GetFormAddress(AddressType.EmployerAddress, False)
+            .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
 
             .ContractorName = m_clsData.ContractorName
-            .ContractorAdd = m_clsData.GetFormAddress(AddressType.ContractorAddress, False)
+            .ContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor, False)
 
     End With
   End Sub

@@ -157,14 +157,14 @@ Public Class frmEditorFinalCertificateMW16
             .HeadingBottom = ""
 
             .IssuerName = m_clsData.Issuer
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.ptIssuer)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy)
             .EmployerName = m_clsData.EmployerName
-            .EmployerAdd = m_clsData.GetFormAddress(AddressType.ptEmployer)
+            .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer)
             .ContractorName = m_clsData.ContractorName
-            .ContractorAdd = m_clsData.GetFormAddress(AddressType.ptContractor)
+            .ContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor)
 
             .WorksName = m_clsData.WorksName
-            .WorksAdd = m_clsData.GetFormAddress(AddressType.ptWorks)
+            .WorksAdd = m_clsData.GetFormAddress(AddressType.Works)
             contractDate.Text = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
 
             .SerialNo = m_clsData.SerialNo
@@ -367,11 +367,11 @@ Public Class frmEditorFinalCertificateMW16
     Public Sub UpdateCompaniesOnInterface()
         With UcPaymentHeader1
             .IssuerName = CStr(m_clsData.Issuer)
-            .IssuerAdd = CStr(m_clsData.GetFormAddress(AddressType.ptIssuer))
+            .IssuerAdd = CStr(m_clsData.GetFormAddress(AddressType.IssuedBy))
             .EmployerName = CStr(m_clsData.EmployerName)
-            .EmployerAdd = CStr(m_clsData.GetFormAddress(AddressType.ptEmployer))
+            .EmployerAdd = CStr(m_clsData.GetFormAddress(AddressType.Employer))
             .ContractorName = CStr(m_clsData.ContractorName)
-            .ContractorAdd = CStr(m_clsData.GetFormAddress(AddressType.ptContractor))
+            .ContractorAdd = CStr(m_clsData.GetFormAddress(AddressType.Contractor))
         End With
     End Sub
 

@@ -398,7 +398,7 @@ Partial Public Class frmEditorInstruction
         m_strContractorName = m_clsData.ContractorName
         m_strContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor, False)
         m_strWorksName = m_clsData.WorksName
-        m_strWorksAdd = m_clsData.GetFormAddress(AddressType.WorksAddress, False)
+        m_strWorksAdd = m_clsData.GetFormAddress(AddressType.Works, False)
         m_strContractDate = m_clsData.ContractDate
 
         'cache nonempty name ,address and dates

@@ -165,16 +165,16 @@ Public Class frmEditorInterimDB16
             .Heading = "Interim Certificate"
 
             .IssuerName = modPublicMethods.FixedWidth(m_clsData.IssuerName, 10)
-            .IssuerAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.IssuerAddress, False), 10)
+            .IssuerAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.IssuedBy, False), 10)
 
             .EmployerName = modPublicMethods.FixedWidth(m_clsData.EmployerName, 10)
-            .EmployerAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.EmployerAddress, False), 10)
+            .EmployerAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.Employer, False), 10)
 
             .ContractorName = modPublicMethods.FixedWidth(m_clsData.ContractorName, 10)
-            .ContractorAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.ContractorAddress, False), 10)
+            .ContractorAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.Contractor, False), 10)
 
             .WorksName = modPublicMethods.FixedWidth(m_clsData.WorksName, 10)
-            .WorksAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.WorksAddress, False), 10)
+            .WorksAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.Works, False), 10)
 
             .SerialNo = modPublicMethods.FixedWidth(m_clsData.SerialNo, 10)
             .JobReference = modPublicMethods.FixedWidth(m_clsData.ContractReference, 10)
@@ -239,16 +239,16 @@ Public Class frmEditorInterimDB16
             .lblContractorLabel.Text = ":Contractor"
             .lblCertificateNumberLabel.Text = ":Notice no"
             .IssuerName = modPublicMethods.FixedWidth(m_clsData.IssuerName, 10)
-            .IssuerAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.IssuerAddress, False), 10)
+            .IssuerAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.IssuedBy, False), 10)
 
             .EmployerName = modPublicMethods.FixedWidth(m_clsData.EmployerName, 10)
-            .EmployerAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.EmployerAddress, False), 10)
+            .EmployerAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.Employer, False), 10)
 
             .ContractorName = modPublicMethods.FixedWidth(m_clsData.ContractorName, 10)
-            .ContractorAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.ContractorAddress, False), 10)
+            .ContractorAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.Contractor, False), 10)
 
             .WorksName = modPublicMethods.FixedWidth(m_clsData.WorksName, 10)
-            .WorksAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.WorksAddress, False), 10)
+            .WorksAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.Works, False), 10)
 
             Me.contractDate.Text = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
             .SerialNo = modPublicMethods.FixedWidth(m_clsData.SerialNo, 10)
@@ -593,13 +593,13 @@ Public Class frmEditorInterimDB16
     Public Sub UpdateCompaniesOnInterface()
         With UcPaymentHeader1
             .IssuerName = FixedWidth(m_clsData.IssuerName, 10)
-            .IssuerAdd = FixedWidth(m_clsData.GetFormAddress(AddressType.IssuerAddress, False), 10)
+            .IssuerAdd = FixedWidth(m_clsData.GetFormAddress(AddressType.IssuedBy, False), 10)
 
             .EmployerName = FixedWidth(m_clsData.EmployerName, 10)
-            .EmployerAdd = FixedWidth(m_clsData.GetFormAddress(AddressType.EmployerAddress, False), 10)
+            .EmployerAdd = FixedWidth(m_clsData.GetFormAddress(AddressType.Employer, False), 10)
 
             .ContractorName = FixedWidth(m_clsData.ContractorName, 10)
-            .ContractorAdd = FixedWidth(m_clsData.GetFormAddress(AddressType.ContractorAddress, False), 10)
+            .ContractorAdd = FixedWidth(m_clsData.GetFormAddress(AddressType.Contractor, False), 10)
         End With
     End Sub
 

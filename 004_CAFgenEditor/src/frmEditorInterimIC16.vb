@@ -136,7 +136,7 @@ Public Class frmEditorInterimIC16
         With UcPaymentHeader1
             .Heading = "Interim Payment"
             .IssuerName = m_clsData.GetReference(False)
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.Issuer, False)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName
             .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName
@@ -668,7 +668,7 @@ Public Class frmEditorInterimIC16
     Public Sub UpdateCompaniesOnInterface()
         With UcPaymentHeader1
             .IssuerName = m_clsData.GetReference(False)
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.Issuer, False)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName
             .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName

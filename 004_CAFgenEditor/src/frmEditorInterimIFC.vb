@@ -164,13 +164,13 @@ Public Class frmEditorInterimIFC
         With Me.UcPaymentHeader1
             .Heading = "Interim Payment"
             .IssuerName = m_clsData(False)
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.eIssuer, False)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName
-            .EmployerAdd = m_clsData.GetFormAddress(AddressType.eEmployer, False)
+            .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName
-            .ContractorAdd = m_clsData.GetFormAddress(AddressType.eContractor, False)
+            .ContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor, False)
             .WorksName = m_clsData.WorksName
-            .WorksAdd = m_clsData.GetFormAddress(AddressType.eWorks, False)
+            .WorksAdd = m_clsData.GetFormAddress(AddressType.Works, False)
             .ContractDate = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
             .SerialNo = m_clsData.SerialNo
             .JobReference = m_clsData.ContractReference
@@ -722,11 +722,11 @@ Public Class frmEditorInterimIFC
     Public Sub UpdateCompaniesOnInterface()
         With UcPaymentHeader1
             .IssuerName = m_clsData(False)
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.eIssuer, False)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName
-            .EmployerAdd = m_clsData.GetFormAddress(AddressType.eEmployer, False)
+            .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName
-            .ContractorAdd = m_clsData.GetFormAddress(AddressType.eContractor, False)
+            .ContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor, False)
 
         End With
     End Sub

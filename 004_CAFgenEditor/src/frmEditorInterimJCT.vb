@@ -212,13 +212,13 @@ Public Class frmEditorInterimJCT
             End If
             'set all headers
             .IssuerName = m_clsData.CompanyName
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuerAddress)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy)
             .EmployerName = m_clsData.EmployerName
-            .EmployerAdd = m_clsData.GetFormAddress(AddressType.EmployerAddress)
+            .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer)
             .ContractorName = m_clsData.ContractorName
-            .ContractorAdd = m_clsData.GetFormAddress(AddressType.ContractorAddress)
+            .ContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor)
             .WorksName = m_clsData.WorksName
-            .WorksAdd = m_clsData.GetFormAddress(AddressType.WorksAddress)
+            .WorksAdd = m_clsData.GetFormAddress(AddressType.Works)
             .ContractDate = m_clsData.GetContractDate()
             .SerialNo = m_clsData.SerialNo()
             .JobReference = m_clsData.ContractReference
@@ -350,13 +350,13 @@ Public Class frmEditorInterimJCT
 
                 'set all headers
                 .IssuerName = m_clsData.CompanyName
-                .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuerAddress)
+                .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy)
                 .EmployerName = m_clsData.EmployerName
-                .EmployerAdd = m_clsData.GetFormAddress(AddressType.EmployerAddress)
+                .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer)
                 .ContractorName = m_clsData.ContractorName
-                .ContractorAdd = m_clsData.GetFormAddress(AddressType.ContractorAddress)
+                .ContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor)
                 .WorksName = m_clsData.WorksName
-                .WorksAdd = m_clsData.GetFormAddress(AddressType.WorksAddress)
+                .WorksAdd = m_clsData.GetFormAddress(AddressType.Works)
                 .ContractDate = m_clsData.GetContractDate()
                 .SerialNo = m_clsData.SerialNo()
                 .JobReference = m_clsData.ContractReference
@@ -813,11 +813,11 @@ Public Class frmEditorInterimJCT
         'Re-set header values
         With UcPaymentHeader1
             .IssuerName = m_clsData.CompanyName
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuerAddress)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy)
             .EmployerName = m_clsData.EmployerName
-            .EmployerAdd = m_clsData.GetFormAddress(AddressType.EmployerAddress)
+            .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer)
             .ContractorName = m_clsData.ContractorName
-            .ContractorAdd = m_clsData.GetFormAddress(AddressType.ContractorAddress)
+            .ContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor)
         End With
     End Sub
     'UPGRADE_WARNING: Event m_ProjectStore.CompanyDetailsChanged may fire when form is initialized. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="88B12AE1-6DE0-48A0-86F1-60C0686C026A"'

@@ -140,19 +140,19 @@ Public Class frmEditorMakingGoodDefects16
             ''''''''''''''''''''''''''''''''''''''''''''''''''
             'Location of certificate
             .IssuerName = m_clsData.IssuerName(False)
-            .IssuerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.formIssuer, False)
+            .IssuerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.IssuedBy, False)
 
             'Location of the client
             .EmployerName = m_clsData.EmployerName
-            .EmployerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.formEmployer, False)
+            .EmployerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Employer, False)
 
             'Location of contractor
             .ContractorName = m_clsData.ContractorName
-            .ContractorAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.formContractor, False)
+            .ContractorAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Contractor, False)
 
             'Location of works
             .WorksName = m_clsData.WorksName
-            .WorksAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.formWorks, False)
+            .WorksAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Works, False)
 
             'Job reference
             .JobReference = m_clsData.ContractReference
@@ -611,11 +611,11 @@ Public Class frmEditorMakingGoodDefects16
 
         With UcPaymentHeader1
             .IssuerName = m_clsData.IssuerName(False)
-            .IssuerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.formIssuer, False)
+            .IssuerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName
-            .EmployerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.formEmployer, False)
+            .EmployerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName
-            .ContractorAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.formContractor, False)
+            .ContractorAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Contractor, False)
         End With
 
     End Sub

@@ -81,13 +81,13 @@ Public Class frmEditorMakingGoodDefectsMW
     Private Sub SetData()
         With UcPaymentHeader1
             .IssuerName = m_clsData.IssuerName
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuerAddress)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy)
             .EmployerName = m_clsData.EmployerName
-            .EmployerAdd = m_clsData.GetFormAddress(AddressType.EmployerAddress)
+            .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer)
             .ContractorName = m_clsData.ContractorName
-            .ContractorAdd = m_clsData.GetFormAddress(AddressType.ContractorAddress)
+            .ContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor)
             .WorksName = m_clsData.WorksName
-            .WorksAdd = m_clsData.GetFormAddress(AddressType.WorksAddress)
+            .WorksAdd = m_clsData.GetFormAddress(AddressType.Works)
             .ContractDate = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
             .JobReference = m_clsData.ContractReference
             .InstructionNo = m_clsData.InstructionNo
@@ -229,11 +229,11 @@ Public Class frmEditorMakingGoodDefectsMW
     Public Sub UpdateCompaniesOnInterface()
         With Me.UcPaymentHeader1
             .IssuerName = m_clsData.IssuerName
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuerAddress)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy)
             .EmployerName = m_clsData.EmployerName
-            .EmployerAdd = m_clsData.GetFormAddress(AddressType.EmployerAddress)
+            .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer)
             .ContractorName = m_clsData.ContractorName
-            .ContractorAdd = m_clsData.GetFormAddress(AddressType.ContractorAddress)
+            .ContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor)
         End With
     End Sub
 

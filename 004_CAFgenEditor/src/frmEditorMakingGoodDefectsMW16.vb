@@ -102,13 +102,13 @@ Public Class frmEditorMakingGoodDefectsMW16
 
         With UcPaymentHeader1
             .IssuerName = m_clsData.ContactName(False)
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.adIssuer, False)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName
-            .EmployerAdd = m_clsData.GetFormAddress(AddressType.adEmployer, False)
+            .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName
-            .ContractorAdd = m_clsData.GetFormAddress(AddressType.adContractor, False)
+            .ContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor, False)
             .WorksName = m_clsData.WorksName
-            .WorksAdd = m_clsData.GetFormAddress(AddressType.adSite, False)
+            .WorksAdd = m_clsData.GetFormAddress(AddressType.Works, False)
             .JobReference = m_clsData.ContractReference
             .InstructionNo = m_clsData.InstructionNo
             .IssueDate = m_clsData.GetIssueDate(clsCAFgenData.DateType.LongDate)
@@ -284,11 +284,11 @@ Public Class frmEditorMakingGoodDefectsMW16
     Public Sub UpdateCompaniesOnInterface()
         With UcPaymentHeader1
             .IssuerName = m_clsData.ContactName(False)
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.adIssuer, False)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName
-            .EmployerAdd = m_clsData.GetFormAddress(AddressType.adEmployer, False)
+            .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName
-            .ContractorAdd = m_clsData.GetFormAddress(AddressType.adContractor, False)
+            .ContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor, False)
         End With
 
     End Sub

@@ -68,7 +68,7 @@ Public Class frmEditorNonCompletionMW
             .Heading = "Non-Completion"
             .HeadingBottom = ""
             .IssuerName = m_clsData.IssuerCompanyName(False)
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.Issuer, False)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName
             .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName
@@ -228,7 +228,7 @@ Public Class frmEditorNonCompletionMW
     Public Sub UpdateCompaniesOnInterface()
         With UcPaymentHeader1
             .IssuerName = m_clsData.IssuerCompanyName(False)
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.Issuer, False)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName
             .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName

@@ -71,7 +71,7 @@ Public Class frmEditorNonCompletionMW16
             .HeadingBottom = ""
 
             .IssuerName = m_clsData.Issuer
-            .IssuerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Issuer)
+            .IssuerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.IssuedBy)
             .EmployerName = m_clsData.EmployerName
             .EmployerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Employer)
             .ContractorName = m_clsData.ContractorName
@@ -236,7 +236,7 @@ Public Class frmEditorNonCompletionMW16
         With UcPaymentHeader1
             'set the issuer details
             .IssuerName = m_clsData.Issuer
-            .IssuerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Issuer)
+            .IssuerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.IssuedBy)
 
             'set the addressee details
             .EmployerName = m_clsData.EmployerName

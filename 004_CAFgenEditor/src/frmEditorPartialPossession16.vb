@@ -61,7 +61,7 @@ Public Class frmEditorPartialPossession16
         ' keep the values set by SetData.
         With UcPaymentHeader1
             .IssuerName = m_clsData.IssuerName
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.Issuer)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy)
 
             .EmployerName = m_clsData.EmployerName
             .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer)
@@ -136,7 +136,7 @@ Public Class frmEditorPartialPossession16
 
                 ' headings
                 .IssuerName = m_clsData.IssuerName
-                .IssuerAdd = m_clsData.GetFormAddress(AddressType.Issuer)
+                .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy)
                 .EmployerName = m_clsData.EmployerName
                 .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer)
                 .ContractorName = m_clsData.ContractorName
@@ -184,7 +184,7 @@ Public Class frmEditorPartialPossession16
 
                 ' headings
                 .IssuerName = m_clsData.IssuerName
-                .IssuerAdd = m_clsData.GetFormAddress(AddressType.Issuer)
+                .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy)
                 .EmployerName = m_clsData.EmployerName
                 .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer)
                 .ContractorName = m_clsData.ContractorName

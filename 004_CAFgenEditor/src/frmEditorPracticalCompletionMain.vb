@@ -77,13 +77,13 @@ Public Class frmEditorPracticalCompletionMain
             .Heading = "Practical Completion"
             .HeadingBottom = ""
             .IssuerName = m_clsData.GetIssuerName(False)
-            .IssuerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.taIssuerAdd, False)
+            .IssuerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName
-            .EmployerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.taEmployerAdd, False)
+            .EmployerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName
-            .ContractorAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.taContractorAdd, False)
+            .ContractorAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Contractor, False)
             .WorksName = m_clsData.WorksName
-            .WorksAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.taWorksAdd, False)
+            .WorksAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Works, False)
             .ContractDate = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
             .JobReference = m_clsData.ContractReference
             .InstructionNo = m_clsData.InstructionNo
@@ -586,11 +586,11 @@ Public Class frmEditorPracticalCompletionMain
     Public Sub UpdateCompaniesOnInterface()
         With UcPaymentHeader1
             .IssuerName = m_clsData.GetIssuerName(False)
-            .IssuerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.taIssuerAdd, False)
+            .IssuerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName
-            .EmployerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.taEmployerAdd, False)
+            .EmployerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName
-            .ContractorAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.taContractorAdd, False)
+            .ContractorAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Contractor, False)
         End With
     End Sub
 

@@ -78,7 +78,7 @@ Public Class frmEditorPracticalCompletionMain16
             .HeadingTop = ""
             .Heading = m_clsData.GetFormHeading()
             .IssuerName = m_clsData.Issuer
-            .IssuerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Issuer, False)
+            .IssuerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName
             .EmployerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName
@@ -541,7 +541,7 @@ Public Class frmEditorPracticalCompletionMain16
 
         With UcPaymentHeader1
             .IssuerName = m_clsData(False)
-            .IssuerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Issuer, False)
+            .IssuerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName
             .EmployerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName

@@ -145,13 +145,13 @@ Public Class frmEditorProgress
                 .lblContractorLabel.Text = ":From Contractor"
                 .lblCertificateNumberLabel.Text = ":Application number"
                 .IssuerName = m_clsData.IssuerFullString
-                .IssuerAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.IssuerAddress)
+                .IssuerAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.IssuedBy)
                 .EmployerName = m_clsData.EmployerName
-                .EmployerAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.EmployerAddress)
+                .EmployerAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.Employer)
                 .ContractorName = m_clsData.ContractorName
-                .ContractorAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.ContractorAddress)
+                .ContractorAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.Contractor)
                 .WorksName = m_clsData.WorksName
-                .WorksAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.WorksAddress)
+                .WorksAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.Works)
                 .ContractDate = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
                 .SerialNo = m_clsData.SerialNo
                 .JobReference = m_clsData.ContractReference
@@ -229,13 +229,13 @@ Public Class frmEditorProgress
                 End If
 
                 .IssuerName = m_clsData.IssuerFullString
-                .IssuerAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.IssuerAddress)
+                .IssuerAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.IssuedBy)
                 .EmployerName = m_clsData.EmployerName
-                .EmployerAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.EmployerAddress)
+                .EmployerAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.Employer)
                 .ContractorName = m_clsData.ContractorName
-                .ContractorAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.ContractorAddress)
+                .ContractorAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.Contractor)
                 .WorksName = m_clsData.WorksName
-                .WorksAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.WorksAddress)
+                .WorksAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.Works)
                 .ContractDate = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
                 .SerialNo = m_clsData.SerialNo
                 .JobReference = m_clsData.ContractReference
@@ -537,11 +537,11 @@ Public Class frmEditorProgress
 
         With UcPaymentHeader1
             .IssuerName = m_clsData.IssuerFullString
-            .IssuerAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.IssuerAddress)
+            .IssuerAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.IssuedBy)
             .EmployerName = m_clsData.EmployerName
-            .EmployerAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.EmployerAddress)
+            .EmployerAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.Employer)
             .ContractorName = m_clsData.ContractorName
-            .ContractorAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.ContractorAddress)
+            .ContractorAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.Contractor)
         End With
 
     End Sub

@@ -134,7 +134,7 @@ Public Class frmEditorReimburseIFC
         Else
             With UcMiniHeader1
                 .IssuerName = m_clsData(False)
-                .IssuerAdd = m_clsData.GetFormAddress(AddressType.Architect, False)
+                .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
                 .WorksName = m_clsData.WorksName
                 .WorksAdd = m_clsData.GetFormAddress(AddressType.Works, False)
                 .JobReference = m_clsData.ContractReference
@@ -399,7 +399,7 @@ Public Class frmEditorReimburseIFC
     Public Sub UpdateCompaniesOnInterface()
         With UcMiniHeader1
             .IssuerName = m_clsData(False)
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.Architect, False)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
         End With
     End Sub
 

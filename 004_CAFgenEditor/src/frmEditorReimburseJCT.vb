@@ -120,10 +120,10 @@ Public Class frmEditorReimburseJCT
               .HeadingBottom = "JCT DB 2005"
               .IsDB05 = True
               .IssuerName() = m_clsData(False)
-              .IssuerAdd() = m_clsData.GetFormAddress(AddressType.issuerORcontractorAddress, False)
+              .IssuerAdd() = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
 
               .WorksName() = m_clsData.WorksName()
-              .WorksAdd() = m_clsData.GetFormAddress(AddressType.worksSiteAddress, False)
+              .WorksAdd() = m_clsData.GetFormAddress(AddressType.Works, False)
               .JobReference() = m_clsData.ContractReference()
               .InstructionNo() = m_clsData.InterimCertificateNo
               .IssueDate() = m_clsData.GetIssueDate(clsCAFgenData.DateType.LongDate)
@@ -132,10 +132,10 @@ Public Class frmEditorReimburseJCT
       Else
           With UcMiniHeader1
               .IssuerName() = m_clsData(False)
-              .IssuerAdd() = m_clsData.GetFormAddress(AddressType.issuerORcontractorAddress, False)
+              .IssuerAdd() = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
 
               .WorksName() = m_clsData.WorksName()
-              .WorksAdd() = m_clsData.GetFormAddress(AddressType.worksSiteAddress, False)
+              .WorksAdd() = m_clsData.GetFormAddress(AddressType.Works, False)
               .JobReference() = m_clsData.ContractReference()
               .InstructionNo() = m_clsData.InterimCertificateNo
               .IssueDate() = m_clsData.GetIssueDate(clsCAFgenData.DateType.LongDate)
@@ -794,7 +794,7 @@ Public Class frmEditorReimburseJCT
   Public Sub UpdateCompaniesOnInterface()
     With UcMiniHeader1
       .IssuerName = m_clsData(False)
-      .IssuerAdd = m_clsData.GetFormAddress(AddressType.issuerORcontractorAddress, False)
+      .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
     End With
   End Sub
 #End Region

@@ -313,7 +313,7 @@ Public Class frmEditorRevisionToCompletion
         p = UcPaymentHeader1
 
         p.IssuerName = m_clsData.IssuerName
-        p.IssuerAdd = m_clsData.GetFormAddress(AddressType.Issuer)
+        p.IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy)
         p.EmployerName = m_clsData.EmployerName
         p.EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer)
         p.ContractorName = m_clsData.ContractorName
@@ -908,7 +908,7 @@ Public Class frmEditorRevisionToCompletion
 
         With UcPaymentHeader1
             .IssuerName = m_clsData.IssuerName
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.Issuer)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy)
             .EmployerName = m_clsData.EmployerName
             .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer)
             .ContractorName = m_clsData.ContractorName
