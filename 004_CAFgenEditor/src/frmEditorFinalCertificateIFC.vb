@@ -45,7 +45,7 @@ Public Class frmEditorFinalCertificateIFC
 
 		' This runs after SetData, so these two form types keep the clause 4.14 wording and the
 		' extra label.
-		If formType = formType.FinalCertificate2014NHBC Or formType = formType.FinalCertificate2011GarvetixExchange Then
+		If formType = formType.FinalCertIC11 Or formType = formType.FinalCertICD11 Then
 		txtCertificate.Text="This Final Certificate is issued under clause 4.14 of the above-mentioned Contract."
 
 		UcFinalCertificateBody1.Label6.Visible = True

@@ -437,8 +437,8 @@ Public Class frmEditorInterimSBC16
             End Select
 
             ' Final forms leave out the NSC warning, and all other form types append it.
-            If m_enuFormType = modPublicValues.FormType.IFCFinal Or
-                m_enuFormType = modPublicValues.FormType.IFCFinalSubcontractor Then
+            If m_enuFormType = modPublicValues.FormType.InterimSBC16 Or
+                m_enuFormType = modPublicValues.FormType.InterimSBCSCOT16 Then
                 strNSCWarning = "Note: " & vbNewLine & strNSCWarning
             Else
                 strNSCWarning = "Note: " & vbNewLine & strNSCWarning & vbNewLine & WARNING_NSC

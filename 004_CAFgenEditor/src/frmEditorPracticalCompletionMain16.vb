@@ -455,7 +455,7 @@ Public Class frmEditorPracticalCompletionMain16
         Dim oClonedForm As Object
         ' Only PracticalCompletionSect08 is read as an NSC works form. Every other form type,
         ' statements included, is rebuilt as a certificate of practical completion.
-        If m_enuFormType = FormType.PracticalCompletionSect08 Then
+        If m_enuFormType = FormType.PracticalCompletionCon OrElse m_enuFormType = FormType.PracticalCompletionConJCT80 Then
             oClonedForm = New CaltaDor.PracticalCompletionNSCWorksType(oXmlFormDocument)
         Else
             oClonedForm = New CaltaDor.CertificateOfPracticalCompletionType(oXmlFormDocument)

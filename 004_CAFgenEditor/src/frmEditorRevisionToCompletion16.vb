@@ -186,7 +186,7 @@ Public Class frmEditorRevisionToCompletion16
 
         ' Extension-of-time determinations always extend, so the later/earlier/confirmed choice is
         ' hidden and forced to "later". The new-date line is moved up into its place.
-        If m_enuFormType = modPublicValues.FormType.EOTDetermination OrElse m_enuFormType = modPublicValues.FormType.EOTDetermination85 Then
+        If m_enuFormType = modPublicValues.FormType.AdjustmentToCompletionDateIC16 OrElse m_enuFormType = modPublicValues.FormType.AdjustmentToCompletionDateICD16 Then
             Panel2.Visible = False
             Label2.Text = "is extended beyond the Completion Date of"
             Label9.Text = "so as to expire on"
@@ -230,7 +230,7 @@ Public Class frmEditorRevisionToCompletion16
             Label2.Text = "by the relevant Completion Date, namely"
             m_IsNonCompletion = True
         Else
-            If m_enuFormType = modPublicValues.FormType.EOTAcceptance OrElse m_enuFormType = modPublicValues.FormType.EOTAcceptance85 Then
+            If m_enuFormType = modPublicValues.FormType.CompletionDateSBC16 OrElse m_enuFormType = modPublicValues.FormType.CompletionDateSBCSCOT16 Then
                 DateNew = m_clsData.NewCompletionDate
 
                 enuIsLaterOrWhat = m_clsData.GetIsLaterIsEarlierOrConfirmed
@@ -247,7 +247,7 @@ Public Class frmEditorRevisionToCompletion16
 
         ' This block runs after the chain above, so its headings replace the ones set at the top
         ' of this method.
-        If m_enuFormType = modPublicValues.FormType.ReviseCompletionDate Then
+        If m_enuFormType = modPublicValues.FormType.AdjustmentToCompletionDateDB16 Then
             With UcPaymentHeader1
                 .HeadingTop = "Notification of"
                 .Heading = "Adjustment of Completion Date"

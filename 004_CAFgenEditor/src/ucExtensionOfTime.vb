@@ -153,7 +153,7 @@ Public Class ucExtensionOfTime
 
             If Value = True Then
 
-                If formType = FormType.MainWorks_EOT_NTS_Form OrElse formType = FormType.MainWorks_EOT_NoTS_Form Then
+                If formType = FormType.ExtensionOfTimeMW05 OrElse formType = FormType.ExtensionOfTimeMWSCOT05 OrElse formType = FormType.ExtensionOfTimeMW11 OrElse formType = FormType.ExtensionOfTimeMWSCOT11 Then
                     ' The revision flag is read only while isMW is being set, so is2011Revision
                     ' must be assigned first or the older clause wording stays.
                     If mbln_is2011Revision Then
@@ -162,7 +162,7 @@ Public Class ucExtensionOfTime
                         lblClauseLine1.Text = "Under clause 2.7 of the above-mentioned Contract,"
                     End If
                     lblExtensionLine1.Text = "is extended beyond the Date for Completion stated in the Contract or any"
-                ElseIf formType = FormType.MainWorks_EOTByLD_NTS_Form OrElse formType = FormType.MainWorks_EOTByLD_NoTS_Form Then
+                ElseIf formType = FormType.ExtensionOfTimeMWD05 OrElse formType = FormType.ExtensionOfTimeMWDSCOT05 OrElse formType = FormType.ExtensionOfTimeMWD11 OrElse formType = FormType.ExtensionOfTimeMWDSCOT11 Then
                     If mbln_is2011Revision Then
                         lblClauseLine1.Text = "Under the terms of the above-mentioned Contract,"
                     Else
@@ -189,7 +189,7 @@ Public Class ucExtensionOfTime
 
             Else
                 'XT MNT
-                If formType = FormType.Maint_EOT_NTS_Form Or formType = FormType.Maint_EOT_NoTS_Form Then
+                If formType = FormType.ExtensionOfTimeIC05 Or formType = FormType.ExtensionOfTimeICD05 Or formType = FormType.ExtensionOfTimeIC11 Or formType = FormType.ExtensionOfTimeICD11 Then
                     If mbln_is2011Revision Then
                         lblClauseLine1.Text = "Under the terms of the above-mentioned Contract,"
                     Else
@@ -220,7 +220,7 @@ Public Class ucExtensionOfTime
 
             ' This runs after both branches so that this form type's wording always wins, whether
             ' isMW is True or False.
-            If formType = FormType.Maint_EOT_In_Limitation Then
+            If formType = FormType.RevisionToCompletionDateDB05 OrElse formType = FormType.RevisionToCompletionDateDB11 Then
                 lblClauseLine1.Text = "Under the terms of the above-mentioned Contract,"
                 lblClauseLine2.Text = "notice is given that the Completion Date for "
                 lblExtensionLine1.Text = "is extended beyond the Date for Completion stated in the Contract or any"

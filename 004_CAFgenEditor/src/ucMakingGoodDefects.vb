@@ -171,7 +171,7 @@ Public Class ucMakingGoodDefects
             m_blnIsJCT = lBoolean
             If lBoolean = True Then
                 lblClause.Text = clauseWords
-                If formType = CAFgenConsts.modPublicValues.FormType.DB10PC OrElse formType = CAFgenConsts.modPublicValues.FormType.DB10SC Then
+                If formType = CAFgenConsts.modPublicValues.FormType.MakingGoodDefectSBC11 OrElse formType = CAFgenConsts.modPublicValues.FormType.MakingGoodDefectSBCSCOT11 Then
                     lblClauseLine2.Text = "I/we hereby certify that"
                     lblClauseLineSoD.Text = "and any other defect, shrinkage or fault which has appeared within the Rectification Period and has been required by an instruction to be made good"
                     lblWorksCheckBoxLabel.Text = "the Works referred to in the Practical Completion Certificate"
@@ -192,7 +192,7 @@ Public Class ucMakingGoodDefects
                 pnlJCT.Visible = False
                 Me.Height = 464
 
-                If formType = CAFgenConsts.modPublicValues.FormType.DB10PP Or formType = CAFgenConsts.modPublicValues.FormType.DB10SN Then
+                If formType = CAFgenConsts.modPublicValues.FormType.MakingGoodDefectIC11 Or formType = CAFgenConsts.modPublicValues.FormType.MakingGoodDefectICD11 Then
                     Label12.Text = "I/we hereby certify that the Contractor's obligation to make good any defects, shrinkages or other faults which have been notified to the Contractor"
                     lblWorksCheckBoxLabel.Text = "the Works referred to in the Practical Completion Certificate "
                     lblPracticalCompletion.Text = "Section Completion Certificate"
@@ -202,7 +202,7 @@ Public Class ucMakingGoodDefects
 
             ' This block runs after both branches, so for DB10SCNS its wording replaces what
             ' either branch set.
-            If formType = CAFgenConsts.modPublicValues.FormType.DB10SCNS Then
+            If formType = CAFgenConsts.modPublicValues.FormType.MakingGoodDefectDB05 OrElse formType = CAFgenConsts.modPublicValues.FormType.MakingGoodDefectDB11 Then
                 lblClauseLine1.Text = clauseWords
 
                 ' Appends to whatever lblClause holds; when the flag is True that is clauseWords,

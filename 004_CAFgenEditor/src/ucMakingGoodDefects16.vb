@@ -214,7 +214,7 @@ Public Class ucMakingGoodDefects16
 
             ' JCT_IC_SoD_2005 takes the "Statement" wording, and every other form type takes the
             ' "Certificate" and "Notice" wording.
-            If formType <> CAFgenConsts.modPublicValues.FormType.JCT_IC_SoD_2005 Then
+            If formType <> CAFgenConsts.modPublicValues.FormType.MakingGoodDefectDB05 AndAlso formType <> CAFgenConsts.modPublicValues.FormType.MakingGoodDefectDB11 AndAlso formType <> CAFgenConsts.modPublicValues.FormType.MakingGoodDefectDB16 Then
                 Me.lblWorksCheckBoxLabel.Text = "the Works referred to in the Practical Completion Certificate"
                 Me.lblPracticalCompletion.Text = "Section Completion Certificate"
                 Me.lblPartialWorks2.Text = "Notice of Partial Possession by the Employer"

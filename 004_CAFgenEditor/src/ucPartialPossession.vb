@@ -66,14 +66,14 @@ Public Class ucPartialPossession
             m_isJCT = newvalue
 
             If newvalue = True Then
-                If formType = FormType.PartialPossessionCertificateIFC OrElse formType = FormType.PartialPossessionCertificateIFCIssued Then
+                If formType = FormType.PartialPossessionSBC05 OrElse formType = FormType.PartialPossessionSBCSCOT05 OrElse formType = FormType.PartialPossessionSBC11 OrElse formType = FormType.PartialPossessionSBCSCOT11 Then
                     Me.lblClauseLine1.Text = "Under the terms of the above-mentioned Contract,"
                     ' Replace works on the current label text, so setting this again is harmless
                     ' once the wording has been changed.
                     Me.Label1.Text = Replace(Me.Label1.Text, "Defects Liability Period", "Rectification Period")
                     Me.Label1.Text = Replace(Me.Label1.Text, " will therefore end", "")
                     Me.Label2.Text = "is"
-                ElseIf formType = FormType.ReferralOfPartialPossession_IFC Then
+                ElseIf formType = FormType.PartialPossessionDB05 OrElse formType = FormType.PartialPossessionDB11 Then
                     Me.lblClauseLine1.Text = "Under the terms of the above mentioned Contract, "
                     Me.lblClauseLine1.Text &= "notice is given that the part of the Works,"
                     ' These controls are hidden and never shown again in this control, so a later
@@ -94,8 +94,8 @@ Public Class ucPartialPossession
 
                 End If
             Else
-                If formType = FormType.PartialPossessionCertificateAIA Or formType = FormType.PartialPossessionCertificateAIAIssued Or _
-                  formType = FormType.PartialPossessionCertificateCCDC Or formType = FormType.PartialPossessionCertificateCCDCIssued Then
+                If formType = FormType.PartialPossessionIC05 Or formType = FormType.PartialPossessionICD05 Or _
+                  formType = FormType.PartialPossessionIC11 Or formType = FormType.PartialPossessionICD11 Then
                     If mbln_is2011Revision = True Then
                         Me.lblClauseLine1.Text = "Under the terms of the above-mentioned Contract,"
                     Else

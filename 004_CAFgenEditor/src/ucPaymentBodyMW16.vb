@@ -14,7 +14,7 @@ Public Class ucPaymentBodyMW16
     ''' </summary>
     Friend WriteOnly Property isPenultimate(ByVal formType As CAFgenConsts.modPublicValues.FormType) As Boolean
         Set(ByVal value As Boolean)
-            If formType = CAFgenConsts.modPublicValues.FormType.PenultimatePayment Then
+            If formType = CAFgenConsts.modPublicValues.FormType.Undefined Then
                 txtCertificate.Text = "This application for Interim Payment for"
                 Label6.Visible = True
             Else

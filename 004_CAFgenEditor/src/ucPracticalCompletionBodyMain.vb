@@ -109,8 +109,8 @@ Public Class ucPracticalCompletionBodyMain
                 ' On these forms the Works/Section choice is hidden. "of the Works" from
                 ' lblClauseLine2d replaces "the Works", and the supplied line refers to the
                 ' Designed Portion.
-                If formType = CAFgenConsts.modPublicValues.FormType.FT_DOM2_SCDWC OrElse _
-                formType = CAFgenConsts.modPublicValues.FormType.FT_DOM2_SCDWNC Then
+                If formType = CAFgenConsts.modPublicValues.FormType.Undefined OrElse _
+                formType = CAFgenConsts.modPublicValues.FormType.Undefined Then
 
                     'make corrections to this form as this version of DOM2 has worded it differently.
                     Me.lblClauseLine2b.Text = "practical completion of "
@@ -124,7 +124,7 @@ Public Class ucPracticalCompletionBodyMain
                     'replace Defects Liability Period with Rectification period
                     Me.lblDefectsClause.Text = Replace(Me.lblDefectsClause.Text, "Defects Liability Period", "Rectification Period")
 
-                ElseIf formType = CAFgenConsts.modPublicValues.FormType.FT_DOM2_MWDWC OrElse formType = CAFgenConsts.modPublicValues.FormType.FT_DOM2_MWDWNC Then
+                ElseIf formType = CAFgenConsts.modPublicValues.FormType.Undefined OrElse formType = CAFgenConsts.modPublicValues.FormType.Undefined Then
 
                     'make corrections to this form as this version of DOM2 has worded it differently.
                     Me.lblClauseLine2b.Text = "practical completion of "
@@ -148,7 +148,7 @@ Public Class ucPracticalCompletionBodyMain
 
                 Me.pnlJCT.Visible = False
                 Me.pnlIFC.Visible = True
-                If formType = CAFgenConsts.modPublicValues.FormType.FT_DOM2_MWCACOMP OrElse formType = CAFgenConsts.modPublicValues.FormType.FT_DOM2_MWCANOCOMP Then
+                If formType = CAFgenConsts.modPublicValues.FormType.Undefined OrElse formType = CAFgenConsts.modPublicValues.FormType.Undefined Then
 
                     'make corrections to this form as this version of DOM2 has worded it differently.
                     Me.lblSectionNum.Visible = False
@@ -168,14 +168,14 @@ Public Class ucPracticalCompletionBodyMain
 
                     ' This no-completion variant still shows the JCT complied wording, with its
                     ' supplied row already hidden above.
-                    If (formType = CAFgenConsts.modPublicValues.FormType.FT_DOM2_MWCANOCOMP) Then
+                    If (formType = CAFgenConsts.modPublicValues.FormType.Undefined) Then
 
                         Me.pnlJCT.Visible = True
                         Me.pnlIFC.Visible = False
 
                     End If
 
-                ElseIf formType = CAFgenConsts.modPublicValues.FormType.FT_DOM2_MWIMWCOMP OrElse formType = CAFgenConsts.modPublicValues.FormType.FT_DOM2_MWIMWNOCOMP Then
+                ElseIf formType = CAFgenConsts.modPublicValues.FormType.Undefined OrElse formType = CAFgenConsts.modPublicValues.FormType.Undefined Then
 
                     'make corrections to this form as this version of DOM2 has worded it differently.
                     Me.lblClauseLine2b.Text = "practical completion of "
@@ -192,7 +192,7 @@ Public Class ucPracticalCompletionBodyMain
                     Me.lblDefectsClause.Text = Replace(Me.lblDefectsClause.Text, "Defects Liability Period", "Rectification Period")
 
                     ' As above: the JCT panel is shown, but the supplied tick box stays hidden.
-                    If (formType = CAFgenConsts.modPublicValues.FormType.FT_DOM2_MWIMWNOCOMP) Then
+                    If (formType = CAFgenConsts.modPublicValues.FormType.Undefined) Then
 
                         Me.pnlJCT.Visible = True
                         Me.pnlIFC.Visible = False

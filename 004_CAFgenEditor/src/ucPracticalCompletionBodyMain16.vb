@@ -95,7 +95,7 @@ Public Class ucPracticalCompletionBodyMain16
                 pnlIFC.Visible = False
 
                 'set appropriate text
-                If formTypeValue = FormType.icJCTDBSub OrElse formTypeValue = FormType.icJCTMWSub Then
+                If formTypeValue = FormType.Undefined OrElse formTypeValue = FormType.Undefined Then
                     'set appropriate text
                     lblClauseLine2b.Text = "practical completion of "
                     ' Sub-contract forms drop the works/section choice but keep the section field
@@ -108,8 +108,8 @@ Public Class ucPracticalCompletionBodyMain16
                     'for sub-contracts
                     lblSupplied2.Text = "relating to the Contractor's Designed Portion"
 
-                ElseIf formTypeValue = FormType.icJCTMWConTwo Or formTypeValue = FormType.icJCTMWConTwoTitled _
-                    Or formTypeValue = FormType.icJCTMWConTwoTitledContGuarantee Or formTypeValue = FormType.icJCTDBConTwo Then
+                ElseIf formTypeValue = FormType.Undefined Or formTypeValue = FormType.Undefined _
+                    Or formTypeValue = FormType.Undefined Or formTypeValue = FormType.Undefined Then
                     'set appropriate text
                     lblClauseLine2b.Text = "practical completion of "
                     ' These forms certify the whole Works only, so the section controls and the
@@ -133,7 +133,7 @@ Public Class ucPracticalCompletionBodyMain16
                 pnlIFC.Visible = True
 
                 ' These forms show no section field and no works/section choice.
-                If formTypeValue = FormType.icIFCSub OrElse formTypeValue = FormType.icNAMSubSuppTwoA Then
+                If formTypeValue = FormType.Undefined OrElse formTypeValue = FormType.Undefined Then
                     'set appropriate text
                     lblSectionNum.Visible = False
                     lblClauseLine2b.Text = "practical completion of "
@@ -146,13 +146,13 @@ Public Class ucPracticalCompletionBodyMain16
                     rdbSection.Visible = False
                     SetSuppliedClauseAtTop()
 
-                    If formTypeValue = FormType.icNAMSubSuppTwoA11 Then
+                    If formTypeValue = FormType.Undefined Then
                         'make JCT panel visible
                         pnlJCT.Visible = True
                         pnlIFC.Visible = False
                     End If
 
-                ElseIf formTypeValue = FormType.icIFCConAmended OrElse formTypeValue = FormType.icNAMSubSpecC Then
+                ElseIf formTypeValue = FormType.Undefined OrElse formTypeValue = FormType.Undefined Then
 
                     'set appropriate text
                     lblClauseLine2b.Text = "practical completion of "
@@ -164,7 +164,7 @@ Public Class ucPracticalCompletionBodyMain16
                     rdbSection.Visible = False
                     SetSuppliedClauseAtTop()
 
-                    If formTypeValue = FormType.icNAMSubSpecC11 Then
+                    If formTypeValue = FormType.Undefined Then
                         'make JCT panel visible
                         pnlJCT.Visible = True
                         'make IFC panel invisible
