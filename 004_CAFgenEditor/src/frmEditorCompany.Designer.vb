@@ -698,7 +698,7 @@ Partial Class frmEditorCompany
         'cmdAddRole
         '
         Me.cmdAddRole.BackColor = System.Drawing.Color.DimGray
-        Me.cmdAddRole.ButtonType = SynoNia.CAFgen_Button.button_type.other
+        Me.cmdAddRole.ButtonType = SynoNia.CAFgen_Button.button_type.Default_Button
         Me.cmdAddRole.Caption = "Edit roles"
         Me.cmdAddRole.Elipses = True
         Me.cmdAddRole.IsForMainContractor = False

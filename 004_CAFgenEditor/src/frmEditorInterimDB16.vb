@@ -487,15 +487,15 @@ Public Class frmEditorInterimDB16
                 strExtraWarningMessage = WARNING_FIRST_ISSUED_FORM
             End If
             Select Case enuTab
-                Case EditorTab.tabInterim
+                Case EditorTab.InterimTab
                     strNextWarningMessage = WARNING_JCT_INTERIM_FORM
-                Case EditorTab.tabRetention
+                Case EditorTab.RetentionTab
                     strNextWarningMessage = WARNING_JCT_RETENTION_FORM
-                Case EditorTab.tabReimbursement
+                Case EditorTab.ReimbursementTab
                     strNextWarningMessage = WARNING_JCT_REIMBURSEMENT_FORM
-                Case EditorTab.tabFinalPayment
+                Case EditorTab.StagePaymentTab
                     strNextWarningMessage = WARNING_PAYMENT_FORM
-                Case EditorTab.tabFinalDeduction
+                Case EditorTab.DeductionTab
                     strNextWarningMessage = WARNING_DEDUCTION_FORM
             End Select
 

@@ -216,7 +216,7 @@ Partial Class frmEditorInterimIC16
         'txtFldAmountType
         '
         Me.txtFldAmountType.BackColor = System.Drawing.Color.DimGray
-        Me.txtFldAmountType.ButtonType = SynoNia.CAFgen_Button.button_type.ListPicker
+        Me.txtFldAmountType.ButtonType = SynoNia.CAFgen_Button.button_type.Default_Button
         Me.txtFldAmountType.Caption = ""
         Me.txtFldAmountType.Elipses = True
         Me.txtFldAmountType.ForeColor = System.Drawing.Color.Black
@@ -343,7 +343,7 @@ Partial Class frmEditorInterimIC16
         'txtFldGrossAfterDeduct
         '
         Me.txtFldGrossAfterDeduct.BackColor = System.Drawing.Color.DimGray
-        Me.txtFldGrossAfterDeduct.ButtonType = SynoNia.CAFgen_Button.button_type.Amount
+        Me.txtFldGrossAfterDeduct.ButtonType = SynoNia.CAFgen_Button.button_type.RetentionAmount
         Me.txtFldGrossAfterDeduct.Caption = Nothing
         Me.txtFldGrossAfterDeduct.Elipses = True
         Me.txtFldGrossAfterDeduct.IsForMainContractor = False

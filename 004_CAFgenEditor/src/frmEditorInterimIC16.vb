@@ -433,9 +433,9 @@ Public Class frmEditorInterimIC16
             strWarning &= vbNewLine & strMsg
         End If
         Select Case enuTab
-            Case EditorTab.IFC
+            Case EditorTab.InterimTab
                 strReimbursementInstruction = WARNING_IC05_INTERIM_FORM
-            Case EditorTab.IFCReimbursement
+            Case EditorTab.ReimbursementTab
                 strReimbursementInstruction = WARNING_IC05_REIMBURSEMENT_FORM
         End Select
         strReimbursementInstruction = "Note: " & vbNewLine & strReimbursementInstruction

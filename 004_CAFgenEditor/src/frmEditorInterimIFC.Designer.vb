@@ -207,7 +207,7 @@ Partial Class frmEditorInterimIFC
         'txtFldAmountType
         '
         Me.txtFldAmountType.BackColor = System.Drawing.Color.DimGray
-        Me.txtFldAmountType.ButtonType = SynoNia.CAFgen_Button.button_type.btnNumberBox
+        Me.txtFldAmountType.ButtonType = SynoNia.CAFgen_Button.button_type.Default_Button
         Me.txtFldAmountType.Caption = ""
         Me.txtFldAmountType.Elipses = True
         Me.txtFldAmountType.ForeColor = System.Drawing.Color.Black
@@ -334,7 +334,7 @@ Partial Class frmEditorInterimIFC
         'txtFldGrossAfterDeduct
         '
         Me.txtFldGrossAfterDeduct.BackColor = System.Drawing.Color.DimGray
-        Me.txtFldGrossAfterDeduct.ButtonType = SynoNia.CAFgen_Button.button_type.btnRetentionOption
+        Me.txtFldGrossAfterDeduct.ButtonType = SynoNia.CAFgen_Button.button_type.RetentionAmount
         Me.txtFldGrossAfterDeduct.Caption = Nothing
         Me.txtFldGrossAfterDeduct.Elipses = True
         Me.txtFldGrossAfterDeduct.IsForMainContractor = False

@@ -456,10 +456,10 @@ Public Class frmEditorInterimIFC
         End If
 
         Select Case enuTab
-            Case EditorTab.eCurrentView
+            Case EditorTab.InterimTab
                 strMessage = modPublicMethods.WARNING_IFC_INTERIM_FORM
                 If m_enuFormType = CAFgenConsts.modPublicValues.FormType.InterimIC05 Or m_enuFormType = CAFgenConsts.modPublicValues.FormType.InterimIC11 Or CAFgenConsts.modPublicValues.FormType.InterimICD05 = m_enuFormType Or CAFgenConsts.modPublicValues.FormType.InterimICD11 = m_enuFormType Then strMessage = modPublicMethods.WARNING_IC05_INTERIM_FORM
-            Case EditorTab.eReimburse
+            Case EditorTab.ReimbursementTab
                 strMessage = modPublicMethods.WARNING_IFC_REIMBURSEMENT_FORM
                 If m_enuFormType = CAFgenConsts.modPublicValues.FormType.InterimIC05 Or m_enuFormType = CAFgenConsts.modPublicValues.FormType.InterimIC11 Or CAFgenConsts.modPublicValues.FormType.InterimICD05 = m_enuFormType Or CAFgenConsts.modPublicValues.FormType.InterimICD11 = m_enuFormType Then strMessage = modPublicMethods.WARNING_IC05_REIMBURSEMENT_FORM
         End Select

@@ -262,7 +262,7 @@ Partial Class frmEditorInterimJCT
         'txtFldRetention
         '
         Me.txtFldRetention.BackColor = System.Drawing.Color.White
-        Me.txtFldRetention.ButtonType = SynoNia.CAFgen_Button.button_type.us
+        Me.txtFldRetention.ButtonType = SynoNia.CAFgen_Button.button_type.Retention_Reimbursement
         Me.txtFldRetention.Caption = "0.00"
         Me.txtFldRetention.Elipses = True
         Me.txtFldRetention.IsForMainContractor = False

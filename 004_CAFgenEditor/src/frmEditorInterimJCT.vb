@@ -682,15 +682,15 @@ Public Class frmEditorInterimJCT
 
             Select Case enuTab
 
-                Case EditorTab.Body1
+                Case EditorTab.InterimTab
                     strTabName = WARNING_JCT_INTERIM_FORM
-                Case EditorTab.Body2
+                Case EditorTab.RetentionTab
                     strTabName = WARNING_JCT_RETENTION_FORM
-                Case EditorTab.Body3
+                Case EditorTab.ReimbursementTab
                     strTabName = WARNING_JCT_REIMBURSEMENT_FORM
-                Case EditorTab.BodyPayments
+                Case EditorTab.StagePaymentTab
                     strTabName = WARNING_PAYMENT_FORM
-                Case EditorTab.BodyDeductions
+                Case EditorTab.DeductionTab
                     strTabName = WARNING_DEDUCTION_FORM
 
             End Select

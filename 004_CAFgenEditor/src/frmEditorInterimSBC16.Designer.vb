@@ -201,7 +201,7 @@ Partial Class frmEditorInterimSBC16
         'txtFldRetention
         '
         Me.txtFldRetention.BackColor = System.Drawing.Color.White
-        Me.txtFldRetention.ButtonType = SynoNia.CAFgen_Button.button_type.Amount
+        Me.txtFldRetention.ButtonType = SynoNia.CAFgen_Button.button_type.Retention_Reimbursement
         Me.txtFldRetention.Caption = "0.00"
         Me.txtFldRetention.Elipses = True
         Me.txtFldRetention.IsForMainContractor = False

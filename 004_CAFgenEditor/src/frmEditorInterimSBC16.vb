@@ -424,15 +424,15 @@ Public Class frmEditorInterimSBC16
             If Not blnExistingIssuedForms Then strMessage = WARNING_FIRST_ISSUED_FORM
 
             Select Case enuTab
-                Case EditorTab.InterimPayment
+                Case EditorTab.InterimTab
                     strNSCWarning = WARNING_JCT_INTERIM_FORM
-                Case EditorTab.Retention
+                Case EditorTab.RetentionTab
                     strNSCWarning = WARNING_JCT_RETENTION_FORM
-                Case EditorTab.Reimbursement
+                Case EditorTab.ReimbursementTab
                     strNSCWarning = WARNING_JCT_REIMBURSEMENT_FORM
-                Case EditorTab.Payment
+                Case EditorTab.StagePaymentTab
                     strNSCWarning = WARNING_PAYMENT_FORM
-                Case EditorTab.Deduction
+                Case EditorTab.DeductionTab
                     strNSCWarning = WARNING_DEDUCTION_FORM
             End Select
 

@@ -103,7 +103,7 @@ Partial Class frmEditorJobTeam
         'cmdPickNewMember
         '
         Me.cmdPickNewMember.BackColor = System.Drawing.Color.DimGray
-        Me.cmdPickNewMember.ButtonType = SynoNia.CAFgen_Button.button_type.Party
+        Me.cmdPickNewMember.ButtonType = SynoNia.CAFgen_Button.button_type.Default_Button
         Me.cmdPickNewMember.Caption = "Add member"
         Me.cmdPickNewMember.Elipses = True
         Me.cmdPickNewMember.IsForMainContractor = False

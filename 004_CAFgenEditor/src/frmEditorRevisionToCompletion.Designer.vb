@@ -364,7 +364,7 @@ Partial Class frmEditorRevisionToCompletion
         'cbSectionNum
         '
         Me.cbSectionNum.BackColor = System.Drawing.Color.DimGray
-        Me.cbSectionNum.ButtonType = SynoNia.CAFgen_Button.button_type.Branching
+        Me.cbSectionNum.ButtonType = SynoNia.CAFgen_Button.button_type.Section_Underlined
         Me.cbSectionNum.Caption = ""
         Me.cbSectionNum.Elipses = True
         Me.cbSectionNum.IsForMainContractor = False

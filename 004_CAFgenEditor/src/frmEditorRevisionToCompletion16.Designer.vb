@@ -212,7 +212,7 @@ Partial Class frmEditorRevisionToCompletion16
         'cbSectionNum
         '
         Me.cbSectionNum.BackColor = System.Drawing.Color.DimGray
-        Me.cbSectionNum.ButtonType = SynoNia.CAFgen_Button.button_type.ListPicker
+        Me.cbSectionNum.ButtonType = SynoNia.CAFgen_Button.button_type.Section_Underlined
         Me.cbSectionNum.Caption = ""
         Me.cbSectionNum.Elipses = True
         Me.cbSectionNum.IsForMainContractor = False

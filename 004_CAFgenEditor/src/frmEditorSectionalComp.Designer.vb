@@ -90,7 +90,7 @@ Partial Class frmEditorSectionalComp
         'cmdAddSection
         '
         Me.cmdAddSection.BackColor = System.Drawing.Color.LightGray
-        Me.cmdAddSection.ButtonType = SynoNia.CAFgen_Button.button_type.Normal
+        Me.cmdAddSection.ButtonType = SynoNia.CAFgen_Button.button_type.Default_Button
         Me.cmdAddSection.Caption = "Add section"
         Me.cmdAddSection.Elipses = True
         Me.cmdAddSection.IsForMainContractor = False

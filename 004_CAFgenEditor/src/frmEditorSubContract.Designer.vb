@@ -133,7 +133,7 @@ Partial Class frmEditorSubContract
         'cmdAddNSC
         '
         Me.cmdAddNSC.BackColor = System.Drawing.Color.LightGray
-        Me.cmdAddNSC.ButtonType = SynoNia.CAFgen_Button.button_type.Add
+        Me.cmdAddNSC.ButtonType = SynoNia.CAFgen_Button.button_type.Default_Button
         Me.cmdAddNSC.Caption = "Add sub-contract"
         Me.cmdAddNSC.Elipses = True
         Me.cmdAddNSC.IsForMainContractor = False

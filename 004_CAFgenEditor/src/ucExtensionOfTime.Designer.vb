@@ -226,7 +226,7 @@ Partial Class ucExtensionOfTime
         'txtFldSectionNum
         '
         Me.txtFldSectionNum.BackColor = System.Drawing.Color.DimGray
-        Me.txtFldSectionNum.ButtonType = SynoNia.CAFgen_Button.button_type.FontFamily
+        Me.txtFldSectionNum.ButtonType = SynoNia.CAFgen_Button.button_type.Section_Underlined
         Me.txtFldSectionNum.Caption = ""
         Me.txtFldSectionNum.Elipses = True
         Me.txtFldSectionNum.ForeColor = System.Drawing.Color.Black

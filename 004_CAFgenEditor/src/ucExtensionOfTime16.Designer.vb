@@ -135,7 +135,7 @@ Partial Class ucExtensionOfTime16
         'txtFldSectionNum
         '
         Me.txtFldSectionNum.BackColor = System.Drawing.Color.DimGray
-        Me.txtFldSectionNum.ButtonType = SynoNia.CAFgen_Button.button_type.SECTION_TYPE
+        Me.txtFldSectionNum.ButtonType = SynoNia.CAFgen_Button.button_type.Section_Underlined
         Me.txtFldSectionNum.Caption = ""
         Me.txtFldSectionNum.Elipses = True
         Me.txtFldSectionNum.ForeColor = System.Drawing.Color.Black

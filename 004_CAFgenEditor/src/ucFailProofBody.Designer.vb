@@ -75,7 +75,7 @@ Partial Class ucFailProofBody
         'txtFldCertificateNo
         '
         Me.txtFldCertificateNo.BackColor = System.Drawing.Color.White
-        Me.txtFldCertificateNo.ButtonType = SynoNia.CAFgen_Button.button_type.FourDigits
+        Me.txtFldCertificateNo.ButtonType = SynoNia.CAFgen_Button.button_type.Default_Button
         Me.txtFldCertificateNo.Caption = ""
         Me.txtFldCertificateNo.Elipses = True
         Me.txtFldCertificateNo.ForeColor = System.Drawing.Color.Black

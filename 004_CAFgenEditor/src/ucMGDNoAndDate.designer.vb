@@ -86,7 +86,7 @@ Partial Class ucMGDNoAndDate
         'txtFldNum
         '
         Me.txtFldNum.BackColor = System.Drawing.Color.DimGray
-        Me.txtFldNum.ButtonType = SynoNia.CAFgen_Button.button_type.simple_edit
+        Me.txtFldNum.ButtonType = SynoNia.CAFgen_Button.button_type.Default_Button
         Me.txtFldNum.Caption = ""
         Me.txtFldNum.Elipses = True
         Me.txtFldNum.ForeColor = System.Drawing.Color.Black

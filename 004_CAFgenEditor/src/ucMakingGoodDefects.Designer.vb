@@ -180,7 +180,7 @@ Partial Class ucMakingGoodDefects
         'txtFldPayment
         '
         Me.txtFldPayment.BackColor = System.Drawing.Color.DimGray
-        Me.txtFldPayment.ButtonType = SynoNia.CAFgen_Button.button_type.SectionNumber
+        Me.txtFldPayment.ButtonType = SynoNia.CAFgen_Button.button_type.Section_Underlined
         Me.txtFldPayment.Caption = ""
         Me.txtFldPayment.Elipses = True
         Me.txtFldPayment.IsForMainContractor = False

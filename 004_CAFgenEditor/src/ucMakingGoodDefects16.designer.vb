@@ -169,7 +169,7 @@ Partial Class ucMakingGoodDefects16
         'txtFldPayment
         '
         Me.txtFldPayment.BackColor = System.Drawing.Color.DimGray
-        Me.txtFldPayment.ButtonType = SynoNia.CAFgen_Button.button_type.FullWorksNumber
+        Me.txtFldPayment.ButtonType = SynoNia.CAFgen_Button.button_type.Section_Underlined
         Me.txtFldPayment.Caption = ""
         Me.txtFldPayment.Elipses = True
         Me.txtFldPayment.IsForMainContractor = False

@@ -85,7 +85,7 @@ Partial Class ucNSCBody
         'txtFldIsInterim
         '
         Me.txtFldIsInterim.BackColor = System.Drawing.Color.DimGray
-        Me.txtFldIsInterim.ButtonType = SynoNia.CAFgen_Button.button_type.Dropdown
+        Me.txtFldIsInterim.ButtonType = SynoNia.CAFgen_Button.button_type.Default_Button
         Me.txtFldIsInterim.Caption = ""
         Me.txtFldIsInterim.Elipses = True
         Me.txtFldIsInterim.ForeColor = System.Drawing.Color.Black

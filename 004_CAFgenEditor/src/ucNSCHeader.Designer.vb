@@ -273,7 +273,7 @@ Partial Class ucNSCHeader
         'lblFldNSC
         '
         Me.lblFldNSC.BackColor = System.Drawing.Color.White
-        Me.lblFldNSC.ButtonType = SynoNia.CAFgen_Button.button_type.StayInBorderBox
+        Me.lblFldNSC.ButtonType = SynoNia.CAFgen_Button.button_type.NSC
         Me.lblFldNSC.Caption = ""
         Me.lblFldNSC.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.lblFldNSC.Elipses = True

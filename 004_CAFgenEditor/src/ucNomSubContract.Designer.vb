@@ -642,7 +642,7 @@ Partial Class ucNomSubContract
         'cmdRemoveThisNSC
         '
         Me.cmdRemoveThisNSC.BackColor = System.Drawing.Color.DimGray
-        Me.cmdRemoveThisNSC.ButtonType = SynoNia.CAFgen_Button.button_type.Remove
+        Me.cmdRemoveThisNSC.ButtonType = SynoNia.CAFgen_Button.button_type.Default_Button
         Me.cmdRemoveThisNSC.Caption = "Remove"
         Me.cmdRemoveThisNSC.Elipses = True
         Me.cmdRemoveThisNSC.IsForMainContractor = False

@@ -124,7 +124,7 @@ Partial Class ucPaymentBodyMW
         'txtFldAmountPayable
         '
         Me.txtFldAmountPayable.BackColor = System.Drawing.Color.DimGray
-        Me.txtFldAmountPayable.ButtonType = SynoNia.CAFgen_Button.button_type.Currency
+        Me.txtFldAmountPayable.ButtonType = SynoNia.CAFgen_Button.button_type.RetentionAmount
         Me.txtFldAmountPayable.Caption = Nothing
         Me.txtFldAmountPayable.Elipses = True
         Me.txtFldAmountPayable.IsForMainContractor = False

@@ -163,7 +163,7 @@ Partial Class ucPaymentBodyMW16
         'txtFldAmountPayable
         '
         Me.txtFldAmountPayable.BackColor = System.Drawing.Color.DimGray
-        Me.txtFldAmountPayable.ButtonType = SynoNia.CAFgen_Button.button_type.Currency
+        Me.txtFldAmountPayable.ButtonType = SynoNia.CAFgen_Button.button_type.RetentionAmount
         Me.txtFldAmountPayable.Caption = Nothing
         Me.txtFldAmountPayable.Elipses = True
         Me.txtFldAmountPayable.IsForMainContractor = False

@@ -223,7 +223,7 @@ Partial Class ucPaymentBodyTop
         'txtFldReimbursement
         '
         Me.txtFldReimbursement.BackColor = System.Drawing.Color.White
-        Me.txtFldReimbursement.ButtonType = SynoNia.CAFgen_Button.button_type.AmountField
+        Me.txtFldReimbursement.ButtonType = SynoNia.CAFgen_Button.button_type.Retention_Reimbursement
         Me.txtFldReimbursement.Caption = "0.00"
         Me.txtFldReimbursement.Elipses = True
         Me.txtFldReimbursement.ForeColor = System.Drawing.Color.Black

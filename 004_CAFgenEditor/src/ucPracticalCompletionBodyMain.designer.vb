@@ -92,7 +92,7 @@
         'txtFldSectionNum
         '
         Me.txtFldSectionNum.BackColor = System.Drawing.Color.DimGray
-        Me.txtFldSectionNum.ButtonType = SynoNia.CAFgen_Button.button_type.Section
+        Me.txtFldSectionNum.ButtonType = SynoNia.CAFgen_Button.button_type.Section_Underlined
         Me.txtFldSectionNum.Caption = ""
         Me.txtFldSectionNum.Elipses = True
         Me.txtFldSectionNum.IsForMainContractor = False

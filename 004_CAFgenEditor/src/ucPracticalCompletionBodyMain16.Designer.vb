@@ -83,7 +83,7 @@ Partial Class ucPracticalCompletionBodyMain16
         'txtFldSectionNum
         '
         Me.txtFldSectionNum.BackColor = System.Drawing.Color.DimGray
-        Me.txtFldSectionNum.ButtonType = SynoNia.CAFgen_Button.button_type.Section
+        Me.txtFldSectionNum.ButtonType = SynoNia.CAFgen_Button.button_type.Section_Underlined
         Me.txtFldSectionNum.Caption = ""
         Me.txtFldSectionNum.Elipses = True
         Me.txtFldSectionNum.IsForMainContractor = False
