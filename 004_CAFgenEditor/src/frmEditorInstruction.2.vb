@@ -445,7 +445,7 @@ Partial Public Class frmEditorInstruction
             Dim intcount As Integer = m_colAIItem.Count
             Dim intHeight As Integer = 100
 
-            For Each item As AiItem In m_colAIItem
+            For Each item As SynoNia.AiItem In m_colAIItem
                 intHeight += item.Height
             Next
             pnlItems.Height = intHeight + 30
@@ -472,7 +472,7 @@ Partial Public Class frmEditorInstruction
         Dim strItemDescription As String
         Dim decItemOmission As Decimal
         Dim decItemAddition As Decimal
-        Dim ctlDDLV As AiItem
+        Dim ctlDDLV As SynoNia.AiItem
         ' property changed to accept data table
         Dim dataTableDDLV As DataTable
 
@@ -489,7 +489,7 @@ Partial Public Class frmEditorInstruction
             decItemOmission = m_clsData.GetAIOmissionItem(intCount)
             decItemAddition = m_clsData.GetAIAdditionItem(intCount)
 
-            ctlDDLV = New AiItem(strItemNo, _
+            ctlDDLV = New SynoNia.AiItem(strItemNo, _
                                 strInstructionType, _
                                 strItemTitle, _
                                 strItemDescription, _
@@ -520,7 +520,7 @@ Partial Public Class frmEditorInstruction
         ' shows an empty item list.
         If intCount1 < 0 Then
 
-            ctlDDLV = New AiItem("", _
+            ctlDDLV = New SynoNia.AiItem("", _
                                 Nothing, _
                                 "Title", _
                                 "Description", _
@@ -602,7 +602,7 @@ Partial Public Class frmEditorInstruction
 
         ' With no items the loop does not run, the result is True and strMessage keeps the
         ' value the caller passed in.
-        For Each item As AiItem In m_colAIItem
+        For Each item As SynoNia.AiItem In m_colAIItem
 
             ' The message is rebuilt for each item, so it only ever describes the first
             ' failing item.
@@ -655,7 +655,7 @@ Partial Public Class frmEditorInstruction
     Public Function SaveForm() As Boolean
         'Validation
 
-        For Each item As AiItem In m_colAIItem
+        For Each item As SynoNia.AiItem In m_colAIItem
             If Not IsNumeric(item.ItemAddition) OrElse Not IsNumeric(item.ItemOmission) OrElse CDbl(item.ItemAddition) > 9999999.99 OrElse CDbl(item.ItemOmission) > 9999999.99 Then
                 'user validation
             End If
@@ -671,7 +671,7 @@ Partial Public Class frmEditorInstruction
 
         Dim intNumOfItems As Integer
         Dim intItem As Integer
-        Dim objAIItem As AiItem
+        Dim objAIItem As SynoNia.AiItem
         Dim arrItems() As sttItemType = Nothing
 
         If Not m_colAIItem Is Nothing Then
@@ -790,7 +790,7 @@ Partial Public Class frmEditorInstruction
 
         ' A new item starts at 0.00 addition and 0.00 omission, so the totals do not change
         ' and no RecalculateSum is needed here.
-        Dim ctlDDLV = New AiItem("", _
+        Dim ctlDDLV = New SynoNia.AiItem("", _
                             Nothing, _
                             "Title", _
                             "Description", _
@@ -834,9 +834,9 @@ Partial Public Class frmEditorInstruction
         ' stops the loop at the new last index.
         For intCount = 0 To intButtonCount - 1
 
-            If TypeOf (Me.pnlItems.Controls.Item(intCount)) Is AiItem Then
+            If TypeOf (Me.pnlItems.Controls.Item(intCount)) Is SynoNia.AiItem Then
 
-                Dim ctlDDLV = CType(Me.pnlItems.Controls.Item(intCount), AiItem)
+                Dim ctlDDLV = CType(Me.pnlItems.Controls.Item(intCount), SynoNia.AiItem)
 
                 If ctlDDLV.isSelected Then
 
@@ -874,7 +874,7 @@ Partial Public Class frmEditorInstruction
 
     End Sub
 
-    Private Sub AddToMemberCollection(ByVal objItem As AiItem)
+    Private Sub AddToMemberCollection(ByVal objItem As SynoNia.AiItem)
 
         Try
             ' The collection keeps items in the order they are added, which SaveForm and

@@ -47,14 +47,14 @@ Partial Public Class frmEditorInstruction
             ' Do nothing
         End Try
     End Sub
-    Private Sub AddInactiveItemEvents(ByVal objItem As AiItem)
+    Private Sub AddInactiveItemEvents(ByVal objItem As SynoNia.AiItem)
     End Sub
 
     ''' <summary>
     ''' Call this only once per item. Each AddHandler adds another subscription, so a second call
     ''' would make every handler run twice.
     ''' </summary>
-    Private Sub AddActiveItemEvents(ByVal objItem As AiItem)
+    Private Sub AddActiveItemEvents(ByVal objItem As SynoNia.AiItem)
         Try
             AddHandler objItem.LostFocusOnAdd, AddressOf LostFocusOnAdd
             AddHandler objItem.LostFocusOnOmit, AddressOf LostFocusOnOmit
@@ -110,7 +110,7 @@ Partial Public Class frmEditorInstruction
     ''' </summary>
     Private Sub DirtyAllItems(ByVal blnIsDirty As Boolean)
         'Dirty or clean all items
-        For Each objItem As AiItem In m_colAIItem
+        For Each objItem As SynoNia.AiItem In m_colAIItem
             objItem.IsDirty = blnIsDirty
         Next
     End Sub
@@ -131,7 +131,7 @@ Partial Public Class frmEditorInstruction
     ''' The activated item is the target of the formatting and clipboard commands below. While it is
     ''' Nothing, those commands do nothing.
     ''' </summary>
-    Private Sub SetItemActivated(ByVal activatedAI As AiItem)
+    Private Sub SetItemActivated(ByVal activatedAI As SynoNia.AiItem)
         m_objCurrentActivatedAI = activatedAI
     End Sub
 
@@ -156,15 +156,15 @@ Partial Public Class frmEditorInstruction
     ''' </summary>
     Private Sub RecalculateSum()
         Dim I As Integer
-        Dim objItem As AiItem
+        Dim objItem As SynoNia.AiItem
         Dim decRunningOmitTotal As Decimal
         Dim decRunningAddTotal As Decimal
         Dim decThisIns As Decimal
 
         For I = Me.pnlItems.Controls.Count - 1 To 0 Step -1
-            If TypeOf Me.pnlItems.Controls.Item(I) Is AiItem Then
+            If TypeOf Me.pnlItems.Controls.Item(I) Is SynoNia.AiItem Then
                 If Me.pnlItems.Controls.Item(I).Visible = True Then
-                    objItem = CType(Me.pnlItems.Controls.Item(I), AiItem)
+                    objItem = CType(Me.pnlItems.Controls.Item(I), SynoNia.AiItem)
                     decRunningOmitTotal = decRunningOmitTotal + objItem.ItemOmission
                     decRunningAddTotal = decRunningAddTotal + objItem.ItemAddition
                 End If
@@ -208,8 +208,8 @@ Partial Public Class frmEditorInstruction
     ''' </summary>
     Private Sub DisableAllAIItems()
         For I = 0 To Me.pnlItems.Controls.Count - 1
-            If TypeOf Me.pnlItems.Controls.Item(I) Is AiItem Then
-                CType(Me.pnlItems.Controls.Item(I), AiItem).LoadTheme(True, m_objCP)
+            If TypeOf Me.pnlItems.Controls.Item(I) Is SynoNia.AiItem Then
+                CType(Me.pnlItems.Controls.Item(I), SynoNia.AiItem).LoadTheme(True, m_objCP)
             End If
         Next
     End Sub
