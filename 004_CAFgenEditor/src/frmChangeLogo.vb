@@ -54,8 +54,8 @@ Public Class frmChangeLogo
 
             ' Set form display from Issuer
 
-            If m_objJobIssuer.HasIsBRIROVIOCrestHidden() AndAlso _
-                    m_objJobIssuer.GetIsBRIROVIOCrestHidden().Value Then
+            If m_objJobIssuer.HasIsRIBACrestHidden() AndAlso _
+                    m_objJobIssuer.GetIsRIBACrestHidden().Value Then
                 Me.rdbLogoNoDisplay.Checked = True
                 Me.rdbLogoDisplay.Checked = False
                 Me.rdbLogoCustom.Checked = False
@@ -165,10 +165,10 @@ Public Class frmChangeLogo
 
             ' Removing before adding leaves exactly one IsBRIROVIOCrestHidden element on the
             ' issuer.
-            If objIssuer.HasIsBRIROVIOCrestHidden Then
-                objIssuer.RemoveIsBRIROVIOCrestHidden()
+            If objIssuer.HasIsRIBACrestHidden Then
+                objIssuer.RemoveIsRIBACrestHidden()
             End If
-            objIssuer.AddIsBRIROVIOCrestHidden(New SchemaBoolean(False))
+            objIssuer.AddIsRIBACrestHidden(New SchemaBoolean(False))
 
             If objIssuer.HasIsCustomLogo Then
                 objIssuer.RemoveIsCustomLogo()
@@ -185,10 +185,10 @@ Public Class frmChangeLogo
             ' If setting for no logo ...
         ElseIf Me.rdbLogoNoDisplay.Checked Then
 
-            If objIssuer.HasIsBRIROVIOCrestHidden Then
-                objIssuer.RemoveIsBRIROVIOCrestHidden()
+            If objIssuer.HasIsRIBACrestHidden Then
+                objIssuer.RemoveIsRIBACrestHidden()
             End If
-            objIssuer.AddIsBRIROVIOCrestHidden(New SchemaBoolean(True))
+            objIssuer.AddIsRIBACrestHidden(New SchemaBoolean(True))
 
             If objIssuer.HasIsCustomLogo Then
                 objIssuer.RemoveIsCustomLogo()

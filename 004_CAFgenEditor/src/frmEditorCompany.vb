@@ -153,8 +153,8 @@ Public Class frmEditorCompany
                 End If
                 cboDB05Role.SelectedItem = selectedRole
 
-                If m_objCompany.HasIsBRIROVIOCrestHidden() Then
-                    If (m_objCompany.GetIsBRIROVIOCrestHidden().Value) Then
+                If m_objCompany.HasIsRIBACrestHidden() Then
+                    If (m_objCompany.GetIsRIBACrestHidden().Value) Then
                         Me.chkHideBRIROVIO.Checked = True
                     Else
                         Me.chkHideBRIROVIO.Checked = False
@@ -386,10 +386,10 @@ Public Class frmEditorCompany
                 End If
                 Me.m_objCompany.AddIssuerRole(New Altova.Types.SchemaString(selectedItem))
 
-                If Me.m_objCompany.HasIsBRIROVIOCrestHidden Then
-                    Me.m_objCompany.RemoveIsBRIROVIOCrestHidden()
+                If Me.m_objCompany.HasIsRIBACrestHidden Then
+                    Me.m_objCompany.RemoveIsRIBACrestHidden()
                 End If
-                Me.m_objCompany.AddIsBRIROVIOCrestHidden(New Altova.Types.SchemaBoolean(chkHideBRIROVIO.Checked))
+                Me.m_objCompany.AddIsRIBACrestHidden(New Altova.Types.SchemaBoolean(chkHideBRIROVIO.Checked))
             End If
 
 
