@@ -416,7 +416,7 @@ Public Class frmEditorExtensionOfTime16
         ' Build picker list.
         Dim ucPickerList As ucPickerList = New ucPickerList(m_objCP, button, _
                                                             CAFgenEditor.ucPickerList.LType.ListPicker, False, Me.m_lbxSectionList, Not m_blnEmptyList)
-        ucPickerList.SortKeyIndicies("|") = sortKeyIndicies
+        ucPickerList.UsesSplitNSCString("|", sortKeyIndicies) = True
         ucPickerList.EmptyBox = m_blnEmptyList
         ucPickerList.AutoSizeHeight(10)
         ' When the list holds only the explanatory lines, the picker width is sized with the
@@ -424,7 +424,7 @@ Public Class frmEditorExtensionOfTime16
         If m_blnEmptyList Then
             ucPickerList.AutoSizeWidth(1)
         Else
-            ucPickerList.AutoSizeWidth() 'set default percentage change if called with no vals.
+            ucPickerList.AutoSizeWidth(0) 'set default percentage change if called with no vals.
         End If
 
         ucPickerList.ShowPickList(Me.pnlMain, ucPickerList, button, ucPickerList.ButtonAnchor.BottomLeft)

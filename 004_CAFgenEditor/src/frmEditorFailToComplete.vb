@@ -413,7 +413,7 @@ Public Class frmEditorFailToComplete
 		' Every click builds a new picker and attaches these handlers to that picker only.
 		Dim theList As New ucPickerList(m_objCP, button, ucPickerList.LType.ListPicker, False, m_TempList, Not m_EmptyNSCBox)
 
-		theList.Multiselect("|", arrSelection) = True
+		theList.UsesSplitNSCString("|", arrSelection) = True
 		theList.EmptyBox = m_EmptyNSCBox
 
 		theList.AutoSizeHeight(10)

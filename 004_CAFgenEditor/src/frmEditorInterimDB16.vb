@@ -500,7 +500,7 @@ Public Class frmEditorInterimDB16
             End Select
 
             ' Incentivised payment types omit the WARNING_NSC line from the note.
-            If m_enuFormType = modPublicValues.FormType.InterimDB16 Or m_enuFormType = modPublicValues.FormType.PaymentNoticeDB16 Then
+            If m_enuFormType = modPublicValues.FormType.PaymentNoticeDB16 Or m_enuFormType = modPublicValues.FormType.Undefined Then
                 strNextWarningMessage = "Note: " & vbNewLine & strNextWarningMessage
             Else
                 strNextWarningMessage = "Note: " & vbNewLine & strNextWarningMessage & vbNewLine & WARNING_NSC

@@ -643,7 +643,7 @@ Public Class frmEditorMakingGoodDefects16
         Dim objpicker As New ucPickerList(m_objCP, button, ucPickerList.LType.ListPicker, False, m_lbxSection, False)
 
         ' The section picker shows column 0 only. The certificate pickers show columns 0 and 1.
-        objpicker.SetAttributes("|", coll) = True
+        objpicker.UsesSplitNSCString("|", coll) = True
         objpicker.EmptyBox = m_blnSectionEmpty
 
         'size picklist
@@ -675,7 +675,7 @@ Public Class frmEditorMakingGoodDefects16
 
         Dim objpicker As New ucPickerList(m_objCP, button, ucPickerList.LType.ListPicker, False, m_lbxTopWorksNum, Not (m_blnIsTopWorksEmpty))
 
-        objpicker.SetAttributes("|", coll) = True
+        objpicker.UsesSplitNSCString("|", coll) = True
         objpicker.EmptyBox = m_blnIsTopWorksEmpty
 
         'size picklist
@@ -719,7 +719,7 @@ Public Class frmEditorMakingGoodDefects16
 
         Dim objpicker As New ucPickerList(m_objCP, button, ucPickerList.LType.ListPicker, False, m_lbxMiddleWorksList, Not (m_blnMiddleWorksEmpty))
 
-        objpicker.SetAttributes("|", coll) = True
+        objpicker.UsesSplitNSCString("|", coll) = True
         objpicker.EmptyBox = m_blnMiddleWorksEmpty
 
         'size picklist
@@ -762,7 +762,7 @@ Public Class frmEditorMakingGoodDefects16
 
         Dim objpicker As New ucPickerList(m_objCP, button, ucPickerList.LType.ListPicker, False, m_lbxPartial, Not (m_blnPartialEmpty))
 
-        objpicker.SetAttributes("|", coll) = True
+        objpicker.UsesSplitNSCString("|", coll) = True
         objpicker.EmptyBox = m_blnPartialEmpty
 
         'size picklist

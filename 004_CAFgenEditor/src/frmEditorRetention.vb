@@ -717,10 +717,10 @@ Public Class frmEditorRetention
 
         ' m_lbxList and m_blnIsEmptyList are set by the call above, so that call must come first.
         Dim objPickList As New ucPickerList(m_objCP, button, ucPickerList.LType.ListPicker, False, m_lbxList, Not m_blnIsEmptyList)
-        objPickList.Item("|") = arrValue
+        objPickList.UsesSplitNSCString("|", arrValue) = True
         objPickList.EmptyBox = m_blnIsEmptyList
         objPickList.NeedValidation = True
-        objPickList.AutoSizeHeight()
+        objPickList.AutoSizeHeight(10)
         objPickList.AutoSizeWidth(1)
         objPickList.ShowPickList(Me.pnlMain, objPickList, button, ucPickerList.ButtonAnchor.TopLeft)
         ' A picked entry is handled by UpdateSubContractorDetails against

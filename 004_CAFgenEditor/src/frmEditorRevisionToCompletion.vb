@@ -759,7 +759,7 @@ Public Class frmEditorRevisionToCompletion
 
         Dim pl As ucPickerList = New ucPickerList(m_objCP, button, ucPickerList.LType.ListPicker, False, m_lbxSectionList, False)
 
-        pl.Item("|", colIDXs) = True
+        pl.UsesSplitNSCString("|", colIDXs) = True
 
         pl.EmptyBox = m_blnEmptyList
 

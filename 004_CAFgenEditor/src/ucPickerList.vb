@@ -113,7 +113,7 @@ Public Class ucPickerList
     ''' returns true if we are using a string convention for the NSC string
     ''' </summary>
     ''' <value>a boolean indicating whether we are using NSC convention or not</value>
-    Public Property UsesSplitNSCString(Optional ByVal splitterChar As String = "", Optional ByVal colIndices As Collection = Nothing) As Boolean
+    Default Public Property UsesSplitNSCString(ByVal splitterChar As String, Optional ByVal colIndices As Collection = Nothing) As Boolean
         Get
             Return m_UsesSplitNSCString
         End Get
