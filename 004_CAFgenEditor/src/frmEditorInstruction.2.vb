@@ -360,28 +360,28 @@ Partial Public Class frmEditorInstruction
                 Select Case m_enuFormType
 
                     Case modPublicValues.FormType.ACAInstructionSBC16
-                        strTerms &= CAFgenConsts.modPublicMethods.FixedWidth("SBC", 20)
+                        strTerms &= modPublicMethods.FixedWidth("SBC", 20)
 
                     Case modPublicValues.FormType.ACAInstructionIC16
-                        strTerms &= CAFgenConsts.modPublicMethods.FixedWidth("IC", 20)
+                        strTerms &= modPublicMethods.FixedWidth("IC", 20)
 
                     Case modPublicValues.FormType.ACAInstructionICD16
-                        strTerms &= CAFgenConsts.modPublicMethods.FixedWidth("ICD", 20)
+                        strTerms &= modPublicMethods.FixedWidth("ICD", 20)
 
                     Case modPublicValues.FormType.ACAInstructionMW16
-                        strTerms &= CAFgenConsts.modPublicMethods.FixedWidth("MW", 20)
+                        strTerms &= modPublicMethods.FixedWidth("MW", 20)
 
                     Case modPublicValues.FormType.ACAInstructionMWD16
-                        strTerms &= CAFgenConsts.modPublicMethods.FixedWidth("MWD", 20)
+                        strTerms &= modPublicMethods.FixedWidth("MWD", 20)
 
                     Case modPublicValues.FormType.ACAInstructionMWSCOT16
-                        strTerms &= CAFgenConsts.modPublicMethods.FixedWidth("MW/SCOT", 20)
+                        strTerms &= modPublicMethods.FixedWidth("MW/SCOT", 20)
 
                     Case modPublicValues.FormType.ACAInstructionMWDSCOT16
-                        strTerms &= CAFgenConsts.modPublicMethods.FixedWidth("MWD/SCOT", 20)
+                        strTerms &= modPublicMethods.FixedWidth("MWD/SCOT", 20)
 
                     Case modPublicValues.FormType.InstructionDB05, modPublicValues.FormType.InstructionDB11, modPublicValues.FormType.InstructionDB16
-                        strTerms &= CAFgenConsts.modPublicMethods.FixedWidth("DB", 20)
+                        strTerms &= modPublicMethods.FixedWidth("DB", 20)
                         txtFooterNote.Text = "For DB16 Contracts"
 
                         Label7.Text = "Employer's Agent"

@@ -608,10 +608,10 @@ Partial Public Class frmEditorInstruction
                     ' Left aligned for this version
                     If m_enuFormType = CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionSBCSCOT05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionSBCSCOT11 Then
                         Me.txtFooterNote.Text = "F809A     for SBC/SCOT 05"
-                        Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2007"
+                        Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2007"
                     Else
                         Me.txtFooterNote.Text = "F509A     for SBC 05"
-                        Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
+                        Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2006"
                     End If
                 Else
                     If m_enuFormType = CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionSBCSCOT05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionSBCSCOT11 Then
@@ -630,7 +630,7 @@ Partial Public Class frmEditorInstruction
             Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionOther
                 Me.txtFooterNote.Text = "G509A     for " & m_objContract.GetContractForm().GetGenericContractName().ToString
 
-                Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
+                Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2006"
                 Me.chkSubContractors.Visible = False
                 Me.chkSupervisor.Location = New Point(87, 69)
                 Me.chkEmpty3.Visible = True
@@ -644,7 +644,7 @@ Partial Public Class frmEditorInstruction
                 If strVersion <> "2011" Then
                     ' Left aligned for this version
                     Me.txtFooterNote.Text = "F509C     for MW 05"
-                    Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
+                    Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2006"
                 Else
                     Me.txtFooterNote.Text = "          for MW   "
                 End If
@@ -655,7 +655,7 @@ Partial Public Class frmEditorInstruction
                 If strVersion <> "2011" Then
                     ' Left aligned for this version
                     Me.txtFooterNote.Text = "F509C     for MWD 05"
-                    Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
+                    Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2006"
                 Else
                     Me.txtFooterNote.Text = "          for MWD  "
                 End If
@@ -666,7 +666,7 @@ Partial Public Class frmEditorInstruction
                 If strVersion <> "2011" Then
                     ' Left aligned for this version
                     Me.txtFooterNote.Text = "F809C     for MW/SCOT 05"
-                    Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2007"
+                    Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2007"
                 Else
                     Me.txtFooterNote.Text = "          for MW/SCOT "
                 End If
@@ -677,7 +677,7 @@ Partial Public Class frmEditorInstruction
                 If strVersion <> "2011" Then
                     ' Left aligned for this version
                     Me.txtFooterNote.Text = "F809C     for MWD/SCOT 05"
-                    Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2007"
+                    Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2007"
                 Else
                     Me.txtFooterNote.Text = "          for MWD/SCOT "
                 End If
@@ -691,7 +691,7 @@ Partial Public Class frmEditorInstruction
                 If strVersion <> "2011" Then
                     ' Left aligned for this version
                     Me.txtFooterNote.Text = "F509B     for IC 05"
-                    Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
+                    Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2006"
                 Else
                     Me.txtFooterNote.Text = "          for IC "
                 End If
@@ -702,7 +702,7 @@ Partial Public Class frmEditorInstruction
                 If strVersion <> "2011" Then
                     ' Left aligned for this version
                     Me.txtFooterNote.Text = "F509B     for ICD 05"
-                    Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
+                    Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2006"
                 Else
                     Me.txtFooterNote.Text = "          for ICD "
                 End If
@@ -721,7 +721,7 @@ Partial Public Class frmEditorInstruction
             Case CAFgenConsts.modPublicValues.FormType.CAInstructionMW05, CAFgenConsts.modPublicValues.FormType.CAInstructionMW11
                 If strVersion <> "2011" Then
                     Me.txtFooterNote.Text = "F521C     for MW 05"
-                    Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
+                    Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2006"
                 Else
                     Me.txtFooterNote.Text = "          for MW   "
                 End If
@@ -731,7 +731,7 @@ Partial Public Class frmEditorInstruction
             Case CAFgenConsts.modPublicValues.FormType.CAInstructionMWD05, CAFgenConsts.modPublicValues.FormType.CAInstructionMWD11
                 If strVersion <> "2011" Then
                     Me.txtFooterNote.Text = "F521C     for MWD 05"
-                    Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
+                    Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2006"
                 Else
                     Me.txtFooterNote.Text = "          for MWD   "
                 End If
@@ -742,7 +742,7 @@ Partial Public Class frmEditorInstruction
             Case CAFgenConsts.modPublicValues.FormType.CAInstructionMWSCOT05, CAFgenConsts.modPublicValues.FormType.CAInstructionMWSCOT11
                 If strVersion <> "2011" Then
                     Me.txtFooterNote.Text = "F821C     for MW/SCOT 05"
-                    Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
+                    Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2006"
                 Else
                     Me.txtFooterNote.Text = "          for MW/SCOT   "
                 End If
@@ -753,7 +753,7 @@ Partial Public Class frmEditorInstruction
             Case CAFgenConsts.modPublicValues.FormType.CAInstructionMWDSCOT05, CAFgenConsts.modPublicValues.FormType.CAInstructionMWDSCOT11
                 If strVersion <> "2011" Then
                     Me.txtFooterNote.Text = "F821C     for MWD/SCOT 05"
-                    Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
+                    Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2006"
                 Else
                     Me.txtFooterNote.Text = "          for MWD/SCOT   "
                 End If
@@ -765,7 +765,7 @@ Partial Public Class frmEditorInstruction
             Case CAFgenConsts.modPublicValues.FormType.CAInstructionIC05, CAFgenConsts.modPublicValues.FormType.CAInstructionIC11
                 If strVersion <> "2011" Then
                     Me.txtFooterNote.Text = "F521B     for IC 05"
-                    Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
+                    Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2006"
                 Else
                     Me.txtFooterNote.Text = "          for IC   "
                 End If
@@ -775,7 +775,7 @@ Partial Public Class frmEditorInstruction
             Case CAFgenConsts.modPublicValues.FormType.CAInstructionICD05, CAFgenConsts.modPublicValues.FormType.CAInstructionICD11
                 If strVersion <> "2011" Then
                     Me.txtFooterNote.Text = "F521B     for ICD 05"
-                    Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
+                    Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2006"
                 Else
                     Me.txtFooterNote.Text = "          for ICD   "
                 End If
@@ -787,10 +787,10 @@ Partial Public Class frmEditorInstruction
                 If strVersion <> "2011" Then
                     If m_enuFormType = CAFgenConsts.modPublicValues.FormType.CAInstructionSBCSCOT05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.CAInstructionSBCSCOT11 Then
                         Me.txtFooterNote.Text = "F821A     for SBC/SCOT 05"
-                        Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2007"
+                        Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2007"
                     Else
                         Me.txtFooterNote.Text = "F521A     for SBC 05"
-                        Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
+                        Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2006"
                     End If
                 Else
                     If m_enuFormType = CAFgenConsts.modPublicValues.FormType.CAInstructionSBCSCOT05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.CAInstructionSBCSCOT11 Then
@@ -805,7 +805,7 @@ Partial Public Class frmEditorInstruction
             Case CAFgenConsts.modPublicValues.FormType.InstructionDB05, CAFgenConsts.modPublicValues.FormType.InstructionDB11 ' Novation
                 If strVersion <> "2011" Then
                     Me.txtFooterNote.Text = "              DB 05"
-                    Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2009"
+                    Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2009"
                 Else
                     Me.txtFooterNote.Text = "          for DB "
                 End If
@@ -823,11 +823,11 @@ Partial Public Class frmEditorInstruction
         End Select
 
         If strVersion = "2011" Then
-            Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2011"
+            Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2011"
         End If
 
         If strVersion = "2016" Then
-            Me.txtBrirovio.Text = "© BRIROVIO Publishing 2017"
+            Me.txtRiba.Text = "© BRIROVIO Publishing 2017"
         End If
 
     End Sub
