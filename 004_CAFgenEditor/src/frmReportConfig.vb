@@ -95,7 +95,7 @@ Public Class frmReportConfig
         ' Each list is passed beside the constant of the report it holds. Swapping a pair would
         ' file one report's choice under another. lstInterimSummary and lstInterimIFC02 are not
         ' passed, so nothing in them is saved here.
-        SetViewCertificateState(ProjectStore, lstInterimIFC80, InterimIFC80, lstInterimIFC84, InterimIFC84, lstInterimIFC98, InterimIFC98, lstPayless, PaylessIFC05, lstFinal, FinalIFC05, lstLatent, LatentIFC98)
+        SetViewCertificateState(lstInterimIFC80, InterimIFC80, lstInterimIFC84, InterimIFC84, lstInterimIFC98, InterimIFC98, lstPayless, PaylessIFC05, lstFinal, FinalIFC05, lstLatent, LatentIFC98)
 
         If closeForm = True Then Me.Close()
 
