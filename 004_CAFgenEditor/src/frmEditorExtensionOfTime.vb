@@ -129,8 +129,8 @@ Public Class frmEditorExtensionOfTime
             .is2011Revision = (m_clsData.FormVersion = "2011")
             ' Section buttons are shown only for MW. Without them, the tick state and section
             ' number come from the saved data.
-            .ShowSectionButtons(m_enuFormType) = m_isMW
-            If .ShowSectionButtons(m_enuFormType) = False Then
+            .isMW(m_enuFormType) = m_isMW
+            If .isMW(m_enuFormType) = False Then
                 If m_clsData.IsSection Then
                     .WorksTicked = False
                     .SectionTicked = True

@@ -119,7 +119,7 @@ Public Class frmEditorExtensionOfTime16
         With Me.UcExtensionOfTime1
 
             .is2011Revision = True
-            .MW = m_isMW
+            .isMW(m_enuFormType) = m_isMW
 
             ' The MW layout never sets the Works/Section choice. Elsewhere "-" in SectionNum means
             ' that no section is chosen.

@@ -180,7 +180,7 @@ Public Class frmEditorInterimMW16
                 .ContractType = "MWD/SCOT"
             End If
 
-            .IsPenultimateCertificate(m_enuFormType) = ppc
+            .isPenultimate(m_enuFormType) = ppc
             .GrossValuation = FormatValue(m_clsData.GrossValuation)                         ' subtotal + variations + fluctuations + adjustments - no more than contract sum - form > gross valuation > value
             .RetentionPercentage = m_clsData.RetentionPercentage                    ' contract > payment clause option
             .PreviousCertified = FormatValue(m_clsData.GetInterimPreviousCertifiedAmount2(intInstructionNo))  ' subtotal + variations + fluctuations + adjustments as at previous certificate- form > amount payable > value - form > manual retention additions

@@ -219,7 +219,7 @@ Public Class frmEditorMakingGoodDefects16
             Dim strClause As String = m_clsData.GetClauseWords(m_enuFormType, False, m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate))
 
             'Populate CompletionClauseDetails and PossessionTitleText 
-            .SetForm(m_enuFormType, strClause) = m_isJCT
+            .isJCT(m_enuFormType, strClause) = m_isJCT
 
         End With
 

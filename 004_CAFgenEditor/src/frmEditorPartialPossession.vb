@@ -110,7 +110,7 @@ Public Class frmEditorPartialPossession
                     .DateDefects = m_clsData.PartialDefectsLiabilityDate
                 End If
                 .is2011Revision = (m_clsData.FormVersion = "2011")
-                .IsJCT = m_isJCT
+                .IsJCT(m_enuFormType) = m_isJCT
             End With
 
         Else
@@ -163,7 +163,7 @@ Public Class frmEditorPartialPossession
                     End If
                 End If
                 .is2011Revision = (m_clsData.FormVersion = "2011")
-                .IsJCT = m_isJCT
+                .IsJCT(m_enuFormType) = m_isJCT
             End With
 
         End If

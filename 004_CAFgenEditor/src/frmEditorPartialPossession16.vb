@@ -172,7 +172,7 @@ Public Class frmEditorPartialPossession16
                 .is2016Revision = (m_clsData.FormVersion = "2016")
                 ' For this type the JCT flag comes from the caller's isJCT argument rather than
                 ' from the form type.
-                .TrueIsJCT(m_enuFormType) = m_isJCT
+                .isJCT(m_enuFormType) = m_isJCT
             End With
         Else
             With UcPaymentHeader1
@@ -218,7 +218,7 @@ Public Class frmEditorPartialPossession16
                 .ContractDate = m_clsData.GetContractDate()
                 ' JCT is true only for the Employer's Agent and Contractor's Agent partial
                 ' possession types.
-                .TrueIsJCT(m_enuFormType) = (m_enuFormType = FormType.PartialPossessionSBC16 _
+                .isJCT(m_enuFormType) = (m_enuFormType = FormType.PartialPossessionSBC16 _
                     Or m_enuFormType = FormType.PartialPossessionSBCSCOT16)
             End With
         End If

@@ -104,7 +104,7 @@ Public Class frmEditorPracticalCompletionMain
         With UcPracticalCompletionBodyMain1
             ' The clause text depends on the form type; for statement types the blocks below then
             ' hide or relabel lines.
-            .LoadFormText(m_enuFormType, m_clsData.GetClauseWords(m_enuFormType, False, "")) = m_isJCT
+            .isJCT(m_enuFormType, m_clsData.GetClauseWords(m_enuFormType, False, "")) = m_isJCT
             If (m_clsData.IsSection) Then
                 .rdbWorks.Checked = False
                 .rdbSection.Checked = True

@@ -106,7 +106,7 @@ Public Class frmEditorPracticalCompletionMain16
         SetSectionsList()
 
         With UcPracticalCompletionBodyMain1
-            .LoadForm(m_enuFormType, m_clsData.GetClauseWords(m_enuFormType, False, m_clsData.GetContractDate()), m_isJCT)
+            .isJCT(m_enuFormType, m_clsData.GetClauseWords(m_enuFormType, False, m_clsData.GetContractDate())) = m_isJCT
 
             If m_clsData.IsSection Then
                 .rdbWorks.Checked = False

@@ -173,7 +173,7 @@ Public Class frmEditorProgress
                 ' clause is required.
                 blnPenultimate = blnPenultimate And m_clsData.IsPenultimateClauseRequired
                 strClauseText = m_clsData.GetClauseWords(m_enuFormType, blnPenultimate, "")
-                .clausetext(m_enuFormType, strClauseText) = blnPenultimate
+                .isPenultimate(m_enuFormType, strClauseText) = blnPenultimate
                 .GrossValuation = FormatValue(m_clsData.GrossValuation)
                 .RetentionPercentage = CStr(m_clsData.RetentionPercentage)
                 .PreviousCertified = FormatValue(m_clsData.GetInterimPreviousCertifiedAmount(intOut))
@@ -249,7 +249,7 @@ Public Class frmEditorProgress
                 Dim blnPenultimate As Boolean = m_clsData.IsPenultimateCertificate
                 blnPenultimate = blnPenultimate And m_clsData.IsPenultimateClauseRequired
                 strClauseText = m_clsData.GetClauseWords(m_enuFormType, blnPenultimate, "")
-                .clausetext(m_enuFormType, strClauseText) = blnPenultimate
+                .isPenultimate(m_enuFormType, strClauseText) = blnPenultimate
                 .GrossValuation = FormatValue(m_clsData.GrossValuation)
                 .RetentionPercentage = CStr(m_clsData.RetentionPercentage)
                 .PreviousCertified = FormatValue(m_clsData.GetInterimPreviousCertifiedAmount2(intOut))

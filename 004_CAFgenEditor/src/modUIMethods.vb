@@ -17,7 +17,7 @@ Public Module modUIMethods
     ''' <param name="isChecked">Is it included in the QR</param>
     ''' <param name="isIssued">Is the QR document final issued. If so additional formatting is required</param>
     ''' <param name="reliesOnPicker">Does it rely on a date picker to progress?</param>
-    Friend Sub FormatSection(isChecked As Boolean, ByRef objCollection As Collection, isIssued As Boolean, reliesOnPicker As Boolean, Optional isDB05 As Boolean = False)
+    Friend Sub FormatSection(isChecked As Boolean, ByRef objCollection As Collection, isIssued As Boolean, Optional reliesOnPicker As Boolean = False, Optional isDB05 As Boolean = False)
         'to save doing each and every control seperately do the border highlighting and stuff to everything in the collection
         For Each ctl As Control In objCollection
             ' LinkLabel must stay above the Label branch because it derives from Label. Any item
