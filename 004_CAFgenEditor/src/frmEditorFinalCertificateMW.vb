@@ -172,7 +172,7 @@ Public Class frmEditorFinalCertificateMW
 
             ' This runs for every version and overrides any HeadingBottom set above.
             .HeadingBottom = ""
-            .IssuerName = m_clsData.GetCompany(CaltaDor.Contract.Company.IssuerDetails)
+            .IssuerName = m_clsData.GetFormIssuedByName(False)
             .IssuerAdd = m_clsData.GetFormAddress()
             .EmployerName = m_clsData.EmployerName
             .EmployerAdd = m_clsData.GetFormAddress(clsCAFgenData.AddressType.Employer)
@@ -451,7 +451,7 @@ Public Class frmEditorFinalCertificateMW
     ''' <remarks></remarks>
     Public Sub UpdateCompaniesOnInterface()
         With UcPaymentHeader1
-            .IssuerName = m_clsData.GetCompany(Contract.Company.IssuerDetails)
+            .IssuerName = m_clsData.GetFormIssuedByName(False)
             .IssuerAdd = m_clsData.GetFormAddress()
             .EmployerName = m_clsData.EmployerName
             .EmployerAdd = m_clsData.GetFormAddress(clsCAFgenData.AddressType.Employer)

@@ -197,7 +197,7 @@ Public Class frmEditorFinalCertificateMW16
 
         txtFldAmountPreviouslyCertified.Text = FormatValue(m_AmountPreviouslyCertified)
 
-        m_blnIsVATApplied = m_clsData.Contract.ContractPreferences.IsVATApplied()
+        m_blnIsVATApplied = m_clsData.IsVATApplied()
         RecalculateSum()
     End Sub
 
@@ -249,7 +249,7 @@ Public Class frmEditorFinalCertificateMW16
     End Sub
 
     Private Sub IssueForm()
-        Dim strReason As String = SynoNia.modPublicMethods.ShowIssueReasonInputBox(m_objCP)
+        Dim strReason As String = modPublicMethods.ShowIssueReasonInputBox(m_objCP)
         ' Issuing comes before saving and before LoadTheme, so the save and the new theme both see
         ' the issued state.
         m_clsData.IssueForm(m_enuFormType, m_clsData.InstructionNo, m_ProjectStore, strReason, UcPaymentHeader1.IssueDate)

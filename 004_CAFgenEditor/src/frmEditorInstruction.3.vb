@@ -195,7 +195,7 @@ Partial Public Class frmEditorInstruction
 
         'Call clsCAFgenData issue method and get the issue nbr
         lngNumber = CInt(Mid(m_clsData.DraftNo, 2))
-        m_clsData.IssueForm(m_enuFormType, lngNumber, , strReason)
+        m_clsData.IssueForm(m_enuFormType, lngNumber, m_objProjectStore, strReason)
 
     End Sub
 

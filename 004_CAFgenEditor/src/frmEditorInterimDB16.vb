@@ -342,7 +342,7 @@ Public Class frmEditorInterimDB16
 
 
         End With
-        If m_enuFormType = Altova.MWConstruction.FormType.FormTypeIncentivisedPayment Then
+        If m_enuFormType = modPublicValues.FormType.PaymentNoticeDB16 Then
             UcPaymentBodyBottom1.Label6.Visible = True
         End If
     End Sub

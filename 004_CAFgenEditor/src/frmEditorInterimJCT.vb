@@ -394,7 +394,7 @@ Public Class frmEditorInterimJCT
             ' The periodic layout is only applied when the contract conditions carry the
             ' stage-or-periodic answer. Otherwise the default from above stays.
             If m_objContract.HasContractConditions AndAlso m_objContract.GetContractConditions.HasIsPeriodic Then
-                SetIsPeriodic(m_enuFormType, m_objContract.GetContractConditions.GetIsPeriodic(), strVersion)
+                SetIsPeriodic(m_enuFormType, m_objContract.GetContractConditions.GetIsPeriodic().Value, strVersion)
                 'this response to stage or periodic question can change
                 StageReached = m_clsData.GetStageReached()
                 PeriodDate = m_clsData.GetDatePaymentDue()

@@ -392,7 +392,7 @@ Public Class frmEditorPartialPossession16
 #End Region
 #Region "Events"
     Private Sub PossessionDate_Clicked(button As SynoNia.CAFgen_Button) Handles UcPartialPossession1.DateClicked
-        Dim lst As New ucPickerList(m_objCP, button, ucPickerList.LType.DatePicker)
+        Dim lst As New ucPickerList(m_objCP, button, ucPickerList.LType.DatePicker, False)
         lst.ShowPickList(Me.pnlMain, lst, button, ucPickerList.ButtonAnchor.TopLeft)
         ' The handler is attached to each new picker, so a date chosen in it marks the form dirty.
         AddHandler lst.Dirty, AddressOf Me.MakeDirty

@@ -217,7 +217,7 @@ Public Class frmEditorReimburseIFC
                     curAmtOut = .AmountOutstanding
                     ' Each pass overwrites the flag, so after the loop it holds the value from
                     ' items(0), the last item processed.
-                    m_blnHasNullValues = .HasNullValues()
+                    m_blnHasNullValues = .HasNullValues
                 End With
 
                 objItem = New ReimbursementRecord(strCertNumber, strCertDate, curAdvPay, curPrevReimb, curThisReimb, curCumReimb, curAmtOut, isIssued, m_objCP)

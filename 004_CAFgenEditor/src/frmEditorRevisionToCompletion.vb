@@ -443,7 +443,7 @@ Public Class frmEditorRevisionToCompletion
         Try
             If Not m_clsData Is Nothing Then
                 If WorksTicked() Then
-                    Me.DatePrevious = m_clsData.GetPreviousCompletionDate(False)
+                    Me.DatePrevious = m_clsData.GetPreviousCompletionDate(False, "")
                 Else
                     Dim c As String = SectionNumber
                     Me.DatePrevious = m_clsData.GetPreviousCompletionDate(True, c)
