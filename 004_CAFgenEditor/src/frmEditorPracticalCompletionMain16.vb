@@ -581,7 +581,7 @@ Public Class frmEditorPracticalCompletionMain16
         'get list loaded into pick list
         Dim pickList As New ucPickerList(m_objCP, button, ucPickerList.LType.ListPicker, False, m_ListSection)
         ' This uses the same "|" separator that SetSectionsList splits items on.
-        pickList("|") = indexes
+        pickList("|", indexes) = True
         pickList.EmptyBox = m_EmptyList
         pickList.AutoSizeHeight(10)
         If m_EmptyList Then
