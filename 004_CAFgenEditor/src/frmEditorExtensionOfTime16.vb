@@ -93,7 +93,7 @@ Public Class frmEditorExtensionOfTime16
             .HeadingBottom = ""
 
             .IssuerName = m_clsData.GetFormFrom(False)
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.Issuer, False)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName()
             .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName()
@@ -119,7 +119,7 @@ Public Class frmEditorExtensionOfTime16
         With Me.UcExtensionOfTime1
 
             .is2011Revision = True
-            .MW = m_isMW
+            .isMW(m_enuFormType) = m_isMW
 
             ' The MW layout never sets the Works/Section choice. Elsewhere "-" in SectionNum means
             ' that no section is chosen.
@@ -416,7 +416,7 @@ Public Class frmEditorExtensionOfTime16
         ' Build picker list.
         Dim ucPickerList As ucPickerList = New ucPickerList(m_objCP, button, _
                                                             CAFgenEditor.ucPickerList.LType.ListPicker, False, Me.m_lbxSectionList, Not m_blnEmptyList)
-        ucPickerList.SortKeyIndicies("|") = sortKeyIndicies
+        ucPickerList.UsesSplitNSCString("|", sortKeyIndicies) = True
         ucPickerList.EmptyBox = m_blnEmptyList
         ucPickerList.AutoSizeHeight(10)
         ' When the list holds only the explanatory lines, the picker width is sized with the
@@ -424,7 +424,7 @@ Public Class frmEditorExtensionOfTime16
         If m_blnEmptyList Then
             ucPickerList.AutoSizeWidth(1)
         Else
-            ucPickerList.AutoSizeWidth() 'set default percentage change if called with no vals.
+            ucPickerList.AutoSizeWidth(0) 'set default percentage change if called with no vals.
         End If
 
         ucPickerList.ShowPickList(Me.pnlMain, ucPickerList, button, ucPickerList.ButtonAnchor.BottomLeft)
@@ -447,7 +447,7 @@ Public Class frmEditorExtensionOfTime16
     Public Sub UpdateCompaniesOnInterface()
         With Me.UcPaymentHeader1
             .IssuerName = m_clsData.GetFormFrom()
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.Issuer, False)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName()
             .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName()

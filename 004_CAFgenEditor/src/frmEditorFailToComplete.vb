@@ -141,7 +141,7 @@ Public Class frmEditorFailToComplete
 			.lblHeadingBottom.Size = New Size(New Point(130, 48))
 			.HeadingBottom = "Nominated Sub-Contractor Works"
 			.IssuerName = m_clsData.GetSubcontractObjectContractor(False)
-			.IssuerAdd = m_clsData.GetFormAddress(AddressType.Issuer, False)
+			.IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
 			.EmployerName = m_clsData.EmployerName
 			.EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
 			.ContractorName = m_clsData.ContractorName
@@ -413,7 +413,7 @@ Public Class frmEditorFailToComplete
 		' Every click builds a new picker and attaches these handlers to that picker only.
 		Dim theList As New ucPickerList(m_objCP, button, ucPickerList.LType.ListPicker, False, m_TempList, Not m_EmptyNSCBox)
 
-		theList.Multiselect("|", arrSelection) = True
+		theList.UsesSplitNSCString("|", arrSelection) = True
 		theList.EmptyBox = m_EmptyNSCBox
 
 		theList.AutoSizeHeight(10)
@@ -473,7 +473,7 @@ Public Class frmEditorFailToComplete
 
 		With UcPaymentHeader1
 			.IssuerName = m_clsData.GetSubcontractObjectContractor(False)
-			.IssuerAdd = m_clsData.GetFormAddress(AddressType.Issuer, False)
+			.IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
 			.EmployerName = m_clsData.EmployerName
 			.EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
 			.ContractorName = m_clsData.ContractorName

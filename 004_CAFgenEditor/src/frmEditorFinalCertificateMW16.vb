@@ -157,14 +157,14 @@ Public Class frmEditorFinalCertificateMW16
             .HeadingBottom = ""
 
             .IssuerName = m_clsData.Issuer
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.ptIssuer)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy)
             .EmployerName = m_clsData.EmployerName
-            .EmployerAdd = m_clsData.GetFormAddress(AddressType.ptEmployer)
+            .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer)
             .ContractorName = m_clsData.ContractorName
-            .ContractorAdd = m_clsData.GetFormAddress(AddressType.ptContractor)
+            .ContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor)
 
             .WorksName = m_clsData.WorksName
-            .WorksAdd = m_clsData.GetFormAddress(AddressType.ptWorks)
+            .WorksAdd = m_clsData.GetFormAddress(AddressType.Works)
             contractDate.Text = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
 
             .SerialNo = m_clsData.SerialNo
@@ -197,7 +197,7 @@ Public Class frmEditorFinalCertificateMW16
 
         txtFldAmountPreviouslyCertified.Text = FormatValue(m_AmountPreviouslyCertified)
 
-        m_blnIsVATApplied = m_clsData.Contract.ContractPreferences.IsVATApplied()
+        m_blnIsVATApplied = m_clsData.IsVATApplied()
         RecalculateSum()
     End Sub
 
@@ -249,7 +249,7 @@ Public Class frmEditorFinalCertificateMW16
     End Sub
 
     Private Sub IssueForm()
-        Dim strReason As String = SynoNia.modPublicMethods.ShowIssueReasonInputBox(m_objCP)
+        Dim strReason As String = modPublicMethods.ShowIssueReasonInputBox(m_objCP)
         ' Issuing comes before saving and before LoadTheme, so the save and the new theme both see
         ' the issued state.
         m_clsData.IssueForm(m_enuFormType, m_clsData.InstructionNo, m_ProjectStore, strReason, UcPaymentHeader1.IssueDate)
@@ -367,11 +367,11 @@ Public Class frmEditorFinalCertificateMW16
     Public Sub UpdateCompaniesOnInterface()
         With UcPaymentHeader1
             .IssuerName = CStr(m_clsData.Issuer)
-            .IssuerAdd = CStr(m_clsData.GetFormAddress(AddressType.ptIssuer))
+            .IssuerAdd = CStr(m_clsData.GetFormAddress(AddressType.IssuedBy))
             .EmployerName = CStr(m_clsData.EmployerName)
-            .EmployerAdd = CStr(m_clsData.GetFormAddress(AddressType.ptEmployer))
+            .EmployerAdd = CStr(m_clsData.GetFormAddress(AddressType.Employer))
             .ContractorName = CStr(m_clsData.ContractorName)
-            .ContractorAdd = CStr(m_clsData.GetFormAddress(AddressType.ptContractor))
+            .ContractorAdd = CStr(m_clsData.GetFormAddress(AddressType.Contractor))
         End With
     End Sub
 

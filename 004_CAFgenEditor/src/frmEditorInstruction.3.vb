@@ -47,14 +47,14 @@ Partial Public Class frmEditorInstruction
             ' Do nothing
         End Try
     End Sub
-    Private Sub AddInactiveItemEvents(ByVal objItem As AiItem)
+    Private Sub AddInactiveItemEvents(ByVal objItem As SynoNia.AiItem)
     End Sub
 
     ''' <summary>
     ''' Call this only once per item. Each AddHandler adds another subscription, so a second call
     ''' would make every handler run twice.
     ''' </summary>
-    Private Sub AddActiveItemEvents(ByVal objItem As AiItem)
+    Private Sub AddActiveItemEvents(ByVal objItem As SynoNia.AiItem)
         Try
             AddHandler objItem.LostFocusOnAdd, AddressOf LostFocusOnAdd
             AddHandler objItem.LostFocusOnOmit, AddressOf LostFocusOnOmit
@@ -110,7 +110,7 @@ Partial Public Class frmEditorInstruction
     ''' </summary>
     Private Sub DirtyAllItems(ByVal blnIsDirty As Boolean)
         'Dirty or clean all items
-        For Each objItem As AiItem In m_colAIItem
+        For Each objItem As SynoNia.AiItem In m_colAIItem
             objItem.IsDirty = blnIsDirty
         Next
     End Sub
@@ -131,7 +131,7 @@ Partial Public Class frmEditorInstruction
     ''' The activated item is the target of the formatting and clipboard commands below. While it is
     ''' Nothing, those commands do nothing.
     ''' </summary>
-    Private Sub SetItemActivated(ByVal activatedAI As AiItem)
+    Private Sub SetItemActivated(ByVal activatedAI As SynoNia.AiItem)
         m_objCurrentActivatedAI = activatedAI
     End Sub
 
@@ -156,15 +156,15 @@ Partial Public Class frmEditorInstruction
     ''' </summary>
     Private Sub RecalculateSum()
         Dim I As Integer
-        Dim objItem As AiItem
+        Dim objItem As SynoNia.AiItem
         Dim decRunningOmitTotal As Decimal
         Dim decRunningAddTotal As Decimal
         Dim decThisIns As Decimal
 
         For I = Me.pnlItems.Controls.Count - 1 To 0 Step -1
-            If TypeOf Me.pnlItems.Controls.Item(I) Is AiItem Then
+            If TypeOf Me.pnlItems.Controls.Item(I) Is SynoNia.AiItem Then
                 If Me.pnlItems.Controls.Item(I).Visible = True Then
-                    objItem = CType(Me.pnlItems.Controls.Item(I), AiItem)
+                    objItem = CType(Me.pnlItems.Controls.Item(I), SynoNia.AiItem)
                     decRunningOmitTotal = decRunningOmitTotal + objItem.ItemOmission
                     decRunningAddTotal = decRunningAddTotal + objItem.ItemAddition
                 End If
@@ -195,7 +195,7 @@ Partial Public Class frmEditorInstruction
 
         'Call clsCAFgenData issue method and get the issue nbr
         lngNumber = CInt(Mid(m_clsData.DraftNo, 2))
-        m_clsData.IssueForm(m_enuFormType, lngNumber, , strReason)
+        m_clsData.IssueForm(m_enuFormType, lngNumber, m_objProjectStore, strReason)
 
     End Sub
 
@@ -208,8 +208,8 @@ Partial Public Class frmEditorInstruction
     ''' </summary>
     Private Sub DisableAllAIItems()
         For I = 0 To Me.pnlItems.Controls.Count - 1
-            If TypeOf Me.pnlItems.Controls.Item(I) Is AiItem Then
-                CType(Me.pnlItems.Controls.Item(I), AiItem).LoadTheme(True, m_objCP)
+            If TypeOf Me.pnlItems.Controls.Item(I) Is SynoNia.AiItem Then
+                CType(Me.pnlItems.Controls.Item(I), SynoNia.AiItem).LoadTheme(True, m_objCP)
             End If
         Next
     End Sub
@@ -398,7 +398,7 @@ Partial Public Class frmEditorInstruction
         m_strContractorName = m_clsData.ContractorName
         m_strContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor, False)
         m_strWorksName = m_clsData.WorksName
-        m_strWorksAdd = m_clsData.GetFormAddress(AddressType.WorksAddress, False)
+        m_strWorksAdd = m_clsData.GetFormAddress(AddressType.Works, False)
         m_strContractDate = m_clsData.ContractDate
 
         'cache nonempty name ,address and dates
@@ -608,10 +608,10 @@ Partial Public Class frmEditorInstruction
                     ' Left aligned for this version
                     If m_enuFormType = CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionSBCSCOT05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionSBCSCOT11 Then
                         Me.txtFooterNote.Text = "F809A     for SBC/SCOT 05"
-                        Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2007"
+                        Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2007"
                     Else
                         Me.txtFooterNote.Text = "F509A     for SBC 05"
-                        Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
+                        Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2006"
                     End If
                 Else
                     If m_enuFormType = CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionSBCSCOT05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionSBCSCOT11 Then
@@ -630,7 +630,7 @@ Partial Public Class frmEditorInstruction
             Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionOther
                 Me.txtFooterNote.Text = "G509A     for " & m_objContract.GetContractForm().GetGenericContractName().ToString
 
-                Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
+                Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2006"
                 Me.chkSubContractors.Visible = False
                 Me.chkSupervisor.Location = New Point(87, 69)
                 Me.chkEmpty3.Visible = True
@@ -644,7 +644,7 @@ Partial Public Class frmEditorInstruction
                 If strVersion <> "2011" Then
                     ' Left aligned for this version
                     Me.txtFooterNote.Text = "F509C     for MW 05"
-                    Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
+                    Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2006"
                 Else
                     Me.txtFooterNote.Text = "          for MW   "
                 End If
@@ -655,7 +655,7 @@ Partial Public Class frmEditorInstruction
                 If strVersion <> "2011" Then
                     ' Left aligned for this version
                     Me.txtFooterNote.Text = "F509C     for MWD 05"
-                    Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
+                    Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2006"
                 Else
                     Me.txtFooterNote.Text = "          for MWD  "
                 End If
@@ -666,7 +666,7 @@ Partial Public Class frmEditorInstruction
                 If strVersion <> "2011" Then
                     ' Left aligned for this version
                     Me.txtFooterNote.Text = "F809C     for MW/SCOT 05"
-                    Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2007"
+                    Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2007"
                 Else
                     Me.txtFooterNote.Text = "          for MW/SCOT "
                 End If
@@ -677,7 +677,7 @@ Partial Public Class frmEditorInstruction
                 If strVersion <> "2011" Then
                     ' Left aligned for this version
                     Me.txtFooterNote.Text = "F809C     for MWD/SCOT 05"
-                    Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2007"
+                    Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2007"
                 Else
                     Me.txtFooterNote.Text = "          for MWD/SCOT "
                 End If
@@ -691,7 +691,7 @@ Partial Public Class frmEditorInstruction
                 If strVersion <> "2011" Then
                     ' Left aligned for this version
                     Me.txtFooterNote.Text = "F509B     for IC 05"
-                    Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
+                    Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2006"
                 Else
                     Me.txtFooterNote.Text = "          for IC "
                 End If
@@ -702,7 +702,7 @@ Partial Public Class frmEditorInstruction
                 If strVersion <> "2011" Then
                     ' Left aligned for this version
                     Me.txtFooterNote.Text = "F509B     for ICD 05"
-                    Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
+                    Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2006"
                 Else
                     Me.txtFooterNote.Text = "          for ICD "
                 End If
@@ -721,7 +721,7 @@ Partial Public Class frmEditorInstruction
             Case CAFgenConsts.modPublicValues.FormType.CAInstructionMW05, CAFgenConsts.modPublicValues.FormType.CAInstructionMW11
                 If strVersion <> "2011" Then
                     Me.txtFooterNote.Text = "F521C     for MW 05"
-                    Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
+                    Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2006"
                 Else
                     Me.txtFooterNote.Text = "          for MW   "
                 End If
@@ -731,7 +731,7 @@ Partial Public Class frmEditorInstruction
             Case CAFgenConsts.modPublicValues.FormType.CAInstructionMWD05, CAFgenConsts.modPublicValues.FormType.CAInstructionMWD11
                 If strVersion <> "2011" Then
                     Me.txtFooterNote.Text = "F521C     for MWD 05"
-                    Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
+                    Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2006"
                 Else
                     Me.txtFooterNote.Text = "          for MWD   "
                 End If
@@ -742,7 +742,7 @@ Partial Public Class frmEditorInstruction
             Case CAFgenConsts.modPublicValues.FormType.CAInstructionMWSCOT05, CAFgenConsts.modPublicValues.FormType.CAInstructionMWSCOT11
                 If strVersion <> "2011" Then
                     Me.txtFooterNote.Text = "F821C     for MW/SCOT 05"
-                    Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
+                    Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2006"
                 Else
                     Me.txtFooterNote.Text = "          for MW/SCOT   "
                 End If
@@ -753,7 +753,7 @@ Partial Public Class frmEditorInstruction
             Case CAFgenConsts.modPublicValues.FormType.CAInstructionMWDSCOT05, CAFgenConsts.modPublicValues.FormType.CAInstructionMWDSCOT11
                 If strVersion <> "2011" Then
                     Me.txtFooterNote.Text = "F821C     for MWD/SCOT 05"
-                    Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
+                    Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2006"
                 Else
                     Me.txtFooterNote.Text = "          for MWD/SCOT   "
                 End If
@@ -765,7 +765,7 @@ Partial Public Class frmEditorInstruction
             Case CAFgenConsts.modPublicValues.FormType.CAInstructionIC05, CAFgenConsts.modPublicValues.FormType.CAInstructionIC11
                 If strVersion <> "2011" Then
                     Me.txtFooterNote.Text = "F521B     for IC 05"
-                    Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
+                    Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2006"
                 Else
                     Me.txtFooterNote.Text = "          for IC   "
                 End If
@@ -775,7 +775,7 @@ Partial Public Class frmEditorInstruction
             Case CAFgenConsts.modPublicValues.FormType.CAInstructionICD05, CAFgenConsts.modPublicValues.FormType.CAInstructionICD11
                 If strVersion <> "2011" Then
                     Me.txtFooterNote.Text = "F521B     for ICD 05"
-                    Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
+                    Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2006"
                 Else
                     Me.txtFooterNote.Text = "          for ICD   "
                 End If
@@ -787,10 +787,10 @@ Partial Public Class frmEditorInstruction
                 If strVersion <> "2011" Then
                     If m_enuFormType = CAFgenConsts.modPublicValues.FormType.CAInstructionSBCSCOT05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.CAInstructionSBCSCOT11 Then
                         Me.txtFooterNote.Text = "F821A     for SBC/SCOT 05"
-                        Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2007"
+                        Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2007"
                     Else
                         Me.txtFooterNote.Text = "F521A     for SBC 05"
-                        Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2006"
+                        Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2006"
                     End If
                 Else
                     If m_enuFormType = CAFgenConsts.modPublicValues.FormType.CAInstructionSBCSCOT05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.CAInstructionSBCSCOT11 Then
@@ -805,7 +805,7 @@ Partial Public Class frmEditorInstruction
             Case CAFgenConsts.modPublicValues.FormType.InstructionDB05, CAFgenConsts.modPublicValues.FormType.InstructionDB11 ' Novation
                 If strVersion <> "2011" Then
                     Me.txtFooterNote.Text = "              DB 05"
-                    Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2009"
+                    Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2009"
                 Else
                     Me.txtFooterNote.Text = "          for DB "
                 End If
@@ -823,11 +823,11 @@ Partial Public Class frmEditorInstruction
         End Select
 
         If strVersion = "2011" Then
-            Me.txtBrirovio.Text = "© BRIROVIO Enterprises Ltd 2011"
+            Me.txtRiba.Text = "© BRIROVIO Enterprises Ltd 2011"
         End If
 
         If strVersion = "2016" Then
-            Me.txtBrirovio.Text = "© BRIROVIO Publishing 2017"
+            Me.txtRiba.Text = "© BRIROVIO Publishing 2017"
         End If
 
     End Sub

@@ -165,16 +165,16 @@ Public Class frmEditorInterimDB16
             .Heading = "Interim Certificate"
 
             .IssuerName = modPublicMethods.FixedWidth(m_clsData.IssuerName, 10)
-            .IssuerAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.IssuerAddress, False), 10)
+            .IssuerAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.IssuedBy, False), 10)
 
             .EmployerName = modPublicMethods.FixedWidth(m_clsData.EmployerName, 10)
-            .EmployerAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.EmployerAddress, False), 10)
+            .EmployerAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.Employer, False), 10)
 
             .ContractorName = modPublicMethods.FixedWidth(m_clsData.ContractorName, 10)
-            .ContractorAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.ContractorAddress, False), 10)
+            .ContractorAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.Contractor, False), 10)
 
             .WorksName = modPublicMethods.FixedWidth(m_clsData.WorksName, 10)
-            .WorksAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.WorksAddress, False), 10)
+            .WorksAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.Works, False), 10)
 
             .SerialNo = modPublicMethods.FixedWidth(m_clsData.SerialNo, 10)
             .JobReference = modPublicMethods.FixedWidth(m_clsData.ContractReference, 10)
@@ -239,16 +239,16 @@ Public Class frmEditorInterimDB16
             .lblContractorLabel.Text = ":Contractor"
             .lblCertificateNumberLabel.Text = ":Notice no"
             .IssuerName = modPublicMethods.FixedWidth(m_clsData.IssuerName, 10)
-            .IssuerAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.IssuerAddress, False), 10)
+            .IssuerAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.IssuedBy, False), 10)
 
             .EmployerName = modPublicMethods.FixedWidth(m_clsData.EmployerName, 10)
-            .EmployerAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.EmployerAddress, False), 10)
+            .EmployerAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.Employer, False), 10)
 
             .ContractorName = modPublicMethods.FixedWidth(m_clsData.ContractorName, 10)
-            .ContractorAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.ContractorAddress, False), 10)
+            .ContractorAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.Contractor, False), 10)
 
             .WorksName = modPublicMethods.FixedWidth(m_clsData.WorksName, 10)
-            .WorksAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.WorksAddress, False), 10)
+            .WorksAdd = modPublicMethods.FixedWidth(m_clsData.GetFormAddress(AddressType.Works, False), 10)
 
             Me.contractDate.Text = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
             .SerialNo = modPublicMethods.FixedWidth(m_clsData.SerialNo, 10)
@@ -342,7 +342,7 @@ Public Class frmEditorInterimDB16
 
 
         End With
-        If m_enuFormType = Altova.MWConstruction.FormType.FormTypeIncentivisedPayment Then
+        If m_enuFormType = modPublicValues.FormType.PaymentNoticeDB16 Then
             UcPaymentBodyBottom1.Label6.Visible = True
         End If
     End Sub
@@ -487,20 +487,20 @@ Public Class frmEditorInterimDB16
                 strExtraWarningMessage = WARNING_FIRST_ISSUED_FORM
             End If
             Select Case enuTab
-                Case EditorTab.tabInterim
+                Case EditorTab.InterimTab
                     strNextWarningMessage = WARNING_JCT_INTERIM_FORM
-                Case EditorTab.tabRetention
+                Case EditorTab.RetentionTab
                     strNextWarningMessage = WARNING_JCT_RETENTION_FORM
-                Case EditorTab.tabReimbursement
+                Case EditorTab.ReimbursementTab
                     strNextWarningMessage = WARNING_JCT_REIMBURSEMENT_FORM
-                Case EditorTab.tabFinalPayment
+                Case EditorTab.StagePaymentTab
                     strNextWarningMessage = WARNING_PAYMENT_FORM
-                Case EditorTab.tabFinalDeduction
+                Case EditorTab.DeductionTab
                     strNextWarningMessage = WARNING_DEDUCTION_FORM
             End Select
 
             ' Incentivised payment types omit the WARNING_NSC line from the note.
-            If m_enuFormType = modPublicValues.FormType.FormTypeIncentivisedPayment Or m_enuFormType = modPublicValues.FormType.FormTypeIncentivisedSubContractPayment Then
+            If m_enuFormType = modPublicValues.FormType.PaymentNoticeDB16 Or m_enuFormType = modPublicValues.FormType.Undefined Then
                 strNextWarningMessage = "Note: " & vbNewLine & strNextWarningMessage
             Else
                 strNextWarningMessage = "Note: " & vbNewLine & strNextWarningMessage & vbNewLine & WARNING_NSC
@@ -593,13 +593,13 @@ Public Class frmEditorInterimDB16
     Public Sub UpdateCompaniesOnInterface()
         With UcPaymentHeader1
             .IssuerName = FixedWidth(m_clsData.IssuerName, 10)
-            .IssuerAdd = FixedWidth(m_clsData.GetFormAddress(AddressType.IssuerAddress, False), 10)
+            .IssuerAdd = FixedWidth(m_clsData.GetFormAddress(AddressType.IssuedBy, False), 10)
 
             .EmployerName = FixedWidth(m_clsData.EmployerName, 10)
-            .EmployerAdd = FixedWidth(m_clsData.GetFormAddress(AddressType.EmployerAddress, False), 10)
+            .EmployerAdd = FixedWidth(m_clsData.GetFormAddress(AddressType.Employer, False), 10)
 
             .ContractorName = FixedWidth(m_clsData.ContractorName, 10)
-            .ContractorAdd = FixedWidth(m_clsData.GetFormAddress(AddressType.ContractorAddress, False), 10)
+            .ContractorAdd = FixedWidth(m_clsData.GetFormAddress(AddressType.Contractor, False), 10)
         End With
     End Sub
 

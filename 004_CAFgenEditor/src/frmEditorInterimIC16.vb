@@ -136,7 +136,7 @@ Public Class frmEditorInterimIC16
         With UcPaymentHeader1
             .Heading = "Interim Payment"
             .IssuerName = m_clsData.GetReference(False)
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.Issuer, False)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName
             .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName
@@ -433,9 +433,9 @@ Public Class frmEditorInterimIC16
             strWarning &= vbNewLine & strMsg
         End If
         Select Case enuTab
-            Case EditorTab.IFC
+            Case EditorTab.InterimTab
                 strReimbursementInstruction = WARNING_IC05_INTERIM_FORM
-            Case EditorTab.IFCReimbursement
+            Case EditorTab.ReimbursementTab
                 strReimbursementInstruction = WARNING_IC05_REIMBURSEMENT_FORM
         End Select
         strReimbursementInstruction = "Note: " & vbNewLine & strReimbursementInstruction
@@ -668,7 +668,7 @@ Public Class frmEditorInterimIC16
     Public Sub UpdateCompaniesOnInterface()
         With UcPaymentHeader1
             .IssuerName = m_clsData.GetReference(False)
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.Issuer, False)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName
             .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName

@@ -164,13 +164,13 @@ Public Class frmEditorInterimIFC
         With Me.UcPaymentHeader1
             .Heading = "Interim Payment"
             .IssuerName = m_clsData(False)
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.eIssuer, False)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName
-            .EmployerAdd = m_clsData.GetFormAddress(AddressType.eEmployer, False)
+            .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName
-            .ContractorAdd = m_clsData.GetFormAddress(AddressType.eContractor, False)
+            .ContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor, False)
             .WorksName = m_clsData.WorksName
-            .WorksAdd = m_clsData.GetFormAddress(AddressType.eWorks, False)
+            .WorksAdd = m_clsData.GetFormAddress(AddressType.Works, False)
             .ContractDate = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
             .SerialNo = m_clsData.SerialNo
             .JobReference = m_clsData.ContractReference
@@ -456,10 +456,10 @@ Public Class frmEditorInterimIFC
         End If
 
         Select Case enuTab
-            Case EditorTab.eCurrentView
+            Case EditorTab.InterimTab
                 strMessage = modPublicMethods.WARNING_IFC_INTERIM_FORM
                 If m_enuFormType = CAFgenConsts.modPublicValues.FormType.InterimIC05 Or m_enuFormType = CAFgenConsts.modPublicValues.FormType.InterimIC11 Or CAFgenConsts.modPublicValues.FormType.InterimICD05 = m_enuFormType Or CAFgenConsts.modPublicValues.FormType.InterimICD11 = m_enuFormType Then strMessage = modPublicMethods.WARNING_IC05_INTERIM_FORM
-            Case EditorTab.eReimburse
+            Case EditorTab.ReimbursementTab
                 strMessage = modPublicMethods.WARNING_IFC_REIMBURSEMENT_FORM
                 If m_enuFormType = CAFgenConsts.modPublicValues.FormType.InterimIC05 Or m_enuFormType = CAFgenConsts.modPublicValues.FormType.InterimIC11 Or CAFgenConsts.modPublicValues.FormType.InterimICD05 = m_enuFormType Or CAFgenConsts.modPublicValues.FormType.InterimICD11 = m_enuFormType Then strMessage = modPublicMethods.WARNING_IC05_REIMBURSEMENT_FORM
         End Select
@@ -722,11 +722,11 @@ Public Class frmEditorInterimIFC
     Public Sub UpdateCompaniesOnInterface()
         With UcPaymentHeader1
             .IssuerName = m_clsData(False)
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.eIssuer, False)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName
-            .EmployerAdd = m_clsData.GetFormAddress(AddressType.eEmployer, False)
+            .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName
-            .ContractorAdd = m_clsData.GetFormAddress(AddressType.eContractor, False)
+            .ContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor, False)
 
         End With
     End Sub

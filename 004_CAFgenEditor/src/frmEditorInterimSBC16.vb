@@ -144,7 +144,7 @@ Public Class frmEditorInterimSBC16
         With UcPaymentHeader1
             .Heading = "Interim Certificate"
             .IssuerName = m_clsData.Issuer(False)
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.Issuer, False)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName
             .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName
@@ -424,21 +424,21 @@ Public Class frmEditorInterimSBC16
             If Not blnExistingIssuedForms Then strMessage = WARNING_FIRST_ISSUED_FORM
 
             Select Case enuTab
-                Case EditorTab.InterimPayment
+                Case EditorTab.InterimTab
                     strNSCWarning = WARNING_JCT_INTERIM_FORM
-                Case EditorTab.Retention
+                Case EditorTab.RetentionTab
                     strNSCWarning = WARNING_JCT_RETENTION_FORM
-                Case EditorTab.Reimbursement
+                Case EditorTab.ReimbursementTab
                     strNSCWarning = WARNING_JCT_REIMBURSEMENT_FORM
-                Case EditorTab.Payment
+                Case EditorTab.StagePaymentTab
                     strNSCWarning = WARNING_PAYMENT_FORM
-                Case EditorTab.Deduction
+                Case EditorTab.DeductionTab
                     strNSCWarning = WARNING_DEDUCTION_FORM
             End Select
 
             ' Final forms leave out the NSC warning, and all other form types append it.
-            If m_enuFormType = modPublicValues.FormType.IFCFinal Or
-                m_enuFormType = modPublicValues.FormType.IFCFinalSubcontractor Then
+            If m_enuFormType = modPublicValues.FormType.InterimSBC16 Or
+                m_enuFormType = modPublicValues.FormType.InterimSBCSCOT16 Then
                 strNSCWarning = "Note: " & vbNewLine & strNSCWarning
             Else
                 strNSCWarning = "Note: " & vbNewLine & strNSCWarning & vbNewLine & WARNING_NSC
@@ -549,7 +549,7 @@ Public Class frmEditorInterimSBC16
     Public Sub UpdateCompaniesOnInterface()
         With UcPaymentHeader1
             .IssuerName = m_clsData.Issuer(False)
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.Issuer, False)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName
             .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName

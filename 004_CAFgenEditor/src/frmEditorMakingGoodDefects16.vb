@@ -140,19 +140,19 @@ Public Class frmEditorMakingGoodDefects16
             ''''''''''''''''''''''''''''''''''''''''''''''''''
             'Location of certificate
             .IssuerName = m_clsData.IssuerName(False)
-            .IssuerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.formIssuer, False)
+            .IssuerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.IssuedBy, False)
 
             'Location of the client
             .EmployerName = m_clsData.EmployerName
-            .EmployerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.formEmployer, False)
+            .EmployerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Employer, False)
 
             'Location of contractor
             .ContractorName = m_clsData.ContractorName
-            .ContractorAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.formContractor, False)
+            .ContractorAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Contractor, False)
 
             'Location of works
             .WorksName = m_clsData.WorksName
-            .WorksAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.formWorks, False)
+            .WorksAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Works, False)
 
             'Job reference
             .JobReference = m_clsData.ContractReference
@@ -219,7 +219,7 @@ Public Class frmEditorMakingGoodDefects16
             Dim strClause As String = m_clsData.GetClauseWords(m_enuFormType, False, m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate))
 
             'Populate CompletionClauseDetails and PossessionTitleText 
-            .SetForm(m_enuFormType, strClause) = m_isJCT
+            .isJCT(m_enuFormType, strClause) = m_isJCT
 
         End With
 
@@ -611,11 +611,11 @@ Public Class frmEditorMakingGoodDefects16
 
         With UcPaymentHeader1
             .IssuerName = m_clsData.IssuerName(False)
-            .IssuerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.formIssuer, False)
+            .IssuerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName
-            .EmployerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.formEmployer, False)
+            .EmployerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName
-            .ContractorAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.formContractor, False)
+            .ContractorAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Contractor, False)
         End With
 
     End Sub
@@ -643,7 +643,7 @@ Public Class frmEditorMakingGoodDefects16
         Dim objpicker As New ucPickerList(m_objCP, button, ucPickerList.LType.ListPicker, False, m_lbxSection, False)
 
         ' The section picker shows column 0 only. The certificate pickers show columns 0 and 1.
-        objpicker.SetAttributes("|", coll) = True
+        objpicker.UsesSplitNSCString("|", coll) = True
         objpicker.EmptyBox = m_blnSectionEmpty
 
         'size picklist
@@ -675,7 +675,7 @@ Public Class frmEditorMakingGoodDefects16
 
         Dim objpicker As New ucPickerList(m_objCP, button, ucPickerList.LType.ListPicker, False, m_lbxTopWorksNum, Not (m_blnIsTopWorksEmpty))
 
-        objpicker.SetAttributes("|", coll) = True
+        objpicker.UsesSplitNSCString("|", coll) = True
         objpicker.EmptyBox = m_blnIsTopWorksEmpty
 
         'size picklist
@@ -719,7 +719,7 @@ Public Class frmEditorMakingGoodDefects16
 
         Dim objpicker As New ucPickerList(m_objCP, button, ucPickerList.LType.ListPicker, False, m_lbxMiddleWorksList, Not (m_blnMiddleWorksEmpty))
 
-        objpicker.SetAttributes("|", coll) = True
+        objpicker.UsesSplitNSCString("|", coll) = True
         objpicker.EmptyBox = m_blnMiddleWorksEmpty
 
         'size picklist
@@ -762,7 +762,7 @@ Public Class frmEditorMakingGoodDefects16
 
         Dim objpicker As New ucPickerList(m_objCP, button, ucPickerList.LType.ListPicker, False, m_lbxPartial, Not (m_blnPartialEmpty))
 
-        objpicker.SetAttributes("|", coll) = True
+        objpicker.UsesSplitNSCString("|", coll) = True
         objpicker.EmptyBox = m_blnPartialEmpty
 
         'size picklist

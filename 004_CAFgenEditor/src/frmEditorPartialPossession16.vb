@@ -61,7 +61,7 @@ Public Class frmEditorPartialPossession16
         ' keep the values set by SetData.
         With UcPaymentHeader1
             .IssuerName = m_clsData.IssuerName
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.Issuer)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy)
 
             .EmployerName = m_clsData.EmployerName
             .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer)
@@ -136,7 +136,7 @@ Public Class frmEditorPartialPossession16
 
                 ' headings
                 .IssuerName = m_clsData.IssuerName
-                .IssuerAdd = m_clsData.GetFormAddress(AddressType.Issuer)
+                .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy)
                 .EmployerName = m_clsData.EmployerName
                 .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer)
                 .ContractorName = m_clsData.ContractorName
@@ -172,7 +172,7 @@ Public Class frmEditorPartialPossession16
                 .is2016Revision = (m_clsData.FormVersion = "2016")
                 ' For this type the JCT flag comes from the caller's isJCT argument rather than
                 ' from the form type.
-                .TrueIsJCT(m_enuFormType) = m_isJCT
+                .isJCT(m_enuFormType) = m_isJCT
             End With
         Else
             With UcPaymentHeader1
@@ -184,7 +184,7 @@ Public Class frmEditorPartialPossession16
 
                 ' headings
                 .IssuerName = m_clsData.IssuerName
-                .IssuerAdd = m_clsData.GetFormAddress(AddressType.Issuer)
+                .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy)
                 .EmployerName = m_clsData.EmployerName
                 .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer)
                 .ContractorName = m_clsData.ContractorName
@@ -218,7 +218,7 @@ Public Class frmEditorPartialPossession16
                 .ContractDate = m_clsData.GetContractDate()
                 ' JCT is true only for the Employer's Agent and Contractor's Agent partial
                 ' possession types.
-                .TrueIsJCT(m_enuFormType) = (m_enuFormType = FormType.PartialPossessionSBC16 _
+                .isJCT(m_enuFormType) = (m_enuFormType = FormType.PartialPossessionSBC16 _
                     Or m_enuFormType = FormType.PartialPossessionSBCSCOT16)
             End With
         End If
@@ -392,7 +392,7 @@ Public Class frmEditorPartialPossession16
 #End Region
 #Region "Events"
     Private Sub PossessionDate_Clicked(button As SynoNia.CAFgen_Button) Handles UcPartialPossession1.DateClicked
-        Dim lst As New ucPickerList(m_objCP, button, ucPickerList.LType.DatePicker)
+        Dim lst As New ucPickerList(m_objCP, button, ucPickerList.LType.DatePicker, False)
         lst.ShowPickList(Me.pnlMain, lst, button, ucPickerList.ButtonAnchor.TopLeft)
         ' The handler is attached to each new picker, so a date chosen in it marks the form dirty.
         AddHandler lst.Dirty, AddressOf Me.MakeDirty

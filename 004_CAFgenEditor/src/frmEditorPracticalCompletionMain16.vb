@@ -78,7 +78,7 @@ Public Class frmEditorPracticalCompletionMain16
             .HeadingTop = ""
             .Heading = m_clsData.GetFormHeading()
             .IssuerName = m_clsData.Issuer
-            .IssuerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Issuer, False)
+            .IssuerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName
             .EmployerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName
@@ -106,7 +106,7 @@ Public Class frmEditorPracticalCompletionMain16
         SetSectionsList()
 
         With UcPracticalCompletionBodyMain1
-            .LoadForm(m_enuFormType, m_clsData.GetClauseWords(m_enuFormType, False, m_clsData.GetContractDate()), m_isJCT)
+            .isJCT(m_enuFormType, m_clsData.GetClauseWords(m_enuFormType, False, m_clsData.GetContractDate())) = m_isJCT
 
             If m_clsData.IsSection Then
                 .rdbWorks.Checked = False
@@ -455,7 +455,7 @@ Public Class frmEditorPracticalCompletionMain16
         Dim oClonedForm As Object
         ' Only PracticalCompletionSect08 is read as an NSC works form. Every other form type,
         ' statements included, is rebuilt as a certificate of practical completion.
-        If m_enuFormType = FormType.PracticalCompletionSect08 Then
+        If m_enuFormType = FormType.PracticalCompletionCon OrElse m_enuFormType = FormType.PracticalCompletionConJCT80 Then
             oClonedForm = New CaltaDor.PracticalCompletionNSCWorksType(oXmlFormDocument)
         Else
             oClonedForm = New CaltaDor.CertificateOfPracticalCompletionType(oXmlFormDocument)
@@ -541,7 +541,7 @@ Public Class frmEditorPracticalCompletionMain16
 
         With UcPaymentHeader1
             .IssuerName = m_clsData(False)
-            .IssuerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Issuer, False)
+            .IssuerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.IssuedBy, False)
             .EmployerName = m_clsData.EmployerName
             .EmployerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Employer, False)
             .ContractorName = m_clsData.ContractorName
@@ -581,7 +581,7 @@ Public Class frmEditorPracticalCompletionMain16
         'get list loaded into pick list
         Dim pickList As New ucPickerList(m_objCP, button, ucPickerList.LType.ListPicker, False, m_ListSection)
         ' This uses the same "|" separator that SetSectionsList splits items on.
-        pickList("|") = indexes
+        pickList("|", indexes) = True
         pickList.EmptyBox = m_EmptyList
         pickList.AutoSizeHeight(10)
         If m_EmptyList Then

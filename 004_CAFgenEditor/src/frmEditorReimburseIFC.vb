@@ -134,7 +134,7 @@ Public Class frmEditorReimburseIFC
         Else
             With UcMiniHeader1
                 .IssuerName = m_clsData(False)
-                .IssuerAdd = m_clsData.GetFormAddress(AddressType.Architect, False)
+                .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
                 .WorksName = m_clsData.WorksName
                 .WorksAdd = m_clsData.GetFormAddress(AddressType.Works, False)
                 .JobReference = m_clsData.ContractReference
@@ -217,7 +217,7 @@ Public Class frmEditorReimburseIFC
                     curAmtOut = .AmountOutstanding
                     ' Each pass overwrites the flag, so after the loop it holds the value from
                     ' items(0), the last item processed.
-                    m_blnHasNullValues = .HasNullValues()
+                    m_blnHasNullValues = .HasNullValues
                 End With
 
                 objItem = New ReimbursementRecord(strCertNumber, strCertDate, curAdvPay, curPrevReimb, curThisReimb, curCumReimb, curAmtOut, isIssued, m_objCP)
@@ -399,7 +399,7 @@ Public Class frmEditorReimburseIFC
     Public Sub UpdateCompaniesOnInterface()
         With UcMiniHeader1
             .IssuerName = m_clsData(False)
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.Architect, False)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
         End With
     End Sub
 

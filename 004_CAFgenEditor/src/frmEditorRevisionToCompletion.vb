@@ -313,7 +313,7 @@ Public Class frmEditorRevisionToCompletion
         p = UcPaymentHeader1
 
         p.IssuerName = m_clsData.IssuerName
-        p.IssuerAdd = m_clsData.GetFormAddress(AddressType.Issuer)
+        p.IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy)
         p.EmployerName = m_clsData.EmployerName
         p.EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer)
         p.ContractorName = m_clsData.ContractorName
@@ -443,7 +443,7 @@ Public Class frmEditorRevisionToCompletion
         Try
             If Not m_clsData Is Nothing Then
                 If WorksTicked() Then
-                    Me.DatePrevious = m_clsData.GetPreviousCompletionDate(False)
+                    Me.DatePrevious = m_clsData.GetPreviousCompletionDate(False, "")
                 Else
                     Dim c As String = SectionNumber
                     Me.DatePrevious = m_clsData.GetPreviousCompletionDate(True, c)
@@ -759,7 +759,7 @@ Public Class frmEditorRevisionToCompletion
 
         Dim pl As ucPickerList = New ucPickerList(m_objCP, button, ucPickerList.LType.ListPicker, False, m_lbxSectionList, False)
 
-        pl.Item("|", colIDXs) = True
+        pl.UsesSplitNSCString("|", colIDXs) = True
 
         pl.EmptyBox = m_blnEmptyList
 
@@ -908,7 +908,7 @@ Public Class frmEditorRevisionToCompletion
 
         With UcPaymentHeader1
             .IssuerName = m_clsData.IssuerName
-            .IssuerAdd = m_clsData.GetFormAddress(AddressType.Issuer)
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy)
             .EmployerName = m_clsData.EmployerName
             .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer)
             .ContractorName = m_clsData.ContractorName
