@@ -149,10 +149,13 @@ Partial Public Class clsCAFgenData
         Return dec
     End Function
 
-    Public ReadOnly Property HasCosting() As Boolean
+    Public Property HasCosting() As Boolean
         Get
             Return GetBool(m_objForm, "HasCosting")
         End Get
+        Set(ByVal value As Boolean)
+            SetBool(m_objForm, "HasCosting", value)
+        End Set
     End Property
 
     Public ReadOnly Property GetAIItemCount() As Integer

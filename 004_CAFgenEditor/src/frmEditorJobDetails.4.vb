@@ -268,7 +268,7 @@ Partial Public Class frmEditorJobDetails
                 m_objContract.AddCurrency(objEnum)
                 cboCurrency.Text = GetCurrencySymbol(m_objContract.GetCurrency().Value) & " " & GetCurrencyName(m_objContract.GetCurrency().Value)
             End If
-            Dim objIssuer As TeamMemberCompanyType
+            Dim objIssuer As ContactType
 
             ' With no team members the range 0 To -1 makes no passes.
             For iCounter As Int16 = 0 To CShort(m_objContract.GetJobTeam.GetTeamMemberCount - 1)
