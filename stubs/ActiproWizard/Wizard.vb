@@ -118,6 +118,9 @@ Namespace ActiproSoftware.Wizard
         Public Property FormAcceptButton As WizardAcceptButtonDefault
         Public Property FormCancelButton As WizardCancelButtonDefault
         Public Property HelpButtonWidth As Integer
+        ' The wizard's own Finish and Cancel events (TelmeVik's setup wizard), after the page's.
+        Public Event FinishButtonClick As EventHandler
+        Public Event CancelButtonClick As EventHandler
 
         Public Sub New()
             m_pages = New WizardPageCollection(Me)
@@ -297,10 +300,12 @@ Namespace ActiproSoftware.Wizard
 
         Private Sub Finish()
             If SelectedPage IsNot Nothing Then SelectedPage.RaiseFinish()
+            RaiseEvent FinishButtonClick(Me, EventArgs.Empty)
         End Sub
 
         Private Sub CancelWizard()
             If SelectedPage IsNot Nothing Then SelectedPage.RaiseCancel()
+            RaiseEvent CancelButtonClick(Me, EventArgs.Empty)
             Dim f As Form = FindForm()
             If f IsNot Nothing AndAlso Not f.IsDisposed AndAlso f.Visible Then
                 f.DialogResult = DialogResult.Cancel
