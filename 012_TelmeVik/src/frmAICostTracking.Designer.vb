@@ -54,7 +54,7 @@ Partial Class frmAICostTracking
         Me.celldataRowTemplate1FormTitle = New Xceed.Grid.DataCell()
         Me.celldataRowTemplate1ProjectID = New Xceed.Grid.DataCell()
         Me.celldataRowTemplate1Projects_and_FormsItems = New Xceed.Grid.DataCell()
-        Me.AiCosting1 = New AICosting()
+        Me.AiCosting1 = New CAFProjectStore.AICostTracking()
         Me.detailGridTemplate1 = New Xceed.Grid.DetailGrid()
         Me.colFormRef1 = New Xceed.Grid.DataBoundColumn()
         Me.colProjectID1 = New Xceed.Grid.DataBoundColumn()
@@ -841,7 +841,7 @@ Partial Class frmAICostTracking
     Friend WithEvents OleDbInsertCommand1 As System.Data.OleDb.OleDbCommand
     Friend WithEvents OleDbUpdateCommand1 As System.Data.OleDb.OleDbCommand
     Friend WithEvents OleDbDeleteCommand1 As System.Data.OleDb.OleDbCommand
-    Friend WithEvents AiCosting1 As AICosting
+    Friend WithEvents AiCosting1 As CAFProjectStore.AICostTracking
     Friend WithEvents colFormRef1 As Xceed.Grid.DataBoundColumn
     Friend WithEvents cellColumnManagerRow2FormRef As Xceed.Grid.ColumnManagerCell
     Friend WithEvents cellValueRow1FormRef As Xceed.Grid.ValueCell

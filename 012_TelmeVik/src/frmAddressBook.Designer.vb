@@ -24,7 +24,7 @@
     Friend WithEvents OleDbInsertCommand2 As System.Data.OleDb.OleDbCommand
     Friend WithEvents OleDbUpdateCommand2 As System.Data.OleDb.OleDbCommand
     Friend WithEvents OleDbDeleteCommand2 As System.Data.OleDb.OleDbCommand
-    Friend WithEvents CompanyRoleDataSet1 As TelmeVik.CompanyRoleDataSet
+    Friend WithEvents CompanyRoleDataSet1 As CAFgenNavigator.CompanyRoleDataSet
     Friend WithEvents pnlButtons As System.Windows.Forms.Panel
     Friend WithEvents cmdNewCompany As System.Windows.Forms.Button
     Friend WithEvents cmdEditCompany As System.Windows.Forms.Button
@@ -77,7 +77,7 @@
         Me.OleDbInsertCommand2 = New System.Data.OleDb.OleDbCommand()
         Me.OleDbSelectCommand2 = New System.Data.OleDb.OleDbCommand()
         Me.OleDbUpdateCommand2 = New System.Data.OleDb.OleDbCommand()
-        Me.CompanyRoleDataSet1 = New TelmeVik.CompanyRoleDataSet()
+        Me.CompanyRoleDataSet1 = New CAFgenNavigator.CompanyRoleDataSet()
         Me.pnlButtons = New System.Windows.Forms.Panel()
         Me.Panel2 = New System.Windows.Forms.Panel()
         Me.PictureBox1 = New System.Windows.Forms.PictureBox()

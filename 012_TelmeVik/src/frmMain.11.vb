@@ -593,19 +593,19 @@ Partial Public Class frmMain
         ShowCostTracking()
     End Sub
     Private Sub mnuJobJobInstructionsReport2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuJobJobInstructionsReport2.Click
-        RunReport(FormType.JobInstructionReport, Nothing, False, False, False, False, False, False)
+        RunReport(CAFgenConsts.modPublicValues.FormType.JobInstructionReport, Nothing, False, False, False, False, False, False)
     End Sub
 
     Private Sub mnuJobJobActivityReport2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuJobJobActivityReport2.Click
-        RunReport(FormType.JobActivityReport, Nothing, False, False, False, False, False, False)
+        RunReport(CAFgenConsts.modPublicValues.FormType.JobActivityReport, Nothing, False, False, False, False, False, False)
     End Sub
 
     Private Sub mnuJobJobValuationReport2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuJobJobValuationReport2.Click
-        RunReport(FormType.JobValuationReport, Nothing, False, False, False, False, False, False)
+        RunReport(CAFgenConsts.modPublicValues.FormType.JobValuationReport, Nothing, False, False, False, False, False, False)
     End Sub
 
     Private Sub mnuJobJobFinancialReport2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuJobJobFinancialStatement2.Click
-        RunReport(FormType.JobFinancialStatement, Nothing, False, False, False, False, False, False)
+        RunReport(CAFgenConsts.modPublicValues.FormType.JobFinancialStatement, Nothing, False, False, False, False, False, False)
     End Sub
 
     Private Sub mnuJobJobCostTrackingReport2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuJobJobCostTrackingReport2.Click

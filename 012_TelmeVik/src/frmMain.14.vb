@@ -24,95 +24,95 @@ Partial Public Class frmMain
 	''' Types not listed return 0. Any exception, such as a missing active project or contract, is
 	''' swallowed and the function returns its default of 0.
 	''' </summary>
-	Private Function GetDraftsOfSameTypeExists(ByVal enuFormType As FormType) As Integer
+	Private Function GetDraftsOfSameTypeExists(ByVal enuFormType As CAFgenConsts.modPublicValues.FormType) As Integer
 		Try
 			Dim intCount As Integer
 			Dim objCollection As FormLibType = CType(m_objActiveProject.GetContract, ContractType).GetDraftForms
 			Select Case enuFormType
-				Case FormType.InterimJCT, FormType.InterimSBC05, FormType.InterimSBCSCOT05, FormType.InterimJCT80, FormType.InterimIFC, FormType.InterimIC05, FormType.InterimICD05, FormType.InterimIFC84, _
-					FormType.InterimMW, FormType.InterimMW80, FormType.InterimMW05, FormType.InterimMWSCOT05, FormType.InterimMWD05, FormType.InterimMWDSCOT05, FormType.InterimDB05, FormType.InterimSBC11, FormType.InterimSBCSCOT11, _
-					FormType.InterimIC11, FormType.InterimICD11, FormType.InterimMW11, FormType.InterimMWSCOT11, FormType.InterimMWD11, FormType.InterimMWDSCOT11, FormType.InterimDB11, FormType.InterimSBC16, _
-					FormType.InterimSBCSCOT16, FormType.InterimIC16, FormType.InterimICD16, FormType.InterimMW16, FormType.InterimMWSCOT16, FormType.InterimMWD16, FormType.InterimMWDSCOT16, FormType.PaymentNoticeDB16, FormType.StagePaymentCertificateOther
+				Case CAFgenConsts.modPublicValues.FormType.InterimJCT, CAFgenConsts.modPublicValues.FormType.InterimSBC05, CAFgenConsts.modPublicValues.FormType.InterimSBCSCOT05, CAFgenConsts.modPublicValues.FormType.InterimJCT80, CAFgenConsts.modPublicValues.FormType.InterimIFC, CAFgenConsts.modPublicValues.FormType.InterimIC05, CAFgenConsts.modPublicValues.FormType.InterimICD05, CAFgenConsts.modPublicValues.FormType.InterimIFC84, _
+					CAFgenConsts.modPublicValues.FormType.InterimMW, CAFgenConsts.modPublicValues.FormType.InterimMW80, CAFgenConsts.modPublicValues.FormType.InterimMW05, CAFgenConsts.modPublicValues.FormType.InterimMWSCOT05, CAFgenConsts.modPublicValues.FormType.InterimMWD05, CAFgenConsts.modPublicValues.FormType.InterimMWDSCOT05, CAFgenConsts.modPublicValues.FormType.InterimDB05, CAFgenConsts.modPublicValues.FormType.InterimSBC11, CAFgenConsts.modPublicValues.FormType.InterimSBCSCOT11, _
+					CAFgenConsts.modPublicValues.FormType.InterimIC11, CAFgenConsts.modPublicValues.FormType.InterimICD11, CAFgenConsts.modPublicValues.FormType.InterimMW11, CAFgenConsts.modPublicValues.FormType.InterimMWSCOT11, CAFgenConsts.modPublicValues.FormType.InterimMWD11, CAFgenConsts.modPublicValues.FormType.InterimMWDSCOT11, CAFgenConsts.modPublicValues.FormType.InterimDB11, CAFgenConsts.modPublicValues.FormType.InterimSBC16, _
+					CAFgenConsts.modPublicValues.FormType.InterimSBCSCOT16, CAFgenConsts.modPublicValues.FormType.InterimIC16, CAFgenConsts.modPublicValues.FormType.InterimICD16, CAFgenConsts.modPublicValues.FormType.InterimMW16, CAFgenConsts.modPublicValues.FormType.InterimMWSCOT16, CAFgenConsts.modPublicValues.FormType.InterimMWD16, CAFgenConsts.modPublicValues.FormType.InterimMWDSCOT16, CAFgenConsts.modPublicValues.FormType.PaymentNoticeDB16, CAFgenConsts.modPublicValues.FormType.StagePaymentCertificateOther
 					' All stage payment and interim certificate variants share the interim
 					' certificate count.
 					intCount = objCollection.GetInterimCertificateCount
-				Case FormType.Retention, FormType.RetentionSBC05, FormType.RetentionSBCSCOT05, FormType.RetentionJCT80, FormType.RetentionDB05, FormType.RetentionSBC11, FormType.RetentionSBCSCOT11, FormType.RetentionDB11, FormType.RetentionSBC16, FormType.RetentionSBCSCOT16, FormType.RetentionDB16, FormType.StatementOfDeductionsOther
+				Case CAFgenConsts.modPublicValues.FormType.Retention, CAFgenConsts.modPublicValues.FormType.RetentionSBC05, CAFgenConsts.modPublicValues.FormType.RetentionSBCSCOT05, CAFgenConsts.modPublicValues.FormType.RetentionJCT80, CAFgenConsts.modPublicValues.FormType.RetentionDB05, CAFgenConsts.modPublicValues.FormType.RetentionSBC11, CAFgenConsts.modPublicValues.FormType.RetentionSBCSCOT11, CAFgenConsts.modPublicValues.FormType.RetentionDB11, CAFgenConsts.modPublicValues.FormType.RetentionSBC16, CAFgenConsts.modPublicValues.FormType.RetentionSBCSCOT16, CAFgenConsts.modPublicValues.FormType.RetentionDB16, CAFgenConsts.modPublicValues.FormType.StatementOfDeductionsOther
 					intCount = objCollection.GetStatementOfRetentionCount
-				Case FormType.ReimbursementJCT, FormType.ReimbursementSBC05, FormType.ReimbursementSBCSCOT05, FormType.ReimbursementIFC, FormType.ReimbursementIC05, FormType.ReimbursementICD05, FormType.ReimbursementDB05, FormType.ReimbursementSBC11, FormType.ReimbursementSBCSCOT11, FormType.ReimbursementIC11, FormType.ReimbursementICD11, FormType.ReimbursementDB11, FormType.ReimbursementSBC16, FormType.ReimbursementSBCSCOT16, FormType.ReimbursementIC16, FormType.ReimbursementICD16, FormType.ReimbursementDB16
+				Case CAFgenConsts.modPublicValues.FormType.ReimbursementJCT, CAFgenConsts.modPublicValues.FormType.ReimbursementSBC05, CAFgenConsts.modPublicValues.FormType.ReimbursementSBCSCOT05, CAFgenConsts.modPublicValues.FormType.ReimbursementIFC, CAFgenConsts.modPublicValues.FormType.ReimbursementIC05, CAFgenConsts.modPublicValues.FormType.ReimbursementICD05, CAFgenConsts.modPublicValues.FormType.ReimbursementDB05, CAFgenConsts.modPublicValues.FormType.ReimbursementSBC11, CAFgenConsts.modPublicValues.FormType.ReimbursementSBCSCOT11, CAFgenConsts.modPublicValues.FormType.ReimbursementIC11, CAFgenConsts.modPublicValues.FormType.ReimbursementICD11, CAFgenConsts.modPublicValues.FormType.ReimbursementDB11, CAFgenConsts.modPublicValues.FormType.ReimbursementSBC16, CAFgenConsts.modPublicValues.FormType.ReimbursementSBCSCOT16, CAFgenConsts.modPublicValues.FormType.ReimbursementIC16, CAFgenConsts.modPublicValues.FormType.ReimbursementICD16, CAFgenConsts.modPublicValues.FormType.ReimbursementDB16
 					intCount = objCollection.GetStatementOfReimbursementCount
-				Case FormType.Notification, FormType.NotificationJCT80
+				Case CAFgenConsts.modPublicValues.FormType.Notification, CAFgenConsts.modPublicValues.FormType.NotificationJCT80
 					intCount = objCollection.GetNotificationToNSCCount
-				Case FormType.ClerkDirectionJCT, FormType.ClerkDirectionSBC05, FormType.ClerkDirectionSBCSCOT05, FormType.ClerkDirectionJCT80, FormType.ClerkDirectionSBC11, FormType.ClerkDirectionSBCSCOT11, FormType.ClerkDirectionSBC16, FormType.ClerkDirectionSBCSCOT16
+				Case CAFgenConsts.modPublicValues.FormType.ClerkDirectionJCT, CAFgenConsts.modPublicValues.FormType.ClerkDirectionSBC05, CAFgenConsts.modPublicValues.FormType.ClerkDirectionSBCSCOT05, CAFgenConsts.modPublicValues.FormType.ClerkDirectionJCT80, CAFgenConsts.modPublicValues.FormType.ClerkDirectionSBC11, CAFgenConsts.modPublicValues.FormType.ClerkDirectionSBCSCOT11, CAFgenConsts.modPublicValues.FormType.ClerkDirectionSBC16, CAFgenConsts.modPublicValues.FormType.ClerkDirectionSBCSCOT16
 					intCount = objCollection.GetClerkOfWorksDirectionCount
-				Case FormType.FailToProof, FormType.FailToProofJCT80
+				Case CAFgenConsts.modPublicValues.FormType.FailToProof, CAFgenConsts.modPublicValues.FormType.FailToProofJCT80
 					intCount = objCollection.GetFailureToProvideProofOfPaymentToNSCCount
-				Case FormType.FinalCertJCT, FormType.FinalCertJCT80, FormType.FinalCertSBC05, FormType.FinalCertSBCSCOT05, FormType.FinalCertIFC, FormType.FinalCertIC05, FormType.FinalCertICD05, FormType.FinalCertMW, _
-					FormType.FinalCertMW05, FormType.FinalCertMWSCOT05, FormType.FinalCertMWD05, FormType.FinalCertMWDSCOT05, FormType.FinalCertSBC11, FormType.FinalCertSBCSCOT11, FormType.FinalCertIC11, FormType.FinalCertICD11, _
-					FormType.FinalCertMW11, FormType.FinalCertMWSCOT11, FormType.FinalCertMWD11, FormType.FinalCertMWDSCOT11, FormType.FinalCertSBC16, FormType.FinalCertSBCSCOT16, FormType.FinalCertIC16, FormType.FinalCertICD16, _
-					FormType.FinalCertMW16, FormType.FinalCertMWSCOT16, FormType.FinalCertMWD16, FormType.FinalCertMWDSCOT16, FormType.FinalStatementDB05, FormType.FinalStatementContractorDB05, FormType.FinalStatementDB11, FormType.FinalStatementContractorDB11, FormType.FinalStatementDB16
+				Case CAFgenConsts.modPublicValues.FormType.FinalCertJCT, CAFgenConsts.modPublicValues.FormType.FinalCertJCT80, CAFgenConsts.modPublicValues.FormType.FinalCertSBC05, CAFgenConsts.modPublicValues.FormType.FinalCertSBCSCOT05, CAFgenConsts.modPublicValues.FormType.FinalCertIFC, CAFgenConsts.modPublicValues.FormType.FinalCertIC05, CAFgenConsts.modPublicValues.FormType.FinalCertICD05, CAFgenConsts.modPublicValues.FormType.FinalCertMW, _
+					CAFgenConsts.modPublicValues.FormType.FinalCertMW05, CAFgenConsts.modPublicValues.FormType.FinalCertMWSCOT05, CAFgenConsts.modPublicValues.FormType.FinalCertMWD05, CAFgenConsts.modPublicValues.FormType.FinalCertMWDSCOT05, CAFgenConsts.modPublicValues.FormType.FinalCertSBC11, CAFgenConsts.modPublicValues.FormType.FinalCertSBCSCOT11, CAFgenConsts.modPublicValues.FormType.FinalCertIC11, CAFgenConsts.modPublicValues.FormType.FinalCertICD11, _
+					CAFgenConsts.modPublicValues.FormType.FinalCertMW11, CAFgenConsts.modPublicValues.FormType.FinalCertMWSCOT11, CAFgenConsts.modPublicValues.FormType.FinalCertMWD11, CAFgenConsts.modPublicValues.FormType.FinalCertMWDSCOT11, CAFgenConsts.modPublicValues.FormType.FinalCertSBC16, CAFgenConsts.modPublicValues.FormType.FinalCertSBCSCOT16, CAFgenConsts.modPublicValues.FormType.FinalCertIC16, CAFgenConsts.modPublicValues.FormType.FinalCertICD16, _
+					CAFgenConsts.modPublicValues.FormType.FinalCertMW16, CAFgenConsts.modPublicValues.FormType.FinalCertMWSCOT16, CAFgenConsts.modPublicValues.FormType.FinalCertMWD16, CAFgenConsts.modPublicValues.FormType.FinalCertMWDSCOT16, CAFgenConsts.modPublicValues.FormType.FinalStatementDB05, CAFgenConsts.modPublicValues.FormType.FinalStatementContractorDB05, CAFgenConsts.modPublicValues.FormType.FinalStatementDB11, CAFgenConsts.modPublicValues.FormType.FinalStatementContractorDB11, CAFgenConsts.modPublicValues.FormType.FinalStatementDB16
 					' Substantial completion variants are counted with GetFinalCertificateCount.
 					intCount = objCollection.GetFinalCertificateCount
-				Case FormType.FailToComplete, FormType.FailToCompleteJCT80
+				Case CAFgenConsts.modPublicValues.FormType.FailToComplete, CAFgenConsts.modPublicValues.FormType.FailToCompleteJCT80
 					intCount = objCollection.GetFailureToCompleteNSCWorksCount
-				Case FormType.NonCompletionJCT, FormType.NonCompletionSBC05, FormType.NonCompletionSBCSCOT05, FormType.NonCompletionIFC, FormType.NonCompletionIC05, FormType.NonCompletionICD05, FormType.NonCompletionMW, FormType.NonCompletionMW05, _
-					FormType.NonCompletionMWSCOT05, FormType.NonCompletionMWD05, FormType.NonCompletionMWDSCOT05, FormType.NonCompletionJCT80, FormType.NonCompletionIFCMW80, FormType.NonCompletionDB05, FormType.NonCompletionSBC11, FormType.NonCompletionSBCSCOT11, _
-					FormType.NonCompletionIC11, FormType.NonCompletionICD11, FormType.NonCompletionMW11, FormType.NonCompletionMWSCOT11, FormType.NonCompletionMWD11, FormType.NonCompletionMWDSCOT11, FormType.NonCompletionDB11, FormType.NonCompletionSBC16, _
-					FormType.NonCompletionSBCSCOT16, FormType.NonCompletionIC16, FormType.NonCompletionICD16, FormType.NonCompletionMW16, FormType.NonCompletionMWSCOT16, FormType.NonCompletionMWD16, FormType.NonCompletionMWDSCOT16, FormType.NonCompletionDB16
+				Case CAFgenConsts.modPublicValues.FormType.NonCompletionJCT, CAFgenConsts.modPublicValues.FormType.NonCompletionSBC05, CAFgenConsts.modPublicValues.FormType.NonCompletionSBCSCOT05, CAFgenConsts.modPublicValues.FormType.NonCompletionIFC, CAFgenConsts.modPublicValues.FormType.NonCompletionIC05, CAFgenConsts.modPublicValues.FormType.NonCompletionICD05, CAFgenConsts.modPublicValues.FormType.NonCompletionMW, CAFgenConsts.modPublicValues.FormType.NonCompletionMW05, _
+					CAFgenConsts.modPublicValues.FormType.NonCompletionMWSCOT05, CAFgenConsts.modPublicValues.FormType.NonCompletionMWD05, CAFgenConsts.modPublicValues.FormType.NonCompletionMWDSCOT05, CAFgenConsts.modPublicValues.FormType.NonCompletionJCT80, CAFgenConsts.modPublicValues.FormType.NonCompletionIFCMW80, CAFgenConsts.modPublicValues.FormType.NonCompletionDB05, CAFgenConsts.modPublicValues.FormType.NonCompletionSBC11, CAFgenConsts.modPublicValues.FormType.NonCompletionSBCSCOT11, _
+					CAFgenConsts.modPublicValues.FormType.NonCompletionIC11, CAFgenConsts.modPublicValues.FormType.NonCompletionICD11, CAFgenConsts.modPublicValues.FormType.NonCompletionMW11, CAFgenConsts.modPublicValues.FormType.NonCompletionMWSCOT11, CAFgenConsts.modPublicValues.FormType.NonCompletionMWD11, CAFgenConsts.modPublicValues.FormType.NonCompletionMWDSCOT11, CAFgenConsts.modPublicValues.FormType.NonCompletionDB11, CAFgenConsts.modPublicValues.FormType.NonCompletionSBC16, _
+					CAFgenConsts.modPublicValues.FormType.NonCompletionSBCSCOT16, CAFgenConsts.modPublicValues.FormType.NonCompletionIC16, CAFgenConsts.modPublicValues.FormType.NonCompletionICD16, CAFgenConsts.modPublicValues.FormType.NonCompletionMW16, CAFgenConsts.modPublicValues.FormType.NonCompletionMWSCOT16, CAFgenConsts.modPublicValues.FormType.NonCompletionMWD16, CAFgenConsts.modPublicValues.FormType.NonCompletionMWDSCOT16, CAFgenConsts.modPublicValues.FormType.NonCompletionDB16
 					intCount = objCollection.GetCertificateOfNonCompletionCount
-				Case FormType.PracticalCompletionJCT, FormType.PracticalCompletionSBC05, FormType.PracticalCompletionSBCSCOT05, FormType.PracticalCompletionIFC, FormType.PracticalCompletionIC05, FormType.PracticalCompletionICD05, FormType.PracticalCompletionMW, FormType.PracticalCompletionMW05, FormType.PracticalCompletionMWSCOT05, FormType.PracticalCompletionMWD05, FormType.PracticalCompletionMWDSCOT05, _
-					FormType.PracticalCompletionJCT80, FormType.PracticalCompletionDB05, FormType.PracticalCompletionSBC11, FormType.PracticalCompletionSBCSCOT11, FormType.PracticalCompletionIC11, FormType.PracticalCompletionICD11, FormType.PracticalCompletionMW11, FormType.PracticalCompletionMWSCOT11, FormType.PracticalCompletionMWD11, FormType.PracticalCompletionMWDSCOT11, FormType.PracticalCompletionDB11, FormType.PracticalCompletionSBC16, _
-					FormType.PracticalCompletionSBCSCOT16, FormType.PracticalCompletionIC16, FormType.PracticalCompletionICD16, FormType.PracticalCompletionMW16, FormType.PracticalCompletionMWSCOT16, FormType.PracticalCompletionMWD16, FormType.PracticalCompletionMWDSCOT16, FormType.PracticalCompletionDB16, FormType.SectionCompletionSBC05, FormType.SectionCompletionSBCSCOT05, FormType.SectionCompletionIC05, FormType.SectionCompletionICD05, _
-					FormType.SectionCompletionDB05, FormType.SectionCompletionSBC11, FormType.SectionCompletionSBCSCOT11, FormType.SectionCompletionIC11, FormType.SectionCompletionICD11, FormType.SectionCompletionDB11, FormType.SectionCompletionSBC16, FormType.SectionCompletionSBCSCOT16, FormType.SectionCompletionIC16, FormType.SectionCompletionICD16, FormType.SectionCompletionDB16, FormType.CompletionCertificateOther
+				Case CAFgenConsts.modPublicValues.FormType.PracticalCompletionJCT, CAFgenConsts.modPublicValues.FormType.PracticalCompletionSBC05, CAFgenConsts.modPublicValues.FormType.PracticalCompletionSBCSCOT05, CAFgenConsts.modPublicValues.FormType.PracticalCompletionIFC, CAFgenConsts.modPublicValues.FormType.PracticalCompletionIC05, CAFgenConsts.modPublicValues.FormType.PracticalCompletionICD05, CAFgenConsts.modPublicValues.FormType.PracticalCompletionMW, CAFgenConsts.modPublicValues.FormType.PracticalCompletionMW05, CAFgenConsts.modPublicValues.FormType.PracticalCompletionMWSCOT05, CAFgenConsts.modPublicValues.FormType.PracticalCompletionMWD05, CAFgenConsts.modPublicValues.FormType.PracticalCompletionMWDSCOT05, _
+					CAFgenConsts.modPublicValues.FormType.PracticalCompletionJCT80, CAFgenConsts.modPublicValues.FormType.PracticalCompletionDB05, CAFgenConsts.modPublicValues.FormType.PracticalCompletionSBC11, CAFgenConsts.modPublicValues.FormType.PracticalCompletionSBCSCOT11, CAFgenConsts.modPublicValues.FormType.PracticalCompletionIC11, CAFgenConsts.modPublicValues.FormType.PracticalCompletionICD11, CAFgenConsts.modPublicValues.FormType.PracticalCompletionMW11, CAFgenConsts.modPublicValues.FormType.PracticalCompletionMWSCOT11, CAFgenConsts.modPublicValues.FormType.PracticalCompletionMWD11, CAFgenConsts.modPublicValues.FormType.PracticalCompletionMWDSCOT11, CAFgenConsts.modPublicValues.FormType.PracticalCompletionDB11, CAFgenConsts.modPublicValues.FormType.PracticalCompletionSBC16, _
+					CAFgenConsts.modPublicValues.FormType.PracticalCompletionSBCSCOT16, CAFgenConsts.modPublicValues.FormType.PracticalCompletionIC16, CAFgenConsts.modPublicValues.FormType.PracticalCompletionICD16, CAFgenConsts.modPublicValues.FormType.PracticalCompletionMW16, CAFgenConsts.modPublicValues.FormType.PracticalCompletionMWSCOT16, CAFgenConsts.modPublicValues.FormType.PracticalCompletionMWD16, CAFgenConsts.modPublicValues.FormType.PracticalCompletionMWDSCOT16, CAFgenConsts.modPublicValues.FormType.PracticalCompletionDB16, CAFgenConsts.modPublicValues.FormType.SectionCompletionSBC05, CAFgenConsts.modPublicValues.FormType.SectionCompletionSBCSCOT05, CAFgenConsts.modPublicValues.FormType.SectionCompletionIC05, CAFgenConsts.modPublicValues.FormType.SectionCompletionICD05, _
+					CAFgenConsts.modPublicValues.FormType.SectionCompletionDB05, CAFgenConsts.modPublicValues.FormType.SectionCompletionSBC11, CAFgenConsts.modPublicValues.FormType.SectionCompletionSBCSCOT11, CAFgenConsts.modPublicValues.FormType.SectionCompletionIC11, CAFgenConsts.modPublicValues.FormType.SectionCompletionICD11, CAFgenConsts.modPublicValues.FormType.SectionCompletionDB11, CAFgenConsts.modPublicValues.FormType.SectionCompletionSBC16, CAFgenConsts.modPublicValues.FormType.SectionCompletionSBCSCOT16, CAFgenConsts.modPublicValues.FormType.SectionCompletionIC16, CAFgenConsts.modPublicValues.FormType.SectionCompletionICD16, CAFgenConsts.modPublicValues.FormType.SectionCompletionDB16, CAFgenConsts.modPublicValues.FormType.CompletionCertificateOther
 					intCount = objCollection.GetCertificateOfPracticalCompletionCount
-				Case FormType.PracticalCompletionCon, FormType.PracticalCompletionConJCT80
+				Case CAFgenConsts.modPublicValues.FormType.PracticalCompletionCon, CAFgenConsts.modPublicValues.FormType.PracticalCompletionConJCT80
 					intCount = objCollection.GetPracticalCompletionNSCWorksCount
-				Case FormType.MakingGoodDefect, FormType.MakingGoodDefectJCT80, FormType.MakingGoodDefectSBC05, FormType.MakingGoodDefectSBCSCOT05, FormType.MakingGoodDefectIFC, FormType.MakingGoodDefectIC05, FormType.MakingGoodDefectICD05, _
-					FormType.MakingGoodDefectMW, FormType.MakingGoodDefectMW05, FormType.MakingGoodDefectMWSCOT05, FormType.MakingGoodDefectMWD05, FormType.MakingGoodDefectMWDSCOT05, FormType.MakingGoodDefectDB05, FormType.MakingGoodDefectSBC11, FormType.MakingGoodDefectSBCSCOT11, _
-					FormType.MakingGoodDefectIC11, FormType.MakingGoodDefectICD11, FormType.MakingGoodDefectMW11, FormType.MakingGoodDefectMWSCOT11, FormType.MakingGoodDefectMWD11, FormType.MakingGoodDefectMWDSCOT11, FormType.MakingGoodDefectDB11, FormType.MakingGoodDefectSBC16, _
-					FormType.MakingGoodDefectSBCSCOT16, FormType.MakingGoodDefectIC16, FormType.MakingGoodDefectICD16, FormType.MakingGoodDefectMW16, FormType.MakingGoodDefectMWSCOT16, FormType.MakingGoodDefectMWD16, FormType.MakingGoodDefectMWDSCOT16, FormType.MakingGoodDefectDB16
+				Case CAFgenConsts.modPublicValues.FormType.MakingGoodDefect, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectJCT80, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectSBC05, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectSBCSCOT05, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectIFC, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectIC05, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectICD05, _
+					CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMW, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMW05, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMWSCOT05, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMWD05, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMWDSCOT05, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectDB05, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectSBC11, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectSBCSCOT11, _
+					CAFgenConsts.modPublicValues.FormType.MakingGoodDefectIC11, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectICD11, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMW11, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMWSCOT11, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMWD11, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMWDSCOT11, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectDB11, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectSBC16, _
+					CAFgenConsts.modPublicValues.FormType.MakingGoodDefectSBCSCOT16, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectIC16, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectICD16, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMW16, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMWSCOT16, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMWD16, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectMWDSCOT16, CAFgenConsts.modPublicValues.FormType.MakingGoodDefectDB16
 					intCount = objCollection.GetCertificateOfCompletionOfMakingGoodDefectsCount
-				Case FormType.CompletionDate, FormType.CompletionDateSBC05, FormType.CompletionDateSBCSCOT05, FormType.CompletionDateJCT80, FormType.CompletionDateSBC11, FormType.CompletionDateSBCSCOT11, FormType.CompletionDateSBC16, FormType.CompletionDateSBCSCOT16, _
-					FormType.RevisionToCompletionDateDB05, FormType.RevisionToCompletionDateDB11, FormType.ExtensionOfTimeIFC, FormType.ExtensionOfTimeIC05, FormType.ExtensionOfTimeICD05, FormType.ExtensionOfTimeIFCMW80, FormType.ExtensionOfTimeMW, FormType.ExtensionOfTimeMW05, _
-					FormType.ExtensionOfTimeMWSCOT05, FormType.ExtensionOfTimeMWD05, FormType.ExtensionOfTimeMWDSCOT05, FormType.ExtensionOfTimeIC11, FormType.ExtensionOfTimeICD11, FormType.ExtensionOfTimeMW11, FormType.ExtensionOfTimeMWSCOT11, FormType.ExtensionOfTimeMWD11, _
-					FormType.ExtensionOfTimeMWDSCOT11, FormType.AdjustmentToCompletionDateIC16, FormType.AdjustmentToCompletionDateICD16, FormType.AdjustmentToCompletionDateMW16, FormType.AdjustmentToCompletionDateMWSCOT16, FormType.AdjustmentToCompletionDateMWD16, FormType.AdjustmentToCompletionDateMWDSCOT16, FormType.AdjustmentToCompletionDateDB16
+				Case CAFgenConsts.modPublicValues.FormType.CompletionDate, CAFgenConsts.modPublicValues.FormType.CompletionDateSBC05, CAFgenConsts.modPublicValues.FormType.CompletionDateSBCSCOT05, CAFgenConsts.modPublicValues.FormType.CompletionDateJCT80, CAFgenConsts.modPublicValues.FormType.CompletionDateSBC11, CAFgenConsts.modPublicValues.FormType.CompletionDateSBCSCOT11, CAFgenConsts.modPublicValues.FormType.CompletionDateSBC16, CAFgenConsts.modPublicValues.FormType.CompletionDateSBCSCOT16, _
+					CAFgenConsts.modPublicValues.FormType.RevisionToCompletionDateDB05, CAFgenConsts.modPublicValues.FormType.RevisionToCompletionDateDB11, CAFgenConsts.modPublicValues.FormType.ExtensionOfTimeIFC, CAFgenConsts.modPublicValues.FormType.ExtensionOfTimeIC05, CAFgenConsts.modPublicValues.FormType.ExtensionOfTimeICD05, CAFgenConsts.modPublicValues.FormType.ExtensionOfTimeIFCMW80, CAFgenConsts.modPublicValues.FormType.ExtensionOfTimeMW, CAFgenConsts.modPublicValues.FormType.ExtensionOfTimeMW05, _
+					CAFgenConsts.modPublicValues.FormType.ExtensionOfTimeMWSCOT05, CAFgenConsts.modPublicValues.FormType.ExtensionOfTimeMWD05, CAFgenConsts.modPublicValues.FormType.ExtensionOfTimeMWDSCOT05, CAFgenConsts.modPublicValues.FormType.ExtensionOfTimeIC11, CAFgenConsts.modPublicValues.FormType.ExtensionOfTimeICD11, CAFgenConsts.modPublicValues.FormType.ExtensionOfTimeMW11, CAFgenConsts.modPublicValues.FormType.ExtensionOfTimeMWSCOT11, CAFgenConsts.modPublicValues.FormType.ExtensionOfTimeMWD11, _
+					CAFgenConsts.modPublicValues.FormType.ExtensionOfTimeMWDSCOT11, CAFgenConsts.modPublicValues.FormType.AdjustmentToCompletionDateIC16, CAFgenConsts.modPublicValues.FormType.AdjustmentToCompletionDateICD16, CAFgenConsts.modPublicValues.FormType.AdjustmentToCompletionDateMW16, CAFgenConsts.modPublicValues.FormType.AdjustmentToCompletionDateMWSCOT16, CAFgenConsts.modPublicValues.FormType.AdjustmentToCompletionDateMWD16, CAFgenConsts.modPublicValues.FormType.AdjustmentToCompletionDateMWDSCOT16, CAFgenConsts.modPublicValues.FormType.AdjustmentToCompletionDateDB16
 					intCount = objCollection.GetRevisionToCompletionDateCount
-				Case FormType.PartialPossessionJCT, FormType.PartialPossessionSBC05, FormType.PartialPossessionSBCSCOT05, FormType.PartialPossessionIFC, FormType.PartialPossessionIC05, FormType.PartialPossessionICD05, FormType.PartialPossessionJCT80, FormType.PartialPossessionDB05, FormType.PartialPossessionSBC11, _
-					FormType.PartialPossessionSBCSCOT11, FormType.PartialPossessionIC11, FormType.PartialPossessionICD11, FormType.PartialPossessionDB11, FormType.PartialPossessionSBC16, FormType.PartialPossessionSBCSCOT16, FormType.PartialPossessionIC16, FormType.PartialPossessionICD16, FormType.PartialPossessionDB16
+				Case CAFgenConsts.modPublicValues.FormType.PartialPossessionJCT, CAFgenConsts.modPublicValues.FormType.PartialPossessionSBC05, CAFgenConsts.modPublicValues.FormType.PartialPossessionSBCSCOT05, CAFgenConsts.modPublicValues.FormType.PartialPossessionIFC, CAFgenConsts.modPublicValues.FormType.PartialPossessionIC05, CAFgenConsts.modPublicValues.FormType.PartialPossessionICD05, CAFgenConsts.modPublicValues.FormType.PartialPossessionJCT80, CAFgenConsts.modPublicValues.FormType.PartialPossessionDB05, CAFgenConsts.modPublicValues.FormType.PartialPossessionSBC11, _
+					CAFgenConsts.modPublicValues.FormType.PartialPossessionSBCSCOT11, CAFgenConsts.modPublicValues.FormType.PartialPossessionIC11, CAFgenConsts.modPublicValues.FormType.PartialPossessionICD11, CAFgenConsts.modPublicValues.FormType.PartialPossessionDB11, CAFgenConsts.modPublicValues.FormType.PartialPossessionSBC16, CAFgenConsts.modPublicValues.FormType.PartialPossessionSBCSCOT16, CAFgenConsts.modPublicValues.FormType.PartialPossessionIC16, CAFgenConsts.modPublicValues.FormType.PartialPossessionICD16, CAFgenConsts.modPublicValues.FormType.PartialPossessionDB16
 					intCount = objCollection.GetPartialPossessionByEmployerCount
-				Case FormType.RevisionToCompletionDateSectionDB05, FormType.RevisionToCompletionDateSectionDB11
+				Case CAFgenConsts.modPublicValues.FormType.RevisionToCompletionDateSectionDB05, CAFgenConsts.modPublicValues.FormType.RevisionToCompletionDateSectionDB11
 					intCount = objCollection.GetRevisionToCompletionDateSectionCount
-				Case FormType.ArchitectsInstructionJCT, _
-				  FormType.ArchitectsInstructionSBC05, FormType.ArchitectsInstructionSBCSCOT05, _
-				  FormType.ArchitectsInstructionIFC, FormType.ArchitectsInstructionIC05, _
-				  FormType.ArchitectsInstructionICD05, _
-				  FormType.ArchitectsInstructionMW, FormType.ArchitectsInstructionMW05, _
-				  FormType.ArchitectsInstructionMWSCOT05, FormType.ArchitectsInstructionMWD05, _
-				  FormType.ArchitectsInstructionMWDSCOT05, _
-				  FormType.ArchitectsInstruction80, FormType.ArchitectsInstructionOther, _
-				  FormType.ArchitectsInstructionSBC11, FormType.ArchitectsInstructionSBCSCOT11, _
-				  FormType.ArchitectsInstructionIC11, _
-				  FormType.ArchitectsInstructionICD11, FormType.ArchitectsInstructionMW11, _
-				  FormType.ArchitectsInstructionMWSCOT11, FormType.ArchitectsInstructionMWD11, _
-				  FormType.ArchitectsInstructionMWDSCOT11, _
-				  FormType.CAInstructionJCT, FormType.CAInstructionSBC05, _
-				  FormType.CAInstructionSBCSCOT05, FormType.CAInstructionIFC, _
-				  FormType.CAInstructionIC05, FormType.CAInstructionICD05, _
-				  FormType.CAInstructionMW, _
-				  FormType.CAInstructionMW05, FormType.CAInstructionMWSCOT05, _
-				  FormType.CAInstructionMWD05, FormType.CAInstructionMWDSCOT05, _
-				  FormType.CAInstruction80, _
-				  FormType.CAInstructionSBC11, FormType.CAInstructionSBCSCOT11, _
-				  FormType.CAInstructionIC11, FormType.CAInstructionICD11, _
-				  FormType.CAInstructionMW11, _
-				  FormType.CAInstructionMWSCOT11, FormType.CAInstructionMWD11, _
-				  FormType.CAInstructionMWDSCOT11, FormType.ACAInstructionSBC16, _
-				  FormType.ACAInstructionSBCSCOT16, _
-				  FormType.ACAInstructionIC16, FormType.ACAInstructionICD16, _
-				  FormType.ACAInstructionMW16, FormType.ACAInstructionMWSCOT16, _
-				  FormType.ACAInstructionMWD16, _
-				  FormType.ACAInstructionMWDSCOT16, FormType.InstructionDB05, _
-				  FormType.InstructionDB11, FormType.InstructionDB16, _
-				  FormType.CancellationJCT80, FormType.CancellationIFC84
+				Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionJCT, _
+				  CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionSBC05, CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionSBCSCOT05, _
+				  CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionIFC, CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionIC05, _
+				  CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionICD05, _
+				  CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMW, CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMW05, _
+				  CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMWSCOT05, CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMWD05, _
+				  CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMWDSCOT05, _
+				  CAFgenConsts.modPublicValues.FormType.ArchitectsInstruction80, CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionOther, _
+				  CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionSBC11, CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionSBCSCOT11, _
+				  CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionIC11, _
+				  CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionICD11, CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMW11, _
+				  CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMWSCOT11, CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMWD11, _
+				  CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMWDSCOT11, _
+				  CAFgenConsts.modPublicValues.FormType.CAInstructionJCT, CAFgenConsts.modPublicValues.FormType.CAInstructionSBC05, _
+				  CAFgenConsts.modPublicValues.FormType.CAInstructionSBCSCOT05, CAFgenConsts.modPublicValues.FormType.CAInstructionIFC, _
+				  CAFgenConsts.modPublicValues.FormType.CAInstructionIC05, CAFgenConsts.modPublicValues.FormType.CAInstructionICD05, _
+				  CAFgenConsts.modPublicValues.FormType.CAInstructionMW, _
+				  CAFgenConsts.modPublicValues.FormType.CAInstructionMW05, CAFgenConsts.modPublicValues.FormType.CAInstructionMWSCOT05, _
+				  CAFgenConsts.modPublicValues.FormType.CAInstructionMWD05, CAFgenConsts.modPublicValues.FormType.CAInstructionMWDSCOT05, _
+				  CAFgenConsts.modPublicValues.FormType.CAInstruction80, _
+				  CAFgenConsts.modPublicValues.FormType.CAInstructionSBC11, CAFgenConsts.modPublicValues.FormType.CAInstructionSBCSCOT11, _
+				  CAFgenConsts.modPublicValues.FormType.CAInstructionIC11, CAFgenConsts.modPublicValues.FormType.CAInstructionICD11, _
+				  CAFgenConsts.modPublicValues.FormType.CAInstructionMW11, _
+				  CAFgenConsts.modPublicValues.FormType.CAInstructionMWSCOT11, CAFgenConsts.modPublicValues.FormType.CAInstructionMWD11, _
+				  CAFgenConsts.modPublicValues.FormType.CAInstructionMWDSCOT11, CAFgenConsts.modPublicValues.FormType.ACAInstructionSBC16, _
+				  CAFgenConsts.modPublicValues.FormType.ACAInstructionSBCSCOT16, _
+				  CAFgenConsts.modPublicValues.FormType.ACAInstructionIC16, CAFgenConsts.modPublicValues.FormType.ACAInstructionICD16, _
+				  CAFgenConsts.modPublicValues.FormType.ACAInstructionMW16, CAFgenConsts.modPublicValues.FormType.ACAInstructionMWSCOT16, _
+				  CAFgenConsts.modPublicValues.FormType.ACAInstructionMWD16, _
+				  CAFgenConsts.modPublicValues.FormType.ACAInstructionMWDSCOT16, CAFgenConsts.modPublicValues.FormType.InstructionDB05, _
+				  CAFgenConsts.modPublicValues.FormType.InstructionDB11, CAFgenConsts.modPublicValues.FormType.InstructionDB16, _
+				  CAFgenConsts.modPublicValues.FormType.CancellationJCT80, CAFgenConsts.modPublicValues.FormType.CancellationIFC84
 				Case Else
 					intCount = 0
 			End Select
@@ -282,17 +282,17 @@ Partial Public Class frmMain
 	''' Only the listed certificate and payment types can carry a serial number. Every other type
 	''' reaches the end and returns False.
 	''' </summary>
-	Private Function HasSerialNumber(ByVal objForm As Object, ByVal enuFormType As FormType) As Boolean
+	Private Function HasSerialNumber(ByVal objForm As Object, ByVal enuFormType As CAFgenConsts.modPublicValues.FormType) As Boolean
 		Select Case enuFormType
-			Case FormType.InterimJCT, FormType.InterimSBC05, FormType.InterimSBCSCOT05, FormType.InterimJCT80, FormType.InterimIFC, FormType.InterimIC05, FormType.InterimICD05, _
-				FormType.InterimIFC84, FormType.InterimMW, FormType.InterimMW80, FormType.InterimMW05, FormType.InterimMWSCOT05, FormType.InterimMWD05, FormType.InterimMWDSCOT05, _
-				FormType.InterimDB05, FormType.InterimSBC11, FormType.InterimSBCSCOT11, FormType.InterimIC11, FormType.InterimICD11, FormType.InterimMW11, FormType.InterimMWSCOT11, FormType.InterimMWD11, _
-				FormType.InterimMWDSCOT11, FormType.InterimDB11, FormType.InterimSBC16, FormType.InterimSBCSCOT16, FormType.InterimIC16, FormType.InterimICD16, FormType.InterimMW16, _
-				FormType.InterimMWSCOT16, FormType.InterimMWD16, FormType.InterimMWDSCOT16, FormType.PaymentNoticeDB16, FormType.StagePaymentCertificateOther, FormType.FinalCertJCT, FormType.FinalCertJCT80, FormType.FinalCertSBC05, _
-				FormType.FinalCertSBCSCOT05, FormType.FinalCertIFC, FormType.FinalCertIC05, FormType.FinalCertICD05, FormType.FinalCertMW, FormType.FinalCertMW05, FormType.FinalCertMWSCOT05, _
-				FormType.FinalCertMWD05, FormType.FinalCertMWDSCOT05, FormType.FinalCertSBC11, FormType.FinalCertSBCSCOT11, FormType.FinalCertIC11, FormType.FinalCertICD11, FormType.FinalCertMW11, FormType.FinalCertMWSCOT11, _
-				FormType.FinalCertMWD11, FormType.FinalCertMWDSCOT11, FormType.FinalCertSBC16, FormType.FinalCertSBCSCOT16, FormType.FinalCertIC16, FormType.FinalCertICD16, FormType.FinalCertMW16, _
-				FormType.FinalCertMWSCOT16, FormType.FinalCertMWD16, FormType.FinalCertMWDSCOT16, FormType.FinalStatementDB05, FormType.FinalStatementContractorDB05, FormType.FinalStatementDB11, FormType.FinalStatementContractorDB11, FormType.FinalStatementDB16
+			Case CAFgenConsts.modPublicValues.FormType.InterimJCT, CAFgenConsts.modPublicValues.FormType.InterimSBC05, CAFgenConsts.modPublicValues.FormType.InterimSBCSCOT05, CAFgenConsts.modPublicValues.FormType.InterimJCT80, CAFgenConsts.modPublicValues.FormType.InterimIFC, CAFgenConsts.modPublicValues.FormType.InterimIC05, CAFgenConsts.modPublicValues.FormType.InterimICD05, _
+				CAFgenConsts.modPublicValues.FormType.InterimIFC84, CAFgenConsts.modPublicValues.FormType.InterimMW, CAFgenConsts.modPublicValues.FormType.InterimMW80, CAFgenConsts.modPublicValues.FormType.InterimMW05, CAFgenConsts.modPublicValues.FormType.InterimMWSCOT05, CAFgenConsts.modPublicValues.FormType.InterimMWD05, CAFgenConsts.modPublicValues.FormType.InterimMWDSCOT05, _
+				CAFgenConsts.modPublicValues.FormType.InterimDB05, CAFgenConsts.modPublicValues.FormType.InterimSBC11, CAFgenConsts.modPublicValues.FormType.InterimSBCSCOT11, CAFgenConsts.modPublicValues.FormType.InterimIC11, CAFgenConsts.modPublicValues.FormType.InterimICD11, CAFgenConsts.modPublicValues.FormType.InterimMW11, CAFgenConsts.modPublicValues.FormType.InterimMWSCOT11, CAFgenConsts.modPublicValues.FormType.InterimMWD11, _
+				CAFgenConsts.modPublicValues.FormType.InterimMWDSCOT11, CAFgenConsts.modPublicValues.FormType.InterimDB11, CAFgenConsts.modPublicValues.FormType.InterimSBC16, CAFgenConsts.modPublicValues.FormType.InterimSBCSCOT16, CAFgenConsts.modPublicValues.FormType.InterimIC16, CAFgenConsts.modPublicValues.FormType.InterimICD16, CAFgenConsts.modPublicValues.FormType.InterimMW16, _
+				CAFgenConsts.modPublicValues.FormType.InterimMWSCOT16, CAFgenConsts.modPublicValues.FormType.InterimMWD16, CAFgenConsts.modPublicValues.FormType.InterimMWDSCOT16, CAFgenConsts.modPublicValues.FormType.PaymentNoticeDB16, CAFgenConsts.modPublicValues.FormType.StagePaymentCertificateOther, CAFgenConsts.modPublicValues.FormType.FinalCertJCT, CAFgenConsts.modPublicValues.FormType.FinalCertJCT80, CAFgenConsts.modPublicValues.FormType.FinalCertSBC05, _
+				CAFgenConsts.modPublicValues.FormType.FinalCertSBCSCOT05, CAFgenConsts.modPublicValues.FormType.FinalCertIFC, CAFgenConsts.modPublicValues.FormType.FinalCertIC05, CAFgenConsts.modPublicValues.FormType.FinalCertICD05, CAFgenConsts.modPublicValues.FormType.FinalCertMW, CAFgenConsts.modPublicValues.FormType.FinalCertMW05, CAFgenConsts.modPublicValues.FormType.FinalCertMWSCOT05, _
+				CAFgenConsts.modPublicValues.FormType.FinalCertMWD05, CAFgenConsts.modPublicValues.FormType.FinalCertMWDSCOT05, CAFgenConsts.modPublicValues.FormType.FinalCertSBC11, CAFgenConsts.modPublicValues.FormType.FinalCertSBCSCOT11, CAFgenConsts.modPublicValues.FormType.FinalCertIC11, CAFgenConsts.modPublicValues.FormType.FinalCertICD11, CAFgenConsts.modPublicValues.FormType.FinalCertMW11, CAFgenConsts.modPublicValues.FormType.FinalCertMWSCOT11, _
+				CAFgenConsts.modPublicValues.FormType.FinalCertMWD11, CAFgenConsts.modPublicValues.FormType.FinalCertMWDSCOT11, CAFgenConsts.modPublicValues.FormType.FinalCertSBC16, CAFgenConsts.modPublicValues.FormType.FinalCertSBCSCOT16, CAFgenConsts.modPublicValues.FormType.FinalCertIC16, CAFgenConsts.modPublicValues.FormType.FinalCertICD16, CAFgenConsts.modPublicValues.FormType.FinalCertMW16, _
+				CAFgenConsts.modPublicValues.FormType.FinalCertMWSCOT16, CAFgenConsts.modPublicValues.FormType.FinalCertMWD16, CAFgenConsts.modPublicValues.FormType.FinalCertMWDSCOT16, CAFgenConsts.modPublicValues.FormType.FinalStatementDB05, CAFgenConsts.modPublicValues.FormType.FinalStatementContractorDB05, CAFgenConsts.modPublicValues.FormType.FinalStatementDB11, CAFgenConsts.modPublicValues.FormType.FinalStatementContractorDB11, CAFgenConsts.modPublicValues.FormType.FinalStatementDB16
 				' AndAlso means GetPayment is only called when the form has a payment. The calls
 				' are late bound on objForm.
 				If objForm.HasPayment = True AndAlso _
@@ -308,7 +308,7 @@ Partial Public Class frmMain
 	''' empty array, when there is no match or when an exception occurs, so callers must check for
 	''' Nothing.
 	''' </summary>
-	Private Function HasSharedData(ByVal objForm As Object, ByVal enuFormType As FormType, _
+	Private Function HasSharedData(ByVal objForm As Object, ByVal enuFormType As CAFgenConsts.modPublicValues.FormType, _
 	  ByVal strIssueNumber As String) As String()
 		Try
 			Dim objDrafts As FormLibType = CType(m_objActiveProject.GetContract, ContractType).GetDraftForms

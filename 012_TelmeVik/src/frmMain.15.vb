@@ -35,7 +35,7 @@ Partial Public Class frmMain
     ''' sequence number. It returns True only when the dialog answers Yes; any other result falls
     ''' through to the default False.
     ''' </summary>
-    Private Function RecallLastIssuedFormConfirm(objLastIssuedForm As Object, enuFormType As FormType) As Boolean
+    Private Function RecallLastIssuedFormConfirm(objLastIssuedForm As Object, enuFormType As CAFgenConsts.modPublicValues.FormType) As Boolean
 
         Dim strSeq As String = objLastIssuedForm.GetSeqNumber.ToString()
         Dim strFormTitle As String = objLastIssuedForm.GetForm.GetFormTitle().ToString()
@@ -58,29 +58,29 @@ Partial Public Class frmMain
         Dim arrDependens As String() = Nothing
         ' Each label reads "sequence. form name", for example "4. " followed by the statement
         ' name, all using the recalled form's own sequence number.
-        If enuFormType = FormType.InterimJCT OrElse enuFormType = FormType.InterimJCT80 OrElse enuFormType = FormType.InterimSBC05 OrElse enuFormType = FormType.InterimSBCSCOT05 OrElse enuFormType = FormType.InterimIC05 OrElse enuFormType = FormType.InterimICD05 OrElse enuFormType = FormType.InterimSBC11 OrElse enuFormType = FormType.InterimSBCSCOT11 OrElse enuFormType = FormType.InterimIC11 OrElse enuFormType = FormType.InterimICD11 OrElse enuFormType = FormType.InterimSBC16 OrElse enuFormType = FormType.InterimSBCSCOT16 OrElse enuFormType = FormType.InterimIC16 OrElse enuFormType = FormType.InterimICD16 Then
+        If enuFormType = CAFgenConsts.modPublicValues.FormType.InterimJCT OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.InterimJCT80 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.InterimSBC05 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.InterimSBCSCOT05 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.InterimIC05 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.InterimICD05 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.InterimSBC11 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.InterimSBCSCOT11 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.InterimIC11 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.InterimICD11 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.InterimSBC16 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.InterimSBCSCOT16 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.InterimIC16 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.InterimICD16 Then
             'Check for possibly unissued forms
-            If CType(FindAForm(m_objActiveProject.GetContract(), FormType.Retention, CInt(strSeq)), StatementOfRetentionType) IsNot Nothing Then
+            If CType(FindAForm(m_objActiveProject.GetContract(), CAFgenConsts.modPublicValues.FormType.Retention, CInt(strSeq)), StatementOfRetentionType) IsNot Nothing Then
                 ' A plain ReDim is enough here because this is always the first entry in this
                 ' branch.
                 ReDim arrDependens(iCount)
-                arrDependens(iCount) = strSeq & ". " & STR_FORMNAME_STATEMENT_OF_RETENTION
+                arrDependens(iCount) = strSeq & ". " & CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_RETENTION
                 iCount += 1
             End If
-            If CType(FindAForm(m_objActiveProject.GetContract(), FormType.ReimbursementJCT, CInt(strSeq)), StatementOfReimbursementType) IsNot Nothing Then
+            If CType(FindAForm(m_objActiveProject.GetContract(), CAFgenConsts.modPublicValues.FormType.ReimbursementJCT, CInt(strSeq)), StatementOfReimbursementType) IsNot Nothing Then
                 ' Preserve is needed because the retention entry may already be in slot 0.
                 ReDim Preserve arrDependens(iCount)
-                arrDependens(iCount) = strSeq & ". " & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
+                arrDependens(iCount) = strSeq & ". " & CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
                 iCount += 1
             End If
-        ElseIf enuFormType = FormType.FinalCertIFC OrElse enuFormType = FormType.FinalCertIC05 OrElse enuFormType = FormType.FinalCertICD05 OrElse enuFormType = FormType.FinalCertIC11 OrElse enuFormType = FormType.FinalCertICD11 OrElse enuFormType = FormType.FinalCertIC16 OrElse enuFormType = FormType.FinalCertICD16 Then
-            If CType(FindAForm(m_objActiveProject.GetContract(), FormType.ReimbursementIFC, CInt(strSeq)), StatementOfReimbursementType) IsNot Nothing Then
+        ElseIf enuFormType = CAFgenConsts.modPublicValues.FormType.FinalCertIFC OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.FinalCertIC05 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.FinalCertICD05 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.FinalCertIC11 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.FinalCertICD11 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.FinalCertIC16 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.FinalCertICD16 Then
+            If CType(FindAForm(m_objActiveProject.GetContract(), CAFgenConsts.modPublicValues.FormType.ReimbursementIFC, CInt(strSeq)), StatementOfReimbursementType) IsNot Nothing Then
                 ReDim Preserve arrDependens(iCount)
-                arrDependens(iCount) = strSeq & ". " & STR_FORMNAME_RECORD_OF_REIMBURSEMENT
+                arrDependens(iCount) = strSeq & ". " & CAFgenConsts.modPublicValues.STR_FORMNAME_RECORD_OF_REIMBURSEMENT
             End If
-        ElseIf enuFormType = FormType.StagePaymentCertificateOther Then
+        ElseIf enuFormType = CAFgenConsts.modPublicValues.FormType.StagePaymentCertificateOther Then
             'Check for possibly unissued forms
-            If CType(FindAForm(m_objActiveProject.GetContract(), FormType.StatementOfDeductionsOther, CInt(strSeq)), StatementOfRetentionType) IsNot Nothing Then
+            If CType(FindAForm(m_objActiveProject.GetContract(), CAFgenConsts.modPublicValues.FormType.StatementOfDeductionsOther, CInt(strSeq)), StatementOfRetentionType) IsNot Nothing Then
                 ' This is the only possible entry for a suspension notice, so a plain ReDim starts
                 ' the array.
                 ReDim arrDependens(iCount)
@@ -215,9 +215,9 @@ Partial Public Class frmMain
                 UndoCheckoutProject(False)
             End If
             If isRecallable Then
-                SetJobIsRecallable(True)
+                CAFgenConsts.modPublicValues.SetJobIsRecallable(True)
             Else
-                SetJobIsRecallable(False)
+                CAFgenConsts.modPublicValues.SetJobIsRecallable(False)
             End If
             PopulateActiveJobAndCAF(jobID, strContractFormType, strJobTitle)
             Me.UcCAF1.RaisePerformDraftLogicEvent()
@@ -358,7 +358,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub m_frmEditor_FormIssued(objForm As [Object])
         RefreshEditorAfterIssue(objForm)
-        Dim FormType As FormType = GetFormType(objForm.GetForm.GetFormCode.ToString)
+        Dim FormType As CAFgenConsts.modPublicValues.FormType = GetFormType(objForm.GetForm.GetFormCode.ToString)
         If FormType = FormType.InterimJCT OrElse FormType = FormType.InterimJCT80 OrElse FormType = FormType.InterimSBC05 OrElse FormType = FormType.InterimSBCSCOT05 OrElse FormType = FormType.InterimIC05 OrElse FormType = FormType.InterimICD05 OrElse FormType = FormType.InterimSBC11 OrElse FormType = FormType.InterimSBCSCOT11 OrElse FormType = FormType.InterimIC11 OrElse FormType = FormType.InterimICD11 OrElse FormType = FormType.InterimSBC16 OrElse FormType = FormType.InterimSBCSCOT16 OrElse FormType = FormType.InterimIC16 OrElse FormType = FormType.InterimICD16 Then
             Dim iSeq As Integer
             If objForm.HasDraftNumber() = True Then
@@ -383,7 +383,7 @@ Partial Public Class frmMain
     Private Sub m_frmEditor_FormIssued2(objForm As Object)
         UcActiveJob1.Populate(m_strSelectedJobID, m_objActiveProject, "")
         UcActiveJob1.LoadImages()
-        Dim FormType As FormType = GetFormType(objForm.GetForm.GetFormCode.ToString)
+        Dim FormType As CAFgenConsts.modPublicValues.FormType = GetFormType(objForm.GetForm.GetFormCode.ToString)
         If FormType = FormType.InterimJCT OrElse FormType = FormType.InterimJCT80 OrElse FormType = FormType.InterimSBC05 OrElse FormType = FormType.InterimSBCSCOT05 OrElse FormType = FormType.InterimIC05 OrElse FormType = FormType.InterimICD05 OrElse FormType = FormType.InterimSBC11 OrElse FormType = FormType.InterimSBCSCOT11 OrElse FormType = FormType.InterimIC11 OrElse FormType = FormType.InterimICD11 OrElse FormType = FormType.InterimSBC16 OrElse FormType = FormType.InterimSBCSCOT16 OrElse FormType = FormType.InterimIC16 OrElse FormType = FormType.InterimICD16 Then
             Dim iSeq As Integer
             If objForm.HasDraftNumber() = True Then
@@ -405,7 +405,7 @@ Partial Public Class frmMain
     Private Sub m_frmEditor_ExportReport(form As Object, blnIsDistribution As Boolean, blnHasRetention As Boolean, blnHasReimbursement As Boolean)
         Try
             Me.Cursor = Cursors.WaitCursor
-            Dim objFormType As FormType = GetFormType(form.GetForm.getformCode.ToString)
+            Dim objFormType As CAFgenConsts.modPublicValues.FormType = GetFormType(form.GetForm.getformCode.ToString)
             RunReport(objFormType, form, blnIsDistribution, True, blnHasRetention, blnHasReimbursement, False, False)
         Catch ex As Exception
             Throw ex
@@ -490,7 +490,7 @@ Partial Public Class frmMain
     'Notification to NSC will need a link to NSC-ID.  Pass this to the routine to add the ID
     Private Sub InsertNotificationToNSC(interimCertNo As Integer)
         Try
-            Dim objStatementOfretention As StatementOfRetentionType = FindAForm(m_objActiveProject.GetContract(), FormType.Retention, interimCertNo)
+            Dim objStatementOfretention As StatementOfRetentionType = FindAForm(m_objActiveProject.GetContract(), CAFgenConsts.modPublicValues.FormType.Retention, interimCertNo)
 
             Dim objNavWrapper As clsNavWrapper = Nothing
             Dim strInsertCAFFilter As String = ""

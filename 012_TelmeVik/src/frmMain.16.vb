@@ -20,7 +20,6 @@ Partial Public Class frmMain
 
 #Region "Member Variables"
 
-    Private Property m_frmEditorTab As CAFgenEditor.frmEditorTab
 
 #End Region
 

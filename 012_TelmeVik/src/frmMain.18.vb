@@ -94,25 +94,25 @@ Partial Public Class frmMain
     Private Function InsertStatementOfRetention(ByVal objNavWrapper As CAFgenNavigator.clsNavWrapper, ByVal enuRetentionType As RetentionType) As StatementOfRetentionType
         If enuRetentionType = RetentionType.StatementOfRetentionJCT98 Then
             objNavWrapper.FormCode = STR_FORMCODE_STATEMENT_OF_RETENTION_JCT98
-            objNavWrapper.FormTitle = STR_FORMNAME_STATEMENT_OF_RETENTION
+            objNavWrapper.FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_RETENTION
         ElseIf enuRetentionType = RetentionType.StatementOfDeductionsGeneric Then
             objNavWrapper.FormCode = STR_FORMCODE_STATEMENT_OF_DEDUCTIONS_GENERIC
             objNavWrapper.FormTitle = STR_FORMNAME_STATEMENT_OF_DEDUCTIONS_GENERIC
         ElseIf enuRetentionType = RetentionType.StatementOfRetentionSBC05 Then
             objNavWrapper.FormCode = STR_FORMCODE_STATEMENT_OF_RETENTION_SBC05
-            objNavWrapper.FormTitle = STR_FORMNAME_STATEMENT_OF_RETENTION
+            objNavWrapper.FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_RETENTION
         ElseIf enuRetentionType = RetentionType.StatementOfRetentionSBCSCOT05 Then
             objNavWrapper.FormCode = STR_FORMCODE_STATEMENT_OF_RETENTION_SBCSCOT05
-            objNavWrapper.FormTitle = STR_FORMNAME_STATEMENT_OF_RETENTION
+            objNavWrapper.FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_RETENTION
         ElseIf enuRetentionType = RetentionType.StatementOfRetentionDB05 Then
             objNavWrapper.FormCode = STR_FORMCODE_STATEMENT_OF_RETENTION_DB05
-            objNavWrapper.FormTitle = STR_FORMNAME_STATEMENT_OF_RETENTION
+            objNavWrapper.FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_RETENTION
         ElseIf enuRetentionType = RetentionType.StatementOfRetentionSBC16 Then
             objNavWrapper.FormCode = STR_FORMCODE_STATEMENT_OF_RETENTION_SBC16
-            objNavWrapper.FormTitle = STR_FORMNAME_STATEMENT_OF_RETENTION
+            objNavWrapper.FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_RETENTION
         ElseIf enuRetentionType = RetentionType.StatementOfRetentionDB16 Then
             objNavWrapper.FormCode = STR_FORMCODE_STATEMENT_OF_RETENTION_DB16
-            objNavWrapper.FormTitle = STR_FORMNAME_STATEMENT_OF_RETENTION
+            objNavWrapper.FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_RETENTION
         End If
 
         Return UcActiveJob1.InsertCAF(objNavWrapper, m_objActiveProject.GetContract, False)
@@ -128,37 +128,37 @@ Partial Public Class frmMain
         With objNavWrapper
             If enuReimbursementType = ReimbursementType.StatementOfReimbursementJCT98 Then
                 .FormCode = STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_JCT98
-                .FormTitle = STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
+                .FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
             ElseIf enuReimbursementType = ReimbursementType.StatementOfReimbursementSBC05 Then
                 .FormCode = STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBC05
-                .FormTitle = STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
+                .FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
             ElseIf enuReimbursementType = ReimbursementType.StatementOfReimbursementSBC16 Then
                 .FormCode = STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBC16
-                .FormTitle = STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
+                .FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
             ElseIf enuReimbursementType = ReimbursementType.StatementOfReimbursementSBCSCOT05 Then
                 .FormCode = STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBCSCOT05
-                .FormTitle = STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
+                .FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
             ElseIf enuReimbursementType = ReimbursementType.RecordOfReimbursementIFC Then
                 .FormCode = STR_FORMCODE_RECORD_OF_REIMBURSEMENT_IFC98
-                .FormTitle = STR_FORMNAME_RECORD_OF_REIMBURSEMENT
+                .FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_RECORD_OF_REIMBURSEMENT
             ElseIf enuReimbursementType = ReimbursementType.RecordOfReimbursementIC05 Then
                 .FormCode = STR_FORMCODE_RECORD_OF_REIMBURSEMENT_IC05
-                .FormTitle = STR_FORMNAME_RECORD_OF_REIMBURSEMENT
+                .FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_RECORD_OF_REIMBURSEMENT
             ElseIf enuReimbursementType = ReimbursementType.RecordOfReimbursementICD05 Then
                 .FormCode = STR_FORMCODE_RECORD_OF_REIMBURSEMENT_ICD05
-                .FormTitle = STR_FORMNAME_RECORD_OF_REIMBURSEMENT
+                .FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_RECORD_OF_REIMBURSEMENT
             ElseIf enuReimbursementType = ReimbursementType.RecordOfReimbursementIC16 Then
                 .FormCode = STR_FORMCODE_RECORD_OF_REIMBURSEMENT_IC16
-                .FormTitle = STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
+                .FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
             ElseIf enuReimbursementType = ReimbursementType.RecordOfReimbursementICD16 Then
                 .FormCode = STR_FORMCODE_RECORD_OF_REIMBURSEMENT_ICD16
-                .FormTitle = STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
+                .FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
             ElseIf enuReimbursementType = ReimbursementType.RecordOfReimbursementDB05 Then
                 .FormCode = STR_FORMCODE_RECORD_OF_REIMBURSEMENT_DB05
-                .FormTitle = STR_FORMNAME_RECORD_OF_REIMBURSEMENT
+                .FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_RECORD_OF_REIMBURSEMENT
             ElseIf enuReimbursementType = ReimbursementType.RecordOfReimbursementDB16 Then
                 .FormCode = STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_DB16
-                .FormTitle = STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
+                .FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
             End If
         End With
 

@@ -294,7 +294,7 @@ Partial Public Class frmMain
             System.Windows.Forms.Application.UseWaitCursor = True
             Me.Cursor = Cursors.WaitCursor
 
-            Dim enFormType As FormType = CAFgenConsts.modPublicValues.GetFormType(objForm.GetForm().GetFormCode.ToString)
+            Dim enFormType As CAFgenConsts.modPublicValues.FormType = CAFgenConsts.modPublicValues.GetFormType(objForm.GetForm().GetFormCode.ToString)
             Dim blnHideCreateTaskForm As Boolean = False
             ' Archived and demo jobs get an editor that hides the create-task form.
             If (g_intShowingJobsType = ShowingJobsType.Archive) Or (g_intShowingJobsType = ShowingJobsType.Demo) Then
@@ -397,7 +397,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub PrintPreviewContractSumOnly()
 
-        Dim enFormType As FormType = CAFgenConsts.modPublicValues.GetFormType(m_frmEditorTab.Form.GetForm().getformCode.ToString)
+        Dim enFormType As CAFgenConsts.modPublicValues.FormType = CAFgenConsts.modPublicValues.GetFormType(m_frmEditorTab.Form.GetForm().getformCode.ToString)
         If m_frmEditorTab.IsArchitectsInstruction Then
             Me.RunReport(enFormType, m_frmEditorTab.GetDirtyForm, False, False, False, False, False, True)
         End If
@@ -414,7 +414,7 @@ Partial Public Class frmMain
         Try
             SetActiveProject(True)
 
-            Dim enFormType As FormType = CAFgenConsts.modPublicValues.GetFormType(objForm.GetForm().GetFormCode.ToString)
+            Dim enFormType As CAFgenConsts.modPublicValues.FormType = CAFgenConsts.modPublicValues.GetFormType(objForm.GetForm().GetFormCode.ToString)
 
             Dim blnHideCreateTaskForm As Boolean = False
             If (g_intShowingJobsType = ShowingJobsType.Archive) Or (g_intShowingJobsType = ShowingJobsType.Demo) Then

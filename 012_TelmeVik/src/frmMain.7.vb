@@ -31,7 +31,7 @@ Partial Public Class frmMain
     ''' and blnIsDistribution set, the transmittal layout is used whatever the form type is. The
     ''' retention-only and reimburse-only flags reach only that transmittal layout.
     ''' </summary>
-    Private Sub RunReport(ByVal formType As FormType, Optional ByVal objForm As Object = Nothing, Optional ByVal blnIsDistribution As Boolean = False, Optional ByVal exportReport As Boolean = False, Optional ByVal blnHasRetentionOnlyForDistribution As Boolean = False, Optional ByVal blnHasReimburseOnlyForDistribution As Boolean = False, Optional ByVal blnDoPrint As Boolean = False, Optional ByVal blnIsShowContractSumOnly As Boolean = False)
+    Private Sub RunReport(ByVal formType As CAFgenConsts.modPublicValues.FormType, Optional ByVal objForm As Object = Nothing, Optional ByVal blnIsDistribution As Boolean = False, Optional ByVal exportReport As Boolean = False, Optional ByVal blnHasRetentionOnlyForDistribution As Boolean = False, Optional ByVal blnHasReimburseOnlyForDistribution As Boolean = False, Optional ByVal blnDoPrint As Boolean = False, Optional ByVal blnIsShowContractSumOnly As Boolean = False)
         ' Building a layout and running it can take a while, so the wait cursor covers both steps.
         Me.Cursor = Cursors.WaitCursor
         Dim rep As ActiveReport = Nothing

@@ -5,7 +5,6 @@ Partial Public Class frmMain
 
     'Progress Window:
 
-    Private Property m_frmEditorTab As CAFgenEditor.frmEditorTab
 
 #Region "Status"
     ''' <summary>

@@ -65,7 +65,7 @@ Partial Public Class frmMain
     ''' bind to its events. Any handler must be attached with AddHandler and removed with
     ''' RemoveHandler.
     ''' </summary>
-    Dim m_objBuilderView As clsBuilderView
+    Dim m_objBuilderView As CAFgenNavigator.clsBuilderView
     Dim WithEvents m_objGuidanceView As clsGuidanceView
     'The active project
     Dim m_objActiveProject As CaltaDor.ProjectType
