@@ -1,6 +1,4 @@
-Imports System.Windows.Threading
 Imports System.Threading
-Imports System.Windows.Forms.Integration
 Imports QUAVOVEXSpecificationWPFLibrary
 Imports QUAVOVEXSpecificationWPFLibrary.SplashScreen
 
@@ -43,21 +41,21 @@ Public Class SplashScreenManager
             Exit Sub
         End If
         ' Invoke runs Destroy on the thread that owns the window and blocks until it finishes.
-        m_objWpfWindow.Dispatcher.Invoke(New Windows.Forms.MethodInvoker(AddressOf Destroy))
+        m_objWpfWindow.Invoke(New Windows.Forms.MethodInvoker(AddressOf Destroy))
     End Sub
 
     Public Shared Sub Hide()
         If m_objWpfWindow Is Nothing Then
             Exit Sub
         End If
-        m_objWpfWindow.Dispatcher.Invoke(New Action(AddressOf _Hide))
+        m_objWpfWindow.Invoke(New Action(AddressOf _Hide))
     End Sub
 
     Public Shared Sub UnHide()
         If m_objWpfWindow Is Nothing Then
             Exit Sub
         End If
-        m_objWpfWindow.Dispatcher.Invoke(New Action(AddressOf _UnHide))
+        m_objWpfWindow.Invoke(New Action(AddressOf _UnHide))
     End Sub
     Public Shared Sub ShowMessage(strMessage As String)
         If m_objWpfWindow Is Nothing Then
@@ -82,7 +80,6 @@ Public Class SplashScreenManager
     Private Shared Sub Show()
         '   contract administrator resp 1.2 Addition of Argument
         m_objWpfWindow = New frmSplashScreen(m_objSharedManager)
-        ElementHost.EnableModelessKeyboardInterop(m_objWpfWindow)
 
         m_objWpfWindow.SetApplicationInfo(My.Application.Info)
 

@@ -38,7 +38,7 @@ Public Class frmCrashReport
 #Region "Methods"
 
     Private Sub InitialiseCustom(ByVal objEx As Exception, ByVal intUpdateNumber As Integer, ByVal objAdditionalinfo As Dictionary(Of String, String))
-        Dim strTitle As String = modPublicValues.ProductName
+        Dim strTitle As String = CAFgenConsts.modPublicValues.ProductName
         Me.Text = strTitle
         ' The designer text holds a {0} placeholder. It is filled once here with the product name,
         ' so formatting it again would change nothing.
@@ -48,7 +48,7 @@ Public Class frmCrashReport
         m_intUpdateNumber = intUpdateNumber
         ' The file name is fixed here, in the temp folder, with spaces in the product name turned
         ' into underscores. The timestamp only resolves to seconds.
-        m_strTempReportFile = String.Format("{0}{1}_{2}_error_report_{3}.txt", Path.GetTempPath, modPublicValues.ProductName.Replace(" ", "_"), modPublicValues.GetProductVersion, Now.ToString("ddMMyy_HHmmss"))
+        m_strTempReportFile = String.Format("{0}{1}_{2}_error_report_{3}.txt", Path.GetTempPath, CAFgenConsts.modPublicValues.ProductName.Replace(" ", "_"), CAFgenConsts.modPublicValues.GetProductVersion, Now.ToString("ddMMyy_HHmmss"))
         m_objAdditionalInfo = objAdditionalinfo
         ' The report is a snapshot taken now. Details that change later are not reflected in it.
         CreateErrorReport()
@@ -113,7 +113,7 @@ Public Class frmCrashReport
                 objException = ex
             End If
             If bShowErrorMessage Then
-                MessageBox.Show(ex.Message, modPublicValues.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                MessageBox.Show(ex.Message, CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
             Return False
         End Try
@@ -219,10 +219,10 @@ Public Class frmCrashReport
         With sb
             .Append("Application Information" + vbCrLf)
             .Append("=======================" + vbCrLf)
-            .Append("Product Name: " + modPublicValues.ProductName + vbCrLf)
-            .Append("Product Version: " + modPublicValues.GetProductVersion + vbCrLf)
+            .Append("Product Name: " + CAFgenConsts.modPublicValues.ProductName + vbCrLf)
+            .Append("Product Version: " + CAFgenConsts.modPublicValues.GetProductVersion + vbCrLf)
             ' There is no line break after this entry. The vbCrLf that follows ends it.
-            .Append("HelpFileLocation: " + modPublicValues.GlobalResourcesPath)
+            .Append("HelpFileLocation: " + CAFgenConsts.modPublicValues.GlobalResourcesPath)
             .Append(vbCrLf)
             .Append(vbCrLf)
 
@@ -264,14 +264,14 @@ Public Class frmCrashReport
             email.AddRecipientTo("crash.reports@company.example")
             email.AddAttachment(m_strTempReportFile)
 
-            email.SendMailPopup(String.Format("{0} {1} error report", modPublicValues.ProductName, modPublicValues.GetProductVersion), String.Format("The file {0} is attached and ready to send with this message.", Path.GetFileName(m_strTempReportFile)))
+            email.SendMailPopup(String.Format("{0} {1} error report", CAFgenConsts.modPublicValues.ProductName, CAFgenConsts.modPublicValues.GetProductVersion), String.Format("The file {0} is attached and ready to send with this message.", Path.GetFileName(m_strTempReportFile)))
 
             Me.Close()
 
             Me.DialogResult = Windows.Forms.DialogResult.OK
 
         Catch ex As Exception
-            MessageBox.Show("Could not send email using the default email client.", modPublicValues.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show("Could not send email using the default email client.", CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             MessageBox.Show(ex.Message)
             MessageBox.Show(ex.StackTrace)
             Me.Close()
@@ -293,7 +293,7 @@ Public Class frmCrashReport
             LaunchExternalApp(m_strTempReportFile)
 
         Catch ex As Exception
-            MessageBox.Show(String.Format("Error displaying crash report."), modPublicValues.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show(String.Format("Error displaying crash report."), CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Finally
             Me.Cursor = Cursors.Default
         End Try
@@ -312,7 +312,7 @@ Public Class frmCrashReport
         Catch ex As Exception
             ' The error is shown but not rethrown, so callers carry on with the path even if
             ' nothing was written.
-            MessageBox.Show(String.Format("Error creating crash report."), modPublicValues.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show(String.Format("Error creating crash report."), CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Finally
             If (swReport IsNot Nothing) Then
                 swReport.Flush()

@@ -411,7 +411,7 @@ Public Class frmImport
             Dim arrayComparer As CAFgenConsts.clsComparer
 
             ' Contacts use the txSortException mode, while jobs use txSortByTitle.
-            arrayComparer = New CAFgenConsts.clsComparer(CAFgenConsts.modPublicValues.SortType.txSortException)
+            arrayComparer = New CAFgenConsts.clsComparer(CAFgenConsts.modPublicValues.SortType.ImportContactTitleAlpha)
 
             ' sort using arrayComparer object
             Array.Sort(CType(valueArray, Array), arrayComparer)
@@ -431,7 +431,7 @@ Public Class frmImport
             Dim valueArray As Object = CAFgenConsts.modPublicValues.CollectionToArray(colTemp)
             Dim arrayComparer As CAFgenConsts.clsComparer
 
-            arrayComparer = New CAFgenConsts.clsComparer(CAFgenConsts.modPublicValues.SortType.txSortByTitle)
+            arrayComparer = New CAFgenConsts.clsComparer(CAFgenConsts.modPublicValues.SortType.ImportJobTitleAlpha)
 
             ' sort using arrayComparer object
             Array.Sort(CType(valueArray, Array), arrayComparer)
@@ -667,7 +667,7 @@ Public Class frmImport
 
                             ' Any state other than Saved is not reported to the user and raises no
                             ' event.
-                            If Me.m_objProjectStore.CheckInProject(pType, False, True, Nothing) = CAFProjectStore.ProjectStore.SaveProjectState.Saved Then RaiseEvent RefreshBuilder(pType.GetProjectID.ToString, blnIsDemoJob)
+                            If Me.m_objProjectStore.CheckInProject(pType, False, True, Nothing) = CAFProjectStore.ProjectStore.SaveProjectState.Success Then RaiseEvent RefreshBuilder(pType.GetProjectID.ToString, blnIsDemoJob)
 
                         Catch ex As Exception
                             ShowExceptionMessageBox(ex)

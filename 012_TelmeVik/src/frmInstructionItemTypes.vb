@@ -44,7 +44,7 @@ Public Class frmInstructionItemTypes
 
     Private Sub AddNewIntructionItemType()
         If Me.DoesExist(txtType.Text) = True Then
-            MessageBox.Show("This instruction item already exists.", modPublicValues.ProductName, MessageBoxButtons.OK, _
+            MessageBox.Show("This instruction item already exists.", CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OK, _
                             MessageBoxIcon.Warning)
             Exit Sub
         End If
@@ -68,7 +68,7 @@ Public Class frmInstructionItemTypes
     Private Sub DeleteIntructionItemType()
         ' delete instruction type
         If MessageBox.Show("Are you sure you want to delete the instruction type '" & Me.txtType.Text & "'?" & vbNewLine & _
-        "This may affect jobs which use this instruction type.", modPublicValues.ProductName, MessageBoxButtons.OKCancel, _
+        "This may affect jobs which use this instruction type.", CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, _
                     MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
             m_PS.DeleteInstructionItemType(Me.txtType.Text)
@@ -102,7 +102,7 @@ Public Class frmInstructionItemTypes
         ' The trim above makes a blank entry count as empty, and the trimmed text is what gets
         ' checked and stored.
         If Me.txtType.Text = "" Then
-            MessageBox.Show("Please enter an instruction type.", modPublicValues.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information, _
+            MessageBox.Show("Please enter an instruction type.", CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information, _
                         MessageBoxDefaultButton.Button1)
             Me.txtType.Focus()
         Else
@@ -118,13 +118,13 @@ Public Class frmInstructionItemTypes
     Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
         Me.txtType.Text = Trim(Me.txtType.Text)
         If Me.txtType.Text = "" Then
-            MessageBox.Show("Please enter an instruction type.", modPublicValues.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information, _
+            MessageBox.Show("Please enter an instruction type.", CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information, _
                         MessageBoxDefaultButton.Button1)
         Else
             ' Built-in types are turned away before the confirmation, so they never reach the
             ' store delete.
-            If modPublicValues.ISSupportedInstructionType(Me.txtType.Text) Then
-                MessageBox.Show("This is a protected instruction type and cannot be deleted.", modPublicValues.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            If CAFgenConsts.modPublicValues.ISSupportedInstructionType(Me.txtType.Text) Then
+                MessageBox.Show("This is a protected instruction type and cannot be deleted.", CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Else
                 Me.DeleteIntructionItemType()
                 ' Cleared even when the user cancels the confirmation.
@@ -164,7 +164,7 @@ Public Class frmInstructionItemTypes
     End Sub
 
     Private Sub lnkInstructionTypeHelp_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkInstructionTypeHelp.LinkClicked
-        modPublicValues.ShowHelp(Me, "CAhelp_instructiontypes.htm")
+        CAFgenConsts.modPublicValues.ShowHelp(Me, "CAhelp_instructiontypes.htm")
     End Sub
 
     Private Sub txtType_KeyPress(ByVal sender As Object, ByVal e As KeyEventArgs) Handles txtType.KeyDown

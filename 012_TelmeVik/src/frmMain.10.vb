@@ -508,7 +508,7 @@ Partial Public Class frmMain
 
         Dim frmChangeDataSource As New frmChangeDataSource
         frmChangeDataSource.DataSourceLocation = DataSourceLocation
-        frmChangeDataSource.NBSAddressBookLocation = g_strNBSAddressBookLocation
+        frmChangeDataSource.NBSAddressBookLocation = g_strQUAVOVEXAddressBookLocation
 
         If frmChangeDataSource.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' The comparison follows Option Compare Text, so a new location that differs only in
@@ -517,8 +517,8 @@ Partial Public Class frmMain
                 ChangeDataSource(frmChangeDataSource.DataSourceLocation)
             End If
 
-            If g_strNBSAddressBookLocation <> frmChangeDataSource.NBSAddressBookLocation Then
-                g_strNBSAddressBookLocation = frmChangeDataSource.NBSAddressBookLocation
+            If g_strQUAVOVEXAddressBookLocation <> frmChangeDataSource.NBSAddressBookLocation Then
+                g_strQUAVOVEXAddressBookLocation = frmChangeDataSource.NBSAddressBookLocation
 
                 'update contacts here!
                 MsgBox("Refresh contacts in here")

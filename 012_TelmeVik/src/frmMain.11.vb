@@ -41,7 +41,7 @@ Partial Public Class frmMain
 
         If m_objActiveProject Is Nothing Then
 
-            m_objActiveProject = ProjectStore.CheckOutProject(m_strSelectedJobID, modPublicValues.GetCurrentUser(), modPublicValues.GetMachineID)
+            m_objActiveProject = ProjectStore.CheckOutProject(m_strSelectedJobID, CAFgenConsts.modPublicValues.GetCurrentUser(), CAFgenConsts.modPublicValues.GetMachineID)
 
             If Not m_objActiveProject Is Nothing Then
 
@@ -739,7 +739,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub mnuHelpFeedback2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpFeedback2.Click
-        LaunchExternalApp("mailto:" & modPublicValues.FeedbackEmailAddress)
+        LaunchExternalApp("mailto:" & CAFgenConsts.modPublicValues.FeedbackEmailAddress)
     End Sub
 
     Private Sub mnuHelpAbout2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpAbout2.Click
@@ -762,7 +762,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub mnuJobOpenForm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        OpenFormEditor(UcActiveJob1.SelectedJobID, CType(UcActiveJob1.SelectedTypeOfForm, modPublicValues.FormType), UcActiveJob1.SelectedFormNo)
+        OpenFormEditor(UcActiveJob1.SelectedJobID, CType(UcActiveJob1.SelectedTypeOfForm, CAFgenConsts.modPublicValues.FormType), UcActiveJob1.SelectedFormNo)
     End Sub
 
     Private Sub mnuJobCloseForm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -59,7 +59,7 @@ Partial Public Class frmMain
                 End If
             Next
 
-            clsCAF.enNavItemType = CAFgenNavigator.clsNavWrapper.NavItemType.caf
+            clsCAF.enNavItemType = CAFgenNavigator.clsNavWrapper.NavItemType.Form
 
             AddFormIntoJob(clsCAF)
 

@@ -115,7 +115,7 @@ Partial Public Class frmMain
                     SearchGuidance("MWSCOT05.chm", "Events/MWSCOT05Events.htm")
 
                 Case "cmdLogOnToSubscribersWebsite"
-                    LogOnToNBSSubscribersWebsite()
+                    LogOnToQUAVOVEXSubscribersWebsite()
             End Select
 
         End If

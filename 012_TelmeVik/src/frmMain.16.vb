@@ -67,7 +67,7 @@ Partial Public Class frmMain
                             ' The editor could not be opened, so the checkout is released. Exit
                             ' Sub also skips the draft logic event below.
                             UndoCheckoutProject(False)
-                            MessageBox.Show("Could not open form for editing", modPublicValues.ProductName, MessageBoxButtons.OK)
+                            MessageBox.Show("Could not open form for editing", CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OK)
                             DropShield()
                             Exit Sub
                         Else
@@ -196,14 +196,14 @@ Partial Public Class frmMain
 
         'FStory75314 -CAF3- 012 - Check if notification type forms
         If IsPastableCAF(objNavWrapper, strMsg, bAutomatedInsert) = False Then
-            MessageBox.Show(strMsg, modPublicValues.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show(strMsg, CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Return False
         End If
 
         ''' Is contract form selected 
         If CheckContractForm(objNavWrapper.FormCode) = False Then
             'FStory107979 - CAF3081 - Shows warning if contract form is selected
-            MessageBox.Show("This form cannot be added to " & m_objActiveProject.GetContract().GetWorks().GetCompanyName().ToString() & ", as it is of the wrong contract type.", modPublicValues.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show("This form cannot be added to " & m_objActiveProject.GetContract().GetWorks().GetCompanyName().ToString() & ", as it is of the wrong contract type.", CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Return False
         ElseIf CheckJobForCompleteness(strMsg) = False Then
             'If the following data is missing do not allow forms insert
@@ -212,7 +212,7 @@ Partial Public Class frmMain
             '- Contract Sum
             '- Liquidated Damage
             'FStory103323 - CAF3 - 089- show message if the data is missing
-            If MessageBox.Show(strMsg, modPublicValues.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.OK Then
+            If MessageBox.Show(strMsg, CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.OK Then
                 HideBottomPanel()
                 EditJobDetails(True, False)
             End If

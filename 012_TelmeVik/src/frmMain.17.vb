@@ -58,7 +58,7 @@ Partial Public Class frmMain
                     "A " & STR_FORMNAME_STATEMENT_OF_DEDUCTIONS_GENERIC & _
                     " must be drafted in association with a " & STR_FORMNAME_STAGE_PAYMENT_CERTIFICATE_GENERIC & "." & vbCrLf & _
                     "Click OK to add both to your active job.", _
-                    modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                    CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                     'INFO Generate a generic stage payment certificate to complement the SoD.
                     m_bInsertingCAFs = True
@@ -83,7 +83,7 @@ Partial Public Class frmMain
                     "A " & STR_FORMNAME_STAGE_PAYMENT_CERTIFICATE_GENERIC & _
                     " must be drafted in association with a " & STR_FORMNAME_STATEMENT_OF_DEDUCTIONS_GENERIC & "." & vbCrLf & _
                     "Click OK to add both to your active job.", _
-                    modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                    CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                     'INFO Generate an SoR/Deductions to complement the generic stage payment certificate.
                     m_bInsertingCAFs = True
@@ -109,7 +109,7 @@ Partial Public Class frmMain
                         "An " & STR_FORMNAME_INTERIM_CERTIFICATE & _
                         " must be drafted in association with a " & STR_FORMNAME_STATEMENT_OF_RETENTION & " and a " & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & "." & vbCrLf & _
                         "Click OK to add all three to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         'INFO Generate an SoR/SoP to complement the IC.
                         m_bInsertingCAFs = True
@@ -131,7 +131,7 @@ Partial Public Class frmMain
                         "An " & STR_FORMNAME_INTERIM_CERTIFICATE & _
                         " must be drafted in association with a " & STR_FORMNAME_STATEMENT_OF_RETENTION & "." & vbCrLf & _
                         "Click OK to add both to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         'INFO Generate an SoR/SoP to complement the IC.
                         m_bInsertingCAFs = True
@@ -155,7 +155,7 @@ Partial Public Class frmMain
                         "An " & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & _
                         " must be drafted in association with a " & STR_FORMNAME_STATEMENT_OF_RETENTION & " and a " & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & "." & vbCrLf & _
                         "Click OK to add all three to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         'INFO Generate an SoR/SoP to complement the IC.
                         m_bInsertingCAFs = True
@@ -174,7 +174,7 @@ Partial Public Class frmMain
                         "An " & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & _
                         " must be drafted in association with a " & STR_FORMNAME_STATEMENT_OF_RETENTION & "." & vbCrLf & _
                         "Click OK to add both to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         'INFO Generate an SoR/SoP to complement the IC.
                         m_bInsertingCAFs = True
@@ -197,7 +197,7 @@ Partial Public Class frmMain
                       "An " & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & _
                       " must be drafted in association with a " & STR_FORMNAME_STATEMENT_OF_RETENTION & " and a " & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & "." & vbCrLf & _
                       "Click OK to add all three to your active job.", _
-                      modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                      CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         'INFO Generate an SoR/SoP to complement the IC.
                         m_bInsertingCAFs = True
@@ -216,7 +216,7 @@ Partial Public Class frmMain
                       "An " & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & _
                       " must be drafted in association with a " & STR_FORMNAME_STATEMENT_OF_RETENTION & "." & vbCrLf & _
                       "Click OK to add both to your active job.", _
-                      modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                      CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         'INFO Generate an SoR/SoP to complement the IC.
                         m_bInsertingCAFs = True
@@ -239,7 +239,7 @@ Partial Public Class frmMain
                       "An " & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & _
                       " must be drafted in association with a " & STR_FORMNAME_STATEMENT_OF_RETENTION & " and a " & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & "." & vbCrLf & _
                       "Click OK to add all three to your active job.", _
-                      modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                      CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         'INFO Generate an SoR/SoP to complement the IC.
                         m_bInsertingCAFs = True
@@ -258,7 +258,7 @@ Partial Public Class frmMain
                         "An " & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & _
                         " must be drafted in association with a " & STR_FORMNAME_STATEMENT_OF_RETENTION & "." & vbCrLf & _
                         "Click OK to add both to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         'INFO Generate an SoR/SoP to complement the IC.
                         m_bInsertingCAFs = True
@@ -282,7 +282,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "A " & STR_FORMNAME_STATEMENT_OF_RETENTION & " must be drafted in association with an " & STR_FORMNAME_INTERIM_CERTIFICATE & " and a " & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & "." & vbCrLf & _
                         "Click OK to add all three to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         'INFO Generate an IC/SoP to complement the SoR.
                         m_bInsertingCAFs = True
@@ -300,7 +300,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "A " & STR_FORMNAME_STATEMENT_OF_RETENTION & " must be drafted in association with an " & STR_FORMNAME_INTERIM_CERTIFICATE & "." & vbCrLf & _
                         "Click OK to add both to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         'INFO Generate an IC/SoP to complement the SoR.
                         m_bInsertingCAFs = True
@@ -322,7 +322,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "A " & STR_FORMNAME_STATEMENT_OF_RETENTION & " must be drafted in association with an " & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & " and a " & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & "." & vbCrLf & _
                         "Click OK to add all three to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         ' The flag is raised just before the first insert of a multi-form package
                         ' and lowered right after the last one. Single inserts run with it
@@ -343,7 +343,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "A " & STR_FORMNAME_STATEMENT_OF_RETENTION & " must be drafted in association with an " & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & "." & vbCrLf & _
                         "Click OK to add both to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         m_bInsertingCAFs = True
                         InsertInterimCertificate(objNavWrapper, InterimType.InterimCertificateSBC05)
@@ -364,7 +364,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "A " & STR_FORMNAME_STATEMENT_OF_RETENTION & " must be drafted in association with an " & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & " and a " & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & "." & vbCrLf & _
                         "Click OK to add all three to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         m_bInsertingCAFs = True
                         InsertInterimCertificate(objNavWrapper, InterimType.InterimCertificateSBC16)
@@ -381,7 +381,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "A " & STR_FORMNAME_STATEMENT_OF_RETENTION & " must be drafted in association with an " & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & "." & vbCrLf & _
                         "Click OK to add both to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         m_bInsertingCAFs = True
                         InsertInterimCertificate(objNavWrapper, InterimType.InterimCertificateSBC16)
@@ -402,7 +402,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "A " & STR_FORMNAME_STATEMENT_OF_RETENTION & " must be drafted in association with an " & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & " and a " & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & "." & vbCrLf & _
                         "Click OK to add all three to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         m_bInsertingCAFs = True
                         InsertInterimCertificate(objNavWrapper, InterimType.InterimCertificateSBCSCOT05)
@@ -419,7 +419,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "A " & STR_FORMNAME_STATEMENT_OF_RETENTION & " must be drafted in association with an " & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & "." & vbCrLf & _
                         "Click OK to add both to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         m_bInsertingCAFs = True
                         InsertInterimCertificate(objNavWrapper, InterimType.InterimCertificateSBCSCOT05)
@@ -441,7 +441,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "A " & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & " must be drafted in association with an " & STR_FORMNAME_INTERIM_CERTIFICATE & " and a " & STR_FORMNAME_STATEMENT_OF_RETENTION & "." & vbCrLf & _
                         "Click OK to add all three to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         m_bInsertingCAFs = True
                         InsertInterimCertificate(objNavWrapper, InterimType.InterimCertificateJCT)
@@ -461,7 +461,7 @@ Partial Public Class frmMain
                     ' does.
                     CheckAdvancePaymentStatus(strFirmAdvisoryMessage, bForceJobEditor)
 
-                    If MessageBox.Show(strFirmAdvisoryMessage, modPublicValues.ProductName, _
+                    If MessageBox.Show(strFirmAdvisoryMessage, CAFgenConsts.modPublicValues.ProductName, _
                        MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         If bForceJobEditor Then
@@ -500,7 +500,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "A " & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & " must be drafted in association with an " & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & " and a " & STR_FORMNAME_STATEMENT_OF_RETENTION & "." & vbCrLf & _
                         "Click OK to add all three to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         m_bInsertingCAFs = True
                         InsertInterimCertificate(objNavWrapper, InterimType.InterimCertificateSBC05)
@@ -516,7 +516,7 @@ Partial Public Class frmMain
 
                     CheckAdvancePaymentStatus(strFirmAdvisoryMessage, bForceJobEditor)
 
-                    If MessageBox.Show(strFirmAdvisoryMessage, modPublicValues.ProductName, _
+                    If MessageBox.Show(strFirmAdvisoryMessage, CAFgenConsts.modPublicValues.ProductName, _
                        MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         If bForceJobEditor Then
@@ -549,7 +549,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                       "A " & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & " must be drafted in association with an " & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & " and a " & STR_FORMNAME_STATEMENT_OF_RETENTION & "." & vbCrLf & _
                       "Click OK to add all three to your active job.", _
-                      modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                      CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         m_bInsertingCAFs = True
                         InsertInterimCertificate(objNavWrapper, InterimType.InterimCertificateSBC16)
@@ -565,7 +565,7 @@ Partial Public Class frmMain
 
                     CheckAdvancePaymentStatus(strFirmAdvisoryMessage, bForceJobEditor)
 
-                    If MessageBox.Show(strFirmAdvisoryMessage, modPublicValues.ProductName, _
+                    If MessageBox.Show(strFirmAdvisoryMessage, CAFgenConsts.modPublicValues.ProductName, _
                        MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         If bForceJobEditor Then
@@ -597,7 +597,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "A " & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & " must be drafted in association with an " & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & " and a " & STR_FORMNAME_STATEMENT_OF_RETENTION & "." & vbCrLf & _
                         "Click OK to add all three to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         m_bInsertingCAFs = True
                         InsertInterimCertificate(objNavWrapper, InterimType.InterimCertificateSBCSCOT05)
@@ -613,7 +613,7 @@ Partial Public Class frmMain
 
                     CheckAdvancePaymentStatus(strFirmAdvisoryMessage, bForceJobEditor)
 
-                    If MessageBox.Show(strFirmAdvisoryMessage, modPublicValues.ProductName, _
+                    If MessageBox.Show(strFirmAdvisoryMessage, CAFgenConsts.modPublicValues.ProductName, _
                        MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         If bForceJobEditor Then
@@ -648,7 +648,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "An " & STR_FORMNAME_INTERIM_PAYMENT & " must be drafted in association with a " & STR_FORMNAME_RECORD_OF_REIMBURSEMENT & "." & vbCrLf & _
                         "Click OK to add both to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         'INFO Generate an RoR/Deductions to complement the PA9.
                         m_bInsertingCAFs = True
@@ -676,7 +676,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "An " & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & " must be drafted in association with a " & STR_FORMNAME_RECORD_OF_REIMBURSEMENT & "." & vbCrLf & _
                         "Click OK to add both to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         m_bInsertingCAFs = True
                         oNewCafXml = Me.UcActiveJob1.InsertCAF(objNavWrapper, m_objActiveProject.GetContract, False)
@@ -701,7 +701,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "An " & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & " must be drafted in association with a " & STR_FORMNAME_RECORD_OF_REIMBURSEMENT & "." & vbCrLf & _
                         "Click OK to add both to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         m_bInsertingCAFs = True
                         oNewCafXml = Me.UcActiveJob1.InsertCAF(objNavWrapper, m_objActiveProject.GetContract, False)
@@ -726,7 +726,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "An " & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & " must be drafted in association with a " & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & "." & vbCrLf & _
                         "Click OK to add both to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         m_bInsertingCAFs = True
                         oNewCafXml = Me.UcActiveJob1.InsertCAF(objNavWrapper, m_objActiveProject.GetContract, False)
@@ -751,7 +751,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "An " & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & " must be drafted in association with a " & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & "." & vbCrLf & _
                         "Click OK to add both to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         m_bInsertingCAFs = True
                         oNewCafXml = Me.UcActiveJob1.InsertCAF(objNavWrapper, m_objActiveProject.GetContract, False)
@@ -781,7 +781,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "A " & STR_FORMNAME_RECORD_OF_REIMBURSEMENT & " must be drafted in association with an " & STR_FORMNAME_INTERIM_PAYMENT & "." & vbCrLf & _
                         "Click OK to add both to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         'INFO Generate a PA9/Deductions to complement the RoR.
                         m_bInsertingCAFs = True
@@ -799,7 +799,7 @@ Partial Public Class frmMain
 
                     CheckAdvancePaymentStatus(strFirmAdvisoryMessage, bForceJobEditor)
 
-                    If MessageBox.Show(strFirmAdvisoryMessage, modPublicValues.ProductName, _
+                    If MessageBox.Show(strFirmAdvisoryMessage, CAFgenConsts.modPublicValues.ProductName, _
                        MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         If bForceJobEditor Then
@@ -831,7 +831,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "A " & STR_FORMNAME_RECORD_OF_REIMBURSEMENT & " must be drafted in association with an " & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & "." & vbCrLf & _
                         "Click OK to add both to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         'INFO Generate an SoD/SoR to complement the RoR.
                         m_bInsertingCAFs = True
@@ -847,7 +847,7 @@ Partial Public Class frmMain
 
                     CheckAdvancePaymentStatus(strFirmAdvisoryMessage, bForceJobEditor)
 
-                    If MessageBox.Show(strFirmAdvisoryMessage, modPublicValues.ProductName, _
+                    If MessageBox.Show(strFirmAdvisoryMessage, CAFgenConsts.modPublicValues.ProductName, _
                        MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         If bForceJobEditor Then
@@ -880,7 +880,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "A " & STR_FORMNAME_RECORD_OF_REIMBURSEMENT & " must be drafted in association with an " & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & "." & vbCrLf & _
                         "Click OK to add both to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         'INFO Generate an SoD/SoR to complement the RoR.
                         m_bInsertingCAFs = True
@@ -896,7 +896,7 @@ Partial Public Class frmMain
 
                     CheckAdvancePaymentStatus(strFirmAdvisoryMessage, bForceJobEditor)
 
-                    If MessageBox.Show(strFirmAdvisoryMessage, modPublicValues.ProductName, _
+                    If MessageBox.Show(strFirmAdvisoryMessage, CAFgenConsts.modPublicValues.ProductName, _
                        MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         If bForceJobEditor Then
@@ -929,7 +929,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "A " & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & " must be drafted in association with an " & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & "." & vbCrLf & _
                         "Click OK to add both to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         m_bInsertingCAFs = True
                         InsertInterimCertificate(objNavWrapper, InterimType.InterimPaymentIC16)
@@ -944,7 +944,7 @@ Partial Public Class frmMain
 
                     CheckAdvancePaymentStatus(strFirmAdvisoryMessage, bForceJobEditor)
 
-                    If MessageBox.Show(strFirmAdvisoryMessage, modPublicValues.ProductName, _
+                    If MessageBox.Show(strFirmAdvisoryMessage, CAFgenConsts.modPublicValues.ProductName, _
                        MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         If bForceJobEditor Then
@@ -977,7 +977,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "A " & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & " must be drafted in association with an " & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & "." & vbCrLf & _
                         "Click OK to add both to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         m_bInsertingCAFs = True
                         InsertInterimCertificate(objNavWrapper, InterimType.InterimPaymentICD16)
@@ -992,7 +992,7 @@ Partial Public Class frmMain
 
                     CheckAdvancePaymentStatus(strFirmAdvisoryMessage, bForceJobEditor)
 
-                    If MessageBox.Show(strFirmAdvisoryMessage, modPublicValues.ProductName, _
+                    If MessageBox.Show(strFirmAdvisoryMessage, CAFgenConsts.modPublicValues.ProductName, _
                        MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         If bForceJobEditor Then
@@ -1019,7 +1019,7 @@ Partial Public Class frmMain
 
             Case STR_FORMCODE_NOTIFICATION_TO_NSC_OF_AMOUNT_INCLUDED_JCT98
 
-                Dim objPayment As NotificationToNSCType.NSCPaymentType
+                Dim objPayment As NSCPaymentType
 
                 ' No prompt and no partner forms in this case. The result of InsertCAF is cast
                 ' with DirectCast, so for this code it must return a NotificationToNSCType; any
@@ -1039,7 +1039,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "An " & STR_FORMNAME_INTERIM_PAYMENT & " must be drafted in association with a " & STR_FORMNAME_STATEMENT_OF_RETENTION & " and a " & STR_FORMNAME_RECORD_OF_REIMBURSEMENT & "." & vbCrLf & _
                         "Click OK to add all three to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         'INFO Generate an RoR/SoR to complement the DB5.
                         m_bInsertingCAFs = True
@@ -1059,7 +1059,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "An " & STR_FORMNAME_INTERIM_PAYMENT & " must be drafted in association with a " & STR_FORMNAME_STATEMENT_OF_RETENTION & "." & vbCrLf & _
                         "Click OK to add both to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         'INFO Generate an SoR to complement the DB5.
                         m_bInsertingCAFs = True
@@ -1082,7 +1082,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "A " & STR_FORMNAME_STATEMENT_OF_RETENTION & " must be drafted in association with an " & STR_FORMNAME_INTERIM_PAYMENT & " and a " & STR_FORMNAME_RECORD_OF_REIMBURSEMENT & "." & vbCrLf & _
                         "Click OK to add all three to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         'INFO Generate an IP/RoR to complement the SoR.
                         m_bInsertingCAFs = True
@@ -1099,7 +1099,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "A " & STR_FORMNAME_STATEMENT_OF_RETENTION & " must be drafted in association with an " & STR_FORMNAME_INTERIM_PAYMENT & "." & vbCrLf & _
                         "Click OK to add both to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         'INFO Generate an IP to complement the SoR.
                         m_bInsertingCAFs = True
@@ -1123,7 +1123,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "A " & STR_FORMNAME_RECORD_OF_REIMBURSEMENT & " must be drafted in association with an " & STR_FORMNAME_INTERIM_PAYMENT & " and a " & STR_FORMNAME_STATEMENT_OF_RETENTION & "." & vbCrLf & _
                         "Click OK to add all three to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         'INFO Generate an IP/SoD to complement the RoR.
                         m_bInsertingCAFs = True
@@ -1140,7 +1140,7 @@ Partial Public Class frmMain
 
                     CheckAdvancePaymentStatus(strFirmAdvisoryMessage, bForceJobEditor)
 
-                    If MessageBox.Show(strFirmAdvisoryMessage, modPublicValues.ProductName, _
+                    If MessageBox.Show(strFirmAdvisoryMessage, CAFgenConsts.modPublicValues.ProductName, _
                        MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         If bForceJobEditor Then
@@ -1172,7 +1172,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "A " & STR_FORMNAME_PAYMENT_NOTICE & " must be drafted in association with a " & STR_FORMNAME_STATEMENT_OF_RETENTION & " and a " & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & "." & vbCrLf & _
                         "Click OK to add all three to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         'INFO Generate an RoR/SoR to complement the PN.
                         m_bInsertingCAFs = True
@@ -1190,7 +1190,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "A " & STR_FORMNAME_PAYMENT_NOTICE & " must be drafted in association with a " & STR_FORMNAME_STATEMENT_OF_RETENTION & "." & vbCrLf & _
                         "Click OK to add both to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         'INFO Generate an SoR to complement the PN.
                         m_bInsertingCAFs = True
@@ -1213,7 +1213,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "A " & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & " must be drafted in association with a " & STR_FORMNAME_PAYMENT_NOTICE & " and a " & STR_FORMNAME_STATEMENT_OF_RETENTION & "." & vbCrLf & _
                         "Click OK to add all three to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         'INFO Generate an IP/SoD to complement the RoR.
                         m_bInsertingCAFs = True
@@ -1234,7 +1234,7 @@ Partial Public Class frmMain
                     ' set. Either way, nothing is inserted here.
                     CheckAdvancePaymentStatus(strFirmAdvisoryMessage, bForceJobEditor)
 
-                    If MessageBox.Show(strFirmAdvisoryMessage, modPublicValues.ProductName, _
+                    If MessageBox.Show(strFirmAdvisoryMessage, CAFgenConsts.modPublicValues.ProductName, _
                        MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         If bForceJobEditor Then
@@ -1267,7 +1267,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "A " & STR_FORMNAME_STATEMENT_OF_RETENTION & " must be drafted in association with a " & STR_FORMNAME_INTERIM_PAYMENT & " and a " & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & "." & vbCrLf & _
                         "Click OK to add all three to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         'INFO Generate an IP/RoR to complement the SoR.
                         m_bInsertingCAFs = True
@@ -1285,7 +1285,7 @@ Partial Public Class frmMain
                     If MessageBox.Show(
                         "A " & STR_FORMNAME_STATEMENT_OF_RETENTION & " must be drafted in association with an " & STR_FORMNAME_INTERIM_PAYMENT & "." & vbCrLf & _
                         "Click OK to add both to your active job.", _
-                        modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
 
                         'INFO Generate an IP to complement the SoR.
                         m_bInsertingCAFs = True
@@ -1337,7 +1337,7 @@ Partial Public Class frmMain
                     ' A failure here returns False after SaveProject has already run. The picked
                     ' form and its partners are still in the job at that point.
                     If Not OpenFormEditorTab(oNewCafXml) Then
-                        MessageBox.Show("Could not open form for editing", modPublicValues.ProductName, MessageBoxButtons.OK)
+                        MessageBox.Show("Could not open form for editing", CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OK)
                         InsertWithPaymentPackageLogic = False
 
                         Exit Function

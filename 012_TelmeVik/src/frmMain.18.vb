@@ -47,7 +47,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Function InsertInterimCertificate(ByVal objNavWrapper As CAFgenNavigator.clsNavWrapper, ByVal enuInterimType As InterimType)
         With objNavWrapper
-            If enuInterimType = InterimType.InterimCertificateJCT98 Then
+            If enuInterimType = InterimType.InterimCertificateJCT Then
                 .FormCode = STR_FORMCODE_INTERIM_CERTIFICATE_JCT98
                 .FormTitle = STR_FORMNAME_INTERIM_CERTIFICATE
             ElseIf enuInterimType = InterimType.StagePaymentCertificateGeneric Then
@@ -92,7 +92,7 @@ Partial Public Class frmMain
     ''' active contract. A value not listed leaves the wrapper's existing code and title.
     ''' </summary>
     Private Function InsertStatementOfRetention(ByVal objNavWrapper As CAFgenNavigator.clsNavWrapper, ByVal enuRetentionType As RetentionType) As StatementOfRetentionType
-        If enuRetentionType = RetentionType.StatementOfRetentionJCT98 Then
+        If enuRetentionType = RetentionType.StatementOfRetentionJCT Then
             objNavWrapper.FormCode = STR_FORMCODE_STATEMENT_OF_RETENTION_JCT98
             objNavWrapper.FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_RETENTION
         ElseIf enuRetentionType = RetentionType.StatementOfDeductionsGeneric Then
@@ -126,7 +126,7 @@ Partial Public Class frmMain
     Private Function InsertStatementOfReimbursement(ByVal objNavWrapper As CAFgenNavigator.clsNavWrapper, ByVal enuReimbursementType As ReimbursementType) _
     As StatementOfReimbursementType
         With objNavWrapper
-            If enuReimbursementType = ReimbursementType.StatementOfReimbursementJCT98 Then
+            If enuReimbursementType = ReimbursementType.StatementOfReimbursementJCT Then
                 .FormCode = STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_JCT98
                 .FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
             ElseIf enuReimbursementType = ReimbursementType.StatementOfReimbursementSBC05 Then

@@ -101,7 +101,7 @@ Partial Public Class frmMain
 
 #Region "Variables/Properties"
 
-    Private ReadOnly m_blnLoading As Boolean = True
+    Private m_blnLoading As Boolean = True
 
     Private m_strAIProgessBarTitle As String = "Retrieving instruction item:"
 

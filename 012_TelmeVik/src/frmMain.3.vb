@@ -313,7 +313,7 @@ Partial Public Class frmMain
                 ' appears in the read-only messages. Callers must set DataSourceLocation to the
                 ' store under test before calling.
                 Select Case ProjectStore.CheckDatabaseValidity(DataSourceLocation, strVersion)
-                    Case ProjectStore.ProjectStoreState.UpgradeRequired
+                    Case ProjectStore.ProjectStoreState.DatabaseUpgradeRequired
                         If MessageBox.Show("Your data store requires an upgrade." & vbCrLf & _
                             "In order to use the latest version of NBS Contract Administrator, we will upgrade " & _
                             "your data store now.", CAFgenConsts.modPublicValues.ProductName, _
@@ -384,7 +384,7 @@ Partial Public Class frmMain
                                 End
                             End If
                         End If
-                    Case ProjectStore.ProjectStoreState.UnsupportedVersion
+                    Case ProjectStore.ProjectStoreState.SoftwareUpdateRequired
                         If MessageBox.Show("You are currently using an outdated version of NBS Contract Administrator which is incompatible with your project data store." & vbCrLf & _
                             "It is required that you update your software to access your data store." & vbCrLf & vbCrLf & _
                             STR_SOFTWARE_SUPPORT_MESSAGE, CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information) = _
@@ -399,7 +399,7 @@ Partial Public Class frmMain
                         Else
                             Return False
                         End If
-                    Case ProjectStore.ProjectStoreState.FileNotFound
+                    Case ProjectStore.ProjectStoreState.DatabaseFileDoesNotExist
                         If Not blnStartUp Then
                             MessageBox.Show("The data store file does not exist, switching back to existing data store.", _
                                 "File not found", MessageBoxButtons.OK)
@@ -426,7 +426,7 @@ Partial Public Class frmMain
                             End If
 
                         End If
-                    Case ProjectStore.ProjectStoreState.ReadOnly
+                    Case ProjectStore.ProjectStoreState.DatabaseNotWritable
                         If Not blnStartUp Then
                             MessageBox.Show("The data store " & strLocation & " is read only. " & vbCrLf & vbCrLf & _
                             "To use this data store please make sure the file is not read only. For assistance on changing file permissions please speak to your system administrator." & _
@@ -439,7 +439,7 @@ Partial Public Class frmMain
                             CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Return False
                         End If
-                    Case ProjectStore.ProjectStoreState.OK
+                    Case ProjectStore.ProjectStoreState.DatabaseUpToDate
                         blnDBReady = True
                         Exit Do
                     Case Else

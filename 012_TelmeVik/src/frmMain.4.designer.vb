@@ -1186,7 +1186,7 @@ Partial Class frmMain
         Me.UcJobExplorer1.BackColor = System.Drawing.Color.FromArgb(CType(CType(153, Byte), Integer), CType(CType(153, Byte), Integer), CType(CType(153, Byte), Integer))
         Me.UcJobExplorer1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.UcJobExplorer1.ForeColor = System.Drawing.Color.Black
-        Me.UcJobExplorer1.JobType = CAFProjectStore.ProjectStore.JobType.ALL
+        Me.UcJobExplorer1.JobType = CAFProjectStore.ProjectStore.JobType.Normal
         Me.UcJobExplorer1.Location = New System.Drawing.Point(0, 0)
         Me.UcJobExplorer1.Name = "UcJobExplorer1"
         Me.UcJobExplorer1.Size = New System.Drawing.Size(475, 116)

@@ -72,7 +72,7 @@ Partial Public Class frmMain
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & " and " _
                             & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
 
                         ' The selected form is deleted first, while strFormRef still holds its own
@@ -104,7 +104,7 @@ Partial Public Class frmMain
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                         ' Same order as the three-form branch: the selected form goes first, then
                         ' its retention statement is looked up by the shared number.
@@ -127,7 +127,7 @@ Partial Public Class frmMain
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & " and " _
                             & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
 
                         UcActiveJob1.SelectForm(strFormRef)
@@ -148,7 +148,7 @@ Partial Public Class frmMain
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
 
                         UcActiveJob1.SelectForm(strFormRef)
@@ -170,7 +170,7 @@ Partial Public Class frmMain
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & " and " _
                             & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
 
                         UcActiveJob1.SelectForm(strFormRef)
@@ -191,7 +191,7 @@ Partial Public Class frmMain
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
 
                         UcActiveJob1.SelectForm(strFormRef)
@@ -213,7 +213,7 @@ Partial Public Class frmMain
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & " and " _
                             & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
 
                         UcActiveJob1.SelectForm(strFormRef)
@@ -234,7 +234,7 @@ Partial Public Class frmMain
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
 
                         UcActiveJob1.SelectForm(strFormRef)
@@ -254,7 +254,7 @@ Partial Public Class frmMain
                         & strJobTitle & "?" & vbCrLf _
                         & "This will also delete the associated " _
                         & STR_FORMNAME_STATEMENT_OF_DEDUCTIONS_GENERIC & ".", _
-                        modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
 
                     ' The selected form is deleted before strFormRef is reused for the deductions
@@ -278,7 +278,7 @@ Partial Public Class frmMain
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE & " and " _
                             & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
@@ -299,7 +299,7 @@ Partial Public Class frmMain
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                                 = Windows.Forms.DialogResult.Yes Then
 
                         ' This path selects by form code and number instead of by ref. strFormRef
@@ -324,7 +324,7 @@ Partial Public Class frmMain
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & " and " _
                             & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
@@ -343,7 +343,7 @@ Partial Public Class frmMain
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                                 = Windows.Forms.DialogResult.Yes Then
 
                         ' Selects by code and number; the delete below still uses the selected
@@ -367,7 +367,7 @@ Partial Public Class frmMain
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & " and " _
                             & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
@@ -386,7 +386,7 @@ Partial Public Class frmMain
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                                 = Windows.Forms.DialogResult.Yes Then
 
                         UcActiveJob1.SelectForm(strFormCode, intFormNumber)
@@ -408,7 +408,7 @@ Partial Public Class frmMain
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & " and " _
                             & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
@@ -427,7 +427,7 @@ Partial Public Class frmMain
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                                 = Windows.Forms.DialogResult.Yes Then
 
                         UcActiveJob1.SelectForm(strFormCode, intFormNumber)
@@ -448,7 +448,7 @@ Partial Public Class frmMain
                         & strJobTitle & "?" & vbCrLf _
                         & "This will also delete the associated " _
                         & STR_FORMNAME_STAGE_PAYMENT_CERTIFICATE_GENERIC & ".", _
-                        modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                     ' Selects by code and number; strFormRef is only replaced after the selected
                     ' form has been deleted.
@@ -471,7 +471,7 @@ Partial Public Class frmMain
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE & " and " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                         ' The selected reimbursement statement goes first, then the retention
                         ' statement, then the interim certificate, all with the same number.
@@ -497,7 +497,7 @@ Partial Public Class frmMain
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & " and " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
@@ -521,7 +521,7 @@ Partial Public Class frmMain
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & " and " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
@@ -545,7 +545,7 @@ Partial Public Class frmMain
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & " and " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
@@ -569,7 +569,7 @@ Partial Public Class frmMain
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & " and " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
@@ -593,7 +593,7 @@ Partial Public Class frmMain
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & " and " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
@@ -616,7 +616,7 @@ Partial Public Class frmMain
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_RECORD_OF_REIMBURSEMENT & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
 
                         ' Selects by code and number. The selected form's ref, captured at the
@@ -646,7 +646,7 @@ Partial Public Class frmMain
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_RECORD_OF_REIMBURSEMENT & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
 
                         UcActiveJob1.SelectForm(strFormCode, intFormNumber)
@@ -672,7 +672,7 @@ Partial Public Class frmMain
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_RECORD_OF_REIMBURSEMENT & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
 
                         UcActiveJob1.SelectForm(strFormCode, intFormNumber)
@@ -698,7 +698,7 @@ Partial Public Class frmMain
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
 
                         UcActiveJob1.SelectForm(strFormCode, intFormNumber)
@@ -723,7 +723,7 @@ Partial Public Class frmMain
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
 
                         UcActiveJob1.SelectForm(strFormCode, intFormNumber)
@@ -749,7 +749,7 @@ Partial Public Class frmMain
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_PAYMENT & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
@@ -769,7 +769,7 @@ Partial Public Class frmMain
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
@@ -791,7 +791,7 @@ Partial Public Class frmMain
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
@@ -814,7 +814,7 @@ Partial Public Class frmMain
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & " and " _
                             & STR_FORMNAME_RECORD_OF_REIMBURSEMENT & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                         ' Order is the selected payment, then the retention statement, then the
                         ' reimbursement record, all with the same number.
@@ -835,7 +835,7 @@ Partial Public Class frmMain
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
 
                         UcActiveJob1.SelectForm(strFormRef)
@@ -857,7 +857,7 @@ Partial Public Class frmMain
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & " and " _
                             & STR_FORMNAME_RECORD_OF_REIMBURSEMENT & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
@@ -876,7 +876,7 @@ Partial Public Class frmMain
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
@@ -897,7 +897,7 @@ Partial Public Class frmMain
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_PAYMENT & " and " _
                             & STR_FORMNAME_RECORD_OF_REIMBURSEMENT & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
@@ -916,7 +916,7 @@ Partial Public Class frmMain
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_PAYMENT & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                                 = Windows.Forms.DialogResult.Yes Then
 
                         ' Selects by code and number; strFormRef still refers to the selected
@@ -941,7 +941,7 @@ Partial Public Class frmMain
                             & "This will also delete the associated " _
                             & STR_FORMNAME_PAYMENT_NOTICE & " and " _
                             & STR_FORMNAME_RECORD_OF_REIMBURSEMENT & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
@@ -960,7 +960,7 @@ Partial Public Class frmMain
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_PAYMENT_NOTICE & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                         ' Selects by code and number; strFormRef still refers to the selected
                         ' retention statement for this delete.
@@ -984,7 +984,7 @@ Partial Public Class frmMain
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_PAYMENT & " and " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
@@ -1011,7 +1011,7 @@ Partial Public Class frmMain
                             & "This will also delete the associated " _
                             & STR_FORMNAME_PAYMENT_NOTICE & " and " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
@@ -1036,7 +1036,7 @@ Partial Public Class frmMain
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
@@ -1058,7 +1058,7 @@ Partial Public Class frmMain
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
@@ -1081,7 +1081,7 @@ Partial Public Class frmMain
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & " and " _
                             & STR_FORMNAME_RECORD_OF_REIMBURSEMENT & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
@@ -1100,7 +1100,7 @@ Partial Public Class frmMain
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
@@ -1121,7 +1121,7 @@ Partial Public Class frmMain
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_PAYMENT & " and " _
                             & STR_FORMNAME_RECORD_OF_REIMBURSEMENT & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
@@ -1140,7 +1140,7 @@ Partial Public Class frmMain
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_PAYMENT & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
 
                         ' Selects by code and number; strFormRef still refers to the selected
@@ -1165,7 +1165,7 @@ Partial Public Class frmMain
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_PAYMENT & " and " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & ".", _
-                            modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                            CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
@@ -1188,7 +1188,7 @@ Partial Public Class frmMain
             Case Else
                 If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
                         & strJobTitle & "?", _
-                        modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
+                        CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
                     ' Unlike the package paths, no SelectForm call comes before this delete.
                     DeleteCAF(strFormRef)

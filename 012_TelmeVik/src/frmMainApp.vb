@@ -137,7 +137,7 @@ Partial Public Class frmMain
             objContract.GetIssuer.AddIsCA(New Altova.Types.SchemaBoolean(ProjectStore.GlobalIssuer.GetIsCA.Value))
             ' initially set the issuer role as Employer
             If ProjectStore.GlobalIssuer.HasIssuerRole Then
-                objContract.GetIssuer.AddIssuerRole(New Altova.Types.SchemaString(ProjectStore.GlobalIssuer.GetIssuerRole))
+                objContract.GetIssuer.AddIssuerRole(New Altova.Types.SchemaString(ProjectStore.GlobalIssuer.GetIssuerRole.Value))
             Else
                 ' not sure when null issuer role will occur, in case occur set it as employer
                 objContract.GetIssuer.AddIssuerRole(New Altova.Types.SchemaString(STR_ROLENAME_EMPLOYER_AGENT))
@@ -401,7 +401,7 @@ Partial Public Class frmMain
                 .JobType = CAFProjectStore.ProjectStore.JobType.Demo
                 .Clear()
                 'will set focus project store to demo jobs
-                .set_ProjectStore(False, ProjectStore)
+                .ProjectStore(False) = ProjectStore
                 'set title
                 .setTitle("Job Explorer (Demo Jobs)")
             End With
@@ -448,10 +448,10 @@ Partial Public Class frmMain
             UcJobExplorer1.ShowingJobType = g_intShowingJobsType
 
             With UcJobExplorer1
-                .JobType = CAFProjectStore.ProjectStore.JobType.Job
+                .JobType = CAFProjectStore.ProjectStore.JobType.Normal
                 .Clear()
                 'will set focus project store to real jobs
-                .set_ProjectStore(False, ProjectStore)
+                .ProjectStore(False) = ProjectStore
                 'set title
                 .setTitle("Job Explorer (Demo Jobs)")
             End With
@@ -498,7 +498,7 @@ Partial Public Class frmMain
                 .Clear()
                 'set type
                 .JobType = CAFProjectStore.ProjectStore.JobType.Archive
-                .set_ProjectStore(True, ProjectStore)
+                .ProjectStore(True) = ProjectStore
                 .setTitle("Job Explorer (Archived Jobs)")
             End With
 

@@ -2,6 +2,42 @@ Option Compare Text
 Imports System.Drawing.Text
 Public Class frmSplashScreen
 
+    ' The start-up messages and the program's version, under the picture.
+    Private ReadOnly lblMessage As New Label
+    Private m_strVersion As String = ""
+    Private ReadOnly m_objListener As QUAVOVEXSpecificationWPFLibrary.SplashScreen.ISplashScreenListener
+
+    ''' <summary>
+    ''' Made on the splash thread by SplashScreenManager; the window handle is made here, so the
+    ''' manager can Invoke on the window from the first moment it holds it.
+    ''' </summary>
+    Public Sub New(ByVal objListener As QUAVOVEXSpecificationWPFLibrary.SplashScreen.ISplashScreenListener)
+        InitializeComponent()
+        m_objListener = objListener
+        lblMessage.Dock = DockStyle.Bottom
+        lblMessage.Height = 20
+        lblMessage.ForeColor = System.Drawing.Color.Gainsboro
+        lblMessage.BackColor = Me.BackColor
+        lblMessage.TextAlign = ContentAlignment.MiddleLeft
+        Me.Controls.Add(lblMessage)
+        Me.CreateHandle()
+    End Sub
+
+    Public Sub SetApplicationInfo(ByVal objInfo As Microsoft.VisualBasic.ApplicationServices.AssemblyInfo)
+        m_strVersion = "Version " & objInfo.Version.ToString & "   "
+    End Sub
+
+    ''' <summary>
+    ''' Shows a start-up message; called from any thread, it runs on the splash thread.
+    ''' </summary>
+    Public Sub ShowMessage(ByVal strMessage As String)
+        If Me.InvokeRequired Then
+            Me.Invoke(New Action(Of String)(AddressOf ShowMessage), strMessage)
+        Else
+            lblMessage.Text = m_strVersion & strMessage
+        End If
+    End Sub
+
     Protected Overrides Sub OnPaintBackground(ByVal e As System.Windows.Forms.PaintEventArgs)
         Dim g As Graphics = e.Graphics
         Dim myImage As Bitmap = My.Resources.SplashScreen
