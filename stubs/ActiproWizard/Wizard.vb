@@ -3,7 +3,7 @@
 ' image), the pages, and Back / Next / Finish / Cancel buttons. Next and Back raise the page's event
 ' and move only when it is not cancelled; a page's Load is raised the first time it is shown; Finish
 ' raises the page's FinishButtonClick and leaves closing to it; Cancel raises the page's
-' CancelButtonClick and then closes the form with DialogResult Cancel.
+' CancelButtonClick and then closes the form with DialogResult Cancel. A page may force Back or Next on or off.
 Imports System.Drawing
 Imports System.Windows.Forms
 
@@ -39,6 +39,31 @@ Namespace ActiproSoftware.Wizard
         Public Property PageDescription As String = ""
         Public Property BackButtonVisible As Boolean = True
         Public Property FinishButtonEnabled As WizardButtonEnabledDefault = WizardButtonEnabledDefault.Default
+        Private m_enBackEnabled As WizardButtonEnabledDefault = WizardButtonEnabledDefault.Default
+        Private m_enNextEnabled As WizardButtonEnabledDefault = WizardButtonEnabledDefault.Default
+
+        ' Default: Back enabled after the first page, Next before the last; True/False force it.
+        Public Property BackButtonEnabled As WizardButtonEnabledDefault
+            Get
+                Return m_enBackEnabled
+            End Get
+            Set(ByVal value As WizardButtonEnabledDefault)
+                m_enBackEnabled = value
+                Dim w As Wizard = TryCast(Parent, Wizard)
+                If w IsNot Nothing Then w.UpdateChrome()
+            End Set
+        End Property
+
+        Public Property NextButtonEnabled As WizardButtonEnabledDefault
+            Get
+                Return m_enNextEnabled
+            End Get
+            Set(ByVal value As WizardButtonEnabledDefault)
+                m_enNextEnabled = value
+                Dim w As Wizard = TryCast(Parent, Wizard)
+                If w IsNot Nothing Then w.UpdateChrome()
+            End Set
+        End Property
 
         Public Shadows Event Load As EventHandler
         Public Event NextButtonClick(ByVal sender As Object, ByVal e As WizardPageCancelEventArgs)
@@ -222,6 +247,60 @@ Namespace ActiproSoftware.Wizard
             End Set
         End Property
 
+        Public Property BackButtonBackColor As Color
+            Get
+                Return m_back.BackColor
+            End Get
+            Set(ByVal value As Color)
+                m_back.BackColor = value
+            End Set
+        End Property
+
+        Public Property NextButtonBackColor As Color
+            Get
+                Return m_next.BackColor
+            End Get
+            Set(ByVal value As Color)
+                m_next.BackColor = value
+            End Set
+        End Property
+
+        Public Property FinishButtonBackColor As Color
+            Get
+                Return m_finish.BackColor
+            End Get
+            Set(ByVal value As Color)
+                m_finish.BackColor = value
+            End Set
+        End Property
+
+        Public Property CancelButtonBackColor As Color
+            Get
+                Return m_cancel.BackColor
+            End Get
+            Set(ByVal value As Color)
+                m_cancel.BackColor = value
+            End Set
+        End Property
+
+        Public Property PageCaptionColor As Color
+            Get
+                Return m_caption.ForeColor
+            End Get
+            Set(ByVal value As Color)
+                m_caption.ForeColor = value
+            End Set
+        End Property
+
+        Public Property PageDescriptionColor As Color
+            Get
+                Return m_description.ForeColor
+            End Get
+            Set(ByVal value As Color)
+                m_description.ForeColor = value
+            End Set
+        End Property
+
         Public ReadOnly Property SelectedPage As WizardPage
             Get
                 If m_selected < 0 OrElse m_selected >= m_pages.Count Then Return Nothing
@@ -260,15 +339,15 @@ Namespace ActiproSoftware.Wizard
             UpdateChrome()
         End Sub
 
-        Private Sub UpdateChrome()
+        Friend Sub UpdateChrome()
             Dim page As WizardPage = SelectedPage
             If page Is Nothing Then Return
             m_caption.Text = page.PageCaption
             m_description.Text = page.PageDescription
             Dim last As Boolean = (m_selected = m_pages.Count - 1)
             m_back.Visible = page.BackButtonVisible
-            m_back.Enabled = m_selected > 0
-            m_next.Enabled = Not last
+            m_back.Enabled = If(page.BackButtonEnabled = WizardButtonEnabledDefault.Default, m_selected > 0, page.BackButtonEnabled = WizardButtonEnabledDefault.True)
+            m_next.Enabled = If(page.NextButtonEnabled = WizardButtonEnabledDefault.Default, Not last, page.NextButtonEnabled = WizardButtonEnabledDefault.True)
             m_finish.Enabled = (page.FinishButtonEnabled = WizardButtonEnabledDefault.True) OrElse
                 (last AndAlso page.FinishButtonEnabled = WizardButtonEnabledDefault.Default)
         End Sub

@@ -33,6 +33,7 @@ Namespace VistaStyle
         Inherits Control
         Private m_value As Integer
         Private m_max As Integer = 100
+        Private m_min As Integer
 
         Public Property StartColor As Color = Color.LimeGreen
         Public Property EndColor As Color = Color.LimeGreen
@@ -47,7 +48,17 @@ Namespace VistaStyle
                 Return m_max
             End Get
             Set(value As Integer)
-                m_max = Math.Max(1, value)
+                m_max = Math.Max(m_min + 1, value)
+                Invalidate()
+            End Set
+        End Property
+
+        Public Property MinValue As Integer
+            Get
+                Return m_min
+            End Get
+            Set(value As Integer)
+                m_min = Math.Min(value, m_max - 1)
                 Invalidate()
             End Set
         End Property
@@ -57,7 +68,7 @@ Namespace VistaStyle
                 Return m_value
             End Get
             Set(value As Integer)
-                m_value = Math.Max(0, Math.Min(m_max, value))
+                m_value = Math.Max(m_min, Math.Min(m_max, value))
                 Invalidate()
             End Set
         End Property
@@ -66,7 +77,7 @@ Namespace VistaStyle
             MyBase.OnPaint(e)
             Dim inner = New Rectangle(Padding.Left, Padding.Top, Math.Max(1, Width - Padding.Horizontal), Math.Max(1, Height - Padding.Vertical))
             e.Graphics.DrawRectangle(Pens.Gray, inner.X, inner.Y, inner.Width - 1, inner.Height - 1)
-            Dim w = CInt(inner.Width * CDbl(m_value) / m_max)
+            Dim w = CInt(inner.Width * CDbl(m_value - m_min) / (m_max - m_min))
             If w > 0 Then
                 Using b As New LinearGradientBrush(inner, StartColor, EndColor, LinearGradientMode.Horizontal)
                     e.Graphics.FillRectangle(b, inner.X, inner.Y, w, inner.Height)
