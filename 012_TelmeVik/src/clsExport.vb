@@ -160,7 +160,7 @@ Public Class clsExport
                     'Update the metadata attributes using the new data from the event. Do not validate the XML against the schema
                     'Don't update the data because this had already been done to the JobData.xml manually.
                     'needs CA_XMLForm, strXMLOutputFileName_JOB_DATA, _tmpFilePath
-                    If Not objCAMetadataCompiler.AssignMetadataToForm(xmlFormRef, strXMLOutputFileName_JOB_DATA, _tmpFilePath, Nothing) Then
+                    If Not objCAMetadataCompiler.AssignMetadataToForm(xmlFormRef, strXMLOutputFileName_JOB_DATA, _tmpFilePath, objDdd:=Nothing) Then
                         ' A metadata failure only warns; the exported file is kept.
                         MessageBox.Show("Writing the metadata into the PDF was unsuccessful." & vbNewLine, ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                     End If

@@ -244,7 +244,7 @@ Public Class frmAICostTracking
         Dim row As Xceed.Grid.DataRow
         row = Me.GridControl1.CurrentRow
         ' A PictureRow leaves both values at "", so the later selection matches no item.
-        If Not TypeOf row Is PictureRow Then
+        If Not TypeOf row Is CAFgenNavigator.PictureRow Then
             strFormRef = CStr(CType(row, Xceed.Grid.CellRow).Cells("FormRef").Value)
             strItemNumber = CStr(CType(row, Xceed.Grid.CellRow).Cells("Number").Value)
         End If
@@ -366,7 +366,7 @@ Public Class frmAICostTracking
 
     Private Sub frmAICostTracking_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Just to ensure we have a template row ;)
-        GridControl1.DataRowTemplate = New PictureRow()
+        GridControl1.DataRowTemplate = New CAFgenNavigator.PictureRow()
         'Load theme
         loadTheme()
 

@@ -75,6 +75,9 @@ Partial Public Class frmMain
             m_objLicMan.IsWarningCheckBoxTicked = ReadValuesFromRegistryForLicenceWarningCheckbox()
             g_blnNearlyEndOfLicenceWarningCheckbox = m_objLicMan.IsWarningCheckBoxTicked
             'get the TelmeVik licence token from the Licence Store
+            ' The store names a licence by product and service level (ProductID & ServiceLevel).
+            SetServiceLevel()
+            m_strLicTokenName = "ContractAdministrator" & GetSoftwareProductString().Substring(CAFgenConsts.modPublicValues.ProductName.Length)
             Dim objLicToken As clsLicenceToken = m_objLicMan.RequestLicenceToken(m_strLicTokenName, False)
             ' A missing token, a token for another product, or any exception all end with False.
             ' With no token or an exception this comes from the function's default return value.
@@ -159,7 +162,7 @@ Partial Public Class frmMain
 
     Private Sub SetServiceLevel()
         ' The service level is always set to fully licensed here.
-        Dim ProductServiceLvl As ServiceLevel = ServiceLevel.FullyLicensed
+        Dim ProductServiceLvl As ServiceLevel = ServiceLevel.DeLuxe
         ' Set the services level
         ProductServiceLevel = ProductServiceLvl
     End Sub
