@@ -1,13 +1,8 @@
 Option Compare Text
 
 Imports SynoNia
-Imports SynoNia.modSynoNia
-Imports CAFgenXML.modCAFgenXML
 Imports CAFgenConsts.modPublicValues
-Imports CAFgenConsts.modPublicConsts
-Imports CaltaDor.modCaltaDor
 Imports ZentaLio
-Imports ZentaLio.modPublic
 Imports ZentaLio.modPublicValues
 
 ''' <summary>

@@ -3,19 +3,14 @@ Option Explicit On
 
 Imports CaltaDor
 Imports Altova.Types
-Imports TelmeVik.clsMenuSet
-Imports CAFgenData.clsIssuerData
 Imports CAFgenConsts
 Imports CAFgenConsts.modPublicValues
 Imports CAFProjectStore.ProjectStore
-Imports CAFgenData.clsDataSource
-Imports CAFgenData.clsJobData
 Imports CAFgenNavigator.ucJobExplorer
 Imports CAFgenNavigator.ucActiveJob
 Imports System.Net.Mail
 Imports CAFgenNavigator.ucActiveJobExplorer
 Imports TelmeVik.clsMenuItem
-Imports NBSSpecificationWPFLibrary.FrmMultiSelectCompany
 Imports CAFgenEditor
 Imports CAFgenNavigator
 Imports Microsoft.Win32

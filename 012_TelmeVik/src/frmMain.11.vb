@@ -5,12 +5,9 @@ Option Explicit On
 Imports System.Threading
 Imports Microsoft.Win32
 Imports System.Data
-Imports CAFgenConsts.modPublicMethods
 Imports CAFgenConsts.modPublicValues
-Imports CAFgenConsts.modStringsD
 Imports CAFProjectStore
 Imports CAFgenNavigator.clsBuilderView
-Imports CAFgenNavigator.modNavigatorMethods
 
 Imports CAFgenEditor
 Imports CAFgenConsts

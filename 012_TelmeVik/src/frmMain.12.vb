@@ -6,7 +6,6 @@ Imports CaltaDor
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents mnuViewGuidanceQUAVOVEXGuidance2 As System.Windows.Forms.ToolStripMenuItem
 
     'these are private to Main and should not be accessible throughout the entire thing
 
@@ -650,7 +649,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub mnuViewGuidanceQUAVOVEXGuidance2_Click(sender As Object, e As EventArgs) Handles mnuViewGuidanceQUAVOVEXGuidance2.Click
+    Private Sub mnuViewGuidanceQUAVOVEXGuidance2_Click(sender As Object, e As EventArgs) Handles mnuViewGuidanceNBSGuidance2.Click
 
         If pnlGuidanceView.Width = 0 Then
             ' A zero width means the panel is collapsed, so the menu item expands it. Any other
@@ -674,13 +673,13 @@ Partial Public Class frmMain
                 tmrCollapseRight.Enabled = True
                 spltGuidanceViewSizer.Arrow = "ln"
                 spltGuidanceViewSizer.Refresh()
-                mnuViewGuidanceQUAVOVEXGuidance2.Checked = False
+                mnuViewGuidanceNBSGuidance2.Checked = False
             Else
                 If Me.pnlGuidanceView.Width = 0 Then
                     Me.pnlRightSlug.Visible = True
                     spltGuidanceViewSizer.Arrow = "ln"
                     spltGuidanceViewSizer.Refresh()
-                    mnuViewGuidanceQUAVOVEXGuidance2.Checked = False
+                    mnuViewGuidanceNBSGuidance2.Checked = False
                 Else
                     '26/05/2009 bug 4666
                     If pnlGuidanceView.Width >= 35 Then
@@ -689,7 +688,7 @@ Partial Public Class frmMain
                         Me.pnlRightSlug.Visible = False
                         spltGuidanceViewSizer.Arrow = "rn"
                         spltGuidanceViewSizer.Refresh()
-                        mnuViewGuidanceQUAVOVEXGuidance2.Checked = True
+                        mnuViewGuidanceNBSGuidance2.Checked = True
                     End If
                 End If
             End If

@@ -5,16 +5,12 @@ Imports System.Runtime.InteropServices
 Imports System.Management
 Imports System.ComponentModel
 Imports MetadataMaker
-Imports ZentaLio.Guidance
-Imports TelmeVik.clsPriceMatrices
-Imports SPELLICANLib
 Imports CAFgenConsts
 Imports CaltaDor
 Imports CAFgenEditor
 Imports CAFgenNavigator
 Imports CAFProjectStore
 Imports System.IO.Path
-Imports System.Windows.Controls
 Imports SynoNia
 
 Partial Public Class frmMain
@@ -27,7 +23,7 @@ Partial Public Class frmMain
     ''' The start page sends commands by setting its document title, and this handler reads the
     ''' title as the command name.
     ''' </summary>
-    Private Sub wbStartup_TitleChange(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles wbStartup.DocumentTitleChanged
+    Private Sub wbStartup_TitleChange(ByVal sender As Object, ByVal e As System.EventArgs) Handles wbStartup.DocumentTitleChanged
 
         Dim strQuery As String
         strQuery = wbStartup.Document.Title

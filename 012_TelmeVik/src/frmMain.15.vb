@@ -9,9 +9,7 @@ Imports CaltaDor
 Imports CAFProjectStore.ProjectStore
 Imports CAFgenData.clsDatabaseConnection
 Imports CAFgenData.modDatabase
-Imports CAFgenConsts.modNavPane
 Imports CAFgenConsts.modPublicValues
-Imports CAFgenConsts.modSortOrder
 Imports System.IO
 Imports System.Drawing.Image
 Imports System.ComponentModel
@@ -20,7 +18,6 @@ Imports StatementOfRetentionType = CaltaDor.StatementOfRetentionType
 Imports SynoNia
 Imports CAFgenConsts
 Imports CAFgenConsts.modPublicValues.FormType
-Imports NBSSpecificationWPFLibrary
 
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form

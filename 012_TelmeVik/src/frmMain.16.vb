@@ -2,18 +2,13 @@ Option Compare Text
 Option Strict Off
 Option Explicit On
 Imports System.Reflection
-Imports CAFExceptionHandler
-Imports QUAVOVEX.Events
 Imports CAFgenConsts.modPublicValues
 Imports CAFgenConsts
 Imports CAFgenNavigator
 Imports CAFgenEditor
 Imports SynoNia
 Imports CaltaDor
-Imports ActiveReports
 Imports CAFgenData
-Imports SynoNia.frmDocuSign
-Imports CAFDocuSignSet
 
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form

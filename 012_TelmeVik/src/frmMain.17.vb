@@ -4,7 +4,6 @@ Imports System.Resources
 
 Imports CAFgenConsts
 Imports CAFgenConsts.modPublicValues
-Imports CAFgenConsts.modProjectStore
 Imports CAFgenNavigator
 Imports CaltaDor
 

@@ -44,7 +44,7 @@ Partial Public Class frmMain
         'ADD A ROW
         Me.dgvJobs.Rows.Add()
         ''GET LAST ROW
-        Dim RowNumber As Integer = Me.dgvJobs.Rows.GetLastRow(DataGridViewElementStates.None)
+        Dim RowNumber As Integer = Me.dgvJobs.Rows.Count - 1
         ' Row 0 is always "All jobs" and row 1 "Create job". imlJobs must hold at least two
         ' images, and columns 0 to 2 must be image, text and arrow.
         Me.dgvJobs.Rows(RowNumber).Cells(0).Value = Me.imlJobs.Images(0)
@@ -55,7 +55,7 @@ Partial Public Class frmMain
         ''ADD A ROW
         Me.dgvJobs.Rows.Add()
         ''GET LAST ROW
-        RowNumber = Me.dgvJobs.Rows.GetLastRow(DataGridViewElementStates.None)
+        RowNumber = Me.dgvJobs.Rows.Count - 1
         Me.dgvJobs.Rows(RowNumber).Cells(0).Value = Me.imlJobs.Images(1)
         Me.dgvJobs.Rows(RowNumber).Cells(1).Value = "Create job"
         Me.dgvJobs.Rows(RowNumber).Cells(2).Value = NoArrow

@@ -1,11 +1,7 @@
 Option Compare Text
 Imports System.Drawing.Imaging
-Imports CAFCore
 Imports CAFgenNavigator
-Imports CAFgenNavigator.Components
 Imports CAFProjectStore
-Imports NBSSpecificationWPFLibrary.Components
-Imports NBSSpecificationWPFLibrary
 Imports System.Windows.Markup
 Imports CaltaDor
 Imports CAFgenEditor
@@ -357,7 +353,7 @@ Partial Public Class frmMain
 
             ' With the None filter, GetLastRow returns the last row whatever its state, which is
             ' the row just added.
-            lngRow = dgvJobs.Rows.GetLastRow(DataGridViewElementStates.None)
+            lngRow = dgvJobs.Rows.Count - 1
 
             dgvJobs.Rows(lngRow).Cells(0).Value = imlJobs.Images(1)
             dgvJobs.Rows(lngRow).Cells(1).Value = strTitle
@@ -385,7 +381,7 @@ Partial Public Class frmMain
 
                 dgvJobs.Rows.Add() 'Adds a new empty row to the grid
 
-                lngRow = dgvJobs.Rows.GetLastRow(DataGridViewElementStates.None)
+                lngRow = dgvJobs.Rows.Count - 1
 
                 dgvJobs.Rows(lngRow).Cells(0).Value = imlJobs.Images(2)
                 dgvJobs.Rows(lngRow).Cells(1).Value = "Create new job in progress"
@@ -398,7 +394,7 @@ Partial Public Class frmMain
 
                 dgvJobs.Rows.Add() 'Adds a new empty row to the grid
 
-                lngRow = dgvJobs.Rows.GetLastRow(DataGridViewElementStates.None)
+                lngRow = dgvJobs.Rows.Count - 1
 
                 dgvJobs.Rows(lngRow).Cells(0).Value = imlJobs.Images(2)
                 dgvJobs.Rows(lngRow).Cells(1).Value = "Create new demo in progress"

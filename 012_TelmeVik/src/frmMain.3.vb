@@ -5,18 +5,11 @@ Imports Microsoft.VisualBasic
 
 Imports LicenceManager_dotnet
 Imports CAFgenConsts.modPublicValues
-Imports CAFgenConsts.modNSC3Figures
-Imports CAFgenConsts.clsMultiLingualSupport
 Imports CaltaDor
 Imports CAFProjectStore
 Imports SynoNia
 Imports CAFgenNavigator
 Imports CAFgenEditor
-Imports MetadataMaker.clsMetadataMaker
-Imports MetadataMaker.modCAFMetadata
-Imports ZentaLio.clsBasicGuidancePublicMethods
-Imports MatchFormat
-Imports DataListView.clsFilterSortData
 #End Region
 
 Partial Public Class frmMain

@@ -6,7 +6,6 @@ Imports CAFgenConsts.modPublicValues
 Imports System.IO
 Imports CAFProjectStore
 Imports CAFgenData
-Imports CAFgenData.dsTransferTableAdapters
 Imports SynoNia
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form

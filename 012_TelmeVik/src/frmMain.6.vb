@@ -1,11 +1,7 @@
 Option Compare Text
 
 Imports System.Web.Services
-Imports CAFgenConsts.clsGlobals
 Imports CAFgenConsts.modPublicValues
-Imports CaltaDor.PublicFunctions
-Imports TelmeVik.modProjectValues
-Imports ExceptionForm = TelmeVik.frmSimpleException
 Imports CAFgenConsts
 
 Partial Public Class frmMain

@@ -11,12 +11,10 @@ Imports DataDynamics.ActiveReports
 Imports CAFProjectStore
 
 Imports CAFgenConsts.modPublicValues
-Imports CAFgenConsts.modSystem
 Imports CaltaDor
 Imports CAFgenNavigator
 
 Imports CAFgenEditor
-Imports CAFgenEditor.modEditor
 
 Partial Public Class frmMain
     Inherits Form

@@ -1,6 +1,5 @@
 Option Compare Text
 Option Explicit On
-Imports ZentaLio.modPublicMethods
 Public Class frmStartUpHelp
     'For online support
     Public Enum QUAVOVEXOnlineSetting
