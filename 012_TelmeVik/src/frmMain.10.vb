@@ -3,19 +3,14 @@ Option Explicit On
 
 Imports CaltaDor
 Imports Altova.Types
-Imports TelmeVik.clsMenuSet
-Imports CAFgenData.clsIssuerData
 Imports CAFgenConsts
 Imports CAFgenConsts.modPublicValues
 Imports CAFProjectStore.ProjectStore
-Imports CAFgenData.clsDataSource
-Imports CAFgenData.clsJobData
 Imports CAFgenNavigator.ucJobExplorer
 Imports CAFgenNavigator.ucActiveJob
 Imports System.Net.Mail
 Imports CAFgenNavigator.ucActiveJobExplorer
 Imports TelmeVik.clsMenuItem
-Imports NBSSpecificationWPFLibrary.FrmMultiSelectCompany
 Imports CAFgenEditor
 Imports CAFgenNavigator
 Imports Microsoft.Win32
@@ -508,7 +503,7 @@ Partial Public Class frmMain
 
         Dim frmChangeDataSource As New frmChangeDataSource
         frmChangeDataSource.DataSourceLocation = DataSourceLocation
-        frmChangeDataSource.NBSAddressBookLocation = g_strNBSAddressBookLocation
+        frmChangeDataSource.NBSAddressBookLocation = g_strQUAVOVEXAddressBookLocation
 
         If frmChangeDataSource.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' The comparison follows Option Compare Text, so a new location that differs only in
@@ -517,8 +512,8 @@ Partial Public Class frmMain
                 ChangeDataSource(frmChangeDataSource.DataSourceLocation)
             End If
 
-            If g_strNBSAddressBookLocation <> frmChangeDataSource.NBSAddressBookLocation Then
-                g_strNBSAddressBookLocation = frmChangeDataSource.NBSAddressBookLocation
+            If g_strQUAVOVEXAddressBookLocation <> frmChangeDataSource.NBSAddressBookLocation Then
+                g_strQUAVOVEXAddressBookLocation = frmChangeDataSource.NBSAddressBookLocation
 
                 'update contacts here!
                 MsgBox("Refresh contacts in here")

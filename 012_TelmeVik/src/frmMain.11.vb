@@ -5,12 +5,9 @@ Option Explicit On
 Imports System.Threading
 Imports Microsoft.Win32
 Imports System.Data
-Imports CAFgenConsts.modPublicMethods
 Imports CAFgenConsts.modPublicValues
-Imports CAFgenConsts.modStringsD
 Imports CAFProjectStore
 Imports CAFgenNavigator.clsBuilderView
-Imports CAFgenNavigator.modNavigatorMethods
 
 Imports CAFgenEditor
 Imports CAFgenConsts
@@ -41,7 +38,7 @@ Partial Public Class frmMain
 
         If m_objActiveProject Is Nothing Then
 
-            m_objActiveProject = ProjectStore.CheckOutProject(m_strSelectedJobID, modPublicValues.GetCurrentUser(), modPublicValues.GetMachineID)
+            m_objActiveProject = ProjectStore.CheckOutProject(m_strSelectedJobID, CAFgenConsts.modPublicValues.GetCurrentUser(), CAFgenConsts.modPublicValues.GetMachineID)
 
             If Not m_objActiveProject Is Nothing Then
 
@@ -593,19 +590,19 @@ Partial Public Class frmMain
         ShowCostTracking()
     End Sub
     Private Sub mnuJobJobInstructionsReport2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuJobJobInstructionsReport2.Click
-        RunReport(FormType.JobInstructionReport, Nothing, False, False, False, False, False, False)
+        RunReport(CAFgenConsts.modPublicValues.FormType.JobInstructionReport, Nothing, False, False, False, False, False, False)
     End Sub
 
     Private Sub mnuJobJobActivityReport2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuJobJobActivityReport2.Click
-        RunReport(FormType.JobActivityReport, Nothing, False, False, False, False, False, False)
+        RunReport(CAFgenConsts.modPublicValues.FormType.JobActivityReport, Nothing, False, False, False, False, False, False)
     End Sub
 
     Private Sub mnuJobJobValuationReport2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuJobJobValuationReport2.Click
-        RunReport(FormType.JobValuationReport, Nothing, False, False, False, False, False, False)
+        RunReport(CAFgenConsts.modPublicValues.FormType.JobValuationReport, Nothing, False, False, False, False, False, False)
     End Sub
 
     Private Sub mnuJobJobFinancialReport2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuJobJobFinancialStatement2.Click
-        RunReport(FormType.JobFinancialStatement, Nothing, False, False, False, False, False, False)
+        RunReport(CAFgenConsts.modPublicValues.FormType.JobFinancialStatement, Nothing, False, False, False, False, False, False)
     End Sub
 
     Private Sub mnuJobJobCostTrackingReport2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuJobJobCostTrackingReport2.Click
@@ -739,7 +736,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub mnuHelpFeedback2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpFeedback2.Click
-        LaunchExternalApp("mailto:" & modPublicValues.FeedbackEmailAddress)
+        LaunchExternalApp("mailto:" & CAFgenConsts.modPublicValues.FeedbackEmailAddress)
     End Sub
 
     Private Sub mnuHelpAbout2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpAbout2.Click
@@ -762,7 +759,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub mnuJobOpenForm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        OpenFormEditor(UcActiveJob1.SelectedJobID, CType(UcActiveJob1.SelectedTypeOfForm, modPublicValues.FormType), UcActiveJob1.SelectedFormNo)
+        OpenFormEditor(UcActiveJob1.SelectedJobID, CType(UcActiveJob1.SelectedTypeOfForm, CAFgenConsts.modPublicValues.FormType), UcActiveJob1.SelectedFormNo)
     End Sub
 
     Private Sub mnuJobCloseForm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -47,7 +47,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Function InsertInterimCertificate(ByVal objNavWrapper As CAFgenNavigator.clsNavWrapper, ByVal enuInterimType As InterimType)
         With objNavWrapper
-            If enuInterimType = InterimType.InterimCertificateJCT98 Then
+            If enuInterimType = InterimType.InterimCertificateJCT Then
                 .FormCode = STR_FORMCODE_INTERIM_CERTIFICATE_JCT98
                 .FormTitle = STR_FORMNAME_INTERIM_CERTIFICATE
             ElseIf enuInterimType = InterimType.StagePaymentCertificateGeneric Then
@@ -92,27 +92,27 @@ Partial Public Class frmMain
     ''' active contract. A value not listed leaves the wrapper's existing code and title.
     ''' </summary>
     Private Function InsertStatementOfRetention(ByVal objNavWrapper As CAFgenNavigator.clsNavWrapper, ByVal enuRetentionType As RetentionType) As StatementOfRetentionType
-        If enuRetentionType = RetentionType.StatementOfRetentionJCT98 Then
+        If enuRetentionType = RetentionType.StatementOfRetentionJCT Then
             objNavWrapper.FormCode = STR_FORMCODE_STATEMENT_OF_RETENTION_JCT98
-            objNavWrapper.FormTitle = STR_FORMNAME_STATEMENT_OF_RETENTION
+            objNavWrapper.FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_RETENTION
         ElseIf enuRetentionType = RetentionType.StatementOfDeductionsGeneric Then
             objNavWrapper.FormCode = STR_FORMCODE_STATEMENT_OF_DEDUCTIONS_GENERIC
             objNavWrapper.FormTitle = STR_FORMNAME_STATEMENT_OF_DEDUCTIONS_GENERIC
         ElseIf enuRetentionType = RetentionType.StatementOfRetentionSBC05 Then
             objNavWrapper.FormCode = STR_FORMCODE_STATEMENT_OF_RETENTION_SBC05
-            objNavWrapper.FormTitle = STR_FORMNAME_STATEMENT_OF_RETENTION
+            objNavWrapper.FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_RETENTION
         ElseIf enuRetentionType = RetentionType.StatementOfRetentionSBCSCOT05 Then
             objNavWrapper.FormCode = STR_FORMCODE_STATEMENT_OF_RETENTION_SBCSCOT05
-            objNavWrapper.FormTitle = STR_FORMNAME_STATEMENT_OF_RETENTION
+            objNavWrapper.FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_RETENTION
         ElseIf enuRetentionType = RetentionType.StatementOfRetentionDB05 Then
             objNavWrapper.FormCode = STR_FORMCODE_STATEMENT_OF_RETENTION_DB05
-            objNavWrapper.FormTitle = STR_FORMNAME_STATEMENT_OF_RETENTION
+            objNavWrapper.FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_RETENTION
         ElseIf enuRetentionType = RetentionType.StatementOfRetentionSBC16 Then
             objNavWrapper.FormCode = STR_FORMCODE_STATEMENT_OF_RETENTION_SBC16
-            objNavWrapper.FormTitle = STR_FORMNAME_STATEMENT_OF_RETENTION
+            objNavWrapper.FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_RETENTION
         ElseIf enuRetentionType = RetentionType.StatementOfRetentionDB16 Then
             objNavWrapper.FormCode = STR_FORMCODE_STATEMENT_OF_RETENTION_DB16
-            objNavWrapper.FormTitle = STR_FORMNAME_STATEMENT_OF_RETENTION
+            objNavWrapper.FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_RETENTION
         End If
 
         Return UcActiveJob1.InsertCAF(objNavWrapper, m_objActiveProject.GetContract, False)
@@ -126,39 +126,39 @@ Partial Public Class frmMain
     Private Function InsertStatementOfReimbursement(ByVal objNavWrapper As CAFgenNavigator.clsNavWrapper, ByVal enuReimbursementType As ReimbursementType) _
     As StatementOfReimbursementType
         With objNavWrapper
-            If enuReimbursementType = ReimbursementType.StatementOfReimbursementJCT98 Then
+            If enuReimbursementType = ReimbursementType.StatementOfReimbursementJCT Then
                 .FormCode = STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_JCT98
-                .FormTitle = STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
+                .FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
             ElseIf enuReimbursementType = ReimbursementType.StatementOfReimbursementSBC05 Then
                 .FormCode = STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBC05
-                .FormTitle = STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
+                .FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
             ElseIf enuReimbursementType = ReimbursementType.StatementOfReimbursementSBC16 Then
                 .FormCode = STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBC16
-                .FormTitle = STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
+                .FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
             ElseIf enuReimbursementType = ReimbursementType.StatementOfReimbursementSBCSCOT05 Then
                 .FormCode = STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBCSCOT05
-                .FormTitle = STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
+                .FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
             ElseIf enuReimbursementType = ReimbursementType.RecordOfReimbursementIFC Then
                 .FormCode = STR_FORMCODE_RECORD_OF_REIMBURSEMENT_IFC98
-                .FormTitle = STR_FORMNAME_RECORD_OF_REIMBURSEMENT
+                .FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_RECORD_OF_REIMBURSEMENT
             ElseIf enuReimbursementType = ReimbursementType.RecordOfReimbursementIC05 Then
                 .FormCode = STR_FORMCODE_RECORD_OF_REIMBURSEMENT_IC05
-                .FormTitle = STR_FORMNAME_RECORD_OF_REIMBURSEMENT
+                .FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_RECORD_OF_REIMBURSEMENT
             ElseIf enuReimbursementType = ReimbursementType.RecordOfReimbursementICD05 Then
                 .FormCode = STR_FORMCODE_RECORD_OF_REIMBURSEMENT_ICD05
-                .FormTitle = STR_FORMNAME_RECORD_OF_REIMBURSEMENT
+                .FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_RECORD_OF_REIMBURSEMENT
             ElseIf enuReimbursementType = ReimbursementType.RecordOfReimbursementIC16 Then
                 .FormCode = STR_FORMCODE_RECORD_OF_REIMBURSEMENT_IC16
-                .FormTitle = STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
+                .FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
             ElseIf enuReimbursementType = ReimbursementType.RecordOfReimbursementICD16 Then
                 .FormCode = STR_FORMCODE_RECORD_OF_REIMBURSEMENT_ICD16
-                .FormTitle = STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
+                .FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
             ElseIf enuReimbursementType = ReimbursementType.RecordOfReimbursementDB05 Then
                 .FormCode = STR_FORMCODE_RECORD_OF_REIMBURSEMENT_DB05
-                .FormTitle = STR_FORMNAME_RECORD_OF_REIMBURSEMENT
+                .FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_RECORD_OF_REIMBURSEMENT
             ElseIf enuReimbursementType = ReimbursementType.RecordOfReimbursementDB16 Then
                 .FormCode = STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_DB16
-                .FormTitle = STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
+                .FormTitle = CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
             End If
         End With
 

@@ -5,18 +5,11 @@ Imports Microsoft.VisualBasic
 
 Imports LicenceManager_dotnet
 Imports CAFgenConsts.modPublicValues
-Imports CAFgenConsts.modNSC3Figures
-Imports CAFgenConsts.clsMultiLingualSupport
 Imports CaltaDor
 Imports CAFProjectStore
 Imports SynoNia
 Imports CAFgenNavigator
 Imports CAFgenEditor
-Imports MetadataMaker.clsMetadataMaker
-Imports MetadataMaker.modCAFMetadata
-Imports ZentaLio.clsBasicGuidancePublicMethods
-Imports MatchFormat
-Imports DataListView.clsFilterSortData
 #End Region
 
 Partial Public Class frmMain
@@ -75,6 +68,9 @@ Partial Public Class frmMain
             m_objLicMan.IsWarningCheckBoxTicked = ReadValuesFromRegistryForLicenceWarningCheckbox()
             g_blnNearlyEndOfLicenceWarningCheckbox = m_objLicMan.IsWarningCheckBoxTicked
             'get the TelmeVik licence token from the Licence Store
+            ' The store names a licence by product and service level (ProductID & ServiceLevel).
+            SetServiceLevel()
+            m_strLicTokenName = "ContractAdministrator" & GetSoftwareProductString().Substring(CAFgenConsts.modPublicValues.ProductName.Length)
             Dim objLicToken As clsLicenceToken = m_objLicMan.RequestLicenceToken(m_strLicTokenName, False)
             ' A missing token, a token for another product, or any exception all end with False.
             ' With no token or an exception this comes from the function's default return value.
@@ -159,7 +155,7 @@ Partial Public Class frmMain
 
     Private Sub SetServiceLevel()
         ' The service level is always set to fully licensed here.
-        Dim ProductServiceLvl As ServiceLevel = ServiceLevel.FullyLicensed
+        Dim ProductServiceLvl As ServiceLevel = ServiceLevel.DeLuxe
         ' Set the services level
         ProductServiceLevel = ProductServiceLvl
     End Sub
@@ -313,7 +309,7 @@ Partial Public Class frmMain
                 ' appears in the read-only messages. Callers must set DataSourceLocation to the
                 ' store under test before calling.
                 Select Case ProjectStore.CheckDatabaseValidity(DataSourceLocation, strVersion)
-                    Case ProjectStore.ProjectStoreState.UpgradeRequired
+                    Case ProjectStore.ProjectStoreState.DatabaseUpgradeRequired
                         If MessageBox.Show("Your data store requires an upgrade." & vbCrLf & _
                             "In order to use the latest version of NBS Contract Administrator, we will upgrade " & _
                             "your data store now.", CAFgenConsts.modPublicValues.ProductName, _
@@ -384,7 +380,7 @@ Partial Public Class frmMain
                                 End
                             End If
                         End If
-                    Case ProjectStore.ProjectStoreState.UnsupportedVersion
+                    Case ProjectStore.ProjectStoreState.SoftwareUpdateRequired
                         If MessageBox.Show("You are currently using an outdated version of NBS Contract Administrator which is incompatible with your project data store." & vbCrLf & _
                             "It is required that you update your software to access your data store." & vbCrLf & vbCrLf & _
                             STR_SOFTWARE_SUPPORT_MESSAGE, CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information) = _
@@ -399,7 +395,7 @@ Partial Public Class frmMain
                         Else
                             Return False
                         End If
-                    Case ProjectStore.ProjectStoreState.FileNotFound
+                    Case ProjectStore.ProjectStoreState.DatabaseFileDoesNotExist
                         If Not blnStartUp Then
                             MessageBox.Show("The data store file does not exist, switching back to existing data store.", _
                                 "File not found", MessageBoxButtons.OK)
@@ -426,7 +422,7 @@ Partial Public Class frmMain
                             End If
 
                         End If
-                    Case ProjectStore.ProjectStoreState.ReadOnly
+                    Case ProjectStore.ProjectStoreState.DatabaseNotWritable
                         If Not blnStartUp Then
                             MessageBox.Show("The data store " & strLocation & " is read only. " & vbCrLf & vbCrLf & _
                             "To use this data store please make sure the file is not read only. For assistance on changing file permissions please speak to your system administrator." & _
@@ -439,7 +435,7 @@ Partial Public Class frmMain
                             CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Return False
                         End If
-                    Case ProjectStore.ProjectStoreState.OK
+                    Case ProjectStore.ProjectStoreState.DatabaseUpToDate
                         blnDBReady = True
                         Exit Do
                     Case Else
