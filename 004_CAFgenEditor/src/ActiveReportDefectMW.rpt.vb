@@ -131,7 +131,7 @@ Public Class ActiveReportDefectMW16
     Public Sub InitializeReport()
         ' The layout is loaded from an embedded resource by name, so renaming the class or
         ' namespace needs the resource name changed too.
-        LoadLayout(Me.GetType(), "CAFgenEditor.ActiveReportDefectMW16.rpx")
+        LoadLayout(Me.GetType(), "CAFgenEditor." & Me.GetType.Name & ".rpx")
         Me.PageHeader = CType(Sections("PageHeader"), DataDynamics.ActiveReports.PageHeader)
         Me.Detail = CType(Sections("Detail"), DataDynamics.ActiveReports.Detail)
         Me.PageFooter = CType(Sections("PageFooter"), DataDynamics.ActiveReports.PageFooter)

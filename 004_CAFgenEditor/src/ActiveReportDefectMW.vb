@@ -159,7 +159,7 @@ Public Class ActiveReportDefectMW
     Public Sub InitializeReport()
         ' The layout must be loaded before any section or control is looked up, because every
         ' field below comes from it.
-        Me.LoadLayout(Me.GetType, "CAFgenEditor.ActiveReportDefectMW.rpx")
+        Me.LoadLayout(Me.GetType, "CAFgenEditor." & Me.GetType.Name & ".rpx")
         Me.PageHeader = CType(Me.Sections("PageHeader"), DataDynamics.ActiveReports.PageHeader)
         Me.Detail = CType(Me.Sections("Detail"), DataDynamics.ActiveReports.Detail)
         Me.PageFooter = CType(Me.Sections("PageFooter"), DataDynamics.ActiveReports.PageFooter)

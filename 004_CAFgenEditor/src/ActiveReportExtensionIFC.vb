@@ -21,7 +21,7 @@ Public Class ActiveReportExtensionIFC
     ''' fetched.
     ''' </summary>
     <CLSCompliant(False)>
-    Public Sub New(ByVal formType As CAFgenConsts.modPublicValues.FormType, ByVal form As RevisionToCompletionDateType, ByVal contract As ContractType, ByVal ps As ProjectStore)
+    Public Sub New(ByVal formType As CAFgenConsts.modPublicValues.FormType, ByVal form As Object, ByVal contract As ContractType, ByVal ps As ProjectStore)
         MyBase.New()
         Me.InitializeReport()
         m_clsData = New clsCAFgenData(contract, ps, False)
@@ -190,7 +190,7 @@ Public Class ActiveReportExtensionIFC
     ''' when a Line sits where a TextBox is expected.
     ''' </summary>
     Public Sub InitializeReport()
-        Me.LoadLayout(Me.GetType, "CAFgenEditor.ActiveReportExtensionIFC.rpx")
+        Me.LoadLayout(Me.GetType, "CAFgenEditor." & Me.GetType.Name & ".rpx")
         ' Sections are looked up by name, so the section names in the .rpx must match these
         ' strings exactly.
         Me.PageHeader = CType(Me.Sections("PageHeader"), DataDynamics.ActiveReports.PageHeader)

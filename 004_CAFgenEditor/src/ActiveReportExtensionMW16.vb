@@ -88,7 +88,7 @@ Public Class ActiveReportExtensionMW16
     ''' order. Each of these steps writes to controls that exist only once the layout is loaded.
     ''' </summary>
     <CLSCompliant(False)>
-    Public Sub New(ByVal formType As FormType, ByVal form As RevisionToCompletionDateType, ByVal contract As ContractType, ByVal ps As CAFProjectStore.ProjectStore)
+    Public Sub New(ByVal formType As FormType, ByVal form As Object, ByVal contract As ContractType, ByVal ps As CAFProjectStore.ProjectStore)
 
 		MyBase.New()
 
@@ -138,7 +138,7 @@ Public Class ActiveReportExtensionMW16
     Public Sub InitializeReport()
         ' The casts below pick controls by position in each section of this layout. If controls in
         ' the .rpx are added, removed or reordered, a cast fails or binds the wrong control.
-        Me.LoadLayout(Me.GetType, "CAFgenEditor.ActiveReportExtensionMW16.rpx")
+        Me.LoadLayout(Me.GetType, "CAFgenEditor." & Me.GetType.Name & ".rpx")
 
         'PageHeader
         Me.PageHeader = CType(Me.Sections("PageHeader"), DataDynamics.ActiveReports.PageHeader)

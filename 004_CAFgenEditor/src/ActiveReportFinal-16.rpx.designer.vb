@@ -84,7 +84,7 @@ Partial Public Class ActiveReportFinal16
 	Private TextBox10 As DataDynamics.ActiveReports.TextBox
 	Private txtFldIssueDate As DataDynamics.ActiveReports.TextBox
 	public sub InitializeReport()
-        Me.LoadLayout(Me.GetType, "CAFgenEditor.ActiveReportFinal16.rpx")
+        Me.LoadLayout(Me.GetType, "CAFgenEditor." & Me.GetType.Name & ".rpx")
         Me.PageHeader = CType(Me.Sections("PageHeader"), DataDynamics.ActiveReports.PageHeader)
         Me.Detail = CType(Me.Sections("Detail"), DataDynamics.ActiveReports.Detail)
         Me.PageFooter = CType(Me.Sections("PageFooter"), DataDynamics.ActiveReports.PageFooter)

@@ -370,7 +370,7 @@ Public Class ActiveReportFinal
     ''' or inserted control binds the wrong field, or fails the cast at run time.
     ''' </summary>
     Public Sub InitializeReport()
-        Me.LoadLayout(Me.GetType, "CAFgenEditor.ActiveReportFinal.rpx")
+        Me.LoadLayout(Me.GetType, "CAFgenEditor." & Me.GetType.Name & ".rpx")
         Me.PageHeader = CType(Me.Sections("PageHeader"), DataDynamics.ActiveReports.PageHeader)
         Me.GroupHeaderJCT80 = CType(Me.Sections("GroupHeaderJCT80"), DataDynamics.ActiveReports.GroupHeader)
         Me.GroupHeader1 = CType(Me.Sections("GroupHeader1"), DataDynamics.ActiveReports.GroupHeader)

@@ -212,7 +212,7 @@ Public Class ActiveReportFinal11
     Public Sub InitializeReport()
         ' The resource name is the root namespace plus the file name. Renaming the class or the
         ' .rpx file without renaming the other stops the layout from loading.
-        Me.LoadLayout(Me.GetType(), "CAFgenEditor.ActiveReportFinal11.rpx")
+        Me.LoadLayout(Me.GetType(), "CAFgenEditor." & Me.GetType.Name & ".rpx")
         Me.PageHeader = CType(Me.Sections("PageHeader"), DataDynamics.ActiveReports.PageHeader)
         Me.GroupHeaderJCT80 = CType(Me.Sections("GroupHeaderJCT80"), DataDynamics.ActiveReports.GroupHeader)
         Me.GroupHeader1 = CType(Me.Sections("GroupHeader1"), DataDynamics.ActiveReports.GroupHeader)

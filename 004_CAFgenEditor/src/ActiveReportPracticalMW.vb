@@ -237,7 +237,7 @@ Public Class ActiveReportPracticalMW
         ' Every cast below picks a control by its position in the .rpx layout. Adding, removing or
         ' reordering controls in a section there moves these indexes, so the cast fails or binds
         ' the wrong control.
-        Me.LoadLayout(Me.GetType, "CAFgenEditor.ActiveReportPracticalMW.rpx")
+        Me.LoadLayout(Me.GetType, "CAFgenEditor." & Me.GetType.Name & ".rpx")
         Me.PageHeader = CType(Me.Sections("PageHeader"),DataDynamics.ActiveReports.PageHeader)
         Me.Detail = CType(Me.Sections("Detail"),DataDynamics.ActiveReports.Detail)
         Me.PageFooter = CType(Me.Sections("PageFooter"),DataDynamics.ActiveReports.PageFooter)

@@ -31,7 +31,7 @@ Public Class ActiveReportProof
     ''' <param name="contract">Current contract object</param>
     ''' <remarks></remarks>
     <CLSCompliant(False)>
-    Public Sub New(ByVal formType As FormType, ByVal form As FailureToProvideProofOfPaymentToNSCType, ByVal contract As ContractType, ByVal ps As CAFProjectStore.ProjectStore)
+    Public Sub New(ByVal formType As FormType, ByVal form As Object, ByVal contract As ContractType, ByVal ps As CAFProjectStore.ProjectStore)
         MyBase.New()
         ' Every control field is Nothing until InitializeReport runs, so it must come before any
         ' use of txtDraft, the pictures or the checkboxes.
@@ -182,7 +182,7 @@ Public Class ActiveReportProof
     Public Sub InitializeReport()
         ' Controls below are taken by position from this embedded layout. Their order in the rpx
         ' must match these indexes, or a cast fails or a field is bound to the wrong control.
-        Me.LoadLayout(Me.GetType, "CAFgenEditor.ActiveReportProof.rpx")
+        Me.LoadLayout(Me.GetType, "CAFgenEditor." & Me.GetType.Name & ".rpx")
         Me.PageHeader = CType(Me.Sections("PageHeader"), DataDynamics.ActiveReports.PageHeader)
         Me.GroupHeaderJCT80 = CType(Me.Sections("GroupHeaderJCT80"), DataDynamics.ActiveReports.GroupHeader)
         Me.Detail = CType(Me.Sections("Detail"), DataDynamics.ActiveReports.Detail)

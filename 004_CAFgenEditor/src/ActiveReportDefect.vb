@@ -1,0 +1,16 @@
+Option Compare Text
+Imports CAFgenConsts.modPublicValues
+
+''' <summary>
+''' Certificate of Making Good, JCT 98 and 80, SBC and DB editions: the making-good certificate's
+''' code (ActiveReportDefectMW: parties, clause words, certificate details, distribution, logo) with
+''' its own layout, whose captions carry this family's wording.
+''' </summary>
+Public Class ActiveReportDefect
+    Inherits ActiveReportDefectMW
+
+    <CLSCompliant(False)>
+    Public Sub New(ByVal formType As FormType, ByVal form As CaltaDor.CertificateOfCompletionOfMakingGoodDefectsType, ByVal contract As CaltaDor.ContractType, ByVal ps As CAFProjectStore.ProjectStore)
+        MyBase.New(formType, form, contract, ps)
+    End Sub
+End Class
