@@ -158,7 +158,7 @@ Partial Public Class frmMain
                             If Not (strContractVersionNumber = "2011") Then
                                 rep = New ActiveReportFinal(formType, objForm, objContract, ProjectStore)
                             Else
-                                rep = New ActiveReportFinalSBC11(formType, objForm, objContract, ProjectStore)
+                                rep = New ActiveReportFinal11(formType, objForm, objContract, ProjectStore)
                             End If
 
                         Case FormType.FinalCertSBC16, FormType.FinalCertSBCSCOT16
@@ -167,13 +167,13 @@ Partial Public Class frmMain
                             rep = New ActiveReportFinal16(formType, objForm, objContract, ProjectStore)
 
                         Case FormType.FinalCertJCT80
-                            rep = New ActiveReportFinalJCT80(formType, objForm, objContract, ProjectStore)
+                            rep = New ActiveReportFinal(formType, objForm, objContract, ProjectStore)
 
                         Case FormType.FinalStatementDB05, FormType.FinalStatementContractorDB05, FormType.FinalStatementDB11, FormType.FinalStatementContractorDB11
                             If (strContractVersionNumber <> "2011") Then
                                 rep = New ActiveReportFinalDB(formType, objForm, objContract, ProjectStore)
                             Else
-                                rep = New ActiveReportFinalDB11(formType, objForm, objContract, ProjectStore)
+                                rep = New ActiveReportFinal11(formType, objForm, objContract, ProjectStore)
                             End If
 
                         Case FormType.FinalCertIC16, FormType.FinalCertICD16, FormType.FinalStatementDB16
@@ -186,7 +186,7 @@ Partial Public Class frmMain
                             If (strContractVersionNumber <> "2011") Then
                                 rep = New ActiveReportFinalIFC(formType, objForm, objContract, ProjectStore)
                             Else
-                                rep = New ActiveReportFinalSBC11(formType, objForm, objContract, ProjectStore)
+                                rep = New ActiveReportFinal11(formType, objForm, objContract, ProjectStore)
                             End If
 
                         Case FormType.FinalCertMW
