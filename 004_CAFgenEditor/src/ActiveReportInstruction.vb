@@ -1056,7 +1056,7 @@ Public Class ActiveReportInstruction
         ' ReportEnd reads one entry of this array per rendered page, indexed from 0. Every page
         ' header that prints must therefore leave its height here. The array grows with the page
         ' number and keeps earlier entries through Preserve.
-        ReDim Preserve m_intPageHeaderHeightArray(Me.PageNumber - 2)
+        ReDim Preserve m_intPageHeaderHeightArray(Me.PageNumber - 1)
         ' A Static local keeps its value between calls on this instance, so the slot written
         ' follows how many headers have printed. It returns to 0 whenever it reaches PageNumber -
         ' 1.

@@ -678,7 +678,7 @@ Public Class ActiveReportInstruction16
            'the page number is correct (it is not derived from Me.Document.Pages.Count
            'or Me.Pages.Count until all pages are rendered).
            'Store the header height for this page in an array as it varies from page to page.
-           ReDim Preserve m_intPageHeaderHeightArray(Me.PageNumber - 2)
+           ReDim Preserve m_intPageHeaderHeightArray(Me.PageNumber - 1)
            ' Static keeps its value between calls for this instance, so the index is not reset by
            ' each header event. It only returns to 0 when it reaches PageNumber - 1.
            Static i As Integer = 0
