@@ -227,9 +227,9 @@ Public Class frmAmendFields
     '##ModelId=3C2256D9010C
     Private Sub cmdContractDated_ButtonClicked(ByVal sender As SynoNia.CAFgen_Button) Handles cmdContractDated.ButtonClicked
 
-        Dim clsPick As New ucPickerList(GlobalPallette, sender, ucPickerList.LType.Calendarpicker, True, Nothing, True)
+        Dim clsPick As New ucPickerList(GlobalPallette, sender, ucPickerList.LType.DatePicker, True, Nothing, True)
         clsPick.AutoSizeHeight(10)
-        clsPick.ShowPickList(pnlMain, clsPick, sender, ucPickerList.ButtonAnchor.UpperRight)
+        clsPick.ShowPickList(pnlMain, clsPick, sender, ucPickerList.ButtonAnchor.TopRight)
         AddHandler clsPick.DatePicked, AddressOf Datepicked
 
     End Sub

@@ -444,7 +444,7 @@ Partial Public Class frmMain
             AddHandler dlg.UpdateCompany, AddressOf UpdateCompany
             AddHandler dlg.ShowAddRole, AddressOf ShowRolesDialog
             dlg.Text = "Edit Company - " & objCompany.GetCompanyName.ToString()
-            dlg.HelpType = CAFgenEditor.frmEditorCompany.CustomHelpType.EditJobCompany
+            dlg.HelpType = CAFgenEditor.frmEditorCompany.CustomHelpType.EditCompany
             dlg.ShowDialog()
             ' The handlers are removed after the modal dialog returns so that the dialog instance
             ' no longer calls back into this form.

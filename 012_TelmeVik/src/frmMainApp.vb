@@ -207,7 +207,7 @@ Partial Public Class frmMain
         AddHandler objFrmCompany.ShowAddRole, AddressOf ShowRolesDialog
 
         objFrmCompany.Text = "New Company - " & objCompany.GetCompanyName.ToString
-        objFrmCompany.HelpType = frmEditorCompany.CustomHelpType.Company
+        objFrmCompany.HelpType = frmEditorCompany.CustomHelpType.NewCompany
         objFrmCompany.ShowDialog()
 
     End Sub
@@ -700,7 +700,7 @@ Partial Public Class frmMain
         AddHandler objFrmCompany.ShowAddRole, AddressOf ShowRolesDialog
 
         objFrmCompany.Text = "Edit Company - " & ProjectStore.GlobalIssuer.GetCompanyName.ToString
-        objFrmCompany.HelpType = frmEditorCompany.CustomHelpType.Issuer
+        objFrmCompany.HelpType = frmEditorCompany.CustomHelpType.EditCompany
 
         objFrmCompany.ShowDialog()
 
