@@ -1,0 +1,87 @@
+Imports Altova.Types
+Imports CaltaDor
+Imports CAFgenConsts.modPublicValues
+
+''' <summary>
+''' Notice and certificate editors (issue 9): a job made by the test gets a new form added as
+''' frmMain adds it (ucActiveJob.InsertCAF into the drafts), the editor opens in frmEditorTab,
+''' values are entered, Save checks the job into the store and the stored job is read back.
+''' </summary>
+Public Class NoticeEditorTests
+
+    ''' <summary>A job of the given form of contract with the details frmMain asks for before forms are added.</summary>
+    Private Shared Function NewJob(ByVal t As TestStore, ByVal strContractForm As String) As String
+        Dim id As String = t.NewJob("Hall").GetProjectID.ToString
+        Dim p As ProjectType = t.Store.CheckOutProject(id, GetCurrentUser(), GetMachineID)
+        Dim c As ContractType = p.GetContract
+        c.RemoveContractForm()
+        c.AddContractForm(t.Store.ContractForm(strContractForm))
+        Dim cc As New ContractConditionsType()
+        cc.AddEmployer(TestStore.NewCompany("Client Ltd", STR_ROLENAME_EMPLOYER))
+        cc.AddContractor(TestStore.NewCompany("Builder Ltd", STR_ROLENAME_CONTRACTOR))
+        cc.AddDated(New SchemaString(New Date(2024, 1, 10).ToShortDateString))
+        cc.AddPossessionDate(New SchemaString(New Date(2024, 2, 1).ToShortDateString))
+        cc.AddOriginalCompletionDate(New SchemaString(New Date(2024, 12, 20).ToShortDateString))
+        cc.AddRevisedCompletionDate(New SchemaString(""))
+        Dim sum As New MonetaryValueType()
+        sum.AddAmount(New SchemaDecimal(100000D))
+        cc.AddContractSum(sum)
+        cc.AddVATRate(New VATRateType("20"))
+        cc.AddFullRetentionPercentage(New FullRetentionPercentageType("5"))
+        cc.AddHalfRetention(New HalfRetentionType("2.5"))
+        cc.AddNominatedSubContractorsAllowed(New SchemaBoolean(False))
+        cc.AddSectionalCompletionAllowed(New SchemaBoolean(False))
+        c.AddContractConditions(cc)
+        t.Store.CheckInProject(p, False, False, Nothing)
+        Return id
+    End Function
+
+    ''' <summary>frmMain.InsertWithPaymentPackageLogic: the active job list inserts the form into the drafts.</summary>
+    Private Shared Function AddForm(ByVal t As TestStore, ByVal p As ProjectType, ByVal strCode As String) As Object
+        Dim cf As ContractFormType = p.GetContract.GetContractForm, title As String = ""
+        For i As Integer = 0 To cf.GetFormCount - 1
+            If cf.GetFormAt(i).GetFormCode.ToString = strCode Then title = cf.GetFormAt(i).GetFormTitle.ToString
+        Next
+        Using uc As New CAFgenNavigator.ucActiveJob()
+            uc.ProjectStore = t.Store
+            Return uc.InsertCAF(New CAFgenNavigator.clsNavWrapper With {.FormCode = strCode, .FormTitle = title}, p.GetContract, False)
+        End Using
+    End Function
+
+    Private Shared Function Editor(ByVal st As TestStore, ByVal strContractForm As String, ByVal strCode As String) As EditorHost
+        Return New EditorHost(st, NewJob(st, strContractForm), Function(p) AddForm(st, p, strCode))
+    End Function
+
+    ''' <summary>The stored job's first draft of a kind (GetDraftForms.GetX(0)).</summary>
+    Private Shared Function Draft(ByVal h As EditorHost, ByVal strKind As String) As Object
+        Return CallByName(h.Stored().GetContract.GetDraftForms, "Get" & strKind & "At", CallType.Method, 0)
+    End Function
+
+    <Fact>
+    Public Sub Instruction_ItemsWithCostSaved_AdjustedContractSum()
+        Using t As New TestStore(), h As EditorHost = Editor(t, STR_CONTRACTFORM_MW16, STR_FORMCODE_ARCHITECTS_INSTRUCTION_MW16)
+            Dim ed As CAFgenEditor.frmEditorInstruction = h.Editor(Of CAFgenEditor.frmEditorInstruction)()
+            ' A new instruction opens with one blank item; the user adds a second.
+            ed.AddAIItem()
+            Dim items As Microsoft.VisualBasic.Collection = EditorHost.Field(Of Microsoft.VisualBasic.Collection)(ed, "m_colAIItem")
+            Dim first As SynoNia.AiItem = CType(items(1), SynoNia.AiItem), second As SynoNia.AiItem = CType(items(2), SynoNia.AiItem)
+            first.ItemTitle = "<b>Extra door</b>"
+            first.ItemDescription = "Fit a door to the store"
+            first.ItemAddition = 2500D
+            second.ItemTitle = "Omit shelving"
+            second.ItemOmission = 500D
+            h.ClickSave()
+
+            Assert.Equal(1, h.Saves)
+            Dim ai As ArchitectsInstructionType = CType(Draft(h, "ArchitectsInstruction"), ArchitectsInstructionType)
+            Assert.Equal(2, ai.GetItemsCount)
+            Assert.Contains("Extra door", ai.GetItemsAt(0).GetTitle.ToString)
+            Assert.Contains("Fit a door", ai.GetItemsAt(0).GetDesc.ToString)
+            Assert.Equal(2500D, ai.GetItemsAt(0).GetAddition.GetAmount.Value)
+            Assert.Equal(500D, ai.GetItemsAt(1).GetOmission.GetAmount.Value)
+            Assert.Equal(102000D, ai.GetAdjustedContractSum.GetAmount.Value)
+            Assert.Equal("102,000.00", EditorHost.Ctl(Of TextBox)(ed, "txtFldAdjusted").Text)
+        End Using
+    End Sub
+
+End Class
