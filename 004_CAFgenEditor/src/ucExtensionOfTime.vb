@@ -80,7 +80,7 @@ Public Class ucExtensionOfTime
             ' "-" or "".
             If Value = "-" Or Value = "" Then
                 txtfldExpiryDate.CustomFormat = " "
-                txtfldExpiryDate.Text = Today
+                txtfldExpiryDate.Value = Today
             Else
                 txtfldExpiryDate.CustomFormat = "dd MMMM yyyy"
                 txtfldExpiryDate.Text = Value

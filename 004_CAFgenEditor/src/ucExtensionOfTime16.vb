@@ -58,7 +58,7 @@ Public Class ucExtensionOfTime16
             ' and Today is loaded only because the picker must always hold some date.
             If value = "-" Or value = "" Then
                 txtfldExpiryDate.CustomFormat = " "
-                txtfldExpiryDate.Text = CStr(Today)
+                txtfldExpiryDate.Value = Today
             Else
                 txtfldExpiryDate.CustomFormat = "dd MMMM yyyy"
                 txtfldExpiryDate.Text = value

@@ -84,4 +84,67 @@ Public Class NoticeEditorTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AdjustmentToCompletionDate_RefusesDateNotAfterCompletion_SavesLaterDate()
+        Using t As New TestStore(), h As EditorHost = Editor(t, STR_CONTRACTFORM_MW16, STR_FORMCODE_ADJUSTMENT_TO_COMPLETION_DATE_MW16)
+            Dim ed As CAFgenEditor.frmEditorExtensionOfTime16 = h.Editor(Of CAFgenEditor.frmEditorExtensionOfTime16)()
+            Dim dtp As DateTimePicker = EditorHost.Ctl(Of DateTimePicker)(ed, "txtfldExpiryDate")
+            ' On the job's completion date (20 December 2024): refused, nothing checked in.
+            PickDate(dtp, New Date(2024, 12, 20))
+            h.ClickSave()
+            Assert.Equal(0, h.Saves)
+            Assert.Contains(h.Messages, Function(m) m.Contains("should never be earlier than"))
+
+            PickDate(dtp, New Date(2025, 1, 31))
+            h.ClickSave()
+            Assert.Equal(1, h.Saves)
+            Assert.Equal(New Date(2025, 1, 31), CDate(Draft(h, "RevisionToCompletionDate").GetNewCompDate.ToString))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NonCompletionMW16_ShowsJobCompletionDate_Saves()
+        Using t As New TestStore(), h As EditorHost = Editor(t, STR_CONTRACTFORM_MW16, STR_FORMCODE_CERTIFICATE_OF_NON_COMPLETION_MW16)
+            Dim ed As CAFgenEditor.frmEditorNonCompletionMW16 = h.Editor(Of CAFgenEditor.frmEditorNonCompletionMW16)()
+            Assert.Equal(New Date(2024, 12, 20), CDate(EditorHost.Ctl(Of Control)(ed, "txtDate").Text))
+            h.ClickSave()
+            Assert.Equal(1, h.Saves)
+            Assert.NotNull(Draft(h, "CertificateOfNonCompletion"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PracticalCompletion16_DateAndSuppliedSaved()
+        Using t As New TestStore(), h As EditorHost = Editor(t, STR_CONTRACTFORM_MW16, STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_MW16)
+            Dim ed As CAFgenEditor.frmEditorPracticalCompletionMain16 = h.Editor(Of CAFgenEditor.frmEditorPracticalCompletionMain16)()
+            PickDate(EditorHost.Ctl(Of DateTimePicker)(ed, "dtpPracticalCompletionDate"), New Date(2024, 12, 18))
+            EditorHost.Ctl(Of CheckBox)(ed, "chkSupplied").Checked = True
+            h.ClickSave()
+            Assert.Equal(1, h.Saves)
+            Dim pc As Object = Draft(h, "CertificateOfPracticalCompletion").GetPracticalComp
+            Assert.Equal(New Date(2024, 12, 18), CDate(pc.GetDateAcheived.ToString))
+            Assert.True(CBool(pc.GetIsSupplied.Value))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MakingGoodDefectsMW16_RefusesMissingDate_SavesDischargeDate()
+        Using t As New TestStore(), h As EditorHost = Editor(t, STR_CONTRACTFORM_MW16, STR_FORMCODE_CERTIFICATE_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_MW16)
+            Dim ed As CAFgenEditor.frmEditorMakingGoodDefectsMW16 = h.Editor(Of CAFgenEditor.frmEditorMakingGoodDefectsMW16)()
+            h.ClickSave()
+            Assert.Equal(0, h.Saves)
+            Assert.Contains(h.Messages, Function(m) m.Contains("date of discharge"))
+            PickDate(EditorHost.Ctl(Of DateTimePicker)(ed, "dpMakingGoodDate"), New Date(2025, 6, 30))
+            h.ClickSave()
+            Assert.Equal(1, h.Saves)
+            Assert.Equal(New Date(2025, 6, 30), CDate(Draft(h, "CertificateOfCompletionOfMakingGoodDefects").GetCompletionDate.ToString))
+        End Using
+    End Sub
+
+    ''' <summary>A date picked from a picker's drop-down: the value, then CloseUp (the editors' handlers show the date).</summary>
+    Private Shared Sub PickDate(ByVal dtp As DateTimePicker, ByVal d As Date)
+        dtp.Value = d
+        GetType(DateTimePicker).GetMethod("OnCloseUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(dtp, {EventArgs.Empty})
+    End Sub
+
 End Class
