@@ -494,13 +494,35 @@ Partial Public Class clsCAFgenData
                 s.Role = GetText(c, "CompanyRole")
                 lst.Add(s)
             Next
+        ElseIf CanHold(m_objForm, "IssuedTo") AndAlso m_objContract IsNot Nothing Then
+            ' A new form lists the job's parties: the issuer (file copy), employer, contractor, team.
+            Dim parties As New List(Of Object)({GetNode(m_objContract, "Issuer"), GetNode(Conditions, "Employer"), GetNode(Conditions, "Contractor")})
+            Dim team As Object = GetNode(m_objContract, "JobTeam")
+            For i As Integer = 0 To If(team Is Nothing, 0, CInt(team.GetTeamMemberCount())) - 1
+                parties.Add(team.GetTeamMemberAt(i))
+            Next
+            For i As Integer = 0 To parties.Count - 1
+                If parties(i) Is Nothing Then Continue For
+                lst.Add(New sttDistribution With {.IsSend = True, .HowMany = 1, .CompanyName = GetText(parties(i), "CompanyName"),
+                        .ContactName = GetText(parties(i), "ContactName"), .Role = If(i = 0, "Issuer", GetText(parties(i), "CompanyRole"))})
+            Next
         End If
         Return lst.ToArray()
     End Function
 
     ''' <summary>Sets send flag and copies of each listed party, matched by role and company name.</summary>
     Friend Sub SaveDistributionList(ByVal arrList() As sttDistribution)
-        If m_objForm Is Nothing OrElse arrList Is Nothing OrElse Not HasNode(m_objForm, "IssuedTo") Then Exit Sub
+        If m_objForm Is Nothing OrElse arrList Is Nothing OrElse Not CanHold(m_objForm, "IssuedTo") Then Exit Sub
+        If Not HasNode(m_objForm, "IssuedTo") Then
+            For Each s As sttDistribution In arrList
+                Dim c As New CaltaDor.ContactType(), t As New CaltaDor.IssuedToType()
+                c.AddCompanyName(New Altova.Types.SchemaString(If(s.CompanyName, "")))
+                c.AddCompanyRole(New CaltaDor.Role(s.Role))
+                If Not String.IsNullOrEmpty(s.ContactName) Then c.AddContactName(New Altova.Types.SchemaString(s.ContactName))
+                t.AddCompany(c)
+                CallByName(m_objForm, "AddIssuedTo", CallType.Method, t)
+            Next
+        End If
         For i As Integer = 0 To CInt(CallByName(m_objForm, "GetIssuedToCount", CallType.Method)) - 1
             Dim t As CaltaDor.IssuedToType = CType(CallByName(m_objForm, "GetIssuedToAt", CallType.Method, i), CaltaDor.IssuedToType)
             Dim c As Object = GetNode(t, "Company")

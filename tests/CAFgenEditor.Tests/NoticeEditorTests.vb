@@ -141,6 +141,43 @@ Public Class NoticeEditorTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ClerkOfWorksDirection_ItemSaved_DistributionListFromJob()
+        Using t As New TestStore(), h As EditorHost = Editor(t, STR_CONTRACTFORM_JCT98, STR_FORMCODE_CLERK_OF_WORKS_DIRECTION_JCT98)
+            Dim ed As CAFgenEditor.frmEditorClerkOfWorks = h.Editor(Of CAFgenEditor.frmEditorClerkOfWorks)()
+            EditorHost.Ctl(Of Button)(ed, "cmdAdd").PerformClick()
+            Dim d As SynoNia.ucClerkOfWorksDirection = EditorHost.All(ed).OfType(Of SynoNia.ucClerkOfWorksDirection)().Last()
+            d.Number = "1"
+            d.Direction = "Open up the drain run for inspection"
+            ' The distribution tab lists the job's parties; the contractor gets no copy.
+            Dim lv As SynoNia.ucListBox = EditorHost.All(h.Editor(Of CAFgenEditor.frmEditorDistributionList)()).OfType(Of SynoNia.ucListBox)().First()
+            Assert.Equal({"File Copy", "Employer", "Contractor"}, Enumerable.Range(0, lv.Items.Count).Select(Function(i) lv.GetRole(i)).ToArray())
+            lv.Items(2).Checked = False
+            h.ClickSave()
+
+            Assert.Equal(1, h.Saves)
+            Dim f As ClerkOfWorksDirectionType = CType(Draft(h, "ClerkOfWorksDirection"), ClerkOfWorksDirectionType)
+            Assert.Equal("Open up the drain run for inspection", f.GetItemsAt(0).GetDesc.ToString)
+            Assert.Equal(3, f.GetIssuedToCount)
+            Assert.Equal("Builder Ltd", f.GetIssuedToAt(2).GetCompany.GetCompanyName.ToString)
+            Assert.False(CBool(f.GetIssuedToAt(2).GetIsSend.Value))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PartialPossession16_PartAndDateSaved()
+        Using t As New TestStore(), h As EditorHost = Editor(t, STR_CONTRACTFORM_IC16, STR_FORMCODE_STATEMENT_OF_PARTIAL_POSSESSION_BY_EMPLOYER_IC16)
+            Dim ed As CAFgenEditor.frmEditorPartialPossession16 = h.Editor(Of CAFgenEditor.frmEditorPartialPossession16)()
+            EditorHost.Ctl(Of Control)(ed, "rtfPartOfWorks").Text = "The east wing"
+            PickDate(EditorHost.Ctl(Of DateTimePicker)(ed, "cbPossessionDate"), New Date(2024, 9, 2))
+            h.ClickSave()
+            Assert.Equal(1, h.Saves)
+            Dim f As Object = Draft(h, "PartialPossessionByEmployer")
+            Assert.Equal("The east wing", f.GetPartOfWorks.ToString)
+            Assert.Equal(New Date(2024, 9, 2), CDate(f.GetPossessionDate.ToString))
+        End Using
+    End Sub
+
     ''' <summary>A date picked from a picker's drop-down: the value, then CloseUp (the editors' handlers show the date).</summary>
     Private Shared Sub PickDate(ByVal dtp As DateTimePicker, ByVal d As Date)
         dtp.Value = d
