@@ -178,6 +178,32 @@ Public Class NoticeEditorTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ChangeLogo_RefusesMissingFile_CustomLogoSavedWithJob()
+        Using t As New TestStore(), h As EditorHost = Editor(t, STR_CONTRACTFORM_MW16, STR_FORMCODE_ARCHITECTS_INSTRUCTION_MW16)
+            ' The instruction's crest opens the dialog on the job's issuer (frmEditorInstruction.pic_Click).
+            Using dlg As New CAFgenEditor.frmChangeLogo(h.Project.GetContract.GetIssuer)
+                dlg.Show()
+                EditorHost.Ctl(Of RadioButton)(dlg, "rdbLogoCustom").Checked = True
+                Dim txt As TextBox = EditorHost.Ctl(Of TextBox)(dlg, "txtFileLocation")
+                txt.Text = IO.Path.Combine(t.Folder, "none.png")
+                EditorHost.Ctl(Of Button)(dlg, "cmdOk").PerformClick()
+                Assert.Contains(h.Messages, Function(m) m.Contains("does not exist"))
+                Assert.False(h.Project.GetContract.GetIssuer.HasIsCustomLogo)
+
+                Using bmp As New Drawing.Bitmap(20, 10)
+                    bmp.Save(IO.Path.Combine(t.Folder, "logo.png"), Drawing.Imaging.ImageFormat.Png)
+                End Using
+                txt.Text = IO.Path.Combine(t.Folder, "logo.png")
+                EditorHost.Ctl(Of Button)(dlg, "cmdOk").PerformClick()
+            End Using
+            h.ClickSave()
+            Dim logo As IsCustomLogoType = h.Stored().GetContract.GetIssuer.GetIsCustomLogo
+            Assert.True(CBool(logo.GetValue.Value))
+            Assert.Equal(IO.Path.Combine(t.Folder, "logo.png"), logo.GetFileLocation.ToString)
+        End Using
+    End Sub
+
     ''' <summary>A date picked from a picker's drop-down: the value, then CloseUp (the editors' handlers show the date).</summary>
     Private Shared Sub PickDate(ByVal dtp As DateTimePicker, ByVal d As Date)
         dtp.Value = d
