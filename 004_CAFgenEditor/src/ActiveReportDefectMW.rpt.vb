@@ -208,16 +208,16 @@ Public Class ActiveReportDefectMW16
         '// Now we want to get data from the database adn populate the controls
         '// Issued By
         txtFldIssuedBy.Text = m_clsData.GetFormIssuedBy(False)
-        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.IssuedBy_Address, False)
+        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.IssuedBy, False)
         '// Employer
         txtFldEmployerName.Text = m_clsData.EmployerName
-        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.Employer_Address, False)
+        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.Employer, False)
         '// Contractor
         txtFldContractorName.Text = m_clsData.ContractorName
-        txtFldContractorAdd.Text = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.Contractor_Address, False)
+        txtFldContractorAdd.Text = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.Contractor, False)
         '// Works
         txtFldWorksName.Text = m_clsData.WorksName
-        txtFldWorksAdd.Text = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.Works_Address, False)
+        txtFldWorksAdd.Text = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.Works, False)
         '//Contract Dates
         txtFldContractDate.Text = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
         '//Contract Ref

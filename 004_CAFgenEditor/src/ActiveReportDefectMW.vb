@@ -81,7 +81,7 @@ Public Class ActiveReportDefectMW
     ''' runs. The data fields themselves are filled later, in FetchData.
     ''' </summary>
     <CLSCompliant(False)> _
-    Public Sub New(ByVal formType As FormType, ByVal form As CertificateOfCompletionOfMakingGoodDefectsType, _
+    Public Sub New(ByVal formType As CAFgenConsts.modPublicValues.FormType, ByVal form As CertificateOfCompletionOfMakingGoodDefectsType, _
                     ByVal contract As ContractType, ByVal ps As ProjectStore)
         MyBase.New()
 
@@ -239,7 +239,7 @@ Public Class ActiveReportDefectMW
         txtFldContractorAdd.Text = m_clsData.GetFormAddress(AddressType.Contractor, False)
 
         txtFldWorksName.Text = m_clsData.WorksName
-        txtFldWorksAdd.Text = m_clsData.GetFormAddress(AddressType.ProjectSite, False)
+        txtFldWorksAdd.Text = m_clsData.GetFormAddress(AddressType.Works, False)
 
         txtFldContractDate.Text = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
         txtFldJobRef.Text = m_clsData.ContractReference

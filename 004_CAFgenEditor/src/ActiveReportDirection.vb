@@ -125,7 +125,7 @@ Public Class ActiveReportDirection
 
 #Region "Construction"
     <CLSCompliant(False)> _
-    Public Sub New(ByVal formType As FormType, _
+    Public Sub New(ByVal formType As CAFgenConsts.modPublicValues.FormType, _
                    ByVal form As ClerkOfWorksDirectionType, _
                    ByVal contract As ContractType, ByVal ps As CAFProjectStore.ProjectStore)
 
@@ -289,13 +289,13 @@ Public Class ActiveReportDirection
             End If
 
             m_strIssuedByName = m_clsData.IssuedByName(False)
-            m_strIssuedByAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.addresstypeIssuedBy)
+            m_strIssuedByAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.IssuedBy)
             m_strEmployerName = m_clsData.EmployerName
-            m_strEmployerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.addresstypeemployer)
+            m_strEmployerAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Employer)
             m_strContractorName = m_clsData.ContractorName
-            m_strContractorAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.addresstypecontractor)
+            m_strContractorAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Contractor)
             m_strWorksName = m_clsData.WorksName
-            m_strWorksAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.addresstypeworks)
+            m_strWorksAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Works)
             m_strContractDate = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
             m_strJobReference = m_clsData.ContractReference
             m_strInstructionNo = m_clsData.InstructionNo

@@ -302,13 +302,13 @@ Public Class ActiveReportExtensionIFC
                                                    Handles Me.FetchData
         'fill in data for all type of forms (no difference between IFCs)
         txtFldIssuedBy.Text = m_clsData.GetClient()
-        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(modPublicValues.AddressType.eatClient)
+        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(modPublicValues.AddressType.IssuedBy)
         txtFldEmployerName.Text = m_clsData.EmployerName
-        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(modPublicValues.AddressType.eatEmployer)
+        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(modPublicValues.AddressType.Employer)
         txtFldContractorName.Text = m_clsData.ContractorName
-        txtFldContractorAdd.Text = m_clsData.GetFormAddress(modPublicValues.AddressType.eatContractor)
+        txtFldContractorAdd.Text = m_clsData.GetFormAddress(modPublicValues.AddressType.Contractor)
         txtFldWorksName.Text = m_clsData.WorksName
-        txtFldWorksAdd.Text = m_clsData.GetFormAddress(modPublicValues.AddressType.eatWorks)
+        txtFldWorksAdd.Text = m_clsData.GetFormAddress(modPublicValues.AddressType.Works)
         txtFldContractDate.Text = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
         txtFldJobRef.Text = m_clsData.ContractReference
         txtFldInstructionNo.Text = m_clsData.InstructionNo

@@ -12,7 +12,7 @@ Public Class ActiveReportExtensionMW
 #Region "Constructor & Destructor"
 
     <CLSCompliant(False)>
-    Public Sub New(formType As FormType, form As RevisionToCompletionDateType,
+    Public Sub New(formType As CAFgenConsts.modPublicValues.FormType, form As RevisionToCompletionDateType,
                    contract As ContractType, ps As ProjectStore)
         MyBase.New()
 
@@ -152,13 +152,13 @@ Public Class ActiveReportExtensionMW
     End Sub
     Private Sub ActiveReportExtensionMW_FetchData(sender As Object, eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles Me.FetchData
         txtFldIssuedBy.Text = m_clsData(False)
-        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.CreatedByAdd, False)
+        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
         txtFldEmployerName.Text = m_clsData.EmployerName
-        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.EmployerAdd, False)
+        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.Employer, False)
         txtFldContractorName.Text = m_clsData.ContractorName
-        txtFldContractorAdd.Text = m_clsData.GetFormAddress(AddressType.ContractorAdd, False)
+        txtFldContractorAdd.Text = m_clsData.GetFormAddress(AddressType.Contractor, False)
         txtFldWorksName.Text = m_clsData.WorksName
-        txtFldWorksAdd.Text = m_clsData.GetFormAddress(AddressType.WorkAdd, False)
+        txtFldWorksAdd.Text = m_clsData.GetFormAddress(AddressType.Works, False)
 
         txtFldContractDate.Text = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
         txtFldJobRef.Text = m_clsData.ContractReference

@@ -88,7 +88,7 @@ Public Class ActiveReportExtensionMW16
     ''' order. Each of these steps writes to controls that exist only once the layout is loaded.
     ''' </summary>
     <CLSCompliant(False)>
-    Public Sub New(ByVal formType As FormType, ByVal form As RevisionToCompletionDateType, ByVal contract As ContractType, ByVal ps As CAFProjectStore.ProjectStore)
+    Public Sub New(ByVal formType As CAFgenConsts.modPublicValues.FormType, ByVal form As RevisionToCompletionDateType, ByVal contract As ContractType, ByVal ps As CAFProjectStore.ProjectStore)
 
 		MyBase.New()
 
@@ -224,7 +224,7 @@ Public Class ActiveReportExtensionMW16
 			'get name from data object
 			txtFldIssuedBy.Text = .Item(False)
 			'get address from data object
-			txtFldIssuedByAdd.Text = .GetFormAddress(AddressType.Issuer, False)
+			txtFldIssuedByAdd.Text = .GetFormAddress(AddressType.IssuedBy, False)
 			'get employer name from data object
 			txtFldEmployerName.Text = .EmployerName
 			'get employer address from data object
@@ -236,7 +236,7 @@ Public Class ActiveReportExtensionMW16
 			'get works name from data object
 			txtFldWorksName.Text = .WorksName
 			'get works address from data object
-			txtFldWorksAdd.Text = .GetFormAddress(AddressType.ClerkOfWorks, False)
+			txtFldWorksAdd.Text = .GetFormAddress(AddressType.Works, False)
 			'get the date of the contract from the main contract details form
 			txtFldContractDate.Text = .GetContractDate(clsCAFgenData.DateType.LongDate)
 			'get contract reference

@@ -248,9 +248,9 @@ Public Class ActiveReportFailComplete
     Private Sub ActiveReportFailComplete_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles Me.FetchData
 
         txtFldIssuedBy.Text = m_clsData.GetFormIssuer(False)
-        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.issuer, False)
+        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
         txtFldEmployerName.Text = m_clsData.EmployerName
-        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.employer, False)
+        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.Employer, False)
 
         ' The works name comes from the contractor record. The works address comes from the form
         ' data.
@@ -258,7 +258,7 @@ Public Class ActiveReportFailComplete
         txtFldContractorName.Text = sttContractor.ContractorName
         txtFldContractorAdd.Text = sttContractor.ContractorAddress
         txtFldWorksName.Text = sttContractor.ContractorWorks
-        txtFldWorksAdd.Text = m_clsData.GetFormAddress(AddressType.works, False)
+        txtFldWorksAdd.Text = m_clsData.GetFormAddress(AddressType.Works, False)
         txtFldContractDate.Text = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
         Dim s As String = m_clsData.NSCid
         ' "-" means no nominated sub-contractor is chosen. The NSC fields then keep whatever text

@@ -29,7 +29,7 @@ Public Class ActiveReportFinal
     ''' <summary>
     ''' Kept so FetchData can choose the same branches the constructor chose.
     ''' </summary>
-    Dim m_enuFormType As FormType
+    Dim m_enuFormType As CAFgenConsts.modPublicValues.FormType
     Dim m_objContract As ContractType
 
 #End Region
@@ -41,7 +41,7 @@ Public Class ActiveReportFinal
     ''' because every section and control field is Nothing until it has bound them.
     ''' </summary>
     <CLSCompliant(False)> _
-    Public Sub New(ByVal formType As FormType, ByVal form As FinalCertificateType, ByVal contract As ContractType, ByVal ps As ProjectStore)
+    Public Sub New(ByVal formType As CAFgenConsts.modPublicValues.FormType, ByVal form As FinalCertificateType, ByVal contract As ContractType, ByVal ps As ProjectStore)
 
         'This method call is required for the Active Report Designer.
 
@@ -509,20 +509,20 @@ Public Class ActiveReportFinal
     Private Sub ActiveReportFinal_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles MyBase.FetchData
 
         txtFldIssuedBy.Text = m_clsData(False)
-        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.eFinalIssuedBy, False)
+        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
         txtFldEmployerName.Text = m_clsData.EmployerName
-        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.eFinalEmployer, False)
+        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.Employer, False)
         txtFldContractorName.Text = m_clsData.ContractorName
-        txtFldContractorAdd.Text = m_clsData.GetFormAddress(AddressType.eFinalContractor, False)
+        txtFldContractorAdd.Text = m_clsData.GetFormAddress(AddressType.Contractor, False)
         txtFldWorksName.Text = m_clsData.WorksName
-        txtFldWorksAdd.Text = m_clsData.GetFormAddress(AddressType.eFinalWorks, False)
+        txtFldWorksAdd.Text = m_clsData.GetFormAddress(AddressType.Works, False)
         ' Dates are produced as long-date text by the data object. This report does no date
         ' formatting of its own.
         txtFldContractDate.Text = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
         txtFldSerialNo.Text = m_clsData.SerialNo
         txtFldJobRef.Text = m_clsData.ContractReference
         txtFldIssueDate.Text = m_clsData.GetIssueDate(clsCAFgenData.DateType.LongDate)
-        If m_enuFormType = FormType.FinalCertJCT80 Then
+        If m_enuFormType = CAFgenConsts.modPublicValues.FormType.FinalCertJCT80 Then
             txtFldFinalDate.Text = m_clsData.GetCurrency() & FormatValue(m_clsData.ContractSum)
         Else
             txtFldFinalDate.Text = m_clsData.GetFinalDateOfPayment(clsCAFgenData.DateType.LongDate)
@@ -544,10 +544,10 @@ Public Class ActiveReportFinal
         ' JCT80 and the DB 2005 forms count certified amounts only. Every other form, including
         ' the DB 2011 ones, adds the advance payment. Example: 90,000 certified plus a 5,000
         ' advance gives 95,000 already certified.
-        If m_enuFormType = FormType.FinalCertJCT80 Then
+        If m_enuFormType = CAFgenConsts.modPublicValues.FormType.FinalCertJCT80 Then
             decPrevCertdAmt = m_clsData.GetTotalCertifiedAmountInJob()
         Else
-            If m_enuFormType = FormType.FinalStatementDB05 OrElse m_enuFormType = FormType.FinalStatementContractorDB05 Then
+            If m_enuFormType = CAFgenConsts.modPublicValues.FormType.FinalStatementDB05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.FinalStatementContractorDB05 Then
                 decPrevCertdAmt = m_clsData.GetTotalCertifiedAmountInJob()
             Else
                 decPrevCertdAmt = m_clsData.GetTotalCertifiedAmountInJob() + m_clsData.AdvancePayment

@@ -13,11 +13,11 @@ Public Class ActiveReportFinal11
     Inherits DataDynamics.ActiveReports.ActiveReport
 
     Private m_clsData As clsCAFgenData
-    Private m_enuFormType As FormType
+    Private m_enuFormType As CAFgenConsts.modPublicValues.FormType
     Private m_objContract As ContractType
 
     <CLSCompliant(False)>
-    Public Sub New(formType As FormType, form As FinalCertificateType, contract As ContractType, ps As ProjectStore)
+    Public Sub New(formType As CAFgenConsts.modPublicValues.FormType, form As FinalCertificateType, contract As ContractType, ps As ProjectStore)
         ' This must run first. Every field used below stays Nothing until InitializeReport binds
         ' it to the loaded layout.
         InitializeReport()
@@ -475,7 +475,7 @@ Public Class ActiveReportFinal11
     Private Sub ActiveReportFinal_FetchData(sender As Object, eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles Me.FetchData
         ' The issuer name comes from the default member of clsCAFgenData.
         txtFldIssuedBy.Text = m_clsData(False)
-        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.Client, False)
+        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
         txtFldEmployerName.Text = m_clsData.EmployerName
         txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.Employer, False)
         txtFldContractorName.Text = m_clsData.ContractorName
@@ -497,10 +497,10 @@ Public Class ActiveReportFinal11
         ' certified total alone. Every other type, including both DB 2011 variants, adds the
         ' advance payment. Example: certified 90,000, advance 10,000, contract sum 105,000. With
         ' the advance added the balance is 5,000; without it the balance is 15,000.
-        If m_enuFormType = FormType.FinalCertJCT80 Then
+        If m_enuFormType = CAFgenConsts.modPublicValues.FormType.FinalCertJCT80 Then
             decAmountPreviouslyCertified = m_clsData.GetTotalCertifiedAmountInJob()
         Else
-            If (Me.m_enuFormType = FormType.FinalStatementDB05) OrElse (Me.m_enuFormType = FormType.FinalStatementContractorDB05) Then
+            If (Me.m_enuFormType = CAFgenConsts.modPublicValues.FormType.FinalStatementDB05) OrElse (Me.m_enuFormType = CAFgenConsts.modPublicValues.FormType.FinalStatementContractorDB05) Then
                 decAmountPreviouslyCertified = m_clsData.GetTotalCertifiedAmountInJob()
             Else
                 decAmountPreviouslyCertified = m_clsData.GetTotalCertifiedAmountInJob() + m_clsData.AdvancePayment

@@ -14,7 +14,7 @@ Public Class ActiveReportFinalDB
     Inherits DataDynamics.ActiveReports.ActiveReport
 
     Private m_clsData As clsCAFgenData
-    Private m_enuFormType As FormType
+    Private m_enuFormType As CAFgenConsts.modPublicValues.FormType
     Private m_objContract As ContractType
 
     ''' <summary>
@@ -398,13 +398,13 @@ Public Class ActiveReportFinalDB
         '--------------------------------------------------------------
         txtFldIssuedBy.Text = m_clsData(False)
 
-        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.SenderAddress, False)
+        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
         txtFldEmployerName.Text = m_clsData.EmployerName
-        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.EmployerAddress, False)
+        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.Employer, False)
         txtFldContractorName.Text = m_clsData.ContractorName
-        txtFldContractorAdd.Text = m_clsData.GetFormAddress(AddressType.ContractorAddress, False)
+        txtFldContractorAdd.Text = m_clsData.GetFormAddress(AddressType.Contractor, False)
         txtFldWorksName.Text = m_clsData.WorksName
-        txtFldWorksAdd.Text = m_clsData.GetFormAddress(AddressType.WorksAddress, False)
+        txtFldWorksAdd.Text = m_clsData.GetFormAddress(AddressType.Works, False)
         ' Contract and issue dates both use the long date format from the report data.
         txtFldContractDate.Text = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
         txtFldSerialNo.Text = m_clsData.SerialNo
@@ -415,7 +415,7 @@ Public Class ActiveReportFinalDB
         ' For the Persons form type the final date box holds the contract sum with a currency
         ' prefix, not a date. The three amount rows take their currency from the separate pound
         ' boxes instead.
-        If m_enuFormType = FormType.FinalCertJCT80 Then
+        If m_enuFormType = CAFgenConsts.modPublicValues.FormType.FinalCertJCT80 Then
             '------Binding optional fields for DB-PM
             txtFldFinalDate.Text = m_clsData.GetCurrency() & FormatValue(m_clsData.ContractSum)
         Else
@@ -436,11 +436,11 @@ Public Class ActiveReportFinalDB
         ' Persons, Employer and Contractor forms all use the job's certified total alone. Only
         ' other form types add AdvancePayment, so the balance for those is reduced by the advance
         ' as well.
-        If m_enuFormType = FormType.FinalCertJCT80 Then
+        If m_enuFormType = CAFgenConsts.modPublicValues.FormType.FinalCertJCT80 Then
             decPreviouslyCertifiedAmount = m_clsData.GetTotalCertifiedAmountInJob()
         Else
-            If (m_enuFormType = FormType.FinalStatementDB05 OrElse m_enuFormType = FormType.FinalStatementDB11) _
-            OrElse (m_enuFormType = FormType.FinalStatementContractorDB05 OrElse m_enuFormType = FormType.FinalStatementContractorDB11) Then
+            If (m_enuFormType = CAFgenConsts.modPublicValues.FormType.FinalStatementDB05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.FinalStatementDB11) _
+            OrElse (m_enuFormType = CAFgenConsts.modPublicValues.FormType.FinalStatementContractorDB05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.FinalStatementContractorDB11) Then
                 decPreviouslyCertifiedAmount = m_clsData.GetTotalCertifiedAmountInJob()
             Else
                 ' For form types other than the three above, the advance payment counts as already

@@ -17,7 +17,7 @@ Public Class ActiveReportInstruction
 
 #Region " Designer generated code "
     <CLSCompliant(False)>
-    Public Sub New(ByVal formType As FormType, ByVal form As ArchitectsInstructionType, ByVal contract As ContractType, _
+    Public Sub New(ByVal formType As CAFgenConsts.modPublicValues.FormType, ByVal form As ArchitectsInstructionType, ByVal contract As ContractType, _
                                           ByVal ps As ProjectStore, Optional ByVal blnIsShowContractSumOnly As Boolean = False)
         ' InitializeReport must run first. Until it does, every control field used below is
         ' Nothing.
@@ -682,7 +682,7 @@ Public Class ActiveReportInstruction
     Private m_clsData As clsCAFgenData
     Private m_intItemIndex As Int32 = -1
     Private m_intItemCount As Int32
-    Private m_enuFormType As FormType
+    Private m_enuFormType As CAFgenConsts.modPublicValues.FormType
 
     ' Header variables
     Private m_strIssuedByName As String
@@ -762,7 +762,7 @@ Public Class ActiveReportInstruction
 
         'Set the report header variables eg main heading variables
         m_strIssuedByName = m_clsData.GetFormIssuer(False)
-        m_strIssuedByAdd = m_clsData.GetFormAddress(AddressType.Issuer, False)
+        m_strIssuedByAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
         m_strEmployerName = m_clsData.EmployerName
         m_strEmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
         m_strContractorName = m_clsData.ContractorName
@@ -935,57 +935,57 @@ Public Class ActiveReportInstruction
             ' both lists, NEC among them, keep the footer set in the constructor.
             If m_clsData.FormVersion <> "2011" Then
                 Select Case m_enuFormType
-                    Case FormType.ArchitectsInstructionOther
-                    Case FormType.ArchitectsInstructionJCT, FormType.CAInstructionJCT
+                    Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionOther
+                    Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionJCT, CAFgenConsts.modPublicValues.FormType.CAInstructionJCT
                         txtFooterNote.Text = "F820A     for JCT 98"
-                    Case FormType.ArchitectsInstructionIFC, FormType.CAInstructionIFC
+                    Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionIFC, CAFgenConsts.modPublicValues.FormType.CAInstructionIFC
                         txtFooterNote.Text = "F820B     for IFC 98"
-                    Case FormType.ArchitectsInstructionMW, FormType.CAInstructionMW
+                    Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMW, CAFgenConsts.modPublicValues.FormType.CAInstructionMW
                         txtFooterNote.Text = "F820C     for MW 98"
-                    Case FormType.ArchitectsInstructionMW05, FormType.CAInstructionMW05
+                    Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMW05, CAFgenConsts.modPublicValues.FormType.CAInstructionMW05
                         txtFooterNote.Text = "F520C     for MW 05"
                         txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
-                    Case FormType.ArchitectsInstructionMWD05, FormType.CAInstructionMWD05
+                    Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMWD05, CAFgenConsts.modPublicValues.FormType.CAInstructionMWD05
                         txtFooterNote.Text = "F520C     for MWD 05"
                         txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
-                    Case FormType.ArchitectsInstructionIC05, FormType.CAInstructionIC05
+                    Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionIC05, CAFgenConsts.modPublicValues.FormType.CAInstructionIC05
                         txtFooterNote.Text = "F520B     for IC 05"
                         txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
-                    Case FormType.ArchitectsInstructionICD05, FormType.CAInstructionICD05
+                    Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionICD05, CAFgenConsts.modPublicValues.FormType.CAInstructionICD05
                         txtFooterNote.Text = "F520B     for ICD 05"
                         txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
-                    Case FormType.ArchitectsInstructionSBC05, FormType.CAInstructionSBC05
+                    Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionSBC05, CAFgenConsts.modPublicValues.FormType.CAInstructionSBC05
                         txtFooterNote.Text = "F520A     for SBC 05"
                         txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
-                    Case FormType.ArchitectsInstructionSBCSCOT05, FormType.CAInstructionSBCSCOT05
+                    Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionSBCSCOT05, CAFgenConsts.modPublicValues.FormType.CAInstructionSBCSCOT05
                         txtFooterNote.Text = "F520A     for SBC/SCOT 05"
                         txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
-                    Case FormType.ArchitectsInstructionMWSCOT05, FormType.CAInstructionMWSCOT05
+                    Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMWSCOT05, CAFgenConsts.modPublicValues.FormType.CAInstructionMWSCOT05
                         txtFooterNote.Text = "F520C     for MW/SCOT 05"
                         txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
-                    Case FormType.ArchitectsInstructionMWDSCOT05, FormType.CAInstructionMWDSCOT05
+                    Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMWDSCOT05, CAFgenConsts.modPublicValues.FormType.CAInstructionMWDSCOT05
                         txtFooterNote.Text = "F520C     for MWD/SCOT 05"
                         txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
                 End Select
             Else
                 txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2011"
                 Select Case m_enuFormType
-                    Case FormType.ArchitectsInstructionIFC, FormType.ArchitectsInstructionMW, FormType.ArchitectsInstructionOther, FormType.CAInstructionJCT, FormType.CAInstructionIFC, FormType.CAInstructionMW
-                    Case FormType.ArchitectsInstructionMW05, FormType.CAInstructionMW05
+                    Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionIFC, CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMW, CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionOther, CAFgenConsts.modPublicValues.FormType.CAInstructionJCT, CAFgenConsts.modPublicValues.FormType.CAInstructionIFC, CAFgenConsts.modPublicValues.FormType.CAInstructionMW
+                    Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMW05, CAFgenConsts.modPublicValues.FormType.CAInstructionMW05
                         txtFooterNote.Text = "          for MW   "
-                    Case FormType.ArchitectsInstructionMWD05, FormType.CAInstructionMWD05
+                    Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMWD05, CAFgenConsts.modPublicValues.FormType.CAInstructionMWD05
                         txtFooterNote.Text = "          for MWD   "
-                    Case FormType.ArchitectsInstructionIC05, FormType.CAInstructionIC05
+                    Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionIC05, CAFgenConsts.modPublicValues.FormType.CAInstructionIC05
                         txtFooterNote.Text = "          for IC   "
-                    Case FormType.ArchitectsInstructionICD05, FormType.CAInstructionICD05
+                    Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionICD05, CAFgenConsts.modPublicValues.FormType.CAInstructionICD05
                         txtFooterNote.Text = "          for ICD   "
-                    Case FormType.ArchitectsInstructionSBC05, FormType.CAInstructionSBC05
+                    Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionSBC05, CAFgenConsts.modPublicValues.FormType.CAInstructionSBC05
                         txtFooterNote.Text = "          for SBC   "
-                    Case FormType.ArchitectsInstructionSBCSCOT05, FormType.CAInstructionSBCSCOT05
+                    Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionSBCSCOT05, CAFgenConsts.modPublicValues.FormType.CAInstructionSBCSCOT05
                         txtFooterNote.Text = "          for SBC/SCOT   "
-                    Case FormType.ArchitectsInstructionMWSCOT05, FormType.CAInstructionMWSCOT05
+                    Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMWSCOT05, CAFgenConsts.modPublicValues.FormType.CAInstructionMWSCOT05
                         txtFooterNote.Text = "          for MW/SCOT   "
-                    Case FormType.ArchitectsInstructionMWDSCOT05, FormType.CAInstructionMWDSCOT05
+                    Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMWDSCOT05, CAFgenConsts.modPublicValues.FormType.CAInstructionMWDSCOT05
                         txtFooterNote.Text = "          for MWD/SCOT   "
                 End Select
             End If

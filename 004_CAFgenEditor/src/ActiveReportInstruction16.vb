@@ -450,13 +450,13 @@ Public Class ActiveReportInstruction16
            m_intItemCount = m_clsData.GetAIItemCount
 
            m_strIssuedByName = m_clsData.IssuedByName
-           m_strIssuedByAdd = m_clsData.GetFormAddress(AddressType.IssuedByAddress)
+           m_strIssuedByAdd = m_clsData.GetFormAddress(AddressType.IssuedBy)
            m_strEmployerName = m_clsData.EmployerName
-           m_strEmployerAdd = m_clsData.GetFormAddress(AddressType.EmployerAddress)
+           m_strEmployerAdd = m_clsData.GetFormAddress(AddressType.Employer)
            m_strContractorName = m_clsData.ContractorName
-           m_strContractorAdd = m_clsData.GetFormAddress(AddressType.ContractorAddress)
+           m_strContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor)
            m_strWorksName = m_clsData.WorksName
-           m_strWorksAdd = m_clsData.GetFormAddress(AddressType.WorksAddress)
+           m_strWorksAdd = m_clsData.GetFormAddress(AddressType.Works)
            m_strContractDate = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
            m_strJobReference = m_clsData.ContractReference
 

@@ -334,13 +334,13 @@ Public Class ActiveReportInstruction80
 
             'Set header values
             m_strIssuedByName = m_clsData.IssuedByName(False)
-            m_strIssuedByAdd = m_clsData.GetFormAddress(AddressType.fIssuedBy, False)
+            m_strIssuedByAdd = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
             m_strEmployerName = m_clsData.EmployerName
-            m_strEmployerAdd = m_clsData.GetFormAddress(AddressType.fEmployer, False)
+            m_strEmployerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
             m_strContractorName = m_clsData.ContractorName
-            m_strContractorAdd = m_clsData.GetFormAddress(AddressType.fContractor, False)
+            m_strContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor, False)
             m_strWorksName = m_clsData.WorksName
-            m_strWorksAdd = m_clsData.GetFormAddress(AddressType.fWorks, False)
+            m_strWorksAdd = m_clsData.GetFormAddress(AddressType.Works, False)
             m_strContractDate = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
             m_strJobReference = m_clsData.ContractReference
 

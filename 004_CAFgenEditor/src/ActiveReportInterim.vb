@@ -521,7 +521,7 @@ Public Class ActiveReportInterim
         txtFldContractorName.Text = m_clsData.ContractorName
         txtFldContractorAdd.Text = m_clsData.GetFormAddress(AddressType.Contractor, False)
         txtFldWorksName.Text = m_clsData.WorksName
-        txtFldWorksAdd.Text = m_clsData.GetFormAddress(AddressType.WorksAddress, False)
+        txtFldWorksAdd.Text = m_clsData.GetFormAddress(AddressType.Works, False)
         txtFldContractDate.Text = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
         txtFldSerialNo.Text = m_clsData.SerialNo
         txtFldJobRef.Text = m_clsData.ContractReference

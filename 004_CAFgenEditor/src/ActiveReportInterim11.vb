@@ -18,7 +18,7 @@ Public Class ActiveReportInterim11
     ''' from it.
     ''' </summary>
     <CLSCompliant(False)> _
-    Public Sub New(ByVal formType As FormType, ByVal form As InterimCertificateType, ByVal contract As ContractType, ByVal ps As ProjectStore)
+    Public Sub New(ByVal formType As CAFgenConsts.modPublicValues.FormType, ByVal form As InterimCertificateType, ByVal contract As ContractType, ByVal ps As ProjectStore)
         MyBase.New()
 
         'This call is required by the Windows Form Designer.
@@ -357,7 +357,7 @@ Public Class ActiveReportInterim11
 
     Private m_intItemIndex As Integer
     Private m_intItemCount As Integer
-    Private m_enuFormType As FormType
+    Private m_enuFormType As CAFgenConsts.modPublicValues.FormType
 
 
 #End Region
@@ -410,7 +410,7 @@ Public Class ActiveReportInterim11
 
         ' Amounts are computed for every form type but only written when the Detail section is
         ' visible, which excludes the short form.
-        If m_enuFormType <> FormType.InterimJCT80 Then
+        If m_enuFormType <> CAFgenConsts.modPublicValues.FormType.InterimJCT80 Then
             txtFldGrossValuation.Text = FormatValue(grossValuation)
             txtFldRetention.Text = FormatValue(decRetentionAmount)
             txtFldSubTotal.Text = FormatValue(decSubTotal)

@@ -176,13 +176,13 @@ Public Class ActiveReportInterimDB
     Private Sub ActiveReportInterim_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles Me.FetchData
 
         txtFldIssuedBy.Text = m_clsData.GetAddressee(False) ' No 80
-        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.ADDRESS_EMPLOYER_AGENT, False)
+        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
         txtFldEmployerName.Text = m_clsData.EmployerName
-        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.ADDRESS_EMPLOYER, False)
+        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.Employer, False)
         txtFldContractorName.Text = m_clsData.ContractorName
-        txtFldContractorAdd.Text = m_clsData.GetFormAddress(AddressType.ADDRESS_CONTRACTOR, False)
+        txtFldContractorAdd.Text = m_clsData.GetFormAddress(AddressType.Contractor, False)
         txtFldWorksName.Text = m_clsData.WorksName
-        txtFldWorksAdd.Text = m_clsData.GetFormAddress(AddressType.ADDRESS_WORKS, False)
+        txtFldWorksAdd.Text = m_clsData.GetFormAddress(AddressType.Works, False)
 
         txtFldContractDate.Text = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
         txtFldSerialNo.Text = m_clsData.SerialNo

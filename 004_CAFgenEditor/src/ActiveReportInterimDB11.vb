@@ -15,7 +15,7 @@ Public Class ActiveReportInterimDB11
     ''' Form is assigned to the data object before SetCurrency runs and before FormVersion is read,
     ''' so both see this form's data.
     ''' </summary>
-    <System.CLSCompliant(False)> Public Sub New(formType As FormType, form As InterimCertificateType, contract As ContractType, ps As ProjectStore)
+    <System.CLSCompliant(False)> Public Sub New(formType As CAFgenConsts.modPublicValues.FormType, form As InterimCertificateType, contract As ContractType, ps As ProjectStore)
 
         'This call is required by the ActiveReports Designer.
         InitializeReport()
@@ -340,7 +340,7 @@ Public Class ActiveReportInterimDB11
 
     Private m_intItemIndex As Integer
     Private m_intItemCount As Integer
-    Private m_enuFormType As FormType
+    Private m_enuFormType As CAFgenConsts.modPublicValues.FormType
 
 #End Region
 
@@ -464,13 +464,13 @@ Public Class ActiveReportInterimDB11
         Dim intInstructionNo As Integer
 
         txtFldIssuedBy.Text = m_clsData.IssuedBy
-        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.eadtIssuedBy, False)
+        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
         txtFldEmployerName.Text = m_clsData.EmployerName
-        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.eadtEmployer, False)
+        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.Employer, False)
         txtFldContractorName.Text = m_clsData.ContractorName
-        txtFldContractorAdd.Text = m_clsData.GetFormAddress(AddressType.eadtContractor, False)
+        txtFldContractorAdd.Text = m_clsData.GetFormAddress(AddressType.Contractor, False)
         txtFldWorksName.Text = m_clsData.WorksName
-        txtFldWorksAdd.Text = m_clsData.GetFormAddress(AddressType.eadtWorks, False)
+        txtFldWorksAdd.Text = m_clsData.GetFormAddress(AddressType.Works, False)
         txtFldContractDate.Text = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
         txtFldSerialNo.Text = m_clsData.SerialNo
         txtFldJobRef.Text = m_clsData.ContractReference

@@ -8,10 +8,10 @@ Public Class ActiveReportInterimDB16
     Private m_clsData As clsCAFgenData
     Private m_intItemIndex As Integer
     Private m_intItemCount As Integer
-    Private m_enuFormType As FormType
+    Private m_enuFormType As CAFgenConsts.modPublicValues.FormType
 
     <CLSCompliant(False)>
-    Public Sub New(formType As FormType, form As InterimCertificateType, contract As ContractType, ps As ProjectStore)
+    Public Sub New(formType As CAFgenConsts.modPublicValues.FormType, form As InterimCertificateType, contract As ContractType, ps As ProjectStore)
         MyBase.New()
 
         ' The layout has to be loaded first. Until it is, every control field is Nothing, and
@@ -300,7 +300,7 @@ Public Class ActiveReportInterimDB16
     Private Sub ActiveReportInterim_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles Me.FetchData
         'Allocate issued by detail.
         Me.txtFldIssuedBy.Text = Me.m_clsData(False)
-        Me.txtFldIssuedByAdd.Text = Me.m_clsData.GetFormAddress(AddressType.Singular, False)
+        Me.txtFldIssuedByAdd.Text = Me.m_clsData.GetFormAddress(AddressType.IssuedBy, False)
 
         'Allocate employer/contractor details.
         Me.txtFldEmployerName.Text = Me.m_clsData.EmployerName

@@ -135,9 +135,9 @@ Public Class ActiveReportInterimIC16
     Private m_clsData As clsCAFgenData
     Private m_intItemIndex As Integer
     Private m_intItemCount As Integer
-    Private m_enuFormType As FormType
+    Private m_enuFormType As CAFgenConsts.modPublicValues.FormType
 
-    <CLSCompliant(False)> Public Sub New(ByVal formType As FormType, ByVal form As InterimCertificateType, ByVal contract As ContractType, ByVal ps As ProjectStore)
+    <CLSCompliant(False)> Public Sub New(ByVal formType As CAFgenConsts.modPublicValues.FormType, ByVal form As InterimCertificateType, ByVal contract As ContractType, ByVal ps As ProjectStore)
         MyBase.New()
         ' The layout must be loaded first, because every control field stays Nothing until
         ' InitializeReport has run.
@@ -332,13 +332,13 @@ Public Class ActiveReportInterimIC16
     ''' </summary>
     Private Sub ActiveReportInterimIFC_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles MyBase.FetchData
         txtFldIssuedBy.Text = m_clsData.IssuedBy
-        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.eNSCName)
+        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.IssuedBy)
         txtFldEmployerName.Text = m_clsData.EmployerName
-        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.eEmployer)
+        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.Employer)
         txtFldContractorName.Text = m_clsData.ContractorName
-        txtFldContractorAdd.Text = m_clsData.GetFormAddress(AddressType.eContractor)
+        txtFldContractorAdd.Text = m_clsData.GetFormAddress(AddressType.Contractor)
         txtFldWorksName.Text = m_clsData.WorksName
-        txtFldWorksAdd.Text = m_clsData.GetFormAddress(AddressType.eWorksAddress)
+        txtFldWorksAdd.Text = m_clsData.GetFormAddress(AddressType.Works)
         txtFldContractDate.Text = m_clsData.GetContractDate()
         txtFldSerialNo.Text = m_clsData.SerialNo
         txtFldJobRef.Text = m_clsData.JobReference(m_clsData.Form.ContractReference)

@@ -256,7 +256,7 @@ Public Class ActiveReportInterimIFC
     ''' Chooses which field set FetchData fills: the *84 fields in GroupHeaderJCT80 for InterimIFC80
     ''' and InterimIFC84, and the Detail fields otherwise.
     ''' </summary>
-    Private m_enuFormType As FormType 'Use form type to hide/unhide acc to report type
+    Private m_enuFormType As CAFgenConsts.modPublicValues.FormType 'Use form type to hide/unhide acc to report type
 #End Region
 
 #End Region
@@ -266,7 +266,7 @@ Public Class ActiveReportInterimIFC
     ''' Constructor
     ''' </summary>
     <CLSCompliant(False)> _
-    Public Sub New(ByVal formType As FormType, ByVal form As InterimCertificateType, ByVal contract As ContractType, ByVal ps As ProjectStore)
+    Public Sub New(ByVal formType As CAFgenConsts.modPublicValues.FormType, ByVal form As InterimCertificateType, ByVal contract As ContractType, ByVal ps As ProjectStore)
 
         MyBase.New()
 
@@ -639,7 +639,7 @@ Public Class ActiveReportInterimIFC
 
         ' Set form header
         txtFldIssuedBy.Text = m_clsData(False)
-        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.Architect, False)
+        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
         txtFldEmployerName.Text = m_clsData.EmployerName
         txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.Employer, False)
         txtFldContractorName.Text = m_clsData.ContractorName
@@ -656,7 +656,7 @@ Public Class ActiveReportInterimIFC
         ' lookup of amounts certified earlier.
         intCertificateNo = m_clsData.InstructionNo
         txtFldInstructionNo.Text = intCertificateNo
-        If m_enuFormType = FormType.InterimMW80 Or m_enuFormType = FormType.InterimIFC84 Then
+        If m_enuFormType = CAFgenConsts.modPublicValues.FormType.InterimMW80 Or m_enuFormType = CAFgenConsts.modPublicValues.FormType.InterimIFC84 Then
             ' These are crossed on purpose to match the swapped labels set in the constructor: the
             ' row labelled "Issue date:" is txtFldValuationDate.
             txtFldValuationDate.Text = m_clsData.GetIssueDate(clsCAFgenData.DateType.LongDate) 'Change value date to issue date
@@ -691,8 +691,8 @@ Public Class ActiveReportInterimIFC
         Dim CVpaymentGoodsValue As Decimal 'from complete. decimal
         Dim CVpayableAmountValue As Decimal
 
-        If m_enuFormType = FormType.InterimMW80 Or _
-        m_enuFormType = FormType.InterimIFC84 Then
+        If m_enuFormType = CAFgenConsts.modPublicValues.FormType.InterimMW80 Or _
+        m_enuFormType = CAFgenConsts.modPublicValues.FormType.InterimIFC84 Then
             ' A part that is excluded keeps the Decimal default of 0 and its row is struck
             ' through, so it adds nothing to the subtotal.
             blnIsReleaseIncluded = m_clsData.IsReleaseIncluded
@@ -747,7 +747,7 @@ Public Class ActiveReportInterimIFC
         ' give a negative net amount, which then flows into the words and the VAT.
         CVnetAmount = CVsubTotal2 - (CVpreviousTotal + CVpaymentNotices) 'get value
 
-        If m_enuFormType = FormType.InterimMW80 Or m_enuFormType = FormType.InterimIFC84 Then
+        If m_enuFormType = CAFgenConsts.modPublicValues.FormType.InterimMW80 Or m_enuFormType = CAFgenConsts.modPublicValues.FormType.InterimIFC84 Then
             txtFldGrossValuation84.Text = CAFgenConsts.modPublicValues.FormatValue(CVgrosstotal)
             txtFldRetentionPercent84.Text = m_clsData.RetentionPercentage
             txtFldGrossAfterDeduct84.Text = CAFgenConsts.modPublicValues.FormatValue(CVamountPayable)

@@ -349,16 +349,16 @@ Public Class ActiveReportInterimIFC11
         Handles Me.FetchData
         'Use this event to manipulate the report's data
         txtFldIssuedBy.Text = m_clsData.IssuedBy(False)
-        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.ISSUER, False)
+        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.IssuedBy, False)
 
         txtFldEmployerName.Text = m_clsData.EmployerName
-        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.EMPLOYER, False)
+        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.Employer, False)
 
         txtFldContractorName.Text = m_clsData.ContractorName
-        txtFldContractorAdd.Text = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.CONTRACTOR, False)
+        txtFldContractorAdd.Text = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.Contractor, False)
 
         txtFldWorksName.Text = m_clsData.WorksName
-        txtFldWorksAdd.Text = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.WORKS, False)
+        txtFldWorksAdd.Text = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.Works, False)
 
         txtFldContractDate.Text = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
 

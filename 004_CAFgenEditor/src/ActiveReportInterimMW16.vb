@@ -97,13 +97,13 @@ Public Class ActiveReportInterimMW16
 		Dim decTotal As Decimal
 
 		Me.txtFldIssuedBy.Text = m_clsData.ClientName(False)
-		Me.txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.cafClient, False)
+		Me.txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.IssuedBy, False)
 		Me.txtFldEmployerName.Text = m_clsData.EmployerName
-		Me.txtFldEmployerAdd.Text = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.cafEmployer, False)
+		Me.txtFldEmployerAdd.Text = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.Employer, False)
 		Me.txtFldContractorName.Text = m_clsData.ContractorName
-		Me.txtFldContractorAdd.Text = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.cafContractor, False)
+		Me.txtFldContractorAdd.Text = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.Contractor, False)
 		Me.txtFldWorksName.Text = m_clsData.WorksName
-		Me.txtFldWorksAdd.Text = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.cafSite, False)
+		Me.txtFldWorksAdd.Text = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.Works, False)
 
 		txtFldContractDate.Text = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
 

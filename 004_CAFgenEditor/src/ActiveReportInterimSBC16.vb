@@ -13,7 +13,7 @@ Imports CaltaDor
 Public Class ActiveReportInterimSBC16
     Inherits DataDynamics.ActiveReports.ActiveReport
 
-    Private m_enuFormType As FormType
+    Private m_enuFormType As CAFgenConsts.modPublicValues.FormType
 
     Private WithEvents PageHeader As DataDynamics.ActiveReports.PageHeader
     Private WithEvents Detail As DataDynamics.ActiveReports.Detail
@@ -129,7 +129,7 @@ Public Class ActiveReportInterimSBC16
     Dim m_intItemCount As Integer
 
     <CLSCompliant(False)>
-    Public Sub New(ByVal enuFormType As FormType, ByVal form As InterimCertificateType, ByVal contract As ContractType, ByVal ps As CAFProjectStore.ProjectStore)
+    Public Sub New(ByVal enuFormType As CAFgenConsts.modPublicValues.FormType, ByVal form As InterimCertificateType, ByVal contract As ContractType, ByVal ps As CAFProjectStore.ProjectStore)
         MyBase.New()
 
         ' The controls must be bound before any of the steps below set their text or visibility.
@@ -150,11 +150,11 @@ Public Class ActiveReportInterimSBC16
         m_enuFormType = enuFormType
 
         ' Any other form type keeps the footer note and contract labels from the layout.
-        If enuFormType = FormType.InterimSBC16 Then
+        If enuFormType = CAFgenConsts.modPublicValues.FormType.InterimSBC16 Then
             txtFooterNote.Text = "for SBC16 Contracts   "
             txtJCT98.Text = "SBC"
             formOfContract.Text = "    SBC            "
-        ElseIf enuFormType = FormType.InterimSBCSCOT16 Then
+        ElseIf enuFormType = CAFgenConsts.modPublicValues.FormType.InterimSBCSCOT16 Then
             txtFooterNote.Text = "for SBC/SCOT16 "
             txtJCT98.Text = "SBC/SCOT"
             formOfContract.Text = "    SBC/SCOT       "
@@ -315,13 +315,13 @@ Public Class ActiveReportInterimSBC16
         Dim intInstructionNo As Integer
 
         txtFldIssuedBy.Text = m_clsData.Issuer(False)
-        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.Issuer, False)
+        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
         txtFldEmployerName.Text = m_clsData.EmployerName
         txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.Employer, False)
         txtFldContractorName.Text = m_clsData.ContractorName
         txtFldContractorAdd.Text = m_clsData.GetFormAddress(AddressType.Contractor, False)
         txtFldWorksName.Text = m_clsData.WorksName
-        txtFldWorksAdd.Text = m_clsData.GetFormAddress(AddressType.Worksitus, False)
+        txtFldWorksAdd.Text = m_clsData.GetFormAddress(AddressType.Works, False)
         txtFldContractDate.Text = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
         txtFldSerialNo.Text = m_clsData.SerialNo
         txtFldJobRef.Text = m_clsData.ContractReference

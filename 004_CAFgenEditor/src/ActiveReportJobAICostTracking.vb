@@ -348,7 +348,7 @@ Public Class ActiveReportJobAICostTracking
         txtFldWorksName.Text = m_strWorksName
 
         'Get the Works address
-        m_strWorksAdd = m_clsData.GetFormAddress(AddressType.WorksContractor, False)
+        m_strWorksAdd = m_clsData.GetFormAddress(AddressType.Works, False)
         txtFldWorksAdd.Text = m_strWorksAdd
 
         'Contractors Name

@@ -288,9 +288,9 @@ Public Class ActiveReportJobActivity
         Me.m_strIssuer = Me.m_clsData.GetIssueAuthorityName(False)
         Me.m_strJobReference = Me.m_clsData.ContractReference
         Me.m_strWorksName = Me.m_clsData.WorksName
-        Me.m_strWorksAdd = Me.m_clsData.GetFormAddress(AddressType.atWorks, False)
+        Me.m_strWorksAdd = Me.m_clsData.GetFormAddress(AddressType.Works, False)
         Me.m_strContractorName = Me.m_clsData.ContractorName
-        Me.m_strContractorAdd = Me.m_clsData.GetFormAddress(AddressType.atContractor, False)
+        Me.m_strContractorAdd = Me.m_clsData.GetFormAddress(AddressType.Contractor, False)
         Me.m_strPosessionDate = Me.m_clsData.GetPossessionDate(clsCAFgenData.DateType.LongDate)
         Me.m_strOriginalCompletionDate = Me.m_clsData.GetCompletionDateOriginalOfJob(clsCAFgenData.DateType.LongDate)
         Me.m_strRevisedCompletionDate = Me.m_clsData.GetCompletionDateRevisedOfJob(clsCAFgenData.DateType.LongDate)

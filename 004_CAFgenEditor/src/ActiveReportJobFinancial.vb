@@ -322,9 +322,9 @@ Public Class ActiveReportJobFinancial
         m_strIssuer = m_clsData.GetIssuedByName(False)
         m_strJobReference = m_clsData.ContractReference
         m_strWorksName = m_clsData.WorksName
-        m_strWorksAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.WORKS, False)
+        m_strWorksAdd = m_clsData.GetFormAddress(modPublicValues.AddressType.Works, False)
         m_strContractorName = m_clsData.ContractorName
-        m_strContractorAdd = m_clsData.GetFormAddress(AddressType.CONTRACTOR, False)
+        m_strContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor, False)
         ' Removes every occurrence of "05" in the name, not just a trailing one.
         m_strFormOfContract = m_clsData.FormOfContract.Replace("05", "")
         m_strPosessionDate = m_clsData.GetPossessionDate(clsCAFgenData.DateType.LongDate)

@@ -365,9 +365,9 @@ Public Class ActiveReportJobValuation
         m_strIssuer = m_clsData.IssuedTo(False)
         m_strJobReference = m_clsData.ContractReference
         m_strWorksName = m_clsData.WorksName
-        m_strWorksAdd = m_clsData.GetFormAddress(AddressType.WorksAddress, False)
+        m_strWorksAdd = m_clsData.GetFormAddress(AddressType.Works, False)
         m_strContractorName = m_clsData.ContractorName
-        m_strContractorAdd = m_clsData.GetFormAddress(AddressType.ContractorAddress, False)
+        m_strContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor, False)
         m_strPosessionDate = m_clsData.GetPossessionDate(clsCAFgenData.DateType.LongDate)
         m_strOriginalCompletionDate = m_clsData.GetCompletionDateOriginalOfJob(clsCAFgenData.DateType.LongDate)
         m_strRevisedCompletionDate = m_clsData.GetCompletionDateRevisedOfJob(clsCAFgenData.DateType.LongDate)

@@ -110,7 +110,7 @@ Public Class ActiveReportPartial
     ''' Kept so that FetchData and SetDistributionList can branch on the form type after the
     ''' constructor returns.
     ''' </summary>
-    Private m_enuFormType As FormType
+    Private m_enuFormType As CAFgenConsts.modPublicValues.FormType
 
     ''' <summary>
     ''' The steps run in a fixed order. The layout must load before any control is touched. Form
@@ -119,7 +119,7 @@ Public Class ActiveReportPartial
     ''' hidden them.
     ''' </summary>
     <CLSCompliant(False)>
-    Public Sub New(formType As FormType, form As PartialPossessionByEmployerType, contract As ContractType, ps As ProjectStore)
+    Public Sub New(formType As CAFgenConsts.modPublicValues.FormType, form As PartialPossessionByEmployerType, contract As ContractType, ps As ProjectStore)
         MyBase.New()
         InitializeReport()
 
@@ -373,13 +373,13 @@ Public Class ActiveReportPartial
     Private Sub ActiveReportPartial_FetchData(sender As Object, eArgs As FetchEventArgs) Handles Me.FetchData
 
         txtFldIssuedBy.Text = m_clsData.IssuedBy(False)
-        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.adrFromAgent, False)
+        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
         txtFldEmployerName.Text = m_clsData.EmployerName
-        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.adrToEmployer, False)
+        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.Employer, False)
         txtFldContractorName.Text = m_clsData.ContractorName
-        txtFldContractorAdd.Text = m_clsData.GetFormAddress(AddressType.adrFromContractor, False)
+        txtFldContractorAdd.Text = m_clsData.GetFormAddress(AddressType.Contractor, False)
         txtFldWorksName.Text = m_clsData.WorksName
-        txtFldWorksAdd.Text = m_clsData.GetFormAddress(AddressType.adrWorks, False)
+        txtFldWorksAdd.Text = m_clsData.GetFormAddress(AddressType.Works, False)
         txtFldContractDate.Text = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
         txtFldJobRef.Text = m_clsData.ContractReference
         txtFldInstructionNo.Text = m_clsData.InstructionNo
@@ -391,8 +391,8 @@ Public Class ActiveReportPartial
         ' The 2005 editions print the rectification period from DefectsLiabilityPeriod. This
         ' matches the "Rectification Period ... is" wording set in the constructor. The other
         ' types print a defects end date instead.
-        If (m_enuFormType = FormType.PartialPossessionSBC05 OrElse m_enuFormType = FormType.PartialPossessionSBCSCOT05 OrElse
-            m_enuFormType = FormType.PartialPossessionIC05 OrElse m_enuFormType = FormType.PartialPossessionICD05) Then
+        If (m_enuFormType = CAFgenConsts.modPublicValues.FormType.PartialPossessionSBC05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.PartialPossessionSBCSCOT05 OrElse
+            m_enuFormType = CAFgenConsts.modPublicValues.FormType.PartialPossessionIC05 OrElse m_enuFormType = CAFgenConsts.modPublicValues.FormType.PartialPossessionICD05) Then
             txtFldDefectsEndDate.Text = m_clsData.DefectsLiabilityPeriod("")
         Else
             txtFldDefectsEndDate.Text = m_clsData.PartialDefectsLiabilityDate
@@ -419,7 +419,7 @@ Public Class ActiveReportPartial
             If rows(i).IsSend Then
                 ' The JCT80 map has no supervisor, engineer or others box. Roles that do not match
                 ' are skipped there, while the other types count them under Others.
-                If m_enuFormType = FormType.PartialPossessionJCT80 Then
+                If m_enuFormType = CAFgenConsts.modPublicValues.FormType.PartialPossessionJCT80 Then
                     Select Case rows(i).Role
                         Case STR_ROLENAME_ISSUER
                             objChk = Me.chkFile80

@@ -10,11 +10,11 @@ Public Class ActiveReportPartial16
 
 
     Private m_clsData As clsCAFgenData
-    Private m_enuFormType As FormType
+    Private m_enuFormType As CAFgenConsts.modPublicValues.FormType
 
 
     <CLSCompliant(False)>
-    Public Sub New(ByVal formType As FormType, ByVal form As PartialPossessionByEmployerType,
+    Public Sub New(ByVal formType As CAFgenConsts.modPublicValues.FormType, ByVal form As PartialPossessionByEmployerType,
                    ByVal contract As ContractType,
                    ByVal ps As ProjectStore)
 
@@ -115,7 +115,7 @@ Public Class ActiveReportPartial16
     ''' </summary>
     Private Sub ActiveReportPartial_FetchData(ByVal sender As System.Object, ByVal eArgs As FetchEventArgs) Handles Me.FetchData
         txtFldIssuedBy.Text = m_clsData.FormCreatedBy
-        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.Issuer)
+        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.IssuedBy)
         txtFldEmployerName.Text = m_clsData.EmployerName
         txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.Employer)
         txtFldContractorName.Text = m_clsData.ContractorName

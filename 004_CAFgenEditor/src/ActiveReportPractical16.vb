@@ -264,15 +264,15 @@ Public Class ActiveReportPractical16
     ''' </summary>
     Private Sub ActiveReportPractical_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles Me.FetchData
         txtFldIssuedBy.Text = m_clsData.IssuedBy
-        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.ISSUERADDRESS, False)
+        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
 
         txtFldEmployerName.Text = m_clsData.EmployerName
-        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.EMPLOYERADDRESS, False)
+        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.Employer, False)
         Dim strContractorName As String = m_clsData.ContractorName
-        Dim strContractorAdd As String = m_clsData.GetFormAddress(AddressType.CONTRACTORADDRESS, False)
+        Dim strContractorAdd As String = m_clsData.GetFormAddress(AddressType.Contractor, False)
 
         Dim strWorksName As String = m_clsData.WorksName
-        Dim strWorksAdd As String = m_clsData.GetFormAddress(AddressType.WORKSADDRESS, False)
+        Dim strWorksAdd As String = m_clsData.GetFormAddress(AddressType.Works, False)
 
         txtFldContractorName.Text = strContractorName
         txtFldContractorAdd.Text = strContractorAdd

@@ -10,10 +10,10 @@ Imports CAFProjectStore
 Public Class ActiveReportPracticalContractor
     Private m_clsData As clsCAFgenData
     Private m_objContract As ContractType
-    Private m_enuFormType As FormType
+    Private m_enuFormType As CAFgenConsts.modPublicValues.FormType
 
     <CLSCompliant(False)>
-    Public Sub New(formType As FormType, form As PracticalCompletionNSCWorksType, contract As ContractType, ps As ProjectStore)
+    Public Sub New(formType As CAFgenConsts.modPublicValues.FormType, form As PracticalCompletionNSCWorksType, contract As ContractType, ps As ProjectStore)
         MyBase.New()
 
         'This call is required by the ActiveReports Designer.
@@ -173,13 +173,13 @@ Public Class ActiveReportPracticalContractor
 
         'start with report fields used also by JCT80 report
         txtFldIssuedBy.Text = m_clsData.Issuer(False)
-        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.atIssuer, False)
+        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
         txtFldEmployerName.Text = m_clsData.EmployerName
-        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.atEmployer, False)
+        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.Employer, False)
         strContractorName = m_clsData.ContractorName
-        strContractorAdd = m_clsData.GetFormAddress(AddressType.atContractor, False)
+        strContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor, False)
         strWorksName = m_clsData.WorksName
-        strWorksAdd = m_clsData.GetFormAddress(AddressType.atWorks, False)
+        strWorksAdd = m_clsData.GetFormAddress(AddressType.Works, False)
         txtFldContractorName.Text = strContractorName
         txtFldContractorAdd.Text = strContractorAdd
         txtFldWorksName.Text = strWorksName
@@ -245,7 +245,7 @@ Public Class ActiveReportPracticalContractor
                     ' The JCT80 footer has no planning supervisor, structural engineer or others
                     ' box. Those roles get Nothing there and are skipped, while the other layout
                     ' sends unlisted roles to chkOthers.
-                    If m_enuFormType = FormType.PracticalCompletionConJCT80 Then
+                    If m_enuFormType = CAFgenConsts.modPublicValues.FormType.PracticalCompletionConJCT80 Then
                         'this is the practical completion report
                         'it has a subtley different option list
                         'so tick the boxes needed

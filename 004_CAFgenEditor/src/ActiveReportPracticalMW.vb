@@ -322,13 +322,13 @@ Public Class ActiveReportPracticalMW
 
         strIssuedBy = m_clsData(False)
         txtFldIssuedBy.Text = strIssuedBy
-        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.atFormIssuedBy, False)
+        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.IssuedBy, False)
         txtFldEmployerName.Text = m_clsData.EmployerName
-        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.atEmployer, False)
+        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.Employer, False)
         strContractor = m_clsData.ContractorName
-        strContractorAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.atContractor, False)
+        strContractorAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.Contractor, False)
         strWorksName = m_clsData.WorksName
-        strWorksAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.atWorks, False)
+        strWorksAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.Works, False)
 
         txtFldContractorName.Text = strContractor
         txtFldContractorAdd.Text = strContractorAdd

@@ -16,7 +16,7 @@ Public Class ActiveReportProgress
     ''' This is set from the constructor argument after the footer choice, and is read only when
     ''' data is fetched.
     ''' </summary>
-    Private m_enuFormType As FormType
+    Private m_enuFormType As CAFgenConsts.modPublicValues.FormType
 #Region "Designer Code"
     <System.CLSCompliant(False)> _
     Public Sub New(ByVal formType As CAFgenConsts.modPublicValues.FormType, _
@@ -314,7 +314,7 @@ Public Class ActiveReportProgress
     Private Sub ActiveReportProgress_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles Me.FetchData
         ' The issuer name comes from the data object's default property.
         Me.txtFldIssuedBy.Text = m_clsData(False)
-        Me.txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.CertificateIssuer, False)
+        Me.txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
         Me.txtFldEmployerName.Text = m_clsData.EmployerName
         Me.txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.Employer, False)
         Me.txtFldContractorName.Text = m_clsData.ContractorName

@@ -368,7 +368,7 @@ Public Class ActiveReportProgress11
         Dim decAmount As Decimal
 
         txtFldIssuedBy.Text = Me.m_clsData.IssuerAbrev(False)
-        txtFldIssuedByAdd.Text = Me.m_clsData.GetFormAddress(AddressType.Issuer, False)
+        txtFldIssuedByAdd.Text = Me.m_clsData.GetFormAddress(AddressType.IssuedBy, False)
         txtFldEmployerName.Text = Me.m_clsData.EmployerName
         txtFldEmployerAdd.Text = Me.m_clsData.GetFormAddress(AddressType.Employer, False)
         txtFldContractorName.Text = Me.m_clsData.ContractorName

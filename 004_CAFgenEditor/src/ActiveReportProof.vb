@@ -21,7 +21,7 @@ Public Class ActiveReportProof
     ''' <summary>
     ''' Read by SetDistributionList to choose between the 1980 checkboxes and the standard ones.
     ''' </summary>
-    Private m_enuFormType As FormType
+    Private m_enuFormType As CAFgenConsts.modPublicValues.FormType
 
     ''' <summary>
     ''' Constructor
@@ -31,7 +31,7 @@ Public Class ActiveReportProof
     ''' <param name="contract">Current contract object</param>
     ''' <remarks></remarks>
     <CLSCompliant(False)>
-    Public Sub New(ByVal formType As FormType, ByVal form As FailureToProvideProofOfPaymentToNSCType, ByVal contract As ContractType, ByVal ps As CAFProjectStore.ProjectStore)
+    Public Sub New(ByVal formType As CAFgenConsts.modPublicValues.FormType, ByVal form As FailureToProvideProofOfPaymentToNSCType, ByVal contract As ContractType, ByVal ps As CAFProjectStore.ProjectStore)
         MyBase.New()
         ' Every control field is Nothing until InitializeReport runs, so it must come before any
         ' use of txtDraft, the pictures or the checkboxes.
@@ -299,17 +299,17 @@ Public Class ActiveReportProof
         Dim strInterimCertNo As String, intInterimCertNo As Integer, dcmInterimPayment As Decimal
 
         txtFldIssuedBy.Text = m_clsData.IssuerName(False)
-        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.F_ADDRESS_ISSUER, False)
+        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
 
         'employer name and add are the same from Part 2 and Part 3
         txtFldEmployerName.Text = m_clsData.EmployerName
-        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.F_ADDRESS_EMPLOYER, False)
+        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.Employer, False)
 
         ''''contractor is always the main contractor
         strContractor = m_clsData.ContractorName
-        strContractorAddress = m_clsData.GetFormAddress(AddressType.F_ADDRESS_CONTRACTOR, False)
+        strContractorAddress = m_clsData.GetFormAddress(AddressType.Contractor, False)
         strWorks = m_clsData.WorksName
-        strWorksAddress = m_clsData.GetFormAddress(AddressType.F_ADDRESS_WORKS, False)
+        strWorksAddress = m_clsData.GetFormAddress(AddressType.Works, False)
 
         txtFldContractorName.Text = strContractor
         txtFldContractorAdd.Text = strContractorAddress
@@ -396,7 +396,7 @@ Public Class ActiveReportProof
 
                     'get the checkbox matching the role
                     'set separate boxes for JCT80
-                    If m_enuFormType = FormType.FailToProofJCT80 Then
+                    If m_enuFormType = CAFgenConsts.modPublicValues.FormType.FailToProofJCT80 Then
                         Select Case stDistribution(intLoop).Role
                             Case STR_ROLENAME_ISSUER
                                 chkDistributionControl = chkFile80

@@ -254,9 +254,9 @@ Public Class ActiveReportReimburse
                 ' Update the Field now
                 ''S004
                 txtFldIssuedBy.Text = m_clsData(False)
-                txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.RevAccepts, False)
+                txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
                 txtFldWorksName.Text = m_clsData.WorksName
-                txtFldWorksAdd.Text = m_clsData.GetFormAddress(AddressType.WorksLocated, False)
+                txtFldWorksAdd.Text = m_clsData.GetFormAddress(AddressType.Works, False)
                 txtFldJobRef.Text = m_clsData.ContractReference
                 txtFldInstructionNo.Text = m_clsData.InterimCertificateNo
                 ' TA#965

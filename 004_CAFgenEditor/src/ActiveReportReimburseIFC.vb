@@ -218,15 +218,15 @@ Public Class ActiveReportReimburseIFC
             'set the fixed data
             If (m_formType = FormType.ReimbursementDB05 OrElse m_formType = FormType.ReimbursementDB11) Then
                 txtFldIssuedBy.Text = m_clsData.ContractorName()
-                txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.From_Contractor, False)
+                txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.Contractor, False)
             Else
                 txtFldIssuedBy.Text = m_clsData(False)
-                txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.From, False)
+                txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
             End If
 
 
             txtFldWorksName.Text = m_clsData.WorksName
-            txtFldWorksAdd.Text = m_clsData.GetFormAddress(AddressType.To, False)
+            txtFldWorksAdd.Text = m_clsData.GetFormAddress(AddressType.Works, False)
             txtFldJobRef.Text = m_clsData.ContractReference
             txtFldInstructionNo.Text = m_clsData.InterimCertificateNo
             txtFldIssueDate.Text = m_clsData.GetIssueDate(clsCAFgenData.DateType.LongDate)

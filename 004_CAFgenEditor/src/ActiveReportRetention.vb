@@ -392,7 +392,7 @@ Public Class ActiveReportRetention
 
 
             Me.txtFldWorksName.Text = m_clsData.WorksName
-            Me.txtFldWorksAdd.Text = m_clsData.GetFormAddress(modPublicValues.AddressType.JobDetail, False)
+            Me.txtFldWorksAdd.Text = m_clsData.GetFormAddress(modPublicValues.AddressType.Works, False)
 
             Me.txtFldJobRef.Text = m_clsData.ContractReference
             Me.txtFldInstructionNo.Text = m_clsData.InterimCertificateNo

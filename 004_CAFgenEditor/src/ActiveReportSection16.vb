@@ -85,14 +85,14 @@ Public Class ActiveReportSection16
     Private Sub ActiveReportPractical_FetchData(sender As Object, eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles MyBase.FetchData
 
         txtFldIssuedBy.Text = m_clsData(False)
-        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.adrIssuer, False)
+        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
         txtFldEmployerName.Text = m_clsData.EmployerName
-        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.adrEmployer, False)
+        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.Employer, False)
 
         Dim strContractorName As String = m_clsData.ContractorName
-        Dim strContractorAddress As String = m_clsData.GetFormAddress(AddressType.adrContractor, False)
+        Dim strContractorAddress As String = m_clsData.GetFormAddress(AddressType.Contractor, False)
         Dim strWorks As String = m_clsData.WorksName
-        Dim strWorksAddress As String = m_clsData.GetFormAddress(AddressType.adrWorks, False)
+        Dim strWorksAddress As String = m_clsData.GetFormAddress(AddressType.Works, False)
         txtFldContractorName.Text = strContractorName
         txtFldContractorAdd.Text = strContractorAddress
         txtFldWorksName.Text = strWorks

@@ -62,7 +62,7 @@ Partial Public Class ActiveReportTransmittal
 			txtFldPracticeName.Text = m_clsData.GetFormConsultant(True)
 
 			'Fetch data and assign to form fields in the Page Header section of the report
-			txtFldPracticeAdd.Text = m_clsData.GetFormAddress(AddressType.atConsultant, True)
+			txtFldPracticeAdd.Text = m_clsData.GetFormAddress(AddressType.IssuedBy, True)
 
             txtFldJobRef.Text = m_clsData.ContractReference
             txtFldIssueDate.Text = m_clsData.GetIssueDate(clsCAFgenData.DateType.LongDate)
