@@ -40,32 +40,32 @@ Public Class ActiveReportInstruction16
            txtFormHeading.Text = "Architect's / Contract Administrator's Instruction"
 
        'Rename cover page according to form type (SBC/SBC/Scot, IC, ICD, MW, MWD)
-       If formType = modPublicValues.FormType.ACAInstructionSBC16 Then
+       If formType = CAFgenConsts.modPublicValues.FormType.ACAInstructionSBC16 Then
            ' Form types not listed here keep the footer note and contract label from the layout.
            txtFooterNote.Text = "for SBC 16"
            formOfContract.Text = "SBC"
-       ElseIf formType = modPublicValues.FormType.ACAInstructionSBCSCOT16 Then
+       ElseIf formType = CAFgenConsts.modPublicValues.FormType.ACAInstructionSBCSCOT16 Then
            txtFooterNote.Text = "for SBC/SCOT 16"
            formOfContract.Text = "SBC/SCOT"
-       ElseIf formType = modPublicValues.FormType.ACAInstructionIC16 Then
+       ElseIf formType = CAFgenConsts.modPublicValues.FormType.ACAInstructionIC16 Then
            txtFooterNote.Text = "for IC 16"
            formOfContract.Text = "IC"
-       ElseIf formType = modPublicValues.FormType.ACAInstructionICD16 Then
+       ElseIf formType = CAFgenConsts.modPublicValues.FormType.ACAInstructionICD16 Then
            txtFooterNote.Text = "for ICD 16"
            formOfContract.Text = "ICD"
-       ElseIf formType = modPublicValues.FormType.ACAInstructionMW16 Then
+       ElseIf formType = CAFgenConsts.modPublicValues.FormType.ACAInstructionMW16 Then
            txtFooterNote.Text = "for MW 16"
            formOfContract.Text = "MW"
-       ElseIf formType = modPublicValues.FormType.ACAInstructionMWD16 Then
+       ElseIf formType = CAFgenConsts.modPublicValues.FormType.ACAInstructionMWD16 Then
            txtFooterNote.Text = "for MWD 16"
            formOfContract.Text = "MWD"
-       ElseIf formType = modPublicValues.FormType.ACAInstructionMWSCOT16 Then
+       ElseIf formType = CAFgenConsts.modPublicValues.FormType.ACAInstructionMWSCOT16 Then
            txtFooterNote.Text = "for MW/SCOT 16"
            formOfContract.Text = "MW/SCOT"
-       ElseIf formType = modPublicValues.FormType.ACAInstructionMWDSCOT16 Then
+       ElseIf formType = CAFgenConsts.modPublicValues.FormType.ACAInstructionMWDSCOT16 Then
            txtFooterNote.Text = "for MWD/SCOT 16"
            formOfContract.Text = "MWD/SCOT"
-       ElseIf formType = modPublicValues.FormType.InstructionDB16 Then
+       ElseIf formType = CAFgenConsts.modPublicValues.FormType.InstructionDB16 Then
            txtFooterNote.Text = "for DB 16"
            formOfContract.Text = "DB"
                'Renamed headings

@@ -599,7 +599,7 @@ Public Class ActiveReportJobAICostTracking
                         'Assign the values to the item for printing
                         With m_sttTotalCost(intTotal)
                             .Issued = True
-                            .Type = WhatType.CAT_TOTAL
+                            .Type = WhatType.Category
                             ' Category totals may themselves be "tba".
                             .SummaryText = "Total for category " & sttCategories(intCategory).CategoryName & " :"
                             .Estimated = sttCategories(intCategory).Estimated
@@ -618,7 +618,7 @@ Public Class ActiveReportJobAICostTracking
                 'Assign the values to the item for printing
                 With m_sttTotalCost(intTotal)
                     .Issued = True
-                    .Type = WhatType.GRAND_TOTAL
+                    .Type = WhatType.Agreement
                     .SummaryText = "Total where agreement has been reached :"
                     ' The running totals from SetItemCostDetails, converted to text for the totals
                     ' array.
@@ -636,7 +636,7 @@ Public Class ActiveReportJobAICostTracking
                 'Assign the values to the item for printing
                 With m_sttTotalCost(intTotal)
                     .Issued = True
-                    .Type = WhatType.GRAND_TOTAL
+                    .Type = WhatType.Agreement
                     .SummaryText = "Total where agreement has not been reached :"
                     .Estimated = CStr(m_decEstimatedTotalNA)
                     .Claimed = CStr(m_decClaimedTotalNA)
@@ -850,7 +850,7 @@ Public Class ActiveReportJobAICostTracking
             'Find the value to display
 
             'Change this to display the estimate/claimed/agreed values
-            If m_sttTotalCost(m_intCount).Type = WhatType.ITEM_TOTAL Then
+            If m_sttTotalCost(m_intCount).Type = WhatType.Instruction Then
                 With m_sttTotalCost(m_intCount)
                     If IsNumeric(.Estimated) Then
                         txtFldTotalEst.Text = FormatValue(.Estimated)
@@ -924,7 +924,7 @@ Public Class ActiveReportJobAICostTracking
 
         'Set the Instruction totals and the item totals. Run the totals for both at the same time
         For intCount = 0 To m_sttTotalCost.Length - 1
-            If m_sttTotalCost(intCount).Type = WhatType.ITEM_TOTAL Then
+            If m_sttTotalCost(intCount).Type = WhatType.Instruction Then
                 'Set the grand totals
                 If m_strTotalEstimated <> "tba" AndAlso IsNumeric(m_sttTotalCost(intCount).Estimated) Then
                     ' Under Option Strict Off this adds numerically onto the text total and stores
@@ -939,7 +939,7 @@ Public Class ActiveReportJobAICostTracking
         Next
 
         For intCount = 0 To m_sttTotalCost.Length - 1
-            If m_sttTotalCost(intCount).Type = WhatType.ITEM_TOTAL Then
+            If m_sttTotalCost(intCount).Type = WhatType.Instruction Then
                 'Set the grand totals
                 If m_strTotalClaimed <> "tba" AndAlso IsNumeric(m_sttTotalCost(intCount).Claimed) Then
                     m_strTotalClaimed += CDec(m_sttTotalCost(intCount).Claimed)
@@ -952,7 +952,7 @@ Public Class ActiveReportJobAICostTracking
         Next
 
         For intCount = 0 To m_sttTotalCost.Length - 1
-            If m_sttTotalCost(intCount).Type = WhatType.ITEM_TOTAL Then
+            If m_sttTotalCost(intCount).Type = WhatType.Instruction Then
                 'Set the grand totals
                 If m_strTotalAgreed <> "tba" AndAlso IsNumeric(m_sttTotalCost(intCount).Agreed) Then
                     m_strTotalAgreed += CDec(m_sttTotalCost(intCount).Agreed)

@@ -447,7 +447,7 @@ Public Class ActiveReportJobActivity
             ' If no forms were found, the array is still Nothing. Array.Sort would throw
             ' ArgumentNullException on Nothing, so the sort is skipped.
             If Not IsNothing(Me.m_objIssuedForms) Then
-                Dim objSort As New CAFgenConsts.clsComparer(CAFgenConsts.modPublicValues.SortType.stSeqNumber)
+                Dim objSort As New CAFgenConsts.clsComparer(CAFgenConsts.modPublicValues.SortType.SequenceNumber)
                 Array.Sort(Me.m_objIssuedForms, objSort)
             End If
 
@@ -589,7 +589,7 @@ Public Class ActiveReportJobActivity
                 ' Drafts are sorted by draft number instead of sequence number, so draft rows
                 ' follow their own numbering.
                 If Not IsNothing(Me.m_objDraftForms) Then
-                    Dim objSort As New CAFgenConsts.clsComparer(CAFgenConsts.modPublicValues.SortType.stDraftNumber)
+                    Dim objSort As New CAFgenConsts.clsComparer(CAFgenConsts.modPublicValues.SortType.DraftNumber)
                     Array.Sort(Me.m_objDraftForms, objSort)
                 End If
 

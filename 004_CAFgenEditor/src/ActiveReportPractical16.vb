@@ -279,12 +279,12 @@ Public Class ActiveReportPractical16
         txtFldWorksName.Text = strWorksName
         txtFldWorksAdd.Text = strWorksAdd
 
-        txtFldContractDate.Text = m_clsData.GetContractDate(CAFgenConsts.clsCAFgenData.DateType.LongDate)
+        txtFldContractDate.Text = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
         txtFldJobRef.Text = m_clsData.ContractReference
         ' The instruction number fills the row labelled by txtCertNo, which reads "Statement no:"
         ' on the DB form.
         txtFldInstructionNo.Text = m_clsData.InstructionNo
-        txtFldIssueDate.Text = m_clsData.GetIssueDate(CAFgenConsts.clsCAFgenData.DateType.LongDate)
+        txtFldIssueDate.Text = m_clsData.GetIssueDate(clsCAFgenData.DateType.LongDate)
 
         Dim strSectionNo As String = m_clsData.SectionNo
         Dim strCompletionDate As String = m_clsData.PracticalCompletionDate

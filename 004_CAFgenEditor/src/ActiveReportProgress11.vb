@@ -13,7 +13,7 @@ Imports DataDynamics.ActiveReports
 Public Class ActiveReportProgress11
     Inherits ActiveReport
 
-    Dim m_enuFormType As FormType
+    Dim m_enuFormType As CAFgenConsts.modPublicValues.FormType
     Private WithEvents PageHeader As PageHeader = Nothing
     Private WithEvents GroupHeaderVAT As GroupHeader = Nothing
     Private WithEvents GroupHeaderSignature As GroupHeader = Nothing
@@ -132,7 +132,7 @@ Public Class ActiveReportProgress11
     ''' Excludes this constructor from CLS compliance checking.
     ''' </summary>
     <CLSCompliant(False)>
-    Public Sub New(ByVal formType As FormType, ByVal form As InterimCertificateType, ByVal contract As ContractType, ByVal ps As ProjectStore)
+    Public Sub New(ByVal formType As CAFgenConsts.modPublicValues.FormType, ByVal form As InterimCertificateType, ByVal contract As ContractType, ByVal ps As ProjectStore)
 
         MyBase.New()
 
