@@ -341,11 +341,11 @@ Public Class ActiveReportInterimIC16
         txtFldWorksAdd.Text = m_clsData.GetFormAddress(AddressType.Works)
         txtFldContractDate.Text = m_clsData.GetContractDate()
         txtFldSerialNo.Text = m_clsData.SerialNo
-        txtFldJobRef.Text = m_clsData.JobReference(m_clsData.Form.ContractReference)
+        txtFldJobRef.Text = m_clsData.JobReference(m_clsData.Form.GetContractReference)
         ' CInt rounds a fractional value and throws if InstructionNo is not numeric. The same
         ' number is printed as the certificate number and selects the previous certificates
         ' counted below.
-        Dim instructionNo As Integer = CInt(m_clsData.Form.InstructionNo())
+        Dim instructionNo As Integer = CInt(m_clsData.InstructionNo())
         txtFldInstructionNo.Text = instructionNo
         txtFldValuationDate.Text = m_clsData.GetValuationDate
         txtFldIssueDate.Text = m_clsData.GetIssueDate
