@@ -288,9 +288,9 @@ Public Class ActiveReportJobActivity
         Me.m_strIssuer = Me.m_clsData.GetIssueAuthorityName(False)
         Me.m_strJobReference = Me.m_clsData.ContractReference
         Me.m_strWorksName = Me.m_clsData.WorksName
-        Me.m_strWorksAdd = Me.m_clsData.GetFormAddress(AddressType.atWorks, False)
+        Me.m_strWorksAdd = Me.m_clsData.GetFormAddress(AddressType.Works, False)
         Me.m_strContractorName = Me.m_clsData.ContractorName
-        Me.m_strContractorAdd = Me.m_clsData.GetFormAddress(AddressType.atContractor, False)
+        Me.m_strContractorAdd = Me.m_clsData.GetFormAddress(AddressType.Contractor, False)
         Me.m_strPosessionDate = Me.m_clsData.GetPossessionDate(clsCAFgenData.DateType.LongDate)
         Me.m_strOriginalCompletionDate = Me.m_clsData.GetCompletionDateOriginalOfJob(clsCAFgenData.DateType.LongDate)
         Me.m_strRevisedCompletionDate = Me.m_clsData.GetCompletionDateRevisedOfJob(clsCAFgenData.DateType.LongDate)
@@ -447,7 +447,7 @@ Public Class ActiveReportJobActivity
             ' If no forms were found, the array is still Nothing. Array.Sort would throw
             ' ArgumentNullException on Nothing, so the sort is skipped.
             If Not IsNothing(Me.m_objIssuedForms) Then
-                Dim objSort As New CAFgenConsts.clsComparer(CAFgenConsts.modPublicValues.SortType.stSeqNumber)
+                Dim objSort As New CAFgenConsts.clsComparer(CAFgenConsts.modPublicValues.SortType.SequenceNumber)
                 Array.Sort(Me.m_objIssuedForms, objSort)
             End If
 
@@ -589,7 +589,7 @@ Public Class ActiveReportJobActivity
                 ' Drafts are sorted by draft number instead of sequence number, so draft rows
                 ' follow their own numbering.
                 If Not IsNothing(Me.m_objDraftForms) Then
-                    Dim objSort As New CAFgenConsts.clsComparer(CAFgenConsts.modPublicValues.SortType.stDraftNumber)
+                    Dim objSort As New CAFgenConsts.clsComparer(CAFgenConsts.modPublicValues.SortType.DraftNumber)
                     Array.Sort(Me.m_objDraftForms, objSort)
                 End If
 

@@ -264,27 +264,27 @@ Public Class ActiveReportPractical16
     ''' </summary>
     Private Sub ActiveReportPractical_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles Me.FetchData
         txtFldIssuedBy.Text = m_clsData.IssuedBy
-        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.ISSUERADDRESS, False)
+        txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
 
         txtFldEmployerName.Text = m_clsData.EmployerName
-        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.EMPLOYERADDRESS, False)
+        txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.Employer, False)
         Dim strContractorName As String = m_clsData.ContractorName
-        Dim strContractorAdd As String = m_clsData.GetFormAddress(AddressType.CONTRACTORADDRESS, False)
+        Dim strContractorAdd As String = m_clsData.GetFormAddress(AddressType.Contractor, False)
 
         Dim strWorksName As String = m_clsData.WorksName
-        Dim strWorksAdd As String = m_clsData.GetFormAddress(AddressType.WORKSADDRESS, False)
+        Dim strWorksAdd As String = m_clsData.GetFormAddress(AddressType.Works, False)
 
         txtFldContractorName.Text = strContractorName
         txtFldContractorAdd.Text = strContractorAdd
         txtFldWorksName.Text = strWorksName
         txtFldWorksAdd.Text = strWorksAdd
 
-        txtFldContractDate.Text = m_clsData.GetContractDate(CAFgenConsts.clsCAFgenData.DateType.LongDate)
+        txtFldContractDate.Text = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
         txtFldJobRef.Text = m_clsData.ContractReference
         ' The instruction number fills the row labelled by txtCertNo, which reads "Statement no:"
         ' on the DB form.
         txtFldInstructionNo.Text = m_clsData.InstructionNo
-        txtFldIssueDate.Text = m_clsData.GetIssueDate(CAFgenConsts.clsCAFgenData.DateType.LongDate)
+        txtFldIssueDate.Text = m_clsData.GetIssueDate(clsCAFgenData.DateType.LongDate)
 
         Dim strSectionNo As String = m_clsData.SectionNo
         Dim strCompletionDate As String = m_clsData.PracticalCompletionDate
