@@ -312,6 +312,7 @@ Partial Public Class frmEditorJobDetails
             'as either Employer or Contractor - ie as Adjudicator  
 
             If SelectedFullContractType = "DB 05" Or SelectedFullContractType = "DB 16" Then
+                If m_objContract.GetIssuer.HasIssuerRole AndAlso m_objContract.GetIssuer.GetIssuerRole.ToString = vstrIssuerRole Then Exit Sub
                 ' The existing role is removed first so the issuer never carries more than one
                 ' role.
                 If m_objContract.GetIssuer.HasIssuerRole Then m_objContract.GetIssuer.RemoveIssuerRole()

@@ -17,6 +17,8 @@ Public Class EditorHost
     Public Saves As Integer
     ''' <summary>The button caption pressed on each message box (other windows are closed).</summary>
     Public Answer As String = "OK"
+    ''' <summary>When set, answers a file or folder dialog (fills it in; the dialog then returns OK).</summary>
+    Public Dialog As Action(Of CommonDialog)
     Private WithEvents m_timer As New Timer With {.Interval = 100}
     Private m_bBusy As Boolean
 
@@ -118,6 +120,12 @@ Public Class EditorHost
         If Not f.Visible Then Return
         Dim fi As FieldInfo = f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
         Messages.Add(f.Text & ": " & If(fi Is Nothing, f.GetType.Name, CStr(fi.GetValue(f))))
+        Dim fo As FieldInfo = f.GetType.GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)
+        If Dialog IsNot Nothing AndAlso fo IsNot Nothing AndAlso TypeOf fo.GetValue(f) Is CommonDialog Then
+            Dialog(CType(fo.GetValue(f), CommonDialog))
+            f.DialogResult = DialogResult.OK
+            Return
+        End If
         Dim b As Button = All(f).OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = Answer)
         If b Is Nothing Then f.Close() Else b.PerformClick()
     End Sub
