@@ -122,8 +122,11 @@ Public Class EditorHost
         Messages.Add(f.Text & ": " & If(fi Is Nothing, f.GetType.Name, CStr(fi.GetValue(f))))
         Dim fo As FieldInfo = f.GetType.GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)
         If Dialog IsNot Nothing AndAlso fo IsNot Nothing AndAlso TypeOf fo.GetValue(f) Is CommonDialog Then
-            Dialog(CType(fo.GetValue(f), CommonDialog))
-            f.DialogResult = DialogResult.OK
+            Dim d As CommonDialog = CType(fo.GetValue(f), CommonDialog)
+            Dialog(d)
+            ' The dialog's own accept button takes what is typed in its file name box.
+            If TypeOf d Is FileDialog Then Field(Of ComboBox)(d, "fileNameComboBox").Text = CType(d, FileDialog).FileName
+            If f.AcceptButton IsNot Nothing Then f.AcceptButton.PerformClick() Else f.DialogResult = DialogResult.OK
             Return
         End If
         Dim b As Button = All(f).OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = Answer)

@@ -61,7 +61,7 @@ Public Class JobDetailsTests
             {"cboCurrency", Sub() Pick("cboCurrency", "$ Dollars")},
             {"cboLogoOption", Sub() Pick("cboLogoOption", "None")},
             {"cmdPickContractForm", Sub() Pick("cmdPickContractForm", "SBC")},
-            {"cboContractRevision", Sub() C(Of ComboBox)("cboContractRevision").SelectedValue = "2016"},
+            {"cboContractRevision", Sub() C(Of ComboBox)("cboContractRevision").SelectedValue = "2009"},
             {"rdbStaged", Sub() C(Of RadioButton)("rdbStaged").Checked = True},
             {"chkRetentionBond", Sub() C(Of CheckBox)("chkRetentionBond").Checked = True},
             {"cmdPickEmployer", Sub() Pick("cmdPickEmployer", "Employer Ltd")},
@@ -88,14 +88,13 @@ Public Class JobDetailsTests
         Enter("txtAdvancePayment", "1000")
         C(Of Button)("cmdSave").PerformClick()
         Application.DoEvents()
-
         Assert.Equal(1, m_host.Saves)
         Dim contract As CaltaDor.ContractType = m_host.Stored().GetContract
         Assert.Equal("J-42", contract.GetReference.ToString)
         Assert.Equal("New Library", contract.GetWorks.GetCompanyName.ToString)
         Assert.Equal("site@example.org", contract.GetWorks.GetContactEmailAddress.ToString)
-        Assert.Equal("SBC 16", contract.GetContractForm.GetFormOfContractType.ToString)
-        Assert.Equal("2016", contract.GetContractRevision.ToString)
+        Assert.Equal("SBC 05", contract.GetContractForm.GetFormOfContractType.ToString)
+        Assert.Equal("2009", contract.GetContractRevision.ToString)
         Assert.Equal("usd", contract.GetCurrency.Value)
         Assert.Equal(250000D, CDec(contract.GetContractConditions.GetContractSum.GetAmount.Value))
         Assert.Equal("Employer Ltd", contract.GetContractConditions.GetEmployer.GetCompanyName.ToString)
@@ -113,16 +112,19 @@ Public Class JobDetailsTests
         Pick("cmdPickContractForm", "DB")
         Assert.True(rev.Visible)
         Assert.Equal({"2005", "2011", "2016"}, rev.Items.Cast(Of Object).Select(Function(i) rev.GetItemText(i)).ToArray)
-        Assert.Equal("DB 05|2009", filters.Last)
+        Assert.Equal("DB 16|2016", filters.Last)
         Assert.True(C(Of CheckBox)("chkRetentionBond").Visible)
         Assert.False(C(Of CheckBox)("chkVATAltProv").Visible)
         Assert.True(C(Of RadioButton)("rdbPeriodic").Visible)
         Assert.True(C(Of TextBox)("txtAdvancePayment").Enabled)
 
-        rev.SelectedValue = "2016"
+        C(Of CheckBox)("chkRetentionBond").Checked = True
+        Assert.False(C(Of TextBox)("txtFullRetention").Enabled)
+        Assert.Equal("0", C(Of TextBox)("txtFullRetention").Text)
+        rev.SelectedValue = "2009"
         Application.DoEvents()
-        Assert.Equal("DB 16|2016", filters.Last)
-        Assert.Equal("DB 16", m_jd.SelectedFullContractType)
+        Assert.Equal("DB 05|2009", filters.Last)
+        Assert.Equal("DB 05", m_jd.SelectedFullContractType)
 
         Pick("cmdPickContractForm", "OTHER")
         Assert.False(rev.Visible)
@@ -137,6 +139,8 @@ Public Class JobDetailsTests
         Assert.True(C(Of TextBox)("txtAdvancePayment").Enabled)
         Assert.True(C(Of CheckBox)("chkVATAltProv").Visible)
         Assert.False(C(Of CheckBox)("chkRetentionBond").Visible)
+        C(Of CheckBox)("chkVATAltProv").Checked = True
+        Assert.True(C(Of TextBox)("txtVATRate").Enabled)
         Assert.StartsWith("JCT 98|", filters.Last)
     End Sub
 
