@@ -265,7 +265,7 @@ Partial Public Class frmEditorJobDetails
             txtDefectsPeriod.TextChanged, txtFullRetention.TextChanged, txtHalfRetention.TextChanged, txtOther.TextChanged,
             txtPeriodFinalPayment.TextChanged, txtRateofDamages.TextChanged, txtVATRate.TextChanged, txtWorksAddr1.TextChanged,
             txtWorksAddr2.TextChanged, txtWorksAddr3.TextChanged, txtWorksAddr4.TextChanged, txtWorksDesc.TextChanged,
-            txtWorksPostCode.TextChanged, txtWorksShortDesc.TextChanged
+            txtWorksPostCode.TextChanged, txtWorksShortDesc.TextChanged, txtWorksAddr5.TextChanged, txtEmail.TextChanged
             If m_bPopulated = True Then
                 RaiseEvent Dirty()
             End If
