@@ -46,10 +46,10 @@ Partial Public Class clsCAFgenData
         End Get
     End Property
 
-    ''' <summary>The retention rate a payment certificate applies: the contract's full rate.</summary>
+    ''' <summary>The percentage of the gross valuation a payment certificate pays: 100 less the contract's full retention rate.</summary>
     Public ReadOnly Property RetentionPercentage() As Decimal
         Get
-            Return ToDec(GetText(Conditions, "FullRetentionPercentage"))
+            Return 100D - ToDec(GetText(Conditions, "FullRetentionPercentage"))
         End Get
     End Property
 
@@ -439,26 +439,27 @@ Partial Public Class clsCAFgenData
     Public Sub SaveInterimFormIFC(ByVal strValuationDate As String, ByVal decGross As Decimal, ByVal decAmountPayable As Decimal, ByVal decRelease As Decimal,
                                   ByVal decPayable As Decimal, ByVal decReimbursement As Decimal, ByVal decNet As Decimal, ByVal blnRetentionManual As Boolean,
                                   ByVal decNotices As Decimal, ByVal strFinalDate As String, ByVal strIssueDate As String, ByVal decSubTotal As Decimal,
-                                  ByVal strFinalDateHint As String, ByVal decRetention As Decimal)
+                                  ByVal strFinalDateHint As String, ByVal decPreviousCertified As Decimal)
         SavePaymentCommon(strValuationDate, decGross, decNet, decNotices, strFinalDate, strIssueDate, strFinalDateHint)
-        SetMoney(PaymentNode(), "GrossPayment", decAmountPayable)
+        SetMoney(PaymentNode(), "GrossPayment", decGross - decAmountPayable)
         SetIncludedAmount("ReleasedRetention", New CaltaDor.ReleasedRetentionType(), decRelease)
         SetIncludedAmount("PaymentOfGoods", New CaltaDor.PaymentOfGoodsType(), decPayable)
         SetMoney(m_objForm, "ThisReimbursement", decReimbursement)
         SetMoney(m_objForm, "CumulativeReimbursement", GetPreviousReimbursement() + decReimbursement)
         SetMoney(m_objForm, "SubTotal", decSubTotal)
-        SetMoney(m_objForm, "RetentionAmount", decRetention)
-        If blnRetentionManual Then SetMoney(m_objForm, "RetentionAmountManual", decRetention) Else If HasNode(m_objForm, "RetentionAmountManual") Then CallByName(m_objForm, "RemoveRetentionAmountManual", CallType.Method)
+        SetMoney(m_objForm, "RetentionAmount", decAmountPayable)
+        SetMoney(PaymentNode(), "PrevCertAmount", decPreviousCertified)
+        If blnRetentionManual Then SetMoney(m_objForm, "RetentionAmountManual", decAmountPayable) Else If HasNode(m_objForm, "RetentionAmountManual") Then CallByName(m_objForm, "RemoveRetentionAmountManual", CallType.Method)
     End Sub
 
     ''' <summary>Minor works interim certificate / progress payment.</summary>
     Public Sub SaveInterimFormMW(ByVal decGross As Decimal, ByVal decDeductions As Decimal, ByVal decNet As Decimal, ByVal blnRetentionManual As Boolean,
                                  ByVal decNotices As Decimal, ByVal strFinalDate As String, ByVal strIssueDate As String, ByVal strValuationDate As String,
-                                 ByVal decRetention As Decimal, ByVal strFinalDateHint As String)
+                                 ByVal decAmountPayable As Decimal, ByVal strFinalDateHint As String)
         SavePaymentCommon(strValuationDate, decGross, decNet, decNotices, strFinalDate, strIssueDate, strFinalDateHint)
-        SetMoney(PaymentNode(), "GrossPayment", decDeductions)
-        SetMoney(m_objForm, "RetentionAmount", decRetention)
-        If blnRetentionManual Then SetMoney(m_objForm, "RetentionAmountManual", decRetention) Else If HasNode(m_objForm, "RetentionAmountManual") Then CallByName(m_objForm, "RemoveRetentionAmountManual", CallType.Method)
+        SetMoney(PaymentNode(), "GrossPayment", decAmountPayable)
+        SetMoney(m_objForm, "RetentionAmount", decDeductions)
+        If blnRetentionManual Then SetMoney(m_objForm, "RetentionAmountManual", decDeductions) Else If HasNode(m_objForm, "RetentionAmountManual") Then CallByName(m_objForm, "RemoveRetentionAmountManual", CallType.Method)
     End Sub
 
     ''' <summary>Final certificate: adjusted contract sum, amount previously certified, dates.</summary>

@@ -105,7 +105,7 @@ Public Class ucPaymentHeader16
         Set(ByVal vDtmValue As Date)
             ' Sets the minimum to midnight at the start of the day after the given date, so a
             ' value at 14:30 on day D gives a minimum of 00:00 on day D+1.
-            Dim lDtmDate As Date = Date.Parse(String.Format("{0:dd/MM/yyyy} 00:00:00", DateAdd(DateInterval.Day, 1, vDtmValue)))
+            Dim lDtmDate As Date = DateAdd(DateInterval.Day, 1, vDtmValue).Date
             ' The minimum is only ever raised. A later call with an earlier date leaves the
             ' existing, stricter bound in place.
             If lDtmDate > dpIssueDate.MinDate Then
