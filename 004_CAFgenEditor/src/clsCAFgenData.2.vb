@@ -78,7 +78,7 @@ Partial Public Class clsCAFgenData
     Public Function GetAmountInWords(ByVal decAmount As Decimal, Optional ByVal blnUnused As Boolean = False) As String
         Dim strCurrency As String = "gbp"
         If m_objContract IsNot Nothing AndAlso m_objContract.HasCurrency Then strCurrency = m_objContract.GetCurrency().Value
-        Return New clsConvertNumbersToWords().ConvertNumbersToWords(Math.Abs(decAmount).ToString("0.00"), GetCurrencyName(strCurrency))
+        Return New clsConvertNumbersToWords().ConvertNumbersToWords(Math.Abs(decAmount).ToString("0.00"), GetCurrencySymbol(strCurrency))
     End Function
 #End Region
 

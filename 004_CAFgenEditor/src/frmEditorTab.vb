@@ -189,6 +189,8 @@ Partial Public Class frmEditorTab
         m_objDistribution = New frmEditorDistributionList(m_objOpenedForm, m_objContract, m_objPS, cp)
         HookEditorEvents(m_objDistribution)
         AddPage("Distribution", m_objDistribution)
+        ' Certificates whose gross valuation and retention come from their statement of retention open it too.
+        If m_objEditor.GetType().GetMethod("SetRetentionValues") IsNot Nothing Then OnShowRetentionForm() : tabEditors.SelectedIndex = 0
         Me.Text = Title
         RefreshButtons()
         m_blnDirty = False
@@ -409,6 +411,7 @@ Partial Public Class frmEditorTab
     Public Function SaveFormAndSaveToDatabase() As Boolean
         If m_blnIsJobEditor Then Return SaveJob(True)
         If IsReadOnly Then Return True
+        PassStatementValues()
         If Not CBool(CObj(m_objEditor).SaveForm()) Then Return False
         If m_objDistribution IsNot Nothing AndAlso Not m_objDistribution.SaveForm() Then Return False
         If m_objStatement IsNot Nothing AndAlso Not CBool(CObj(m_objStatement).IsReadOnly) AndAlso Not CBool(CObj(m_objStatement).SaveForm()) Then Return False
@@ -525,6 +528,16 @@ Partial Public Class frmEditorTab
         Return GetDirtyForm()
     End Function
 
+    ''' <summary>The certificate shows the totals of its open statement of retention or reimbursement.</summary>
+    Private Sub PassStatementValues()
+        If m_objStatement Is Nothing OrElse CBool(CObj(m_objEditor).IsReadOnly) Then Exit Sub
+        If TypeOf m_objStatement Is frmEditorRetention Then
+            CObj(m_objEditor).SetRetentionValues(CType(m_objStatement, frmEditorRetention).TotalGrossValuation, CType(m_objStatement, frmEditorRetention).TotalRetention)
+        ElseIf TypeOf m_objStatement Is frmEditorReimburseJCT Then
+            CObj(m_objEditor).SetReimbursementValues(CType(m_objStatement, frmEditorReimburseJCT).TotalCumulativeReimbursement)
+        End If
+    End Sub
+
     Private Function IsDistributionTab() As Boolean
         Return m_objDistribution IsNot Nothing AndAlso tabEditors.SelectedTab Is m_objDistribution.Parent
     End Function
@@ -581,6 +594,7 @@ Partial Public Class frmEditorTab
         If m_blnIsJobEditor Then
             RaiseEvent ChangeTitlesAndGuidanceForJob(tabEditors.SelectedTab.Text)
         Else
+            PassStatementValues()
             RaiseEvent ChangeGuidanceForFormTab()
         End If
     End Sub

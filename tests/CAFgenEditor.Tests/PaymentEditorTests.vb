@@ -123,7 +123,7 @@ Public Class PaymentEditorTests
                 ' VAT at the job's 20% on the amount due (read from the XML: CaltaDor's VAT getters look for attributes).
                 Assert.Equal("1900.00", ic.GetVAT.getDOMNode.SelectSingleNode("VATAmount/@Amount").Value)
                 Assert.Equal("11400.00", ic.GetVAT.getDOMNode.SelectSingleNode("BalanceDuePlusVAT/@Amount").Value)
-                Assert.StartsWith("Nine Thousand, Five Hundred", ic.GetPayment.GetNetPaymentWords.ToString)
+                Assert.StartsWith("Nine Thousand, Five Hundred Pounds", ic.GetPayment.GetNetPaymentWords.ToString)
             End Using
         End Using
     End Sub
@@ -178,6 +178,30 @@ Public Class PaymentEditorTests
             Assert.Contains(h.Messages, Function(m) m.Contains("select a Due Date"))
             Assert.False(h.Tab.IsReadOnly)
             Assert.Equal(0, h.Saves)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub InterimJCT_StatementOfRetention_RefusesRetentionAboveGross_GivesCertificateGrossAndRetention()
+        Using t As New TestStore(), h As EditorHost = Editor(t, NewJob(t, STR_CONTRACTFORM_JCT98), STR_FORMCODE_INTERIM_CERTIFICATE_JCT98, STR_FORMCODE_STATEMENT_OF_RETENTION_JCT98)
+            ' The certificate opens with its statement of retention beside it.
+            Dim sr As CAFgenEditor.frmEditorRetention = h.Editor(Of CAFgenEditor.frmEditorRetention)()
+            Dim main As SynoNia.RetentionItem = EditorHost.Ctl(Of SynoNia.RetentionItem)(sr, "ucRetentionMain")
+            Type(EditorHost.Ctl(Of TextBox)(main, "txtGrossValuation"), "50000")
+            Type(EditorHost.Ctl(Of TextBox)(main, "txtFullRetention"), "60000")
+            Assert.Contains(h.Messages, Function(m) m.Contains("cannot exceed the amount of Gross valuation"))
+            Type(EditorHost.Ctl(Of TextBox)(main, "txtFullRetention"), "50000")
+            Assert.Equal("2,500.00", EditorHost.Ctl(Of SynoNia.CAFgen_Button)(main, "txtTotalRetention").Caption)
+            h.ClickSave()
+            Assert.Equal(1, h.Saves)
+
+            Dim st As StatementOfRetentionType = CType(Stored(h, "StatementOfRetention"), StatementOfRetentionType)
+            Assert.Equal(50000D, st.GetTotal.GetGrossValue.GetAmount.Value)
+            Assert.Equal(2500D, st.GetTotal.GetRetAmount.GetAmount.Value)
+            Dim ic As InterimCertificateType = CType(Stored(h, "InterimCertificate"), InterimCertificateType)
+            Assert.Equal(50000D, ic.GetGrossValuation.GetAmount.Value)
+            Assert.Equal(2500D, ic.GetRetentionAmount.GetAmount.Value)
+            Assert.Equal(47500D, ic.GetPayment.GetNetPayment.GetAmount.Value)
         End Using
     End Sub
 
