@@ -43,6 +43,9 @@ Public Class PaymentEditorTests
     ''' <summary>frmMain.InsertWithPaymentPackageLogic: the active job list inserts each form of the package into the drafts; the first is opened.</summary>
     Private Shared Function AddForms(ByVal t As TestStore, ByVal p As ProjectType, ByVal ParamArray codes() As String) As Object
         Dim cf As ContractFormType = p.GetContract.GetContractForm, first As Object = Nothing
+        ' frmMain.PerformDraftLogic makes the job's draft and issued lists first.
+        If Not p.GetContract.HasDraftForms Then p.GetContract.AddDraftForms(New FormLibType)
+        If Not p.GetContract.HasIssuedForms Then p.GetContract.AddIssuedForms(New FormLibType)
         For Each strCode As String In codes
             Dim title As String = ""
             For i As Integer = 0 To cf.GetFormCount - 1
@@ -202,6 +205,54 @@ Public Class PaymentEditorTests
             Assert.Equal(50000D, ic.GetGrossValuation.GetAmount.Value)
             Assert.Equal(2500D, ic.GetRetentionAmount.GetAmount.Value)
             Assert.Equal(47500D, ic.GetPayment.GetNetPayment.GetAmount.Value)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ReimbursementJCT_RefusesText_SavesThisAndCumulativeReimbursement()
+        ' With an advance payment frmMain adds the certificate, then the statement of reimbursement (opened here from the job).
+        Using t As New TestStore(), h As New EditorHost(t, NewJob(t, STR_CONTRACTFORM_JCT98, 10000D),
+                                                         Function(p)
+                                                             AddForms(t, p, STR_FORMCODE_INTERIM_CERTIFICATE_JCT98)
+                                                             Return AddForms(t, p, STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_JCT98)
+                                                         End Function)
+            Dim ed As CAFgenEditor.frmEditorReimburseJCT = h.Editor(Of CAFgenEditor.frmEditorReimburseJCT)()
+            Dim main As SynoNia.ReimbursementItem = EditorHost.Ctl(Of SynoNia.ReimbursementItem)(ed, "ucReimburseMain")
+            Assert.Equal("10,000.00", EditorHost.Ctl(Of TextBox)(main, "txtAdvancePayment").Text)
+            Type(EditorHost.Ctl(Of TextBox)(main, "txtThisReimburse"), "two thousand")
+            Assert.Contains(h.Messages, Function(m) m.Contains("Please enter a numeric value"))
+            Type(EditorHost.Ctl(Of TextBox)(main, "txtThisReimburse"), "2500")
+            Assert.Equal(2500D, ed.TotalCumulativeReimbursement)
+            h.ClickSave()
+            Assert.Equal(1, h.Saves)
+            Dim r As Object = Stored(h, "StatementOfReimbursement").GetReimbursementAt(0)
+            Assert.Equal("Main", r.GetContractID.ToString)
+            Assert.Equal(10000D, CDec(r.GetAdvancePayment.GetAmount.Value))
+            Assert.Equal(2500D, CDec(r.GetThisReimbursement.GetAmount.Value))
+            Assert.Equal(2500D, CDec(r.GetCumulativeReimbursement.GetAmount.Value))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FinalCertificate16_BalanceAfterIssuedCertificates()
+        Using t As New TestStore()
+            Dim id As String = NewJob(t, STR_CONTRACTFORM_IC16)
+            IssueInterimIC16(t, id, 10000D)
+            IssueInterimIC16(t, id, 20000D)
+            Using h As EditorHost = Editor(t, id, STR_FORMCODE_FINAL_CERTIFICATE_IC16)
+                Dim ed As CAFgenEditor.frmEditorFinalCertificate16 = h.Editor(Of CAFgenEditor.frmEditorFinalCertificate16)()
+                ' The last certificate paid 95% of 20,000 in all; the final sum is the contract sum, adjusted by the user.
+                Assert.Equal("19,000.00", EditorHost.Ctl(Of TextBox)(ed, "txtFldAmountPreviouslyCertified").Text)
+                Assert.Equal("100,000.00", EditorHost.Ctl(Of TextBox)(ed, "txtFldContractSumAdjusted").Text)
+                Type(EditorHost.Ctl(Of TextBox)(ed, "txtFldContractSumAdjusted"), "98000")
+                h.ClickSave()
+                Assert.Equal(1, h.Saves)
+                Dim fc As Object = Stored(h, "FinalCertificate")
+                Assert.Equal(98000D, CDec(fc.GetContractSum.GetAmount.Value))
+                Assert.Equal(19000D, CDec(fc.GetPayment.GetPrevCertAmount.GetAmount.Value))
+                Assert.Equal(79000D, CDec(fc.GetPayment.GetNetPayment.GetAmount.Value))
+                Assert.True(CBool(fc.GetToContractor.Value))
+            End Using
         End Using
     End Sub
 
