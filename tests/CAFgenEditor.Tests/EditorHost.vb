@@ -17,6 +17,8 @@ Public Class EditorHost
     Public Saves As Integer
     ''' <summary>The button caption pressed on each message box (other windows are closed).</summary>
     Public Answer As String = "OK"
+    ''' <summary>Called with each dialog other than a message box before its button is pressed (the user's entries).</summary>
+    Public OnDialog As Action(Of Form)
     Private WithEvents m_timer As New Timer With {.Interval = 100}
     Private m_bBusy As Boolean
 
@@ -118,6 +120,7 @@ Public Class EditorHost
         If Not f.Visible Then Return
         Dim fi As FieldInfo = f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
         Messages.Add(f.Text & ": " & If(fi Is Nothing, f.GetType.Name, CStr(fi.GetValue(f))))
+        If fi Is Nothing AndAlso OnDialog IsNot Nothing Then OnDialog(f)
         Dim b As Button = All(f).OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = Answer)
         If b Is Nothing Then f.Close() Else b.PerformClick()
     End Sub

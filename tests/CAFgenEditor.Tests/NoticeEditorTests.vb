@@ -10,7 +10,7 @@ Imports CAFgenConsts.modPublicValues
 Public Class NoticeEditorTests
 
     ''' <summary>A job of the given form of contract with the details frmMain asks for before forms are added.</summary>
-    Private Shared Function NewJob(ByVal t As TestStore, ByVal strContractForm As String) As String
+    Private Shared Function NewJob(ByVal t As TestStore, ByVal strContractForm As String, Optional ByVal blnNSC As Boolean = False, Optional ByVal blnJIP As Boolean = False) As String
         Dim id As String = t.NewJob("Hall").GetProjectID.ToString
         Dim p As ProjectType = t.Store.CheckOutProject(id, GetCurrentUser(), GetMachineID)
         Dim c As ContractType = p.GetContract
@@ -29,9 +29,11 @@ Public Class NoticeEditorTests
         cc.AddVATRate(New VATRateType("20"))
         cc.AddFullRetentionPercentage(New FullRetentionPercentageType("5"))
         cc.AddHalfRetention(New HalfRetentionType("2.5"))
-        cc.AddNominatedSubContractorsAllowed(New SchemaBoolean(False))
+        cc.AddNominatedSubContractorsAllowed(New SchemaBoolean(blnNSC))
         cc.AddSectionalCompletionAllowed(New SchemaBoolean(False))
         c.AddContractConditions(cc)
+        c.RemoveIsJobInProgress()
+        c.AddIsJobInProgress(New SchemaBoolean(blnJIP))
         t.Store.CheckInProject(p, False, False, Nothing)
         Return id
     End Function
@@ -202,6 +204,144 @@ Public Class NoticeEditorTests
             Assert.True(CBool(logo.GetValue.Value))
             Assert.Equal(IO.Path.Combine(t.Folder, "logo.png"), logo.GetFileLocation.ToString)
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' A JCT 98 job allowing sub-contractors, with one added as the user adds it: the job editor's
+    ''' sub-contractors tab, "yes", Add, the company picked from the address book, works, Save.
+    ''' </summary>
+    Private Shared Function NSCJob(ByVal t As TestStore) As String
+        Dim id As String = NewJob(t, STR_CONTRACTFORM_JCT98, True)
+        Dim nsc As ContactType = TestStore.NewCompany("Glazing Ltd", STR_ROLENAME_SUBCONTRACTOR)
+        t.Store.UpdateCompany(nsc, False)
+        Using h As New EditorHost(t, id)
+            Dim sc As Form = EditorHost.Field(Of Form)(h.Tab, "m_frmSubContract")
+            h.Tab.SwitchToNSC()
+            EditorHost.Ctl(Of RadioButton)(sc, "radYesNSC").Checked = True
+            ClickButton(EditorHost.Ctl(Of SynoNia.CAFgen_Button)(sc, "cmdAddNSC"))
+            Dim uc As CAFgenEditor.ucNomSubContract = EditorHost.All(sc).OfType(Of CAFgenEditor.ucNomSubContract)().Single()
+            EditorHost.Ctl(Of ComboBox)(uc, "cmdPickContractor").SelectedValue = nsc.GetGlobalID.ToString
+            EditorHost.Ctl(Of TextBox)(uc, "txtNSCWorks").Text = "Roof glazing"
+            h.ClickSave()
+            Assert.Equal(1, h.Saves)
+        End Using
+        Return id
+    End Function
+
+    <Fact>
+    Public Sub FailureToCompleteNSCWorks_SubContractorAndPartSaved()
+        Using t As New TestStore()
+            Dim id As String = NSCJob(t)
+            Using h As New EditorHost(t, id, Function(p) AddForm(t, p, STR_FORMCODE_CERTIFICATE_OF_FAILURE_TO_COMPLETE_NSC_WORKS_JCT98))
+                Dim ed As CAFgenEditor.frmEditorFailToComplete = h.Editor(Of CAFgenEditor.frmEditorFailToComplete)()
+                Pick(ed, EditorHost.Ctl(Of SynoNia.CAFgen_Button)(ed, "lblFldNSC"), "NSC001")
+                Assert.Equal("NSC001 | Glazing Ltd", EditorHost.Ctl(Of SynoNia.CAFgen_Button)(ed, "lblFldNSC").Caption)
+                EditorHost.Ctl(Of RadioButton)(ed, "rdbPartOfWorks").Checked = True
+                EditorHost.Ctl(Of Control)(ed, "rtfWorksPart").Text = "North elevation glazing"
+                h.ClickSave()
+                Assert.Equal(1, h.Saves)
+                Dim f As FailureToCompleteNSCWorksType = CType(Draft(h, "FailureToCompleteNSCWorks"), FailureToCompleteNSCWorksType)
+                Assert.Equal("NSC001", f.GetNSCID.ToString)
+                Assert.True(CBool(f.GetIsPart.GetValue.Value))
+                Assert.Equal("North elevation glazing", f.GetIsPart.GetPartRef.ToString)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FailureToProvideProof_RefusesNoChoice_SavesBalanceOfChosenCertificate()
+        Using t As New TestStore()
+            Dim id As String = NSCJob(t)
+            ' Interim certificate 1 and its statement of retention, issued, owing the sub-contractor 4,000.
+            Dim p As ProjectType = t.Store.CheckOutProject(id, GetCurrentUser(), GetMachineID)
+            Dim issued As New FormLibType()
+            Dim ic As New InterimCertificateType()
+            ic.AddSeqNumber(New SchemaLong(1)) : ic.AddIsIssued(New SchemaBoolean(True)) : ic.AddIssueDate(New SchemaString(New Date(2024, 6, 5).ToShortDateString))
+            issued.AddInterimCertificate(ic)
+            Dim sr As New StatementOfRetentionType()
+            sr.AddSeqNumber(New SchemaLong(1)) : sr.AddIsIssued(New SchemaBoolean(True)) : sr.AddIssueDate(New SchemaString(New Date(2024, 6, 5).ToShortDateString))
+            Dim r As New RetentionType(), bal As New MonetaryValueType()
+            bal.AddAmount(New SchemaDecimal(4000D))
+            r.AddContractID(New SchemaString("NSC001")) : r.AddBalDue(bal)
+            sr.AddRetention(r)
+            issued.AddStatementOfRetention(sr)
+            p.GetContract.AddIssuedForms(issued)
+            t.Store.CheckInProject(p, False, False, Nothing)
+
+            Using h As New EditorHost(t, id, Function(pr) AddForm(t, pr, STR_FORMCODE_CERTIFICATE_OF_FAILURE_TO_PROVIDE_PROOF_OF_DISCHARGE_OF_PAYMENT_TO_NSC_JCT98))
+                Dim ed As CAFgenEditor.frmEditorFailureToProvideProof = h.Editor(Of CAFgenEditor.frmEditorFailureToProvideProof)()
+                h.ClickSave()
+                Assert.Equal(0, h.Saves)
+                Assert.Contains(h.Messages, Function(m) m.Contains("have not chosen"))
+
+                Pick(ed, EditorHost.Ctl(Of SynoNia.CAFgen_Button)(ed, "txtFldCertificateNo"), "1")
+                Pick(ed, EditorHost.Ctl(Of SynoNia.CAFgen_Button)(ed, "lblFldNSC"), "NSC001")
+                Assert.Equal("4,000.00", EditorHost.Ctl(Of Control)(ed, "txtFldPayment").Text)
+                h.ClickSave()
+                Assert.Equal(1, h.Saves)
+                Dim f As FailureToProvideProofOfPaymentToNSCType = CType(Draft(h, "FailureToProvideProofOfPaymentToNSC"), FailureToProvideProofOfPaymentToNSCType)
+                Assert.Equal("NSC001", f.GetNSCPayment.GetNSCID.ToString)
+                Assert.Equal("1", f.GetNSCPayment.GetInterimCertNo.ToString)
+                Assert.Equal(4000D, f.GetNSCPayment.GetBalDue.GetAmount.Value)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub JobInProgress_TotalsAndCompletionDateSavedWithJob()
+        Using t As New TestStore(), h As New EditorHost(t, NewJob(t, STR_CONTRACTFORM_JCT98, False, True))
+            ' The dialog the job details' button opens, filled in and closed with OK.
+            h.OnDialog = Sub(d)
+                             EditorHost.Ctl(Of TextBox)(d, "txtTotEstAdditions").Text = "5000"
+                             EditorHost.Ctl(Of TextBox)(d, "txtTotEstOmmissions").Text = "1000"
+                             EditorHost.Ctl(Of TextBox)(d, "txtAmountCertToDate").Text = "20000"
+                             EditorHost.Ctl(Of RadioButton)(d, "radCDYes").Checked = True
+                             PickDate(EditorHost.Ctl(Of DateTimePicker)(d, "dpCompletionDate"), New Date(2025, 2, 14))
+                         End Sub
+            EditorHost.Ctl(Of Button)(h.Tab.JobDetails, "cmdJobInProgress").PerformClick()
+            Assert.Contains(h.Messages, Function(m) m.Contains("frmJobInProgress"))
+
+            Dim c As ContractType = h.Stored().GetContract
+            Dim jip As FormLibType = c.GetJobInProgressForms
+            Assert.Equal(5000D, jip.GetArchitectsInstruction.GetItemsAt(0).GetAddition.GetAmount.Value)
+            Assert.Equal(1000D, jip.GetArchitectsInstruction.GetItemsAt(0).GetOmission.GetAmount.Value)
+            Assert.Equal(104000D, jip.GetArchitectsInstruction.GetAdjustedContractSum.GetAmount.Value)
+            Assert.Equal(20000D, jip.GetInterimCertificate.GetPayment.GetNetPayment.GetAmount.Value)
+            Assert.Equal(New Date(2025, 2, 14), CDate(c.GetContractConditions.GetRevisedCompletionDate.ToString))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ReportConfig_TickedReportPrintsOnItsOwn()
+        Using t As New TestStore(), h As EditorHost = Editor(t, STR_CONTRACTFORM_MW16, STR_FORMCODE_ARCHITECTS_INSTRUCTION_MW16)
+            Using dlg As New CAFgenEditor.frmReportConfig(h.Project.GetContract)
+                dlg.Show()
+                EditorHost.Ctl(Of ListView)(dlg, "lstFinal").Items(0).Checked = True
+                EditorHost.Ctl(Of Button)(dlg, "btnOK").PerformClick()
+            End Using
+            Using dlg As New CAFgenEditor.frmReportConfig(h.Project.GetContract)
+                dlg.Show()
+                ' A report printing on its own shows as a blue row.
+                Assert.Equal(Drawing.Color.Blue, EditorHost.Ctl(Of ListView)(dlg, "lstFinal").Items(0).ForeColor)
+                Assert.Equal(Drawing.Color.Black, EditorHost.Ctl(Of ListView)(dlg, "lstLatent").Items(0).ForeColor)
+                EditorHost.Ctl(Of ListView)(dlg, "lstFinal").Items(0).Checked = False
+                EditorHost.Ctl(Of Button)(dlg, "btnApply").PerformClick()
+            End Using
+            Assert.Equal("False", CAFgenEditor.clsRegistry.ReadRegistry(CAFgenEditor.clsRegistry.REGLOC_SETTINGS, "PrintAutoFinalIFC05"))
+        End Using
+    End Sub
+
+    ''' <summary>A picker button clicked and the entry beginning with strItem chosen from the list it opens.</summary>
+    Private Shared Sub Pick(ByVal ed As Control, ByVal b As SynoNia.CAFgen_Button, ByVal strItem As String)
+        ClickButton(b)
+        Dim lv As ListView = EditorHost.Field(Of ListView)(EditorHost.All(ed).OfType(Of CAFgenEditor.ucPickerList)().Last(), "lvList")
+        lv.Items.Cast(Of ListViewItem)().First(Function(i) i.Text.StartsWith(strItem)).Selected = True
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Sub ClickButton(ByVal b As SynoNia.CAFgen_Button)
+        EditorHost.CallPrivate(b, "lblBody_Click", b, EventArgs.Empty)
+        Application.DoEvents()
     End Sub
 
     ''' <summary>A date picked from a picker's drop-down: the value, then CloseUp (the editors' handlers show the date).</summary>
