@@ -1238,7 +1238,7 @@ Module modPublicMethods
 
     Public Sub PopulatePickListWithCompanies(ByVal objPS As CAFProjectStore.ProjectStore, _
                                           ByVal blnShowDemoCompanies As Boolean, _
-                                          ByRef CompanyComboBox As VistaStyle.ToolTipComboBox, _
+                                          ByRef CompanyComboBox As ComboBox, _
                                           ByVal initialValue As String)
         Dim lstCompanies As New List(Of CompanyInfo)
         Try

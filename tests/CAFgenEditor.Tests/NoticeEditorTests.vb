@@ -255,11 +255,8 @@ Public Class NoticeEditorTests
             ' Interim certificate 1 and its statement of retention, issued, owing the sub-contractor 4,000.
             Dim p As ProjectType = t.Store.CheckOutProject(id, GetCurrentUser(), GetMachineID)
             Dim issued As New FormLibType()
-            Dim ic As New InterimCertificateType()
-            ic.AddSeqNumber(New SchemaLong(1)) : ic.AddIsIssued(New SchemaBoolean(True)) : ic.AddIssueDate(New SchemaString(New Date(2024, 6, 5).ToShortDateString))
-            issued.AddInterimCertificate(ic)
-            Dim sr As New StatementOfRetentionType()
-            sr.AddSeqNumber(New SchemaLong(1)) : sr.AddIsIssued(New SchemaBoolean(True)) : sr.AddIssueDate(New SchemaString(New Date(2024, 6, 5).ToShortDateString))
+            issued.AddInterimCertificate(IssuedNo1(New InterimCertificateType(), STR_FORMCODE_INTERIM_CERTIFICATE_JCT98))
+            Dim sr As StatementOfRetentionType = IssuedNo1(New StatementOfRetentionType(), STR_FORMCODE_STATEMENT_OF_RETENTION_JCT98)
             Dim r As New RetentionType(), bal As New MonetaryValueType()
             bal.AddAmount(New SchemaDecimal(4000D))
             r.AddContractID(New SchemaString("NSC001")) : r.AddBalDue(bal)
@@ -286,6 +283,15 @@ Public Class NoticeEditorTests
             End Using
         End Using
     End Sub
+
+    ''' <summary>A form numbered 1 and issued on 5 June 2024, as the store keeps issued forms.</summary>
+    Private Shared Function IssuedNo1(ByVal f As Object, ByVal strCode As String) As Object
+        Dim d As New FormDescriptor()
+        d.AddFormCode(New SchemaString(strCode)) : d.AddFormTitle(New SchemaString(strCode)) : d.AddFormRef(New SchemaString(Guid.NewGuid.ToString))
+        f.AddForm(d) : f.AddDateCreated(New SchemaString(New Date(2024, 6, 1).ToShortDateString))
+        f.AddSeqNumber(New SchemaLong(1)) : f.AddIsIssued(New SchemaBoolean(True)) : f.AddIssueDate(New SchemaString(New Date(2024, 6, 5).ToShortDateString))
+        Return f
+    End Function
 
     <Fact>
     Public Sub JobInProgress_TotalsAndCompletionDateSavedWithJob()
@@ -334,7 +340,7 @@ Public Class NoticeEditorTests
     ''' <summary>A picker button clicked and the entry beginning with strItem chosen from the list it opens.</summary>
     Private Shared Sub Pick(ByVal ed As Control, ByVal b As SynoNia.CAFgen_Button, ByVal strItem As String)
         ClickButton(b)
-        Dim lv As ListView = EditorHost.Field(Of ListView)(EditorHost.All(ed).OfType(Of CAFgenEditor.ucPickerList)().Last(), "lvList")
+        Dim lv As ListView = EditorHost.Ctl(Of ListView)(EditorHost.All(ed).OfType(Of CAFgenEditor.ucPickerList)().Last(), "lvList")
         lv.Items.Cast(Of ListViewItem)().First(Function(i) i.Text.StartsWith(strItem)).Selected = True
         Application.DoEvents()
     End Sub
