@@ -340,7 +340,7 @@ Public Class NoticeEditorTests
     ''' <summary>A picker button clicked and the entry beginning with strItem chosen from the list it opens.</summary>
     Private Shared Sub Pick(ByVal ed As Control, ByVal b As SynoNia.CAFgen_Button, ByVal strItem As String)
         ClickButton(b)
-        Dim lv As ListView = EditorHost.Ctl(Of ListView)(EditorHost.All(ed).OfType(Of CAFgenEditor.ucPickerList)().Last(), "lvList")
+        Dim lv As ListView = EditorHost.Ctl(Of ListView)(EditorHost.All(ed).OfType(Of CAFgenEditor.ucPickerList)().First(Function(x) x.Visible), "lvList")
         lv.Items.Cast(Of ListViewItem)().First(Function(i) i.Text.StartsWith(strItem)).Selected = True
         Application.DoEvents()
     End Sub
