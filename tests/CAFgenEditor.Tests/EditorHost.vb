@@ -19,6 +19,8 @@ Public Class EditorHost
     Public Answer As String = "OK"
     ''' <summary>When set, answers a file or folder dialog (fills it in; the dialog then returns OK).</summary>
     Public Dialog As Action(Of CommonDialog)
+    ''' <summary>Called with each dialog other than a message box before its button is pressed (the user's entries).</summary>
+    Public OnDialog As Action(Of Form)
     Private WithEvents m_timer As New Timer With {.Interval = 100}
     Private m_bBusy As Boolean
 
@@ -129,6 +131,7 @@ Public Class EditorHost
             If f.AcceptButton IsNot Nothing Then f.AcceptButton.PerformClick() Else f.DialogResult = DialogResult.OK
             Return
         End If
+        If fi Is Nothing AndAlso OnDialog IsNot Nothing Then OnDialog(f)
         Dim b As Button = All(f).OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = Answer)
         If b Is Nothing Then f.Close() Else b.PerformClick()
     End Sub
