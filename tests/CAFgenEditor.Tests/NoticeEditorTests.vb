@@ -10,7 +10,7 @@ Imports CAFgenConsts.modPublicValues
 Public Class NoticeEditorTests
 
     ''' <summary>A job of the given form of contract with the details frmMain asks for before forms are added.</summary>
-    Private Shared Function NewJob(ByVal t As TestStore, ByVal strContractForm As String) As String
+    Friend Shared Function NewJob(ByVal t As TestStore, ByVal strContractForm As String) As String
         Dim id As String = t.NewJob("Hall").GetProjectID.ToString
         Dim p As ProjectType = t.Store.CheckOutProject(id, GetCurrentUser(), GetMachineID)
         Dim c As ContractType = p.GetContract
@@ -37,7 +37,7 @@ Public Class NoticeEditorTests
     End Function
 
     ''' <summary>frmMain.InsertWithPaymentPackageLogic: the active job list inserts the form into the drafts.</summary>
-    Private Shared Function AddForm(ByVal t As TestStore, ByVal p As ProjectType, ByVal strCode As String) As Object
+    Friend Shared Function AddForm(ByVal t As TestStore, ByVal p As ProjectType, ByVal strCode As String) As Object
         Dim cf As ContractFormType = p.GetContract.GetContractForm, title As String = ""
         For i As Integer = 0 To cf.GetFormCount - 1
             If cf.GetFormAt(i).GetFormCode.ToString = strCode Then title = cf.GetFormAt(i).GetFormTitle.ToString
@@ -48,12 +48,12 @@ Public Class NoticeEditorTests
         End Using
     End Function
 
-    Private Shared Function Editor(ByVal st As TestStore, ByVal strContractForm As String, ByVal strCode As String) As EditorHost
+    Friend Shared Function Editor(ByVal st As TestStore, ByVal strContractForm As String, ByVal strCode As String) As EditorHost
         Return New EditorHost(st, NewJob(st, strContractForm), Function(p) AddForm(st, p, strCode))
     End Function
 
     ''' <summary>The stored job's first draft of a kind (GetDraftForms.GetX(0)).</summary>
-    Private Shared Function Draft(ByVal h As EditorHost, ByVal strKind As String) As Object
+    Friend Shared Function Draft(ByVal h As EditorHost, ByVal strKind As String) As Object
         Return CallByName(h.Stored().GetContract.GetDraftForms, "Get" & strKind & "At", CallType.Method, 0)
     End Function
 
@@ -205,7 +205,7 @@ Public Class NoticeEditorTests
     End Sub
 
     ''' <summary>A date picked from a picker's drop-down: the value, then CloseUp (the editors' handlers show the date).</summary>
-    Private Shared Sub PickDate(ByVal dtp As DateTimePicker, ByVal d As Date)
+    Friend Shared Sub PickDate(ByVal dtp As DateTimePicker, ByVal d As Date)
         dtp.Value = d
         GetType(DateTimePicker).GetMethod("OnCloseUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(dtp, {EventArgs.Empty})
     End Sub

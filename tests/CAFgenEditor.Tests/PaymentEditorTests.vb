@@ -11,7 +11,7 @@ Imports CAFgenConsts.modPublicValues
 Public Class PaymentEditorTests
 
     ''' <summary>A job of a form of contract with the details frmMain asks for: sum 100,000, retention 5%, VAT 20%.</summary>
-    Private Shared Function NewJob(ByVal t As TestStore, ByVal strContractForm As String, Optional ByVal decAdvance As Decimal = 0D) As String
+    Friend Shared Function NewJob(ByVal t As TestStore, ByVal strContractForm As String, Optional ByVal decAdvance As Decimal = 0D) As String
         Dim id As String = t.NewJob("Library").GetProjectID.ToString
         Dim p As ProjectType = t.Store.CheckOutProject(id, GetCurrentUser(), GetMachineID)
         Dim c As ContractType = p.GetContract
@@ -34,14 +34,14 @@ Public Class PaymentEditorTests
         Return id
     End Function
 
-    Private Shared Function Money(ByVal dec As Decimal) As MonetaryValueType
+    Friend Shared Function Money(ByVal dec As Decimal) As MonetaryValueType
         Dim m As New MonetaryValueType()
         m.AddAmount(New SchemaDecimal(dec))
         Return m
     End Function
 
     ''' <summary>frmMain.InsertWithPaymentPackageLogic: the active job list inserts each form of the package into the drafts; the first is opened.</summary>
-    Private Shared Function AddForms(ByVal t As TestStore, ByVal p As ProjectType, ByVal ParamArray codes() As String) As Object
+    Friend Shared Function AddForms(ByVal t As TestStore, ByVal p As ProjectType, ByVal ParamArray codes() As String) As Object
         Dim cf As ContractFormType = p.GetContract.GetContractForm, first As Object = Nothing
         ' frmMain.PerformDraftLogic makes the job's draft and issued lists first.
         If Not p.GetContract.HasDraftForms Then p.GetContract.AddDraftForms(New FormLibType)
@@ -60,12 +60,12 @@ Public Class PaymentEditorTests
         Return first
     End Function
 
-    Private Shared Function Editor(ByVal t As TestStore, ByVal id As String, ByVal ParamArray codes() As String) As EditorHost
+    Friend Shared Function Editor(ByVal t As TestStore, ByVal id As String, ByVal ParamArray codes() As String) As EditorHost
         Return New EditorHost(t, id, Function(p) AddForms(t, p, codes))
     End Function
 
     ''' <summary>The stored job's draft or issued form of a kind with the given sequence number.</summary>
-    Private Shared Function Stored(ByVal h As EditorHost, ByVal strKind As String, Optional ByVal intNo As Integer = 1) As Object
+    Friend Shared Function Stored(ByVal h As EditorHost, ByVal strKind As String, Optional ByVal intNo As Integer = 1) As Object
         Dim c As ContractType = h.Stored().GetContract
         For Each fl As FormLibType In {If(c.HasDraftForms, c.GetDraftForms, Nothing), If(c.HasIssuedForms, c.GetIssuedForms, Nothing)}
             If fl Is Nothing Then Continue For
@@ -78,20 +78,20 @@ Public Class PaymentEditorTests
     End Function
 
     ''' <summary>Text typed into a box and the box left (its LostFocus checks and recalculates).</summary>
-    Private Shared Sub Type(ByVal tb As TextBox, ByVal strText As String)
+    Friend Shared Sub Type(ByVal tb As TextBox, ByVal strText As String)
         tb.Text = strText
         GetType(Control).GetMethod("OnLostFocus", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tb, {EventArgs.Empty})
         Application.DoEvents()
     End Sub
 
     ''' <summary>A date picked from a picker's drop-down: the value, then CloseUp.</summary>
-    Private Shared Sub PickDate(ByVal dtp As DateTimePicker, ByVal d As Date)
+    Friend Shared Sub PickDate(ByVal dtp As DateTimePicker, ByVal d As Date)
         dtp.Value = d
         GetType(DateTimePicker).GetMethod("OnCloseUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(dtp, {EventArgs.Empty})
     End Sub
 
     ''' <summary>An IC16 interim certificate with this gross valuation and a due date, saved and issued.</summary>
-    Private Shared Sub IssueInterimIC16(ByVal t As TestStore, ByVal id As String, ByVal decGross As Decimal)
+    Friend Shared Sub IssueInterimIC16(ByVal t As TestStore, ByVal id As String, ByVal decGross As Decimal)
         Using h As EditorHost = Editor(t, id, STR_FORMCODE_INTERIM_CERTIFICATE_IC16)
             Dim ed As CAFgenEditor.frmEditorInterimIC16 = h.Editor(Of CAFgenEditor.frmEditorInterimIC16)()
             Type(EditorHost.Ctl(Of TextBox)(ed, "txtFldGrossValuation"), decGross.ToString)

@@ -1,0 +1,232 @@
+Imports System.Text
+Imports CaltaDor
+Imports CAFgenConsts.modPublicValues
+Imports CAFgenEditor
+Imports DataDynamics.ActiveReports
+Imports PdfSharp.Pdf.Content.Objects
+
+''' <summary>
+''' Reports (issue 10): a form of a job made by the test (values entered in its editor and saved),
+''' its report built as frmMain.RunReport builds it (form type, the active job's form, contract and
+''' ProjectStore), run and exported as clsExport exports it (Run, then PdfExport/XlsExport.Export of
+''' the document); the text of the file is read back.
+''' </summary>
+Public Class ReportTests
+
+    ''' <summary>RunReport's form type for a form (as frmMain takes it from the form's code).</summary>
+    Private Shared Function FormTypeOf(ByVal f As Object) As CAFgenConsts.modPublicValues.FormType
+        Return GetFormType(f.GetForm().GetFormCode.ToString)
+    End Function
+
+    ''' <summary>clsExport.Export: the report is run, then the renderer writes its document; the text read back.</summary>
+    Private Shared Function Pdf(ByVal rep As ActiveReport, Optional ByVal blnRun As Boolean = True) As String
+        If blnRun Then rep.Run()
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".pdf")
+        Call New Export.Pdf.PdfExport().Export(rep.Document, path)
+        Dim sb As New StringBuilder
+        Using doc As PdfSharp.Pdf.PdfDocument = PdfSharp.Pdf.IO.PdfReader.Open(path, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
+            For Each pg As PdfSharp.Pdf.PdfPage In doc.Pages
+                Collect(PdfSharp.Pdf.Content.ContentReader.ReadContent(pg), sb)
+            Next
+        End Using
+        IO.File.Delete(path)
+        Return sb.ToString
+    End Function
+
+    ''' <summary>The strings shown by the content stream's text operators (Tj, TJ), space-separated.</summary>
+    Private Shared Sub Collect(ByVal seq As CSequence, ByVal sb As StringBuilder)
+        For Each o As CObject In seq
+            If TypeOf o Is COperator Then
+                Dim op As COperator = CType(o, COperator)
+                If op.OpCode.Name = "Tj" OrElse op.OpCode.Name = "TJ" Then Collect(op.Operands, sb) : sb.Append(" ")
+            ElseIf TypeOf o Is CString Then
+                sb.Append(CType(o, CString).Value)
+            ElseIf TypeOf o Is CSequence Then
+                Collect(CType(o, CSequence), sb)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>clsExport's XLS export of a run report; the cells of the workbook stream read back (numbers as #,##0.00).</summary>
+    Private Shared Function Xls(ByVal rep As ActiveReport) As String
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".xls")
+        Dim x As New Export.Xls.XlsExport With {.UseCellMerging = True, .RemoveVerticalSpace = True}
+        x.Export(rep.Document, path)
+        Dim b As Byte()
+        Using root As OpenMcdf.RootStorage = OpenMcdf.RootStorage.OpenRead(path), s As IO.Stream = root.OpenStream("Workbook"), ms As New IO.MemoryStream()
+            s.CopyTo(ms)
+            b = ms.ToArray()
+        End Using
+        IO.File.Delete(path)
+        Dim sb As New StringBuilder, i As Integer = 0
+        While i + 4 <= b.Length
+            Dim id As Integer = BitConverter.ToUInt16(b, i), len As Integer = BitConverter.ToUInt16(b, i + 2)
+            If id = &H204 Then
+                Dim n As Integer = BitConverter.ToUInt16(b, i + 10)
+                sb.Append(If(b(i + 12) = 1, Encoding.Unicode.GetString(b, i + 13, n * 2), Encoding.GetEncoding(1252).GetString(b, i + 13, n))).Append(" ")
+            ElseIf id = &H203 Then
+                sb.Append(BitConverter.ToDouble(b, i + 10).ToString("#,##0.00")).Append(" ")
+            End If
+            i += 4 + len
+        End While
+        Return sb.ToString
+    End Function
+
+    Private Shared Sub AssertHas(ByVal text As String, ByVal ParamArray values() As String)
+        For Each v As String In values
+            Assert.True(text.Contains(v), "'" & v & "' not in: " & text)
+        Next
+    End Sub
+
+    Private Shared Function LongDate(ByVal d As Date) As String
+        Return d.ToString("d MMMM yyyy")
+    End Function
+
+    <Fact>
+    Public Sub Instruction16_ItemsAndAdjustedContractSum()
+        Using t As New TestStore(), h As EditorHost = NoticeEditorTests.Editor(t, STR_CONTRACTFORM_MW16, STR_FORMCODE_ARCHITECTS_INSTRUCTION_MW16)
+            Dim ed As frmEditorInstruction = h.Editor(Of frmEditorInstruction)()
+            ed.AddAIItem()
+            Dim items As Microsoft.VisualBasic.Collection = EditorHost.Field(Of Microsoft.VisualBasic.Collection)(ed, "m_colAIItem")
+            CType(items(1), SynoNia.AiItem).ItemTitle = "Extra door"
+            CType(items(1), SynoNia.AiItem).ItemAddition = 2500D
+            CType(items(2), SynoNia.AiItem).ItemTitle = "Omit shelving"
+            CType(items(2), SynoNia.AiItem).ItemOmission = 500D
+            h.ClickSave()
+            Assert.Equal(1, h.Saves)
+            Dim f As ArchitectsInstructionType = h.Project.GetContract.GetDraftForms.GetArchitectsInstructionAt(0)
+            Dim text As String = Pdf(New ActiveReportInstruction16(FormTypeOf(f), f, h.Project.GetContract, t.Store))
+            AssertHas(text, "Hall", "Client Ltd", "Builder Ltd", "Extra door", "Omit shelving", "2,500.00", "500.00", "100,000.00", "102,000.00", LongDate(New Date(2024, 1, 10)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub InterimAndFinalCertificate16_AmountsDueAndDates()
+        Using t As New TestStore()
+            Dim id As String = PaymentEditorTests.NewJob(t, STR_CONTRACTFORM_IC16)
+            PaymentEditorTests.IssueInterimIC16(t, id, 20000D)
+            Using h As EditorHost = PaymentEditorTests.Editor(t, id, STR_FORMCODE_FINAL_CERTIFICATE_IC16)
+                PaymentEditorTests.Type(EditorHost.Ctl(Of System.Windows.Forms.TextBox)(h.Editor(Of frmEditorFinalCertificate16)(), "txtFldContractSumAdjusted"), "98000")
+                h.ClickSave()
+                Assert.Equal(1, h.Saves)
+                Dim ic As InterimCertificateType = h.Project.GetContract.GetIssuedForms.GetInterimCertificateAt(0)
+                Dim text As String = Pdf(New ActiveReportInterimIC16(FormTypeOf(ic), ic, h.Project.GetContract, t.Store))
+                ' 95% of 20,000 due, VAT at 20%, payable by the due date.
+                AssertHas(text, "Library", "Client Ltd", "Builder Ltd", "20,000.00", "1,000.00", "19,000.00", "3,800.00", LongDate(New Date(2024, 6, 30)))
+                Dim fc As Object = h.Project.GetContract.GetDraftForms.GetFinalCertificateAt(0)
+                text = Pdf(New ActiveReportFinal16(FormTypeOf(fc), fc, h.Project.GetContract, t.Store))
+                AssertHas(text, "Library", "Builder Ltd", "98,000.00", "19,000.00", "79,000.00")
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub InterimJCT_AndStatementOfRetention()
+        Using t As New TestStore(), h As EditorHost = PaymentEditorTests.Editor(t, PaymentEditorTests.NewJob(t, STR_CONTRACTFORM_JCT98), STR_FORMCODE_INTERIM_CERTIFICATE_JCT98, STR_FORMCODE_STATEMENT_OF_RETENTION_JCT98)
+            Dim main As SynoNia.RetentionItem = EditorHost.Ctl(Of SynoNia.RetentionItem)(h.Editor(Of frmEditorRetention)(), "ucRetentionMain")
+            PaymentEditorTests.Type(EditorHost.Ctl(Of System.Windows.Forms.TextBox)(main, "txtGrossValuation"), "50000")
+            PaymentEditorTests.Type(EditorHost.Ctl(Of System.Windows.Forms.TextBox)(main, "txtFullRetention"), "50000")
+            h.ClickSave()
+            Assert.Equal(1, h.Saves)
+            Dim c As ContractType = h.Project.GetContract
+            Dim ic As InterimCertificateType = c.GetDraftForms.GetInterimCertificateAt(0)
+            AssertHas(Pdf(New ActiveReportInterim(FormTypeOf(ic), ic, c, t.Store)), "Library", "Client Ltd", "Builder Ltd", "50,000.00", "2,500.00", "47,500.00")
+            Dim sr As StatementOfRetentionType = c.GetDraftForms.GetStatementOfRetentionAt(0)
+            AssertHas(Pdf(New ActiveReportRetention(FormTypeOf(sr), sr, c, t.Store)), "Library", "50,000.00", "2,500.00")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CompletionNoticesMW16_DatesPrinted()
+        Using t As New TestStore()
+            Dim id As String = NoticeEditorTests.NewJob(t, STR_CONTRACTFORM_MW16)
+            Using h As New EditorHost(t, id, Function(p) NoticeEditorTests.AddForm(t, p, STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_MW16))
+                NoticeEditorTests.PickDate(EditorHost.Ctl(Of DateTimePicker)(h.Editor(Of frmEditorPracticalCompletionMain16)(), "dtpPracticalCompletionDate"), New Date(2024, 12, 18))
+                h.ClickSave()
+                Dim f As Object = h.Project.GetContract.GetDraftForms.GetCertificateOfPracticalCompletionAt(0)
+                AssertHas(Pdf(New ActiveReportPractical16(FormTypeOf(f), f, h.Project.GetContract, t.Store)), "Hall", "Client Ltd", "Builder Ltd", LongDate(New Date(2024, 12, 18)))
+            End Using
+            Using h As New EditorHost(t, id, Function(p) NoticeEditorTests.AddForm(t, p, STR_FORMCODE_CERTIFICATE_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_MW16))
+                NoticeEditorTests.PickDate(EditorHost.Ctl(Of DateTimePicker)(h.Editor(Of frmEditorMakingGoodDefectsMW16)(), "dpMakingGoodDate"), New Date(2025, 6, 30))
+                h.ClickSave()
+                Dim f As Object = h.Project.GetContract.GetDraftForms.GetCertificateOfCompletionOfMakingGoodDefectsAt(0)
+                AssertHas(Pdf(New ActiveReportDefectMW16(FormTypeOf(f), f, h.Project.GetContract, t.Store)), "Hall", LongDate(New Date(2025, 6, 30)))
+            End Using
+            Using h As New EditorHost(t, id, Function(p) NoticeEditorTests.AddForm(t, p, STR_FORMCODE_ADJUSTMENT_TO_COMPLETION_DATE_MW16))
+                NoticeEditorTests.PickDate(EditorHost.Ctl(Of DateTimePicker)(h.Editor(Of frmEditorExtensionOfTime16)(), "txtfldExpiryDate"), New Date(2025, 1, 31))
+                h.ClickSave()
+                Dim f As Object = h.Project.GetContract.GetDraftForms.GetRevisionToCompletionDateAt(0)
+                AssertHas(Pdf(New ActiveReportExtensionMW16(FormTypeOf(f), f, h.Project.GetContract, t.Store)), "Hall", LongDate(New Date(2024, 12, 20)), LongDate(New Date(2025, 1, 31)))
+            End Using
+            Using h As New EditorHost(t, id, Function(p) NoticeEditorTests.AddForm(t, p, STR_FORMCODE_CERTIFICATE_OF_NON_COMPLETION_MW16))
+                h.ClickSave()
+                Dim f As Object = h.Project.GetContract.GetDraftForms.GetCertificateOfNonCompletionAt(0)
+                AssertHas(Pdf(New ActiveReportNonCompletionMW16(FormTypeOf(f), f, h.Project.GetContract, t.Store)), "Hall", LongDate(New Date(2024, 12, 20)))
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PartialPossession16_PartAndDatePrinted()
+        Using t As New TestStore(), h As EditorHost = NoticeEditorTests.Editor(t, STR_CONTRACTFORM_IC16, STR_FORMCODE_STATEMENT_OF_PARTIAL_POSSESSION_BY_EMPLOYER_IC16)
+            Dim ed As frmEditorPartialPossession16 = h.Editor(Of frmEditorPartialPossession16)()
+            EditorHost.Ctl(Of Control)(ed, "rtfPartOfWorks").Text = "The east wing"
+            NoticeEditorTests.PickDate(EditorHost.Ctl(Of DateTimePicker)(ed, "cbPossessionDate"), New Date(2024, 9, 2))
+            h.ClickSave()
+            Dim f As Object = h.Project.GetContract.GetDraftForms.GetPartialPossessionByEmployerAt(0)
+            AssertHas(Pdf(New ActiveReportPartial16(FormTypeOf(f), f, h.Project.GetContract, t.Store)), "Hall", "Client Ltd", "Builder Ltd", "The east wing", LongDate(New Date(2024, 9, 2)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClerkOfWorksDirection_AndTransmittalOfItsDistributionList()
+        Using t As New TestStore(), h As EditorHost = NoticeEditorTests.Editor(t, STR_CONTRACTFORM_JCT98, STR_FORMCODE_CLERK_OF_WORKS_DIRECTION_JCT98)
+            Dim ed As frmEditorClerkOfWorks = h.Editor(Of frmEditorClerkOfWorks)()
+            EditorHost.Ctl(Of Button)(ed, "cmdAdd").PerformClick()
+            Dim d As SynoNia.ucClerkOfWorksDirection = EditorHost.All(ed).OfType(Of SynoNia.ucClerkOfWorksDirection)().Last()
+            d.Number = "1"
+            d.Direction = "Open up the drain run"
+            Dim lv As SynoNia.ucListBox = EditorHost.All(h.Editor(Of frmEditorDistributionList)()).OfType(Of SynoNia.ucListBox)().First()
+            lv.Items(2).Checked = False
+            h.ClickSave()
+            Assert.Equal(1, h.Saves)
+            Dim f As ClerkOfWorksDirectionType = h.Project.GetContract.GetDraftForms.GetClerkOfWorksDirectionAt(0)
+            AssertHas(Pdf(New ActiveReportDirection(FormTypeOf(f), f, h.Project.GetContract, t.Store)), "Hall", "Open up the drain run")
+            Dim text As String = Pdf(New ActiveReportTransmittal(FormTypeOf(f), f, h.Project.GetContract, t.Store, False, False))
+            AssertHas(text, "Hall", "Client Ltd", "Builder Ltd", "File Copy")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub JobReports_PdfAndXls()
+        Using t As New TestStore()
+            Dim id As String = PaymentEditorTests.NewJob(t, STR_CONTRACTFORM_IC16)
+            PaymentEditorTests.IssueInterimIC16(t, id, 20000D)
+            Using h As EditorHost = PaymentEditorTests.Editor(t, id, STR_FORMCODE_ARCHITECTS_INSTRUCTION_IC16)
+                Dim ed As frmEditorInstruction = h.Editor(Of frmEditorInstruction)()
+                Dim item As SynoNia.AiItem = CType(EditorHost.Field(Of Microsoft.VisualBasic.Collection)(ed, "m_colAIItem")(1), SynoNia.AiItem)
+                item.ItemTitle = "Extra door"
+                item.ItemAddition = 2500D
+                h.Answer = "Yes"
+                h.Tab.IssueForm()
+                Assert.True(h.Tab.IsReadOnly, String.Join("|", h.Messages))
+                Dim c As ContractType = h.Project.GetContract
+                Dim reps As New Dictionary(Of String, ActiveReport) From {
+                    {"instructions", New ActiveReportJobInstructions(c)}, {"activity", New ActiveReportJobActivity(c)},
+                    {"valuation", New ActiveReportJobValuation(c)}, {"financial", New ActiveReportJobFinancial(c)},
+                    {"cost tracking", New ActiveReportJobAICostTracking(h.Project)}}
+                Dim expect As New Dictionary(Of String, String()) From {
+                    {"instructions", {"Library", "Extra door", "2,500.00"}}, {"activity", {"Library", "Extra door"}},
+                    {"valuation", {"Library", "20,000.00", "19,000.00"}}, {"financial", {"Library", "100,000.00", "102,500.00", "19,000.00"}},
+                    {"cost tracking", {"Library", "Extra door", "2,500.00"}}}
+                For Each k As String In reps.Keys
+                    Dim rep As ActiveReport = reps(k)
+                    rep.Run()
+                    AssertHas(k & ": " & Pdf(rep, False), expect(k))
+                    AssertHas(k & ": " & Xls(rep), expect(k))
+                Next
+            End Using
+        End Using
+    End Sub
+
+End Class
