@@ -75,7 +75,17 @@ Namespace DataDynamics.ActiveReports
 
         Public Class FetchEventArgs
             Inherits EventArgs
-            Public Property EOF As Boolean = True
+            Private m_eof As Boolean = True
+            Friend EOFSet As Boolean
+            Public Property EOF As Boolean
+                Get
+                    Return m_eof
+                End Get
+                Set(value As Boolean)
+                    m_eof = value
+                    EOFSet = True
+                End Set
+            End Property
         End Class
 
         Public Delegate Sub FetchEventHandler(sender As Object, eArgs As FetchEventArgs)
@@ -246,7 +256,8 @@ Namespace DataDynamics.ActiveReports
             Do
                 Dim args As New FetchEventArgs()
                 RaiseEvent FetchData(Me, args)
-                If args.EOF Then Exit Do
+                ' A report fed by code that never sets EOF (one record, no data source) prints its detail once.
+                If args.EOF AndAlso (records > 0 OrElse args.EOFSet) Then Exit Do
                 records += 1
                 BindFields()
                 Dim breakAt As Integer = headers.Count
@@ -270,6 +281,7 @@ Namespace DataDynamics.ActiveReports
                     PrintSection(headers(i))
                 Next
                 PrintSection(Find(Of Detail)())
+                If args.EOF Then Exit Do
             Loop
             m_dataEnded = True
             If records = 0 Then

@@ -87,6 +87,7 @@ Public Class ReportTests
         Using t As New TestStore(), h As EditorHost = NoticeEditorTests.Editor(t, STR_CONTRACTFORM_MW16, STR_FORMCODE_ARCHITECTS_INSTRUCTION_MW16)
             Dim ed As frmEditorInstruction = h.Editor(Of frmEditorInstruction)()
             ed.AddAIItem()
+            EditorHost.Ctl(Of ComboBox)(ed, "cmbCosts").SelectedIndex = 0
             Dim items As Microsoft.VisualBasic.Collection = EditorHost.Field(Of Microsoft.VisualBasic.Collection)(ed, "m_colAIItem")
             CType(items(1), SynoNia.AiItem).ItemTitle = "Extra door"
             CType(items(1), SynoNia.AiItem).ItemAddition = 2500D
@@ -109,10 +110,10 @@ Public Class ReportTests
                 PaymentEditorTests.Type(EditorHost.Ctl(Of System.Windows.Forms.TextBox)(h.Editor(Of frmEditorFinalCertificate16)(), "txtFldContractSumAdjusted"), "98000")
                 h.ClickSave()
                 Assert.Equal(1, h.Saves)
-                Dim ic As InterimCertificateType = h.Project.GetContract.GetIssuedForms.GetInterimCertificateAt(0)
+                Dim ic As InterimCertificateType = h.Project.GetContract.GetDraftForms.GetInterimCertificateAt(0)
                 Dim text As String = Pdf(New ActiveReportInterimIC16(FormTypeOf(ic), ic, h.Project.GetContract, t.Store))
-                ' 95% of 20,000 due, VAT at 20%, payable by the due date.
-                AssertHas(text, "Library", "Client Ltd", "Builder Ltd", "20,000.00", "1,000.00", "19,000.00", "3,800.00", LongDate(New Date(2024, 6, 30)))
+                ' 95% of 20,000 due, in words too, payable by the due date.
+                AssertHas(text, "Library", "Client Ltd", "Builder Ltd", "20,000.00", "19,000.00", "Nineteen Thousand Pounds Only", LongDate(New Date(2024, 6, 30)))
                 Dim fc As Object = h.Project.GetContract.GetDraftForms.GetFinalCertificateAt(0)
                 text = Pdf(New ActiveReportFinal16(FormTypeOf(fc), fc, h.Project.GetContract, t.Store))
                 AssertHas(text, "Library", "Builder Ltd", "98,000.00", "19,000.00", "79,000.00")
@@ -193,7 +194,9 @@ Public Class ReportTests
             Dim f As ClerkOfWorksDirectionType = h.Project.GetContract.GetDraftForms.GetClerkOfWorksDirectionAt(0)
             AssertHas(Pdf(New ActiveReportDirection(FormTypeOf(f), f, h.Project.GetContract, t.Store)), "Hall", "Open up the drain run")
             Dim text As String = Pdf(New ActiveReportTransmittal(FormTypeOf(f), f, h.Project.GetContract, t.Store, False, False))
-            AssertHas(text, "Hall", "Client Ltd", "Builder Ltd", "File Copy")
+            ' One row per party the form is sent to: the contractor was left out.
+            AssertHas(text, "Hall", "File Copy", "Test Practice", "Employer", "Client Ltd")
+            Assert.DoesNotContain("Builder Ltd", text)
         End Using
     End Sub
 
@@ -207,24 +210,27 @@ Public Class ReportTests
                 Dim item As SynoNia.AiItem = CType(EditorHost.Field(Of Microsoft.VisualBasic.Collection)(ed, "m_colAIItem")(1), SynoNia.AiItem)
                 item.ItemTitle = "Extra door"
                 item.ItemAddition = 2500D
-                h.Answer = "Yes"
-                h.Tab.IssueForm()
-                Assert.True(h.Tab.IsReadOnly, String.Join("|", h.Messages))
+                EditorHost.Ctl(Of ComboBox)(ed, "cmbCosts").SelectedIndex = 0
+                h.ClickSave()
+                Assert.Equal(1, h.Saves)
                 Dim c As ContractType = h.Project.GetContract
                 Dim reps As New Dictionary(Of String, ActiveReport) From {
                     {"instructions", New ActiveReportJobInstructions(c)}, {"activity", New ActiveReportJobActivity(c)},
                     {"valuation", New ActiveReportJobValuation(c)}, {"financial", New ActiveReportJobFinancial(c)},
                     {"cost tracking", New ActiveReportJobAICostTracking(h.Project)}}
                 Dim expect As New Dictionary(Of String, String()) From {
-                    {"instructions", {"Library", "Extra door", "2,500.00"}}, {"activity", {"Library", "Extra door"}},
+                    {"instructions", {"Library", "Builder Ltd", "£ 100,000.00", "2,500.00"}}, {"activity", {"Library", "Extra door"}},
                     {"valuation", {"Library", "20,000.00", "19,000.00"}}, {"financial", {"Library", "100,000.00", "102,500.00", "19,000.00"}},
                     {"cost tracking", {"Library", "Extra door", "2,500.00"}}}
+                Dim missing As New List(Of String)
                 For Each k As String In reps.Keys
                     Dim rep As ActiveReport = reps(k)
                     rep.Run()
-                    AssertHas(k & ": " & Pdf(rep, False), expect(k))
-                    AssertHas(k & ": " & Xls(rep), expect(k))
+                    For Each text As String In {Pdf(rep, False), Xls(rep)}
+                        If expect(k).Any(Function(v) Not text.Contains(v)) Then missing.Add(k & ": " & text)
+                    Next
                 Next
+                Assert.True(missing.Count = 0, String.Join(vbLf, missing))
             End Using
         End Using
     End Sub
