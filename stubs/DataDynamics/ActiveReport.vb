@@ -285,6 +285,8 @@ Namespace DataDynamics.ActiveReports
             Loop
             m_dataEnded = True
             If records = 0 Then
+                ' No record: the bound boxes show what the last FetchData left in the fields.
+                BindFields()
                 NewPage()
                 PrintSection(Find(Of ReportHeader)())
                 For Each h As GroupHeader In headers : PrintSection(h) : Next

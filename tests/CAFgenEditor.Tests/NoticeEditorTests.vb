@@ -53,7 +53,7 @@ Public Class NoticeEditorTests
     End Function
 
     ''' <summary>The stored job's first draft of a kind (GetDraftForms.GetX(0)).</summary>
-    Friend Shared Function Draft(ByVal h As EditorHost, ByVal strKind As String) As Object
+    Private Shared Function Draft(ByVal h As EditorHost, ByVal strKind As String) As Object
         Return CallByName(h.Stored().GetContract.GetDraftForms, "Get" & strKind & "At", CallType.Method, 0)
     End Function
 

@@ -34,14 +34,14 @@ Public Class PaymentEditorTests
         Return id
     End Function
 
-    Friend Shared Function Money(ByVal dec As Decimal) As MonetaryValueType
+    Private Shared Function Money(ByVal dec As Decimal) As MonetaryValueType
         Dim m As New MonetaryValueType()
         m.AddAmount(New SchemaDecimal(dec))
         Return m
     End Function
 
     ''' <summary>frmMain.InsertWithPaymentPackageLogic: the active job list inserts each form of the package into the drafts; the first is opened.</summary>
-    Friend Shared Function AddForms(ByVal t As TestStore, ByVal p As ProjectType, ByVal ParamArray codes() As String) As Object
+    Private Shared Function AddForms(ByVal t As TestStore, ByVal p As ProjectType, ByVal ParamArray codes() As String) As Object
         Dim cf As ContractFormType = p.GetContract.GetContractForm, first As Object = Nothing
         ' frmMain.PerformDraftLogic makes the job's draft and issued lists first.
         If Not p.GetContract.HasDraftForms Then p.GetContract.AddDraftForms(New FormLibType)
@@ -65,7 +65,7 @@ Public Class PaymentEditorTests
     End Function
 
     ''' <summary>The stored job's draft or issued form of a kind with the given sequence number.</summary>
-    Friend Shared Function Stored(ByVal h As EditorHost, ByVal strKind As String, Optional ByVal intNo As Integer = 1) As Object
+    Private Shared Function Stored(ByVal h As EditorHost, ByVal strKind As String, Optional ByVal intNo As Integer = 1) As Object
         Dim c As ContractType = h.Stored().GetContract
         For Each fl As FormLibType In {If(c.HasDraftForms, c.GetDraftForms, Nothing), If(c.HasIssuedForms, c.GetIssuedForms, Nothing)}
             If fl Is Nothing Then Continue For
@@ -85,7 +85,7 @@ Public Class PaymentEditorTests
     End Sub
 
     ''' <summary>A date picked from a picker's drop-down: the value, then CloseUp.</summary>
-    Friend Shared Sub PickDate(ByVal dtp As DateTimePicker, ByVal d As Date)
+    Private Shared Sub PickDate(ByVal dtp As DateTimePicker, ByVal d As Date)
         dtp.Value = d
         GetType(DateTimePicker).GetMethod("OnCloseUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(dtp, {EventArgs.Empty})
     End Sub

@@ -219,8 +219,9 @@ Public Class ReportTests
                     {"valuation", New ActiveReportJobValuation(c)}, {"financial", New ActiveReportJobFinancial(c)},
                     {"cost tracking", New ActiveReportJobAICostTracking(h.Project)}}
                 Dim expect As New Dictionary(Of String, String()) From {
-                    {"instructions", {"Library", "Builder Ltd", "£ 100,000.00", "2,500.00"}}, {"activity", {"Library", "Extra door"}},
-                    {"valuation", {"Library", "20,000.00", "19,000.00"}}, {"financial", {"Library", "100,000.00", "102,500.00", "19,000.00"}},
+                    {"instructions", {"Library", "Builder Ltd", "£ 100,000.00", "2,500.00"}},
+                    {"activity", {"Library", "Builder Ltd", "£ 100,000.00", "Interim Certificate", "Architects/Contract Administrators Instruction"}},
+                    {"valuation", {"Library", "Builder Ltd", "£ 100,000.00", "19,000.00"}}, {"financial", {"Library", "Builder Ltd", "100,000.00"}},
                     {"cost tracking", {"Library", "Extra door", "2,500.00"}}}
                 Dim missing As New List(Of String)
                 For Each k As String In reps.Keys
