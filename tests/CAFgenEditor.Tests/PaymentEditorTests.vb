@@ -11,7 +11,7 @@ Imports CAFgenConsts.modPublicValues
 Public Class PaymentEditorTests
 
     ''' <summary>A job of a form of contract with the details frmMain asks for: sum 100,000, retention 5%, VAT 20%.</summary>
-    Private Shared Function NewJob(ByVal t As TestStore, ByVal strContractForm As String, Optional ByVal decAdvance As Decimal = 0D) As String
+    Friend Shared Function NewJob(ByVal t As TestStore, ByVal strContractForm As String, Optional ByVal decAdvance As Decimal = 0D) As String
         Dim id As String = t.NewJob("Library").GetProjectID.ToString
         Dim p As ProjectType = t.Store.CheckOutProject(id, GetCurrentUser(), GetMachineID)
         Dim c As ContractType = p.GetContract
@@ -60,7 +60,7 @@ Public Class PaymentEditorTests
         Return first
     End Function
 
-    Private Shared Function Editor(ByVal t As TestStore, ByVal id As String, ByVal ParamArray codes() As String) As EditorHost
+    Friend Shared Function Editor(ByVal t As TestStore, ByVal id As String, ByVal ParamArray codes() As String) As EditorHost
         Return New EditorHost(t, id, Function(p) AddForms(t, p, codes))
     End Function
 
@@ -78,7 +78,7 @@ Public Class PaymentEditorTests
     End Function
 
     ''' <summary>Text typed into a box and the box left (its LostFocus checks and recalculates).</summary>
-    Private Shared Sub Type(ByVal tb As TextBox, ByVal strText As String)
+    Friend Shared Sub Type(ByVal tb As TextBox, ByVal strText As String)
         tb.Text = strText
         GetType(Control).GetMethod("OnLostFocus", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tb, {EventArgs.Empty})
         Application.DoEvents()
@@ -91,7 +91,7 @@ Public Class PaymentEditorTests
     End Sub
 
     ''' <summary>An IC16 interim certificate with this gross valuation and a due date, saved and issued.</summary>
-    Private Shared Sub IssueInterimIC16(ByVal t As TestStore, ByVal id As String, ByVal decGross As Decimal)
+    Friend Shared Sub IssueInterimIC16(ByVal t As TestStore, ByVal id As String, ByVal decGross As Decimal)
         Using h As EditorHost = Editor(t, id, STR_FORMCODE_INTERIM_CERTIFICATE_IC16)
             Dim ed As CAFgenEditor.frmEditorInterimIC16 = h.Editor(Of CAFgenEditor.frmEditorInterimIC16)()
             Type(EditorHost.Ctl(Of TextBox)(ed, "txtFldGrossValuation"), decGross.ToString)
