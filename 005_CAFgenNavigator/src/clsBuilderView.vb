@@ -44,10 +44,11 @@ Public Class clsBuilderView
         m_ucCAF = ucCAFList
         m_ilImageList = ilImageList
 
-        ' The job explorer's store is set by the main window when it lists the jobs; the active job
-        ' and the add-form list read theirs from here on.
+        ' The active job and the add-form list read their store from here on; the job explorer lists
+        ' the store's jobs from here on (the main window sets it again on a view or store change).
         m_ucActiveJob.ProjectStore = objProjectStore
         m_ucCAF.ProjectStore = objProjectStore
+        m_ucJobExplorer.ProjectStore = objProjectStore
 
         m_ucJobExplorer.setTitle(strJobExplorerTitle)
         m_ucActiveJob.setTitle(strActiveJobTitle)
