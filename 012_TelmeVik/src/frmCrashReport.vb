@@ -156,6 +156,7 @@ Public Class frmCrashReport
 
         wmiOsInfo = New ManagementObjectSearcher("SELECT * FROM Win32_OperatingSystem")
 
+        Try ' WMI is Windows-only: elsewhere Get() throws and the section stays empty.
         For Each obj In wmiOsInfo.Get()
             For Each propertyData In obj.Properties
                 Try
@@ -168,6 +169,8 @@ Public Class frmCrashReport
 
             Next
         Next
+        Catch exWmi As Exception
+        End Try
 
         sb.Append(vbCrLf)
 
@@ -178,6 +181,7 @@ Public Class frmCrashReport
         ' Get the computer system settings
         wmiOsInfo = New ManagementObjectSearcher("SELECT * FROM Win32_ComputerSystem")
 
+        Try
         For Each obj In wmiOsInfo.Get()
             For Each propertyData In obj.Properties
                 Try
@@ -201,6 +205,8 @@ Public Class frmCrashReport
                 End Try
             Next
         Next
+        Catch exWmi As Exception
+        End Try
 
         Return sb.ToString
     End Function
