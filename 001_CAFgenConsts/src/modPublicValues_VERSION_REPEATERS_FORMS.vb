@@ -565,7 +565,7 @@ Partial Public Module modPublicValues
             If .ShowDialog() = DialogResult.OK Then
 
                 'Checking a valid file selected
-                If .FileName.Substring(.FileName.Length - 12, 12).ToLower _
+                If .FileName.Replace("/", "\").Substring(.FileName.Length - 12, 12).ToLower _
                 = "\CAFtab.cadb".ToLower Then
                     Dim strTempBrowsedTo As String = .FileName
                     ' The result is stored as a UNC path so it names the share rather than a drive

@@ -190,6 +190,12 @@ Namespace Xceed.Grid
             Return TryCast(m_dataSource, DataTable)
         End Function
 
+        Private m_watched As DataTable
+
+        Private Sub BoundTableChanged(ByVal sender As Object, ByVal e As DataRowChangeEventArgs)
+            If e.Action = DataRowAction.Add OrElse e.Action = DataRowAction.Delete OrElse e.Action = DataRowAction.Change Then Rebind()
+        End Sub
+
         ''' <summary>Rebuilds the rows from the data source (not while initializing).</summary>
         Friend Sub Rebind()
             If IsInitializing Then Return
@@ -197,6 +203,18 @@ Namespace Xceed.Grid
             SelectedRows.Clear()
             m_current = Nothing
             Dim table = BoundTable()
+            If table IsNot m_watched Then
+                ' Rows added to or deleted from the bound table show, as in a bound grid.
+                If m_watched IsNot Nothing Then
+                    RemoveHandler m_watched.RowChanged, AddressOf BoundTableChanged
+                    RemoveHandler m_watched.RowDeleted, AddressOf BoundTableChanged
+                End If
+                m_watched = table
+                If table IsNot Nothing Then
+                    AddHandler table.RowChanged, AddressOf BoundTableChanged
+                    AddHandler table.RowDeleted, AddressOf BoundTableChanged
+                End If
+            End If
             If table IsNot Nothing Then
                 Dim view As New DataView(table)
                 Dim keys As New List(Of String)

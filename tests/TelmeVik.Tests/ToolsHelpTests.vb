@@ -114,7 +114,7 @@ Public Class ToolsHelpTests
     End Sub
 
     ''' <summary>Tools > Address Book: a new company is added, renamed with Edit, then deleted (after the question).</summary>
-    <Fact(Skip:="The Xceed grid stand-in does not show rows added to its bound table after binding (see the report)")>
+    <Fact>
     Public Sub AddressBook_NewEditDeleteCompany()
         Dim strStore As String = NewStore("Issuer Ltd")
         Dim strStep As String = "new"
