@@ -123,12 +123,13 @@ Public Class EditorHost
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        m_timer.Stop()
+        ' Closing can still show a box (a field's Validating), so the timer answers until the end.
         Try
             Tab.CloseEditor()
         Catch
         End Try
         Window.Close()
         Window.Dispose()
+        m_timer.Stop()
     End Sub
 End Class

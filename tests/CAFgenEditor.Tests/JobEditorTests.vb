@@ -1,6 +1,7 @@
 Imports System.Data
 Imports CAFProjectStore
 Imports CAFgenEditor
+Imports Altova.Types
 
 ''' <summary>The job-level editors, opened in frmEditorTab as frmMain opens them.</summary>
 Public Class JobEditorTests
@@ -10,6 +11,38 @@ Public Class JobEditorTests
         Dim c As CaltaDor.ContactType = TestStore.NewCompany(name, role)
         t.Store.UpdateCompany(c, False)
         Return c
+    End Function
+
+    ''' <summary>
+    ''' A job as frmMain's New Job makes it (no reference, no output folder, default conditions),
+    ''' with the store's default output folder in the test's folder.
+    ''' </summary>
+    Private Shared Function NewJobAsMainDoes(ByVal t As TestStore) As String
+        t.Store.SetDefaultOutputDirectory(t.Folder & "/")
+        Dim p As New CaltaDor.ProjectType(), c As New CaltaDor.ContractType2(), works As New CaltaDor.ContactType()
+        Dim cc As New CaltaDor.ContractConditionsType()
+        p.AddProjectID(New SchemaString(Guid.NewGuid().ToString()))
+        c.AddGUID(New SchemaString(Guid.NewGuid().ToString()))
+        c.AddReference(New SchemaString(""))
+        c.AddIsJobInProgress(New SchemaBoolean(False)) : c.AddIsDemoJob(New SchemaBoolean(False))
+        c.AddIsConvertedJob(New SchemaBoolean(False)) : c.AddIsArchivedJob(New SchemaBoolean(False))
+        c.AddJobTeam(New CaltaDor.JobTeamType())
+        cc.AddFullRetentionPercentage(New CaltaDor.FullRetentionPercentageType("5"))
+        cc.AddHalfRetention(New CaltaDor.HalfRetentionType("2.5"))
+        cc.AddRetentionBond(New SchemaBoolean(False)) : cc.AddIsPeriodic(New SchemaBoolean(True))
+        cc.AddPeriodFinalDateOfPayment(New SchemaInt(14))
+        c.AddContractConditions(cc)
+        c.AddContractRevision(New SchemaString("2016"))
+        c.AddLastEdited(New SchemaDateTime(Now.ToLongTimeString))
+        works.AddCompanyName(New SchemaString("New job"))
+        c.AddWorks(works)
+        c.AddIssuer(t.Store.GlobalIssuer)
+        c.GetIssuer.AddIsCA(New SchemaBoolean(False))
+        c.GetIssuer.AddIssuerRole(New SchemaString(CAFgenConsts.modPublicValues.STR_ROLENAME_EMPLOYER_AGENT))
+        c.AddIsRecallable(New SchemaBoolean(False))
+        p.AddContract(c)
+        t.Store.CreateNewJob(p)
+        Return p.GetProjectID.ToString
     End Function
 
     Private Shared Sub Pick(ByVal cbo As ComboBox, ByVal text As String)
@@ -40,7 +73,7 @@ Public Class JobEditorTests
         Using t As New TestStore()
             AddCompany(t, "Client Ltd", "Employer")
             AddCompany(t, "Builder Ltd", "Contractor")
-            Dim id As String = t.NewJob("New job").GetProjectID.ToString
+            Dim id As String = NewJobAsMainDoes(t)
             Using h As New EditorHost(t, id, True)
                 FillDetails(h, "Client Ltd", "Builder Ltd")
                 h.ClickSave()
@@ -55,7 +88,56 @@ Public Class JobEditorTests
                 Assert.Equal("Builder Ltd", c.GetContractConditions.GetContractor.GetCompanyName.ToString)
                 Assert.Equal(250000D, CDec(c.GetContractConditions.GetContractSum.GetAmount.Value))
                 Assert.Equal(#3/1/2024#.ToShortDateString, c.GetContractConditions.GetDated.ToString)
+                Assert.Equal(IO.Path.Combine(t.Folder & "/", "J-100"), h.Stored().GetOutputDirectory.ToString)
+                Assert.True(IO.Directory.Exists(IO.Path.Combine(t.Folder, "J-100")))
                 Assert.Contains(id, t.Store.GetProjects(ProjectStore.JobType.Normal).Cast(Of DataRowView).Select(Function(r) CStr(r("ID"))))
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>A job whose details were saved once through the editor; returns its ID.</summary>
+    Private Shared Function SavedJob(ByVal t As TestStore) As String
+        AddCompany(t, "Client Ltd", "Employer")
+        AddCompany(t, "Builder Ltd", "Contractor")
+        Dim id As String = NewJobAsMainDoes(t)
+        Using h As New EditorHost(t, id, True)
+            FillDetails(h, "Client Ltd", "Builder Ltd")
+            h.ClickSave()
+            Assert.Equal(1, h.Saves)
+        End Using
+        Return id
+    End Function
+
+    <Fact>
+    Public Sub EditJob_ChangedDetailsSaved()
+        Using t As New TestStore()
+            Dim id As String = SavedJob(t)
+            AddCompany(t, "Other Builder Ltd", "Contractor")
+            Using h As New EditorHost(t, id)
+                Assert.Equal("J-100", h.Ctl(Of TextBox)("txtJobRef").Text)
+                h.Ctl(Of TextBox)("txtWorksShortDesc").Text = "Library extension phase 2"
+                Pick(h.Ctl(Of ComboBox)("cmdPickContractor"), "Other Builder Ltd")
+                h.Ctl(Of TextBox)("txtContractSum").Text = "275000"
+                h.ClickSave()
+                Assert.Equal(1, h.Saves)
+                Dim c As CaltaDor.ContractType = h.Stored().GetContract()
+                Assert.Equal("Library extension phase 2", c.GetWorks.GetCompanyName.ToString)
+                Assert.Equal("Other Builder Ltd", c.GetContractConditions.GetContractor.GetCompanyName.ToString)
+                Assert.Equal(275000D, CDec(c.GetContractConditions.GetContractSum.GetAmount.Value))
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EditJob_AdvancePaymentOverContractSumRefused()
+        Using t As New TestStore()
+            Dim id As String = SavedJob(t)
+            Using h As New EditorHost(t, id)
+                h.Ctl(Of TextBox)("txtAdvancePayment").Text = "300000"
+                h.ClickSave()
+                Assert.Equal(0, h.Saves)
+                Assert.Contains(h.Messages, Function(m) m.Contains("Advance payment cannot be more then the Contract Sum."))
+                Assert.Equal(0D, CDec(h.Stored().GetContract().GetContractConditions.GetMainContractorAdvancePayment.GetAmount.Value))
             End Using
         End Using
     End Sub
