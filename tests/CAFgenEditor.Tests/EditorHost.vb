@@ -78,6 +78,12 @@ Public Class EditorHost
         Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(All(x)))
     End Function
 
+    ''' <summary>Clicks a control as the user does (picture boxes and labels have no PerformClick).</summary>
+    Public Shared Sub Click(ByVal c As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
     ''' <summary>A private field of an object (the host's editors: m_frmJobDetails, m_frmJobTeam, ...).</summary>
     Public Shared Function Field(Of T)(ByVal o As Object, ByVal name As String) As T
         Dim ty As Type = o.GetType()

@@ -6,6 +6,16 @@ Imports Altova.Types
 ''' <summary>The job-level editors, opened in frmEditorTab as frmMain opens them.</summary>
 Public Class JobEditorTests
 
+    ''' <summary>A store made as the set-up wizard makes it: the practice is the issuer (role Issuer).</summary>
+    Private Shared Function NewStore() As TestStore
+        Dim t As New TestStore(False)
+        CAFgenConsts.modPublicValues.DataSourceLocation = t.Path
+        t.Store.CreateNewDatabase(t.Path, TestStore.NewCompany("Test Practice", CAFgenConsts.modPublicValues.STR_ROLENAME_ISSUER))
+        t.Store.Connect(t.Path)
+        t.Store.GetProjects(ProjectStore.JobType.Normal)
+        Return t
+    End Function
+
     ''' <summary>The address book companies a job picks (frmMain's New Company saves them with UpdateCompany).</summary>
     Private Shared Function AddCompany(ByVal t As TestStore, ByVal name As String, ByVal role As String) As CaltaDor.ContactType
         Dim c As CaltaDor.ContactType = TestStore.NewCompany(name, role)
@@ -70,7 +80,7 @@ Public Class JobEditorTests
 
     <Fact>
     Public Sub NewJob_DetailsSavedIntoProjectAndStore()
-        Using t As New TestStore()
+        Using t As TestStore = NewStore()
             AddCompany(t, "Client Ltd", "Employer")
             AddCompany(t, "Builder Ltd", "Contractor")
             Dim id As String = NewJobAsMainDoes(t)
@@ -110,7 +120,7 @@ Public Class JobEditorTests
 
     <Fact>
     Public Sub EditJob_ChangedDetailsSaved()
-        Using t As New TestStore()
+        Using t As TestStore = NewStore()
             Dim id As String = SavedJob(t)
             AddCompany(t, "Other Builder Ltd", "Contractor")
             Using h As New EditorHost(t, id)
@@ -130,7 +140,7 @@ Public Class JobEditorTests
 
     <Fact>
     Public Sub EditJob_AdvancePaymentOverContractSumRefused()
-        Using t As New TestStore()
+        Using t As TestStore = NewStore()
             Dim id As String = SavedJob(t)
             Using h As New EditorHost(t, id)
                 h.Ctl(Of TextBox)("txtAdvancePayment").Text = "300000"
@@ -138,6 +148,41 @@ Public Class JobEditorTests
                 Assert.Equal(0, h.Saves)
                 Assert.Contains(h.Messages, Function(m) m.Contains("Advance payment cannot be more then the Contract Sum."))
                 Assert.Equal(0D, CDec(h.Stored().GetContract().GetContractConditions.GetMainContractorAdvancePayment.GetAmount.Value))
+            End Using
+        End Using
+    End Sub
+
+
+    Private Shared Function TeamMember(ByVal c As CaltaDor.ContractType, ByVal role As String) As CaltaDor.ContactType
+        Dim team As CaltaDor.JobTeamType = c.GetJobTeam
+        Return Enumerable.Range(0, team.GetTeamMemberCount).Select(Function(i) team.GetTeamMemberAt(i)).FirstOrDefault(Function(m) m.GetCompanyRole.ToString = role)
+    End Function
+
+    <Fact>
+    Public Sub JobTeam_MemberAddedAndRemoved_IssuerRoleSaved()
+        Using t As TestStore = NewStore()
+            Dim id As String = SavedJob(t)
+            AddCompany(t, "QS Partners", "Quantity Surveyor")
+            Using h As New EditorHost(t, id)
+                h.Tab.AddTeamMemberFromMainMenu("Quantity Surveyor")
+                Dim team As frmEditorJobTeam = h.Editor(Of frmEditorJobTeam)()
+                Dim member As ucTeamMember = EditorHost.All(team).OfType(Of ucTeamMember).Last()
+                Pick(EditorHost.Ctl(Of ComboBox)(member, "cmdPickTeamMember"), "QS Partners")
+                Pick(EditorHost.Ctl(Of ComboBox)(team, "cmdPickIssuer"), CAFgenConsts.modPublicValues.STR_ROLENAME_CONTRACT_ADMINISTRATOR)
+                h.ClickSave()
+                Assert.Equal(1, h.Saves)
+                Dim c As CaltaDor.ContractType = h.Stored().GetContract()
+                Assert.Equal("QS Partners", TeamMember(c, "Quantity Surveyor").GetCompanyName.ToString)
+                Assert.True(CBool(TeamMember(c, "Issuer").GetIsCA.Value))
+            End Using
+            Using h As New EditorHost(t, id)
+                Dim team As frmEditorJobTeam = h.Editor(Of frmEditorJobTeam)()
+                Dim member As ucTeamMember = EditorHost.All(team).OfType(Of ucTeamMember).Single(Function(m) m.JobRole = "Quantity Surveyor")
+                EditorHost.Click(EditorHost.Ctl(Of PictureBox)(member, "pbContactsDelete"))
+                h.ClickSave()
+                Assert.Equal(1, h.Saves)
+                Dim team2 As CaltaDor.JobTeamType = h.Stored().GetContract().GetJobTeam
+                Assert.Equal({"Employer", "Contractor", "Issuer"}, Enumerable.Range(0, team2.GetTeamMemberCount).Select(Function(i) team2.GetTeamMemberAt(i).GetCompanyRole.ToString))
             End Using
         End Using
     End Sub
