@@ -82,6 +82,7 @@ Partial Public Class frmEditorJobDetails
         ' disposing is True only for an explicit Dispose call. In that case the managed components
         ' may be released; on the finalizer path they are left alone.
         If disposing Then
+            m_objProjectStore = Nothing ' a closed editor no longer answers the store's CompanyDetailsChanged
             ' components stays Nothing when the designer created no components, so it is checked
             ' before use.
             If Not components Is Nothing Then

@@ -8,6 +8,7 @@ Partial Class frmEditorJobTeam
         If disposing AndAlso components IsNot Nothing Then
             components.Dispose()
         End If
+        If disposing Then m_ProjectStore = Nothing ' a closed editor no longer answers the store's CompanyDetailsChanged
         MyBase.Dispose(disposing)
     End Sub
 
