@@ -17,8 +17,11 @@ Public Class EditorHost
     Public Saves As Integer
     ''' <summary>The button caption pressed on each message box (other windows are closed).</summary>
     Public Answer As String = "OK"
+    ''' <summary>Drives a dialog the test opens (returns True when it took the window).</summary>
+    Public Script As Func(Of Form, Boolean)
     Private WithEvents m_timer As New Timer With {.Interval = 100}
     Private m_bBusy As Boolean
+    Private ReadOnly m_acted As New HashSet(Of Form)
 
     ''' <summary>Job editor for a job of the store (checked out first, as SetActiveProject does).</summary>
     Public Sub New(ByVal store As TestStore, ByVal projectID As String, Optional ByVal blnCreateNewJob As Boolean = False)
@@ -55,6 +58,12 @@ Public Class EditorHost
         If Not Project.HasOutputDirectory Then blnIsSuccess = False : Return
         blnIsSuccess = Store.Store.CheckInProject(Project, keepCheckedOut, False, Nothing) = CAFProjectStore.ProjectStore.SaveProjectState.Success
         If blnIsSuccess Then Saves += 1
+    End Sub
+
+    ''' <summary>frmMain.UpdateCompany: the address book is updated (the open editors are told) and the job checked in.</summary>
+    Public Sub UpdateCompany(ByVal company As CaltaDor.ContactType)
+        Store.Store.UpdateCompany(company, True)
+        Store.Store.CheckInProject(Project, True, False, Nothing)
     End Sub
 
     ''' <summary>The toolbar's Save button, as the user clicks it.</summary>
@@ -110,18 +119,18 @@ Public Class EditorHost
 
     Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_timer.Tick
         If m_bBusy Then Return
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.Visible AndAlso f IsNot Window AndAlso f.Modal Then
-                m_bBusy = True
-                f.BeginInvoke(New Action(Sub() Act(f)))
-                Return
-            End If
-        Next
+        ' The newest modal window not yet answered (a dialog stays open under the boxes it shows).
+        Dim f As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible AndAlso x.Modal AndAlso Not m_acted.Contains(x))
+        If f Is Nothing Then Return
+        m_bBusy = True
+        m_acted.Add(f)
+        f.BeginInvoke(New Action(Sub() Act(f)))
     End Sub
 
     Private Sub Act(ByVal f As Form)
         m_bBusy = False
         If Not f.Visible Then Return
+        If Script IsNot Nothing AndAlso Script(f) Then Return
         Dim fi As FieldInfo = f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
         Messages.Add(f.Text & ": " & If(fi Is Nothing, f.GetType.Name, CStr(fi.GetValue(f))))
         Dim b As Button = All(f).OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = Answer)

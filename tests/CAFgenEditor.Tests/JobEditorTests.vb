@@ -187,4 +187,44 @@ Public Class JobEditorTests
         End Using
     End Sub
 
+
+    ''' <summary>The company editor as frmMain shows it (modal, saved through UpdateCompany), renamed and saved by the user.</summary>
+    Private Shared Sub EditCompany(ByVal h As EditorHost, ByVal company As CaltaDor.ContactType, ByVal newName As String)
+        Dim dlg As New frmEditorCompany(h.Store.Store, company, False, SynoNia.ColourPalette.GlobalPallette)
+        AddHandler dlg.UpdateCompany, AddressOf h.UpdateCompany
+        h.Script = Function(f)
+                       If f IsNot dlg Then Return False
+                       EditorHost.Ctl(Of TextBox)(dlg, "txtCompanyName").Text = newName
+                       EditorHost.Ctl(Of Button)(dlg, "cmdSaveClose").PerformClick()
+                       Return True
+                   End Function
+        dlg.ShowDialog()
+        h.Script = Nothing
+    End Sub
+
+    <Fact>
+    Public Sub CompanyEditor_NewAndEditedCompanySaved_JobEditorSeesChange()
+        Using t As TestStore = NewStore()
+            Dim id As String = SavedJob(t)
+            Using h As New EditorHost(t, id)
+                ' New Company: a contact with a new global ID, named by the user.
+                Dim company As New CaltaDor.ContactType()
+                company.AddGlobalID(New SchemaString(Guid.NewGuid().ToString()))
+                company.AddCompanyName(New SchemaString("New Company"))
+                EditCompany(h, company, "Surveyors Ltd")
+                Assert.Equal("Surveyors Ltd", t.Store.GetCompany(company.GetGlobalID.ToString).GetCompanyName.ToString)
+
+                ' The employer's edit button in the job details raises EditCompany, which frmMain answers with the editor.
+                AddHandler h.Tab.EditCompany, Sub(strID) EditCompany(h, t.Store.GetCompany(strID), "Client Group Ltd")
+                EditorHost.Click(h.Ctl(Of PictureBox)("pbContactsEditEmployer"))
+                Dim employer As ComboBox = h.Ctl(Of ComboBox)("cmdPickEmployer")
+                Assert.Equal("Client Group Ltd", employer.Text)
+                Assert.Equal("Client Group Ltd", t.Store.GetCompany(CStr(employer.SelectedValue)).GetCompanyName.ToString)
+                h.ClickSave()
+                Assert.Equal("Client Group Ltd", h.Stored().GetContract().GetContractConditions.GetEmployer.GetCompanyName.ToString)
+                Assert.Empty(h.Messages)
+            End Using
+        End Using
+    End Sub
+
 End Class
