@@ -35,7 +35,7 @@ Partial Class ucNomSubContract
         Me.pnlMainInner = New System.Windows.Forms.Panel()
         Me.Label15 = New System.Windows.Forms.Label()
         Me.lblNSCReference = New System.Windows.Forms.Label()
-        Me.cmdPickContractor = New System.Windows.Forms.ComboBox()
+        Me.cmdPickContractor = New VistaStyle.ToolTipComboBox()
         Me.pnlNSCCurrentStatus = New System.Windows.Forms.Panel()
         Me.Label20 = New System.Windows.Forms.Label()
         Me.Label17 = New System.Windows.Forms.Label()
@@ -709,7 +709,7 @@ Partial Class ucNomSubContract
     Friend WithEvents pnlNSCCurrentStatus As System.Windows.Forms.Panel
     Friend WithEvents pnlMainInner As System.Windows.Forms.Panel
     Friend WithEvents cmdRemoveThisNSC As SynoNia.CAFgen_Button
-    Friend WithEvents cmdPickContractor As System.Windows.Forms.ComboBox
+    Friend WithEvents cmdPickContractor As VistaStyle.ToolTipComboBox
     Friend WithEvents cmdProgrammedStart As System.Windows.Forms.DateTimePicker
     Friend WithEvents cmdRevisedStart As System.Windows.Forms.DateTimePicker
     Friend WithEvents cmdActualStart As System.Windows.Forms.DateTimePicker
