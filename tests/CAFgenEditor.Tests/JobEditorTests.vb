@@ -66,11 +66,11 @@ Public Class JobEditorTests
     End Sub
 
     ''' <summary>Fills in the job details a new job needs, as the user types and picks them.</summary>
-    Private Shared Sub FillDetails(ByVal h As EditorHost, ByVal employer As String, ByVal contractor As String)
+    Private Shared Sub FillDetails(ByVal h As EditorHost, ByVal employer As String, ByVal contractor As String, Optional ByVal form As String = "SBC")
         h.Ctl(Of TextBox)("txtJobRef").Text = "J-100"
         h.Ctl(Of TextBox)("txtWorksShortDesc").Text = "Library extension"
-        Pick(h.Ctl(Of ComboBox)("cmdPickContractForm"), "SBC")
-        Pick(h.Ctl(Of ComboBox)("cboContractRevision"), "2016")
+        Pick(h.Ctl(Of ComboBox)("cmdPickContractForm"), form)
+        If h.Ctl(Of ComboBox)("cboContractRevision").Visible Then Pick(h.Ctl(Of ComboBox)("cboContractRevision"), "2016")
         Pick(h.Ctl(Of ComboBox)("cmdPickEmployer"), employer)
         Pick(h.Ctl(Of ComboBox)("cmdPickContractor"), contractor)
         h.Ctl(Of TextBox)("txtContractSum").Text = "250000"
@@ -223,6 +223,40 @@ Public Class JobEditorTests
                 h.ClickSave()
                 Assert.Equal("Client Group Ltd", h.Stored().GetContract().GetContractConditions.GetEmployer.GetCompanyName.ToString)
                 Assert.Empty(h.Messages)
+            End Using
+        End Using
+    End Sub
+
+
+    <Fact>
+    Public Sub SubContractorsAndSections_ItemAddedAndSavedInJob()
+        Using t As TestStore = NewStore()
+            AddCompany(t, "Client Ltd", "Employer")
+            AddCompany(t, "Builder Ltd", "Contractor")
+            AddCompany(t, "Lifts Ltd", "Sub-Contractor")
+            Dim id As String = NewJobAsMainDoes(t)
+            Using h As New EditorHost(t, id, True)
+                FillDetails(h, "Client Ltd", "Builder Ltd", "JCT 98")   ' JCT 98 has both
+                h.Tab.SwitchToNSC()
+                h.Ctl(Of RadioButton)("radYesNSC").Checked = True
+                EditorHost.Click(h.Ctl(Of Control)("cmdAddNSC").Controls.Find("lblBody", True)(0))
+                Dim nsc As ucNomSubContract = h.Editor(Of frmEditorSubContract)().Controls.Find("pnlNSCControls", True)(0).Controls.OfType(Of ucNomSubContract).Single()
+                Pick(EditorHost.Ctl(Of ComboBox)(nsc, "cmdPickContractor"), "Lifts Ltd")
+
+                h.Tab.SwitchToSection()
+                h.Ctl(Of RadioButton)("radYesSection").Checked = True
+                EditorHost.Click(h.Ctl(Of Control)("cmdAddSection").Controls.Find("lblBody", True)(0))
+                Dim sec As ucSection = EditorHost.All(h.Editor(Of frmEditorSectionalComp)()).OfType(Of ucSection).Single()
+                EditorHost.Field(Of TextBox)(sec, "txtDescription").Text = "East wing"
+
+                h.ClickSave()
+                Assert.Equal(1, h.Saves)
+                Assert.Empty(h.Messages)
+                Dim c As CaltaDor.ContractType = h.Stored().GetContract()
+                Assert.Equal(1, c.GetNominatedSubContractCount)
+                Assert.Equal("Lifts Ltd", c.GetNominatedSubContractAt(0).GetNominatedSubContractor.GetCompanyName.ToString)
+                Assert.Equal(1, c.GetContractSectionCount)
+                Assert.Equal("East wing", c.GetContractSectionAt(0).GetDescription.ToString)
             End Using
         End Using
     End Sub
