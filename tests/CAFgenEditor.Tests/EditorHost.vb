@@ -21,8 +21,11 @@ Public Class EditorHost
     Public Dialog As Action(Of CommonDialog)
     ''' <summary>Called with each dialog other than a message box before its button is pressed (the user's entries).</summary>
     Public OnDialog As Action(Of Form)
+    ''' <summary>Drives a dialog the test opens (returns True when it took the window).</summary>
+    Public Script As Func(Of Form, Boolean)
     Private WithEvents m_timer As New Timer With {.Interval = 100}
     Private m_bBusy As Boolean
+    Private ReadOnly m_acted As New HashSet(Of Form)
 
     ''' <summary>Job editor for a job of the store (checked out first, as SetActiveProject does).</summary>
     Public Sub New(ByVal store As TestStore, ByVal projectID As String, Optional ByVal blnCreateNewJob As Boolean = False)
@@ -61,6 +64,12 @@ Public Class EditorHost
         If blnIsSuccess Then Saves += 1
     End Sub
 
+    ''' <summary>frmMain.UpdateCompany: the address book is updated (the open editors are told) and the job checked in.</summary>
+    Public Sub UpdateCompany(ByVal company As CaltaDor.ContactType)
+        Store.Store.UpdateCompany(company, True)
+        Store.Store.CheckInProject(Project, True, False, Nothing)
+    End Sub
+
     ''' <summary>The toolbar's Save button, as the user clicks it.</summary>
     Public Sub ClickSave()
         Dim ts As ToolStrip = Ctl(Of ToolStrip)(Tab, Nothing)
@@ -81,6 +90,12 @@ Public Class EditorHost
     Public Shared Function All(ByVal c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(All(x)))
     End Function
+
+    ''' <summary>Clicks a control as the user does (picture boxes and labels have no PerformClick).</summary>
+    Public Shared Sub Click(ByVal c As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
 
     ''' <summary>A private field of an object (the host's editors: m_frmJobDetails, m_frmJobTeam, ...).</summary>
     Public Shared Function Field(Of T)(ByVal o As Object, ByVal name As String) As T
@@ -108,18 +123,18 @@ Public Class EditorHost
 
     Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_timer.Tick
         If m_bBusy Then Return
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.Visible AndAlso f IsNot Window AndAlso f.Modal Then
-                m_bBusy = True
-                f.BeginInvoke(New Action(Sub() Act(f)))
-                Return
-            End If
-        Next
+        ' The newest modal window not yet answered (a dialog stays open under the boxes it shows).
+        Dim f As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible AndAlso x.Modal AndAlso Not m_acted.Contains(x))
+        If f Is Nothing Then Return
+        m_bBusy = True
+        m_acted.Add(f)
+        f.BeginInvoke(New Action(Sub() Act(f)))
     End Sub
 
     Private Sub Act(ByVal f As Form)
         m_bBusy = False
         If Not f.Visible Then Return
+        If Script IsNot Nothing AndAlso Script(f) Then Return
         Dim fi As FieldInfo = f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
         Messages.Add(f.Text & ": " & If(fi Is Nothing, f.GetType.Name, CStr(fi.GetValue(f))))
         Dim fo As FieldInfo = f.GetType.GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)
@@ -137,12 +152,13 @@ Public Class EditorHost
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        m_timer.Stop()
+        ' Closing can still show a box (a field's Validating), so the timer answers until the end.
         Try
             Tab.CloseEditor()
         Catch
         End Try
         Window.Close()
         Window.Dispose()
+        m_timer.Stop()
     End Sub
 End Class
