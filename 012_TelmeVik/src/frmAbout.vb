@@ -224,6 +224,7 @@ Public Class frmAbout
         Dim sheiII As New SHFILEINFO
 
 
+        Try
         Select Case objIcontype
             Case IconTypes.Normal
                 If Not bLargeIcon Then
@@ -239,6 +240,9 @@ Public Class frmAbout
 
                 End If
         End Select
+        Catch ex As DllNotFoundException ' no shell32 on this system: the runtime's icon for the file
+            Return Icon.ExtractAssociatedIcon(strPath).ToBitmap
+        End Try
 
         ' The icon is drawn into a separate 32bpp bitmap, so the returned image stays valid after
         ' the Icon wrapper is disposed.

@@ -156,6 +156,7 @@ Public Class frmCrashReport
 
         wmiOsInfo = New ManagementObjectSearcher("SELECT * FROM Win32_OperatingSystem")
 
+        Try
         For Each obj In wmiOsInfo.Get()
             For Each propertyData In obj.Properties
                 Try
@@ -168,6 +169,9 @@ Public Class frmCrashReport
 
             Next
         Next
+        Catch exWmi As NotImplementedException ' no WMI on this system: the OS as the runtime reports it
+            sb.Append("Caption: " & Environment.OSVersion.VersionString & ";" & vbCrLf)
+        End Try
 
         sb.Append(vbCrLf)
 
@@ -178,6 +182,7 @@ Public Class frmCrashReport
         ' Get the computer system settings
         wmiOsInfo = New ManagementObjectSearcher("SELECT * FROM Win32_ComputerSystem")
 
+        Try
         For Each obj In wmiOsInfo.Get()
             For Each propertyData In obj.Properties
                 Try
@@ -201,6 +206,9 @@ Public Class frmCrashReport
                 End Try
             Next
         Next
+        Catch exWmi As NotImplementedException ' no WMI on this system: the computer as the runtime reports it
+            sb.Append("Name: " & Environment.MachineName & ";" & vbCrLf)
+        End Try
 
         Return sb.ToString
     End Function

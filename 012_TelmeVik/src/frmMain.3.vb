@@ -207,7 +207,7 @@ Partial Public Class frmMain
     Private Sub ShowAIProgressBar(ByVal vintNumAIItems As Integer)
         ' A major version below 6 means Windows before Vista. Only there is the shield shown
         ' behind the progress bar.
-        If System.Environment.OSVersion.Version.Major < 6 Then
+        If System.Environment.OSVersion.Platform = PlatformID.Win32NT AndAlso System.Environment.OSVersion.Version.Major < 6 Then
             ShowShield()
         End If
         ShowProgressBar(m_strAIProgessBarTitle, 0, vintNumAIItems)

@@ -226,8 +226,8 @@ Public Class frmSetupDBWiz
                     bolLocal = True
                 End If
 
-                ' Every combo item starts with the three-character root such as "C:\".
-                ' SearchSelectedDrives takes it back with Substring(0, 3) and Substring(0, 2).
+                ' Every combo item starts with the drive's root, such as "C:\" (or "/").
+                ' SearchSelectedDrives takes it back as the text before " - ".
                 If GetDriveFullName(strDriveName) = "" Then
                     cbxDrives.Items.Add(objDrive)
                 Else
@@ -591,15 +591,15 @@ Public Class frmSetupDBWiz
             If cbxDrives.Items.Count > 0 AndAlso Not cbxDrives.SelectedItem Is Nothing Then
 
                 ' When local drives were already searched, a chosen local disk is skipped so its
-                ' matches are not listed twice. Any other chosen drive is searched. Substring(0,
-                ' 2) gives the WMI id "C:", and Substring(0, 3) gives the root "C:\".
+                ' matches are not listed twice. Any other chosen drive is searched. The text before
+                ' " - " is the root "C:\"; without its backslash it is the WMI id "C:".
                 If cbxLocalDrives.Checked = True Then
-                    If GetDriveType(cbxDrives.SelectedItem.ToString.Substring(0, 2)) = DriveType.LocalDisk Then
+                    If GetDriveType(Replace(Split(cbxDrives.SelectedItem.ToString, " - ")(0), "\", "")) = DriveType.LocalDisk Then
                     Else
-                        Search(cbxDrives.SelectedItem.ToString.Substring(0, 3), "CAFtab.cadb")
+                        Search(Split(cbxDrives.SelectedItem.ToString, " - ")(0), "CAFtab.cadb")
                     End If
                 Else
-                    Search(cbxDrives.SelectedItem.ToString.Substring(0, 3), "CAFtab.cadb")
+                    Search(Split(cbxDrives.SelectedItem.ToString, " - ")(0), "CAFtab.cadb")
                 End If
             Else
                 MessageBox.Show("Please select a valid drive to search the data store from dropdown list.", CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
@@ -674,6 +674,8 @@ Public Class frmSetupDBWiz
                     Return DriveType.Unknown
             End Select
 
+        Catch ex As NotImplementedException ' no WMI on this system: the runtime gives the same type codes
+            Return CType(New IO.DriveInfo(DriveLetter).DriveType, DriveType)
         Catch ex As Exception
             Exit Function
         End Try

@@ -42,7 +42,6 @@ Public Class StartTests
                 End Function
             Using d As New WindowDriver(wizard)
                 Assert.True(s.RunStart(), String.Join("; ", d.Seen))
-                Console.WriteLine("SEEN " & String.Join("; ", d.Seen))
             End Using
             Dim strStore As String = IO.Path.Combine(s.Folder, "CAFtab.cadb")
             Assert.True(IO.File.Exists(strStore))
