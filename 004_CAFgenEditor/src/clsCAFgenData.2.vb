@@ -46,10 +46,10 @@ Partial Public Class clsCAFgenData
         End Get
     End Property
 
-    ''' <summary>The retention rate a payment certificate applies: the contract's full rate.</summary>
+    ''' <summary>The percentage of the gross valuation a payment certificate pays: 100 less the contract's full retention rate.</summary>
     Public ReadOnly Property RetentionPercentage() As Decimal
         Get
-            Return ToDec(GetText(Conditions, "FullRetentionPercentage"))
+            Return 100D - ToDec(GetText(Conditions, "FullRetentionPercentage"))
         End Get
     End Property
 
@@ -78,7 +78,7 @@ Partial Public Class clsCAFgenData
     Public Function GetAmountInWords(ByVal decAmount As Decimal, Optional ByVal blnUnused As Boolean = False) As String
         Dim strCurrency As String = "gbp"
         If m_objContract IsNot Nothing AndAlso m_objContract.HasCurrency Then strCurrency = m_objContract.GetCurrency().Value
-        Return New clsConvertNumbersToWords().ConvertNumbersToWords(Math.Abs(decAmount).ToString("0.00"), GetCurrencyName(strCurrency))
+        Return New clsConvertNumbersToWords().ConvertNumbersToWords(Math.Abs(decAmount).ToString("0.00"), GetCurrencySymbol(strCurrency))
     End Function
 #End Region
 
@@ -439,26 +439,27 @@ Partial Public Class clsCAFgenData
     Public Sub SaveInterimFormIFC(ByVal strValuationDate As String, ByVal decGross As Decimal, ByVal decAmountPayable As Decimal, ByVal decRelease As Decimal,
                                   ByVal decPayable As Decimal, ByVal decReimbursement As Decimal, ByVal decNet As Decimal, ByVal blnRetentionManual As Boolean,
                                   ByVal decNotices As Decimal, ByVal strFinalDate As String, ByVal strIssueDate As String, ByVal decSubTotal As Decimal,
-                                  ByVal strFinalDateHint As String, ByVal decRetention As Decimal)
+                                  ByVal strFinalDateHint As String, ByVal decPreviousCertified As Decimal)
         SavePaymentCommon(strValuationDate, decGross, decNet, decNotices, strFinalDate, strIssueDate, strFinalDateHint)
-        SetMoney(PaymentNode(), "GrossPayment", decAmountPayable)
+        SetMoney(PaymentNode(), "GrossPayment", decGross - decAmountPayable)
         SetIncludedAmount("ReleasedRetention", New CaltaDor.ReleasedRetentionType(), decRelease)
         SetIncludedAmount("PaymentOfGoods", New CaltaDor.PaymentOfGoodsType(), decPayable)
         SetMoney(m_objForm, "ThisReimbursement", decReimbursement)
         SetMoney(m_objForm, "CumulativeReimbursement", GetPreviousReimbursement() + decReimbursement)
         SetMoney(m_objForm, "SubTotal", decSubTotal)
-        SetMoney(m_objForm, "RetentionAmount", decRetention)
-        If blnRetentionManual Then SetMoney(m_objForm, "RetentionAmountManual", decRetention) Else If HasNode(m_objForm, "RetentionAmountManual") Then CallByName(m_objForm, "RemoveRetentionAmountManual", CallType.Method)
+        SetMoney(m_objForm, "RetentionAmount", decAmountPayable)
+        SetMoney(PaymentNode(), "PrevCertAmount", decPreviousCertified)
+        If blnRetentionManual Then SetMoney(m_objForm, "RetentionAmountManual", decAmountPayable) Else If HasNode(m_objForm, "RetentionAmountManual") Then CallByName(m_objForm, "RemoveRetentionAmountManual", CallType.Method)
     End Sub
 
     ''' <summary>Minor works interim certificate / progress payment.</summary>
     Public Sub SaveInterimFormMW(ByVal decGross As Decimal, ByVal decDeductions As Decimal, ByVal decNet As Decimal, ByVal blnRetentionManual As Boolean,
                                  ByVal decNotices As Decimal, ByVal strFinalDate As String, ByVal strIssueDate As String, ByVal strValuationDate As String,
-                                 ByVal decRetention As Decimal, ByVal strFinalDateHint As String)
+                                 ByVal decAmountPayable As Decimal, ByVal strFinalDateHint As String)
         SavePaymentCommon(strValuationDate, decGross, decNet, decNotices, strFinalDate, strIssueDate, strFinalDateHint)
-        SetMoney(PaymentNode(), "GrossPayment", decDeductions)
-        SetMoney(m_objForm, "RetentionAmount", decRetention)
-        If blnRetentionManual Then SetMoney(m_objForm, "RetentionAmountManual", decRetention) Else If HasNode(m_objForm, "RetentionAmountManual") Then CallByName(m_objForm, "RemoveRetentionAmountManual", CallType.Method)
+        SetMoney(PaymentNode(), "GrossPayment", decAmountPayable)
+        SetMoney(m_objForm, "RetentionAmount", decDeductions)
+        If blnRetentionManual Then SetMoney(m_objForm, "RetentionAmountManual", decDeductions) Else If HasNode(m_objForm, "RetentionAmountManual") Then CallByName(m_objForm, "RemoveRetentionAmountManual", CallType.Method)
     End Sub
 
     ''' <summary>Final certificate: adjusted contract sum, amount previously certified, dates.</summary>
@@ -494,13 +495,35 @@ Partial Public Class clsCAFgenData
                 s.Role = GetText(c, "CompanyRole")
                 lst.Add(s)
             Next
+        ElseIf CanHold(m_objForm, "IssuedTo") AndAlso m_objContract IsNot Nothing Then
+            ' A new form lists the job's parties: the issuer (file copy), employer, contractor, team.
+            Dim parties As New List(Of Object)({GetNode(m_objContract, "Issuer"), GetNode(Conditions, "Employer"), GetNode(Conditions, "Contractor")})
+            Dim team As Object = GetNode(m_objContract, "JobTeam")
+            For i As Integer = 0 To If(team Is Nothing, 0, CInt(team.GetTeamMemberCount())) - 1
+                parties.Add(team.GetTeamMemberAt(i))
+            Next
+            For i As Integer = 0 To parties.Count - 1
+                If parties(i) Is Nothing Then Continue For
+                lst.Add(New sttDistribution With {.IsSend = True, .HowMany = 1, .CompanyName = GetText(parties(i), "CompanyName"),
+                        .ContactName = GetText(parties(i), "ContactName"), .Role = If(i = 0, "Issuer", GetText(parties(i), "CompanyRole"))})
+            Next
         End If
         Return lst.ToArray()
     End Function
 
     ''' <summary>Sets send flag and copies of each listed party, matched by role and company name.</summary>
     Friend Sub SaveDistributionList(ByVal arrList() As sttDistribution)
-        If m_objForm Is Nothing OrElse arrList Is Nothing OrElse Not HasNode(m_objForm, "IssuedTo") Then Exit Sub
+        If m_objForm Is Nothing OrElse arrList Is Nothing OrElse Not CanHold(m_objForm, "IssuedTo") Then Exit Sub
+        If Not HasNode(m_objForm, "IssuedTo") Then
+            For Each s As sttDistribution In arrList
+                Dim c As New CaltaDor.ContactType(), t As New CaltaDor.IssuedToType()
+                c.AddCompanyName(New Altova.Types.SchemaString(If(s.CompanyName, "")))
+                c.AddCompanyRole(New CaltaDor.Role(s.Role))
+                If Not String.IsNullOrEmpty(s.ContactName) Then c.AddContactName(New Altova.Types.SchemaString(s.ContactName))
+                t.AddCompany(c)
+                CallByName(m_objForm, "AddIssuedTo", CallType.Method, t)
+            Next
+        End If
         For i As Integer = 0 To CInt(CallByName(m_objForm, "GetIssuedToCount", CallType.Method)) - 1
             Dim t As CaltaDor.IssuedToType = CType(CallByName(m_objForm, "GetIssuedToAt", CallType.Method, i), CaltaDor.IssuedToType)
             Dim c As Object = GetNode(t, "Company")

@@ -265,7 +265,7 @@ Partial Public Class frmEditorJobDetails
             txtDefectsPeriod.TextChanged, txtFullRetention.TextChanged, txtHalfRetention.TextChanged, txtOther.TextChanged,
             txtPeriodFinalPayment.TextChanged, txtRateofDamages.TextChanged, txtVATRate.TextChanged, txtWorksAddr1.TextChanged,
             txtWorksAddr2.TextChanged, txtWorksAddr3.TextChanged, txtWorksAddr4.TextChanged, txtWorksDesc.TextChanged,
-            txtWorksPostCode.TextChanged, txtWorksShortDesc.TextChanged
+            txtWorksPostCode.TextChanged, txtWorksShortDesc.TextChanged, txtWorksAddr5.TextChanged, txtEmail.TextChanged
             If m_bPopulated = True Then
                 RaiseEvent Dirty()
             End If
@@ -312,6 +312,7 @@ Partial Public Class frmEditorJobDetails
             'as either Employer or Contractor - ie as Adjudicator  
 
             If SelectedFullContractType = "DB 05" Or SelectedFullContractType = "DB 16" Then
+                If m_objContract.GetIssuer.HasIssuerRole AndAlso m_objContract.GetIssuer.GetIssuerRole.ToString = vstrIssuerRole Then Exit Sub
                 ' The existing role is removed first so the issuer never carries more than one
                 ' role.
                 If m_objContract.GetIssuer.HasIssuerRole Then m_objContract.GetIssuer.RemoveIssuerRole()
