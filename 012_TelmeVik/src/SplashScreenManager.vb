@@ -15,12 +15,20 @@ Public Class SplashScreenManager
     ''' </summary>
     Private Shared m_objWpfWindow As frmSplashScreen
     Private Shared m_objSharedManager As SplashScreenManager
+    ' Mono's Windows Forms can't keep two UI threads side by side (their windows' paint lists race),
+    ' so there the splash shares the caller's thread and message loop.
+    Private Shared ReadOnly m_bSameThread As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
     Public Shared Sub Display()
 
         Windows.Forms.Cursor.Current = Windows.Forms.Cursors.WaitCursor
 
         ' Create a new instance of the Splash Screen Manager
         m_objSharedManager = New SplashScreenManager()
+        If m_bSameThread Then
+            Show()
+            Windows.Forms.Application.DoEvents()
+            Exit Sub
+        End If
         'sets the current thread
         Dim objThread As New Thread(New System.Threading.ThreadStart(AddressOf Show))
 
@@ -68,7 +76,7 @@ Public Class SplashScreenManager
         m_objWpfWindow.Close()
         m_objWpfWindow = Nothing
         ' Destroy runs on the splash thread, so this ends the Application.Run loop there.
-        Windows.Forms.Application.ExitThread()
+        If Not m_bSameThread Then Windows.Forms.Application.ExitThread()
         m_objSharedManager = Nothing
     End Sub
     Private Shared Sub _Hide()
@@ -88,6 +96,7 @@ Public Class SplashScreenManager
         m_objWpfWindow.ShowMessage("Starting")
 
         ' Has no form, so it pumps messages until ExitThread in Destroy.
+        If m_bSameThread Then Exit Sub
         System.Windows.Forms.Application.Run()
         System.Windows.Forms.Application.DoEvents()
 

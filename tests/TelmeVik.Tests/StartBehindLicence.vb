@@ -169,17 +169,14 @@ Friend Class StartBehindLicence
         Main.Dispose()
         Application.UseWaitCursor = False
         Thread.CurrentThread.CurrentCulture = m_oldCulture
-        ' Every key and value of the program's settings back as they were.
-        For Each path As String In Snapshot(KEY).Keys.Reverse()
-            If Not m_saved.ContainsKey(path) Then
-                Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(path, False)
-            Else
-                Using k = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(path, True)
-                    For Each n As String In k.GetValueNames.Except(m_saved(path).Keys)
-                        k.DeleteValue(n)
-                    Next
-                End Using
-            End If
+        ' Every value of the program's settings back as it was (keys the start made stay, emptied:
+        ' Mono's registry writes a key's file again later and fails if its folder has gone).
+        For Each path As String In Snapshot(KEY).Keys
+            Using k = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(path, True)
+                For Each n As String In k.GetValueNames.Except(If(m_saved.ContainsKey(path), m_saved(path).Keys, Enumerable.Empty(Of String)))
+                    k.DeleteValue(n)
+                Next
+            End Using
         Next
         For Each kv In m_saved
             Using k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(kv.Key)
@@ -187,6 +184,10 @@ Friend Class StartBehindLicence
                     k.SetValue(v.Key, v.Value)
                 Next
             End Using
+        Next
+        ' The files the licence manager writes to test where it may write.
+        For Each probe As String In {IO.Path.Combine(IO.Path.GetTempPath(), "~QUAVOVEXLicMan.tmp"), IO.Path.Combine(IO.Path.GetDirectoryName(Application.ExecutablePath), "~QUAVOVEXLicMan.tmp")}
+            If IO.File.Exists(probe) Then IO.File.Delete(probe)
         Next
         Try
             IO.Directory.Delete(Folder, True)
