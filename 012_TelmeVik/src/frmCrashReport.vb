@@ -156,7 +156,7 @@ Public Class frmCrashReport
 
         wmiOsInfo = New ManagementObjectSearcher("SELECT * FROM Win32_OperatingSystem")
 
-        Try ' WMI is Windows-only: elsewhere Get() throws and the section stays empty.
+        Try
         For Each obj In wmiOsInfo.Get()
             For Each propertyData In obj.Properties
                 Try
@@ -169,7 +169,8 @@ Public Class frmCrashReport
 
             Next
         Next
-        Catch exWmi As Exception
+        Catch exWmi As NotImplementedException ' no WMI on this system: the OS as the runtime reports it
+            sb.Append("Caption: " & Environment.OSVersion.VersionString & ";" & vbCrLf)
         End Try
 
         sb.Append(vbCrLf)
@@ -205,7 +206,8 @@ Public Class frmCrashReport
                 End Try
             Next
         Next
-        Catch exWmi As Exception
+        Catch exWmi As NotImplementedException ' no WMI on this system: the computer as the runtime reports it
+            sb.Append("Name: " & Environment.MachineName & ";" & vbCrLf)
         End Try
 
         Return sb.ToString
