@@ -1,51 +1,69 @@
 Imports System.IO
-Imports System.Reflection
-Imports TelmeVik
+Imports CAFgenConsts.modPublicValues
 
+''' <summary>The update check behind the licence: frmMain's start asks the version service (the stand-in here) and the status bar tells.</summary>
+<Collection("frmMain")>
 Public Class UpdateCheckTests
 
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-
     <Fact>
-    Public Sub UpdateCheck_StatusBarSaysAvailableUpToDateOrUnable()
+    Public Sub Start_ChecksForUpdates_AvailableUpToDateOrUnable_UpdatePageAsksFirst()
         ' The service address (My.Settings) on a free port of this machine, where the stand-in answers.
         Dim intPort As Integer = FreePort()
-        Dim settings As Configuration.ApplicationSettingsBase = GetType(frmMain).Assembly.GetType("TelmeVik.My.MySettings").GetProperty("Default").GetValue(Nothing)
+        Dim settings As Configuration.ApplicationSettingsBase = GetType(TelmeVik.frmMain).Assembly.GetType("TelmeVik.My.MySettings").GetProperty("Default").GetValue(Nothing)
         settings("TelmeVik_myVersionWS_Service") = "http://127.0.0.1:" & intPort & "/Service.asmx"
-        ' clsVersionCheck sends the key frmMain keeps after a granted licence; a placeholder stands
-        ' in for it here only as the post-licence steps expect one (the licence check itself runs unchanged).
-        CAFgenConsts.modPublicValues.LicenceKeyString = "placeholder"
-
+        Dim strDir As String = Path.Combine(Path.GetTempPath(), "TelmeVik.Tests", Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(strDir)
+        Dim strVersions As String = Path.Combine(strDir, "versions.xml")
         Dim running As New Version(Application.ProductVersion)
-        Dim strFile As String = Path.GetTempFileName()
-        WriteVersions(strFile, New Version(running.Major, running.Minor, running.Build, running.Revision + 1))
-        Dim f As New frmMain
-        Dim h As IntPtr = f.Handle
+        WriteVersions(strVersions, New Version(running.Major, running.Minor, running.Build, running.Revision + 1))
+        Dim strStore As String = NewStore(strDir)
+        ' clsVersionCheck sends the key frmMain keeps after a granted licence (frmMain.3.vb); a placeholder
+        ' stands in for it only as the post-licence start-up steps expect one. The licence check is not passed.
+        Dim strOldKey As String = LicenceKeyString
+        LicenceKeyString = "placeholder"
         Try
-            Using server As New VersionServer(intPort, strFile)
-                Assert.Equal("Software updates now available", CheckForUpdates(f))
-                WriteVersions(strFile, running)
-                Assert.Equal("You are up to date", CheckForUpdates(f))
+            Using server As New VersionServer(intPort, strVersions), s As New StartBehindLicence(strStore)
+                Dim status As ToolStripDropDownButton = CType(s.Field("tdbUpdates"), ToolStripDropDownButton)
+                status.Text = ""
+                Using d As New WindowDriver(Function(f) False)
+                    Assert.True(s.RunStart(), String.Join("; ", d.Seen))
+                End Using
+                Assert.Equal("Software updates now available", WaitFor(status))
+                WriteVersions(strVersions, running)
+                Assert.Equal("You are up to date", CheckAgain(s, status))
+                server.Dispose()
+                Assert.Equal("Unable to check for updates", CheckAgain(s, status))
+                Assert.True(s.Main.Visible)
+
+                ' Tools > Check For Updates and the status bar's menu ask first (frmUpdConfirm); Cancel opens no page.
+                ' (OK starts a browser on the update page: left untested.)
+                Using k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\QUAVABEX Ltd.\QUAVOVEX Contract Administrator\Options\DontShowAgain")
+                    k.SetValue("Online Update Prompt", "True")
+                End Using
+                For Each strItem As String In {"mnuToolsCheckForUpdates2", "mnuCheckUpdates"}
+                    Using d As New WindowDriver(Function(f) False)
+                        CType(s.Field(strItem), ToolStripMenuItem).PerformClick()
+                        Assert.Equal({"frmUpdConfirm: QUAVOVEX Contract Administrator"}, d.Seen)
+                    End Using
+                Next
             End Using
-            ' Nothing listens any more: the check says so and the program goes on.
-            Assert.Equal("Unable to check for updates", CheckForUpdates(f))
-            Assert.True(Member(Of ToolStripMenuItem)(f, "mnuToolsCheckForUpdates2").Enabled)
         Finally
-            f.Dispose()
-            File.Delete(strFile)
+            LicenceKeyString = strOldKey
+            Directory.Delete(strDir, True)
         End Try
     End Sub
 
-    ''' <summary>Runs frmMain's CheckForUpdates as the start-up does (on a task) and waits for the status bar.</summary>
-    Private Shared Function CheckForUpdates(ByVal f As frmMain) As String
-        Dim status As ToolStripDropDownButton = Member(Of ToolStripDropDownButton)(f, "tdbUpdates")
+    ''' <summary>Runs CheckForUpdates again as the start runs it (on a task) and waits for the status bar.</summary>
+    Private Shared Function CheckAgain(ByVal s As StartBehindLicence, ByVal status As ToolStripDropDownButton) As String
         status.Text = ""
-        Dim check As MethodInfo = GetType(frmMain).GetMethod("CheckForUpdates", Flags)
-        Task.Factory.StartNew(Sub() check.Invoke(f, Nothing))
+        Task.Factory.StartNew(Sub() s.Call("CheckForUpdates"))
+        Return WaitFor(status)
+    End Function
+
+    Private Shared Function WaitFor(ByVal status As ToolStripDropDownButton) As String
         Dim until As Date = Now.AddSeconds(30)
         While status.Text = "" AndAlso Now < until
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
+            StartBehindLicence.Pump(50)
         End While
         Return status.Text
     End Function
@@ -55,9 +73,18 @@ Public Class UpdateCheckTests
                           "</RequiredVersion><URLDownload>http://127.0.0.1/download</URLDownload><URLInfo>http://127.0.0.1/update</URLInfo></Product></Versions>")
     End Sub
 
-    Private Shared Function Member(Of T)(ByVal f As Object, ByVal strName As String) As T
-        Dim p As PropertyInfo = f.GetType.GetProperty(strName, Flags)
-        Return CType(If(p IsNot Nothing, p.GetValue(f), f.GetType.GetField(strName, Flags).GetValue(f)), T)
+    ''' <summary>A new data store with its issuer, for the start to open.</summary>
+    Private Shared Function NewStore(ByVal strDir As String) As String
+        Dim strStore As String = Path.Combine(strDir, "CAFtab.cadb")
+        Dim objIssuer As New CaltaDor.ContactType
+        objIssuer.AddGlobalID(New Altova.Types.SchemaString(Guid.NewGuid.ToString))
+        objIssuer.AddCompanyRole(New CaltaDor.Role(STR_ROLENAME_ISSUER))
+        objIssuer.AddCompanyName(New Altova.Types.SchemaString("Issuer Ltd"))
+        DataSourceLocation = strStore
+        Using ps As New CAFProjectStore.ProjectStore
+            Assert.True(ps.CreateNewDatabase(strStore, objIssuer))
+        End Using
+        Return strStore
     End Function
 
     Private Shared Function FreePort() As Integer
