@@ -275,8 +275,10 @@ Partial Public Class clsCAFgenData
     End Function
 
     ''' <summary>
-    ''' Stamps the form as issued: issue date (given, else today), reason and the issuer's logo
-    ''' choice; the editor then saves and the host checks the project in.
+    ''' Stamps the form as issued: issue date (given, else today), reason, the issuer's logo
+    ''' choice and, for a payment form (ps given), the store's next serial number; then moves it
+    ''' from the contract's draft forms to its issued forms (the mirror of RecallLastIssuedForm;
+    ''' Form stays the moved form). The editor then saves and the host checks the project in.
     ''' </summary>
     Public Sub IssueForm(ByVal enuFormType As FormType, ByVal intNo As Integer, ByVal ps As CAFProjectStore.ProjectStore, Optional ByVal strReason As String = "", Optional ByVal strIssueDate As String = "")
         If m_objForm Is Nothing Then Exit Sub
@@ -289,6 +291,16 @@ Partial Public Class clsCAFgenData
                 SetText(m_objForm, "IssuedFormLogoID", m_objContract.GetIssuer().GetGlobalID().ToString())
             Catch ex As MissingMemberException
             End Try
+        End If
+        If ps IsNot Nothing AndAlso CanHold(m_objForm, "Payment") Then
+            SetText(PaymentNode(), "SerialNumber", ps.GetPaymentSerialNumber())
+            ps.IncrementSerialNumber()
+        End If
+        Dim objNode As Xml.XmlNode = CType(m_objForm, Altova.Node).getDOMNode()
+        If m_objContract IsNot Nothing AndAlso m_objContract.HasDraftForms AndAlso objNode.ParentNode Is CType(m_objContract.GetDraftForms(), Altova.Node).getDOMNode() Then
+            If Not m_objContract.HasIssuedForms Then m_objContract.AddIssuedForms(New CaltaDor.FormLibType())
+            CallByName(m_objContract.GetIssuedForms(), "Add" & objNode.LocalName, CallType.Method, m_objForm)
+            objNode.ParentNode.RemoveChild(objNode)
         End If
     End Sub
 
