@@ -97,8 +97,17 @@ Public Class PaymentEditorTests
             Type(EditorHost.Ctl(Of TextBox)(ed, "txtFldGrossValuation"), decGross.ToString)
             PickDate(EditorHost.Ctl(Of DateTimePicker)(ed, "dpFinalDate"), New Date(2024, 6, 30))
             h.Answer = "Yes"
+            Dim strSerial As String = t.Store.GetPaymentSerialNumber()
             h.Tab.IssueForm()
             Assert.True(h.Tab.IsReadOnly, String.Join("|", h.Messages))
+            ' Issued: moved from the drafts to the issued forms (the host's form with it), with the store's next serial number.
+            Dim c As ContractType = h.Stored().GetContract
+            Assert.Equal(0, c.GetDraftForms.GetInterimCertificateCount)
+            Dim ic As InterimCertificateType = c.GetIssuedForms.GetInterimCertificateAt(c.GetIssuedForms.GetInterimCertificateCount - 1)
+            Assert.Equal(h.Tab.Form.GetForm.GetFormRef.ToString, ic.GetForm.GetFormRef.ToString)
+            Assert.Same(h.Project.GetContract.GetIssuedForms.getDOMNode, h.Tab.Form.getDOMNode.ParentNode)
+            Assert.Equal(strSerial, ic.GetPayment.GetSerialNumber.ToString)
+            Assert.NotEqual(strSerial, t.Store.GetPaymentSerialNumber())
         End Using
     End Sub
 

@@ -110,7 +110,7 @@ Public Class ReportTests
                 PaymentEditorTests.Type(EditorHost.Ctl(Of System.Windows.Forms.TextBox)(h.Editor(Of frmEditorFinalCertificate16)(), "txtFldContractSumAdjusted"), "98000")
                 h.ClickSave()
                 Assert.Equal(1, h.Saves)
-                Dim ic As InterimCertificateType = h.Project.GetContract.GetDraftForms.GetInterimCertificateAt(0)
+                Dim ic As InterimCertificateType = h.Project.GetContract.GetIssuedForms.GetInterimCertificateAt(0)
                 Dim text As String = Pdf(New ActiveReportInterimIC16(FormTypeOf(ic), ic, h.Project.GetContract, t.Store))
                 ' 95% of 20,000 due, in words too, payable by the due date.
                 AssertHas(text, "Library", "Client Ltd", "Builder Ltd", "20,000.00", "19,000.00", "Nineteen Thousand Pounds Only", LongDate(New Date(2024, 6, 30)))
@@ -221,7 +221,8 @@ Public Class ReportTests
                 Dim expect As New Dictionary(Of String, String()) From {
                     {"instructions", {"Library", "Builder Ltd", "£ 100,000.00", "2,500.00"}},
                     {"activity", {"Library", "Builder Ltd", "£ 100,000.00", "Interim Certificate", "Architects/Contract Administrators Instruction"}},
-                    {"valuation", {"Library", "Builder Ltd", "£ 100,000.00", "19,000.00"}}, {"financial", {"Library", "Builder Ltd", "100,000.00"}},
+                    {"valuation", {"Library", "Builder Ltd", "£ 100,000.00", "Interim", "20,000.00", "1,000.00", "19,000.00", "81,000.00"}},
+                    {"financial", {"Library", "Builder Ltd", "100,000.00", "Interim", "1,000.00", "19,000.00", "SNUM/00001"}},
                     {"cost tracking", {"Library", "Extra door", "2,500.00"}}}
                 Dim missing As New List(Of String)
                 For Each k As String In reps.Keys
