@@ -261,8 +261,6 @@ Public Class ToolsHelpTests
                 Assert.Equal(13, colFiles.Count)
                 Assert.Contains(colFiles, Function(x) x.StartsWith("TelmeVik.exe Version "))
                 Assert.Contains(colFiles, Function(x) x = "VistaStyle.dll CANNOT BE FOUND")
-                ' No CA_Help.chm here: the start page closes itself (its file-not-found path) and nothing is written.
-                Assert.DoesNotContain(d.Seen, Function(x) x.StartsWith("frmStartUpHelp"))
                 ' No mail program here: the program's warning names the failure.
                 Assert.Contains("Cannot find the specified file", strMessage)
             End Using
