@@ -194,7 +194,7 @@ Partial Public Class frmEditorInstruction
         strReason = ShowIssueReasonInputBox(m_objCP)
 
         'Call clsCAFgenData issue method and get the issue nbr
-        lngNumber = CInt(Mid(m_clsData.DraftNo, 2))
+        lngNumber = CInt(m_clsData.DraftNo)
         m_clsData.IssueForm(m_enuFormType, lngNumber, m_objProjectStore, strReason)
 
     End Sub
