@@ -25,14 +25,14 @@ Public Class FormTypeTests
         {STR_FORMCODE_STATEMENT_OF_RETENTION_SBC16, "", "ActiveReportRetention"},
         {STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_JCT98, "", "ActiveReportReimburse"},
         {STR_FORMCODE_RECORD_OF_REIMBURSEMENT_IC05, "", "ActiveReportReimburseIFC"},
-        {STR_FORMCODE_NOTIFICATION_TO_NSC_OF_AMOUNT_INCLUDED_JCT80, "", "ActiveReportNotification"},
+        {STR_FORMCODE_NOTIFICATION_TO_NSC_OF_AMOUNT_INCLUDED_JCT98, "", "ActiveReportNotification"},
         {STR_FORMCODE_CLERK_OF_WORKS_DIRECTION_SBC05, "", "ActiveReportDirection"},
         {STR_FORMCODE_CERTIFICATE_OF_FAILURE_TO_PROVIDE_PROOF_OF_DISCHARGE_OF_PAYMENT_TO_NSC_JCT98, "", "ActiveReportProof"},
         {STR_FORMCODE_FINAL_CERTIFICATE_IFC98, "", "ActiveReportFinalIFC"},
         {STR_FORMCODE_FINAL_STATEMENT_DB05, "", "ActiveReportFinalDB"},
         {STR_FORMCODE_FINAL_CERTIFICATE_MWD05, "2011", "ActiveReportFinalMW11"},
         {STR_FORMCODE_FINAL_CERTIFICATE_SBC16, "", "ActiveReportFinal16"},
-        {STR_FORMCODE_CERTIFICATE_OF_FAILURE_TO_COMPLETE_NSC_WORKS_JCT80, "", "ActiveReportFailComplete"},
+        {STR_FORMCODE_CERTIFICATE_OF_FAILURE_TO_COMPLETE_NSC_WORKS_JCT98, "", "ActiveReportFailComplete"},
         {STR_FORMCODE_CERTIFICATE_OF_NON_COMPLETION_IC05, "", "ActiveReportNonCompletion"},
         {STR_FORMCODE_CERTIFICATE_OF_NON_COMPLETION_MWD16, "", "ActiveReportNonCompletionMW16"},
         {STR_FORMCODE_NOTICE_OF_NON_COMPLETION_DB16, "", "ActiveReportCompletion16"},
@@ -41,7 +41,7 @@ Public Class FormTypeTests
         {STR_FORMCODE_COMPLETION_CERTIFICATE_GENERIC, "", "ActiveReportPracticalMW"},
         {STR_FORMCODE_CERTIFICATE_OF_SECTION_COMPLETION_SBC16, "", "ActiveReportSection16"},
         {STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_OF_NSC_JCT98, "", "ActiveReportPracticalContractor"},
-        {STR_FORMCODE_CERTIFICATE_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_IFC84, "", "ActiveReportDefect"},
+        {STR_FORMCODE_CERTIFICATE_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_SBC05, "", "ActiveReportDefect"},
         {STR_FORMCODE_CERTIFICATE_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_MWDSCOT16, "", "ActiveReportDefectMW16"},
         {STR_FORMCODE_NOTIFICATION_OF_AN_EXTENSION_OF_TIME_ICD05, "", "ActiveReportExtensionIFC"},
         {STR_FORMCODE_ADJUSTMENT_TO_COMPLETION_DATE_MW16, "", "ActiveReportExtensionMW16"},
@@ -82,6 +82,20 @@ Public Class FormTypeTests
         Return CType(s.Field("m_objActiveProject"), ProjectType)
     End Function
 
+    ''' <summary>
+    ''' A new form, inserted as frmMain inserts it (the active job list's InsertCAF); JCT 80 and IFC 84
+    ''' forms, which come only with converted jobs, are built by the list's own BuildForm.
+    ''' </summary>
+    Private Shared Function NewForm(ByVal s As StartBehindLicence, ByVal c As ContractType, ByVal strCode As String) As Object
+        Dim uc As CAFgenNavigator.ucActiveJob = CType(s.Field("UcActiveJob1"), CAFgenNavigator.ucActiveJob)
+        Dim w As New CAFgenNavigator.clsNavWrapper With {.FormCode = strCode, .FormTitle = "Form"}
+        Dim old As Object = Nothing
+        If strCode = STR_FORMCODE_ARCHITECTS_INSTRUCTION_JCT80 Then old = New ArchitectsInstructionType()
+        If strCode = STR_FORMCODE_CANCELATION_OF_CERTIFICATE_OF_NON_COMPLETION_IFC84 Then old = New CancellationNonCompletionType()
+        If old Is Nothing Then Return uc.InsertCAF(w, c, False)
+        Return GetType(CAFgenNavigator.ucActiveJob).GetMethod("BuildForm", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(uc, {old, w, True, -1})
+    End Function
+
     <Fact>
     Public Sub StoredFormCode_RunReport_BuildsTheReportOfItsFamily()
         Using t As New TestStore(), s As New StartBehindLicence(t.Path), d As New WindowDriver(Function(f) False)
@@ -93,40 +107,47 @@ Public Class FormTypeTests
                 ' The job is of the form's contract and revision, as a job of that edition is.
                 c.RemoveContractForm()
                 c.AddContractForm(t.Store.ContractForm(strCode.Substring(0, strCode.LastIndexOf(" "))))
+                ' A job of another form of contract is given its contract's name in the job details.
+                If strCode.StartsWith("OTHER") Then c.GetContractForm.AddGenericContractName(New SchemaString("Agreement"))
                 c.RemoveContractRevision()
                 c.AddContractRevision(New SchemaString(Rows(i, 1)))
-                ' Inserted as frmMain inserts a new form (the active job list's InsertCAF).
-                Dim form As Object = CType(s.Field("UcActiveJob1"), CAFgenNavigator.ucActiveJob).InsertCAF(New CAFgenNavigator.clsNavWrapper With {.FormCode = strCode, .FormTitle = "Form"}, c, False)
                 If IO.Directory.Exists(strOut) Then IO.Directory.Delete(strOut, True)
                 IO.Directory.CreateDirectory(strOut)
                 Dim strGot As String
                 Try
+                    Dim form As Object = NewForm(s, c, strCode)
                     s.Call("RunReport", GetFormType(strCode), form, False, True, False, False, False, False)
                     strGot = String.Join(",", IO.Directory.GetFiles(strOut, "*.pdf").Select(Function(f) PdfSharp.Pdf.IO.PdfReader.Open(f, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import).Info.Title))
-                Catch ex As TargetInvocationException
-                    strGot = ex.InnerException.GetType.Name & " " & ex.InnerException.Message
+                Catch ex As Exception
+                    If TypeOf ex Is TargetInvocationException Then ex = ex.InnerException
+                    strGot = ex.GetType.Name & " " & ex.Message & " " & ex.StackTrace.Split({vbLf}, StringSplitOptions.None)(0)
                 End Try
                 If strGot <> Rows(i, 2) Then wrong.Add(strCode & " (" & GetFormType(strCode).ToString & "): " & strGot)
             Next
-            Assert.Empty(wrong)
+            Assert.True(wrong.Count = 0, String.Join(vbLf, wrong))
         End Using
     End Sub
 
     <Fact>
     Public Sub JobReportCommands_EachPreviewsItsReport()
         Dim shown As New List(Of String)
-        Dim preview As Func(Of Form, Boolean) =
-            Function(f)
-                If f.GetType.Name = "frmPreview" Then shown.Add(f.GetType.GetField("m_report", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f).GetType.Name)
-                Return False
-            End Function
-        Using t As New TestStore(), s As New StartBehindLicence(t.Path), d As New WindowDriver(preview)
+        ' The preview is modal: a timer notes its report and closes it.
+        Dim closer As New Timer With {.Interval = 200}
+        AddHandler closer.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.GetType.Name = "frmPreview").ToList()
+                                        shown.Add(f.GetType.GetField("m_report", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f).GetType.Name)
+                                        f.Close()
+                                    Next
+                                End Sub
+        Using t As New TestStore(), s As New StartBehindLicence(t.Path), d As New WindowDriver(Function(f) False)
             OpenJob(t, s)
+            closer.Start()
             For i As Integer = 0 To Commands.GetLength(0) - 1
                 shown.Clear()
                 CType(s.Field(Commands(i, 0)), ToolStripItem).PerformClick()
                 Assert.Equal({Commands(i, 1)}, shown)
             Next
+            closer.Dispose()
         End Using
     End Sub
 
