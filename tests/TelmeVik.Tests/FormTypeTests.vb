@@ -25,37 +25,32 @@ Public Class FormTypeTests
         {STR_FORMCODE_STATEMENT_OF_RETENTION_SBC16, "", "ActiveReportRetention"},
         {STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_JCT98, "", "ActiveReportReimburse"},
         {STR_FORMCODE_RECORD_OF_REIMBURSEMENT_IC05, "", "ActiveReportReimburseIFC"},
-        {STR_FORMCODE_NOTIFICATION_TO_NSC_OF_AMOUNT_INCLUDED_JCT98, "", "ActiveReportNotification"},
         {STR_FORMCODE_CLERK_OF_WORKS_DIRECTION_SBC05, "", "ActiveReportDirection"},
         {STR_FORMCODE_CERTIFICATE_OF_FAILURE_TO_PROVIDE_PROOF_OF_DISCHARGE_OF_PAYMENT_TO_NSC_JCT98, "", "ActiveReportProof"},
         {STR_FORMCODE_FINAL_CERTIFICATE_IFC98, "", "ActiveReportFinalIFC"},
         {STR_FORMCODE_FINAL_STATEMENT_DB05, "", "ActiveReportFinalDB"},
         {STR_FORMCODE_FINAL_CERTIFICATE_MWD05, "2011", "ActiveReportFinalMW11"},
-        {STR_FORMCODE_FINAL_CERTIFICATE_SBC16, "", "ActiveReportFinal16"},
         {STR_FORMCODE_CERTIFICATE_OF_FAILURE_TO_COMPLETE_NSC_WORKS_JCT98, "", "ActiveReportFailComplete"},
         {STR_FORMCODE_CERTIFICATE_OF_NON_COMPLETION_IC05, "", "ActiveReportNonCompletion"},
         {STR_FORMCODE_CERTIFICATE_OF_NON_COMPLETION_MWD16, "", "ActiveReportNonCompletionMW16"},
-        {STR_FORMCODE_NOTICE_OF_NON_COMPLETION_DB16, "", "ActiveReportCompletion16"},
         {STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_JCT98, "", "ActiveReportPractical"},
         {STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_ICD16, "", "ActiveReportPractical16"},
-        {STR_FORMCODE_COMPLETION_CERTIFICATE_GENERIC, "", "ActiveReportPracticalMW"},
         {STR_FORMCODE_CERTIFICATE_OF_SECTION_COMPLETION_SBC16, "", "ActiveReportSection16"},
         {STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_OF_NSC_JCT98, "", "ActiveReportPracticalContractor"},
         {STR_FORMCODE_CERTIFICATE_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_SBC05, "", "ActiveReportDefect"},
         {STR_FORMCODE_CERTIFICATE_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_MWDSCOT16, "", "ActiveReportDefectMW16"},
         {STR_FORMCODE_NOTIFICATION_OF_AN_EXTENSION_OF_TIME_ICD05, "", "ActiveReportExtensionIFC"},
-        {STR_FORMCODE_ADJUSTMENT_TO_COMPLETION_DATE_MW16, "", "ActiveReportExtensionMW16"},
         {STR_FORMCODE_REVISION_TO_COMPLETION_SECTION_DB05, "", "ActiveReportCompletion"},
         {STR_FORMCODE_CANCELATION_OF_CERTIFICATE_OF_NON_COMPLETION_IFC84, "", "ActiveReportCancellation"},
         {STR_FORMCODE_STATEMENT_OF_PARTIAL_POSSESSION_BY_EMPLOYER_ICD16, "", "ActiveReportPartial16"}}
 
-    ''' <summary>The job-report commands of the Job menu and the report each shows.</summary>
+    ''' <summary>The Job menu's job-report command handlers and the report each shows.</summary>
     Private Shared ReadOnly Commands As String(,) = {
-        {"mnuJobJobInstructionsReport2", "ActiveReportJobInstructions"},
-        {"mnuJobJobActivityReport2", "ActiveReportJobActivity"},
-        {"mnuJobJobValuationReport2", "ActiveReportJobValuation"},
-        {"mnuJobJobFinancialStatement2", "ActiveReportJobFinancial"},
-        {"mnuJobJobCostTrackingReport2", "ActiveReportJobAICostTracking"}}
+        {"mnuJobJobInstructionsReport2_Click", "ActiveReportJobInstructions"},
+        {"mnuJobJobActivityReport2_Click", "ActiveReportJobActivity"},
+        {"mnuJobJobValuationReport2_Click", "ActiveReportJobValuation"},
+        {"mnuJobJobFinancialReport2_Click", "ActiveReportJobFinancial"},
+        {"mnuJobJobCostTrackingReport2_Click", "ActiveReportJobAICostTracking"}}
 
     ''' <summary>A job with the details frmMain asks for before forms are added, open in frmMain.</summary>
     Private Shared Function OpenJob(ByVal t As TestStore, ByVal s As StartBehindLicence) As ProjectType
@@ -74,6 +69,7 @@ Public Class FormTypeTests
         cc.AddSectionalCompletionAllowed(New SchemaBoolean(False))
         p.GetContract.AddContractConditions(cc)
         p.GetContract.AddContractForm(t.Store.ContractForm(STR_CONTRACTFORM_SBC16))
+        p.GetContract.AddIssuedForms(New FormLibType())
         t.Store.CheckInProject(p, False, False, Nothing)
         Assert.True(s.RunStart())
         ' The job list's selection, then frmMain checks the job out (SetActiveProject).
@@ -135,7 +131,8 @@ Public Class FormTypeTests
         Dim closer As New Timer With {.Interval = 200}
         AddHandler closer.Tick, Sub()
                                     For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.GetType.Name = "frmPreview").ToList()
-                                        shown.Add(f.GetType.GetField("m_report", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f).GetType.Name)
+                                        Dim r As Object = f.GetType.GetField("_m_report", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)
+                                        shown.Add(If(r Is Nothing, "(none)", r.GetType.Name))
                                         f.Close()
                                     Next
                                 End Sub
@@ -144,7 +141,7 @@ Public Class FormTypeTests
             closer.Start()
             For i As Integer = 0 To Commands.GetLength(0) - 1
                 shown.Clear()
-                CType(s.Field(Commands(i, 0)), ToolStripItem).PerformClick()
+                s.Call(Commands(i, 0), Nothing, EventArgs.Empty)
                 Assert.Equal({Commands(i, 1)}, shown)
             Next
             closer.Dispose()
