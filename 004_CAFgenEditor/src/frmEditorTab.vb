@@ -504,12 +504,12 @@ Partial Public Class frmEditorTab
                     End If
             End Select
         End If
+        CloseEditor()
         If blnNewJob AndAlso Not blnDeleting Then
             RaiseEvent DeleteNewJob()
         ElseIf Not blnKeepActiveProjectCheckedOut Then
             RaiseEvent UndoCheckOut(False)
         End If
-        CloseEditor()
         Return True
     End Function
 
