@@ -217,7 +217,7 @@ Public Class frmMessageBox
     '******************************************************************
     '*  Description  :   Returns Ok value when the OK button is clicked
     '******************************************************************
-    Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Close()
     End Sub
@@ -225,7 +225,7 @@ Public Class frmMessageBox
     '******************************************************************
     '*  Description  : Returns Cancel value when the Cancel button is clicked 
     '******************************************************************
-    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Close()
     End Sub
@@ -233,7 +233,7 @@ Public Class frmMessageBox
     '******************************************************************
     '* Description  :       Returns Yes value when the Yes button is clicked
     '******************************************************************
-    Private Sub btnYes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnYes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnYes.Click
         Me.DialogResult = Windows.Forms.DialogResult.Yes
         Close()
     End Sub
@@ -241,7 +241,7 @@ Public Class frmMessageBox
     '******************************************************************
     '* Description   :       Returns No value when the No button is clicked
     '******************************************************************
-    Private Sub btnNo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnNo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNo.Click
         Me.DialogResult = Windows.Forms.DialogResult.No
         Close()
     End Sub

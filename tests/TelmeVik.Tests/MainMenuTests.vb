@@ -112,8 +112,8 @@ Public Class MainMenuTests
                 Assert.Equal(2, Forms(s).Count)
                 Click(s, "mnuFileDeleteJob2")
                 Console.WriteLine("SEEN2 " & String.Join("; ", d.Seen))
-                Assert.Null(Stored(strStore, DEMO_ID))
                 Assert.DoesNotContain("DEMO-001", s.JobList())
+                Assert.Null(Stored(strStore, DEMO_ID))
             End Using
         End Using
     End Sub
@@ -134,6 +134,7 @@ Public Class MainMenuTests
                 Click(s, "mnuFileMoveJobToRealJobsView2")
                 Console.WriteLine("MOVE SEEN " & String.Join("; ", d.Seen) & " sel " & CStr(s.Field("m_strSelectedJobID")))
                 Dim c As CaltaDor.ContractType = Stored(strStore, DEMO_ID).GetContract
+                Console.WriteLine("MOVED demo " & c.GetIsDemoJob.Value & " arch " & c.GetIsArchivedJob.Value)
                 Assert.False(c.GetIsDemoJob.Value)
                 Assert.False(c.GetIsArchivedJob.Value)
                 Click(s, "mnuViewShowRealJobs2")
@@ -223,7 +224,7 @@ Public Class MainMenuTests
                 OpenDemoJob(s)
                 Dim add As ToolStripMenuItem = CType(Item(s, "mnuJobAddForm2"), ToolStripMenuItem)
                 Console.WriteLine("ADD " & String.Join(" / ", add.DropDownItems.Cast(Of ToolStripItem)().Select(Function(i) i.Text & If(i.Enabled, "", "(off)"))))
-                add.DropDownItems.Cast(Of ToolStripItem)().First(Function(i) i.Text.Contains("Instruction") AndAlso i.Visible).PerformClick()
+                add.DropDownItems.Cast(Of ToolStripItem)().First(Function(i) i.Text.Contains("Instruction") AndAlso i.Available).PerformClick()
                 StartBehindLicence.Pump(400)
                 Console.WriteLine("FORMS " & String.Join(" / ", Forms(s)) & " SEEN " & String.Join("; ", d.Seen))
                 Assert.Equal(2, Stored(strStore, DEMO_ID).GetContract.GetDraftForms.GetArchitectsInstructionCount)
@@ -254,7 +255,7 @@ Public Class MainMenuTests
                 OpenDemoJob(s)
                 Dim atm As ToolStripMenuItem = CType(Item(s, "mnuJobATM2"), ToolStripMenuItem)
                 Click(s, "mnuJobATM2")
-                Console.WriteLine("ATM " & String.Join(" / ", atm.DropDownItems.Cast(Of ToolStripItem)().Select(Function(i) i.Text)))
+                Console.WriteLine("ATM " & atm.Enabled & " " & String.Join(" / ", atm.DropDownItems.Cast(Of ToolStripItem)().Select(Function(i) i.Text)))
                 atm.DropDownItems(0).PerformClick()
                 StartBehindLicence.Pump(400)
                 Console.WriteLine("ATM SEEN " & String.Join("; ", d.Seen))
