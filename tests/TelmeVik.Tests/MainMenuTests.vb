@@ -124,6 +124,7 @@ Public Class MainMenuTests
         Using s As New StartBehindLicence(strStore)
             Using d As New WindowDriver(Answer(Function(f) If(f.Text.Contains("QUAVOVEX"), WindowDriver.Click(f, "Yes"), False)))
                 Assert.True(s.RunStart(), String.Join("; ", d.Seen))
+                Click(s, "mnuViewShowRealJobs2")
                 Assert.Empty(s.JobList())
                 Click(s, "mnuViewShowDemoJobs2")
                 Assert.True(CType(Item(s, "mnuViewShowDemoJobs2"), ToolStripMenuItem).Checked)
