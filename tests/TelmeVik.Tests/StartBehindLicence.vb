@@ -97,6 +97,8 @@ Friend Class StartBehindLicence
         Using k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(REGLOC_PATHS)
             If objStorePath Is Nothing Then k.DeleteValue("Datasource", False) Else k.SetValue("Datasource", objStorePath)
         End Using
+        ' A new start shows the live jobs; the view a previous window chose lives on in the module.
+        GetType(TelmeVik.frmMain).Assembly.GetType("TelmeVik.modPublicValues").GetField("g_intShowingJobsType").SetValue(Nothing, 0)
         Main = New TelmeVik.frmMain
         GetType(Form).GetEvent("Load").RemoveEventHandler(Main, [Delegate].CreateDelegate(GetType(EventHandler), Main, "frmMain_Load"))
     End Sub
