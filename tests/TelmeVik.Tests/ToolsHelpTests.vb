@@ -6,7 +6,7 @@ Imports CAFProjectStore
 Public Class ToolsHelpTests
 
     ''' <summary>A data store with its issuer in a folder of its own, as the set-up wizard makes it.</summary>
-    Private Shared Function NewStore(ByVal strIssuer As String) As String
+    Friend Shared Function NewStore(ByVal strIssuer As String) As String
         Dim strDir As String = IO.Path.Combine(IO.Path.GetTempPath(), "TelmeVik.Tests", Guid.NewGuid.ToString("N"))
         IO.Directory.CreateDirectory(strDir)
         Dim strStore As String = IO.Path.Combine(strDir, "CAFtab.cadb")
@@ -22,7 +22,7 @@ Public Class ToolsHelpTests
         Return strStore
     End Function
 
-    Private Shared Function Started(ByVal strStore As String) As StartBehindLicence
+    Friend Shared Function Started(ByVal strStore As String) As StartBehindLicence
         Dim s As New StartBehindLicence(strStore)
         Using d As New WindowDriver(Function(f) False)
             Assert.True(s.RunStart(), String.Join("; ", d.Seen))
@@ -30,17 +30,17 @@ Public Class ToolsHelpTests
         Return s
     End Function
 
-    Private Shared Sub ClickMenu(ByVal s As StartBehindLicence, ByVal strItem As String)
+    Friend Shared Sub ClickMenu(ByVal s As StartBehindLicence, ByVal strItem As String)
         CType(s.Field(strItem), ToolStripMenuItem).PerformClick()
         StartBehindLicence.Pump(300)
     End Sub
 
     ''' <summary>The text of a message box (Mono's message box form keeps it in a field).</summary>
-    Private Shared Function MessageText(ByVal f As Form) As String
+    Friend Shared Function MessageText(ByVal f As Form) As String
         Return String.Join(" ", f.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) CStr(x.GetValue(f))))
     End Function
 
-    Private Shared Function Store(ByVal strStore As String) As ProjectStore
+    Friend Shared Function Store(ByVal strStore As String) As ProjectStore
         Dim ps As New ProjectStore
         ps.Connect(strStore)
         Return ps
@@ -85,7 +85,7 @@ Public Class ToolsHelpTests
     End Sub
 
     ''' <summary>Tools > Options, data store: browsing to another store switches the program to it.</summary>
-    <Fact(Skip:="Hangs under Mono: the file dialog answer is not yet right (see the report)")>
+    <Fact>
     Public Sub Options_ChangeDataStore_OpensTheOtherStore()
         Dim strStore As String = NewStore("Issuer Ltd")
         Dim strOther As String = NewStore("Other Issuer Ltd")
@@ -95,8 +95,10 @@ Public Class ToolsHelpTests
                     Dim ofd As OpenFileDialog = TryCast(f.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(f), OpenFileDialog)
                     If ofd IsNot Nothing Then
                         Dim cbo As ComboBox = CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(ofd), ComboBox)
+                        ' The dialog's own accept button takes what is typed in its file name box.
                         cbo.Text = strOther
-                        Return WindowDriver.Click(f, "Open")
+                        f.AcceptButton.PerformClick()
+                        Return True
                     End If
                     If f.GetType().Name <> "frmOptions" Then Return False
                     If WindowDriver.Ctl(Of TextBox)(f, "txtStoreLocation").Text <> strOther Then

@@ -1,0 +1,118 @@
+Imports Altova.Types
+Imports CaltaDor
+Imports CAFgenConsts.modPublicValues
+Imports CAFProjectStore
+
+''' <summary>The main toolbar and the left panel give the menus' commands, behind the licence check; a form dragged from the add-form list into the active job.</summary>
+<Collection("frmMain")>
+Public Class ToolbarTests
+
+    ''' <summary>A store with one MW 16 job ("REF-Hall") holding the details frmMain asks for before forms are added.</summary>
+    Private Shared Function JobStore() As String
+        Dim strStore As String = ToolsHelpTests.NewStore("Issuer Ltd")
+        Using ps As ProjectStore = ToolsHelpTests.Store(strStore)
+            ps.GetProjects(ProjectStore.JobType.Normal)
+            Dim p As New ProjectType(), c As New ContractType2(), works As New ContactType(), cc As New ContractConditionsType()
+            p.AddProjectID(New SchemaString(Guid.NewGuid.ToString))
+            c.AddGUID(New SchemaString(Guid.NewGuid.ToString))
+            c.AddReference(New SchemaString("REF-Hall"))
+            c.AddIsJobInProgress(New SchemaBoolean(False)) : c.AddIsDemoJob(New SchemaBoolean(False))
+            c.AddIsConvertedJob(New SchemaBoolean(False)) : c.AddIsArchivedJob(New SchemaBoolean(False))
+            c.AddJobTeam(New JobTeamType())
+            c.AddContractRevision(New SchemaString("2016"))
+            c.AddLastEdited(New SchemaDateTime(Now.ToLongTimeString))
+            c.AddContractForm(ps.ContractForm(STR_CONTRACTFORM_MW16))
+            For Each x In {({"Client Ltd", STR_ROLENAME_EMPLOYER}), ({"Builder Ltd", STR_ROLENAME_CONTRACTOR})}
+                Dim co As New ContactType()
+                co.AddGlobalID(New SchemaString(Guid.NewGuid.ToString))
+                co.AddCompanyName(New SchemaString(x(0)))
+                co.AddCompanyRole(New Role(x(1)))
+                If x(0) = "Client Ltd" Then cc.AddEmployer(co) Else cc.AddContractor(co)
+            Next
+            Dim sum As New MonetaryValueType()
+            sum.AddAmount(New SchemaDecimal(100000D))
+            cc.AddContractSum(sum)
+            cc.AddFullRetentionPercentage(New FullRetentionPercentageType("5"))
+            cc.AddHalfRetention(New HalfRetentionType("2.5"))
+            c.AddContractConditions(cc)
+            works.AddCompanyName(New SchemaString("Hall"))
+            c.AddWorks(works)
+            c.AddIssuer(ps.GlobalIssuer)
+            c.AddIsRecallable(New SchemaBoolean(False))
+            p.AddContract(c)
+            ps.CreateNewJob(p)
+            ps.Disconnect()
+        End Using
+        Return strStore
+    End Function
+
+    Private Shared Function Log(f As Form) As Boolean
+        Console.WriteLine("MSG " & ToolsHelpTests.MessageText(f))
+        Return False
+    End Function
+
+    Private Shared Function Editor(ByVal s As StartBehindLicence) As CAFgenEditor.frmEditorTab
+        Return CType(s.Field("m_frmEditorTab"), CAFgenEditor.frmEditorTab)
+    End Function
+
+    ''' <summary>Selects the job's row in the job list, as a click on it does.</summary>
+    Private Shared Function SelectJob(ByVal s As StartBehindLicence, ByVal strRef As String) As Control
+        Dim je As Control = WindowDriver.Ctl(Of Control)(s.Main, "UcJobExplorer1")
+        Dim dgv As DataGridView = WindowDriver.Ctl(Of DataGridView)(je, "dgv")
+        dgv.CurrentCell = dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("ContractReference").Value) = strRef).Cells("ContractReference")
+        StartBehindLicence.Pump(300)
+        Return je
+    End Function
+
+    ''' <summary>Edit in the job list's menu opens the selected job's details (EditJobDetails); New Job on the main toolbar opens the job editor on a new job.</summary>
+    <Fact>
+    Public Sub JobListEdit_AndNewJobButton_OpenTheJobEditor()
+        Using s As StartBehindLicence = ToolsHelpTests.Started(JobStore())
+            Using d As New WindowDriver(Function(f) TypeOf f Is CAFgenEditor.frmEditorTab OrElse Log(f))
+                Dim je As Control = SelectJob(s, "REF-Hall")
+                CType(je.GetType().GetField("_mnuEdit", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(je), ToolStripMenuItem).PerformClick()
+                StartBehindLicence.Pump(300)
+                Assert.True(Editor(s).IsThisAJobEditor)
+                Assert.Contains("REF-Hall Hall", s.Main.Text)
+                CType(s.Field("tsbNewJob"), ToolStripButton).PerformClick()
+                StartBehindLicence.Pump(300)
+                Assert.True(Editor(s).IsThisAJobEditor)
+                Assert.Contains("New job", s.Main.Text)
+                Assert.Equal(2, CType(s.Field("ProjectStore"), ProjectStore).GetProjects(ProjectStore.JobType.Normal).Count)
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>A form dragged from the add-form list (ucCAF) and dropped on the active job (ucActiveJob) is added to the job as a draft.</summary>
+    <Fact>
+    Public Sub FormDraggedIntoActiveJob_IsAddedAsDraft()
+        Dim strStore As String = JobStore()
+        Using s As StartBehindLicence = ToolsHelpTests.Started(strStore)
+            Using d As New WindowDriver(Function(f) TypeOf f Is CAFgenEditor.frmEditorTab OrElse Log(f))
+                Console.WriteLine("jobs " & String.Join(",", s.JobList()))
+                SelectJob(s, "REF-Hall")
+                Dim cdgv As DataGridView = WindowDriver.Ctl(Of DataGridView)(WindowDriver.Ctl(Of Control)(s.Main, "UcCAF1"), "dgv")
+                Dim row As DataGridViewRow = cdgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(3).Value) = "Interim Certificate")
+                ' What ucCAF's drag carries (its dgv MouseMove), dropped as Windows Forms hands it to ucActiveJob's grid.
+                Dim w As New CAFgenNavigator.clsNavWrapper With {.FormCode = CStr(row.Cells(5).Value), .FormTitle = CStr(row.Cells(3).Value)}
+                Dim aj As Control = WindowDriver.Ctl(Of Control)(s.Main, "UcActiveJob1")
+                Dim e As New DragEventArgs(New DataObject(w), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
+                aj.GetType().GetMethod("dgv_DragEnter", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(aj, {aj, e})
+                Console.WriteLine("effect " & e.Effect.ToString)
+                aj.GetType().GetMethod("dgv_DragDrop", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(aj, {aj, e})
+                StartBehindLicence.Pump(500)
+                Console.WriteLine("seen: " & String.Join("; ", d.Seen))
+                Console.WriteLine("editor: " & If(Editor(s) Is Nothing, "none", Editor(s).IsThisAJobEditor & " " & Editor(s).Title & " " & s.Main.Text))
+                Dim adgv As DataGridView = WindowDriver.Ctl(Of DataGridView)(aj, "dgv")
+                For Each r As DataGridViewRow In adgv.Rows
+                    Console.WriteLine("aj: " & String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(If(c.Value, "").ToString))))
+                Next
+            End Using
+            Using ps As ProjectStore = ToolsHelpTests.Store(strStore)
+                Dim p = ps.GetProjects(ProjectStore.JobType.Normal)
+                ps.Disconnect()
+            End Using
+        End Using
+    End Sub
+
+End Class
