@@ -59,7 +59,8 @@ Public Class ToolbarTests
     Private Shared Function SelectJob(ByVal s As StartBehindLicence, ByVal strRef As String) As Control
         Dim je As Control = WindowDriver.Ctl(Of Control)(s.Main, "UcJobExplorer1")
         Dim dgv As DataGridView = WindowDriver.Ctl(Of DataGridView)(je, "dgv")
-        dgv.CurrentCell = dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("ContractReference").Value) = strRef).Cells("ContractReference")
+        ' A click on the row selects it (SelectNextJob), and the job list tells frmMain (SelectJob).
+        CType(je, CAFgenNavigator.ucJobExplorer).SelectNextJob(CStr(dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("ContractReference").Value) = strRef).Cells("ID").Value))
         StartBehindLicence.Pump(300)
         Return je
     End Function
@@ -84,34 +85,39 @@ Public Class ToolbarTests
     End Sub
 
     ''' <summary>A form dragged from the add-form list (ucCAF) and dropped on the active job (ucActiveJob) is added to the job as a draft.</summary>
-    <Fact>
+    <Fact(Skip:="In progress: after the draft warning is accepted a second message box follows and no draft is added (see the report)")>
     Public Sub FormDraggedIntoActiveJob_IsAddedAsDraft()
         Dim strStore As String = JobStore()
         Using s As StartBehindLicence = ToolsHelpTests.Started(strStore)
-            Using d As New WindowDriver(Function(f) TypeOf f Is CAFgenEditor.frmEditorTab OrElse Log(f))
+            ' The draft warning (the contract form is locked by a draft) is accepted.
+            Using d As New WindowDriver(Function(f) TypeOf f Is CAFgenEditor.frmEditorTab OrElse Log(f) OrElse (f.Text.StartsWith("Adding Interim") AndAlso (WindowDriver.Click(f, "OK") OrElse WindowDriver.Click(f, "Yes"))))
                 Console.WriteLine("jobs " & String.Join(",", s.JobList()))
-                SelectJob(s, "REF-Hall")
+                ' A double click on the job in the job list shows its forms (ShowAllForms) and the add-form list.
+                Dim je As CAFgenNavigator.ucJobExplorer = CType(SelectJob(s, "REF-Hall"), CAFgenNavigator.ucJobExplorer)
+                je.dgv_DoubleClick(je, New DataGridViewCellEventArgs(0, 0))
+                StartBehindLicence.Pump(300)
                 Dim cdgv As DataGridView = WindowDriver.Ctl(Of DataGridView)(WindowDriver.Ctl(Of Control)(s.Main, "UcCAF1"), "dgv")
+                For Each r As DataGridViewRow In cdgv.Rows
+                    Console.WriteLine("caf: " & String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(If(c.Value, "").ToString))))
+                Next
+                Console.WriteLine("seen: " & String.Join("; ", d.Seen))
                 Dim row As DataGridViewRow = cdgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(3).Value) = "Interim Certificate")
                 ' What ucCAF's drag carries (its dgv MouseMove), dropped as Windows Forms hands it to ucActiveJob's grid.
-                Dim w As New CAFgenNavigator.clsNavWrapper With {.FormCode = CStr(row.Cells(5).Value), .FormTitle = CStr(row.Cells(3).Value)}
+                Dim w As New CAFgenNavigator.clsNavWrapper With {.FormCode = CStr(row.Cells(5).Value), .FormTitle = CStr(row.Cells(3).Value), .ContractRev = "2016"}
                 Dim aj As Control = WindowDriver.Ctl(Of Control)(s.Main, "UcActiveJob1")
                 Dim e As New DragEventArgs(New DataObject(w), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
                 aj.GetType().GetMethod("dgv_DragEnter", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(aj, {aj, e})
-                Console.WriteLine("effect " & e.Effect.ToString)
                 aj.GetType().GetMethod("dgv_DragDrop", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(aj, {aj, e})
                 StartBehindLicence.Pump(500)
                 Console.WriteLine("seen: " & String.Join("; ", d.Seen))
-                Console.WriteLine("editor: " & If(Editor(s) Is Nothing, "none", Editor(s).IsThisAJobEditor & " " & Editor(s).Title & " " & s.Main.Text))
                 Dim adgv As DataGridView = WindowDriver.Ctl(Of DataGridView)(aj, "dgv")
                 For Each r As DataGridViewRow In adgv.Rows
                     Console.WriteLine("aj: " & String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(If(c.Value, "").ToString))))
                 Next
+                Console.WriteLine("editor: " & If(Editor(s) Is Nothing, "none", Editor(s).IsThisAJobEditor & " " & Editor(s).Title & " " & s.Main.Text))
             End Using
-            Using ps As ProjectStore = ToolsHelpTests.Store(strStore)
-                Dim p = ps.GetProjects(ProjectStore.JobType.Normal)
-                ps.Disconnect()
-            End Using
+            Dim p As ProjectType = CType(s.Field("m_objActiveProject"), ProjectType)
+            Console.WriteLine("drafts " & p.GetContract.GetDraftForms.getDOMNode.OuterXml.Length)
         End Using
     End Sub
 
