@@ -145,7 +145,7 @@ Partial Public Class clsCAFgenData
         Select Case enuType
             Case DateType.ShortDate : Return d.ToShortDateString()
             Case DateType.DateAndTime : Return d.ToString("dd MMMM yyyy HH:mm")
-            Case Else : Return d.ToString("dd MMMM yyyy")
+            Case Else : Return CAFgenConsts.modPublicValues.FormatDate(d)
         End Select
     End Function
 #End Region

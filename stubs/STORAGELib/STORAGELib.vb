@@ -36,7 +36,7 @@ Namespace STORAGELib
         Function Directory(ByVal Index As Integer, ByRef Type As Short) As String
         Sub Commit(ByVal lCommitFlags As Integer)
         Sub DestroyElement(ByVal lpszName As String)
-        Property Name() As String
+        ReadOnly Property Name() As String
         Sub Finalize()
     End Interface
 
@@ -160,14 +160,11 @@ Namespace STORAGELib
                                       End Function, m_names)
         End Sub
 
-        Public Property Name() As String Implements dStorage.Name
+        Public ReadOnly Property Name() As String Implements dStorage.Name
             Get
                 If m_names.Count = 0 Then Return m_file
                 Return m_names(m_names.Count - 1)
             End Get
-            Set(ByVal value As String)
-                Throw New NotSupportedException("Renaming a storage")
-            End Set
         End Property
 
         Public Sub Release() Implements dStorage.Finalize
