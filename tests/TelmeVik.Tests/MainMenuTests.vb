@@ -237,29 +237,83 @@ Public Class MainMenuTests
         End Using
     End Sub
 
-    ''' <summary>Job > Add Team Member, Print Preview and Print (no printer here: the program says so),
-    ''' the job reports and the cost tracking report in the preview window, and the AI cost tracking dialog.</summary>
-    <Fact(Skip:="Not finished: Add Team Member is greyed out after File > Open Job; print/report steps not yet checked")>
-    Public Sub Job_TeamMember_Print_Reports_CostTracking()
+    ''' <summary>Job > Add Team Member (with the job team open) adds a row for the role; the company
+    ''' picked in it is in the job team the store holds once the job is saved.</summary>
+    <Fact>
+    Public Sub Job_AddTeamMember()
         Dim strStore As String = NewStore()
         Using s As New StartBehindLicence(strStore)
             Using d As New WindowDriver(Answer(Function(f) False))
                 Assert.True(s.RunStart(), String.Join("; ", d.Seen))
                 OpenDemoJob(s)
-                Dim atm As ToolStripMenuItem = CType(Item(s, "mnuJobATM2"), ToolStripMenuItem)
-                Click(s, "mnuJobATM2")
-                Console.WriteLine("ATM " & atm.Enabled & " " & String.Join(" / ", atm.DropDownItems.Cast(Of ToolStripItem)().Select(Function(i) i.Text)))
-                atm.DropDownItems(0).PerformClick()
+                ' Add Team Member is offered only with the job details editor open: the navigator's Team row opens it.
+                Dim dgvJob As DataGridView = WindowDriver.Ctl(Of DataGridView)(CType(s.Field("UcActiveJobExplorer1"), Control), "dgvJobDetails")
+                GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(dgvJob, {New DataGridViewCellEventArgs(0, 1)})
                 StartBehindLicence.Pump(400)
-                Console.WriteLine("ATM SEEN " & String.Join("; ", d.Seen))
-                Click(s, "mnuFileCloseJob2")
-                Click(s, "mnuFileOpenJob2")
+                Dim atm As ToolStripMenuItem = CType(Item(s, "mnuJobATM2"), ToolStripMenuItem)
+                Click(s, "mnuJob2")
+                Assert.True(atm.Enabled)
+                Click(s, "mnuJobATM2")
+                atm.DropDownItems.Cast(Of ToolStripItem)().First(Function(i) i.Text = "Architect").PerformClick()
+                StartBehindLicence.Pump(400)
+                ' The new row for the role; the company is picked in it, and the job saved (Ctrl+S).
+                Dim row As Control = CType(s.Field("m_frmEditorTab"), Control).Controls.Find("lblRole", True).Single(Function(l) l.Text = "Architect").Parent
+                Dim cb As ComboBox = CType(row.Controls.Find("cmdPickTeamMember", True)(0), ComboBox)
+                cb.SelectedIndex = cb.Items.Cast(Of Object)().ToList().FindIndex(Function(o) cb.GetItemText(o) = "Issuer Ltd")
+                GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(s.Main, {New KeyEventArgs(Keys.Control Or Keys.S)})
+                StartBehindLicence.Pump(400)
+                Dim team As CaltaDor.JobTeamType = Stored(strStore, DEMO_ID).GetContract.GetJobTeam
+                Assert.Contains("Architect: Issuer Ltd", Enumerable.Range(0, team.GetTeamMemberCount).Select(Function(i) team.GetTeamMemberAt(i).GetCompanyRole.ToString & ": " & team.GetTeamMemberAt(i).GetCompanyName.ToString))
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>Job > Print Preview and the Print button with no printer (as here) say so and show
+    ''' nothing; a form's Print Preview (its right-click menu) shows its report in frmPreview, whose
+    ''' Export writes the PDF; Job > Edit Instruction Items Cost Tracking opens the dialog, whose
+    ''' report button previews the cost tracking report.</summary>
+    <Fact>
+    Public Sub Job_PrintPreview_Print_CostTracking()
+        Using s As New StartBehindLicence(NewStore())
+            Dim said As New List(Of String), shown As New List(Of String)
+            Dim strPdf As String = Nothing
+            Using d As New WindowDriver(Answer(Function(f)
+                                                   Select Case f.GetType().Name
+                                                       Case "frmPreview"
+                                                           shown.Add(f.GetType.GetField("_m_report", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f).GetType.Name)
+                                                           If strPdf IsNot Nothing Then Return False
+                                                           ' The viewer's Export button; the file dialog offers the job's output folder.
+                                                           f.Controls.Find("Viewer1", True)(0).Controls.OfType(Of ToolStrip)().Single().Items.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "&Export...").PerformClick()
+                                                           Return False
+                                                       Case "frmAICostTracking"
+                                                           Return shown.Count = 1 AndAlso WindowDriver.Click(f, "Job Cost Tracking Report")
+                                                       Case "MessageBoxForm"
+                                                           said.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                                                   End Select
+                                                   Dim dlg As SaveFileDialog = TryCast(f.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(f), SaveFileDialog)
+                                                   If dlg Is Nothing Then Return WindowDriver.Click(f, "No")
+                                                   WindowDriver.Click(f, "Save")
+                                                   strPdf = dlg.FileName
+                                                   Return True
+                                               End Function))
+                Assert.True(s.RunStart(), String.Join("; ", d.Seen))
+                OpenDemoJob(s)
                 Click(s, "mnuJobPrintPreview2")
                 Click(s, "tsbPrint")
-                For Each n As String In {"mnuJobJobInstructionsReport2", "mnuJobJobActivityReport2", "mnuJobJobValuationReport2", "mnuJobJobFinancialStatement2", "mnuJobJobCostTrackingReport2", "mnuJobCostTracking2"}
-                    Click(s, n)
-                    Console.WriteLine(n & " SEEN " & String.Join("; ", d.Seen))
-                Next
+                Assert.Equal(2, said.Where(Function(m) m.StartsWith("You do not appear to have a printer configured")).Count)
+                Assert.Empty(shown)
+                ' The draft instruction picked in the forms list and previewed from its right-click menu.
+                Dim uc As Control = WindowDriver.Ctl(Of Control)(s.Main, "UcActiveJob1")
+                Dim dgv As DataGridView = WindowDriver.Ctl(Of DataGridView)(uc, "dgv")
+                dgv.CurrentCell = dgv.Rows(1).Cells("FormTitle")
+                CType(uc.GetType().GetField("_mnuPrintPreview", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(uc), ToolStripItem).PerformClick()
+                StartBehindLicence.Pump(400)
+                Assert.Equal({"ActiveReportInstruction16"}, shown)
+                Assert.Equal(".pdf", IO.Path.GetExtension(strPdf))
+                Assert.Equal("ActiveReportInstruction16", PdfSharp.Pdf.IO.PdfReader.Open(strPdf, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import).Info.Title)
+                Click(s, "mnuJobCostTracking2")
+                Assert.Contains("frmAICostTracking: Instruction Items Cost Tracking", d.Seen)
+                Assert.Equal({"ActiveReportInstruction16", "ActiveReportJobAICostTracking"}, shown)
             End Using
         End Using
     End Sub
