@@ -34,21 +34,19 @@ Public Class ToolbarTests
             cc.AddContractSum(sum)
             cc.AddFullRetentionPercentage(New FullRetentionPercentageType("5"))
             cc.AddHalfRetention(New HalfRetentionType("2.5"))
+            ' The job editor always writes Dated (empty when blank) and the job's output folder.
+            cc.AddDated(New SchemaString(""))
             c.AddContractConditions(cc)
             works.AddCompanyName(New SchemaString("Hall"))
             c.AddWorks(works)
             c.AddIssuer(ps.GlobalIssuer)
             c.AddIsRecallable(New SchemaBoolean(False))
+            p.AddOutputDirectory(New SchemaString(IO.Path.GetDirectoryName(strStore)))
             p.AddContract(c)
             ps.CreateNewJob(p)
             ps.Disconnect()
         End Using
         Return strStore
-    End Function
-
-    Private Shared Function Log(f As Form) As Boolean
-        Console.WriteLine("MSG " & ToolsHelpTests.MessageText(f))
-        Return False
     End Function
 
     Private Shared Function Editor(ByVal s As StartBehindLicence) As CAFgenEditor.frmEditorTab
@@ -69,7 +67,7 @@ Public Class ToolbarTests
     <Fact>
     Public Sub JobListEdit_AndNewJobButton_OpenTheJobEditor()
         Using s As StartBehindLicence = ToolsHelpTests.Started(JobStore())
-            Using d As New WindowDriver(Function(f) TypeOf f Is CAFgenEditor.frmEditorTab OrElse Log(f))
+            Using d As New WindowDriver(Function(f) TypeOf f Is CAFgenEditor.frmEditorTab)
                 Dim je As Control = SelectJob(s, "REF-Hall")
                 CType(je.GetType().GetField("_mnuEdit", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(je), ToolStripMenuItem).PerformClick()
                 StartBehindLicence.Pump(300)
@@ -85,39 +83,34 @@ Public Class ToolbarTests
     End Sub
 
     ''' <summary>A form dragged from the add-form list (ucCAF) and dropped on the active job (ucActiveJob) is added to the job as a draft.</summary>
-    <Fact(Skip:="In progress: after the draft warning is accepted a second message box follows and no draft is added (see the report)")>
+    <Fact>
     Public Sub FormDraggedIntoActiveJob_IsAddedAsDraft()
         Dim strStore As String = JobStore()
+        Dim w As CAFgenNavigator.clsNavWrapper
         Using s As StartBehindLicence = ToolsHelpTests.Started(strStore)
             ' The draft warning (the contract form is locked by a draft) is accepted.
-            Using d As New WindowDriver(Function(f) TypeOf f Is CAFgenEditor.frmEditorTab OrElse Log(f) OrElse (f.Text.StartsWith("Adding Interim") AndAlso (WindowDriver.Click(f, "OK") OrElse WindowDriver.Click(f, "Yes"))))
-                Console.WriteLine("jobs " & String.Join(",", s.JobList()))
+            Using d As New WindowDriver(Function(f) TypeOf f Is CAFgenEditor.frmEditorTab OrElse (f.Text.StartsWith("Adding Interim") AndAlso WindowDriver.Click(f, "OK")))
                 ' A double click on the job in the job list shows its forms (ShowAllForms) and the add-form list.
                 Dim je As CAFgenNavigator.ucJobExplorer = CType(SelectJob(s, "REF-Hall"), CAFgenNavigator.ucJobExplorer)
                 je.dgv_DoubleClick(je, New DataGridViewCellEventArgs(0, 0))
                 StartBehindLicence.Pump(300)
                 Dim cdgv As DataGridView = WindowDriver.Ctl(Of DataGridView)(WindowDriver.Ctl(Of Control)(s.Main, "UcCAF1"), "dgv")
-                For Each r As DataGridViewRow In cdgv.Rows
-                    Console.WriteLine("caf: " & String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(If(c.Value, "").ToString))))
-                Next
-                Console.WriteLine("seen: " & String.Join("; ", d.Seen))
                 Dim row As DataGridViewRow = cdgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(3).Value) = "Interim Certificate")
                 ' What ucCAF's drag carries (its dgv MouseMove), dropped as Windows Forms hands it to ucActiveJob's grid.
-                Dim w As New CAFgenNavigator.clsNavWrapper With {.FormCode = CStr(row.Cells(5).Value), .FormTitle = CStr(row.Cells(3).Value), .ContractRev = "2016"}
+                w = New CAFgenNavigator.clsNavWrapper With {.FormCode = CStr(row.Cells(5).Value), .FormTitle = CStr(row.Cells(3).Value), .ContractRev = "2016"}
                 Dim aj As Control = WindowDriver.Ctl(Of Control)(s.Main, "UcActiveJob1")
                 Dim e As New DragEventArgs(New DataObject(w), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
                 aj.GetType().GetMethod("dgv_DragEnter", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(aj, {aj, e})
                 aj.GetType().GetMethod("dgv_DragDrop", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(aj, {aj, e})
                 StartBehindLicence.Pump(500)
-                Console.WriteLine("seen: " & String.Join("; ", d.Seen))
-                Dim adgv As DataGridView = WindowDriver.Ctl(Of DataGridView)(aj, "dgv")
-                For Each r As DataGridViewRow In adgv.Rows
-                    Console.WriteLine("aj: " & String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(If(c.Value, "").ToString))))
-                Next
-                Console.WriteLine("editor: " & If(Editor(s) Is Nothing, "none", Editor(s).IsThisAJobEditor & " " & Editor(s).Title & " " & s.Main.Text))
             End Using
-            Dim p As ProjectType = CType(s.Field("m_objActiveProject"), ProjectType)
-            Console.WriteLine("drafts " & p.GetContract.GetDraftForms.getDOMNode.OuterXml.Length)
+            Dim strID As String = CType(s.Field("m_objActiveProject"), ProjectType).GetProjectID.ToString
+            Using ps As ProjectStore = ToolsHelpTests.Store(strStore)
+                Dim drafts As FormLibType = ps.GetProject(strID).GetContract.GetDraftForms
+                Assert.Equal(1, drafts.GetInterimCertificateCount)
+                Assert.Equal(w.FormCode, drafts.GetInterimCertificate.GetForm.GetFormCode.ToString)
+                ps.Disconnect()
+            End Using
         End Using
     End Sub
 
