@@ -124,27 +124,21 @@ Public Class FormTypeTests
         End Using
     End Sub
 
-    <Fact(Skip:="Job report commands: the Job Activity command shows no preview here yet (see issue 3 note)")>
+    <Fact>
     Public Sub JobReportCommands_EachPreviewsItsReport()
         Dim shown As New List(Of String)
-        ' The preview is modal: a timer notes its report and closes it.
-        Dim closer As New Timer With {.Interval = 200}
-        AddHandler closer.Tick, Sub()
-                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.GetType.Name = "frmPreview").ToList()
-                                        Dim r As Object = f.GetType.GetField("_m_report", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)
-                                        shown.Add(If(r Is Nothing, "(none)", r.GetType.Name))
-                                        f.Close()
-                                    Next
-                                End Sub
-        Using t As New TestStore(), s As New StartBehindLicence(t.Path), d As New WindowDriver(Function(f) False)
+        ' The preview is modal: the driver notes its report, then closes it.
+        Dim note As Func(Of Form, Boolean) = Function(f)
+                                                 If f.GetType.Name = "frmPreview" Then shown.Add(f.GetType.GetField("_m_report", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f).GetType.Name)
+                                                 Return False
+                                             End Function
+        Using t As New TestStore(), s As New StartBehindLicence(t.Path), d As New WindowDriver(note)
             OpenJob(t, s)
-            closer.Start()
             For i As Integer = 0 To Commands.GetLength(0) - 1
                 shown.Clear()
                 s.Call(Commands(i, 0), Nothing, EventArgs.Empty)
                 Assert.Equal({Commands(i, 1)}, shown)
             Next
-            closer.Dispose()
         End Using
     End Sub
 
