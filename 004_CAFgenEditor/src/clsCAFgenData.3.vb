@@ -356,13 +356,16 @@ Partial Public Class clsCAFgenData
     End Function
 
     ''' <summary>
-    ''' Reimbursement of a contractor's advance payment on the issued statements of reimbursement
-    ''' and, for the main contractor, on the issued interim certificates (cumulative to date).
+    ''' Reimbursement of a contractor's advance payment on the job-in-progress and issued statements
+    ''' of reimbursement and, for the main contractor, on the issued interim certificates (cumulative to date).
     ''' </summary>
     Public Function GetTotalReimbursementOfAdvancePaymentForJIP(ByVal strID As String) As Decimal
         Dim dec As Decimal
         For Each f As Object In FormsOf("StatementOfReimbursement", IncludeIssueOrDraft.IssueAndDraft)
             If GetBool(f, "IsIssued") AndAlso f IsNot m_objForm Then dec += GetMoney(ReimbursementEntry(f, strID), "ThisReimbursement")
+        Next
+        For Each f As Object In JIPForms("StatementOfReimbursement")
+            dec += GetMoney(ReimbursementEntry(f, strID), "ThisReimbursement")
         Next
         If strID = "Main" Then
             For Each f As Object In FormsOf("InterimCertificate", IncludeIssueOrDraft.IssueAndDraft)

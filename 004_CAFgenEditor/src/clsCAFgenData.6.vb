@@ -165,6 +165,15 @@ Partial Public Class clsCAFgenData
         Return dec
     End Function
 
+    ''' <summary>Additions ("Addition") or omissions ("Omission") of the instructions issued before the job was taken over.</summary>
+    Public Function GetTotalItemsForJIP(ByVal strWhich As String) As Decimal
+        Dim dec As Decimal
+        For Each f As Object In JIPForms("ArchitectsInstruction")
+            dec += SumItems(f, strWhich)
+        Next
+        Return dec
+    End Function
+
     ''' <summary>
     ''' Amount certified before the job was taken over: for the main contractor ("" or "Main") the
     ''' net payments of its interim certificates, for a sub-contractor its balance on the statements of retention.

@@ -91,12 +91,12 @@ Public Class frmJobInProgress
             objData = New clsCAFgenData(m_objContract, Nothing, False)
 
             'Populate total estimated additions and ommissions
-            txtTotEstAdditions.Text = CAFgenConsts.modPublicValues.FormatValue(objData.GetTotalAdditionsInContract((clsCAFgenData.IncludeIssueOrDraft.IssueOnly)))
+            txtTotEstAdditions.Text = CAFgenConsts.modPublicValues.FormatValue(objData.GetTotalItemsForJIP("Addition"))
             ' IssueOnly counts issued forms only; drafts are excluded from these totals.
-            txtTotEstOmmissions.Text = CAFgenConsts.modPublicValues.FormatValue(objData.GetTotalOmissionsInContract((clsCAFgenData.IncludeIssueOrDraft.IssueOnly)))
+            txtTotEstOmmissions.Text = CAFgenConsts.modPublicValues.FormatValue(objData.GetTotalItemsForJIP("Omission"))
 
             'populate amount certificates to date
-            txtAmountCertToDate.Text = CAFgenConsts.modPublicValues.FormatValue(objData.GetTotalCertifiedAmountInJob)
+            txtAmountCertToDate.Text = CAFgenConsts.modPublicValues.FormatValue(objData.GetPreviousCertifiedAmountJIP("Main"))
 
             'populate revised contract sum
             lblRevisedEstContractSum.Text = CAFgenConsts.modPublicValues.FormatValue(objData.CalculateAdjustedContractSumInContract())

@@ -69,7 +69,7 @@ Public Class ucNSCInProgress
         Me.txtTotReimbursementAdvPayment.Text = FormatValue(objCD.GetTotalReimbursementOfAdvancePaymentForJIP(m_objNSC.GetReference.ToString))
 
         ' amount certified to date
-        Me.txtAmountCertToDate.Text = FormatValue(objCD.GetNSCTotalCertifiedAmount(m_objNSC.GetReference.ToString))
+        Me.txtAmountCertToDate.Text = FormatValue(objCD.GetPreviousCertifiedAmountJIP(m_objNSC.GetReference.ToString))
 
         SetMonetarySymbols()
     End Sub

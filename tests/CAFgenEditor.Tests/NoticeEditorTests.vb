@@ -295,25 +295,38 @@ Public Class NoticeEditorTests
 
     <Fact>
     Public Sub JobInProgress_TotalsAndCompletionDateSavedWithJob()
-        Using t As New TestStore(), h As New EditorHost(t, NewJob(t, STR_CONTRACTFORM_JCT98, False, True))
-            ' The dialog the job details' button opens, filled in and closed with OK.
-            h.OnDialog = Sub(d)
-                             EditorHost.Ctl(Of TextBox)(d, "txtTotEstAdditions").Text = "5000"
-                             EditorHost.Ctl(Of TextBox)(d, "txtTotEstOmmissions").Text = "1000"
-                             EditorHost.Ctl(Of TextBox)(d, "txtAmountCertToDate").Text = "20000"
-                             EditorHost.Ctl(Of RadioButton)(d, "radCDYes").Checked = True
-                             PickDate(EditorHost.Ctl(Of DateTimePicker)(d, "dpCompletionDate"), New Date(2025, 2, 14))
-                         End Sub
-            EditorHost.Ctl(Of Button)(h.Tab.JobDetails, "cmdJobInProgress").PerformClick()
-            Assert.Contains(h.Messages, Function(m) m.Contains("frmJobInProgress"))
+        Using t As New TestStore()
+            Dim id As String = NewJob(t, STR_CONTRACTFORM_JCT98, False, True)
+            Using h As New EditorHost(t, id)
+                ' The dialog the job details' button opens, filled in and closed with OK.
+                h.OnDialog = Sub(d)
+                                 EditorHost.Ctl(Of TextBox)(d, "txtTotEstAdditions").Text = "5000"
+                                 EditorHost.Ctl(Of TextBox)(d, "txtTotEstOmmissions").Text = "1000"
+                                 EditorHost.Ctl(Of TextBox)(d, "txtAmountCertToDate").Text = "20000"
+                                 EditorHost.Ctl(Of RadioButton)(d, "radCDYes").Checked = True
+                                 PickDate(EditorHost.Ctl(Of DateTimePicker)(d, "dpCompletionDate"), New Date(2025, 2, 14))
+                             End Sub
+                EditorHost.Ctl(Of Button)(h.Tab.JobDetails, "cmdJobInProgress").PerformClick()
+                Assert.Contains(h.Messages, Function(m) m.Contains("frmJobInProgress"))
 
-            Dim c As ContractType = h.Stored().GetContract
-            Dim jip As FormLibType = c.GetJobInProgressForms
-            Assert.Equal(5000D, jip.GetArchitectsInstruction.GetItemsAt(0).GetAddition.GetAmount.Value)
-            Assert.Equal(1000D, jip.GetArchitectsInstruction.GetItemsAt(0).GetOmission.GetAmount.Value)
-            Assert.Equal(104000D, jip.GetArchitectsInstruction.GetAdjustedContractSum.GetAmount.Value)
-            Assert.Equal(20000D, jip.GetInterimCertificate.GetPayment.GetNetPayment.GetAmount.Value)
-            Assert.Equal(New Date(2025, 2, 14), CDate(c.GetContractConditions.GetRevisedCompletionDate.ToString))
+                Dim c As ContractType = h.Stored().GetContract
+                Dim jip As FormLibType = c.GetJobInProgressForms
+                Assert.Equal(5000D, jip.GetArchitectsInstruction.GetItemsAt(0).GetAddition.GetAmount.Value)
+                Assert.Equal(1000D, jip.GetArchitectsInstruction.GetItemsAt(0).GetOmission.GetAmount.Value)
+                Assert.Equal(104000D, jip.GetArchitectsInstruction.GetAdjustedContractSum.GetAmount.Value)
+                Assert.Equal(20000D, jip.GetInterimCertificate.GetPayment.GetNetPayment.GetAmount.Value)
+                Assert.Equal(New Date(2025, 2, 14), CDate(c.GetContractConditions.GetRevisedCompletionDate.ToString))
+            End Using
+            ' Reopened, the dialog shows the saved values, and OK saves them again.
+            Using h As New EditorHost(t, id)
+                Dim shown As String = ""
+                h.OnDialog = Sub(d) shown = String.Join("|", {"txtTotEstAdditions", "txtTotEstOmmissions", "txtAmountCertToDate"}.Select(Function(n) EditorHost.Ctl(Of TextBox)(d, n).Text))
+                EditorHost.Ctl(Of Button)(h.Tab.JobDetails, "cmdJobInProgress").PerformClick()
+                Assert.Equal(String.Join("|", {5000D, 1000D, 20000D}.Select(Function(v) FormatValue(v))), shown)
+                Dim jip As FormLibType = h.Stored().GetContract.GetJobInProgressForms
+                Assert.Equal(5000D, jip.GetArchitectsInstruction.GetItemsAt(0).GetAddition.GetAmount.Value)
+                Assert.Equal(20000D, jip.GetInterimCertificate.GetPayment.GetNetPayment.GetAmount.Value)
+            End Using
         End Using
     End Sub
 
