@@ -5,7 +5,7 @@ namespace CaltaDor
 {
 	/// <summary>
 	/// Wrapper for optional VATRate and AltProvisions elements plus the required VATAmount and
-	/// BalanceDuePlusVAT attributes.
+	/// BalanceDuePlusVAT elements.
 	/// </summary>
 	public class VATType : Altova.Node
 	{
@@ -30,8 +30,8 @@ namespace CaltaDor
 
 		#region AdjustPrefix
 		/// <summary>
-		/// Elements are adjusted with false and attributes with true, and each attribute is then
-		/// passed to MonetaryValueType so its own content is adjusted as well.
+		/// The simple elements are adjusted with false and the monetary ones with true, and each of
+		/// these is then passed to MonetaryValueType so its own content is adjusted as well.
 		/// </summary>
 		public override void AdjustPrefix()
 		{
@@ -52,24 +52,23 @@ namespace CaltaDor
 				}
 			}
 			{
-				// VATAmount and BalanceDuePlusVAT are attributes, so they are counted as attribute
-				// nodes and not as elements.
-				int count = DomChildCount(NodeType.Attribute, "", "VATAmount");
+				// VATAmount and BalanceDuePlusVAT are elements holding a MonetaryValueType.
+				int count = DomChildCount(NodeType.Element, "", "VATAmount");
 				for (int i = 0; i < count; ++i)
 				{
-					System.Xml.XmlNode curNode = GetDomChildAt(NodeType.Attribute, "", "VATAmount", i);
+					System.Xml.XmlNode curNode = GetDomChildAt(NodeType.Element, "", "VATAmount", i);
 					InternalAdjustPrefix(curNode, true);
-					// Wraps the attribute node itself rather than its text, so the typed value
+					// Wraps the element node itself rather than its text, so the typed value
 					// stays tied to the document.
 					var typedValue = new MonetaryValueType(curNode);
 					typedValue.AdjustPrefix();
 				}
 			}
 			{
-				int count = DomChildCount(NodeType.Attribute, "", "BalanceDuePlusVAT");
+				int count = DomChildCount(NodeType.Element, "", "BalanceDuePlusVAT");
 				for (int i = 0; i < count; ++i)
 				{
-					System.Xml.XmlNode curNode = GetDomChildAt(NodeType.Attribute, "", "BalanceDuePlusVAT", i);
+					System.Xml.XmlNode curNode = GetDomChildAt(NodeType.Element, "", "BalanceDuePlusVAT", i);
 					InternalAdjustPrefix(curNode, true);
 					var typedValue = new MonetaryValueType(curNode);
 					typedValue.AdjustPrefix();
@@ -211,7 +210,7 @@ namespace CaltaDor
 		#region VATAmount accessor methods
 
 		/// <summary>
-		/// The minimum count of 1 means the schema requires this attribute.
+		/// The minimum count of 1 means the schema requires this element.
 		/// </summary>
 		public int GetVATAmountMinCount()
 		{
@@ -225,19 +224,19 @@ namespace CaltaDor
 		
 		public int GetVATAmountCount()
 		{
-			return DomChildCount(NodeType.Attribute, ""/*No target namespace*/, "VATAmount");
+			return DomChildCount(NodeType.Element, ""/*No target namespace*/, "VATAmount");
 		}
 
 		public bool HasVATAmount()
 		{
-			return HasDomChild(NodeType.Attribute, ""/*No target namespace*/, "VATAmount");
+			return HasDomChild(NodeType.Element, ""/*No target namespace*/, "VATAmount");
 		}
 
 		public MonetaryValueType GetVATAmountAt(int index)
 		{
-			// Returns a node wrapper over the attribute, unlike the element getters, which copy
+			// Returns a node wrapper over the element, unlike the simple getters, which copy
 			// out the text value.
-			return new MonetaryValueType(GetDomChildAt(NodeType.Attribute, ""/*No target namespace*/, "VATAmount", index));
+			return new MonetaryValueType(GetDomChildAt(NodeType.Element, ""/*No target namespace*/, "VATAmount", index));
 		}
 
 		public MonetaryValueType GetVATAmount()
@@ -247,19 +246,18 @@ namespace CaltaDor
 
 		public void RemoveVATAmountAt(int index)
 		{
-			RemoveDomChildAt(NodeType.Attribute, ""/*No target namespace*/, "VATAmount", index);
+			RemoveDomChildAt(NodeType.Element, ""/*No target namespace*/, "VATAmount", index);
 		}
 
 		public void RemoveVATAmount()
 		{
-			// Clears the attribute, which leaves the node below its required count of 1.
+			// Clears the element, which leaves the node below its required count of 1.
 			while (HasVATAmount())
 				RemoveVATAmountAt(0);
 		}
 
 		/// <summary>
-		/// Passes the node to the element helper with a name, unlike the count and get methods,
-		/// which address this name as an attribute.
+		/// Appends the value as a child element, as the count and get methods read it.
 		/// </summary>
 		public void AddVATAmount(MonetaryValueType newValue)
 		{
@@ -281,7 +279,7 @@ namespace CaltaDor
 		#region BalanceDuePlusVAT accessor methods
 
 		/// <summary>
-		/// The minimum count of 1 means the schema requires this attribute.
+		/// The minimum count of 1 means the schema requires this element.
 		/// </summary>
 		public int GetBalanceDuePlusVATMinCount()
 		{
@@ -295,17 +293,17 @@ namespace CaltaDor
 		
 		public int GetBalanceDuePlusVATCount()
 		{
-			return DomChildCount(NodeType.Attribute, ""/*No target namespace*/, "BalanceDuePlusVAT");
+			return DomChildCount(NodeType.Element, ""/*No target namespace*/, "BalanceDuePlusVAT");
 		}
 
 		public bool HasBalanceDuePlusVAT()
 		{
-			return HasDomChild(NodeType.Attribute, ""/*No target namespace*/, "BalanceDuePlusVAT");
+			return HasDomChild(NodeType.Element, ""/*No target namespace*/, "BalanceDuePlusVAT");
 		}
 
 		public MonetaryValueType GetBalanceDuePlusVATAt(int index)
 		{
-			return new MonetaryValueType(GetDomChildAt(NodeType.Attribute, ""/*No target namespace*/, "BalanceDuePlusVAT", index));
+			return new MonetaryValueType(GetDomChildAt(NodeType.Element, ""/*No target namespace*/, "BalanceDuePlusVAT", index));
 		}
 
 		public MonetaryValueType GetBalanceDuePlusVAT()
@@ -315,19 +313,18 @@ namespace CaltaDor
 
 		public void RemoveBalanceDuePlusVATAt(int index)
 		{
-			RemoveDomChildAt(NodeType.Attribute, ""/*No target namespace*/, "BalanceDuePlusVAT", index);
+			RemoveDomChildAt(NodeType.Element, ""/*No target namespace*/, "BalanceDuePlusVAT", index);
 		}
 
 		public void RemoveBalanceDuePlusVAT()
 		{
-			// Clears the attribute, which leaves the node below its required count of 1.
+			// Clears the element, which leaves the node below its required count of 1.
 			while (HasBalanceDuePlusVAT())
 				RemoveBalanceDuePlusVATAt(0);
 		}
 
 		/// <summary>
-		/// Passes the node to the element helper with a name, unlike the count and get methods,
-		/// which address this name as an attribute.
+		/// Appends the value as a child element, as the count and get methods read it.
 		/// </summary>
 		public void AddBalanceDuePlusVAT(MonetaryValueType newValue)
 		{

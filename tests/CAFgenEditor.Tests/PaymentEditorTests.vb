@@ -132,9 +132,9 @@ Public Class PaymentEditorTests
                 Assert.Equal(9500D, ic.GetPayment.GetNetPayment.GetAmount.Value)
                 Assert.Equal(28500D, ic.GetPayment.GetGrossPayment.GetAmount.Value)
                 Assert.Equal(1500D, ic.GetRetentionAmount.GetAmount.Value)
-                ' VAT at the job's 20% on the amount due (read from the XML: CaltaDor's VAT getters look for attributes).
-                Assert.Equal("1900.00", ic.GetVAT.getDOMNode.SelectSingleNode("VATAmount/@Amount").Value)
-                Assert.Equal("11400.00", ic.GetVAT.getDOMNode.SelectSingleNode("BalanceDuePlusVAT/@Amount").Value)
+                ' VAT at the job's 20% on the amount due.
+                Assert.Equal(1900D, ic.GetVAT.GetVATAmount.GetAmount.Value)
+                Assert.Equal(11400D, ic.GetVAT.GetBalanceDuePlusVAT.GetAmount.Value)
                 Assert.StartsWith("Nine Thousand, Five Hundred Pounds", ic.GetPayment.GetNetPaymentWords.ToString)
             End Using
         End Using
