@@ -463,11 +463,9 @@ Imports VistaStyle
         ' company.
         RemoveHandler sender.SelectedValueChanged, AddressOf cmdPickContractor_SelectedValueChanged
         PopulatePickListWithCompanies(m_objProjectStore, False, sender, "Contractor Name")
-        If m_objContract.HasContractConditions AndAlso _
-            m_objContract.GetContractConditions.HasContractor Then
+        If sender.Tag IsNot Nothing Then
 
-            sender.SelectedValue = m_objContract.GetContractConditions.GetContractor.GetGlobalID.ToString
-            sender.Tag = m_objContract.GetContractConditions.GetContractor
+            sender.SelectedValue = sender.Tag.GetGlobalID.ToString
 
         End If
         AddHandler sender.SelectedValueChanged, AddressOf cmdPickContractor_SelectedValueChanged

@@ -258,6 +258,16 @@ Public Class JobEditorTests
                 Assert.Equal(1, c.GetContractSectionCount)
                 Assert.Equal("East wing", c.GetContractSectionAt(0).GetDescription.ToString)
             End Using
+            ' Reopened, the sub-contract still names its sub-contractor, and saving keeps it.
+            Using h As New EditorHost(t, id)
+                h.Tab.SwitchToNSC()
+                Dim nsc As ucNomSubContract = h.Editor(Of frmEditorSubContract)().Controls.Find("pnlNSCControls", True)(0).Controls.OfType(Of ucNomSubContract).Single()
+                Assert.Equal("Lifts Ltd", EditorHost.Ctl(Of ComboBox)(nsc, "cmdPickContractor").Text)
+                EditorHost.Ctl(Of TextBox)(nsc, "txtNSCWorks").Text = "Lift shafts"
+                h.ClickSave()
+                Assert.Equal(1, h.Saves)
+                Assert.Equal("Lifts Ltd", h.Stored().GetContract().GetNominatedSubContractAt(0).GetNominatedSubContractor.GetCompanyName.ToString)
+            End Using
         End Using
     End Sub
 
