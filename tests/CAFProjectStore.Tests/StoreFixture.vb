@@ -18,7 +18,7 @@ Public Class TestStore
         Folder = IO.Path.Combine(IO.Path.GetTempPath(), "castore-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Folder)
         Path = IO.Path.Combine(Folder, CAFProjectStore.ProjectStore.STR_DB_TITLE)
-        Issuer = NewCompany("Test Practice", "Architect")
+        Issuer = NewCompany("Test Practice", CAFgenConsts.modPublicValues.STR_ROLENAME_ISSUER)
         If create Then
             ' frmMainApp sets the location before creating the store; demo job folders go beside it.
             CAFgenConsts.modPublicValues.DataSourceLocation = Path
