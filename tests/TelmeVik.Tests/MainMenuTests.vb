@@ -131,9 +131,7 @@ Public Class MainMenuTests
                 Assert.Equal({"DEMO-001"}, s.JobList())
 
                 Click(s, "mnuFileMoveJobToRealJobsView2")
-                Console.WriteLine("MOVE SEEN " & String.Join("; ", d.Seen) & " sel " & CStr(s.Field("m_strSelectedJobID")))
                 Dim c As CaltaDor.ContractType = Stored(strStore, DEMO_ID).GetContract
-                Console.WriteLine("MOVED demo " & c.GetIsDemoJob.Value & " arch " & c.GetIsArchivedJob.Value)
                 Assert.False(c.GetIsDemoJob.Value)
                 Assert.False(c.GetIsArchivedJob.Value)
                 Click(s, "mnuViewShowRealJobs2")
@@ -146,7 +144,16 @@ Public Class MainMenuTests
                 Assert.False(Item(s, "mnuFileNewJob2").Enabled)
                 Assert.Equal({"DEMO-001"}, s.JobList())
 
-                Console.WriteLine("SEEN3 " & String.Join("; ", d.Seen))
+                ' An archived job goes back to the jobs (the only move the archive offers), and from there to the demos;
+                ' the File menu, as it opens, offers the moves of the view shown.
+                Click(s, "mnuFileMoveJobToRealJobsView2")
+                Click(s, "mnuViewShowRealJobs2")
+                CType(s.Field("UcJobExplorer1"), CAFgenNavigator.ucJobExplorer).SelectNextJob(DEMO_ID)
+                Click(s, "mnuFile2")
+                Click(s, "mnuFileMoveJobToDemoJobs2")
+                c = Stored(strStore, DEMO_ID).GetContract
+                Assert.True(c.GetIsDemoJob.Value)
+                Assert.False(c.GetIsArchivedJob.Value)
             End Using
         End Using
     End Sub
