@@ -286,6 +286,7 @@ Partial Public Class clsCAFgenData
         SetText(m_objForm, "IssueDate", strIssueDate)
         SetText(m_objForm, "IssueReason", strReason)
         SetBool(m_objForm, "IsIssued", True)
+        If CanHold(m_objForm, "SeqNumber") AndAlso Not HasNode(m_objForm, "SeqNumber") Then CallByName(m_objForm, "AddSeqNumber", CallType.Method, New Altova.Types.SchemaLong(intNo))
         If m_objContract IsNot Nothing AndAlso m_objContract.HasIssuer AndAlso m_objContract.GetIssuer().HasGlobalID Then
             Try
                 SetText(m_objForm, "IssuedFormLogoID", m_objContract.GetIssuer().GetGlobalID().ToString())

@@ -471,6 +471,7 @@ Partial Public Class frmEditorTab
         RaiseEvent Save(False, True, blnOK, True)
         If Not blnOK Then Exit Sub
         m_blnDirty = False
+        CAFgenConsts.modPublicValues.SetJobIsRecallable(True)
         RaiseEvent FormIsIssued(Me.Form)
         RaiseEvent ExportReport(Me.Form, False, False, False)
         RefreshButtons()
