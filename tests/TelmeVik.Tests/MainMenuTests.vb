@@ -208,31 +208,44 @@ Public Class MainMenuTests
     ''' <summary>Job > Add Form inserts a draft the contract allows; Open Form / Close Form; the
     ''' toolbar's Issue gives it the next serial number; Recall Last Issued Form makes it a draft
     ''' again; Delete Form removes it.</summary>
-    <Fact(Skip:="Not finished: Add Form answers the draft question No (script); issue/recall/delete not yet reached")>
+    <Fact>
     Public Sub Job_AddOpenCloseIssueRecallDeleteForm()
         Dim strStore As String = NewStore()
         Using s As New StartBehindLicence(strStore)
-            Using d As New WindowDriver(Answer(Function(f) If(f.GetType().Name = "frmMessageBox", WindowDriver.Click(f, "OK"), f.Text.Contains("QUAVOVEX") AndAlso WindowDriver.Click(f, "No"))))
+            ' Every question answered Yes / OK, but the recall's offer to preview the form first.
+            Using d As New WindowDriver(Answer(Function(f) If(f.Text = "Preview Last Issued Form", WindowDriver.Click(f, "No"), WindowDriver.Click(f, "Yes") OrElse WindowDriver.Click(f, "OK"))))
                 Assert.True(s.RunStart(), String.Join("; ", d.Seen))
                 OpenDemoJob(s)
                 Dim add As ToolStripMenuItem = CType(Item(s, "mnuJobAddForm2"), ToolStripMenuItem)
-                Console.WriteLine("ADD " & String.Join(" / ", add.DropDownItems.Cast(Of ToolStripItem)().Select(Function(i) i.Text & If(i.Enabled, "", "(off)"))))
                 add.DropDownItems.Cast(Of ToolStripItem)().First(Function(i) i.Text.Contains("Instruction") AndAlso i.Available).PerformClick()
                 StartBehindLicence.Pump(400)
-                Console.WriteLine("FORMS " & String.Join(" / ", Forms(s)) & " SEEN " & String.Join("; ", d.Seen))
-                Assert.Equal(2, Stored(strStore, DEMO_ID).GetContract.GetDraftForms.GetArchitectsInstructionCount)
+                Dim c As CaltaDor.ContractType = Stored(strStore, DEMO_ID).GetContract
+                Assert.Equal(2, c.GetDraftForms.GetArchitectsInstructionCount)
+                Dim strRef As String = c.GetDraftForms.GetArchitectsInstructionAt(1).GetForm.GetFormRef.ToString
+                ' The new draft picked in the forms list (as a click picks it) before each command.
+                Dim uaj As CAFgenNavigator.ucActiveJob = CType(s.Field("UcActiveJob1"), CAFgenNavigator.ucActiveJob)
+                uaj.SelectForm(strRef)
                 Click(s, "mnuJobOpenForm2")
                 Assert.NotNull(s.Field("m_frmEditorTab"))
                 Click(s, "mnuJobCloseForm2")
                 Assert.Null(s.Field("m_frmEditorTab"))
+                uaj.SelectForm(strRef)
                 Click(s, "tsbissue")
-                Console.WriteLine("FORMS2 " & String.Join(" / ", Forms(s)) & " SEEN " & String.Join("; ", d.Seen))
-                Assert.Equal(2, Stored(strStore, DEMO_ID).GetContract.GetIssuedForms.GetArchitectsInstructionCount)
+                c = Stored(strStore, DEMO_ID).GetContract
+                Assert.Equal(1, c.GetDraftForms.GetArchitectsInstructionCount)
+                Assert.Equal(2, c.GetIssuedForms.GetArchitectsInstructionCount)
+                Dim ai As CaltaDor.ArchitectsInstructionType = c.GetIssuedForms.GetArchitectsInstructionAt(1)
+                Assert.Equal(strRef, ai.GetForm.GetFormRef.ToString)
+                Assert.Equal(3L, ai.GetSeqNumber.Value)
+                Assert.True(ai.GetIsIssued.Value)
                 Click(s, "mnuJobRecallLastIssuedForm2")
-                Console.WriteLine("FORMS3 " & String.Join(" / ", Forms(s)) & " SEEN " & String.Join("; ", d.Seen))
-                Assert.Equal(1, Stored(strStore, DEMO_ID).GetContract.GetIssuedForms.GetArchitectsInstructionCount)
+                c = Stored(strStore, DEMO_ID).GetContract
+                Assert.Equal(1, c.GetIssuedForms.GetArchitectsInstructionCount)
+                Assert.Equal(strRef, c.GetDraftForms.GetArchitectsInstructionAt(1).GetForm.GetFormRef.ToString)
                 Click(s, "mnuJobDeleteForm2")
-                Console.WriteLine("FORMS4 " & String.Join(" / ", Forms(s)) & " SEEN " & String.Join("; ", d.Seen))
+                c = Stored(strStore, DEMO_ID).GetContract
+                Assert.Equal(1, c.GetDraftForms.GetArchitectsInstructionCount)
+                Assert.NotEqual(strRef, c.GetDraftForms.GetArchitectsInstructionAt(0).GetForm.GetFormRef.ToString)
             End Using
         End Using
     End Sub
