@@ -1162,6 +1162,18 @@ Public Class ucActiveJob
         RaiseEvent RecallLastIssuedFormEvent()
     End Sub
 
+    Private Sub TB_ActiveJobTools1_EditClicked() Handles TB_ActiveJobTools1.EditClicked
+        mnuEdit_Click(Nothing, Nothing)
+    End Sub
+
+    Private Sub TB_ActiveJobTools1_DeleteClicked() Handles TB_ActiveJobTools1.DeleteClicked
+        mnuDelete_Click(Nothing, Nothing)
+    End Sub
+
+    Private Sub TB_ActiveJobTools1_PrintPreviewClicked() Handles TB_ActiveJobTools1.PrintPreviewClicked
+        mnuPrintPreview_Click(Nothing, Nothing)
+    End Sub
+
     ''' <summary>
     ''' When there are no rows, the placeholder panel fills the area over the grid. Otherwise it is
     ''' hidden.

@@ -82,7 +82,7 @@ Public Class ToolbarTests
         End Using
     End Sub
 
-    ''' <summary>A form dragged from the add-form list (ucCAF) and dropped on the active job (ucActiveJob) is added to the job as a draft.</summary>
+    ''' <summary>A form dragged from the add-form list (ucCAF) and dropped on the active job (ucActiveJob) is added to the job as a draft; the forms list's toolbar opens and deletes it.</summary>
     <Fact>
     Public Sub FormDraggedIntoActiveJob_IsAddedAsDraft()
         Dim strStore As String = JobStore()
@@ -109,6 +109,22 @@ Public Class ToolbarTests
                 Dim drafts As FormLibType = ps.GetProject(strID).GetContract.GetDraftForms
                 Assert.Equal(1, drafts.GetInterimCertificateCount)
                 Assert.Equal(w.FormCode, drafts.GetInterimCertificate.GetForm.GetFormCode.ToString)
+                ps.Disconnect()
+            End Using
+            ' The forms list's own toolbar: Edit opens the selected draft, Delete removes it (the question answered Yes).
+            Dim forms As Object = s.Field("UcActiveJob1")
+            Dim tools As Object = forms.GetType().GetProperty("TB_ActiveJobTools1", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(forms)
+            Using d As New WindowDriver(Function(f) TypeOf f Is CAFgenEditor.frmEditorTab OrElse WindowDriver.Click(f, "Yes") OrElse WindowDriver.Click(f, "OK"))
+                CType(s.Field("mnuJobCloseForm2"), ToolStripItem).PerformClick()
+                Assert.Null(Editor(s))
+                For Each b As String In {"m_btnEditButton_Pressed", "m_btnDeleteButton_Pressed"}
+                    tools.GetType().GetMethod(b, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(tools, {Nothing})
+                    StartBehindLicence.Pump(500)
+                    If b.Contains("Edit") Then Assert.NotNull(Editor(s))
+                Next
+            End Using
+            Using ps As ProjectStore = ToolsHelpTests.Store(strStore)
+                Assert.Equal(0, ps.GetProject(strID).GetContract.GetDraftForms.GetInterimCertificateCount)
                 ps.Disconnect()
             End Using
         End Using
