@@ -74,26 +74,20 @@ Public Class MainMenuTests
     Public Sub File_NewJob_CloseJob_NewJobInProgress()
         Dim strStore As String = NewStore()
         Using s As New StartBehindLicence(strStore)
-            Using d As New WindowDriver(Answer(Function(f)
-                                                          Console.WriteLine("DLG " & f.GetType().Name & ": " & CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f)) & " btn " & String.Join(",", f.Controls.Cast(Of Control)().Select(Function(c) c.GetType().Name & ":" & c.Text & ":" & c.Visible & c.Enabled)))
-                                                          Return WindowDriver.Click(f, "No")
-                                                      End Function))
+            Using d As New WindowDriver(Answer(Function(f) WindowDriver.Click(f, "No")))
                 Assert.True(s.RunStart(), String.Join("; ", d.Seen))
                 Click(s, "mnuFileNewJob2")
                 Dim strID As String = CStr(s.Field("m_strSelectedJobID"))
-                Console.WriteLine("NEWJOB " & strID & " editor " & (s.Field("m_frmEditorTab") IsNot Nothing) & " seen " & String.Join("; ", d.Seen))
                 Assert.NotNull(s.Field("m_frmEditorTab"))
                 Assert.False(Stored(strStore, strID).GetContract.GetIsJobInProgress.Value)
                 Click(s, "mnuFileCloseJob2")
                 Assert.Null(s.Field("m_frmEditorTab"))
-                Console.WriteLine("CLOSE SEEN " & String.Join("; ", d.Seen))
                 Assert.Null(Stored(strStore, strID))
                 Assert.Null(s.Field("m_objActiveProject"))
                 Click(s, "mnuFileJobInProgress2")
                 Dim strID2 As String = CStr(s.Field("m_strSelectedJobID"))
                 Assert.NotEqual(strID, strID2)
                 Assert.True(Stored(strStore, strID2).GetContract.GetIsJobInProgress.Value)
-                Console.WriteLine("SEEN1 " & String.Join("; ", d.Seen) & " jobs " & String.Join(",", s.JobList()))
             End Using
         End Using
     End Sub
@@ -106,10 +100,8 @@ Public Class MainMenuTests
             Using d As New WindowDriver(Answer(Function(f) If(f.GetType().Name = "frmMessageBox", WindowDriver.Click(f, "OK"), False)))
                 Assert.True(s.RunStart(), String.Join("; ", d.Seen))
                 OpenDemoJob(s)
-                Console.WriteLine("FORMS " & String.Join(" / ", Forms(s)))
                 Assert.Equal(2, Forms(s).Count)
                 Click(s, "mnuFileDeleteJob2")
-                Console.WriteLine("SEEN2 " & String.Join("; ", d.Seen))
                 Assert.DoesNotContain("DEMO-001", s.JobList())
                 Assert.Null(Stored(strStore, DEMO_ID))
             End Using
@@ -178,7 +170,6 @@ Public Class MainMenuTests
                 Using k = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(REGLOC_PATHS)
                     Assert.Equal(strStore, CStr(k.GetValue("Datasource")))
                 End Using
-                Console.WriteLine("SEEN4 " & String.Join("; ", d.Seen))
             End Using
         End Using
     End Sub
@@ -192,10 +183,8 @@ Public Class MainMenuTests
                 Dim nav As ToolStripMenuItem = CType(Item(s, "mnuViewNavigator2"), ToolStripMenuItem)
                 Dim pnlGuidance As Control = CType(s.Field("pnlGuidanceView"), Control)
                 Dim w As Integer = pnlGuidance.Width
-                Console.WriteLine("NAV " & nav.Checked & " guid w " & w)
                 Click(s, "mnuViewGuidanceNBSGuidance2")
                 StartBehindLicence.Pump(1500)
-                Console.WriteLine("guid w after " & pnlGuidance.Width)
                 Assert.NotEqual(w, pnlGuidance.Width)
                 Click(s, "mnuViewGuidanceNBSGuidance2")
                 StartBehindLicence.Pump(1500)
@@ -203,7 +192,6 @@ Public Class MainMenuTests
                 Dim bNav As Boolean = nav.Checked
                 Click(s, "mnuViewNavigator2")
                 StartBehindLicence.Pump(1500)
-                Console.WriteLine("NAV after " & nav.Checked)
                 Assert.NotEqual(bNav, nav.Checked)
                 Click(s, "mnuViewNavigator2")
                 StartBehindLicence.Pump(1500)
