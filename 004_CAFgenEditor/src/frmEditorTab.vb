@@ -218,7 +218,7 @@ Partial Public Class frmEditorTab
             Return New frmEditorRevisionToCompletion(f, ft, c, cp, ps)
         ElseIf n.StartsWith("NonCompletion") Then
             If isMW AndAlso is16 Then Return New frmEditorNonCompletionMW16(f, ft, c, cp, ps)
-            If isMW Then Return New frmEditorNonCompletionMW(f, ft, c, cp, ps)
+            If isMW OrElse Not is16 Then Return New frmEditorNonCompletionMW(f, ft, c, cp, ps)
             Return New frmEditorRevisionToCompletion16(f, ft, c, cp, ps)
         ElseIf n.StartsWith("FailToProof") Then
             Return New frmEditorFailureToProvideProof(f, ft, c, ps, cp)
