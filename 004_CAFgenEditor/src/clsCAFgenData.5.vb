@@ -103,7 +103,7 @@ Partial Public Class clsCAFgenData
     End Function
 
     Public Function GetClient() As String
-        Return EmployerName
+        Return IssuerName(False)
     End Function
 
     Public ReadOnly Property ContactPerson() As String

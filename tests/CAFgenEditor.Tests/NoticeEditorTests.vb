@@ -251,20 +251,7 @@ Public Class NoticeEditorTests
     <Fact>
     Public Sub FailureToProvideProof_RefusesNoChoice_SavesBalanceOfChosenCertificate()
         Using t As New TestStore()
-            Dim id As String = NSCJob(t)
-            ' Interim certificate 1 and its statement of retention, issued, owing the sub-contractor 4,000.
-            Dim p As ProjectType = t.Store.CheckOutProject(id, GetCurrentUser(), GetMachineID)
-            Dim issued As New FormLibType()
-            issued.AddInterimCertificate(IssuedNo1(New InterimCertificateType(), STR_FORMCODE_INTERIM_CERTIFICATE_JCT98))
-            Dim sr As StatementOfRetentionType = IssuedNo1(New StatementOfRetentionType(), STR_FORMCODE_STATEMENT_OF_RETENTION_JCT98)
-            Dim r As New RetentionType(), bal As New MonetaryValueType()
-            bal.AddAmount(New SchemaDecimal(4000D))
-            r.AddContractID(New SchemaString("NSC001")) : r.AddBalDue(bal)
-            sr.AddRetention(r)
-            issued.AddStatementOfRetention(sr)
-            p.GetContract.AddIssuedForms(issued)
-            t.Store.CheckInProject(p, False, False, Nothing)
-
+            Dim id As String = ProofJob(t)
             Using h As New EditorHost(t, id, Function(pr) AddForm(t, pr, STR_FORMCODE_CERTIFICATE_OF_FAILURE_TO_PROVIDE_PROOF_OF_DISCHARGE_OF_PAYMENT_TO_NSC_JCT98))
                 Dim ed As CAFgenEditor.frmEditorFailureToProvideProof = h.Editor(Of CAFgenEditor.frmEditorFailureToProvideProof)()
                 h.ClickSave()
@@ -283,6 +270,24 @@ Public Class NoticeEditorTests
             End Using
         End Using
     End Sub
+
+    ''' <summary>The sub-contractor job with interim certificate 1 and its statement of retention issued.</summary>
+    Friend Shared Function ProofJob(ByVal t As TestStore) As String
+        Dim id As String = NSCJob(t)
+        ' Interim certificate 1 and its statement of retention, issued, owing the sub-contractor 4,000.
+        Dim p As ProjectType = t.Store.CheckOutProject(id, GetCurrentUser(), GetMachineID)
+        Dim issued As New FormLibType()
+        issued.AddInterimCertificate(IssuedNo1(New InterimCertificateType(), STR_FORMCODE_INTERIM_CERTIFICATE_JCT98))
+        Dim sr As StatementOfRetentionType = IssuedNo1(New StatementOfRetentionType(), STR_FORMCODE_STATEMENT_OF_RETENTION_JCT98)
+        Dim r As New RetentionType(), bal As New MonetaryValueType()
+        bal.AddAmount(New SchemaDecimal(4000D))
+        r.AddContractID(New SchemaString("NSC001")) : r.AddBalDue(bal)
+        sr.AddRetention(r)
+        issued.AddStatementOfRetention(sr)
+        p.GetContract.AddIssuedForms(issued)
+        t.Store.CheckInProject(p, False, False, Nothing)
+        Return id
+    End Function
 
     ''' <summary>A form numbered 1 and issued on 5 June 2024, as the store keeps issued forms.</summary>
     Private Shared Function IssuedNo1(ByVal f As Object, ByVal strCode As String) As Object
@@ -351,7 +356,7 @@ Public Class NoticeEditorTests
     End Sub
 
     ''' <summary>A picker button clicked and the entry beginning with strItem chosen from the list it opens.</summary>
-    Private Shared Sub Pick(ByVal ed As Control, ByVal b As SynoNia.CAFgen_Button, ByVal strItem As String)
+    Friend Shared Sub Pick(ByVal ed As Control, ByVal b As SynoNia.CAFgen_Button, ByVal strItem As String)
         ClickButton(b)
         Dim lv As ListView = EditorHost.Ctl(Of ListView)(EditorHost.All(ed).OfType(Of CAFgenEditor.ucPickerList)().First(Function(x) x.Visible), "lvList")
         lv.Items.Cast(Of ListViewItem)().First(Function(i) i.Text.StartsWith(strItem)).Selected = True

@@ -237,4 +237,83 @@ Public Class ReportTests
         End Using
     End Sub
 
+    ''' <summary>A form added to the job, filled in its editor (fill gets the host) and saved; the form and the job's contract, as RunReport takes them.</summary>
+    Private Shared Function Made(ByVal t As TestStore, ByVal id As String, ByVal strCode As String, ByVal strKind As String, ByVal fill As Action(Of EditorHost), Optional ByRef c As ContractType = Nothing) As Object
+        Using h As EditorHost = PaymentEditorTests.Editor(t, id, strCode)
+            fill(h)
+            h.ClickSave()
+            Assert.Equal(1, h.Saves)
+            c = h.Project.GetContract
+            Return CallByName(c.GetDraftForms, "Get" & strKind & "At", CallType.Method, 0)
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub CompletionNoticesJCT98AndMW05_DatesAndReasonsPrinted()
+        Using t As New TestStore()
+            Dim id As String = NoticeEditorTests.NewJob(t, STR_CONTRACTFORM_JCT98), c As ContractType = Nothing, f As Object
+            f = Made(t, id, STR_FORMCODE_NOTIFICATION_OF_REVISION_OF_COMPLETION_DATE_JCT98, "RevisionToCompletionDate",
+                     Sub(h)
+                         NoticeEditorTests.PickDate(h.Ctl(Of DateTimePicker)("cbNewDate"), New Date(2025, 1, 31))
+                         h.Ctl(Of System.Windows.Forms.CheckBox)("chkComplied").Checked = True
+                         h.Ctl(Of Control)("rtfRelevantEvents").Text = "Exceptionally adverse weather"
+                     End Sub, c)
+            ' The issuer, not the employer, in the issued-by box; the relevant events entered.
+            AssertHas(Pdf(New ActiveReportCompletion(FormTypeOf(f), f, c, t.Store)), "Test Practice", "Client Ltd", "Builder Ltd", "Hall", LongDate(New Date(2025, 1, 31)), "Exceptionally adverse weather")
+            f = Made(t, id, STR_FORMCODE_CERTIFICATE_OF_NON_COMPLETION_JCT98, "CertificateOfNonCompletion", Sub(h) Return, c)
+            AssertHas(Pdf(New ActiveReportNonCompletion(FormTypeOf(f), f, c, t.Store)), "Test Practice", "Builder Ltd", LongDate(New Date(2024, 12, 20)))
+            f = Made(t, id, STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_JCT98, "CertificateOfPracticalCompletion",
+                     Sub(h) NoticeEditorTests.PickDate(h.Ctl(Of DateTimePicker)("dtpPracticalCompletionDate"), New Date(2024, 12, 18)), c)
+            AssertHas(Pdf(New ActiveReportPractical(FormTypeOf(f), f, c, t.Store)), "Test Practice", "Client Ltd", "Builder Ltd", "Hall", LongDate(New Date(2024, 12, 18)))
+            f = Made(t, id, STR_FORMCODE_CERTIFICATE_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_JCT98, "CertificateOfCompletionOfMakingGoodDefects",
+                     Sub(h) NoticeEditorTests.PickDate(h.Ctl(Of DateTimePicker)("txtFldCompletionDate"), New Date(2025, 6, 30)), c)
+            AssertHas(Pdf(New ActiveReportDefect(FormTypeOf(f), f, c, t.Store)), "Hall", "Builder Ltd", LongDate(New Date(2025, 6, 30)))
+
+            id = NoticeEditorTests.NewJob(t, STR_CONTRACTFORM_MW05)
+            f = Made(t, id, STR_FORMCODE_NOTIFICATION_OF_AN_EXTENSION_OF_TIME_MW05, "RevisionToCompletionDate",
+                     Sub(h)
+                         NoticeEditorTests.PickDate(h.Ctl(Of DateTimePicker)("txtfldExpiryDate"), New Date(2025, 1, 31))
+                         h.Ctl(Of Control)("rtfReason").Text = "Exceptionally adverse weather"
+                     End Sub, c)
+            AssertHas(Pdf(New ActiveReportExtensionMW(FormTypeOf(f), f, c, t.Store)), "Hall", "Client Ltd", "Builder Ltd", LongDate(New Date(2025, 1, 31)), "Exceptionally adverse weather")
+            f = Made(t, id, STR_FORMCODE_CERTIFICATE_OF_NON_COMPLETION_MW05, "CertificateOfNonCompletion", Sub(h) Return, c)
+            AssertHas(Pdf(New ActiveReportNonCompletionMW(FormTypeOf(f), f, c, t.Store)), "Hall", LongDate(New Date(2024, 12, 20)))
+            f = Made(t, id, STR_FORMCODE_CERTIFICATE_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_MW05, "CertificateOfCompletionOfMakingGoodDefects",
+                     Sub(h) NoticeEditorTests.PickDate(h.Ctl(Of DateTimePicker)("dpMakingGoodDate"), New Date(2025, 6, 30)), c)
+            AssertHas(Pdf(New ActiveReportDefectMW(FormTypeOf(f), f, c, t.Store)), "Hall", LongDate(New Date(2025, 6, 30)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NSCNoticesAndReimbursementJCT98_PartiesAndAmountsPrinted()
+        Using t As New TestStore()
+            Dim id As String = NoticeEditorTests.ProofJob(t), c As ContractType = Nothing, f As Object
+            f = Made(t, id, STR_FORMCODE_CERTIFICATE_OF_FAILURE_TO_COMPLETE_NSC_WORKS_JCT98, "FailureToCompleteNSCWorks",
+                     Sub(h)
+                         Dim ed As frmEditorFailToComplete = h.Editor(Of frmEditorFailToComplete)()
+                         NoticeEditorTests.Pick(ed, EditorHost.Ctl(Of SynoNia.CAFgen_Button)(ed, "lblFldNSC"), "NSC001")
+                         EditorHost.Ctl(Of RadioButton)(ed, "rdbPartOfWorks").Checked = True
+                         EditorHost.Ctl(Of Control)(ed, "rtfWorksPart").Text = "North elevation glazing"
+                     End Sub, c)
+            AssertHas(Pdf(New ActiveReportFailComplete(FormTypeOf(f), f, c, t.Store)), "Test Practice", "Client Ltd", "Builder Ltd", "Glazing Ltd", "North elevation glazing")
+            f = Made(t, id, STR_FORMCODE_CERTIFICATE_OF_FAILURE_TO_PROVIDE_PROOF_OF_DISCHARGE_OF_PAYMENT_TO_NSC_JCT98, "FailureToProvideProofOfPaymentToNSC",
+                     Sub(h)
+                         Dim ed As frmEditorFailureToProvideProof = h.Editor(Of frmEditorFailureToProvideProof)()
+                         NoticeEditorTests.Pick(ed, EditorHost.Ctl(Of SynoNia.CAFgen_Button)(ed, "txtFldCertificateNo"), "1")
+                         NoticeEditorTests.Pick(ed, EditorHost.Ctl(Of SynoNia.CAFgen_Button)(ed, "lblFldNSC"), "NSC001")
+                     End Sub, c)
+            ' The sub-contractor's balance on interim certificate 1 (issued 5 June 2024).
+            AssertHas(Pdf(New ActiveReportProof(FormTypeOf(f), f, c, t.Store)), "Hall", "Builder Ltd", "Glazing Ltd", LongDate(New Date(2024, 6, 5)), "4,000.00")
+
+            ' With an advance payment: the certificate, then the statement of reimbursement.
+            id = PaymentEditorTests.NewJob(t, STR_CONTRACTFORM_JCT98, 10000D)
+            Made(t, id, STR_FORMCODE_INTERIM_CERTIFICATE_JCT98, "InterimCertificate", Sub(h) Return)
+            f = Made(t, id, STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_JCT98, "StatementOfReimbursement",
+                     Sub(h) PaymentEditorTests.Type(EditorHost.Ctl(Of System.Windows.Forms.TextBox)(h.Ctl(Of SynoNia.ReimbursementItem)("ucReimburseMain"), "txtThisReimburse"), "2500"), c)
+            Dim text As String = Pdf(New ActiveReportReimburse(FormTypeOf(f), f, c, t.Store))
+            ' The row and the totals: advance 10,000, this and cumulative reimbursement 2,500.
+            AssertHas(text, "Library", "Main Contractor", "10,000.00 0.00 2,500.00 2,500.00 10,000.00 0.00 2,500.00 2,500.00")
+        End Using
+    End Sub
+
 End Class
