@@ -95,11 +95,9 @@ Partial Public Class clsCAFgenData
         End Get
     End Property
 
+    ''' <summary>The issued-by box of the MW16 interim certificate (its one caller): the issuer, as GetClient.</summary>
     Public Function ClientName(Optional ByVal blnWithContact As Boolean = False) As String
-        Dim s As String = EmployerName
-        Dim strContact As String = GetText(Party(AddressType.Employer), "ContactName")
-        If blnWithContact AndAlso strContact <> "" Then s = strContact & ", " & s
-        Return s
+        Return IssuerName(blnWithContact)
     End Function
 
     Public Function GetClient() As String
