@@ -316,4 +316,57 @@ Public Class ReportTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub CompletionNoticesIC05AndIC16_DatesAndReasonsPrinted()
+        Using t As New TestStore()
+            Dim id As String = NoticeEditorTests.NewJob(t, STR_CONTRACTFORM_IC05), c As ContractType = Nothing, f As Object
+            f = Made(t, id, STR_FORMCODE_NOTIFICATION_OF_AN_EXTENSION_OF_TIME_IC05, "RevisionToCompletionDate",
+                     Sub(h)
+                         NoticeEditorTests.PickDate(h.Ctl(Of DateTimePicker)("txtfldExpiryDate"), New Date(2025, 1, 31))
+                         h.Ctl(Of Control)("rtfReason").Text = "Exceptionally adverse weather"
+                     End Sub, c)
+            AssertHas(Pdf(New ActiveReportExtensionIFC(FormTypeOf(f), f, c, t.Store)), "Test Practice", "Client Ltd", "Builder Ltd", "Hall", LongDate(New Date(2025, 1, 31)), "Exceptionally adverse weather")
+            f = Made(t, id, STR_FORMCODE_CERTIFICATE_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_IC05, "CertificateOfCompletionOfMakingGoodDefects",
+                     Sub(h) NoticeEditorTests.PickDate(h.Ctl(Of DateTimePicker)("txtFldCompletionDate"), New Date(2025, 6, 30)), c)
+            AssertHas(Pdf(New ActiveReportDefectIFC(FormTypeOf(f), f, c, t.Store)), "Test Practice", "Client Ltd", "Builder Ltd", "Hall", LongDate(New Date(2025, 6, 30)))
+
+            id = NoticeEditorTests.NewJob(t, STR_CONTRACTFORM_IC16)
+            f = Made(t, id, STR_FORMCODE_ADJUSTMENT_TO_COMPLETION_DATE_IC16, "RevisionToCompletionDate",
+                     Sub(h) NoticeEditorTests.PickDate(h.Ctl(Of DateTimePicker)("txtfldExpiryDate"), New Date(2025, 1, 31)), c)
+            AssertHas(Pdf(New ActiveReportCompletion16(FormTypeOf(f), f, c, t.Store)), "Test Practice", "Client Ltd", "Builder Ltd", "Hall", LongDate(New Date(2024, 12, 20)), LongDate(New Date(2025, 1, 31)))
+            f = Made(t, id, STR_FORMCODE_CERTIFICATE_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_IC16, "CertificateOfCompletionOfMakingGoodDefects",
+                     Sub(h) NoticeEditorTests.PickDate(h.Ctl(Of DateTimePicker)("txtFldCompletionDate"), New Date(2025, 6, 30)), c)
+            AssertHas(Pdf(New ActiveReportDefect16(FormTypeOf(f), f, c, t.Store)), "Test Practice", "Client Ltd", "Builder Ltd", "Hall", LongDate(New Date(2025, 6, 30)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PaymentsIC05AndMW_AmountsDuePrinted()
+        Using t As New TestStore()
+            Dim id As String = PaymentEditorTests.NewJob(t, STR_CONTRACTFORM_IC05, 10000D), c As ContractType = Nothing, f As Object
+            f = Made(t, id, STR_FORMCODE_INTERIM_CERTIFICATE_IC05, "InterimCertificate",
+                     Sub(h) PaymentEditorTests.Type(h.Ctl(Of System.Windows.Forms.TextBox)("txtFldGrossValuation"), "20000"), c)
+            ' 95% of 20,000 due, VAT at 20% on it.
+            AssertHas(Pdf(New ActiveReportInterimIFC(FormTypeOf(f), f, c, t.Store)), "Library", "Client Ltd", "Builder Ltd", "20,000.00", "19,000.00", "Nineteen Thousand Pounds Only", "3,800.00", "22,800.00")
+            f = Made(t, id, STR_FORMCODE_RECORD_OF_REIMBURSEMENT_IC05, "StatementOfReimbursement",
+                     Sub(h) PaymentEditorTests.Type(h.Ctl(Of System.Windows.Forms.TextBox)("txtAppReimbursement"), "2500"), c)
+            ' The row: advance 10,000, previous 0, this and cumulative 2,500, outstanding 7,500.
+            AssertHas(Pdf(New ActiveReportReimburseIFC(FormTypeOf(f), f, c, t.Store)), "Test Practice", "Library", "10,000.00 0.00 2,500.00 2,500.00 7,500.00")
+            f = Made(t, id, STR_FORMCODE_FINAL_CERTIFICATE_IC05, "FinalCertificate",
+                     Sub(h) PaymentEditorTests.Type(h.Ctl(Of System.Windows.Forms.TextBox)("txtFldContractSumAdjusted"), "98000"), c)
+            ' Previously certified: nothing issued, plus the advance payment 10,000; 88,000 due, VAT at 20% on it.
+            AssertHas(Pdf(New ActiveReportFinalIFC(FormTypeOf(f), f, c, t.Store)), "Test Practice", "Client Ltd", "Builder Ltd", "Library", "10,000.00", "98,000.00 88,000.00", "Eighty-Eight Thousand Pounds Only", "17,600.00 105,600.00")
+
+            id = PaymentEditorTests.NewJob(t, STR_CONTRACTFORM_MW05)
+            f = Made(t, id, STR_FORMCODE_FINAL_CERTIFICATE_MW05, "FinalCertificate",
+                     Sub(h) PaymentEditorTests.Type(h.Ctl(Of System.Windows.Forms.TextBox)("txtFldContractSumAdjusted"), "98000"), c)
+            AssertHas(Pdf(New ActiveReportFinalMW(FormTypeOf(f), f, c, t.Store)), "Test Practice", "Client Ltd", "Builder Ltd", "Library", "98,000.00 98,000.00", "Ninety-Eight Thousand Pounds Only", "19,600.00 117,600.00")
+            id = PaymentEditorTests.NewJob(t, STR_CONTRACTFORM_MW16)
+            f = Made(t, id, STR_FORMCODE_CERTIFICATE_FOR_PROGRESS_PAYMENT_MW16, "InterimCertificate",
+                     Sub(h) PaymentEditorTests.Type(h.Ctl(Of System.Windows.Forms.TextBox)("txtFldGrossValuation"), "20000"), c)
+            ' Issued by the practice, not the employer; 95% of 20,000 due.
+            AssertHas(Pdf(New ActiveReportInterimMW16(FormTypeOf(f), f, c, t.Store)), "Test Practice Client Ltd Builder Ltd", "Library", "20,000.00 19,000.00 95", "Nineteen Thousand Pounds Only")
+        End Using
+    End Sub
+
 End Class
