@@ -179,11 +179,10 @@ Partial Public Class clsCAFgenData
         End Get
     End Property
 
-    ''' <summary>The serial number printed on a payment form, else the form reference.</summary>
+    ''' <summary>The serial number printed on a payment form (given at issue; empty on a draft).</summary>
     Public ReadOnly Property SerialNo() As String
         Get
             Dim s As String = GetText(GetNode(m_objForm, "Payment"), "SerialNumber")
-            If s = "" Then s = GetText(GetNode(m_objForm, "Form"), "FormRef")
             Return s
         End Get
     End Property

@@ -7,8 +7,8 @@ Imports CAFProjectStore
 <Collection("frmMain")>
 Public Class ToolbarTests
 
-    ''' <summary>A store with one MW 16 job ("REF-Hall") holding the details frmMain asks for before forms are added.</summary>
-    Private Shared Function JobStore() As String
+    ''' <summary>A store with one job ("REF-Hall", MW 16 unless said) holding the details frmMain asks for before forms are added.</summary>
+    Friend Shared Function JobStore(Optional ByVal strContractForm As String = STR_CONTRACTFORM_MW16, Optional ByVal strRev As String = "2016", Optional ByVal decAdvancePayment As Decimal = 0D) As String
         Dim strStore As String = ToolsHelpTests.NewStore("Issuer Ltd")
         Using ps As ProjectStore = ToolsHelpTests.Store(strStore)
             ps.GetProjects(ProjectStore.JobType.Normal)
@@ -19,9 +19,9 @@ Public Class ToolbarTests
             c.AddIsJobInProgress(New SchemaBoolean(False)) : c.AddIsDemoJob(New SchemaBoolean(False))
             c.AddIsConvertedJob(New SchemaBoolean(False)) : c.AddIsArchivedJob(New SchemaBoolean(False))
             c.AddJobTeam(New JobTeamType())
-            c.AddContractRevision(New SchemaString("2016"))
+            c.AddContractRevision(New SchemaString(strRev))
             c.AddLastEdited(New SchemaDateTime(Now.ToLongTimeString))
-            c.AddContractForm(ps.ContractForm(STR_CONTRACTFORM_MW16))
+            c.AddContractForm(ps.ContractForm(strContractForm))
             For Each x In {({"Client Ltd", STR_ROLENAME_EMPLOYER}), ({"Builder Ltd", STR_ROLENAME_CONTRACTOR})}
                 Dim co As New ContactType()
                 co.AddGlobalID(New SchemaString(Guid.NewGuid.ToString))
@@ -32,6 +32,11 @@ Public Class ToolbarTests
             Dim sum As New MonetaryValueType()
             sum.AddAmount(New SchemaDecimal(100000D))
             cc.AddContractSum(sum)
+            If decAdvancePayment > 0 Then
+                Dim ap As New MonetaryValueType()
+                ap.AddAmount(New SchemaDecimal(decAdvancePayment))
+                cc.AddMainContractorAdvancePayment(ap)
+            End If
             cc.AddFullRetentionPercentage(New FullRetentionPercentageType("5"))
             cc.AddHalfRetention(New HalfRetentionType("2.5"))
             ' The job editor always writes Dated (empty when blank) and the job's output folder.
@@ -54,7 +59,7 @@ Public Class ToolbarTests
     End Function
 
     ''' <summary>Selects the job's row in the job list, as a click on it does.</summary>
-    Private Shared Function SelectJob(ByVal s As StartBehindLicence, ByVal strRef As String) As Control
+    Friend Shared Function SelectJob(ByVal s As StartBehindLicence, ByVal strRef As String) As Control
         Dim je As Control = WindowDriver.Ctl(Of Control)(s.Main, "UcJobExplorer1")
         Dim dgv As DataGridView = WindowDriver.Ctl(Of DataGridView)(je, "dgv")
         ' A click on the row selects it (SelectNextJob), and the job list tells frmMain (SelectJob).
