@@ -37,8 +37,8 @@ Public Class TestStore
         Return c
     End Function
 
-    ''' <summary>A new job as frmMain's New Job builds it, stored through CreateNewJob.</summary>
-    Public Function NewJob(ByVal worksName As String) As CaltaDor.ProjectType
+    ''' <summary>A new job as frmMain's New Job builds it (the store gives it an MW 16 contract form), stored through CreateNewJob.</summary>
+    Public Function NewJob(ByVal worksName As String, Optional ByVal demo As Boolean = False, Optional ByVal archived As Boolean = False) As CaltaDor.ProjectType
         Dim p As New CaltaDor.ProjectType()
         Dim contract As New CaltaDor.ContractType2()
         Dim works As New CaltaDor.ContactType()
@@ -46,9 +46,9 @@ Public Class TestStore
         contract.AddGUID(New SchemaString(Guid.NewGuid().ToString()))
         contract.AddReference(New SchemaString("REF-" & worksName))
         contract.AddIsJobInProgress(New SchemaBoolean(False))
-        contract.AddIsDemoJob(New SchemaBoolean(False))
+        contract.AddIsDemoJob(New SchemaBoolean(demo))
         contract.AddIsConvertedJob(New SchemaBoolean(False))
-        contract.AddIsArchivedJob(New SchemaBoolean(False))
+        contract.AddIsArchivedJob(New SchemaBoolean(archived))
         contract.AddJobTeam(New CaltaDor.JobTeamType())
         contract.AddContractRevision(New SchemaString("2016"))
         contract.AddLastEdited(New SchemaDateTime(Now.ToLongTimeString))
@@ -62,7 +62,7 @@ Public Class TestStore
         Return p
     End Function
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
         Store.Disconnect()
         Store.Dispose()
         Try

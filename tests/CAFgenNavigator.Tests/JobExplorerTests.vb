@@ -37,8 +37,9 @@ Public Class JobExplorerTests
                 uc.JobType = kv.Key
                 uc.Clear()
                 uc.ProjectStore(False) = t.Store
-                Assert.Equal(1, uc.NumberOfProjects)
-                Assert.True(uc.SelectNextJob())
+                ' The demo view also lists the demo job a new store takes in.
+                Assert.Equal(If(kv.Key = ProjectStore.JobType.Demo, 2, 1), uc.NumberOfProjects)
+                Assert.True(uc.SelectNextJob(kv.Value))
                 Assert.Equal(kv.Value, selected.Last)
             Next
             Assert.Equal(3, selected.Count)
