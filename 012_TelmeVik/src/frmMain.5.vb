@@ -168,8 +168,8 @@ Partial Public Class frmMain
             ElseIf IsEditorOpen() AndAlso Not IsEditorJobDetails() Then
                 mnuJobCloseForm2.Text = "Close " & m_ActiveFormTitle
                 mnuJobCloseForm2.Enabled = True
-                ' Spell check applies to editors that have one (the instruction's and those with free text).
-                If m_frmEditorTab.IsSpellCheckNeeded Then
+                'ai spellcheck applies on architect's instruction editor only
+                If m_frmEditorTab.IsArchitectsInstruction Then
                     mnuToolsSpellCheck2.Enabled = True
                 Else
                     mnuToolsSpellCheck2.Enabled = False

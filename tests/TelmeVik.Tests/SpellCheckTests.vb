@@ -1,15 +1,15 @@
 Imports CAFgenConsts.modPublicValues
 
-''' <summary>Tools > Spell Check on an open form editor, behind the licence check; the spell checker's dialog answered as a user answers it.</summary>
+''' <summary>The toolbar's spell check on an open form editor, behind the licence check; the spell checker's dialog answered as a user answers it.</summary>
 <Collection("frmMain")>
 Public Class SpellCheckTests
 
     ''' <summary>An MW 05 job's practical completion certificate whose outstanding items hold a misspelt word,
-    ''' checked from Tools > Spell Check (and once from the toolbar): the dialog offers "except"; Cancel leaves
+    ''' checked from the toolbar's button (Tools > Spell Check is the instruction editor's only): the dialog offers "except"; Cancel leaves
     ''' the text as it was, changes made before it too; Ignore leaves the word; Change puts "except" in the
     ''' text, which the editor's Save stores with the form.</summary>
     <Fact>
-    Public Sub ToolsSpellCheck_PracticalCompletion_ChangeIgnoreCancel()
+    Public Sub SpellCheck_PracticalCompletion_ChangeIgnoreCancel()
         Dim strStore As String = ToolbarTests.JobStore(STR_CONTRACTFORM_MW05, "2009")
         Using s As StartBehindLicence = ToolsHelpTests.Started(strStore)
             Dim answers As New Queue(Of String), asked As New List(Of String)
@@ -33,24 +33,22 @@ Public Class SpellCheckTests
                 rtf.Text = "Snagging excpet the roof."
 
                 answers.Enqueue("Cancel")
-                ToolsHelpTests.ClickMenu(s, "mnuToolsSpellCheck2")
+                SpellCheck(s)
                 Assert.Equal("Snagging excpet the roof.", rtf.Text)
                 Assert.Equal({"Not in dictionary: excpet: except,expect"}, asked)
 
                 answers.Enqueue("Ignore")
-                ' The toolbar's button checks the editor open on the selected form.
-                CType(s.Field("tsbSpellCheck"), ToolStripItem).PerformClick()
-                StartBehindLicence.Pump(300)
+                SpellCheck(s)
                 Assert.Equal(2, asked.Count)
                 Assert.Equal("Snagging excpet the roof.", rtf.Text)
 
                 rtf.Text = "Snagging excpet the roof, Excpet the gutters."
                 answers.Enqueue("Change") : answers.Enqueue("Cancel")
-                ToolsHelpTests.ClickMenu(s, "mnuToolsSpellCheck2")
+                SpellCheck(s)
                 Assert.Equal("Snagging excpet the roof, Excpet the gutters.", rtf.Text)
 
                 answers.Enqueue("Change") : answers.Enqueue("Ignore")
-                ToolsHelpTests.ClickMenu(s, "mnuToolsSpellCheck2")
+                SpellCheck(s)
                 Assert.Equal("Snagging except the roof, Excpet the gutters.", rtf.Text)
                 Assert.Empty(answers)
                 ed.Controls.OfType(Of ToolStrip).First().Items.Cast(Of ToolStripItem).First(Function(i) i.Text = "Save").PerformClick()
@@ -61,6 +59,12 @@ Public Class SpellCheckTests
                 End Using
             End Using
         End Using
+    End Sub
+
+    ''' <summary>The toolbar's button checks the editor open on the selected form.</summary>
+    Private Shared Sub SpellCheck(ByVal s As StartBehindLicence)
+        CType(s.Field("tsbSpellCheck"), ToolStripItem).PerformClick()
+        StartBehindLicence.Pump(300)
     End Sub
 
 End Class
