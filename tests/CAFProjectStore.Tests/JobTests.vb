@@ -62,11 +62,22 @@ Public Class JobTests
             Assert.Equal(1, forms.Rows.Count)
             Assert.Equal("Draft", CStr(forms.Rows(0)("FormStatus")))
             Assert.Equal(formRef, CStr(forms.Rows(0)("FormRef")))
+            Assert.Equal(formRef, t.Store.GetArchitectsFormsInProject(p).Projects_and_Forms.Rows.Cast(Of DataRow).Single()("FormRef").ToString)
 
             t.Store.DeleteForm(formRef, id)
             Assert.Equal(0, t.Store.GetFormsInProject(id).Rows.Count)
             t.Store.DeleteJob(id)
             Assert.Equal(0, t.Store.GetProjects(ProjectStore.JobType.Normal).Count)
+        End Using
+    End Sub
+
+    ''' <summary>The cost tracking forms of the demo job (SBC 16): its issued and draft instructions, under the
+    ''' 2016 editions' title, each with its item.</summary>
+    <Fact>
+    Public Sub GetArchitectsFormsInProject_AllInstructionTitles()
+        Using t As New TestStore()
+            Dim ds As AICostTracking = t.Store.GetArchitectsFormsInProject(t.Store.GetProject("357e5287-a20f-4c54-9dd4-78132e065df2"))
+            Assert.Equal({"1 Entrance canopy", "2 Window ironmongery"}, ds.Projects_and_Forms.Rows.Cast(Of AICostTracking.Projects_and_FormsRow).OrderBy(Function(r) r.FormNo).Select(Function(r) r.FormNo & " " & r.GetChildRows("Projects_and_FormsItems").Single()("Title").ToString))
         End Using
     End Sub
 
