@@ -184,6 +184,12 @@ Partial Public Class frmEditorJobDetails
 #Region "Show Dialog For Creating JIP Form"
 
     ''' <summary>
+    ''' True while the job in progress dialog saves the job before it opens: a new job saved then
+    ''' keeps its editor (frmEditorTab.SaveJob), so the dialog's amounts are saved into it on OK.
+    ''' </summary>
+    Friend SavingForJobInProgress As Boolean
+
+    ''' <summary>
     ''' The job in progress form shares this screen's store, contract and palette. Its Dirty event
     ''' is forwarded to MakeDirty so changes made there mark this job as changed.
     ''' </summary>
@@ -227,7 +233,9 @@ Partial Public Class frmEditorJobDetails
 
                     ' The contract is saved before the dialog opens, so the job in progress form
                     ' is given a copy that already holds this screen's edits.
+                    SavingForJobInProgress = True
                     RaiseEvent SaveMe()
+                    SavingForJobInProgress = False
 
                     ' The contract is handed over again and the form repopulated because it was
                     ' built earlier in CreateJobInProgressForm. Without this it would still show

@@ -439,7 +439,7 @@ Partial Public Class frmEditorTab
         ElseIf blnDemo AndAlso Not m_blnWasDemo Then
             m_blnWasDemo = True
             RaiseEvent SwitchToDemoJobs(False, True)
-        ElseIf blnWasNew Then
+        ElseIf blnWasNew AndAlso Not m_frmJobDetails.SavingForJobInProgress Then
             RaiseEvent ShowAllJobs()
         End If
         Return True

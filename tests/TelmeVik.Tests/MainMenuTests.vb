@@ -92,6 +92,55 @@ Public Class MainMenuTests
         End Using
     End Sub
 
+    ''' <summary>File > New Job In Progress, the job filled in and "Job In Progress..." pressed (its question
+    ''' answered OK): the amounts entered in the dialog are in the job the store holds, and the job's editor stays open.</summary>
+    <Fact>
+    Public Sub File_NewJobInProgress_DialogAmountsSavedWithTheJob()
+        Dim strStore As String = NewStore()
+        Using ps As ProjectStore = ToolsHelpTests.Store(strStore)
+            ps.SetDefaultOutputDirectory(IO.Path.GetDirectoryName(strStore) & "/")
+            ps.UpdateCompany(StoreCompany("Client Ltd", STR_ROLENAME_EMPLOYER), False)
+            ps.UpdateCompany(StoreCompany("Builder Ltd", STR_ROLENAME_CONTRACTOR), False)
+            ps.Disconnect()
+        End Using
+        Using s As New StartBehindLicence(strStore)
+            Using d As New WindowDriver(Answer(Function(f)
+                                                   If f.GetType().Name = "frmJobInProgress" Then
+                                                       WindowDriver.Ctl(Of TextBox)(f, "txtAmountCertToDate").Text = "412500"
+                                                       WindowDriver.Ctl(Of TextBox)(f, "txtTotEstAdditions").Text = "18250.75"
+                                                       WindowDriver.Ctl(Of TextBox)(f, "txtTotEstOmmissions").Text = "6400"
+                                                   End If
+                                                   Return WindowDriver.Click(f, "OK")
+                                               End Function))
+                Assert.True(s.RunStart(), String.Join("; ", d.Seen))
+                Click(s, "mnuFileJobInProgress2")
+                Dim strID As String = CStr(s.Field("m_strSelectedJobID"))
+                Dim ed As Control = CType(s.Field("m_frmEditorTab"), Control)
+                WindowDriver.Ctl(Of TextBox)(ed, "txtJobRef").Text = "J-200"
+                WindowDriver.Ctl(Of TextBox)(ed, "txtWorksShortDesc").Text = "Sports hall"
+                For Each pick As String() In {({"cmdPickContractForm", "SBC"}), ({"cboContractRevision", "2016"}), ({"cmdPickEmployer", "Client Ltd"}), ({"cmdPickContractor", "Builder Ltd"})}
+                    Dim cbo As ComboBox = WindowDriver.Ctl(Of ComboBox)(ed, pick(0))
+                    cbo.SelectedIndex = Enumerable.Range(0, cbo.Items.Count).First(Function(i) cbo.GetItemText(cbo.Items(i)) = pick(1))
+                Next
+                WindowDriver.Ctl(Of TextBox)(ed, "txtContractSum").Text = "2000000"
+                WindowDriver.Ctl(Of Button)(ed, "cmdJobInProgress").PerformClick()
+                StartBehindLicence.Pump(400)
+                Assert.Contains("frmJobInProgress: Job in progress setup - 'Sports hall'", d.Seen)
+                Dim data As New CAFgenEditor.clsCAFgenData(Stored(strStore, strID).GetContract, Nothing, False)
+                Assert.Equal({412500D, 18250.75D, 6400D}, {data.GetPreviousCertifiedAmountJIP("Main"), data.GetTotalItemsForJIP("Addition"), data.GetTotalItemsForJIP("Omission")})
+                Assert.Same(ed, s.Field("m_frmEditorTab"))
+            End Using
+        End Using
+    End Sub
+
+    Private Shared Function StoreCompany(ByVal strName As String, ByVal strRole As String) As CaltaDor.ContactType
+        Dim c As New CaltaDor.ContactType
+        c.AddGlobalID(New Altova.Types.SchemaString(Guid.NewGuid.ToString))
+        c.AddCompanyName(New Altova.Types.SchemaString(strName))
+        c.AddCompanyRole(New CaltaDor.Role(strRole))
+        Return c
+    End Function
+
     ''' <summary>File > Open Job lists the job's forms; Delete Job (confirmed) removes it from the store.</summary>
     <Fact>
     Public Sub File_OpenJob_DeleteJob()
