@@ -294,6 +294,41 @@ Public Class MainMenuTests
         End Using
     End Sub
 
+    ''' <summary>Job > Edit Instruction Items Cost Tracking on the demo job: the dialog's forms are the job's two
+    ''' instructions with their items; costs entered on both items and OK: the draft's estimates are its item's
+    ''' addition and omission in the store, read back as its estimates.</summary>
+    <Fact>
+    Public Sub Job_CostTracking_InstructionsWithTheirItems_CostsSaved()
+        Dim strStore As String = NewStore()
+        Using s As New StartBehindLicence(strStore)
+            Dim forms As List(Of String) = Nothing
+            Using d As New WindowDriver(Answer(Function(f)
+                                                   If f.GetType().Name <> "frmAICostTracking" OrElse forms IsNot Nothing Then Return False
+                                                   ' Mono's WebBrowser has no HTML engine, so AI.htm never completes: Populate is run as its DocumentCompleted runs it.
+                                                   f.GetType().GetMethod("Populate", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, Nothing)
+                                                   Dim ds As AICostTracking = CType(f.GetType().GetField("m_dsCostTracking", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), AICostTracking)
+                                                   forms = ds.Projects_and_Forms.Rows.Cast(Of AICostTracking.Projects_and_FormsRow).OrderBy(Function(r) r.FormNo).Select(Function(r) r.FormNo & " " & r.FormStatus & ": " & String.Join(", ", r.GetChildRows("Projects_and_FormsItems").Select(Function(i) i("TitleHTML")))).ToList()
+                                                   For Each item As DataRow In ds.Items.Rows
+                                                       item("AddEstimated") = 950D
+                                                       item("OmitEstimated") = 150D
+                                                   Next
+                                                   Return WindowDriver.Click(f, "OK")
+                                               End Function))
+                Assert.True(s.RunStart(), String.Join("; ", d.Seen))
+                OpenDemoJob(s)
+                Click(s, "mnuJobCostTracking2")
+                Assert.Equal({"1 Issued: Entrance canopy", "2 Draft: Window ironmongery"}, forms)
+                ' The page the dialog navigates to ships beside the program, with the span it reads.
+                Assert.Contains("id=""spnTitle""", IO.File.ReadAllText(GlobalResourcesPath & "AI.htm"))
+            End Using
+        End Using
+        Using ps As ProjectStore = ToolsHelpTests.Store(strStore)
+            Dim items As AICostTracking.ItemsDataTable = ps.GetArchitectsFormsInProject(ps.GetProject(DEMO_ID)).Items
+            Assert.Equal({"Entrance canopy 1200 0", "Window ironmongery 950 150"}, items.Rows.Cast(Of DataRow).Select(Function(r) r("Title") & " " & CInt(r("AddEstimated")) & " " & CInt(r("OmitEstimated"))).OrderBy(Function(x) x))
+            ps.Disconnect()
+        End Using
+    End Sub
+
     ''' <summary>Job > Add Team Member (with the job team open) adds a row for the role; the company
     ''' picked in it is in the job team the store holds once the job is saved.</summary>
     <Fact>
