@@ -2,7 +2,8 @@
 ' third-party control. It shows one item per row of its DataSource (a DataTable, DataView, DataSet
 ' with DataMember, or any list): the item's text and subitems are the row's fields named by the
 ' DataColumnHeaders (or by the plain headers' text), else all the table's fields in order. With
-' AutoDiscover on it makes one header per field itself.
+' AutoDiscover on it makes one header per field itself. Like the control, it follows its data:
+' rows added to, deleted from or changed in the source are shown as they happen.
 Imports System.Collections
 
 Namespace DataListView
@@ -18,6 +19,7 @@ Namespace DataListView
         Private m_source As Object
         Private m_member As String
         Private m_auto As Boolean
+        Private WithEvents m_view As DataView
 
         Public Sub New()
             View = View.Details
@@ -69,6 +71,7 @@ Namespace DataListView
             BeginUpdate()
             Items.Clear()
             Dim view = SourceTable()
+            m_view = view
             If view IsNot Nothing Then
                 Dim fields As New List(Of String)
                 If m_auto Then
@@ -97,6 +100,10 @@ Namespace DataListView
                 Next
             End If
             EndUpdate()
+        End Sub
+
+        Private Sub m_view_ListChanged(sender As Object, e As ComponentModel.ListChangedEventArgs) Handles m_view.ListChanged
+            Bind()
         End Sub
     End Class
 End Namespace

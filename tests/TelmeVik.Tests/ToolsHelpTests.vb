@@ -159,18 +159,25 @@ Public Class ToolsHelpTests
         End Using
     End Sub
 
-    ''' <summary>Tools > Instruction Types and Roles: a type and a role added and kept on OK; Distribution List: a count of copies kept on OK.</summary>
+    ''' <summary>Tools > Instruction Types and Roles: a type and a role added and kept on OK (the open list of types follows adds and deletes); Distribution List: a count of copies kept on OK.</summary>
     <Fact>
     Public Sub InstructionTypesRolesDistributionList_ChangesKeptOnOK()
         Dim strStore As String = NewStore("Issuer Ltd")
         Using s As StartBehindLicence = Started(strStore)
             Dim strRole As String = Nothing
+            Dim colShown As New List(Of String)
             Using d As New WindowDriver(
                 Function(f)
+                    If f.Text = ProductName AndAlso colShown.Count = 2 Then Return WindowDriver.Click(f, "OK")
                     Select Case f.GetType().Name
                         Case "frmInstructionItemTypes"
-                            WindowDriver.Ctl(Of TextBox)(f, "txtType").Text = "Site visit"
-                            WindowDriver.Click(f, "Add type")
+                            ' The open list shows a type as it is added and drops it as it is deleted (its question answered OK).
+                            Dim lv As ListView = WindowDriver.Ctl(Of ListView)(f, "lvInstructionTypes")
+                            For Each strType As String In {"Site visit", "Survey", "-Survey"}
+                                WindowDriver.Ctl(Of TextBox)(f, "txtType").Text = strType.TrimStart("-"c)
+                                WindowDriver.Click(f, If(strType.StartsWith("-"), "Delete type", "Add type"))
+                                colShown.Add(String.Join(",", lv.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).Where(Function(x) x = "Site visit" OrElse x = "Survey")))
+                            Next
                             Return WindowDriver.Click(f, "OK")
                         Case "frmRoles"
                             Dim txt As TextBox = f.Controls.OfType(Of TextBox).First()
@@ -194,7 +201,8 @@ Public Class ToolsHelpTests
                 ClickMenu(s, "mnuToolsInstructionTypes2")
                 ClickMenu(s, "mnuToolsRoles2")
                 ClickMenu(s, "mnuToolsDistributionList2")
-                Assert.Equal(3, d.Seen.Count)
+                Assert.Equal({"Site visit", "Site visit,Survey", "Site visit"}, colShown)
+                Assert.Equal(4, d.Seen.Count)
             End Using
             Using ps As ProjectStore = Store(strStore)
                 Assert.NotNull(ps.GetInstructionItemTypes.Rows.Find("Site visit"))
