@@ -105,5 +105,11 @@ Namespace DataListView
         Private Sub m_view_ListChanged(sender As Object, e As ComponentModel.ListChangedEventArgs) Handles m_view.ListChanged
             Bind()
         End Sub
+
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            ' A source that outlives the list (a table the store keeps) no longer updates it.
+            m_view = Nothing
+            MyBase.Dispose(disposing)
+        End Sub
     End Class
 End Namespace
