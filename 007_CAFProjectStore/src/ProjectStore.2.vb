@@ -708,8 +708,8 @@ Partial Public Class ProjectStore
             AiCostTracking1.Clear()
             AIFormsInProjectAdapter.SelectCommand.Parameters(STR_DBFIELDNAME_PROJECTID).Value = objActiveProject.GetProjectID.ToString
             AIFormsInProjectAdapter.Fill(AiCostTracking1.Projects_and_Forms)
-            ' The select above keeps the one title of the older editions; the instructions the
-            ' store writes under the other titles (the 2016 editions', the contract administrator's
+            ' The select above keeps only the "Architects Instruction" title; the instructions the
+            ' store writes under its other titles (the 2016 editions', the contract administrator's
             ' and the design and build one) are added to the same table.
             Dim daOtherTitles As New OleDbDataAdapter("SELECT DateCreated, FormCode, FormNo, FormRef, FormStatus, FormTitle, ProjectID FROM Projects_and_Forms WHERE (ProjectID = ?) AND (FormTitle IN (?, ?, ?))", OleDbConnection1)
             daOtherTitles.SelectCommand.Parameters.AddWithValue(STR_DBFIELDNAME_PROJECTID, objActiveProject.GetProjectID.ToString)

@@ -99,8 +99,8 @@ Public Class MainMenuTests
         Dim strStore As String = NewStore()
         Using ps As ProjectStore = ToolsHelpTests.Store(strStore)
             ps.SetDefaultOutputDirectory(IO.Path.GetDirectoryName(strStore) & "/")
-            ps.UpdateCompany(StoreCompany("Client Ltd", STR_ROLENAME_EMPLOYER), False)
-            ps.UpdateCompany(StoreCompany("Builder Ltd", STR_ROLENAME_CONTRACTOR), False)
+            ps.UpdateCompany(TestStore.NewCompany("Client Ltd", STR_ROLENAME_EMPLOYER), False)
+            ps.UpdateCompany(TestStore.NewCompany("Builder Ltd", STR_ROLENAME_CONTRACTOR), False)
             ps.Disconnect()
         End Using
         Using s As New StartBehindLicence(strStore)
@@ -132,14 +132,6 @@ Public Class MainMenuTests
             End Using
         End Using
     End Sub
-
-    Private Shared Function StoreCompany(ByVal strName As String, ByVal strRole As String) As CaltaDor.ContactType
-        Dim c As New CaltaDor.ContactType
-        c.AddGlobalID(New Altova.Types.SchemaString(Guid.NewGuid.ToString))
-        c.AddCompanyName(New Altova.Types.SchemaString(strName))
-        c.AddCompanyRole(New CaltaDor.Role(strRole))
-        Return c
-    End Function
 
     ''' <summary>File > Open Job lists the job's forms; Delete Job (confirmed) removes it from the store.</summary>
     <Fact>
