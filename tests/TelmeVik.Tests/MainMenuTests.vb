@@ -92,6 +92,47 @@ Public Class MainMenuTests
         End Using
     End Sub
 
+    ''' <summary>File > New Job In Progress, the job filled in and "Job In Progress..." pressed (its question
+    ''' answered OK): the amounts entered in the dialog are in the job the store holds, and the job's editor stays open.</summary>
+    <Fact>
+    Public Sub File_NewJobInProgress_DialogAmountsSavedWithTheJob()
+        Dim strStore As String = NewStore()
+        Using ps As ProjectStore = ToolsHelpTests.Store(strStore)
+            ps.SetDefaultOutputDirectory(IO.Path.GetDirectoryName(strStore) & "/")
+            ps.UpdateCompany(TestStore.NewCompany("Client Ltd", STR_ROLENAME_EMPLOYER), False)
+            ps.UpdateCompany(TestStore.NewCompany("Builder Ltd", STR_ROLENAME_CONTRACTOR), False)
+            ps.Disconnect()
+        End Using
+        Using s As New StartBehindLicence(strStore)
+            Using d As New WindowDriver(Answer(Function(f)
+                                                   If f.GetType().Name = "frmJobInProgress" Then
+                                                       WindowDriver.Ctl(Of TextBox)(f, "txtAmountCertToDate").Text = "412500"
+                                                       WindowDriver.Ctl(Of TextBox)(f, "txtTotEstAdditions").Text = "18250.75"
+                                                       WindowDriver.Ctl(Of TextBox)(f, "txtTotEstOmmissions").Text = "6400"
+                                                   End If
+                                                   Return WindowDriver.Click(f, "OK")
+                                               End Function))
+                Assert.True(s.RunStart(), String.Join("; ", d.Seen))
+                Click(s, "mnuFileJobInProgress2")
+                Dim strID As String = CStr(s.Field("m_strSelectedJobID"))
+                Dim ed As Control = CType(s.Field("m_frmEditorTab"), Control)
+                WindowDriver.Ctl(Of TextBox)(ed, "txtJobRef").Text = "J-200"
+                WindowDriver.Ctl(Of TextBox)(ed, "txtWorksShortDesc").Text = "Sports hall"
+                For Each pick As String() In {({"cmdPickContractForm", "SBC"}), ({"cboContractRevision", "2016"}), ({"cmdPickEmployer", "Client Ltd"}), ({"cmdPickContractor", "Builder Ltd"})}
+                    Dim cbo As ComboBox = WindowDriver.Ctl(Of ComboBox)(ed, pick(0))
+                    cbo.SelectedIndex = Enumerable.Range(0, cbo.Items.Count).First(Function(i) cbo.GetItemText(cbo.Items(i)) = pick(1))
+                Next
+                WindowDriver.Ctl(Of TextBox)(ed, "txtContractSum").Text = "2000000"
+                WindowDriver.Ctl(Of Button)(ed, "cmdJobInProgress").PerformClick()
+                StartBehindLicence.Pump(400)
+                Assert.Contains("frmJobInProgress: Job in progress setup - 'Sports hall'", d.Seen)
+                Dim data As New CAFgenEditor.clsCAFgenData(Stored(strStore, strID).GetContract, Nothing, False)
+                Assert.Equal({412500D, 18250.75D, 6400D}, {data.GetPreviousCertifiedAmountJIP("Main"), data.GetTotalItemsForJIP("Addition"), data.GetTotalItemsForJIP("Omission")})
+                Assert.Same(ed, s.Field("m_frmEditorTab"))
+            End Using
+        End Using
+    End Sub
+
     ''' <summary>File > Open Job lists the job's forms; Delete Job (confirmed) removes it from the store.</summary>
     <Fact>
     Public Sub File_OpenJob_DeleteJob()
@@ -242,6 +283,41 @@ Public Class MainMenuTests
                 Assert.Equal(1, c.GetDraftForms.GetArchitectsInstructionCount)
                 Assert.NotEqual(strRef, c.GetDraftForms.GetArchitectsInstructionAt(0).GetForm.GetFormRef.ToString)
             End Using
+        End Using
+    End Sub
+
+    ''' <summary>Job > Edit Instruction Items Cost Tracking on the demo job: the dialog's forms are the job's two
+    ''' instructions with their items; costs entered on both items and OK: the draft's estimates are its item's
+    ''' addition and omission in the store, read back as its estimates.</summary>
+    <Fact>
+    Public Sub Job_CostTracking_InstructionsWithTheirItems_CostsSaved()
+        Dim strStore As String = NewStore()
+        Using s As New StartBehindLicence(strStore)
+            Dim forms As List(Of String) = Nothing
+            Using d As New WindowDriver(Answer(Function(f)
+                                                   If f.GetType().Name <> "frmAICostTracking" OrElse forms IsNot Nothing Then Return False
+                                                   ' Mono's WebBrowser has no HTML engine, so AI.htm never completes: Populate is run as its DocumentCompleted runs it.
+                                                   f.GetType().GetMethod("Populate", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, Nothing)
+                                                   Dim ds As AICostTracking = CType(f.GetType().GetField("m_dsCostTracking", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), AICostTracking)
+                                                   forms = ds.Projects_and_Forms.Rows.Cast(Of AICostTracking.Projects_and_FormsRow).OrderBy(Function(r) r.FormNo).Select(Function(r) r.FormNo & " " & r.FormStatus & ": " & String.Join(", ", r.GetChildRows("Projects_and_FormsItems").Select(Function(i) i("TitleHTML")))).ToList()
+                                                   For Each item As DataRow In ds.Items.Rows
+                                                       item("AddEstimated") = 950D
+                                                       item("OmitEstimated") = 150D
+                                                   Next
+                                                   Return WindowDriver.Click(f, "OK")
+                                               End Function))
+                Assert.True(s.RunStart(), String.Join("; ", d.Seen))
+                OpenDemoJob(s)
+                Click(s, "mnuJobCostTracking2")
+                Assert.Equal({"1 Issued: Entrance canopy", "2 Draft: Window ironmongery"}, forms)
+                ' The page the dialog navigates to ships beside the program, with the span it reads.
+                Assert.Contains("id=""spnTitle""", IO.File.ReadAllText(GlobalResourcesPath & "AI.htm"))
+            End Using
+        End Using
+        Using ps As ProjectStore = ToolsHelpTests.Store(strStore)
+            Dim items As AICostTracking.ItemsDataTable = ps.GetArchitectsFormsInProject(ps.GetProject(DEMO_ID)).Items
+            Assert.Equal({"Entrance canopy 1200 0", "Window ironmongery 950 150"}, items.Rows.Cast(Of DataRow).Select(Function(r) r("Title") & " " & CInt(r("AddEstimated")) & " " & CInt(r("OmitEstimated"))).OrderBy(Function(x) x))
+            ps.Disconnect()
         End Using
     End Sub
 
