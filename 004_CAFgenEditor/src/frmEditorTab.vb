@@ -459,14 +459,20 @@ Partial Public Class frmEditorTab
         If m_blnIsJobEditor OrElse IsReadOnly Then Exit Sub
         Dim mi As MethodInfo = m_objEditor.GetType().GetMethod("PrepareToIssue")
         Dim blnIssued As Boolean
+        Dim args As Object() = {CurrentEditorTab(), ""}
         If mi IsNot Nothing AndAlso mi.GetParameters().Length > 0 AndAlso mi.GetParameters()(0).ParameterType.IsEnum Then
-            blnIssued = CBool(mi.Invoke(m_objEditor, New Object() {[Enum].ToObject(mi.GetParameters()(0).ParameterType, CurrentEditorTab()), ""}))
+            args(0) = [Enum].ToObject(mi.GetParameters()(0).ParameterType, args(0))
+            blnIssued = CBool(mi.Invoke(m_objEditor, args))
         ElseIf mi IsNot Nothing Then
             blnIssued = CBool(CObj(m_objEditor).PrepareToIssue())
         Else
             blnIssued = CBool(CObj(m_objEditor).IssueForm())
         End If
         If Not blnIssued Then Exit Sub
+        ' The statement of retention is issued with its interim certificate, on its issue date.
+        If TypeOf m_objStatement Is frmEditorRetention AndAlso Not CType(m_objStatement, frmEditorRetention).IsReadOnly Then CType(m_objStatement, frmEditorRetention).IssueForm(CStr(args(1)))
+        ' The job stays recallable once saved: the contract names the certificate as its last issued form.
+        m_objPS.SetJobIsRecallable(True, m_objContract, CType(Me.Form, Altova.Node).getDOMNode())
         Dim blnOK As Boolean
         RaiseEvent Save(False, True, blnOK, True)
         If Not blnOK Then Exit Sub

@@ -54,6 +54,7 @@ Partial Public Class frmMain
                     clsCAF.FormCode = objTagCAF.FormCode
                     clsCAF.FormTitle = objTagCAF.FormTitle
                     clsCAF.FormRef = objTagCAF.FormRef
+                    clsCAF.ContractRev = objTagCAF.ContractRev
                     Exit For
                 End If
             Next

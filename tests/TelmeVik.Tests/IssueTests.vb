@@ -1,0 +1,81 @@
+Imports CAFgenConsts.modPublicValues
+Imports CaltaDor
+
+''' <summary>Payment certificates issued, recalled after a restart, and completion certificates opened, from the Job menu behind the licence check.</summary>
+<Collection("frmMain")>
+Public Class IssueTests
+
+    Private Shared Function Contract(ByVal strStore As String) As ContractType
+        Using ps As CAFProjectStore.ProjectStore = ToolsHelpTests.Store(strStore)
+            Dim c As ContractType = ps.GetProject(CStr(ps.GetProjects(CAFProjectStore.ProjectStore.JobType.Normal)(0)("ID"))).GetContract
+            ps.Disconnect()
+            Return c
+        End Using
+    End Function
+
+    ''' <summary>The program started on the store and the job "REF-Hall" opened; every question answered Yes / OK, every message box's text kept in said.</summary>
+    Private Shared Function OpenJob(ByVal strStore As String, ByVal said As List(Of String), ByRef d As WindowDriver) As StartBehindLicence
+        Dim s As StartBehindLicence = ToolsHelpTests.Started(strStore)
+        d = New WindowDriver(Function(f)
+                                 If TypeOf f Is CAFgenEditor.frmEditorTab OrElse Not f.TopLevel Then Return True
+                                 If f.GetType.Name = "MessageBoxForm" Then said.Add(ToolsHelpTests.MessageText(f).Trim)
+                                 Return WindowDriver.Click(f, If(f.Text = "Preview Last Issued Form", "No", "Yes")) OrElse WindowDriver.Click(f, "OK")
+                             End Function)
+        ToolbarTests.SelectJob(s, "REF-Hall")
+        ToolsHelpTests.ClickMenu(s, "mnuFileOpenJob2")
+        Return s
+    End Function
+
+    ''' <summary>Job > Add Form with this item; the editor it opens.</summary>
+    Private Shared Function AddForm(ByVal s As StartBehindLicence, ByVal strTitle As String) As Control
+        CType(s.Field("mnuJobAddForm2"), ToolStripMenuItem).DropDownItems.Cast(Of ToolStripItem)().First(Function(i) i.Text = strTitle).PerformClick()
+        StartBehindLicence.Pump(400)
+        Return CType(s.Field("m_frmEditorTab"), Control)
+    End Function
+
+    ''' <summary>The certificate's due date picked in its editor (as the calendar's close-up sets it), then the editor's Issue button.</summary>
+    Private Shared Sub Issue(ByVal ed As Control)
+        Dim dp As DateTimePicker = CType(ed.Controls.Find("dpFinalDate", True)(0), DateTimePicker)
+        dp.Value = Date.Today.AddDays(14)
+        GetType(DateTimePicker).GetMethod("OnCloseUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(dp, {EventArgs.Empty})
+        CType(ed.GetType.GetField("_tsbIssue", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(ed), ToolStripItem).PerformClick()
+        StartBehindLicence.Pump(800)
+    End Sub
+
+    ''' <summary>SBC 16: the first Add Form names the job's revision; the interim certificate issued issues its statement of retention
+    ''' with it, with no error box. After the program starts again (a new frmMain on the same store) the job is still recallable, and
+    ''' Recall Last Issued Form makes both drafts again; a final certificate is then issued.</summary>
+    <Fact>
+    Public Sub Job_IssueInterimWithItsRetention_RecallAfterRestart_IssueFinal()
+        Dim strStore As String = ToolbarTests.JobStore(STR_CONTRACTFORM_SBC16, "2016")
+        Dim said As New List(Of String), d As WindowDriver = Nothing
+        Using s As StartBehindLicence = OpenJob(strStore, said, d)
+            Issue(AddForm(s, "Interim Certificate"))
+            d.Dispose()
+            Assert.Contains("Contract Revision: 2016", said(0))
+            Assert.StartsWith("Issuing a form", said.Last)
+        End Using
+        Dim c As ContractType = Contract(strStore)
+        Assert.False(c.HasDraftForms AndAlso c.GetDraftForms.getDOMNode.HasChildNodes)
+        Assert.Equal(1, c.GetIssuedForms.GetInterimCertificateCount)
+        Assert.True(c.GetIssuedForms.GetStatementOfRetention.GetIsIssued.Value)
+        Assert.True(c.GetIsRecallable.Value)
+
+        said.Clear()
+        Using s As StartBehindLicence = OpenJob(strStore, said, d)
+            Dim strRef As String = c.GetIssuedForms.GetInterimCertificate.GetForm.GetFormRef.ToString
+            CType(s.Field("UcActiveJob1"), CAFgenNavigator.ucActiveJob).SelectForm(strRef)
+            Assert.True(CType(s.Field("tsbRecall"), ToolStripItem).Enabled)
+            ToolsHelpTests.ClickMenu(s, "mnuJobRecallLastIssuedForm2")
+            c = Contract(strStore)
+            Assert.Equal(strRef, c.GetDraftForms.GetInterimCertificate.GetForm.GetFormRef.ToString)
+            Assert.Equal(1, c.GetDraftForms.GetStatementOfRetentionCount)
+            ToolsHelpTests.ClickMenu(s, "mnuJobCloseForm2")
+            Issue(AddForm(s, "Final Certificate"))
+            d.Dispose()
+            Assert.StartsWith("Issuing a form", said.Last)
+        End Using
+        Assert.True(Contract(strStore).GetIssuedForms.GetFinalCertificate.GetIsIssued.Value)
+    End Sub
+
+End Class
