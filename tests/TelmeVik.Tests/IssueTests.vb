@@ -78,4 +78,26 @@ Public Class IssueTests
         Assert.True(Contract(strStore).GetIssuedForms.GetFinalCertificate.GetIsIssued.Value)
     End Sub
 
+    ''' <summary>SBC 16: with a practical and a section completion certificate (both number 1), Job > Open Form on each opens its own form.</summary>
+    <Fact>
+    Public Sub Job_OpenForm_SectionCompletionOpensItsOwnForm()
+        Dim said As New List(Of String), d As WindowDriver = Nothing
+        Using s As StartBehindLicence = OpenJob(ToolbarTests.JobStore(STR_CONTRACTFORM_SBC16, "2016"), said, d)
+            For Each strTitle As String In {"Practical Completion", "Section Completion"}
+                AddForm(s, strTitle)
+                ToolsHelpTests.ClickMenu(s, "mnuJobCloseForm2")
+            Next
+            Dim dgv As DataGridView = WindowDriver.Ctl(Of DataGridView)(WindowDriver.Ctl(Of Control)(s.Main, "UcActiveJob1"), "dgv")
+            Assert.Equal(2, dgv.Rows.Count)
+            For Each r As String() In dgv.Rows.Cast(Of DataGridViewRow).Select(Function(x) {CStr(x.Cells("FormRef").Value), CStr(x.Cells("FormTitle").Value)}).ToList()
+                CType(s.Field("UcActiveJob1"), CAFgenNavigator.ucActiveJob).SelectForm(r(0))
+                ToolsHelpTests.ClickMenu(s, "mnuJobOpenForm2")
+                Assert.Equal("1. " & r(1), CType(s.Field("m_frmEditorTab"), Form).Text)
+                ToolsHelpTests.ClickMenu(s, "mnuJobCloseForm2")
+            Next
+            d.Dispose()
+        End Using
+    End Sub
+
 End Class
+
