@@ -13,17 +13,21 @@ Public Class IssueTests
         End Using
     End Function
 
-    ''' <summary>The program started on the store and the job "REF-Hall" opened; every question answered Yes / OK, every message box's text kept in said.</summary>
-    Private Shared Function OpenJob(ByVal strStore As String, ByVal said As List(Of String), ByRef d As WindowDriver) As StartBehindLicence
+    ''' <summary>The program started on the store and its job "REF-Hall" opened.</summary>
+    Private Shared Function OpenJob(ByVal strStore As String) As StartBehindLicence
         Dim s As StartBehindLicence = ToolsHelpTests.Started(strStore)
-        d = New WindowDriver(Function(f)
-                                 If TypeOf f Is CAFgenEditor.frmEditorTab OrElse Not f.TopLevel Then Return True
-                                 If f.GetType.Name = "MessageBoxForm" Then said.Add(ToolsHelpTests.MessageText(f).Trim)
-                                 Return WindowDriver.Click(f, If(f.Text = "Preview Last Issued Form", "No", "Yes")) OrElse WindowDriver.Click(f, "OK")
-                             End Function)
         ToolbarTests.SelectJob(s, "REF-Hall")
         ToolsHelpTests.ClickMenu(s, "mnuFileOpenJob2")
         Return s
+    End Function
+
+    ''' <summary>Every question answered Yes / OK (No to previewing a recalled form); each message box's text kept in said.</summary>
+    Private Shared Function Answers(ByVal said As List(Of String)) As WindowDriver
+        Return New WindowDriver(Function(f)
+                                    If TypeOf f Is CAFgenEditor.frmEditorTab OrElse Not f.TopLevel Then Return True
+                                    If f.GetType.Name = "MessageBoxForm" Then said.Add(ToolsHelpTests.MessageText(f).Trim)
+                                    Return WindowDriver.Click(f, If(f.Text = "Preview Last Issued Form", "No", "Yes")) OrElse WindowDriver.Click(f, "OK")
+                                End Function)
     End Function
 
     ''' <summary>Job > Add Form with this item; the editor it opens.</summary>
@@ -48,10 +52,9 @@ Public Class IssueTests
     <Fact>
     Public Sub Job_IssueInterimWithItsRetention_RecallAfterRestart_IssueFinal()
         Dim strStore As String = ToolbarTests.JobStore(STR_CONTRACTFORM_SBC16, "2016")
-        Dim said As New List(Of String), d As WindowDriver = Nothing
-        Using s As StartBehindLicence = OpenJob(strStore, said, d)
+        Dim said As New List(Of String)
+        Using s As StartBehindLicence = OpenJob(strStore), d As WindowDriver = Answers(said)
             Issue(AddForm(s, "Interim Certificate"))
-            d.Dispose()
             Assert.Contains("Contract Revision: 2016", said(0))
             Assert.StartsWith("Issuing a form", said.Last)
         End Using
@@ -62,7 +65,7 @@ Public Class IssueTests
         Assert.True(c.GetIsRecallable.Value)
 
         said.Clear()
-        Using s As StartBehindLicence = OpenJob(strStore, said, d)
+        Using s As StartBehindLicence = OpenJob(strStore), d As WindowDriver = Answers(said)
             Dim strRef As String = c.GetIssuedForms.GetInterimCertificate.GetForm.GetFormRef.ToString
             CType(s.Field("UcActiveJob1"), CAFgenNavigator.ucActiveJob).SelectForm(strRef)
             Assert.True(CType(s.Field("tsbRecall"), ToolStripItem).Enabled)
@@ -72,7 +75,6 @@ Public Class IssueTests
             Assert.Equal(1, c.GetDraftForms.GetStatementOfRetentionCount)
             ToolsHelpTests.ClickMenu(s, "mnuJobCloseForm2")
             Issue(AddForm(s, "Final Certificate"))
-            d.Dispose()
             Assert.StartsWith("Issuing a form", said.Last)
         End Using
         Assert.True(Contract(strStore).GetIssuedForms.GetFinalCertificate.GetIsIssued.Value)
@@ -81,8 +83,7 @@ Public Class IssueTests
     ''' <summary>SBC 16: with a practical and a section completion certificate (both number 1), Job > Open Form on each opens its own form.</summary>
     <Fact>
     Public Sub Job_OpenForm_SectionCompletionOpensItsOwnForm()
-        Dim said As New List(Of String), d As WindowDriver = Nothing
-        Using s As StartBehindLicence = OpenJob(ToolbarTests.JobStore(STR_CONTRACTFORM_SBC16, "2016"), said, d)
+        Using s As StartBehindLicence = OpenJob(ToolbarTests.JobStore(STR_CONTRACTFORM_SBC16, "2016")), d As WindowDriver = Answers(New List(Of String))
             For Each strTitle As String In {"Practical Completion", "Section Completion"}
                 AddForm(s, strTitle)
                 ToolsHelpTests.ClickMenu(s, "mnuJobCloseForm2")
@@ -95,7 +96,6 @@ Public Class IssueTests
                 Assert.Equal("1. " & r(1), CType(s.Field("m_frmEditorTab"), Form).Text)
                 ToolsHelpTests.ClickMenu(s, "mnuJobCloseForm2")
             Next
-            d.Dispose()
         End Using
     End Sub
 
