@@ -61,6 +61,26 @@ Public Class SpellCheckTests
         End Using
     End Sub
 
+    ''' <summary>Tools > Spell Check on an instruction (the editor the menu serves): its item's description is checked
+    ''' and Change puts the suggestion in.</summary>
+    <Fact>
+    Public Sub ToolsSpellCheck_Instruction_ItemTextChanged()
+        Dim strStore As String = ToolbarTests.JobStore(STR_CONTRACTFORM_MW05, "2009")
+        Using s As StartBehindLicence = ToolsHelpTests.Started(strStore)
+            Using d As New WindowDriver(Function(f) If(f.Text = "Spell Check", WindowDriver.Click(f, "Change"), TypeOf f Is CAFgenEditor.frmEditorTab OrElse Not f.TopLevel OrElse WindowDriver.Click(f, "Yes") OrElse WindowDriver.Click(f, "OK")))
+                ToolbarTests.SelectJob(s, "REF-Hall")
+                ToolsHelpTests.ClickMenu(s, "mnuFileOpenJob2")
+                Dim add As ToolStripMenuItem = CType(s.Field("mnuJobAddForm2"), ToolStripMenuItem)
+                add.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text.Contains("Instruction") AndAlso i.Available).PerformClick()
+                StartBehindLicence.Pump(1200)
+                Dim body As SpiceLogic.WinHTMLEditor.HTMLEditor = WindowDriver.Ctl(Of SpiceLogic.WinHTMLEditor.HTMLEditor)(CType(s.Field("m_frmEditorTab"), Form), "rtfBody")
+                body.BodyHtml = "Paint the doors excpet the front."
+                ToolsHelpTests.ClickMenu(s, "mnuToolsSpellCheck2")
+                Assert.Contains("Paint the doors except the front.", body.BodyHtml)
+            End Using
+        End Using
+    End Sub
+
     ''' <summary>The toolbar's button checks the editor open on the selected form.</summary>
     Private Shared Sub SpellCheck(ByVal s As StartBehindLicence)
         CType(s.Field("tsbSpellCheck"), ToolStripItem).PerformClick()
