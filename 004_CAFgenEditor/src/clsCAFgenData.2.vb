@@ -226,10 +226,21 @@ Partial Public Class clsCAFgenData
             If blnWithMoney Then
                 it.AddOmission(NewMoney(s.Omission))
                 it.AddAddition(NewMoney(s.Addition))
+                ' The cost tracking window's estimated, claimed and agreed amounts, where it gave them.
+                If s.OmitEstimate & s.OmitClaimed & s.OmitAgreed <> "" Then it.AddCostOmission(NewCost(s.OmitEstimate, s.OmitClaimed, s.OmitAgreed))
+                If s.AddEstimate & s.AddClaimed & s.AddAgreed <> "" Then it.AddCostAddition(NewCost(s.AddEstimate, s.AddClaimed, s.AddAgreed))
             End If
             CallByName(m_objForm, "AddItems", CallType.Method, it)
         Next
     End Sub
+
+    Private Function NewCost(ByVal strEstimated As String, ByVal strClaimed As String, ByVal strAgreed As String) As CaltaDor.CostType
+        Dim objCost As New CaltaDor.CostType()
+        If Not String.IsNullOrEmpty(strEstimated) Then objCost.AddEstimated(NewMoney(CDec(strEstimated)))
+        If Not String.IsNullOrEmpty(strClaimed) Then objCost.AddClaimed(NewMoney(CDec(strClaimed)))
+        If Not String.IsNullOrEmpty(strAgreed) Then objCost.AddAgreed(NewMoney(CDec(strAgreed)))
+        Return objCost
+    End Function
 #End Region
 
 #Region "Payment certificates"

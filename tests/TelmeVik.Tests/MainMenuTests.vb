@@ -303,6 +303,8 @@ Public Class MainMenuTests
                                                    For Each item As DataRow In ds.Items.Rows
                                                        item("AddEstimated") = 950D
                                                        item("OmitEstimated") = 150D
+                                                       item("AddClaimed") = 900D
+                                                       item("AddAgreed") = 880D
                                                    Next
                                                    Return WindowDriver.Click(f, "OK")
                                                End Function))
@@ -316,7 +318,7 @@ Public Class MainMenuTests
         End Using
         Using ps As ProjectStore = ToolsHelpTests.Store(strStore)
             Dim items As AICostTracking.ItemsDataTable = ps.GetArchitectsFormsInProject(ps.GetProject(DEMO_ID)).Items
-            Assert.Equal({"Entrance canopy 1200 0", "Window ironmongery 950 150"}, items.Rows.Cast(Of DataRow).Select(Function(r) r("Title") & " " & CInt(r("AddEstimated")) & " " & CInt(r("OmitEstimated"))).OrderBy(Function(x) x))
+            Assert.Equal({"Entrance canopy 950 150 900 880", "Window ironmongery 950 150 900 880"}, items.Rows.Cast(Of DataRow).Select(Function(r) r("Title") & " " & CInt(r("AddEstimated")) & " " & CInt(r("OmitEstimated")) & " " & CInt(r("AddClaimed")) & " " & CInt(r("AddAgreed"))).OrderBy(Function(x) x))
             ps.Disconnect()
         End Using
     End Sub
