@@ -397,6 +397,16 @@ Partial Public Class clsCAFgenData
         End Get
     End Property
 
+    ''' <summary>
+    ''' A 2011 form, or a form of a 2016 contract, shows its date picker as the due date beside the
+    ''' final payment text; the earlier editors and reports read the picker's date as the final date of payment.
+    ''' </summary>
+    Private ReadOnly Property HasFinalDateHint() As Boolean
+        Get
+            Return FormVersion = "2011" OrElse FormOfContract.EndsWith("16")
+        End Get
+    End Property
+
     ''' <summary>Common payment fields of every interim certificate.</summary>
     Private Sub SavePaymentCommon(ByVal strValuationDate As String, ByVal decGross As Decimal, ByVal decNet As Decimal, ByVal decNotices As Decimal,
                                   ByVal strFinalDate As String, ByVal strIssueDate As String, ByVal strFinalDateHint As String)
@@ -407,7 +417,7 @@ Partial Public Class clsCAFgenData
         SetText(p, "NetPaymentWords", GetAmountInWords(decNet))
         SetMoney(p, "PrevNoticeAmount", decNotices)
         SetText(m_objForm, "DueDate", strFinalDate)
-        SetText(m_objForm, "FinalDateOfPayment", If(strFinalDateHint, ""))
+        SetText(m_objForm, "FinalDateOfPayment", If(HasFinalDateHint, If(strFinalDateHint, ""), strFinalDate))
         If Not IsFormIssued AndAlso Not String.IsNullOrEmpty(strIssueDate) Then SetText(m_objForm, "IssueDate", strIssueDate)
         If HasNode(m_objForm, "VAT") Then CallByName(m_objForm, "RemoveVAT", CallType.Method)
         Dim vat As New CaltaDor.VATType()
@@ -474,7 +484,7 @@ Partial Public Class clsCAFgenData
         SetBool(m_objForm, "ToContractor", decBalance >= 0D)
         SetText(m_objForm, "AccompanyingDocument", strAccompanyingDoc)
         SetText(m_objForm, "DueDate", strFinalDate)
-        SetText(m_objForm, "FinalDateOfPayment", If(strFinalDateHint, ""))
+        SetText(m_objForm, "FinalDateOfPayment", If(HasFinalDateHint, If(strFinalDateHint, ""), strFinalDate))
         If Not IsFormIssued AndAlso Not String.IsNullOrEmpty(strIssueDate) Then SetText(m_objForm, "IssueDate", strIssueDate)
     End Sub
 #End Region

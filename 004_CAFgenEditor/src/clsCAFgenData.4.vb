@@ -52,9 +52,10 @@ Partial Public Class clsCAFgenData
 #End Region
 
 #Region "Extension of time, revision of completion date, non-completion"
+    ''' <summary>The new date; "" when none was picked (an empty picker's text is a space, which the store keeps as "").</summary>
     Public ReadOnly Property NewCompletionDate() As String
         Get
-            Return GetText(m_objForm, "NewCompDate")
+            Return GetText(m_objForm, "NewCompDate").Trim()
         End Get
     End Property
 

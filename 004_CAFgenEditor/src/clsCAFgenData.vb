@@ -558,15 +558,18 @@ Partial Public Class clsCAFgenData
         Return Nothing
     End Function
 
-    ''' <summary>The completion date a revision of the job (or a section) starts from.</summary>
+    ''' <summary>The completion date a revision of the job (or a section) starts from; "-" when there is none, as the editors test before comparing dates.</summary>
     Public Function GetPreviousCompletionDate(ByVal blnIsSection As Boolean, Optional ByVal strSectionNo As String = "") As String
+        Dim s As String
         If blnIsSection Then
             Dim sec As Object = FindSection(strSectionNo)
-            Dim s As String = GetText(sec, "RevisedCompletion")
+            s = GetText(sec, "RevisedCompletion")
             If s = "" Then s = GetText(sec, "ProgrammedCompletion")
-            Return FormatDate(s, DateType.LongDate)
+            s = FormatDate(s, DateType.LongDate)
+        Else
+            s = GetCompletionDateRevisedOfJob(DateType.LongDate)
         End If
-        Return GetCompletionDateRevisedOfJob(DateType.LongDate)
+        Return If(s.Trim() = "", "-", s)
     End Function
 
     Public Function GetCompletionDate(Optional ByVal blnIsSection As Boolean = False, Optional ByVal strSectionNo As String = "") As String

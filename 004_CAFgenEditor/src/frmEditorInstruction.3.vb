@@ -490,38 +490,38 @@ Partial Public Class frmEditorInstruction
         toolTip1.SetToolTip(Me.pnlDistribution, "Distribution list")
     End Sub
 
-    Private Sub pbxAddItem_Click(ByVal sender As System.Object, ByVal e As EventArgs)
+    Private Sub pbxAddItem_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles pbxAddItem.Click
         AddAIItem()
     End Sub
 
     ''' <summary>
     ''' A deletion always marks the form and all remaining items as dirty.
     ''' </summary>
-    Private Sub pbxDeleteItem_Click(ByVal sender As System.Object, ByVal e As EventArgs)
+    Private Sub pbxDeleteItem_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles pbxDeleteItem.Click
         DeleteAIItem()
         MakeDirty()
     End Sub
 
-    Private Sub pbxAddItem_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub pbxAddItem_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pbxAddItem.MouseDown
 
     End Sub
 
-    Private Sub pbxAddItem_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub pbxAddItem_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbxAddItem.MouseHover
     End Sub
 
-    Private Sub pbxAddItem_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
-
-    End Sub
-
-    Private Sub pbxAddItem_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub pbxAddItem_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbxAddItem.MouseLeave
 
     End Sub
 
-    Private Sub pbxDeleteItem_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub pbxAddItem_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pbxAddItem.MouseUp
 
     End Sub
 
-    Private Sub pbxDeleteItem_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub pbxDeleteItem_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pbxDeleteItem.MouseDown
+
+    End Sub
+
+    Private Sub pbxDeleteItem_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbxDeleteItem.MouseHover
     End Sub
 
     Private Sub Refresher()

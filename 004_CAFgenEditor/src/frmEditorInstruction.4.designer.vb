@@ -93,6 +93,8 @@ Partial Public Class frmEditorInstruction
         Me.lblOmit = New System.Windows.Forms.Label()
         Me.Label19 = New System.Windows.Forms.Label()
         Me.lblAdd = New System.Windows.Forms.Label()
+        Me.pbxAddItem = New System.Windows.Forms.PictureBox()
+        Me.pbxDeleteItem = New System.Windows.Forms.PictureBox()
         Me.pnlApproxCosts = New System.Windows.Forms.Panel()
         Me.Label23 = New System.Windows.Forms.Label()
         Me.Label24 = New System.Windows.Forms.Label()
@@ -146,6 +148,8 @@ Partial Public Class frmEditorInstruction
         Me.pnlMain.SuspendLayout()
         Me.pnlFoot.SuspendLayout()
         CType(Me.picCrest, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.pbxAddItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.pbxDeleteItem, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.pnlDistribution.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -1132,6 +1136,8 @@ Partial Public Class frmEditorInstruction
         Me.pnlOmitAdd.Controls.Add(Me.lblOmit)
         Me.pnlOmitAdd.Controls.Add(Me.Label19)
         Me.pnlOmitAdd.Controls.Add(Me.lblAdd)
+        Me.pnlOmitAdd.Controls.Add(Me.pbxAddItem)
+        Me.pnlOmitAdd.Controls.Add(Me.pbxDeleteItem)
         Me.pnlOmitAdd.Dock = System.Windows.Forms.DockStyle.Top
         Me.pnlOmitAdd.Location = New System.Drawing.Point(1, 23)
         Me.pnlOmitAdd.Name = "pnlOmitAdd"
@@ -1183,6 +1189,26 @@ Partial Public Class frmEditorInstruction
         Me.lblAdd.TabIndex = 0
         Me.lblAdd.Text = "£ add"
         Me.lblAdd.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'pbxAddItem
+        '
+        Me.pbxAddItem.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.pbxAddItem.Image = CType(resources.GetObject("pbxAddItem.Image"), System.Drawing.Image)
+        Me.pbxAddItem.Location = New System.Drawing.Point(4, 4)
+        Me.pbxAddItem.Name = "pbxAddItem"
+        Me.pbxAddItem.Size = New System.Drawing.Size(16, 16)
+        Me.pbxAddItem.TabIndex = 6
+        Me.pbxAddItem.TabStop = False
+        '
+        'pbxDeleteItem
+        '
+        Me.pbxDeleteItem.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.pbxDeleteItem.Image = CType(resources.GetObject("pbxDeleteItem.Image"), System.Drawing.Image)
+        Me.pbxDeleteItem.Location = New System.Drawing.Point(24, 4)
+        Me.pbxDeleteItem.Name = "pbxDeleteItem"
+        Me.pbxDeleteItem.Size = New System.Drawing.Size(16, 16)
+        Me.pbxDeleteItem.TabIndex = 7
+        Me.pbxDeleteItem.TabStop = False
         '
         'pnlApproxCosts
         '
@@ -1612,6 +1638,8 @@ Partial Public Class frmEditorInstruction
         Me.pnlFoot.ResumeLayout(False)
         Me.pnlFoot.PerformLayout()
         CType(Me.picCrest, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.pbxAddItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.pbxDeleteItem, System.ComponentModel.ISupportInitialize).EndInit()
         Me.pnlDistribution.ResumeLayout(False)
         Me.pnlDistribution.PerformLayout()
         Me.ResumeLayout(False)

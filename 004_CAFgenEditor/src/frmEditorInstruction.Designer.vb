@@ -118,6 +118,8 @@ Partial Class frmEditorInstruction
     Friend WithEvents txtFooterNote As System.Windows.Forms.Label
     Friend WithEvents txtRiba As System.Windows.Forms.Label
     Friend WithEvents picCrest As System.Windows.Forms.PictureBox
+    Friend WithEvents pbxAddItem As System.Windows.Forms.PictureBox
+    Friend WithEvents pbxDeleteItem As System.Windows.Forms.PictureBox
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents Label23 As System.Windows.Forms.Label
 

@@ -870,7 +870,7 @@ Public Class frmEditorInterimJCT
                 dtePeriodDate.Value = Today
             Else
                 dtePeriodDate.CustomFormat = "dd MMMM yyyy"
-                dtePeriodDate.Text = Value
+                dtePeriodDate.Value = CDate(Value)
             End If
         End Set
     End Property

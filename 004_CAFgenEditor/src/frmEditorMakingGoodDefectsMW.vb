@@ -67,7 +67,7 @@ Public Class frmEditorMakingGoodDefectsMW
                 dpMakingGoodDate.CustomFormat = " "
             Else
                 dpMakingGoodDate.CustomFormat = "dd MMMM yyyy"
-                dpMakingGoodDate.Text = value
+                dpMakingGoodDate.Value = CDate(value)
             End If
         End Set
     End Property

@@ -82,7 +82,7 @@ Public Class frmEditorMakingGoodDefectsMW16
                 dpMakingGoodDate.CustomFormat = " "
             Else
                 dpMakingGoodDate.CustomFormat = "dd MMMM yyyy"
-                dpMakingGoodDate.Text = Value
+                dpMakingGoodDate.Value = CDate(Value)
             End If
 
         End Set

@@ -83,7 +83,7 @@ Public Class ucExtensionOfTime
                 txtfldExpiryDate.Value = Today
             Else
                 txtfldExpiryDate.CustomFormat = "dd MMMM yyyy"
-                txtfldExpiryDate.Text = Value
+                txtfldExpiryDate.Value = CDate(Value)
             End If
 
         End Set

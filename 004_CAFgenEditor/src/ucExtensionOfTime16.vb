@@ -61,7 +61,7 @@ Public Class ucExtensionOfTime16
                 txtfldExpiryDate.Value = Today
             Else
                 txtfldExpiryDate.CustomFormat = "dd MMMM yyyy"
-                txtfldExpiryDate.Text = value
+                txtfldExpiryDate.Value = CDate(value)
             End If
 
         End Set

@@ -144,7 +144,7 @@ Public Class ucMakingGoodDefects
                 ' The format is set before Text so the parsed date is shown in full, e.g. "05
                 ' August 2009".
                 txtFldCompletionDate.CustomFormat = "dd MMMM yyyy"
-                txtFldCompletionDate.Text = value
+                txtFldCompletionDate.Value = CDate(value)
             End If
         End Set
     End Property

@@ -181,7 +181,7 @@ Public Class ucMakingGoodDefects16
                 ' Text is assigned only after the format is set, so a date such as "05 August
                 ' 2009" shows in the same dd MMMM yyyy form.
                 Me.txtFldCompletionDate.CustomFormat = "dd MMMM yyyy"
-                Me.txtFldCompletionDate.Text = Value
+                Me.txtFldCompletionDate.Value = CDate(Value)
             End If
         End Set
     End Property

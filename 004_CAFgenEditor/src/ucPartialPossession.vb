@@ -133,7 +133,7 @@ Public Class ucPartialPossession
                 ' The visible format must be restored before Text is set, or a stored date stays
                 ' hidden behind the blank format.
                 Me.cbPossessionDate.CustomFormat = "dd MMMM yyyy"
-                Me.cbPossessionDate.Text = Value
+                Me.cbPossessionDate.Value = CDate(Value)
             End If
         End Set
     End Property

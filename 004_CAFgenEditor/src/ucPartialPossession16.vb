@@ -124,7 +124,7 @@ Public Class ucPartialPossession16
                 ' Switch to a visible format before assigning the text, so a date string such as
                 ' "11 August 2009" is shown.
                 cbPossessionDate.CustomFormat = "dd MMMM yyyy"
-                cbPossessionDate.Text = value
+                cbPossessionDate.Value = CDate(value)
             End If
 
         End Set

@@ -258,7 +258,7 @@ Public Class ucPaymentHeader
                 dpFinalDate.Value = Today
             Else
                 dpFinalDate.CustomFormat = "dd MMMM yyyy"
-                dpFinalDate.Text = Value
+                dpFinalDate.Value = CDate(Value)
             End If
         End Set
     End Property
@@ -273,7 +273,7 @@ Public Class ucPaymentHeader
                 dpValuationDate.Value = Today
             Else
                 dpValuationDate.CustomFormat = "dd MMMM yyyy"
-                dpValuationDate.Text = Value
+                dpValuationDate.Value = CDate(Value)
             End If
         End Set
     End Property

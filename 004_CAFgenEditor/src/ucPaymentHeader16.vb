@@ -251,7 +251,7 @@ Public Class ucPaymentHeader16
                 dpFinalDate.Value = Today
             Else
                 dpFinalDate.CustomFormat = "dd MMMM yyyy"
-                dpFinalDate.Text = vStrValue
+                dpFinalDate.Value = CDate(vStrValue)
             End If
         End Set
     End Property
@@ -267,7 +267,7 @@ Public Class ucPaymentHeader16
                 dpValuationDate.Value = Today
             Else
                 dpValuationDate.CustomFormat = "dd MMMM yyyy"
-                dpValuationDate.Text = vStrValue
+                dpValuationDate.Value = CDate(vStrValue)
             End If
         End Set
     End Property

@@ -252,7 +252,7 @@ Public Class ucPracticalCompletionBodyMain
                 Me.dtpPracticalCompletionDate.CustomFormat = "dd MMMM yyyy"
                 ' Any other value is parsed by the picker as date text. It then shows in "dd MMMM
                 ' yyyy" form and reads back in that form.
-                Me.dtpPracticalCompletionDate.Text = Value
+                Me.dtpPracticalCompletionDate.Value = CDate(Value)
             End If
 
         End Set

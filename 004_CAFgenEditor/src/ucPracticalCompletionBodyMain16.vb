@@ -239,7 +239,7 @@ Public Class ucPracticalCompletionBodyMain16
                 dtpPracticalCompletionDate.CustomFormat = "dd MMMM yyyy"
                 ' The string is parsed as a date, so it must be in a form the current culture can
                 ' read.
-                dtpPracticalCompletionDate.Text = value
+                dtpPracticalCompletionDate.Value = CDate(value)
             End If
         End Set
     End Property

@@ -78,7 +78,7 @@ Public Class PaymentEditorTests
     End Function
 
     ''' <summary>Text typed into a box and the box left (its LostFocus checks and recalculates).</summary>
-    Friend Shared Sub Type(ByVal tb As TextBox, ByVal strText As String)
+    Friend Shared Sub Type(ByVal tb As TextBoxBase, ByVal strText As String)
         tb.Text = strText
         GetType(Control).GetMethod("OnLostFocus", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tb, {EventArgs.Empty})
         Application.DoEvents()

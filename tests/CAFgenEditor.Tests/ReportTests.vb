@@ -19,7 +19,7 @@ Public Class ReportTests
     End Function
 
     ''' <summary>clsExport.Export: the report is run, then the renderer writes its document; the text read back.</summary>
-    Private Shared Function Pdf(ByVal rep As ActiveReport, Optional ByVal blnRun As Boolean = True) As String
+    Friend Shared Function Pdf(ByVal rep As ActiveReport, Optional ByVal blnRun As Boolean = True) As String
         If blnRun Then rep.Run()
         Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".pdf")
         Call New Export.Pdf.PdfExport().Export(rep.Document, path)
@@ -72,7 +72,7 @@ Public Class ReportTests
         Return sb.ToString
     End Function
 
-    Private Shared Sub AssertHas(ByVal text As String, ByVal ParamArray values() As String)
+    Friend Shared Sub AssertHas(ByVal text As String, ByVal ParamArray values() As String)
         For Each v As String In values
             Assert.True(text.Contains(v), "'" & v & "' not in: " & text)
         Next

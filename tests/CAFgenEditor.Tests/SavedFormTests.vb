@@ -1,0 +1,145 @@
+Imports CaltaDor
+Imports CAFgenConsts.modPublicValues
+Imports CAFgenEditor
+
+''' <summary>
+''' Issue 19: forms saved with their dates are opened again from the job (the pickers show the
+''' dates); completion date notices on a job with no completion date are saved and their reports
+''' run; an instruction's items are added and deleted with the editor's own buttons.
+''' </summary>
+Public Class SavedFormTests
+
+    ''' <summary>A job as File > New Job makes it when no completion date is entered.</summary>
+    Private Shared Function NoCompletionJob(ByVal t As TestStore, ByVal strContractForm As String) As String
+        Dim id As String = NoticeEditorTests.NewJob(t, strContractForm)
+        Dim p As ProjectType = t.Store.CheckOutProject(id, GetCurrentUser(), GetMachineID)
+        p.GetContract.GetContractConditions.RemoveOriginalCompletionDate()
+        t.Store.CheckInProject(p, False, False, Nothing)
+        Return id
+    End Function
+
+    ''' <summary>The job's first draft of a kind, opened in its editor as Job > Open Form opens it.</summary>
+    Private Shared Function Reopen(ByVal t As TestStore, ByVal id As String, ByVal strKind As String) As EditorHost
+        Return New EditorHost(t, id, Function(p) CallByName(p.GetContract.GetDraftForms, "Get" & strKind & "At", CallType.Method, 0))
+    End Function
+
+    Private Shared Sub AssertShows(ByVal h As EditorHost, ByVal strPicker As String, ByVal d As Date)
+        Dim dtp As DateTimePicker = h.Ctl(Of DateTimePicker)(strPicker)
+        Assert.Equal(d, dtp.Value.Date)
+        Assert.Equal(d.ToString("dd MMMM yyyy"), dtp.Text)
+    End Sub
+
+    <Fact>
+    Public Sub InterimAndFinalCertificates_DatesShownWhenOpenedAgain()
+        Using t As New TestStore()
+            Dim id As String = PaymentEditorTests.NewJob(t, STR_CONTRACTFORM_IC16)
+            Using h As EditorHost = PaymentEditorTests.Editor(t, id, STR_FORMCODE_INTERIM_CERTIFICATE_IC16)
+                PaymentEditorTests.Type(h.Ctl(Of TextBox)("txtFldGrossValuation"), "20000")
+                NoticeEditorTests.PickDate(h.Ctl(Of DateTimePicker)("dpValuationDate"), New Date(2024, 5, 31))
+                NoticeEditorTests.PickDate(h.Ctl(Of DateTimePicker)("dpFinalDate"), New Date(2024, 6, 30))
+                h.ClickSave()
+            End Using
+            Using h As EditorHost = PaymentEditorTests.Editor(t, id, STR_FORMCODE_FINAL_CERTIFICATE_IC16)
+                NoticeEditorTests.PickDate(h.Ctl(Of DateTimePicker)("dpFinalDate"), New Date(2025, 7, 31))
+                h.ClickSave()
+            End Using
+            Using h As EditorHost = Reopen(t, id, "InterimCertificate")
+                Assert.Empty(h.Messages)
+                AssertShows(h, "dpValuationDate", New Date(2024, 5, 31))
+                AssertShows(h, "dpFinalDate", New Date(2024, 6, 30))
+            End Using
+            Using h As EditorHost = Reopen(t, id, "FinalCertificate")
+                Assert.Empty(h.Messages)
+                AssertShows(h, "dpFinalDate", New Date(2025, 7, 31))
+            End Using
+
+            ' JCT 98: the draft shows no final date of payment (the form keeps it in place of the 2011 payment text).
+            id = PaymentEditorTests.NewJob(t, STR_CONTRACTFORM_JCT98)
+            Using h As EditorHost = PaymentEditorTests.Editor(t, id, STR_FORMCODE_INTERIM_CERTIFICATE_JCT98)
+                NoticeEditorTests.PickDate(h.Ctl(Of DateTimePicker)("dpValuationDate"), New Date(2024, 5, 31))
+                h.ClickSave()
+            End Using
+            Using h As EditorHost = Reopen(t, id, "InterimCertificate")
+                Assert.Empty(h.Messages)
+                AssertShows(h, "dpValuationDate", New Date(2024, 5, 31))
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CompletionDateNotices_JobWithoutCompletionDate_SavedAndPrinted()
+        Using t As New TestStore()
+            Dim id As String = NoCompletionJob(t, STR_CONTRACTFORM_IC05)
+            Using h As EditorHost = PaymentEditorTests.Editor(t, id, STR_FORMCODE_NOTIFICATION_OF_AN_EXTENSION_OF_TIME_IC05)
+                NoticeEditorTests.PickDate(h.Ctl(Of DateTimePicker)("txtfldExpiryDate"), New Date(2025, 1, 31))
+                h.ClickSave()
+                Assert.Empty(h.Messages)
+                Dim f As Object = h.Project.GetContract.GetDraftForms.GetRevisionToCompletionDateAt(0)
+                ReportTests.AssertHas(ReportTests.Pdf(New ActiveReportExtensionIFC(GetFormType(f.GetForm().GetFormCode.ToString), f, h.Project.GetContract, t.Store)), "Hall", "31 January 2025")
+            End Using
+
+            id = NoCompletionJob(t, STR_CONTRACTFORM_JCT98)
+            Using h As EditorHost = PaymentEditorTests.Editor(t, id, STR_FORMCODE_NOTIFICATION_OF_REVISION_OF_COMPLETION_DATE_JCT98)
+                NoticeEditorTests.PickDate(h.Ctl(Of DateTimePicker)("cbNewDate"), New Date(2025, 1, 31))
+                h.ClickSave()
+                Assert.Empty(h.Messages)
+                Dim f As Object = h.Project.GetContract.GetDraftForms.GetRevisionToCompletionDateAt(0)
+                ReportTests.AssertHas(ReportTests.Pdf(New ActiveReportCompletion(GetFormType(f.GetForm().GetFormCode.ToString), f, h.Project.GetContract, t.Store)), "Hall", "31 January 2025")
+            End Using
+
+            ' MW 16: one adjustment with its date, one saved with none and opened again.
+            id = NoCompletionJob(t, STR_CONTRACTFORM_MW16)
+            Using h As EditorHost = PaymentEditorTests.Editor(t, id, STR_FORMCODE_ADJUSTMENT_TO_COMPLETION_DATE_MW16)
+                NoticeEditorTests.PickDate(h.Ctl(Of DateTimePicker)("txtfldExpiryDate"), New Date(2025, 1, 31))
+                h.ClickSave()
+                Assert.Empty(h.Messages)
+                Dim f As Object = h.Project.GetContract.GetDraftForms.GetRevisionToCompletionDateAt(0)
+                ReportTests.AssertHas(ReportTests.Pdf(New ActiveReportExtensionMW16(GetFormType(f.GetForm().GetFormCode.ToString), f, h.Project.GetContract, t.Store)), "Hall", "31 January 2025")
+            End Using
+            Using h As EditorHost = PaymentEditorTests.Editor(t, id, STR_FORMCODE_ADJUSTMENT_TO_COMPLETION_DATE_MW16)
+                h.ClickSave()
+                h.Tab.CloseEditor()
+                ' Job > Open Form on it: the job held in memory, as it was saved.
+                Using tab As New frmEditorTab(h.Tab.Form, GetFormType(STR_FORMCODE_ADJUSTMENT_TO_COMPLETION_DATE_MW16), t.Store, h.Project, SynoNia.ColourPalette.GlobalPallette, False)
+                    tab.OpenFormEditor()
+                    Application.DoEvents()
+                    Assert.Empty(h.Messages)
+                    Assert.Equal(" ", EditorHost.Ctl(Of DateTimePicker)(tab, "txtfldExpiryDate").CustomFormat)
+                End Using
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Instruction_ThreeItemsOneDeleted_TotalAndPrintOfTheTwoLeft()
+        Using t As New TestStore(), h As EditorHost = NoticeEditorTests.Editor(t, STR_CONTRACTFORM_MW16, STR_FORMCODE_ARCHITECTS_INSTRUCTION_MW16)
+            Dim ed As frmEditorInstruction = h.Editor(Of frmEditorInstruction)()
+            EditorHost.Click(h.Ctl(Of PictureBox)("pbxAddItem"))
+            EditorHost.Click(h.Ctl(Of PictureBox)("pbxAddItem"))
+            Dim items As List(Of SynoNia.AiItem) = EditorHost.Field(Of Microsoft.VisualBasic.Collection)(ed, "m_colAIItem").Cast(Of SynoNia.AiItem).ToList()
+            Assert.Equal(3, items.Count)
+            Dim titles() As String = {"Extra door", "Omit shelving", "New window"}, adds() As String = {"2500", "0", "1200"}, omits() As String = {"0", "500", "0"}
+            For i As Integer = 0 To 2
+                items(i).ItemTitle = titles(i)
+                PaymentEditorTests.Type(EditorHost.Ctl(Of RichTextBox)(items(i), "rtfOmit"), omits(i))
+                PaymentEditorTests.Type(EditorHost.Ctl(Of RichTextBox)(items(i), "rtfAdd"), adds(i))
+                ' The user moves to the next item: only the item last clicked stays selected.
+                items(i).isSelected = False
+            Next
+            Assert.Equal("3,200.00", h.Ctl(Of TextBox)("txtFldThisIns").Text)
+            items(1).isSelected = True
+            EditorHost.Click(h.Ctl(Of PictureBox)("pbxDeleteItem"))
+            Assert.Equal("3,700.00", h.Ctl(Of TextBox)("txtFldThisIns").Text)
+            Assert.Equal("103,700.00", h.Ctl(Of TextBox)("txtFldAdjusted").Text)
+            EditorHost.Ctl(Of ComboBox)(ed, "cmbCosts").SelectedIndex = 0
+            h.ClickSave()
+            Assert.Equal(1, h.Saves)
+            Dim f As ArchitectsInstructionType = h.Project.GetContract.GetDraftForms.GetArchitectsInstructionAt(0)
+            Assert.Equal(2, f.GetItemsCount)
+            Dim text As String = ReportTests.Pdf(New ActiveReportInstruction16(GetFormType(f.GetForm().GetFormCode.ToString), f, h.Project.GetContract, t.Store))
+            ReportTests.AssertHas(text, "Extra door", "New window", "2,500.00", "1,200.00", "103,700.00")
+            Assert.DoesNotContain("Omit shelving", text)
+        End Using
+    End Sub
+
+End Class
