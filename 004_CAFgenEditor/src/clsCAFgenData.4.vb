@@ -172,6 +172,8 @@ Partial Public Class clsCAFgenData
     Public Sub SetPreviousRevisedCompletionDate(ByVal objRecalledForm As Object)
         If objRecalledForm Is Nothing OrElse Not HasNode(objRecalledForm, "OrigCompDate") Then Exit Sub
         Dim strDate As String = GetText(objRecalledForm, "OrigCompDate")
+        ' "-" is how GetPreviousCompletionDate answers a job that had no completion date.
+        If strDate = "-" Then strDate = ""
         Dim sec As Object = GetNode(objRecalledForm, "Section")
         If GetBool(sec, "IsSection") Then
             SetCompletionDateRevisedOfSection(GetText(sec, "sectionRef"), strDate)
