@@ -52,9 +52,10 @@ Partial Public Class clsCAFgenData
 #End Region
 
 #Region "Extension of time, revision of completion date, non-completion"
+    ''' <summary>The new date; "" when none was picked (an empty picker's text is a space, which the store keeps as "").</summary>
     Public ReadOnly Property NewCompletionDate() As String
         Get
-            Return GetText(m_objForm, "NewCompDate")
+            Return GetText(m_objForm, "NewCompDate").Trim()
         End Get
     End Property
 
@@ -171,6 +172,8 @@ Partial Public Class clsCAFgenData
     Public Sub SetPreviousRevisedCompletionDate(ByVal objRecalledForm As Object)
         If objRecalledForm Is Nothing OrElse Not HasNode(objRecalledForm, "OrigCompDate") Then Exit Sub
         Dim strDate As String = GetText(objRecalledForm, "OrigCompDate")
+        ' "-" is how GetPreviousCompletionDate answers a job that had no completion date.
+        If strDate = "-" Then strDate = ""
         Dim sec As Object = GetNode(objRecalledForm, "Section")
         If GetBool(sec, "IsSection") Then
             SetCompletionDateRevisedOfSection(GetText(sec, "sectionRef"), strDate)
