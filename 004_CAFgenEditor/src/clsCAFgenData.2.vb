@@ -504,8 +504,10 @@ Partial Public Class clsCAFgenData
             Next
             For i As Integer = 0 To parties.Count - 1
                 If parties(i) Is Nothing Then Continue For
-                lst.Add(New sttDistribution With {.IsSend = True, .HowMany = 1, .CompanyName = GetText(parties(i), "CompanyName"),
-                        .ContactName = GetText(parties(i), "ContactName"), .Role = If(i = 0, "Issuer", GetText(parties(i), "CompanyRole"))})
+                Dim s As New sttDistribution With {.IsSend = True, .HowMany = 1, .CompanyName = GetText(parties(i), "CompanyName"),
+                        .ContactName = GetText(parties(i), "ContactName"), .Role = If(i = 0, "Issuer", GetText(parties(i), "CompanyRole"))}
+                ' The team can hold the issuer, employer and contractor too: each party is listed once.
+                If Not lst.Exists(Function(x) x.Role = s.Role AndAlso x.CompanyName = s.CompanyName) Then lst.Add(s)
             Next
         End If
         Return lst.ToArray()

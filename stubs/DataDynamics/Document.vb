@@ -109,8 +109,8 @@ Namespace DataDynamics.ActiveReports.Document
                 Dim index As Integer = 0
                 AddHandler pd.PrintPage,
                     Sub(sender As Object, e As PrintPageEventArgs)
-                        e.Graphics.PageUnit = GraphicsUnit.Display
-                        GdiRenderer.Draw(e.Graphics, Pages(index), 100)
+                        e.Graphics.PageUnit = GraphicsUnit.Point
+                        GdiRenderer.Draw(e.Graphics, Pages(index), 72)
                         index += 1
                         e.HasMorePages = index < Pages.Count
                     End Sub
@@ -120,7 +120,7 @@ Namespace DataDynamics.ActiveReports.Document
     End Class
 
     ''' <summary>Draws a page with GDI+; scale is the number of world units to the inch
-    ''' (96 for a screen bitmap in pixels, 100 for a printer page in hundredths of an inch).</summary>
+    ''' (96 for a screen bitmap in pixels, 72 for a printer page in points).</summary>
     Friend NotInheritable Class GdiRenderer
         Public Shared Sub Draw(g As Graphics, page As Page, scale As Single)
             For Each it As PageItem In page.Items
