@@ -276,14 +276,56 @@ Public Class MainMenuTests
         End Using
     End Sub
 
-    ''' <summary>Job > Print Preview and the Print button with no printer (as here) say so and show
-    ''' nothing; a form's Print Preview (its right-click menu) shows its report in frmPreview, whose
-    ''' Export writes the PDF; Job > Edit Instruction Items Cost Tracking opens the dialog, whose
-    ''' report button previews the cost tracking report.</summary>
+    ''' <summary>The printer's folder: cups-pdf writes each job to ~/PDF of the printing user, in the
+    ''' home the password file gives the user (whatever $HOME says).</summary>
+    Private Shared Function PrintedFolder() As String
+        Dim strUid As String = IO.File.ReadLines("/proc/self/status").First(Function(l) l.StartsWith("Uid:")).Split({ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)(1)
+        Return IO.Path.Combine(IO.File.ReadLines("/etc/passwd").Select(Function(l) l.Split(":"c)).First(Function(f) f(2) = strUid)(5), "PDF")
+    End Function
+
+    ''' <summary>pdftotext's text of a PDF file (a job folder's path may hold backslashes), its words one space apart.</summary>
+    Private Shared Function PdfText(ByVal strPdf As String) As String
+        Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", """" & strPdf.Replace("\", "/") & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8})
+            Return String.Join(" ", p.StandardOutput.ReadToEnd().Split(CType(Nothing, Char()), StringSplitOptions.RemoveEmptyEntries))
+        End Using
+    End Function
+
+    ''' <summary>Runs a print command and waits (a minute at most) for the PDF the printer writes; its text.</summary>
+    Private Shared Function Printed(ByVal print As Action) As String
+        Dim strDir As String = PrintedFolder()
+        Dim before As String() = If(IO.Directory.Exists(strDir), IO.Directory.GetFiles(strDir), {})
+        print()
+        For i As Integer = 1 To 120
+            StartBehindLicence.Pump(500)
+            Dim strNew As String = If(IO.Directory.Exists(strDir), IO.Directory.GetFiles(strDir, "*.pdf").Except(before).FirstOrDefault(), Nothing)
+            ' The file is whole once it ends with %%EOF.
+            If strNew IsNot Nothing AndAlso IO.File.ReadAllText(strNew).TrimEnd().EndsWith("%%EOF") Then
+                Dim text As String = PdfText(strNew)
+                IO.File.Delete(strNew)
+                Return text
+            End If
+        Next
+        Throw New TimeoutException("Nothing printed to " & strDir)
+    End Function
+
+    ''' <summary>The demo job's draft instruction picked in the forms list (as a click picks it).</summary>
+    Private Shared Sub SelectDraft(ByVal s As StartBehindLicence)
+        CType(s.Field("UcActiveJob1"), CAFgenNavigator.ucActiveJob).SelectForm("8e3b1f52-6c4a-4d71-a2b3-9f0e1d2c3b42")
+    End Sub
+
+    ''' <summary>A button of the open form editor's toolbar.</summary>
+    Private Shared Function EditorButton(ByVal s As StartBehindLicence, ByVal strText As String) As ToolStripItem
+        Return CType(s.Field("m_frmEditorTab"), Control).Controls.OfType(Of ToolStrip)().Single().Items.Cast(Of ToolStripItem)().Single(Function(i) i.Text = strText)
+    End Function
+
+    ''' <summary>Job > Print Preview, the toolbar's Print Preview, the form editor's Print Preview and a
+    ''' form's right-click Print Preview show the selected form's report in frmPreview, whose Export
+    ''' writes the PDF; Job > Edit Instruction Items Cost Tracking opens the dialog, whose report
+    ''' button previews the cost tracking report.</summary>
     <Fact>
-    Public Sub Job_PrintPreview_Print_CostTracking()
+    Public Sub PrintPreviews_CostTracking()
         Using s As New StartBehindLicence(NewStore())
-            Dim said As New List(Of String), shown As New List(Of String)
+            Dim shown As New List(Of String)
             Dim strPdf As String = Nothing
             Using d As New WindowDriver(Answer(Function(f)
                                                    Select Case f.GetType().Name
@@ -294,9 +336,7 @@ Public Class MainMenuTests
                                                            f.Controls.Find("Viewer1", True)(0).Controls.OfType(Of ToolStrip)().Single().Items.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "&Export...").PerformClick()
                                                            Return False
                                                        Case "frmAICostTracking"
-                                                           Return shown.Count = 1 AndAlso WindowDriver.Click(f, "Job Cost Tracking Report")
-                                                       Case "MessageBoxForm"
-                                                           said.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                                                           Return shown.Count = 4 AndAlso WindowDriver.Click(f, "Job Cost Tracking Report")
                                                    End Select
                                                    Dim dlg As SaveFileDialog = TryCast(f.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(f), SaveFileDialog)
                                                    If dlg Is Nothing Then Return WindowDriver.Click(f, "No")
@@ -306,22 +346,63 @@ Public Class MainMenuTests
                                                End Function))
                 Assert.True(s.RunStart(), String.Join("; ", d.Seen))
                 OpenDemoJob(s)
+                SelectDraft(s)
                 Click(s, "mnuJobPrintPreview2")
-                Click(s, "tsbPrint")
-                Assert.Equal(2, said.Where(Function(m) m.StartsWith("You do not appear to have a printer configured")).Count)
-                Assert.Empty(shown)
-                ' The draft instruction picked in the forms list and previewed from its right-click menu.
+                Click(s, "tsbPrintPreview")
+                Click(s, "mnuJobOpenForm2")
+                EditorButton(s, "Print Preview").PerformClick()
+                StartBehindLicence.Pump(400)
                 Dim uc As Control = WindowDriver.Ctl(Of Control)(s.Main, "UcActiveJob1")
-                Dim dgv As DataGridView = WindowDriver.Ctl(Of DataGridView)(uc, "dgv")
-                dgv.CurrentCell = dgv.Rows(1).Cells("FormTitle")
                 CType(uc.GetType().GetField("_mnuPrintPreview", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(uc), ToolStripItem).PerformClick()
                 StartBehindLicence.Pump(400)
-                Assert.Equal({"ActiveReportInstruction16"}, shown)
-                Assert.Equal(".pdf", IO.Path.GetExtension(strPdf))
+                Assert.Equal(Enumerable.Repeat("ActiveReportInstruction16", 4), shown)
                 Assert.Equal("ActiveReportInstruction16", PdfSharp.Pdf.IO.PdfReader.Open(strPdf, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import).Info.Title)
+                Assert.Contains("Window ironmongery", PdfText(strPdf))
                 Click(s, "mnuJobCostTracking2")
                 Assert.Contains("frmAICostTracking: Instruction Items Cost Tracking", d.Seen)
-                Assert.Equal({"ActiveReportInstruction16", "ActiveReportJobAICostTracking"}, shown)
+                Assert.Equal("ActiveReportJobAICostTracking", shown.Last)
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>The toolbar's Print and the form editor's Print print the selected form on the printer
+    ''' (its print dialog answered OK): the printed page carries the words of the form's PDF export,
+    ''' with the values entered in the editor, the parties and the amounts; from the editor's
+    ''' Distribution tab Print prints the form's transmittal sheet, which lists each recipient once.</summary>
+    <Fact>
+    Public Sub Print_ToolbarAndEditor_FormAndTransmittal()
+        Using s As New StartBehindLicence(NewStore())
+            Using d As New WindowDriver(Answer(Function(f) If(TypeOf f.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(f) Is PrintDialog, WindowDriver.Click(f, "OK"), WindowDriver.Click(f, "No"))))
+                Assert.True(s.RunStart(), String.Join("; ", d.Seen))
+                OpenDemoJob(s)
+                SelectDraft(s)
+                Dim text As String = Printed(Sub() Click(s, "tsbPrint"))
+                For Each v As String In {"DEMO-001", "Window ironmongery", "Demo Employer Ltd", "Demo Contractor Ltd", "Demo Community Hall"}
+                    Assert.Contains(v, text)
+                Next
+                ' The editor's first item given a title and an addition (not saved), exported and printed.
+                Click(s, "mnuJobOpenForm2")
+                Dim tabs As TabControl = CType(s.Field("m_frmEditorTab"), Control).Controls.OfType(Of TabControl)().Single()
+                Dim ed As Object = tabs.TabPages(0).Tag
+                CType(tabs.TabPages(0).Controls.Find("cmbCosts", True)(0), ComboBox).SelectedIndex = 0
+                StartBehindLicence.Pump(400)
+                Dim item As SynoNia.AiItem = CType(CType(ed.GetType().GetField("m_colAIItem", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(ed), Microsoft.VisualBasic.Collection)(1), SynoNia.AiItem)
+                item.ItemTitle = "Extra door"
+                item.ItemAddition = 2500D
+                Dim strOut As String = IO.Path.Combine(CType(s.Field("m_objActiveProject"), CaltaDor.ProjectType).GetOutputDirectory.ToString, STR_DIRECTORY_CAF)
+                EditorButton(s, "Export").PerformClick()
+                StartBehindLicence.Pump(400)
+                text = Printed(AddressOf EditorButton(s, "Print").PerformClick)
+                Dim words As Func(Of String, String()) = Function(t) t.Split(" "c).OrderBy(Function(w) w, StringComparer.Ordinal).ToArray()
+                Assert.Equal(words(PdfText(IO.Directory.GetFiles(strOut, "*.pdf").Single())), words(text))
+                For Each v As String In {"Extra door", "2,500.00", "253,700.00", "Demo Employer Ltd", "Demo Contractor Ltd"}
+                    Assert.Contains(v, text)
+                Next
+                tabs.SelectedTab = tabs.TabPages.Cast(Of TabPage)().Single(Function(p) p.Text = "Distribution")
+                text = Printed(AddressOf EditorButton(s, "Print").PerformClick)
+                For Each v As String In {"Architects/Contract Administrators Instruction", "File Copy Issuer Ltd 1", "Employer Demo Employer Ltd 1", "Contractor Demo Contractor Ltd 1"}
+                    Assert.Equal(2, text.Split({v}, StringSplitOptions.None).Length)
+                Next
             End Using
         End Using
     End Sub
