@@ -107,6 +107,7 @@ Namespace DataDynamics.ActiveReports.Document
                     End Using
                 End If
                 Dim index As Integer = 0
+                If Pages.Count > 0 Then pd.DefaultPageSettings.Landscape = Pages(0).Width > Pages(0).Height
                 AddHandler pd.PrintPage,
                     Sub(sender As Object, e As PrintPageEventArgs)
                         e.Graphics.PageUnit = GraphicsUnit.Point
