@@ -14,6 +14,8 @@ Namespace AxSPELLICANLib
         ' Debian's hunspell-en-gb; its .aff file lies beside it.
         Private Const DICTIONARY As String = "/usr/share/hunspell/en_GB.dic"
         Private Shared s_words As WordList
+        ' The options (Tools > Spell Check Options...) hold for every check, as the control keeps them.
+        Private Shared s_ignoreUpperCase As Boolean
         Private m_window As Integer
         Private m_cancelled As Boolean
 
@@ -37,7 +39,7 @@ Namespace AxSPELLICANLib
             Dim last As Integer = 0
             For Each m As Match In Regex.Matches(text, "\p{L}+('\p{L}+)*")
                 Dim word As String = m.Value
-                If Not s_words.Check(word) Then
+                If Not (s_ignoreUpperCase AndAlso word = word.ToUpper()) AndAlso Not s_words.Check(word) Then
                     Using dlg As New SpellDialog(word, s_words.Suggest(word))
                         Select Case dlg.ShowDialog(Control.FromHandle(New IntPtr(m_window))?.TopLevelControl)
                             Case DialogResult.OK
@@ -60,8 +62,17 @@ Namespace AxSPELLICANLib
             End Get
         End Property
 
-        ''' <summary>The options dialog; there are no options to show.</summary>
+        ''' <summary>The options dialog: words in upper case may be left unchecked.</summary>
         Public Sub ShowOptions(options As String)
+            Using dlg As New Form With {.Text = "Spell Check Options", .FormBorderStyle = FormBorderStyle.FixedDialog, .StartPosition = FormStartPosition.CenterParent,
+                                        .MinimizeBox = False, .MaximizeBox = False, .ShowInTaskbar = False, .ClientSize = New Drawing.Size(290, 80)}
+                Dim chkUpperCase As New CheckBox With {.Text = "Ignore words in UPPER CASE", .Checked = s_ignoreUpperCase, .Location = New Drawing.Point(12, 12), .AutoSize = True}
+                Dim btnOK As New Button With {.Text = "OK", .DialogResult = DialogResult.OK, .Location = New Drawing.Point(122, 45)}
+                Dim btnCancel As New Button With {.Text = "Cancel", .DialogResult = DialogResult.Cancel, .Location = New Drawing.Point(203, 45)}
+                dlg.Controls.AddRange({chkUpperCase, btnOK, btnCancel})
+                dlg.AcceptButton = btnOK : dlg.CancelButton = btnCancel
+                If dlg.ShowDialog(Control.FromHandle(New IntPtr(m_window))?.TopLevelControl) = DialogResult.OK Then s_ignoreUpperCase = chkUpperCase.Checked
+            End Using
         End Sub
 
         Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit

@@ -69,33 +69,22 @@ Public Class SavedFormTests
     <Fact>
     Public Sub CompletionDateNotices_JobWithoutCompletionDate_SavedAndPrinted()
         Using t As New TestStore()
-            Dim id As String = NoCompletionJob(t, STR_CONTRACTFORM_IC05)
-            Using h As EditorHost = PaymentEditorTests.Editor(t, id, STR_FORMCODE_NOTIFICATION_OF_AN_EXTENSION_OF_TIME_IC05)
-                NoticeEditorTests.PickDate(h.Ctl(Of DateTimePicker)("txtfldExpiryDate"), New Date(2025, 1, 31))
-                h.ClickSave()
-                Assert.Empty(h.Messages)
-                Dim f As Object = h.Project.GetContract.GetDraftForms.GetRevisionToCompletionDateAt(0)
-                ReportTests.AssertHas(ReportTests.Pdf(New ActiveReportExtensionIFC(GetFormType(f.GetForm().GetFormCode.ToString), f, h.Project.GetContract, t.Store)), "Hall", "31 January 2025")
-            End Using
+            ' An IC extension, a JCT 98 revision and an MW 16 adjustment, each with its new date, saved and printed.
+            Dim id As String = Nothing
+            For Each notice As Tuple(Of String, String, String, Type) In {Tuple.Create(STR_CONTRACTFORM_IC05, STR_FORMCODE_NOTIFICATION_OF_AN_EXTENSION_OF_TIME_IC05, "txtfldExpiryDate", GetType(ActiveReportExtensionIFC)),
+                                                                          Tuple.Create(STR_CONTRACTFORM_JCT98, STR_FORMCODE_NOTIFICATION_OF_REVISION_OF_COMPLETION_DATE_JCT98, "cbNewDate", GetType(ActiveReportCompletion)),
+                                                                          Tuple.Create(STR_CONTRACTFORM_MW16, STR_FORMCODE_ADJUSTMENT_TO_COMPLETION_DATE_MW16, "txtfldExpiryDate", GetType(ActiveReportExtensionMW16))}
+                id = NoCompletionJob(t, notice.Item1)
+                Using h As EditorHost = PaymentEditorTests.Editor(t, id, notice.Item2)
+                    NoticeEditorTests.PickDate(h.Ctl(Of DateTimePicker)(notice.Item3), New Date(2025, 1, 31))
+                    h.ClickSave()
+                    Assert.Empty(h.Messages)
+                    Dim f As Object = h.Project.GetContract.GetDraftForms.GetRevisionToCompletionDateAt(0)
+                    ReportTests.AssertHas(ReportTests.Pdf(Activator.CreateInstance(notice.Item4, GetFormType(f.GetForm().GetFormCode.ToString), f, h.Project.GetContract, t.Store)), "Hall", "31 January 2025")
+                End Using
+            Next
 
-            id = NoCompletionJob(t, STR_CONTRACTFORM_JCT98)
-            Using h As EditorHost = PaymentEditorTests.Editor(t, id, STR_FORMCODE_NOTIFICATION_OF_REVISION_OF_COMPLETION_DATE_JCT98)
-                NoticeEditorTests.PickDate(h.Ctl(Of DateTimePicker)("cbNewDate"), New Date(2025, 1, 31))
-                h.ClickSave()
-                Assert.Empty(h.Messages)
-                Dim f As Object = h.Project.GetContract.GetDraftForms.GetRevisionToCompletionDateAt(0)
-                ReportTests.AssertHas(ReportTests.Pdf(New ActiveReportCompletion(GetFormType(f.GetForm().GetFormCode.ToString), f, h.Project.GetContract, t.Store)), "Hall", "31 January 2025")
-            End Using
-
-            ' MW 16: one adjustment with its date, one saved with none and opened again.
-            id = NoCompletionJob(t, STR_CONTRACTFORM_MW16)
-            Using h As EditorHost = PaymentEditorTests.Editor(t, id, STR_FORMCODE_ADJUSTMENT_TO_COMPLETION_DATE_MW16)
-                NoticeEditorTests.PickDate(h.Ctl(Of DateTimePicker)("txtfldExpiryDate"), New Date(2025, 1, 31))
-                h.ClickSave()
-                Assert.Empty(h.Messages)
-                Dim f As Object = h.Project.GetContract.GetDraftForms.GetRevisionToCompletionDateAt(0)
-                ReportTests.AssertHas(ReportTests.Pdf(New ActiveReportExtensionMW16(GetFormType(f.GetForm().GetFormCode.ToString), f, h.Project.GetContract, t.Store)), "Hall", "31 January 2025")
-            End Using
+            ' MW 16: an adjustment saved with no date, opened again.
             Using h As EditorHost = PaymentEditorTests.Editor(t, id, STR_FORMCODE_ADJUSTMENT_TO_COMPLETION_DATE_MW16)
                 h.ClickSave()
                 h.Tab.CloseEditor()

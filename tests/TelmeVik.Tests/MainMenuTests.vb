@@ -287,8 +287,8 @@ Public Class MainMenuTests
     End Sub
 
     ''' <summary>Job > Edit Instruction Items Cost Tracking on the demo job: the dialog's forms are the job's two
-    ''' instructions with their items; costs entered on both items and OK: the draft's estimates are its item's
-    ''' addition and omission in the store, read back as its estimates.</summary>
+    ''' instructions with their items; costs entered on both items and OK: the estimated, claimed and agreed
+    ''' amounts of both are in the store, read back.</summary>
     <Fact>
     Public Sub Job_CostTracking_InstructionsWithTheirItems_CostsSaved()
         Dim strStore As String = NewStore()

@@ -7,7 +7,7 @@ Public Class SpellCheckTests
     ''' <summary>An MW 05 job's practical completion certificate whose outstanding items hold a misspelt word,
     ''' checked from the toolbar's button (Tools > Spell Check is the instruction editor's only): the dialog offers "except"; Cancel leaves
     ''' the text as it was, changes made before it too; Ignore leaves the word; Change puts "except" in the
-    ''' text, which the editor's Save stores with the form.</summary>
+    ''' text, which the editor's Save stores with the form. Spell Check Options can leave words in upper case unchecked.</summary>
     <Fact>
     Public Sub SpellCheck_PracticalCompletion_ChangeIgnoreCancel()
         Dim strStore As String = ToolbarTests.JobStore(STR_CONTRACTFORM_MW05, "2009")
@@ -19,6 +19,10 @@ Public Class SpellCheckTests
                                                 asked.Add(f.Controls.OfType(Of Label).First().Text & ": " & String.Join(",", lst.Items.Cast(Of String)))
                                                 lst.SelectedItem = "except"
                                                 Return WindowDriver.Click(f, answers.Dequeue())
+                                            ElseIf f.Text = "Spell Check Options" Then
+                                                Dim chk As CheckBox = f.Controls.OfType(Of CheckBox).First()
+                                                chk.Checked = Not chk.Checked
+                                                Return WindowDriver.Click(f, "OK")
                                             End If
                                             Return TypeOf f Is CAFgenEditor.frmEditorTab OrElse Not f.TopLevel OrElse WindowDriver.Click(f, "Yes") OrElse WindowDriver.Click(f, "OK")
                                         End Function)
@@ -57,6 +61,17 @@ Public Class SpellCheckTests
                     Assert.Contains(">Snagging except the roof, Excpet the gutters.<", ps.GetProject(strID).GetContract.GetDraftForms.getDOMNode.OuterXml)
                     ps.Disconnect()
                 End Using
+
+                ' Tools > Spell Check Options...: words in upper case ticked to be left unchecked, then unticked.
+                Dim intAsked As Integer = asked.Count
+                ToolsHelpTests.ClickMenu(s, "ToolStripMenuItem1")
+                rtf.Text = "EXCPET"
+                SpellCheck(s)
+                Assert.Equal(intAsked, asked.Count)
+                ToolsHelpTests.ClickMenu(s, "ToolStripMenuItem1")
+                answers.Enqueue("Ignore")
+                SpellCheck(s)
+                Assert.Equal(intAsked + 1, asked.Count)
             End Using
         End Using
     End Sub
