@@ -191,6 +191,7 @@ Partial Public Class frmEditorTab
         AddPage("Distribution", m_objDistribution)
         ' Certificates whose gross valuation and retention come from their statement of retention open it too.
         If m_objEditor.GetType().GetMethod("SetRetentionValues") IsNot Nothing Then OnShowRetentionForm() : tabEditors.SelectedIndex = 0
+        PassStatementValues()
         Me.Text = Title
         RefreshButtons()
         m_blnDirty = False
@@ -460,6 +461,7 @@ Partial Public Class frmEditorTab
         Dim mi As MethodInfo = m_objEditor.GetType().GetMethod("PrepareToIssue")
         Dim blnIssued As Boolean
         Dim args As Object() = {CurrentEditorTab(), ""}
+        PassStatementValues()
         If mi IsNot Nothing AndAlso mi.GetParameters().Length > 0 AndAlso mi.GetParameters()(0).ParameterType.IsEnum Then
             args(0) = [Enum].ToObject(mi.GetParameters()(0).ParameterType, args(0))
             blnIssued = CBool(mi.Invoke(m_objEditor, args))
@@ -532,12 +534,14 @@ Partial Public Class frmEditorTab
             Return If(CBool(CObj(m_objStatement).IsReadOnly), CObj(m_objStatement).Form, CObj(m_objStatement).GetDirtyForm())
         End If
         If IsReadOnly Then Return Me.Form
+        ' The transmittal lists the distribution as edited on its tab, saved or not.
+        If IsDistributionTab() Then m_objDistribution.RemoveAnyTextBox() : Return m_objDistribution.GetDirtyForm()
         Return GetDirtyForm()
     End Function
 
-    ''' <summary>The certificate shows the totals of its open statement of retention or reimbursement.</summary>
+    ''' <summary>The certificate shows the totals of its open statement of retention or reimbursement, draft or issued.</summary>
     Private Sub PassStatementValues()
-        If m_objStatement Is Nothing OrElse CBool(CObj(m_objEditor).IsReadOnly) Then Exit Sub
+        If m_objStatement Is Nothing Then Exit Sub
         If TypeOf m_objStatement Is frmEditorRetention Then
             CObj(m_objEditor).SetRetentionValues(CType(m_objStatement, frmEditorRetention).TotalGrossValuation, CType(m_objStatement, frmEditorRetention).TotalRetention)
         ElseIf TypeOf m_objStatement Is frmEditorReimburseJCT Then

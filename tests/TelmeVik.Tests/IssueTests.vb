@@ -80,6 +80,45 @@ Public Class IssueTests
         Assert.True(Contract(strStore).GetIssuedForms.GetFinalCertificate.GetIsIssued.Value)
     End Sub
 
+    ''' <summary>SBC 16: an interim certificate whose gross valuation is entered on its statement of retention is saved, closed and
+    ''' opened again with Job > Open Form: it shows the statement's gross, retention and net. Issued from there, the issued
+    ''' certificate and the report the issue exports carry them.</summary>
+    <Fact>
+    Public Sub Job_InterimOpenedAgain_ShowsAndIssuesItsStatementSums()
+        Dim strStore As String = ToolbarTests.JobStore(STR_CONTRACTFORM_SBC16, "2016")
+        Using s As StartBehindLicence = OpenJob(strStore), d As WindowDriver = Answers(New List(Of String))
+            ' Gross 186,400, of which 160,000 at full retention (5 %): retention 8,000.
+            Dim type As Action(Of String, String) = Sub(strBox, strText)
+                                                        Dim tb As Control = CType(s.Field("m_frmEditorTab"), Control).Controls.Find("ucRetentionMain", True)(0).Controls.Find(strBox, True)(0)
+                                                        tb.Text = strText
+                                                        GetType(Control).GetMethod("OnLostFocus", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(tb, {EventArgs.Empty})
+                                                    End Sub
+            AddForm(s, "Interim Certificate")
+            type("txtGrossValuation", "186400")
+            type("txtFullRetention", "160000")
+            CType(s.Field("m_frmEditorTab").GetType.GetField("_tsbSave", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(s.Field("m_frmEditorTab")), ToolStripItem).PerformClick()
+            ToolsHelpTests.ClickMenu(s, "mnuJobCloseForm2")
+            CType(s.Field("UcActiveJob1"), CAFgenNavigator.ucActiveJob).SelectForm(Contract(strStore).GetDraftForms.GetInterimCertificate.GetForm.GetFormRef.ToString)
+            ToolsHelpTests.ClickMenu(s, "mnuJobOpenForm2")
+            Dim ed As Control = CType(s.Field("m_frmEditorTab"), Control)
+            Assert.Equal("186,400.00", ed.Controls.Find("txtFldGrossValuation", True)(0).Text)
+            Assert.Equal("8,000.00", CType(ed.Controls.Find("txtFldRetention", True)(0), SynoNia.CAFgen_Button).Caption)
+            ' Issued from the statement's tab after 26,400 at half retention (2.5 %) is added there: retention 8,660.
+            ed.Controls.OfType(Of TabControl)().Single().SelectedIndex = 2
+            type("txtHalfRetention", "26400")
+            Issue(ed)
+            ' The issued certificate opened again.
+            ToolsHelpTests.ClickMenu(s, "mnuJobCloseForm2")
+            CType(s.Field("UcActiveJob1"), CAFgenNavigator.ucActiveJob).SelectForm(Contract(strStore).GetIssuedForms.GetInterimCertificate.GetForm.GetFormRef.ToString)
+            ToolsHelpTests.ClickMenu(s, "mnuJobOpenForm2")
+            Assert.Equal("186,400.00", CType(s.Field("m_frmEditorTab"), Control).Controls.Find("txtFldGrossValuation", True)(0).Text)
+        End Using
+        Dim ic As InterimCertificateType = Contract(strStore).GetIssuedForms.GetInterimCertificate
+        Assert.Equal({186400D, 8660D, 177740D}, {ic.GetGrossValuation.GetAmount.Value, ic.GetRetentionAmount.GetAmount.Value, ic.GetPayment.GetNetPayment.GetAmount.Value})
+        Dim strPdf As String = IO.Directory.GetFiles(IO.Path.Combine(IO.Path.GetDirectoryName(strStore), STR_DIRECTORY_CAF), "*.pdf").Single()
+        Assert.Contains("177,740.00", MainMenuTests.PdfText(strPdf))
+    End Sub
+
     ''' <summary>SBC 16: with a practical and a section completion certificate (both number 1), Job > Open Form on each opens its own form.</summary>
     <Fact>
     Public Sub Job_OpenForm_SectionCompletionOpensItsOwnForm()

@@ -362,7 +362,7 @@ Public Class MainMenuTests
     End Function
 
     ''' <summary>pdftotext's text of a PDF file (a job folder's path may hold backslashes), its words one space apart.</summary>
-    Private Shared Function PdfText(ByVal strPdf As String) As String
+    Friend Shared Function PdfText(ByVal strPdf As String) As String
         Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", """" & strPdf.Replace("\", "/") & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8})
             Return String.Join(" ", p.StandardOutput.ReadToEnd().Split(CType(Nothing, Char()), StringSplitOptions.RemoveEmptyEntries))
         End Using
@@ -446,7 +446,8 @@ Public Class MainMenuTests
     ''' <summary>The toolbar's Print and the form editor's Print print the selected form on the printer
     ''' (its print dialog answered OK): the printed page carries the words of the form's PDF export,
     ''' with the values entered in the editor, the parties and the amounts; from the editor's
-    ''' Distribution tab Print prints the form's transmittal sheet, which lists each recipient once.</summary>
+    ''' Distribution tab Print prints the form's transmittal sheet, which lists each recipient once, as the tab shows the list
+    ''' before it is saved.</summary>
     <Fact>
     Public Sub Print_ToolbarAndEditor_FormAndTransmittal()
         Using s As New StartBehindLicence(NewStore())
@@ -476,11 +477,17 @@ Public Class MainMenuTests
                 For Each v As String In {"Extra door", "2,500.00", "253,700.00", "Demo Employer Ltd", "Demo Contractor Ltd"}
                     Assert.Contains(v, text)
                 Next
+                ' On the Distribution tab, not saved: the employer unticked, the contractor's copies typed as 2.
                 tabs.SelectedTab = tabs.TabPages.Cast(Of TabPage)().Single(Function(p) p.Text = "Distribution")
+                Dim lv As ListView = tabs.SelectedTab.Controls.Find("lvDistributionList", True).OfType(Of ListView)().Single()
+                lv.Items.Cast(Of ListViewItem)().Single(Function(i) i.SubItems(1).Text = "Employer").Checked = False
+                lv.Items.Cast(Of ListViewItem)().Single(Function(i) i.SubItems(1).Text = "Contractor").Selected = True
+                lv.Controls.OfType(Of TextBox)().Single().Text = "2"
                 text = Printed(AddressOf EditorButton(s, "Print").PerformClick)
-                For Each v As String In {"Architects/Contract Administrators Instruction", "File Copy Issuer Ltd 1", "Employer Demo Employer Ltd 1", "Contractor Demo Contractor Ltd 1"}
+                For Each v As String In {"Architects/Contract Administrators Instruction", "File Copy Issuer Ltd 1", "Contractor Demo Contractor Ltd 2"}
                     Assert.Equal(2, text.Split({v}, StringSplitOptions.None).Length)
                 Next
+                Assert.DoesNotContain("Demo Employer Ltd", text)
             End Using
         End Using
     End Sub
