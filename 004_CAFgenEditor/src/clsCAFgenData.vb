@@ -111,7 +111,7 @@ Partial Public Class clsCAFgenData
     ''' <summary>Replaces child X of node with a string value (RemoveX then AddX).</summary>
     Private Shared Sub SetText(ByVal node As Object, ByVal strName As String, ByVal strValue As String)
         If HasNode(node, strName) Then CallByName(node, "Remove" & strName, CallType.Method)
-        CallByName(node, "Add" & strName, CallType.Method, New Altova.Types.SchemaString(If(strValue, "")))
+        CallByName(node, "Add" & strName, CallType.Method, New Altova.Types.SchemaString(If(Trim(strValue) = "", "", strValue)))
     End Sub
 
     Private Shared Sub SetBool(ByVal node As Object, ByVal strName As String, ByVal blnValue As Boolean)

@@ -100,6 +100,36 @@ Public Class SavedFormTests
     End Sub
 
     <Fact>
+    Public Sub CompletionAndPossessionForms_SavedWithNoDate_OpenAgainBlank()
+        ' Issue 23: each form saved with its date picker left blank (an MW 2011 practical completion first), then Job > Open Form on it.
+        Using t As New TestStore()
+            For Each c As Tuple(Of String, String, String, String) In {Tuple.Create(STR_CONTRACTFORM_MW05, "2011", STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_MW05, "dtpPracticalCompletionDate"),
+                                                                       Tuple.Create(STR_CONTRACTFORM_IC05, "2011", STR_FORMCODE_STATEMENT_OF_PARTIAL_POSSESSION_BY_EMPLOYER_IC05, "cbPossessionDate"),
+                                                                       Tuple.Create(STR_CONTRACTFORM_IC16, "2016", STR_FORMCODE_STATEMENT_OF_PARTIAL_POSSESSION_BY_EMPLOYER_IC16, "cbPossessionDate"),
+                                                                       Tuple.Create(STR_CONTRACTFORM_IC16, "2016", STR_FORMCODE_CERTIFICATE_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_IC16, "txtFldCompletionDate")}
+                Dim id As String = NoticeEditorTests.NewJob(t, c.Item1)
+                Dim p As ProjectType = t.Store.CheckOutProject(id, GetCurrentUser(), GetMachineID)
+                p.GetContract.RemoveContractRevision()
+                p.GetContract.AddContractRevision(New Altova.Types.SchemaString(c.Item2))
+                t.Store.CheckInProject(p, False, False, Nothing)
+                Using h As New EditorHost(t, id, Function(j) NoticeEditorTests.AddForm(t, j, c.Item3))
+                    Assert.Equal(" ", h.Ctl(Of DateTimePicker)(c.Item4).CustomFormat)
+                    h.ClickSave()
+                    Assert.Equal(1, h.Saves)
+                    h.Tab.CloseEditor()
+                    ' Job > Open Form on it: the job held in memory, as it was saved.
+                    Using tab As New frmEditorTab(h.Tab.Form, GetFormType(c.Item3), t.Store, h.Project, SynoNia.ColourPalette.GlobalPallette, False)
+                        tab.OpenFormEditor()
+                        Application.DoEvents()
+                        Assert.Empty(h.Messages)
+                        Assert.Equal(" ", EditorHost.Ctl(Of DateTimePicker)(tab, c.Item4).CustomFormat)
+                    End Using
+                End Using
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Instruction_ThreeItemsOneDeleted_TotalAndPrintOfTheTwoLeft()
         Using t As New TestStore(), h As EditorHost = NoticeEditorTests.Editor(t, STR_CONTRACTFORM_MW16, STR_FORMCODE_ARCHITECTS_INSTRUCTION_MW16)
             Dim ed As frmEditorInstruction = h.Editor(Of frmEditorInstruction)()
