@@ -172,6 +172,7 @@ Public Class frmEditorFinalCertificateIFC
         'heading is Final Date of payment so bring the final date of payment in final date as due date is of some
         ' other form
         .FinalDate = m_clsData.GetFinalDateOfPayment(clsCAFgenData.DateType.LongDate)
+        .dpFinalDate.Visible = True
       Else
         .FinalDate = m_clsData.GetFinalDateOfPayment(clsCAFgenData.DateType.LongDate)
       End If

@@ -18,6 +18,15 @@ Public Class SavedFormTests
         Return id
     End Function
 
+    ''' <summary>The job given a contract revision (a 2011 job is a 05 form of contract of revision 2011).</summary>
+    Private Shared Function Revised(ByVal t As TestStore, ByVal id As String, ByVal strRev As String) As String
+        Dim p As ProjectType = t.Store.CheckOutProject(id, GetCurrentUser(), GetMachineID)
+        p.GetContract.RemoveContractRevision()
+        p.GetContract.AddContractRevision(New Altova.Types.SchemaString(strRev))
+        t.Store.CheckInProject(p, False, False, Nothing)
+        Return id
+    End Function
+
     ''' <summary>The job's first draft of a kind, opened in its editor as Job > Open Form opens it.</summary>
     Private Shared Function Reopen(ByVal t As TestStore, ByVal id As String, ByVal strKind As String) As EditorHost
         Return New EditorHost(t, id, Function(p) CallByName(p.GetContract.GetDraftForms, "Get" & strKind & "At", CallType.Method, 0))
@@ -63,6 +72,17 @@ Public Class SavedFormTests
                 Assert.Empty(h.Messages)
                 AssertShows(h, "dpValuationDate", New Date(2024, 5, 31))
             End Using
+
+            ' IC 2011: the final certificate shows its due date picker (its issue needs a date), and keeps the date (its editor gives no final payment text).
+            id = Revised(t, PaymentEditorTests.NewJob(t, STR_CONTRACTFORM_IC05), "2011")
+            Using h As EditorHost = PaymentEditorTests.Editor(t, id, STR_FORMCODE_FINAL_CERTIFICATE_IC05)
+                Assert.True(h.Ctl(Of DateTimePicker)("dpFinalDate").Visible)
+                NoticeEditorTests.PickDate(h.Ctl(Of DateTimePicker)("dpFinalDate"), New Date(2025, 7, 31))
+                h.ClickSave()
+            End Using
+            Using h As EditorHost = Reopen(t, id, "FinalCertificate")
+                AssertShows(h, "dpFinalDate", New Date(2025, 7, 31))
+            End Using
         End Using
     End Sub
 
@@ -107,11 +127,7 @@ Public Class SavedFormTests
                                                                        Tuple.Create(STR_CONTRACTFORM_IC05, "2011", STR_FORMCODE_STATEMENT_OF_PARTIAL_POSSESSION_BY_EMPLOYER_IC05, "cbPossessionDate"),
                                                                        Tuple.Create(STR_CONTRACTFORM_IC16, "2016", STR_FORMCODE_STATEMENT_OF_PARTIAL_POSSESSION_BY_EMPLOYER_IC16, "cbPossessionDate"),
                                                                        Tuple.Create(STR_CONTRACTFORM_IC16, "2016", STR_FORMCODE_CERTIFICATE_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_IC16, "txtFldCompletionDate")}
-                Dim id As String = NoticeEditorTests.NewJob(t, c.Item1)
-                Dim p As ProjectType = t.Store.CheckOutProject(id, GetCurrentUser(), GetMachineID)
-                p.GetContract.RemoveContractRevision()
-                p.GetContract.AddContractRevision(New Altova.Types.SchemaString(c.Item2))
-                t.Store.CheckInProject(p, False, False, Nothing)
+                Dim id As String = Revised(t, NoticeEditorTests.NewJob(t, c.Item1), c.Item2)
                 Using h As New EditorHost(t, id, Function(j) NoticeEditorTests.AddForm(t, j, c.Item3))
                     Assert.Equal(" ", h.Ctl(Of DateTimePicker)(c.Item4).CustomFormat)
                     h.ClickSave()
