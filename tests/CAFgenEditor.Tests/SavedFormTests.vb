@@ -62,27 +62,22 @@ Public Class SavedFormTests
                 AssertShows(h, "dpFinalDate", New Date(2025, 7, 31))
             End Using
 
-            ' JCT 98: the draft shows no final date of payment (the form keeps it in place of the 2011 payment text).
-            id = PaymentEditorTests.NewJob(t, STR_CONTRACTFORM_JCT98)
-            Using h As EditorHost = PaymentEditorTests.Editor(t, id, STR_FORMCODE_INTERIM_CERTIFICATE_JCT98)
-                NoticeEditorTests.PickDate(h.Ctl(Of DateTimePicker)("dpValuationDate"), New Date(2024, 5, 31))
-                h.ClickSave()
-            End Using
-            Using h As EditorHost = Reopen(t, id, "InterimCertificate")
-                Assert.Empty(h.Messages)
-                AssertShows(h, "dpValuationDate", New Date(2024, 5, 31))
-            End Using
-
-            ' IC 2011: the final certificate shows its due date picker (its issue needs a date), and keeps the date (its editor gives no final payment text).
-            id = Revised(t, PaymentEditorTests.NewJob(t, STR_CONTRACTFORM_IC05), "2011")
-            Using h As EditorHost = PaymentEditorTests.Editor(t, id, STR_FORMCODE_FINAL_CERTIFICATE_IC05)
-                Assert.True(h.Ctl(Of DateTimePicker)("dpFinalDate").Visible)
-                NoticeEditorTests.PickDate(h.Ctl(Of DateTimePicker)("dpFinalDate"), New Date(2025, 7, 31))
-                h.ClickSave()
-            End Using
-            Using h As EditorHost = Reopen(t, id, "FinalCertificate")
-                AssertShows(h, "dpFinalDate", New Date(2025, 7, 31))
-            End Using
+            ' JCT 98 interim: the draft shows no final date of payment (the form keeps it in place of the 2011 payment text).
+            ' IC 2011 final: its due date picker is shown (its issue needs a date), and the date is kept (its editor gives no final payment text).
+            For Each c As Tuple(Of String, String, String, String, String) In {Tuple.Create(STR_CONTRACTFORM_JCT98, "", STR_FORMCODE_INTERIM_CERTIFICATE_JCT98, "InterimCertificate", "dpValuationDate"),
+                                                                               Tuple.Create(STR_CONTRACTFORM_IC05, "2011", STR_FORMCODE_FINAL_CERTIFICATE_IC05, "FinalCertificate", "dpFinalDate")}
+                id = PaymentEditorTests.NewJob(t, c.Item1)
+                If c.Item2 <> "" Then Revised(t, id, c.Item2)
+                Using h As EditorHost = PaymentEditorTests.Editor(t, id, c.Item3)
+                    Assert.True(h.Ctl(Of DateTimePicker)(c.Item5).Visible)
+                    NoticeEditorTests.PickDate(h.Ctl(Of DateTimePicker)(c.Item5), New Date(2024, 5, 31))
+                    h.ClickSave()
+                End Using
+                Using h As EditorHost = Reopen(t, id, c.Item4)
+                    Assert.Empty(h.Messages)
+                    AssertShows(h, c.Item5, New Date(2024, 5, 31))
+                End Using
+            Next
         End Using
     End Sub
 
