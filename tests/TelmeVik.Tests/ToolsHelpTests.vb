@@ -84,6 +84,34 @@ Public Class ToolsHelpTests
         End Using
     End Sub
 
+    Shared Function AllCtl(ByVal p As Control) As IEnumerable(Of Control)
+        Return p.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllCtl(c)))
+    End Function
+    ''' <summary>Tools > Options: Cancel and the three "..." buttons lie inside the dialog as laid out here; Cancel closes it.</summary>
+    <Fact>
+    Public Sub Options_ButtonsInsideDialog_CancelCloses()
+        Using s As StartBehindLicence = Started(NewStore("Issuer Ltd"))
+            Dim lstOutside As New List(Of String)
+            Using d As New WindowDriver(
+                Function(f)
+                    If f.GetType().Name <> "frmOptions" Then Return False
+                    For Each c0 As Control In f.Controls.Find("", True).Concat(AllCtl(f))
+                        Dim strName As String = c0.Name : Dim c As Control = c0
+                        Do While c IsNot f
+                            If c.Right > c.Parent.ClientSize.Width OrElse c.Bottom > c.Parent.ClientSize.Height Then lstOutside.Add(strName & " in " & c.Parent.Name)
+                            c = c.Parent
+                        Loop
+                    Next
+                    Return WindowDriver.Click(f, "Cancel")
+                End Function)
+                ClickMenu(s, "mnuToolsOptions2")
+                Assert.Contains(d.Seen, Function(x) x.StartsWith("frmOptions"))
+            End Using
+            Assert.Empty(lstOutside)
+            Assert.DoesNotContain(Application.OpenForms.Cast(Of Form), Function(f) f.GetType().Name = "frmOptions")
+        End Using
+    End Sub
+
     ''' <summary>Tools > Options, data store: browsing to another store switches the program to it.</summary>
     <Fact>
     Public Sub Options_ChangeDataStore_OpensTheOtherStore()
