@@ -196,6 +196,7 @@ Partial Public Class frmEditorJobDetails
     Private Sub CreateJobInProgressForm()
         Me.m_frmNew = New frmJobInProgress(Me.m_objProjectStore, Me.m_objContract, Me.m_objCP)
         AddHandler m_frmNew.Dirty, AddressOf MakeDirty
+        frmEditorTab.JoinCloseUp(m_frmNew)
         Me.m_frmNew.Populate()
     End Sub
 

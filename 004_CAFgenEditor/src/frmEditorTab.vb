@@ -166,10 +166,32 @@ Partial Public Class frmEditorTab
         page.AutoScroll = True
         page.Controls.Add(frm)
         page.Tag = frm
+        JoinCloseUp(frm)
         tabEditors.TabPages.Add(page)
         frm.Show()
         Return page
     End Function
+
+    ''' <summary>
+    ''' Mono's DateTimePicker raises no CloseUp: a day picked from its drop-down calendar sets Value and
+    ''' hides the calendar. The calendar hiding raises the picker's CloseUp here, as Windows does on closing
+    ''' (Windows has no such calendar field, so nothing is joined there). Pickers added later are joined too.
+    ''' </summary>
+    Friend Shared Sub JoinCloseUp(ByVal ctl As Control)
+        RemoveHandler ctl.ControlAdded, AddressOf ControlAddedJoin
+        AddHandler ctl.ControlAdded, AddressOf ControlAddedJoin
+        Dim cal As Control = If(TypeOf ctl Is DateTimePicker, TryCast(GetType(DateTimePicker).GetField("month_calendar", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(ctl), Control), Nothing)
+        If cal IsNot Nothing AndAlso cal.Tag Is Nothing Then cal.Tag = ctl : AddHandler cal.VisibleChanged, AddressOf CalendarClosed
+        For Each c As Control In ctl.Controls : JoinCloseUp(c) : Next
+    End Sub
+
+    Private Shared Sub ControlAddedJoin(ByVal sender As Object, ByVal e As ControlEventArgs)
+        JoinCloseUp(e.Control)
+    End Sub
+
+    Private Shared Sub CalendarClosed(ByVal sender As Object, ByVal e As EventArgs)
+        If Not sender.Visible Then GetType(DateTimePicker).GetMethod("OnCloseUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(sender.Tag, {e})
+    End Sub
 
     Private Shared Function ContractFlag(ByVal contract As CaltaDor.ContractType, ByVal strName As String) As Boolean
         If contract Is Nothing Then Return False
