@@ -232,6 +232,8 @@ Namespace Xceed.Grid
                     Next
                     m_master.DataRows.Add(r)
                 Next
+                ' Once filled, the first row is current, as in a bound grid.
+                If m_master.DataRows.Count > 0 Then m_current = m_master.DataRows(0)
             End If
             For Each hr In FixedHeaderRows
                 Dim cr = TryCast(hr, CellRow)
