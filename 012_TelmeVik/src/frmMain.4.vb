@@ -121,6 +121,8 @@ Partial Public Class frmMain
     End Sub
 
     Public Sub ShowAllJobs()
+        ' A new job's editor raises this once saved: it is closed, as its Close button closes it.
+        If Not m_frmEditorTab Is Nothing Then m_frmEditorTab.CloseEditor()
         UndoCheckoutProject(False)
         ClearMemberVariables()
         UcActiveJobExplorer1.FilterFormsType = Nothing
