@@ -352,6 +352,8 @@ Public Class ucActiveJob
             For Each row As DataGridViewRow In dgv.Rows
                 If row.Cells("FormRef").Value = strRecallableFormRef Then
                     row.Cells("FormStatus").Value = "issRecallable"
+                    CType(row.DataBoundItem, DataRowView).EndEdit()
+                    Exit For
                 End If
             Next
 

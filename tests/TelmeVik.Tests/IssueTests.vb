@@ -5,7 +5,7 @@ Imports CaltaDor
 <Collection("frmMain")>
 Public Class IssueTests
 
-    Private Shared Function Contract(ByVal strStore As String) As ContractType
+    Friend Shared Function Contract(ByVal strStore As String) As ContractType
         Using ps As CAFProjectStore.ProjectStore = ToolsHelpTests.Store(strStore)
             Dim c As ContractType = ps.GetProject(CStr(ps.GetProjects(CAFProjectStore.ProjectStore.JobType.Normal)(0)("ID"))).GetContract
             ps.Disconnect()
@@ -14,7 +14,7 @@ Public Class IssueTests
     End Function
 
     ''' <summary>The program started on the store and its job "REF-Hall" opened.</summary>
-    Private Shared Function OpenJob(ByVal strStore As String) As StartBehindLicence
+    Friend Shared Function OpenJob(ByVal strStore As String) As StartBehindLicence
         Dim s As StartBehindLicence = ToolsHelpTests.Started(strStore)
         ToolbarTests.SelectJob(s, "REF-Hall")
         ToolsHelpTests.ClickMenu(s, "mnuFileOpenJob2")
@@ -22,7 +22,7 @@ Public Class IssueTests
     End Function
 
     ''' <summary>Every question answered Yes / OK (No to previewing a recalled form); each message box's text kept in said.</summary>
-    Private Shared Function Answers(ByVal said As List(Of String)) As WindowDriver
+    Friend Shared Function Answers(ByVal said As List(Of String)) As WindowDriver
         Return New WindowDriver(Function(f)
                                     If TypeOf f Is CAFgenEditor.frmEditorTab OrElse Not f.TopLevel Then Return True
                                     If f.GetType.Name = "MessageBoxForm" Then said.Add(ToolsHelpTests.MessageText(f).Trim)
@@ -31,14 +31,14 @@ Public Class IssueTests
     End Function
 
     ''' <summary>Job > Add Form with this item; the editor it opens.</summary>
-    Private Shared Function AddForm(ByVal s As StartBehindLicence, ByVal strTitle As String) As Control
+    Friend Shared Function AddForm(ByVal s As StartBehindLicence, ByVal strTitle As String) As Control
         CType(s.Field("mnuJobAddForm2"), ToolStripMenuItem).DropDownItems.Cast(Of ToolStripItem)().First(Function(i) i.Text = strTitle).PerformClick()
         StartBehindLicence.Pump(400)
         Return CType(s.Field("m_frmEditorTab"), Control)
     End Function
 
     ''' <summary>The certificate's due date picked in its editor (as the calendar's close-up sets it), then the editor's Issue button.</summary>
-    Private Shared Sub Issue(ByVal ed As Control)
+    Friend Shared Sub Issue(ByVal ed As Control)
         Dim dp As DateTimePicker = CType(ed.Controls.Find("dpFinalDate", True)(0), DateTimePicker)
         dp.Value = Date.Today.AddDays(14)
         GetType(DateTimePicker).GetMethod("OnCloseUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(dp, {EventArgs.Empty})
