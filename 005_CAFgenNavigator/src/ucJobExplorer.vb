@@ -568,7 +568,7 @@ Public Class ucJobExplorer
         If Me.dgv.Rows.Count > 0 Then
 
             selItems = Me.dgv.CurrentRow
-            Dim firstRow As System.Windows.Forms.DataGridViewRow = Me.dgv.Rows(Me.dgv.Rows.GetFirstRow(DataGridViewElementStates.None))
+            Dim firstRow As System.Windows.Forms.DataGridViewRow = Me.dgv.Rows(0)
             Dim lastRow As System.Windows.Forms.DataGridViewRow = Me.dgv.Rows(Me.dgv.Rows.Count - 1)
             If e.KeyCode = Keys.Up Then
                 If selItems.Cells("ID").Value <> firstRow.Cells("ID").Value Then

@@ -32,4 +32,27 @@ Public Class NavigatorMouseTests
         End Using
     End Sub
 
+    ''' <summary>Two jobs: the first clicked in the jobs list and Down pressed: the second job is selected and shown.</summary>
+    <Fact>
+    Public Sub JobsList_Down_SelectsTheNextJob()
+        Dim strStore As String = ToolbarTests.JobStore()
+        ' A second job: the first one's content under a new ID, GUID and reference.
+        Using ps As CAFProjectStore.ProjectStore = ToolsHelpTests.Store(strStore)
+            Dim strID As String = CStr(ps.GetProjects(CAFProjectStore.ProjectStore.JobType.Normal)(0)("ID"))
+            Dim p As CaltaDor.ProjectType = ps.GetProject(strID)
+            Dim doc As New Xml.XmlDocument
+            doc.LoadXml(p.getDOMNode.OuterXml.Replace(strID, Guid.NewGuid.ToString).Replace(p.GetContract.GetGUID.ToString, Guid.NewGuid.ToString).Replace("REF-Hall", "REF-Barn"))
+            ps.CreateNewJob(New CaltaDor.ProjectType(doc.DocumentElement))
+            ps.Disconnect()
+        End Using
+        Using s As StartBehindLicence = ToolsHelpTests.Started(strStore), d As WindowDriver = IssueTests.Answers(New List(Of String))
+            Dim dgv As DataGridView = Grid(s, "UcJobExplorer1")
+            dgv.CurrentCell = dgv.Rows(0).Cells("ContractReference")
+            GetType(Control).GetMethod("OnKeyDown", ALL).Invoke(dgv, {New KeyEventArgs(Keys.Down)})
+            StartBehindLicence.Pump(300)
+            Assert.True(dgv.Rows(1).Selected)
+            Assert.Equal(CStr(dgv.Rows(1).Cells("ID").Value), CStr(s.Field("m_strSelectedJobID")))
+        End Using
+    End Sub
+
 End Class
