@@ -1322,8 +1322,8 @@ Public Class ucActiveJob
     End Sub
 
     ''' <summary>
-    ''' A right-click on a cell first selects that row, because full-row select makes SelectedRows
-    ''' follow the cell. Menu state is refreshed before the menu opens, so items and captions match
+    ''' A right-click on a cell first selects that row, so SelectedRows holds the row under the
+    ''' cursor. Menu state is refreshed before the menu opens, so items and captions match
     ''' the clicked row. Right-clicks on headers or empty space show no menu.
     ''' </summary>
     Private Sub dgv_MouseUp(ByVal sender As Object, e As MouseEventArgs) Handles dgv.MouseUp
@@ -1334,7 +1334,7 @@ Public Class ucActiveJob
             If hti.Type = DataGridViewHitTestType.Cell Then
 
                 dgv.ClearSelection()
-                dgv.Rows(hti.RowIndex).Cells(hti.ColumnIndex).Selected = True
+                dgv.Rows(hti.RowIndex).Selected = True
                 DoToolBarGreyouts()
 
                 Dim p As Point = New Point(System.Windows.Forms.Cursor.Position.X, _

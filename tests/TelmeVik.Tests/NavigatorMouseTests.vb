@@ -11,6 +11,15 @@ Public Class NavigatorMouseTests
         Return WindowDriver.Ctl(Of DataGridView)(WindowDriver.Ctl(Of Control)(s.Main, strList), "dgv")
     End Function
 
+    ''' <summary>A right-click on the row: the mouse goes down and up on its first cell.</summary>
+    Private Shared Sub RightClick(ByVal dgv As DataGridView, ByVal row As DataGridViewRow)
+        Dim r As System.Drawing.Rectangle = dgv.GetCellDisplayRectangle(0, row.Index, False)
+        For Each strOn As String In {"OnMouseDown", "OnMouseUp"}
+            GetType(Control).GetMethod(strOn, ALL).Invoke(dgv, {New MouseEventArgs(MouseButtons.Right, 1, r.X + 5, r.Y + 5, 0)})
+        Next
+        StartBehindLicence.Pump(200)
+    End Sub
+
     ''' <summary>SBC 16 with an instruction and an issued (recallable) interim certificate: the recall icon shows, the instruction's
     ''' row clicked (its cell made current) is selected, and Job > Open Form opens it; no error box after the issue.</summary>
     <Fact>
@@ -53,6 +62,36 @@ Public Class NavigatorMouseTests
             Assert.True(dgv.Rows(1).Selected)
             Assert.Equal(CStr(dgv.Rows(1).Cells("ID").Value), CStr(s.Field("m_strSelectedJobID")))
         End Using
+    End Sub
+
+    ''' <summary>MW 16 with a practical completion and an instruction: the instruction's row right-clicked, its menu's Print Preview
+    ''' previews the instruction; right-clicked again, Delete asks about the instruction and deletes it.</summary>
+    <Fact>
+    Public Sub FormsList_RightClickPrintPreviewAndDelete_TheClickedForm()
+        Dim strStore As String = ToolbarTests.JobStore()
+        Dim said As New List(Of String)
+        Using s As StartBehindLicence = IssueTests.OpenJob(strStore),
+              d As New WindowDriver(Function(f)
+                                        If f.GetType.Name = "frmPreview" Then said.Add(f.GetType.GetField("_m_report", ALL).GetValue(f).GetType.Name) : Return False
+                                        If f.GetType.Name = "MessageBoxForm" Then said.Add(ToolsHelpTests.MessageText(f))
+                                        Return TypeOf f Is CAFgenEditor.frmEditorTab OrElse Not f.TopLevel OrElse WindowDriver.Click(f, "Yes") OrElse WindowDriver.Click(f, "OK")
+                                    End Function)
+            For Each strTitle As String In {"Practical Completion", "Architects/Contract Administrators Instruction"}
+                IssueTests.AddForm(s, strTitle)
+                ToolsHelpTests.ClickMenu(s, "mnuJobCloseForm2")
+            Next
+            Dim uc As Control = WindowDriver.Ctl(Of Control)(s.Main, "UcActiveJob1")
+            Dim dgv As DataGridView = Grid(s, "UcActiveJob1")
+            For Each strItem As String In {"_mnuPrintPreview", "_mnuDelete"}
+                RightClick(dgv, dgv.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("FormTitle").Value).EndsWith("Instruction")))
+                CType(uc.GetType.GetField(strItem, ALL).GetValue(uc), ToolStripItem).PerformClick()
+                StartBehindLicence.Pump(500)
+            Next
+            Assert.Equal("ActiveReportInstruction16", said(said.Count - 2))
+            Assert.Contains("'1. Architects/Contract Administrators Instruction'", said.Last)
+        End Using
+        Dim c As CaltaDor.ContractType = IssueTests.Contract(strStore)
+        Assert.Equal({0, 1}, {c.GetDraftForms.GetArchitectsInstructionCount, c.GetDraftForms.GetCertificateOfPracticalCompletionCount})
     End Sub
 
 End Class
