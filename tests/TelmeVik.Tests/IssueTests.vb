@@ -38,7 +38,7 @@ Public Class IssueTests
     End Function
 
     ''' <summary>The certificate's due date picked in its editor (as the calendar's close-up sets it), then the editor's Issue button.</summary>
-    Private Shared Sub Issue(ByVal ed As Control)
+    Friend Shared Sub Issue(ByVal ed As Control)
         Dim dp As DateTimePicker = CType(ed.Controls.Find("dpFinalDate", True)(0), DateTimePicker)
         dp.Value = Date.Today.AddDays(14)
         GetType(DateTimePicker).GetMethod("OnCloseUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(dp, {EventArgs.Empty})

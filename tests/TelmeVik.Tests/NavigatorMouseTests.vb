@@ -1,0 +1,97 @@
+Imports CAFgenConsts.modPublicValues
+
+''' <summary>The jobs list and the forms list of the main window as a click, a right-click or a key moves them (Mono's grid
+''' takes them as on the screen), behind the licence check.</summary>
+<Collection("frmMain")>
+Public Class NavigatorMouseTests
+
+    Private Const ALL As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+
+    Private Shared Function Grid(ByVal s As StartBehindLicence, ByVal strList As String) As DataGridView
+        Return WindowDriver.Ctl(Of DataGridView)(WindowDriver.Ctl(Of Control)(s.Main, strList), "dgv")
+    End Function
+
+    ''' <summary>A right-click on the row: the mouse goes down and up on its first cell.</summary>
+    Private Shared Sub RightClick(ByVal dgv As DataGridView, ByVal row As DataGridViewRow)
+        Dim r As System.Drawing.Rectangle = dgv.GetCellDisplayRectangle(0, row.Index, False)
+        For Each strOn As String In {"OnMouseDown", "OnMouseUp"}
+            GetType(Control).GetMethod(strOn, ALL).Invoke(dgv, {New MouseEventArgs(MouseButtons.Right, 1, r.X + 5, r.Y + 5, 0)})
+        Next
+        StartBehindLicence.Pump(200)
+    End Sub
+
+    ''' <summary>SBC 16 with an instruction and an issued (recallable) interim certificate: the recall icon shows, the instruction's
+    ''' row clicked (its cell made current) is selected, and Job > Open Form opens it; no error box after the issue.</summary>
+    <Fact>
+    Public Sub FormsList_ClickAnotherFormBesideARecallableOne_OpensIt()
+        Dim said As New List(Of String)
+        Using s As StartBehindLicence = IssueTests.OpenJob(ToolbarTests.JobStore(STR_CONTRACTFORM_SBC16, "2016")), d As WindowDriver = IssueTests.Answers(said)
+            IssueTests.AddForm(s, "Architects/Contract Administrators Instruction")
+            ToolsHelpTests.ClickMenu(s, "mnuJobCloseForm2")
+            IssueTests.Issue(IssueTests.AddForm(s, "Interim Certificate"))
+            Dim dgv As DataGridView = Grid(s, "UcActiveJob1")
+            Assert.Equal("Recallable", dgv.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("FormStatus").Value) = "issRecallable").Cells("StatusIcon").ToolTipText)
+            Dim row As DataGridViewRow = dgv.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("FormStatus").Value) = "Draft")
+            dgv.CurrentCell = row.Cells("FormTitle")
+            StartBehindLicence.Pump(300)
+            Assert.True(row.Selected)
+            ToolsHelpTests.ClickMenu(s, "mnuJobOpenForm2")
+            Assert.StartsWith("1. Architects/Contract Administrators Instruction", CType(s.Field("m_frmEditorTab"), Form).Text)
+            Assert.StartsWith("Issuing a form", said.Last)
+        End Using
+    End Sub
+
+    ''' <summary>Two jobs: the first clicked in the jobs list and Down pressed: the second job is selected and shown.</summary>
+    <Fact>
+    Public Sub JobsList_Down_SelectsTheNextJob()
+        Dim strStore As String = ToolbarTests.JobStore()
+        ' A second job: the first one's content under a new ID, GUID and reference.
+        Using ps As CAFProjectStore.ProjectStore = ToolsHelpTests.Store(strStore)
+            Dim strID As String = CStr(ps.GetProjects(CAFProjectStore.ProjectStore.JobType.Normal)(0)("ID"))
+            Dim p As CaltaDor.ProjectType = ps.GetProject(strID)
+            Dim doc As New Xml.XmlDocument
+            doc.LoadXml(p.getDOMNode.OuterXml.Replace(strID, Guid.NewGuid.ToString).Replace(p.GetContract.GetGUID.ToString, Guid.NewGuid.ToString).Replace("REF-Hall", "REF-Barn"))
+            ps.CreateNewJob(New CaltaDor.ProjectType(doc.DocumentElement))
+            ps.Disconnect()
+        End Using
+        Using s As StartBehindLicence = ToolsHelpTests.Started(strStore), d As WindowDriver = IssueTests.Answers(New List(Of String))
+            Dim dgv As DataGridView = Grid(s, "UcJobExplorer1")
+            dgv.CurrentCell = dgv.Rows(0).Cells("ContractReference")
+            GetType(Control).GetMethod("OnKeyDown", ALL).Invoke(dgv, {New KeyEventArgs(Keys.Down)})
+            StartBehindLicence.Pump(300)
+            Assert.True(dgv.Rows(1).Selected)
+            Assert.Equal(CStr(dgv.Rows(1).Cells("ID").Value), CStr(s.Field("m_strSelectedJobID")))
+        End Using
+    End Sub
+
+    ''' <summary>MW 16 with a practical completion and an instruction: the instruction's row right-clicked, its menu's Print Preview
+    ''' previews the instruction; right-clicked again, Delete asks about the instruction and deletes it.</summary>
+    <Fact>
+    Public Sub FormsList_RightClickPrintPreviewAndDelete_TheClickedForm()
+        Dim strStore As String = ToolbarTests.JobStore()
+        Dim said As New List(Of String)
+        Using s As StartBehindLicence = IssueTests.OpenJob(strStore),
+              d As New WindowDriver(Function(f)
+                                        If f.GetType.Name = "frmPreview" Then said.Add(f.GetType.GetField("_m_report", ALL).GetValue(f).GetType.Name) : Return False
+                                        If f.GetType.Name = "MessageBoxForm" Then said.Add(ToolsHelpTests.MessageText(f))
+                                        Return TypeOf f Is CAFgenEditor.frmEditorTab OrElse Not f.TopLevel OrElse WindowDriver.Click(f, "Yes") OrElse WindowDriver.Click(f, "OK")
+                                    End Function)
+            For Each strTitle As String In {"Practical Completion", "Architects/Contract Administrators Instruction"}
+                IssueTests.AddForm(s, strTitle)
+                ToolsHelpTests.ClickMenu(s, "mnuJobCloseForm2")
+            Next
+            Dim uc As Control = WindowDriver.Ctl(Of Control)(s.Main, "UcActiveJob1")
+            Dim dgv As DataGridView = Grid(s, "UcActiveJob1")
+            For Each strItem As String In {"_mnuPrintPreview", "_mnuDelete"}
+                RightClick(dgv, dgv.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("FormTitle").Value).EndsWith("Instruction")))
+                CType(uc.GetType.GetField(strItem, ALL).GetValue(uc), ToolStripItem).PerformClick()
+                StartBehindLicence.Pump(500)
+            Next
+            Assert.Equal("ActiveReportInstruction16", said(said.Count - 2))
+            Assert.Contains("'1. Architects/Contract Administrators Instruction'", said.Last)
+        End Using
+        Dim c As CaltaDor.ContractType = IssueTests.Contract(strStore)
+        Assert.Equal({0, 1}, {c.GetDraftForms.GetArchitectsInstructionCount, c.GetDraftForms.GetCertificateOfPracticalCompletionCount})
+    End Sub
+
+End Class
