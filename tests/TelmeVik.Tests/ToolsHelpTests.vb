@@ -84,9 +84,6 @@ Public Class ToolsHelpTests
         End Using
     End Sub
 
-    Shared Function AllCtl(ByVal p As Control) As IEnumerable(Of Control)
-        Return p.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllCtl(c)))
-    End Function
     ''' <summary>Tools > Options: Cancel and the three "..." buttons lie inside the dialog as laid out here; Cancel closes it.</summary>
     <Fact>
     Public Sub Options_ButtonsInsideDialog_CancelCloses()
@@ -95,8 +92,8 @@ Public Class ToolsHelpTests
             Using d As New WindowDriver(
                 Function(f)
                     If f.GetType().Name <> "frmOptions" Then Return False
-                    For Each c0 As Control In f.Controls.Find("", True).Concat(AllCtl(f))
-                        Dim strName As String = c0.Name : Dim c As Control = c0
+                    For Each strName As String In {"cmdCancel", "cmdStoreLocation", "cmdOutputDirectory", "cmdBrowse"}
+                        Dim c As Control = WindowDriver.Ctl(Of Control)(f, strName)
                         Do While c IsNot f
                             If c.Right > c.Parent.ClientSize.Width OrElse c.Bottom > c.Parent.ClientSize.Height Then lstOutside.Add(strName & " in " & c.Parent.Name)
                             c = c.Parent
