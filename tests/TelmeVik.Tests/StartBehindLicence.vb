@@ -101,6 +101,8 @@ Friend Class StartBehindLicence
         GetType(TelmeVik.frmMain).Assembly.GetType("TelmeVik.modPublicValues").GetField("g_intShowingJobsType").SetValue(Nothing, 0)
         Main = New TelmeVik.frmMain
         GetType(Form).GetEvent("Load").RemoveEventHandler(Main, [Delegate].CreateDelegate(GetType(EventHandler), Main, "frmMain_Load"))
+        ' Shown comes once Load has ended (RunStart raises it there), not inside the Show that Load calls.
+        GetType(Form).GetEvent("Shown").RemoveEventHandler(Main, [Delegate].CreateDelegate(GetType(EventHandler), Main, "frmMain_Shown"))
     End Sub
 
     Public Function [Call](ByVal name As String, ParamArray args() As Object) As Object
@@ -134,6 +136,7 @@ Friend Class StartBehindLicence
         For Each s As String In {"SetWindowSize", "LoadPanelSizes", "ShowAllJobs", "HideSplashScreen"}
             [Call](s)
         Next
+        [Call]("frmMain_Shown", Main, EventArgs.Empty)
         Pump(1500)
         Return True
     End Function
