@@ -176,6 +176,10 @@ Inherits ListView
         m_blnDontRaiseEvent = False
 
         m_ActivatedBox.activeBox.Visible = True
+        ' Added again once shown: Mono stacks a child shown in a ListView under the list's own item
+        ' area, and adding it puts it on top, as on Windows, so a click on the copies reaches it.
+        Me.Controls.Remove(m_ActivatedBox.activeBox)
+        Me.Controls.Add(m_ActivatedBox.activeBox)
         AddHandler m_ActivatedBox.activeBox.TextChanged, AddressOf TextBox_TextChanged
         AddHandler m_ActivatedBox.activeBox.LostFocus, AddressOf TextBoxLostFocus
         ' Ticks only raise Dirty after this flag is set, so check states applied before the first
