@@ -600,7 +600,7 @@ Partial Public Class AiItem
     ''' </summary>
     Private Sub AnyEditableControl_TextChanged(sender As Object, e As HtmlChangedEventArgs) Handles rtfBody.HtmlChanged, rtfTitle.HtmlChanged
         If m_blnIsIssued = False Then
-            If m_blnLoadComplete = True Then
+            If m_blnLoadComplete = True AndAlso tmrPopulate.Enabled = False Then
                 RaiseEvent Dirty()
             End If
         End If

@@ -374,6 +374,12 @@ Partial Public Class AiItem
         Me.rtfNumber.Focus()
     End Sub
 
+    Private Sub rtf_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles rtfNumber.MouseDown, rtfOmit.MouseDown, rtfAdd.MouseDown
+        ' A click takes the keyboard, as on Windows: under Mono a RichTextBox clicked while another
+        ' window holds the focus (the progress bar hidden after a saved instruction opens) does not.
+        CType(sender, Control).Focus()
+    End Sub
+
     Private Sub UnselectAll(ByVal sender As Object)
         If sender IsNot Me.rtfNumber Then rtfNumber.DeselectAll()
         If sender IsNot Me.rtfBody Then rtfBody.Operations.Unselect()
@@ -433,11 +439,11 @@ Partial Public Class AiItem
     End Sub
 
     Private Sub tmrPopulate_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrPopulate.Tick
-        ' The timer disables itself first, so the saved title and description are applied once per
-        ' start.
-        tmrPopulate.Enabled = False
+        ' The timer disables itself once the saved title and description are applied, so writing
+        ' them (after the first paint, load complete) does not count as an edit.
         ItemTitle = m_strOriginalTimerTitle
         ItemDescription = m_strOriginalTimerDescription
+        tmrPopulate.Enabled = False
     End Sub
 
     Private Sub rtfTitle_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles rtfTitle.DragOver
