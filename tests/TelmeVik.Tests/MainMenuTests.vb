@@ -369,7 +369,7 @@ Public Class MainMenuTests
     End Function
 
     ''' <summary>Runs a print command and waits (a minute at most) for the PDF the printer writes; its text.</summary>
-    Private Shared Function Printed(ByVal print As Action) As String
+    Friend Shared Function Printed(ByVal print As Action) As String
         Dim strDir As String = PrintedFolder()
         Dim before As String() = If(IO.Directory.Exists(strDir), IO.Directory.GetFiles(strDir), {})
         print()
