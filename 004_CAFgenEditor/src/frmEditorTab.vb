@@ -436,6 +436,8 @@ Partial Public Class frmEditorTab
         If IsReadOnly Then Return True
         PassStatementValues()
         If Not CBool(CObj(m_objEditor).SaveForm()) Then Return False
+        ' Copies still being typed in the list's box are taken, as for printing.
+        If m_objDistribution IsNot Nothing Then m_objDistribution.RemoveAnyTextBox()
         If m_objDistribution IsNot Nothing AndAlso Not m_objDistribution.SaveForm() Then Return False
         If m_objStatement IsNot Nothing AndAlso Not CBool(CObj(m_objStatement).IsReadOnly) AndAlso Not CBool(CObj(m_objStatement).SaveForm()) Then Return False
         Dim blnOK As Boolean

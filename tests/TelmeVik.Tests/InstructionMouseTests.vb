@@ -57,7 +57,7 @@ Public Class InstructionMouseTests
     End Sub
 
     ''' <summary>MW 16 instruction, Distribution tab: the contractor's row clicked, then its copies, and 3 typed: the box there takes
-    ''' the keys; Print on the tab prints the transmittal with 3 copies for the contractor, and Save saves them.</summary>
+    ''' the keys; Save saves them, and Print on the tab prints the transmittal with 3 copies for the contractor.</summary>
     <Fact>
     Public Sub Distribution_CopiesTypedAfterAClick_PrintedAndSaved()
         Dim strStore As String = ToolbarTests.JobStore()
@@ -72,11 +72,11 @@ Public Class InstructionMouseTests
             Click(lv, row.SubItems(1).Bounds)
             Click(lv, row.SubItems(3).Bounds)
             TypeKeys("3")
-            Assert.Contains("Contractor Builder Ltd 3", MainMenuTests.Printed(Sub() EditorButton(s, "_tsbPrint")))
             EditorButton(s, "_tsbSave")
+            Dim sent As CaltaDor.IssuedToType = IssueTests.Contract(strStore).GetDraftForms.GetArchitectsInstructionAt(0).GetIssuedToAt(2)
+            Assert.Equal("Builder Ltd 3", sent.GetCompany.GetCompanyName.ToString & " " & sent.GetHowMany.Value)
+            Assert.Contains("Contractor Builder Ltd 3", MainMenuTests.Printed(Sub() EditorButton(s, "_tsbPrint")))
         End Using
-        Dim sent As CaltaDor.IssuedToType = IssueTests.Contract(strStore).GetDraftForms.GetArchitectsInstructionAt(0).GetIssuedToAt(2)
-        Assert.Equal("Builder Ltd 3", sent.GetCompany.GetCompanyName.ToString & " " & sent.GetHowMany.Value)
     End Sub
 
     ''' <summary>MW 16 instruction with an addition of 4,321 typed, saved, closed and opened again with Job > Open Form: it is not
