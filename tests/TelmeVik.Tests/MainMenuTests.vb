@@ -92,6 +92,16 @@ Public Class MainMenuTests
         End Using
     End Sub
 
+    ''' <summary>A new job's details filled in: reference, works, an SBC 16 contract, Client Ltd employing Builder Ltd.</summary>
+    Friend Shared Sub FillNewJob(ByVal ed As Control, ByVal strRef As String, ByVal strWorks As String)
+        WindowDriver.Ctl(Of TextBox)(ed, "txtJobRef").Text = strRef
+        WindowDriver.Ctl(Of TextBox)(ed, "txtWorksShortDesc").Text = strWorks
+        For Each pick As String() In {({"cmdPickContractForm", "SBC"}), ({"cboContractRevision", "2016"}), ({"cmdPickEmployer", "Client Ltd"}), ({"cmdPickContractor", "Builder Ltd"})}
+            Dim cbo As ComboBox = WindowDriver.Ctl(Of ComboBox)(ed, pick(0))
+            cbo.SelectedIndex = Enumerable.Range(0, cbo.Items.Count).First(Function(i) cbo.GetItemText(cbo.Items(i)) = pick(1))
+        Next
+    End Sub
+
     ''' <summary>File > New Job In Progress, the job filled in and "Job In Progress..." pressed (its question
     ''' answered OK): the amounts entered in the dialog are in the job the store holds, and the job's editor stays open.</summary>
     <Fact>
@@ -116,12 +126,7 @@ Public Class MainMenuTests
                 Click(s, "mnuFileJobInProgress2")
                 Dim strID As String = CStr(s.Field("m_strSelectedJobID"))
                 Dim ed As Control = CType(s.Field("m_frmEditorTab"), Control)
-                WindowDriver.Ctl(Of TextBox)(ed, "txtJobRef").Text = "J-200"
-                WindowDriver.Ctl(Of TextBox)(ed, "txtWorksShortDesc").Text = "Sports hall"
-                For Each pick As String() In {({"cmdPickContractForm", "SBC"}), ({"cboContractRevision", "2016"}), ({"cmdPickEmployer", "Client Ltd"}), ({"cmdPickContractor", "Builder Ltd"})}
-                    Dim cbo As ComboBox = WindowDriver.Ctl(Of ComboBox)(ed, pick(0))
-                    cbo.SelectedIndex = Enumerable.Range(0, cbo.Items.Count).First(Function(i) cbo.GetItemText(cbo.Items(i)) = pick(1))
-                Next
+                FillNewJob(ed, "J-200", "Sports hall")
                 WindowDriver.Ctl(Of TextBox)(ed, "txtContractSum").Text = "2000000"
                 WindowDriver.Ctl(Of Button)(ed, "cmdJobInProgress").PerformClick()
                 StartBehindLicence.Pump(400)

@@ -34,12 +34,7 @@ Public Class PickedDateTests
         Using s As StartBehindLicence = ToolsHelpTests.Started(strStore), d As WindowDriver = IssueTests.Answers(New List(Of String))
             ToolsHelpTests.ClickMenu(s, "mnuFileNewJob2")
             Dim ed As Control = CType(s.Field("m_frmEditorTab"), Control)
-            WindowDriver.Ctl(Of TextBox)(ed, "txtJobRef").Text = "J-300"
-            WindowDriver.Ctl(Of TextBox)(ed, "txtWorksShortDesc").Text = "Library"
-            For Each pick As String() In {({"cmdPickContractForm", "SBC"}), ({"cboContractRevision", "2016"}), ({"cmdPickEmployer", "Client Ltd"}), ({"cmdPickContractor", "Builder Ltd"})}
-                Dim cbo As ComboBox = WindowDriver.Ctl(Of ComboBox)(ed, pick(0))
-                cbo.SelectedIndex = Enumerable.Range(0, cbo.Items.Count).First(Function(i) cbo.GetItemText(cbo.Items(i)) = pick(1))
-            Next
+            MainMenuTests.FillNewJob(ed, "J-300", "Library")
             Dim picked As Date() = pickers.Select(Function(n) ClickDay(WindowDriver.Ctl(Of DateTimePicker)(ed, n), If(n = "cmdOrigCompletionDate", 5, 4))).ToArray()
             Assert.Equal(picked.Select(Function(x) x.ToString("dd MMMM yyyy")), pickers.Select(Function(n) WindowDriver.Ctl(Of DateTimePicker)(ed, n).Text))
             CType(ed.GetType.GetField("_tsbSave", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(ed), ToolStripItem).PerformClick()

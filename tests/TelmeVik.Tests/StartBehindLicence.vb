@@ -99,6 +99,11 @@ Friend Class StartBehindLicence
         End Using
         ' A new start shows the live jobs; the view a previous window chose lives on in the module.
         GetType(TelmeVik.frmMain).Assembly.GetType("TelmeVik.modPublicValues").GetField("g_intShowingJobsType").SetValue(Nothing, 0)
+        ' Browsers of earlier starts are finalized first: Mono's engine-less WebBrowser (NullBrowser) keeps one static
+        ' "initialized" flag that any browser's finalizer clears, and a browser of this start whose engine is first asked
+        ' for after that has none (a NullReferenceException in Refresh when the start page's ShowDialog disables frmMain).
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         Main = New TelmeVik.frmMain
         GetType(Form).GetEvent("Load").RemoveEventHandler(Main, [Delegate].CreateDelegate(GetType(EventHandler), Main, "frmMain_Load"))
         ' Shown comes once Load has ended (RunStart raises it there), not inside the Show that Load calls.
