@@ -176,6 +176,7 @@ Partial Public Class frmEditorTab
     ''' Mono's DateTimePicker raises no CloseUp: a day picked from its drop-down calendar sets Value and
     ''' hides the calendar. The calendar hiding raises the picker's CloseUp here, as Windows does on closing
     ''' (Windows has no such calendar field, so nothing is joined there). Pickers added later are joined too.
+    ''' Mono's calendar keeps its own MinDate/MaxDate, so on showing it takes the picker's, and refuses days outside them as Windows does.
     ''' </summary>
     Friend Shared Sub JoinCloseUp(ByVal ctl As Control)
         RemoveHandler ctl.ControlAdded, AddressOf ControlAddedJoin
@@ -190,6 +191,7 @@ Partial Public Class frmEditorTab
     End Sub
 
     Private Shared Sub CalendarClosed(ByVal sender As Object, ByVal e As EventArgs)
+        If sender.Visible Then sender.MinDate = sender.Tag.MinDate : sender.MaxDate = sender.Tag.MaxDate
         If Not sender.Visible Then GetType(DateTimePicker).GetMethod("OnCloseUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(sender.Tag, {e})
     End Sub
 

@@ -65,4 +65,21 @@ Public Class PickedDateTests
         Assert.Equal(1, IssueTests.Contract(strStore).GetIssuedForms.GetInterimCertificateCount)
     End Sub
 
+    ''' <summary>SBC 16: Interim Certificate 1 issued on a day picked mid-month; on Interim Certificate 2's issue date calendar a day of
+    ''' the first week, before its earliest date, leaves the picker's date (Mono's calendar threw from its mouse handler), and a later day still picks.</summary>
+    <Fact>
+    Public Sub Interim_DayBeforeTheEarliestIssueDate_LeavesThePickersDate()
+        Dim strStore As String = ToolbarTests.JobStore(STR_CONTRACTFORM_SBC16, "2016")
+        Using s As StartBehindLicence = IssueTests.OpenJob(strStore), d As WindowDriver = IssueTests.Answers(New List(Of String))
+            Dim ed As Control = IssueTests.AddForm(s, "Interim Certificate")
+            ClickDay(WindowDriver.Ctl(Of DateTimePicker)(ed, "dpIssueDate"))
+            IssueTests.Issue(ed)
+            Dim dp As DateTimePicker = WindowDriver.Ctl(Of DateTimePicker)(IssueTests.AddForm(s, "Interim Certificate"), "dpIssueDate")
+            Dim dtmKept As Date = dp.Value
+            Assert.True(ClickDay(dp, 3) < dp.MinDate)
+            Assert.Equal(dtmKept, dp.Value)
+            Assert.Equal(ClickDay(dp, 6), dp.Value.Date)
+        End Using
+    End Sub
+
 End Class
