@@ -95,7 +95,7 @@ Partial Public Class frmEditorTab
         m_frmSectionalComp = New frmEditorSectionalComp(ps, m_objContract, m_objCP)
 
         AddPage("Job Details", m_frmJobDetails)
-        AddPage("Team", m_frmJobTeam)
+        AddPage("Team", m_frmJobTeam).Controls.Add(m_frmJobTeam.pnlMain) ' its pnlMain on the page (a Panel): the team editor shows its picker on pnlMain.Parent
         AddPage("Nominated Sub-Contractors", m_frmSubContract)
         AddPage("Sectional Completion", m_frmSectionalComp)
 

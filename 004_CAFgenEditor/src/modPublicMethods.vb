@@ -302,9 +302,9 @@ Module modPublicMethods
     Friend Function FixedWidth(ByVal source As String, ByVal width As Integer) As String
         ' The division gives a Double, which is rounded to even on conversion. For width 10 and a
         ' 5-character source, 2.5 rounds to 2, so the result has 2 spaces on each side and is 9
-        ' characters long. Width must be at least source.Length, because a negative padding makes
+        ' characters long. A source longer than width gets no padding, as a negative padding makes
         ' PadLeft throw.
-        Dim lngPadding As Integer = ((width - source.Length) / 2)
+        Dim lngPadding As Integer = Math.Max(0, (width - source.Length) / 2)
         Return String.Format("{0}{1}{0}", (String.Empty.PadLeft(lngPadding)), source)
     End Function
 

@@ -165,7 +165,7 @@ Public Class JobEditorTests
             AddCompany(t, "QS Partners", "Quantity Surveyor")
             Using h As New EditorHost(t, id)
                 h.Tab.AddTeamMemberFromMainMenu("Quantity Surveyor")
-                Dim team As frmEditorJobTeam = h.Editor(Of frmEditorJobTeam)()
+                Dim team As Control = h.Editor(Of frmEditorJobTeam)().Parent ' its Team page, which holds its pnlMain
                 Dim member As ucTeamMember = EditorHost.All(team).OfType(Of ucTeamMember).Last()
                 Pick(EditorHost.Ctl(Of ComboBox)(member, "cmdPickTeamMember"), "QS Partners")
                 Pick(EditorHost.Ctl(Of ComboBox)(team, "cmdPickIssuer"), CAFgenConsts.modPublicValues.STR_ROLENAME_CONTRACT_ADMINISTRATOR)
@@ -176,7 +176,7 @@ Public Class JobEditorTests
                 Assert.True(CBool(TeamMember(c, "Issuer").GetIsCA.Value))
             End Using
             Using h As New EditorHost(t, id)
-                Dim team As frmEditorJobTeam = h.Editor(Of frmEditorJobTeam)()
+                Dim team As Control = h.Editor(Of frmEditorJobTeam)().Parent
                 Dim member As ucTeamMember = EditorHost.All(team).OfType(Of ucTeamMember).Single(Function(m) m.JobRole = "Quantity Surveyor")
                 EditorHost.Click(EditorHost.Ctl(Of PictureBox)(member, "pbContactsDelete"))
                 h.ClickSave()

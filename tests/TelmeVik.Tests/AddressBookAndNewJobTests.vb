@@ -50,4 +50,32 @@ Public Class AddressBookAndNewJobTests
         End Using
     End Sub
 
+    ''' <summary>Job details, Team tab: Add Member opens the role picker under the button; the role picked there adds a row, the
+    ''' company picked in it is saved, and the member is shown on the Team tab after the program starts again.</summary>
+    <Fact>
+    Public Sub TeamTab_AddMember_AddsAMemberThatIsKept()
+        Dim strStore As String = ToolbarTests.JobStore()
+        For Each blnAdd As Boolean In {True, False}
+            Using s As StartBehindLicence = IssueTests.OpenJob(strStore), d As WindowDriver = IssueTests.Answers(New List(Of String))
+                ' The navigator's Team row opens the job details on the Team tab.
+                GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(WindowDriver.Ctl(Of DataGridView)(CType(s.Field("UcActiveJobExplorer1"), Control), "dgvJobDetails"), {New DataGridViewCellEventArgs(0, 1)})
+                StartBehindLicence.Pump(400)
+                Dim ed As Control = CType(s.Field("m_frmEditorTab"), Control)
+                If blnAdd Then
+                    Dim btn As Control = ed.Controls.Find("cmdPickNewMember", True)(0)
+                    GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(btn.Controls.Find("lblBody", True)(0), {EventArgs.Empty})
+                    Dim picker As Control = ed.Controls.Find("ucPickerList", True).Single(Function(x) x.Visible)
+                    Assert.Equal(btn.PointToScreen(New Drawing.Point(0, btn.Height)), picker.PointToScreen(Drawing.Point.Empty))
+                    WindowDriver.Ctl(Of ListView)(picker, "lvList").Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Architect").Selected = True
+                    Dim cb As ComboBox = WindowDriver.Ctl(Of ComboBox)(ed.Controls.Find("lblRole", True).Single(Function(l) l.Text = "Architect").Parent, "cmdPickTeamMember")
+                    cb.SelectedIndex = cb.FindStringExact("Issuer Ltd")
+                    CType(ed.GetType.GetField("_tsbSave", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(ed), ToolStripItem).PerformClick()
+                    StartBehindLicence.Pump(400)
+                Else
+                    Assert.Equal("Issuer Ltd", WindowDriver.Ctl(Of ComboBox)(ed.Controls.Find("lblRole", True).Single(Function(l) l.Text = "Architect").Parent, "cmdPickTeamMember").Text)
+                End If
+            End Using
+        Next
+    End Sub
+
 End Class

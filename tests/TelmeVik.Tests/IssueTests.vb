@@ -138,5 +138,23 @@ Public Class IssueTests
         End Using
     End Sub
 
+    ''' <summary>DB 16, the issuer's name longer than the ten characters its editor centres names in: Job > Add Form > Interim
+    ''' Payment Notice opens the editor with the name; saved, closed and opened again with Job > Open Form, it shows it again.</summary>
+    <Fact>
+    Public Sub Job_DB16InterimPaymentNotice_AddedOpensSavesAndReopens()
+        Dim strStore As String = ToolbarTests.JobStore(STR_CONTRACTFORM_DB16, "2016", strIssuer:="Harbour Lane Architects")
+        Dim said As New List(Of String)
+        Using s As StartBehindLicence = OpenJob(strStore), d As WindowDriver = Answers(said)
+            Dim ed As Control = AddForm(s, "Interim Payment Notice")
+            Assert.True(ed IsNot Nothing AndAlso Not said.Any(Function(x) x.Contains("Could not open")), String.Join(" / ", said))
+            Assert.Equal("Harbour Lane Architects", ed.Controls.Find("lblIssuedBy", True)(0).Text)
+            CType(ed.GetType.GetField("_tsbSave", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(ed), ToolStripItem).PerformClick()
+            ToolsHelpTests.ClickMenu(s, "mnuJobCloseForm2")
+            CType(s.Field("UcActiveJob1"), CAFgenNavigator.ucActiveJob).SelectForm(Contract(strStore).GetDraftForms.GetInterimCertificate.GetForm.GetFormRef.ToString)
+            ToolsHelpTests.ClickMenu(s, "mnuJobOpenForm2")
+            Assert.Equal("Harbour Lane Architects", CType(s.Field("m_frmEditorTab"), Control).Controls.Find("lblIssuedBy", True)(0).Text)
+        End Using
+    End Sub
+
 End Class
 

@@ -8,8 +8,8 @@ Imports CAFProjectStore
 Public Class ToolbarTests
 
     ''' <summary>A store with one job ("REF-Hall", MW 16 unless said) holding the details frmMain asks for before forms are added.</summary>
-    Friend Shared Function JobStore(Optional ByVal strContractForm As String = STR_CONTRACTFORM_MW16, Optional ByVal strRev As String = "2016", Optional ByVal decAdvancePayment As Decimal = 0D) As String
-        Dim strStore As String = ToolsHelpTests.NewStore("Issuer Ltd")
+    Friend Shared Function JobStore(Optional ByVal strContractForm As String = STR_CONTRACTFORM_MW16, Optional ByVal strRev As String = "2016", Optional ByVal decAdvancePayment As Decimal = 0D, Optional ByVal strIssuer As String = "Issuer Ltd") As String
+        Dim strStore As String = ToolsHelpTests.NewStore(strIssuer)
         Using ps As ProjectStore = ToolsHelpTests.Store(strStore)
             ps.GetProjects(ProjectStore.JobType.Normal)
             Dim p As New ProjectType(), c As New ContractType2(), works As New ContactType(), cc As New ContractConditionsType()
