@@ -549,6 +549,9 @@ Partial Public Class frmEditorTab
     ''' <summary>Closes without asking (the caller has decided); the checkout is left as it is.</summary>
     Public Sub CloseEditor()
         m_blnDirty = False
+        ' The keyboard goes to the host first: under Mono a focused window destroyed with the editor leaves no focus in the
+        ' host, and a click there then gives none (a click on the forms list selected its row but took no keys).
+        If ContainsFocus Then Parent.Focus()
         Me.Close()
         Me.Dispose()
     End Sub

@@ -629,7 +629,7 @@ Public Class ucJobExplorer
 
     Private Sub dgv_Click(ByVal sender As System.Object, ByVal e As DataGridViewCellEventArgs) Handles dgv.CellClick
         Dim intRowIndex As Integer = e.RowIndex
-
+        If intRowIndex > -1 Then RowChanged(dgv.Rows(intRowIndex))
     End Sub
 
     Private Sub TB_JobExplorerTools1_EditClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles TB_JobExplorerTools1.EditClicked

@@ -25,7 +25,7 @@ Public Class InstructionMouseTests
     End Sub
 
     ''' <summary>A left click at the middle of r (in c): the topmost, deepest window there takes the button down and up.</summary>
-    Private Shared Sub Click(ByVal c As Control, ByVal r As System.Drawing.Rectangle)
+    Friend Shared Sub Click(ByVal c As Control, ByVal r As System.Drawing.Rectangle)
         Dim pt As System.Drawing.Point = c.PointToScreen(New System.Drawing.Point(r.X + r.Width \ 2, r.Y + r.Height \ 2))
         Dim win As IntPtr = X11("RootWindow"), child As IntPtr, x, y As Integer
         While XTranslateCoordinates(X11("DisplayHandle"), X11("RootWindow"), win, pt.X, pt.Y, x, y, child) AndAlso child <> IntPtr.Zero
@@ -48,6 +48,15 @@ Public Class InstructionMouseTests
             Send(c, &H101, AscW(ch), 0)
         Next
         StartBehindLicence.Pump(200)
+    End Sub
+
+    ''' <summary>A key pressed where the keyboard is: down, then up.</summary>
+    Friend Shared Sub Press(ByVal k As Keys)
+        Dim c As Control = Control.FromChildHandle(X11("FocusWindow"))
+        If c Is Nothing Then Return
+        Send(c, &H100, k, 0)
+        Send(c, &H101, k, 0)
+        StartBehindLicence.Pump(500)
     End Sub
 
     Private Shared Sub EditorButton(ByVal s As StartBehindLicence, ByVal strName As String)

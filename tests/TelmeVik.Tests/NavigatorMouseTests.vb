@@ -41,11 +41,9 @@ Public Class NavigatorMouseTests
         End Using
     End Sub
 
-    ''' <summary>Two jobs: the first clicked in the jobs list and Down pressed: the second job is selected and shown.</summary>
-    <Fact>
-    Public Sub JobsList_Down_SelectsTheNextJob()
+    ''' <summary>A store with two jobs: the second the first one's content under a new ID, GUID and reference.</summary>
+    Private Shared Function TwoJobs() As String
         Dim strStore As String = ToolbarTests.JobStore()
-        ' A second job: the first one's content under a new ID, GUID and reference.
         Using ps As CAFProjectStore.ProjectStore = ToolsHelpTests.Store(strStore)
             Dim strID As String = CStr(ps.GetProjects(CAFProjectStore.ProjectStore.JobType.Normal)(0)("ID"))
             Dim p As CaltaDor.ProjectType = ps.GetProject(strID)
@@ -54,13 +52,56 @@ Public Class NavigatorMouseTests
             ps.CreateNewJob(New CaltaDor.ProjectType(doc.DocumentElement))
             ps.Disconnect()
         End Using
-        Using s As StartBehindLicence = ToolsHelpTests.Started(strStore), d As WindowDriver = IssueTests.Answers(New List(Of String))
+        Return strStore
+    End Function
+
+    ''' <summary>Two jobs: the first clicked in the jobs list and Down pressed: the second job is selected and shown.</summary>
+    <Fact>
+    Public Sub JobsList_Down_SelectsTheNextJob()
+        Using s As StartBehindLicence = ToolsHelpTests.Started(TwoJobs()), d As WindowDriver = IssueTests.Answers(New List(Of String))
             Dim dgv As DataGridView = Grid(s, "UcJobExplorer1")
             dgv.CurrentCell = dgv.Rows(0).Cells("ContractReference")
             GetType(Control).GetMethod("OnKeyDown", ALL).Invoke(dgv, {New KeyEventArgs(Keys.Down)})
             StartBehindLicence.Pump(300)
             Assert.True(dgv.Rows(1).Selected)
             Assert.Equal(CStr(dgv.Rows(1).Cells("ID").Value), CStr(s.Field("m_strSelectedJobID")))
+        End Using
+    End Sub
+
+    ''' <summary>Two jobs: one click on the second, then File > Open: that job is opened and its forms listed.</summary>
+    <Fact>
+    Public Sub JobsList_OneClickThenFileOpen_OpensThatJob()
+        Using s As StartBehindLicence = ToolsHelpTests.Started(TwoJobs()), d As WindowDriver = IssueTests.Answers(New List(Of String))
+            Dim dgv As DataGridView = Grid(s, "UcJobExplorer1")
+            Dim strID As String = CStr(dgv.Rows(1).Cells("ID").Value)
+            InstructionMouseTests.Click(dgv, dgv.GetCellDisplayRectangle(dgv.Columns("ContractReference").Index, 1, False))
+            ToolsHelpTests.ClickMenu(s, "mnuFileOpenJob2")
+            Assert.Equal(strID, CType(s.Field("m_objActiveProject"), CaltaDor.ProjectType).GetProjectID.ToString)
+            Assert.Equal(strID, CType(s.Field("UcActiveJob1"), CAFgenNavigator.ucActiveJob).SelectedJobID)
+        End Using
+    End Sub
+
+    ''' <summary>MW 16: an instruction's editor clicked into (its omit amount) and closed with Job > Close Form; the practical
+    ''' completion's row clicked and Enter opens it; closed, the instruction's row clicked and Delete asks about the instruction.</summary>
+    <Fact>
+    Public Sub FormsList_AfterAnEditorIsClosed_ClickedRowsTakeEnterAndDelete()
+        Dim said As New List(Of String)
+        Using s As StartBehindLicence = IssueTests.OpenJob(ToolbarTests.JobStore()), d As WindowDriver = IssueTests.Answers(said)
+            IssueTests.AddForm(s, "Practical Completion")
+            ToolsHelpTests.ClickMenu(s, "mnuJobCloseForm2")
+            Dim omit As Control = IssueTests.AddForm(s, STR_FORMNAME_ACA_INSTRUCTION).Controls.Find("rtfOmit", True)(0)
+            InstructionMouseTests.Click(omit, omit.ClientRectangle)
+            ToolsHelpTests.ClickMenu(s, "mnuJobCloseForm2")
+            Dim dgv As DataGridView = Grid(s, "UcActiveJob1")
+            Dim clickRow As Action(Of String) = Sub(strEnd) InstructionMouseTests.Click(dgv, dgv.GetCellDisplayRectangle(dgv.Columns("FormTitle").Index,
+                dgv.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("FormTitle").Value).EndsWith(strEnd)).Index, False))
+            clickRow("Completion")
+            InstructionMouseTests.Press(Keys.Enter)
+            Assert.StartsWith("1. Practical Completion", CType(s.Field("m_frmEditorTab"), Form)?.Text)
+            ToolsHelpTests.ClickMenu(s, "mnuJobCloseForm2")
+            clickRow("Instruction")
+            InstructionMouseTests.Press(Keys.Delete)
+            Assert.Contains("'1. Architects/Contract Administrators Instruction'", said.Last)
         End Using
     End Sub
 
