@@ -351,8 +351,9 @@ Public Class ucActiveJob
             ' RecallableFormRef is changed, and only when the contract is flagged recallable.
             For Each row As DataGridViewRow In dgv.Rows
                 If row.Cells("FormRef").Value = strRecallableFormRef Then
+                    Dim drv As DataRowView = CType(row.DataBoundItem, DataRowView)
                     row.Cells("FormStatus").Value = "issRecallable"
-                    CType(row.DataBoundItem, DataRowView).EndEdit()
+                    drv.EndEdit()
                     Exit For
                 End If
             Next

@@ -488,6 +488,7 @@ Partial Public Class frmMain
     Private Sub InsertNotificationToNSC(interimCertNo As Integer)
         Try
             Dim objStatementOfretention As StatementOfRetentionType = FindAForm(m_objActiveProject.GetContract(), CAFgenConsts.modPublicValues.FormType.Retention, interimCertNo)
+            If objStatementOfretention Is Nothing Then Exit Sub
 
             Dim objNavWrapper As clsNavWrapper = Nothing
             Dim strInsertCAFFilter As String = ""

@@ -80,6 +80,18 @@ Public Class IssueTests
         Assert.True(Contract(strStore).GetIssuedForms.GetFinalCertificate.GetIsIssued.Value)
     End Sub
 
+    ''' <summary>IC 16 (no statement of retention): an interim certificate issued with no error box.</summary>
+    <Fact>
+    Public Sub Job_IssueIC16Interim_NoBox()
+        Dim strStore As String = ToolbarTests.JobStore(STR_CONTRACTFORM_IC16, "2016")
+        Dim said As New List(Of String)
+        Using s As StartBehindLicence = OpenJob(strStore), d As WindowDriver = Answers(said)
+            Issue(AddForm(s, "Interim Certificate"))
+            Assert.StartsWith("Issuing a form", said.Last)
+        End Using
+        Assert.Equal(1, Contract(strStore).GetIssuedForms.GetInterimCertificateCount)
+    End Sub
+
     ''' <summary>SBC 16: an interim certificate whose gross valuation is entered on its statement of retention is saved, closed and
     ''' opened again with Job > Open Form: it shows the statement's gross, retention and net. Issued from there, the issued
     ''' certificate and the report the issue exports carry them.</summary>

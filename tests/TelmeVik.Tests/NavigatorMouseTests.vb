@@ -41,6 +41,24 @@ Public Class NavigatorMouseTests
         End Using
     End Sub
 
+    ''' <summary>SBC 16: a second interim certificate issued (its row, now recallable, moves under the status sort): no error box,
+    ''' the recall icon on its row; the first interim opened and closed with Job > Open Form and Close Form, still no box.</summary>
+    <Fact>
+    Public Sub FormsList_SecondInterimIssued_RecallIconAndNoBox()
+        Dim said As New List(Of String)
+        Using s As StartBehindLicence = IssueTests.OpenJob(ToolbarTests.JobStore(STR_CONTRACTFORM_SBC16, "2016")), d As WindowDriver = IssueTests.Answers(said)
+            IssueTests.Issue(IssueTests.AddForm(s, "Interim Certificate"))
+            IssueTests.Issue(IssueTests.AddForm(s, "Interim Certificate"))
+            Dim dgv As DataGridView = Grid(s, "UcActiveJob1")
+            Dim row As DataGridViewRow = dgv.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("FormStatus").Value) = "issRecallable")
+            Assert.Equal({"2", "Recallable"}, {CStr(row.Cells("FormNo").Value), row.Cells("StatusIcon").ToolTipText})
+            CType(s.Field("UcActiveJob1"), CAFgenNavigator.ucActiveJob).SelectForm(CStr(dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("FormNo").Value) = "1").Cells("FormRef").Value))
+            ToolsHelpTests.ClickMenu(s, "mnuJobOpenForm2")
+            ToolsHelpTests.ClickMenu(s, "mnuJobCloseForm2")
+            Assert.StartsWith("Issuing a form", said.Last)
+        End Using
+    End Sub
+
     ''' <summary>Two jobs: the first clicked in the jobs list and Down pressed: the second job is selected and shown.</summary>
     <Fact>
     Public Sub JobsList_Down_SelectsTheNextJob()
