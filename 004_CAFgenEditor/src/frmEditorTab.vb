@@ -182,7 +182,7 @@ Partial Public Class frmEditorTab
         RemoveHandler ctl.ControlAdded, AddressOf ControlAddedJoin
         AddHandler ctl.ControlAdded, AddressOf ControlAddedJoin
         Dim cal As Control = If(TypeOf ctl Is DateTimePicker, TryCast(GetType(DateTimePicker).GetField("month_calendar", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(ctl), Control), Nothing)
-        If cal IsNot Nothing AndAlso cal.Tag Is Nothing Then cal.Tag = ctl : AddHandler cal.VisibleChanged, AddressOf CalendarClosed
+        If cal IsNot Nothing AndAlso cal.Tag Is Nothing Then cal.Tag = ctl : AddHandler cal.VisibleChanged, AddressOf CalendarShownOrHidden
         For Each c As Control In ctl.Controls : JoinCloseUp(c) : Next
     End Sub
 
@@ -190,7 +190,7 @@ Partial Public Class frmEditorTab
         JoinCloseUp(e.Control)
     End Sub
 
-    Private Shared Sub CalendarClosed(ByVal sender As Object, ByVal e As EventArgs)
+    Private Shared Sub CalendarShownOrHidden(ByVal sender As Object, ByVal e As EventArgs)
         If sender.Visible Then sender.MinDate = sender.Tag.MinDate : sender.MaxDate = sender.Tag.MaxDate
         If Not sender.Visible Then GetType(DateTimePicker).GetMethod("OnCloseUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(sender.Tag, {e})
     End Sub
