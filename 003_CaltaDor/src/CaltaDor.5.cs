@@ -398,6 +398,12 @@ namespace CaltaDor {
 				// wrapped and adjusted after its element prefix is set.
 				new MonetaryValueType(DomNode).AdjustPrefix();
 			}
+			nCount = DomChildCount(NodeType.Element, "", "PrevNoticeAmount");
+			for (int i = 0; i < nCount; i++) {
+				XmlNode DomNode = GetDomChildAt(NodeType.Element, "", "PrevNoticeAmount", i);
+				InternalAdjustPrefix(DomNode, true);
+				new MonetaryValueType(DomNode).AdjustPrefix();
+			}
 			nCount = DomChildCount(NodeType.Element, "", "NetPayment");
 			for (int i = 0; i < nCount; i++) {
 				XmlNode DomNode = GetDomChildAt(NodeType.Element, "", "NetPayment", i);
@@ -428,6 +434,12 @@ namespace CaltaDor {
 				XmlNode DomNode = GetDomChildAt(NodeType.Element, "", "ReleasedRetention", i);
 				InternalAdjustPrefix(DomNode, true);
 				new ReleasedRetentionType(DomNode).AdjustPrefix();
+			}
+			nCount = DomChildCount(NodeType.Element, "", "GrossPayment");
+			for (int i = 0; i < nCount; i++) {
+				XmlNode DomNode = GetDomChildAt(NodeType.Element, "", "GrossPayment", i);
+				InternalAdjustPrefix(DomNode, true);
+				new MonetaryValueType(DomNode).AdjustPrefix();
 			}
 		}
 
