@@ -1,7 +1,7 @@
 Imports System.Drawing
 Imports CAFgenEditor
 
-''' <summary>The job details editor (issue 8), on its tab of frmEditorTab as frmMain opens a job.</summary>
+''' <summary>The job details editor, on its tab of frmEditorTab as frmMain opens a job.</summary>
 Public Class JobDetailsTests
     Implements IDisposable
 

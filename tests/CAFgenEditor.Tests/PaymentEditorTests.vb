@@ -3,7 +3,7 @@ Imports CaltaDor
 Imports CAFgenConsts.modPublicValues
 
 ''' <summary>
-''' Payment editors (issue 9): interim certificates, statements of retention and reimbursement,
+''' Payment editors: interim certificates, statements of retention and reimbursement,
 ''' final certificates. A job made by the test gets a new form added as frmMain adds it
 ''' (ucActiveJob.InsertCAF into the drafts), the editor opens in frmEditorTab, values are entered,
 ''' Save checks the job into the store and the stored job is read back.

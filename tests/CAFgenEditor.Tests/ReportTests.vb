@@ -6,7 +6,7 @@ Imports DataDynamics.ActiveReports
 Imports PdfSharp.Pdf.Content.Objects
 
 ''' <summary>
-''' Reports (issue 10): a form of a job made by the test (values entered in its editor and saved),
+''' Reports: a form of a job made by the test (values entered in its editor and saved),
 ''' its report built as frmMain.RunReport builds it (form type, the active job's form, contract and
 ''' ProjectStore), run and exported as clsExport exports it (Run, then PdfExport/XlsExport.Export of
 ''' the document); the text of the file is read back.

@@ -3,7 +3,7 @@ Imports CAFgenConsts.modPublicValues
 Imports CAFgenEditor
 
 ''' <summary>
-''' Issue 19: forms saved with their dates are opened again from the job (the pickers show the
+''' Forms saved with their dates are opened again from the job (the pickers show the
 ''' dates); completion date notices on a job with no completion date are saved and their reports
 ''' run; an instruction's items are added and deleted with the editor's own buttons.
 ''' </summary>
@@ -116,7 +116,7 @@ Public Class SavedFormTests
 
     <Fact>
     Public Sub CompletionAndPossessionForms_SavedWithNoDate_OpenAgainBlank()
-        ' Issue 23: each form saved with its date picker left blank (an MW 2011 practical completion first), then Job > Open Form on it.
+        ' Each form saved with its date picker left blank (an MW 2011 practical completion first), then Job > Open Form on it.
         Using t As New TestStore()
             For Each c As Tuple(Of String, String, String, String) In {Tuple.Create(STR_CONTRACTFORM_MW05, "2011", STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_MW05, "dtpPracticalCompletionDate"),
                                                                        Tuple.Create(STR_CONTRACTFORM_IC05, "2011", STR_FORMCODE_STATEMENT_OF_PARTIAL_POSSESSION_BY_EMPLOYER_IC05, "cbPossessionDate"),

@@ -3,7 +3,7 @@ Imports CaltaDor
 Imports CAFgenConsts.modPublicValues
 
 ''' <summary>
-''' Issue 3: a stored form code goes through GetFormType and RunReport's choice to the report class
+''' A stored form code goes through GetFormType and RunReport's choice to the report class
 ''' that prints it, and each job-report command reaches its report. frmMain starts behind the
 ''' licence check and opens a job made by the test (SetActiveProject); the report's class is read
 ''' from what RunReport gives out: the exported PDF's title or the preview's report.
