@@ -552,8 +552,8 @@ Partial Public Module modPublicValues
         ByVal bCreate As Boolean, Optional ByVal strCurrentLocation As String = "") As Boolean
 
         Dim myFolderBrowser As New FolderBrowserDialog
-        Dim myBrowseory As OpenFileDialog = New OpenFileDialog()
-        With myBrowseory
+        Dim myFileBrowser As OpenFileDialog = New OpenFileDialog()
+        With myFileBrowser
             ' STR_DB_EXTENSION is only the default extension. The filter further limits the choice
             ' to the exact CAFtab.cadb name.
             .DefaultExt = STR_DB_EXTENSION
