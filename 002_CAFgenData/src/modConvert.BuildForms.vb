@@ -310,11 +310,11 @@ Partial Public Module modConvert
         Dim strRole As String
         ' The upper bound is read once before the loop, and a job team with no members adds no
         ' entries.
-        For i = 0 To DirectCast(objContractDOM.GetProject.GetContract, ContractType).GetJobTeam.GetTeamMemberCount - 1
-            strRole = DirectCast(DirectCast(objContractDOM.GetProject.GetContract, ContractType).GetJobTeam.GetTeamMemberAt(i).GetCompanyRole, Altova.Types.SchemaString).ToString
+        For i = 0 To objContractDOM.GetProject.GetContract.GetJobTeam.GetTeamMemberCount - 1
+            strRole = DirectCast(objContractDOM.GetProject.GetContract.GetJobTeam.GetTeamMemberAt(i).GetCompanyRole, Altova.Types.SchemaString).ToString
             If IsRoleJobCritical(strRole) Then
                 objIssued = New IssuedToType
-                objIssued.AddCompany(DirectCast(objContractDOM.GetProject.GetContract, ContractType).GetJobTeam.GetTeamMemberAt(i))
+                objIssued.AddCompany(objContractDOM.GetProject.GetContract.GetJobTeam.GetTeamMemberAt(i))
                 objIssued.AddHowMany(New Altova.Types.SchemaLong(CLng(GetHowManyForconvert(objContractDOM, strRole, objForm))))
                 objIssued.AddIsSend(New Altova.Types.SchemaBoolean(True))
                 objForm.addissuedTo(objIssued)
@@ -325,8 +325,8 @@ Partial Public Module modConvert
         If objForm.HasIsConvertedForm = True AndAlso objForm.HasIsIssued = True Then
             If objForm.GetIsConvertedForm.Value = True AndAlso objForm.GetIsIssued.Value = True Then
                 objIssued = New IssuedToType
-                objIssued.AddCompany(DirectCast(objContractDOM.GetProject.GetContract, ContractType).GetIssuer)
-                objIssued.AddHowMany(New Altova.Types.SchemaLong(CLng(GetHowManyForconvert(objContractDOM, DirectCast(DirectCast(objContractDOM.GetProject.GetContract, ContractType).GetIssuer.GetCompanyRole, Altova.Types.SchemaString).ToString, objForm))))
+                objIssued.AddCompany(objContractDOM.GetProject.GetContract.GetIssuer)
+                objIssued.AddHowMany(New Altova.Types.SchemaLong(CLng(GetHowManyForconvert(objContractDOM, DirectCast(objContractDOM.GetProject.GetContract.GetIssuer.GetCompanyRole, Altova.Types.SchemaString).ToString, objForm))))
                 objIssued.AddIsSend(New Altova.Types.SchemaBoolean(True))
                 objForm.addissuedTo(objIssued)
             End If

@@ -405,7 +405,7 @@ Partial Public Module modConvert
             ' so every sub-contract row is read for each contract converted.
             rsTemp = objDBConn.Execute(STR_SQL_CONVERT_GET_SUB_CONTRACTS, False)
             'get the ref for the parent job
-            strParentJobReference = CType(objConvertedContract.GetProject.GetContract, ContractType).GetReference.ToString
+            strParentJobReference = objConvertedContract.GetProject.GetContract.GetReference.ToString
 
             With rsTemp
                 Do While Not .EOF
@@ -442,7 +442,7 @@ Partial Public Module modConvert
                                     'add in the contact to the sub contract
                                     objNSC.AddNominatedSubContractor(objContact)
                                     'create the contractors contact type (add in company to sub contract)
-                                    CType(objConvertedContract.GetProject.GetContract, ContractType).GetJobTeam.AddTeamMember(objContact)
+                                    objConvertedContract.GetProject.GetContract.GetJobTeam.AddTeamMember(objContact)
                                 End If
                                 ' The company recordset is closed on each row so it is not held
                                 ' open across rows.
@@ -553,7 +553,7 @@ Partial Public Module modConvert
                             End If
 
                             'So we want to add all this to the project subcontract details
-                            CType(objConvertedContract.GetProject.GetContract, ContractType).AddNominatedSubContract(objNSC)
+                            objConvertedContract.GetProject.GetContract.AddNominatedSubContract(objNSC)
                         End If
                     End With
                     ' This loop has no per-row Try. An error on any row ends the method and skips
@@ -652,23 +652,23 @@ Partial Public Module modConvert
                 ' The existing full and half retention values are removed first, so the values
                 ' added below replace them rather than sitting beside them. The adds run whether
                 ' or not the removal branch ran.
-                If (CType(objCurrentContractDOM.GetProject.GetContract, ContractType).HasContractConditions) Then
+                If (objCurrentContractDOM.GetProject.GetContract.HasContractConditions) Then
                     'does current full retention percentage exist
-                    If (CType(objCurrentContractDOM.GetProject.GetContract, ContractType).GetContractConditions.HasFullRetentionPercentage) Then
+                    If (objCurrentContractDOM.GetProject.GetContract.GetContractConditions.HasFullRetentionPercentage) Then
                         'remove existing full retention percentage
-                        CType(objCurrentContractDOM.GetProject.GetContract, ContractType).GetContractConditions.RemoveFullRetentionPercentage()
+                        objCurrentContractDOM.GetProject.GetContract.GetContractConditions.RemoveFullRetentionPercentage()
                     End If
                     'does current half retention exist
-                    If (CType(objCurrentContractDOM.GetProject.GetContract, ContractType).GetContractConditions.HasHalfRetention) Then
+                    If (objCurrentContractDOM.GetProject.GetContract.GetContractConditions.HasHalfRetention) Then
                         'remove existing half retention percentage
-                        CType(objCurrentContractDOM.GetProject.GetContract, ContractType).GetContractConditions.RemoveHalfRetention()
+                        objCurrentContractDOM.GetProject.GetContract.GetContractConditions.RemoveHalfRetention()
                     End If
                 End If
 
                 'add full retention percentage
-                CType(objCurrentContractDOM.GetProject.GetContract, ContractType).GetContractConditions.AddFullRetentionPercentage(New FullRetentionPercentageType(CStr(sngFullRetPerc)))
+                objCurrentContractDOM.GetProject.GetContract.GetContractConditions.AddFullRetentionPercentage(New FullRetentionPercentageType(CStr(sngFullRetPerc)))
                 'add half retention percentage
-                CType(objCurrentContractDOM.GetProject.GetContract, ContractType).GetContractConditions.AddHalfRetention(New HalfRetentionType(CStr(sngFullRetPerc / 2)))
+                objCurrentContractDOM.GetProject.GetContract.GetContractConditions.AddHalfRetention(New HalfRetentionType(CStr(sngFullRetPerc / 2)))
             End If
         Catch excError As Exception
 

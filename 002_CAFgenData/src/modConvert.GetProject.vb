@@ -155,7 +155,7 @@ Partial Public Module modConvert
                             objParties.AddTeamMember(newParty)
                         End If
                         ' This is kept for the contract conditions, where it becomes the Employer.
-                        objParty = CType(newParty, Global.CaltaDor.ContactType)
+                        objParty = newParty
 
 
                         ''Contractor Information
@@ -165,7 +165,7 @@ Partial Public Module modConvert
                         End If
                         ' This is kept for the contract conditions, where it becomes the
                         ' Contractor.
-                        objOtherParty = CType(newParty, Global.CaltaDor.ContactType)
+                        objOtherParty = newParty
 
 
                         objContract.AddJobTeam(objParties)

@@ -209,7 +209,7 @@ Partial Public Module modConvert
                                         ' matching draft branch stores the raw field text.
                                         lstrRetention = CStr(WeedOutSmallValues(CType(.Fields("Amount Subjected to Nil Retention").Value, Decimal)))
 
-                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(CType(lstrRetention, String)))
+                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(lstrRetention))
                                         objRetention.AddSubjectToNil(objMonVal)
                                     End If
                                 End If

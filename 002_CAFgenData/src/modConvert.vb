@@ -424,8 +424,8 @@ Partial Public Module modConvert
 
         ' This removes every issuer on the contract, including the global issuer added before
         ' GetProject, so the saved job carries no contract-level issuer.
-        For i = 0 To DirectCast(objDOM.GetProject.GetContract, CaltaDor.ContractType).GetIssuerCount - 1
-            DirectCast(objDOM.GetProject.GetContract, CaltaDor.ContractType).RemoveIssuer()
+        For i = 0 To objDOM.GetProject.GetContract.GetIssuerCount - 1
+            objDOM.GetProject.GetContract.RemoveIssuer()
         Next i
 
 
