@@ -373,11 +373,11 @@ Partial Public Class ProjectStore
                     xmlProjectDetails.LoadXml(strProjectDetails)
                     Dim projectDOM As New ProjectType(xmlProjectDetails.DocumentElement.FirstChild)
                     If CType(projectDOM.GetContract, ContractType).HasIsDemoJob AndAlso CType(projectDOM.GetContract, ContractType).GetIsDemoJob.Value = True Then
-                        datTempTable.Rows(0).Item(STR_DBFIELDNAME_PROJECTTYPE) = 2
+                        datTempTable.Rows(0).Item(STR_DBFIELDNAME_PROJECTTYPE) = CInt(JobType.Demo)
                     ElseIf CType(projectDOM.GetContract, ContractType).HasIsArchivedJob AndAlso CType(projectDOM.GetContract, ContractType).GetIsArchivedJob.Value = True Then
-                        datTempTable.Rows(0).Item(STR_DBFIELDNAME_PROJECTTYPE) = 1
+                        datTempTable.Rows(0).Item(STR_DBFIELDNAME_PROJECTTYPE) = CInt(JobType.Archive)
                     Else
-                        datTempTable.Rows(0).Item(STR_DBFIELDNAME_PROJECTTYPE) = 0
+                        datTempTable.Rows(0).Item(STR_DBFIELDNAME_PROJECTTYPE) = CInt(JobType.Normal)
                     End If
                     datTempTable.Rows(0).Item(STR_DBFIELDNAME_CONTRACTTYPE) = CType(projectDOM.GetContract, ContractType).GetContractForm.GetFormOfContractType.ToString
                     datTempTable.Rows(0).Item(STR_DBFIELDNAME_CONTRACTREF) = CType(projectDOM.GetContract, ContractType).GetReference.ToString
