@@ -47,14 +47,14 @@ Public Class ReimbursementRecord
     Public Property ThisReimbursement() As Decimal
         Get
 
-            Dim mvarName As Decimal
+            Dim decThisReimbursement As Decimal
             ' Non-numeric entry text reads as zero, so RecalculateSum still gets a value.
             If IsNumeric(Me.txtAppReimbursement.Text) Then
-                mvarName = CDec(Me.txtAppReimbursement.Text)
+                decThisReimbursement = CDec(Me.txtAppReimbursement.Text)
             Else
-                mvarName = 0
+                decThisReimbursement = 0
             End If
-            Return mvarName
+            Return decThisReimbursement
 
         End Get
 
