@@ -63,15 +63,15 @@ Module modPublicMethods
     ''' <param name="bAscending">If True then list is ascending order. False list is in descending order.</param>
     Public Sub SortArrayByAlpha(ByRef arrTemp() As String, bAscending As Boolean)
         Dim strTemp As String
-        Dim bSwap As Boolean
+        Dim bSorted As Boolean
         Dim i As Integer
         Try
             ' Loop until we have completed a full pass
             ' without any swaps.
             Do
-                ' bSwap stays True only when a whole pass makes no exchange, which ends the loop;
+                ' bSorted stays True only when a whole pass makes no exchange, which ends the loop;
                 ' an empty or one-item array stops after one pass.
-                bSwap = True
+                bSorted = True
                 ' Test each pair of adjacent items.
                 For i = 0 To arrTemp.Length - 2
                     If bAscending Then
@@ -82,7 +82,7 @@ Module modPublicMethods
                             strTemp = arrTemp(i)
                             arrTemp(i) = arrTemp(i + 1)
                             arrTemp(i + 1) = strTemp
-                            bSwap = False
+                            bSorted = False
                         End If
                     Else
                         ' This is the  condition for a descending sort
@@ -91,11 +91,11 @@ Module modPublicMethods
                             strTemp = arrTemp(i)
                             arrTemp(i) = arrTemp(i + 1)
                             arrTemp(i + 1) = strTemp
-                            bSwap = False
+                            bSorted = False
                         End If
                     End If
                 Next i
-            Loop Until bSwap
+            Loop Until bSorted
         Catch ex As Exception
 
         End Try

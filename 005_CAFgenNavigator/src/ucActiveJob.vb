@@ -265,7 +265,7 @@ Public Class ucActiveJob
                 strFormNo = .Cells("FormNo").Value
                 TB_ActiveJobTools1.UpdateToolTips(strFormNo & ". " & strFormTitle, RecallToolTip)
 
-                Dim blnRecalled As Boolean = IIf(.Cells("FormStatus").Value <> "Draft", True, False)
+                Dim blnIssued As Boolean = IIf(.Cells("FormStatus").Value <> "Draft", True, False)
 
                 'If The selected form IS the active form, then disable edit
                 If m_strActiveFormTitle = strFormNo & ". " & strFormTitle Then
@@ -274,7 +274,7 @@ Public Class ucActiveJob
                     blnEdit = True
                 End If
 
-                If m_blnSupportedContract = False OrElse blnRecalled Then
+                If m_blnSupportedContract = False OrElse blnIssued Then
                     TB_ActiveJobTools1.SetEnabled(blnEdit, False, True, IsRecallable)
                     SetContextMenu(blnEdit, False, True, IsRecallable, strFormTitle, strFormNo)
                 Else
@@ -1309,7 +1309,7 @@ Public Class ucActiveJob
     ''' Records the selected FormRef for reselection after a rebind, then refreshes toolbar and menu
     ''' state before telling listeners. An empty grid raises nothing.
     ''' </summary>
-    Private Sub dgv_CurrentRowChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgv.SelectionChanged
+    Private Sub dgv_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgv.SelectionChanged
 
         If dgv IsNot Nothing And dgv.Rows.Count > 0 Then
             m_strSelectRowID = Me.SelectedFormRef  'Used to reselect selected rows when cleared

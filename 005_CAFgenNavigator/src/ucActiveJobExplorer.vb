@@ -346,9 +346,9 @@ Public Class ucActiveJobExplorer
     Private Sub LoadBottomGrid()
         dgvCostTracking.Rows.Clear()
         dgvCostTracking.Rows.Add()
-        Dim intJobDetailsRowIndex As Integer = dgvCostTracking.Rows.Count - 1
-        dgvCostTracking.Rows(intJobDetailsRowIndex).Cells(0).Value = imlJobs.Images(2)
-        dgvCostTracking.Rows(intJobDetailsRowIndex).Cells(1).Value = "Cost tracking"
+        Dim intCostTrackingRowIndex As Integer = dgvCostTracking.Rows.Count - 1
+        dgvCostTracking.Rows(intCostTrackingRowIndex).Cells(0).Value = imlJobs.Images(2)
+        dgvCostTracking.Rows(intCostTrackingRowIndex).Cells(1).Value = "Cost tracking"
         dgvCostTracking.Rows(0).Selected = False
         If dgvCostTracking.Rows.Count > -1 Then dgvCostTracking.Rows(0).Selected = False
         dgvCostTracking.Columns(1).Resizable = DataGridViewTriState.[False]
@@ -428,30 +428,30 @@ Public Class ucActiveJobExplorer
     ''' <summary>
     ''' Last hovered row per grid, where -1 means none.
     ''' </summary>
-    Private OldRow1 As Integer = 0
-    Private OldRow2 As Integer = 0
-    Private OldRow3 As Integer = 0
+    Private OldRowJobDetails As Integer = 0
+    Private OldRowJobForms As Integer = 0
+    Private OldRowCostTracking As Integer = 0
     Private Sub dgvJobDetails_MouseMove(sender As Object, e As MouseEventArgs) Handles dgvJobDetails.MouseMove
         Try
             Dim ht As DataGridView.HitTestInfo = dgvJobDetails.HitTest(e.X, e.Y)
             If ht.RowIndex >= 0 Then
-                If ht.RowIndex <> OldRow1 Then
-                    If OldRow1 <> -1 Then
-                        dgvJobDetails.Rows(OldRow1).Selected = False
+                If ht.RowIndex <> OldRowJobDetails Then
+                    If OldRowJobDetails <> -1 Then
+                        dgvJobDetails.Rows(OldRowJobDetails).Selected = False
                         ' A WhiteSmoke text cell marks the chosen row, so its arrow stays after
                         ' the pointer moves away.
-                        If dgvJobDetails.Rows(OldRow1).Cells(1).Style.BackColor <> Color.WhiteSmoke Then dgvJobDetails.Rows(OldRow1).Cells(2).Value = NoArrow
+                        If dgvJobDetails.Rows(OldRowJobDetails).Cells(1).Style.BackColor <> Color.WhiteSmoke Then dgvJobDetails.Rows(OldRowJobDetails).Cells(2).Value = NoArrow
                     End If
                     dgvJobDetails.Rows(ht.RowIndex).Selected = True
                     dgvJobDetails.Rows(ht.RowIndex).Cells(2).Value = Arrow
-                    OldRow1 = ht.RowIndex
+                    OldRowJobDetails = ht.RowIndex
                 End If
             Else
-                If OldRow1 <> -1 Then
-                    dgvJobDetails.Rows(OldRow1).Selected = False
-                    If dgvJobDetails.Rows(OldRow1).Cells(1).Style.BackColor <> Color.WhiteSmoke Then dgvJobDetails.Rows(OldRow1).Cells(2).Value = NoArrow
+                If OldRowJobDetails <> -1 Then
+                    dgvJobDetails.Rows(OldRowJobDetails).Selected = False
+                    If dgvJobDetails.Rows(OldRowJobDetails).Cells(1).Style.BackColor <> Color.WhiteSmoke Then dgvJobDetails.Rows(OldRowJobDetails).Cells(2).Value = NoArrow
                 End If
-                OldRow1 = -1
+                OldRowJobDetails = -1
             End If
         Catch ex As Exception
             ' Hover errors are shown to the user rather than thrown.
@@ -464,29 +464,29 @@ Public Class ucActiveJobExplorer
             X.Selected = False
             If X.Cells(1).Style.BackColor <> Color.WhiteSmoke Then X.Cells(2).Value = NoArrow
         Next
-        OldRow1 = -1
+        OldRowJobDetails = -1
     End Sub
 
     Private Sub dgvJobForms_MouseMove(sender As Object, e As MouseEventArgs) Handles dgvJobForms.MouseMove
         Try
             Dim ht As DataGridView.HitTestInfo = dgvJobForms.HitTest(e.X, e.Y)
             If ht.RowIndex >= 0 Then
-                If ht.RowIndex <> OldRow2 Then
-                    If OldRow2 <> -1 Then
-                        dgvJobForms.Rows(OldRow2).Selected = False
-                        If dgvJobForms.Rows(OldRow2).Cells(1).Style.BackColor <> Color.WhiteSmoke Then dgvJobForms.Rows(OldRow2).Cells(2).Value = NoArrow
+                If ht.RowIndex <> OldRowJobForms Then
+                    If OldRowJobForms <> -1 Then
+                        dgvJobForms.Rows(OldRowJobForms).Selected = False
+                        If dgvJobForms.Rows(OldRowJobForms).Cells(1).Style.BackColor <> Color.WhiteSmoke Then dgvJobForms.Rows(OldRowJobForms).Cells(2).Value = NoArrow
                     End If
                     dgvJobForms.Rows(ht.RowIndex).Selected = True
                     dgvJobForms.Rows(ht.RowIndex).Cells(2).Value = Arrow
-                    OldRow2 = ht.RowIndex
+                    OldRowJobForms = ht.RowIndex
                 End If
             Else
-                If OldRow2 <> -1 Then
-                    dgvJobForms.Rows(OldRow2).Selected = False
-                    If dgvJobForms.Rows(OldRow2).Cells(1).Style.BackColor <> Color.WhiteSmoke Then dgvJobForms.Rows(OldRow2).Cells(2).Value = NoArrow
+                If OldRowJobForms <> -1 Then
+                    dgvJobForms.Rows(OldRowJobForms).Selected = False
+                    If dgvJobForms.Rows(OldRowJobForms).Cells(1).Style.BackColor <> Color.WhiteSmoke Then dgvJobForms.Rows(OldRowJobForms).Cells(2).Value = NoArrow
 
                 End If
-                OldRow2 = -1
+                OldRowJobForms = -1
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -498,28 +498,28 @@ Public Class ucActiveJobExplorer
             X.Selected = False
             If X.Cells(1).Style.BackColor <> Color.WhiteSmoke Then X.Cells(2).Value = NoArrow
         Next
-        OldRow2 = -1
+        OldRowJobForms = -1
     End Sub
 
     Private Sub dgvCostTracking_MouseMove(sender As Object, e As MouseEventArgs) Handles dgvCostTracking.MouseMove
         Try
             Dim ht As DataGridView.HitTestInfo = dgvCostTracking.HitTest(e.X, e.Y)
             If ht.RowIndex >= 0 Then
-                If ht.RowIndex <> OldRow3 Then
-                    If OldRow3 <> -1 Then
-                        dgvCostTracking.Rows(OldRow3).Selected = False
-                        If dgvCostTracking.Rows(OldRow3).Cells(1).Style.BackColor <> Color.WhiteSmoke Then dgvCostTracking.Rows(OldRow3).Cells(2).Value = NoArrow
+                If ht.RowIndex <> OldRowCostTracking Then
+                    If OldRowCostTracking <> -1 Then
+                        dgvCostTracking.Rows(OldRowCostTracking).Selected = False
+                        If dgvCostTracking.Rows(OldRowCostTracking).Cells(1).Style.BackColor <> Color.WhiteSmoke Then dgvCostTracking.Rows(OldRowCostTracking).Cells(2).Value = NoArrow
                     End If
                     dgvCostTracking.Rows(ht.RowIndex).Selected = True
                     dgvCostTracking.Rows(ht.RowIndex).Cells(2).Value = Arrow
-                    OldRow3 = ht.RowIndex
+                    OldRowCostTracking = ht.RowIndex
                 End If
             Else
-                If OldRow3 <> -1 Then
-                    dgvCostTracking.Rows(OldRow3).Selected = False
-                    If dgvCostTracking.Rows(OldRow3).Cells(1).Style.BackColor <> Color.WhiteSmoke Then dgvCostTracking.Rows(OldRow3).Cells(2).Value = NoArrow
+                If OldRowCostTracking <> -1 Then
+                    dgvCostTracking.Rows(OldRowCostTracking).Selected = False
+                    If dgvCostTracking.Rows(OldRowCostTracking).Cells(1).Style.BackColor <> Color.WhiteSmoke Then dgvCostTracking.Rows(OldRowCostTracking).Cells(2).Value = NoArrow
                 End If
-                OldRow3 = -1
+                OldRowCostTracking = -1
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -532,7 +532,7 @@ Public Class ucActiveJobExplorer
             X.Selected = False
             If X.Cells(1).Style.BackColor <> Color.WhiteSmoke Then X.Cells(2).Value = NoArrow
         Next
-        OldRow3 = -1
+        OldRowCostTracking = -1
     End Sub
 
     ''' <summary>

@@ -229,7 +229,7 @@ Public Class ucAddressBook
 
     End Sub
 
-    Private Sub ucCAF_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ucAddressBook_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         DoToolBarGreyouts()
 

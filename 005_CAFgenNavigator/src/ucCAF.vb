@@ -691,7 +691,7 @@ Partial Public Class ucCAF
         Me.FireInsertRequest(dgv.SelectedRows(0).Cells("FormTitle").Value.ToString())
     End Sub
 
-    Private Sub dgv_SelectionChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgv.MouseDown
+    Private Sub dgv_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgv.MouseDown
         Try
 
             If e.Button = Windows.Forms.MouseButtons.Right Then
@@ -715,7 +715,7 @@ Partial Public Class ucCAF
         End Try
     End Sub
 
-    Private Sub dgv_SelectionChanged1(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgv.SelectionChanged
+    Private Sub dgv_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgv.SelectionChanged
         Try
             If dgv.SelectedRows.Count > 0 Then
                 ' The add-form button title follows the selected form.

@@ -560,7 +560,7 @@ Public Class ucJobExplorer
     ''' Up and Down send the neighbouring row through RowChanged, so SelectJob follows keyboard
     ''' moves. The first and last rows are compared by ID so the index never goes out of range.
     ''' </summary>
-    Private Sub GridControl1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) _
+    Private Sub dgv_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) _
                                                     Handles dgv.KeyDown
         Dim selItems, tempRow As System.Windows.Forms.DataGridViewRow
 
