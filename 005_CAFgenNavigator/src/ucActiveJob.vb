@@ -1420,17 +1420,16 @@ Public Class ucActiveJob
     ''' </summary>
     Public Sub DoSort()
         Try
-            Dim objDGV As DataGridView = dgv
             If m_intSortColumn = 3 Then
-                If m_intSortOrder = 0 Then
-                    objDGV.Sort(dgv.Columns("FormStatus"), System.ComponentModel.ListSortDirection.Ascending)
-                    objDGV.Columns("StatusIcon").HeaderCell.SortGlyphDirection = Windows.Forms.SortOrder.Ascending
+                If m_intSortOrder = Windows.Forms.SortOrder.None Then
+                    dgv.Sort(dgv.Columns("FormStatus"), System.ComponentModel.ListSortDirection.Ascending)
+                    dgv.Columns("StatusIcon").HeaderCell.SortGlyphDirection = Windows.Forms.SortOrder.Ascending
                 ElseIf m_intSortOrder = Windows.Forms.SortOrder.Ascending Then
-                    objDGV.Sort(dgv.Columns("FormStatus"), System.ComponentModel.ListSortDirection.Ascending)
-                    objDGV.Columns("StatusIcon").HeaderCell.SortGlyphDirection = Windows.Forms.SortOrder.Ascending
+                    dgv.Sort(dgv.Columns("FormStatus"), System.ComponentModel.ListSortDirection.Ascending)
+                    dgv.Columns("StatusIcon").HeaderCell.SortGlyphDirection = Windows.Forms.SortOrder.Ascending
                 ElseIf m_intSortOrder = Windows.Forms.SortOrder.Descending Then
-                    objDGV.Sort(dgv.Columns("FormStatus"), System.ComponentModel.ListSortDirection.Descending)
-                    objDGV.Columns("StatusIcon").HeaderCell.SortGlyphDirection = Windows.Forms.SortOrder.Descending
+                    dgv.Sort(dgv.Columns("FormStatus"), System.ComponentModel.ListSortDirection.Descending)
+                    dgv.Columns("StatusIcon").HeaderCell.SortGlyphDirection = Windows.Forms.SortOrder.Descending
                 End If
             Else
                 If m_intSortOrder = Windows.Forms.SortOrder.Ascending Then
@@ -1438,10 +1437,9 @@ Public Class ucActiveJob
                 ElseIf m_intSortOrder = Windows.Forms.SortOrder.Descending Then
                     dgv.Sort(dgv.Columns(m_intSortColumn), System.ComponentModel.ListSortDirection.Descending)
                 End If
-                objDGV.Columns("StatusIcon").HeaderCell.SortGlyphDirection = Windows.Forms.SortOrder.None
+                dgv.Columns("StatusIcon").HeaderCell.SortGlyphDirection = Windows.Forms.SortOrder.None
             End If
 
-            objDGV = Nothing
             LoadImages()
 
         Catch ex As Exception
@@ -1470,7 +1468,7 @@ Public Class ucActiveJob
     ''' </summary>
     Private Sub dgv_ColumnHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles dgv.ColumnHeaderMouseClick
         m_intSortColumn = e.ColumnIndex
-        If dgv.SortOrder = 0 Then
+        If dgv.SortOrder = Windows.Forms.SortOrder.None Then
             m_intSortOrder = Windows.Forms.SortOrder.Ascending
         ElseIf m_intSortOrder = Windows.Forms.SortOrder.Ascending Then
             m_intSortOrder = Windows.Forms.SortOrder.Descending

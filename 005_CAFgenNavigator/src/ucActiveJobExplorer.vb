@@ -383,7 +383,7 @@ Public Class ucActiveJobExplorer
                 ' Only one row is kept per distinct title. Tag comparison is case-insensitive
                 ' under Option Compare Text.
                 For Each y As DataGridViewRow In dgvJobForms.Rows
-                    If y.Tag = CType(X(5).ToString.Trim, String) Then blnAddForm = False
+                    If y.Tag = X(5).ToString.Trim Then blnAddForm = False
                 Next
                 If blnAddForm Then
                     dgvJobForms.Rows.Add()
@@ -394,7 +394,7 @@ Public Class ucActiveJobExplorer
                     dgvJobForms.Rows(intJobFormsRowIndex).Cells(1).Value = X(5).ToString.Trim & " (" & m_objProjectStore.ExecuteScalar("Select Count(*) as formcount from Projects_and_Forms where FormTitle = '" & X(5).ToString.Trim.Replace("'", "''") & "' and projectid = '" & Me.ProjectID.Replace("'", "''") & "'") & ")"
                     dgvJobForms.Rows(intJobFormsRowIndex).Cells(2).Value = NoArrow
                     ' The plain title is used for duplicate checks and filtering.
-                    dgvJobForms.Rows(intJobFormsRowIndex).Tag = CType(X(5).ToString.Trim, String)
+                    dgvJobForms.Rows(intJobFormsRowIndex).Tag = X(5).ToString.Trim
                 End If
             Next
             If dgvJobForms.Rows.Count > 0 Then dgvJobForms.Rows(0).Selected = False

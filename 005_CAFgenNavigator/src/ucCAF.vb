@@ -384,7 +384,7 @@ Partial Public Class ucCAF
                         ' 20 px of padding, compared against the column width less 21. For a 200
                         ' px column, the threshold is a measured width above 179.
                         If DataGridViewCell.MeasureTextWidth( _
-                            g, strText, v_dgvSender.Font, 20, 0) > v_dgvSender.Columns(dgvcEventArgs.ColumnIndex).Width - 21 Then
+                            g, strText, v_dgvSender.Font, 20, TextFormatFlags.Default) > v_dgvSender.Columns(dgvcEventArgs.ColumnIndex).Width - 21 Then
                             v_dgvSender.ShowCellToolTips = True
                         Else
                             v_dgvSender.ShowCellToolTips = False
@@ -534,9 +534,9 @@ Partial Public Class ucCAF
                     ' 247 matches the row template's SelectionBackColor, and 238 matches the
                     ' default row BackColor. Changing either here breaks the match with the
                     ' designer styles.
-                    c.Style.BackColor = Color.FromArgb(CType(CType(247, Byte), Integer), CType(CType(247, Byte), Integer), CType(CType(247, Byte), Integer))
+                    c.Style.BackColor = Color.FromArgb(247, 247, 247)
                 Else
-                    c.Style.BackColor = Color.FromArgb(CType(CType(238, Byte), Integer), CType(CType(238, Byte), Integer), CType(CType(238, Byte), Integer))
+                    c.Style.BackColor = Color.FromArgb(238, 238, 238)
                 End If
 
         Next

@@ -428,7 +428,7 @@ Public Class ucJobExplorer
     Private m_strSelectRowID As String = ""
     Private m_intSortColumn As Integer
     Private m_intSortOrder As System.Windows.Forms.SortOrder
-    Private m_intShowingJobsType As CAFgenConsts.modPublicValues.ShowingJobsType = 0
+    Private m_intShowingJobsType As CAFgenConsts.modPublicValues.ShowingJobsType = CAFgenConsts.modPublicValues.ShowingJobsType.Real
 
     Private Sub ucJobExplorer_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.dgv.ScrollBars = System.Windows.Forms.ScrollBars.Both
