@@ -384,7 +384,7 @@ Partial Public Class ucCAF
                         ' 20 px of padding, compared against the column width less 21. For a 200
                         ' px column, the threshold is a measured width above 179.
                         If DataGridViewCell.MeasureTextWidth( _
-                            g, strText, v_dgvSender.Font, 20, 0) > v_dgvSender.Columns(dgvcEventArgs.ColumnIndex).Width - 21 Then
+                            g, strText, v_dgvSender.Font, 20, TextFormatFlags.Default) > v_dgvSender.Columns(dgvcEventArgs.ColumnIndex).Width - 21 Then
                             v_dgvSender.ShowCellToolTips = True
                         Else
                             v_dgvSender.ShowCellToolTips = False
@@ -534,9 +534,9 @@ Partial Public Class ucCAF
                     ' 247 matches the row template's SelectionBackColor, and 238 matches the
                     ' default row BackColor. Changing either here breaks the match with the
                     ' designer styles.
-                    c.Style.BackColor = Color.FromArgb(CType(CType(247, Byte), Integer), CType(CType(247, Byte), Integer), CType(CType(247, Byte), Integer))
+                    c.Style.BackColor = Color.FromArgb(247, 247, 247)
                 Else
-                    c.Style.BackColor = Color.FromArgb(CType(CType(238, Byte), Integer), CType(CType(238, Byte), Integer), CType(CType(238, Byte), Integer))
+                    c.Style.BackColor = Color.FromArgb(238, 238, 238)
                 End If
 
         Next
@@ -691,7 +691,7 @@ Partial Public Class ucCAF
         Me.FireInsertRequest(dgv.SelectedRows(0).Cells("FormTitle").Value.ToString())
     End Sub
 
-    Private Sub dgv_SelectionChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgv.MouseDown
+    Private Sub dgv_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgv.MouseDown
         Try
 
             If e.Button = Windows.Forms.MouseButtons.Right Then
@@ -715,7 +715,7 @@ Partial Public Class ucCAF
         End Try
     End Sub
 
-    Private Sub dgv_SelectionChanged1(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgv.SelectionChanged
+    Private Sub dgv_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgv.SelectionChanged
         Try
             If dgv.SelectedRows.Count > 0 Then
                 ' The add-form button title follows the selected form.
