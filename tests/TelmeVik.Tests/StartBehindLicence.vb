@@ -119,7 +119,7 @@ Friend Class StartBehindLicence
         Return If(fi IsNot Nothing, fi.GetValue(Main), Main.GetType().GetProperty(name, ALL).GetValue(Main))
     End Function
 
-    ''' <summary>InitializeCustom after IsLicensed() (frmMain.2.vb), step by step.</summary>
+    ''' <summary>InitializeCustom after IsLicensed() (frmMain.Initialization.vb), step by step.</summary>
     Public Function RunStart() As Boolean
         Dim modMethods As Type = Main.GetType().Assembly.GetType("TelmeVik.modPublicMethods")
         Dim modValues As Type = Main.GetType().Assembly.GetType("TelmeVik.modPublicValues")

@@ -17,7 +17,7 @@ Public Class UpdateCheckTests
         Dim running As New Version(Application.ProductVersion)
         WriteVersions(strVersions, New Version(running.Major, running.Minor, running.Build, running.Revision + 1))
         Dim strStore As String = NewStore(strDir)
-        ' clsVersionCheck sends the key frmMain keeps after a granted licence (frmMain.3.vb); a placeholder
+        ' clsVersionCheck sends the key frmMain keeps after a granted licence (frmMain.LicensingAndDataSource.vb); a placeholder
         ' stands in for it only as the post-licence start-up steps expect one. The licence check is not passed.
         Dim strOldKey As String = LicenceKeyString
         LicenceKeyString = "placeholder"
