@@ -1317,13 +1317,13 @@ Partial Public Class frmMain
         If bProceedOK Then
 
             'INFO Need to save the just-added CAF to the Job in case the user clicks Cancel on the editor, rather than "Submit to ISS"
-            Dim safeIsCancelledDefinition As Boolean
+            Dim blnSaveOK As Boolean
             ' This save runs only if no prompt was cancelled, and after every insert for the
             ' package has happened. Nothing after this point removes those inserts, so they stay
             ' in the job even when a later step returns False.
-            SaveProject(False, True, safeIsCancelledDefinition, False)
+            SaveProject(False, True, blnSaveOK, False)
             'WORKAROUND ISSUE 1016
-            If safeIsCancelledDefinition Then
+            If blnSaveOK Then
                 ' Reached only when SaveProject leaves the flag True. The Boolean starts False, so
                 ' if it is never set the editor is not opened. The function then falls through to
                 ' return False, but the forms inserted above remain in the job.
