@@ -221,22 +221,22 @@ Public Class frmAbout
 
     Public Function GetIconForPath(ByVal strPath As String, Optional ByVal objIcontype As IconTypes = IconTypes.Normal, Optional ByVal bLargeIcon As Boolean = False) As Bitmap
 
-        Dim sheiII As New SHFILEINFO
+        Dim shInfo As New SHFILEINFO
 
 
         Try
         Select Case objIcontype
             Case IconTypes.Normal
                 If Not bLargeIcon Then
-                    SHGetFileInfo(strPath, 0, sheiII, Runtime.InteropServices.Marshal.SizeOf(sheiII), SHGFI_ICON Or SHGFI_SMALLICON)
+                    SHGetFileInfo(strPath, 0, shInfo, Runtime.InteropServices.Marshal.SizeOf(shInfo), SHGFI_ICON Or SHGFI_SMALLICON)
                 Else
-                    SHGetFileInfo(strPath, 0, sheiII, Runtime.InteropServices.Marshal.SizeOf(sheiII), SHGFI_ICON)
+                    SHGetFileInfo(strPath, 0, shInfo, Runtime.InteropServices.Marshal.SizeOf(shInfo), SHGFI_ICON)
                 End If
             Case IconTypes.Selected
                 If Not bLargeIcon Then
-                    SHGetFileInfo(strPath, 0, sheiII, Runtime.InteropServices.Marshal.SizeOf(sheiII), SHGFI_ICON Or SHGFI_SMALLICON Or SHGFI_OPENICON)
+                    SHGetFileInfo(strPath, 0, shInfo, Runtime.InteropServices.Marshal.SizeOf(shInfo), SHGFI_ICON Or SHGFI_SMALLICON Or SHGFI_OPENICON)
                 Else
-                    SHGetFileInfo(strPath, 0, sheiII, Runtime.InteropServices.Marshal.SizeOf(sheiII), SHGFI_ICON Or SHGFI_OPENICON)
+                    SHGetFileInfo(strPath, 0, shInfo, Runtime.InteropServices.Marshal.SizeOf(shInfo), SHGFI_ICON Or SHGFI_OPENICON)
 
                 End If
         End Select
@@ -246,7 +246,7 @@ Public Class frmAbout
 
         ' The icon is drawn into a separate 32bpp bitmap, so the returned image stays valid after
         ' the Icon wrapper is disposed.
-        Using objIcon As Icon = Icon.FromHandle(sheiII.hIcon)
+        Using objIcon As Icon = Icon.FromHandle(shInfo.hIcon)
             Dim bmpFinal As New Bitmap(objIcon.Size.Width, objIcon.Size.Height, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
             Using g As Graphics = Graphics.FromImage(bmpFinal)
                 g.DrawIcon(objIcon, 0, 0)
