@@ -24,7 +24,7 @@ Public Class AddFormListTests
             Assert.Contains("Interim Certificate", titles)
             Assert.All(dgv.Rows.Cast(Of DataGridViewRow), Sub(r) Assert.Equal("MW 16", CStr(r.Cells("FormOfContractType").Value)))
 
-            ' The Job > Add Form menu lists the same forms (frmMain.11.vb:471).
+            ' The Job > Add Form menu lists the same forms (frmMain.MainMenu.vb:471).
             Dim menu As Collection = view.GetInsertableCAFsForActiveJob("MW 16", "", "2016")
             Assert.Equal(titles, menu.Cast(Of clsNavWrapper).Select(Function(w) w.FormTitle).ToList())
 

@@ -12,7 +12,7 @@ Public Class BuilderViewTests
             Dim images As New ImageList
             images.Images.Add(New Drawing.Bitmap(16, 16))
             images.Images.Add(New Drawing.Bitmap(16, 16))
-            ' InitializeBuilderView (frmMain.3.vb:524) and loadTheme (frmMain.2.vb:192).
+            ' InitializeBuilderView (frmMain.LicensingAndDataSource.vb:524) and loadTheme (frmMain.Initialization.vb:192).
             Dim view As New clsBuilderView(t.Store, New Panel, main, New Panel, bottom, jobs, active, cafs,
                                            "Job Explorer", "Active Job", "References", "Contract Administration Forms", "Address Book", images)
             Assert.Same(t.Store, active.ProjectStore)

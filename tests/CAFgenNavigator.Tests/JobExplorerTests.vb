@@ -23,7 +23,7 @@ Public Class JobExplorerTests
             AddHandler uc.DeleteJob, Sub() raised.Add("Delete")
             AddHandler uc.CreateNewJob, Sub() raised.Add("New")
 
-            ' Live jobs: setting the store lists them and selects the first (frmMain.3.vb:501).
+            ' Live jobs: setting the store lists them and selects the first (frmMain.LicensingAndDataSource.vb:501).
             uc.JobType = ProjectStore.JobType.Normal
             uc.ProjectStore = t.Store
             Assert.Equal(1, uc.NumberOfProjects)
