@@ -35,11 +35,11 @@ Public Class ActiveReportInterimDB11
         ''*****************************************************************************
         ''DB11
         Dim strFormVersion As String = m_clsData.FormVersion
-        ' Only form type 154 in edition "2009" or "2011" gets its wording set here. Any other
+        ' Only form type InterimDB05 in edition "2009" or "2011" gets its wording set here. Any other
         ' combination keeps the layout's own text, and only the footer note, draft marker and logo
         ' below are applied. The two edition blocks repeat most settings, so a change to one
         ' usually belongs in the other.
-        If formType = 154 AndAlso strFormVersion = "2009" Then
+        If formType = modPublicValues.FormType.InterimDB05 AndAlso strFormVersion = "2009" Then
             txtIssuedBy.Text = "Employer's Agent:"
             txtEmployer.Text = "To Employer:"
             txtContractor.Text = "From Contractor:"
@@ -110,7 +110,7 @@ Public Class ActiveReportInterimDB11
 
             SetCustomLogo(False)
 
-        ElseIf formType = 154 AndAlso strFormVersion = "2011" Then
+        ElseIf formType = modPublicValues.FormType.InterimDB05 AndAlso strFormVersion = "2011" Then
 
             txtFldValuationDate.Visible = True
 

@@ -150,14 +150,14 @@ Public Class ActiveReportInterimIC16
         m_clsData.Form = form
         m_enuFormType = formType   'store form type so that it will know whether to show IC or ICD in preview
         SetCustomLogo(False)
-        ' Only form types 280 and 281 change this text. Any other value keeps the text from the
+        ' Only form types InterimIC16 and InterimICD16 change this text. Any other value keeps the text from the
         ' layout.
         Select Case formType
-            Case 280 'FormTypeIC80Contract.InterimCertificate80c
+            Case CAFgenConsts.modPublicValues.FormType.InterimIC16 'FormTypeIC80Contract.InterimCertificate80c
                 ' The padding spaces are part of the printed text and place the code inside its
                 ' box.
                 formOfContract.Text = "    IC             "
-            Case 281 'FormTypeICD81Contract.InterimCertificate81c
+            Case CAFgenConsts.modPublicValues.FormType.InterimICD16 'FormTypeICD81Contract.InterimCertificate81c
                 formOfContract.Text = "    ICD            "
         End Select
         SetCurrency()

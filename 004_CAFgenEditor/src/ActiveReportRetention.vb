@@ -47,9 +47,9 @@ Public Class ActiveReportRetention
         'Set Custom Logo
         Call SetCustomLogo(False)
 
-        ' Form 137 uses the 80-style footer controls. The second SetCustomLogo call hides
+        ' Form RetentionJCT80 uses the 80-style footer controls. The second SetCustomLogo call hides
         ' picBRIROVIO and sets picBRIROVIO80, overriding the call made just above.
-        If formType = 137 Then
+        If formType = modPublicValues.FormType.RetentionJCT80 Then
 
             txtBRIROVIO.Text = "© BRIROVIO Publications 1992"
             txtVAT80.Visible = True
@@ -59,25 +59,25 @@ Public Class ActiveReportRetention
             SetCustomLogo(True)
         Else
 
-            ' Only these forms get the narrowed layout below. Form 139 is not matched by the inner
+            ' Only these forms get the narrowed layout below. Form StatementOfDeductionsOther is not matched by the inner
             ' checks, so it takes the "Statement of Deductions" branch.
-            If formType = 135 Or formType = 139 Or _
-            formType = 136 Or formType = 146 Or formType = 324 Or _
-            formType = 322 Or formType = 323 Then
+            If formType = modPublicValues.FormType.RetentionSBC05 Or formType = modPublicValues.FormType.StatementOfDeductionsOther Or _
+            formType = modPublicValues.FormType.RetentionSBCSCOT05 Or formType = modPublicValues.FormType.RetentionDB05 Or formType = modPublicValues.FormType.RetentionDB16 Or _
+            formType = modPublicValues.FormType.RetentionSBC16 Or formType = modPublicValues.FormType.RetentionSBCSCOT16 Then
 
-                If formType = 135 Then
+                If formType = modPublicValues.FormType.RetentionSBC05 Then
 
                     Me.txtFormHeading.Text = "Statement of Retention"
                     Me.txtFooterNote.Text = "F502A     for SBC 05"
                     Me.txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2006"
 
-                ElseIf formType = 136 Then
+                ElseIf formType = modPublicValues.FormType.RetentionSBCSCOT05 Then
 
                     Me.txtFormHeading.Text = "Statement of Retention"
                     Me.txtFooterNote.Text = "F802A     for SBC/SCOT 05"
                     Me.txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2007"
 
-                ElseIf formType = 146 Then
+                ElseIf formType = modPublicValues.FormType.RetentionDB05 Then
 
                     Me.txtIssuedBy.Text = "From Contractor:"
                     Me.txtFormHeading.Text = "Statement of Retention"
@@ -88,19 +88,19 @@ Public Class ActiveReportRetention
                     Me.txtFooterNote.Visible = True
                     Me.txtBRIROVIO.Text = "© BRIROVIO Enterprises Ltd 2009"
 
-                ElseIf formType = 322 Then  '2016
+                ElseIf formType = modPublicValues.FormType.RetentionSBC16 Then  '2016
 
                     Me.txtFormHeading.Text = "Statement of Retention"
                     Me.txtFooterNote.Text = "for SBC 16"
                     Me.txtBRIROVIO.Text = "© BRIROVIO Publishing 2017"
 
-                ElseIf formType = 323 Then
+                ElseIf formType = modPublicValues.FormType.RetentionSBCSCOT16 Then
 
                     Me.txtFormHeading.Text = "Statement of Retention"
                     Me.txtFooterNote.Text = "for SBC/SCOT 16"
                     Me.txtBRIROVIO.Text = "© BRIROVIO Publishing 2017"
 
-                ElseIf formType = 324 Then
+                ElseIf formType = modPublicValues.FormType.RetentionDB16 Then
 
                     Me.txtIssuedBy.Text = "From Employer:"
                     Me.txtFormHeading.Text = "Statement of Retention"
@@ -128,9 +128,9 @@ Public Class ActiveReportRetention
                 'Layout report for more columns.
                 '---------------------------------------------------------------------------------------------------
                 Select Case formType
-                    ' Forms 146 and 324 keep the layout's page setup and all columns. Every other
+                    ' Forms RetentionDB05 and RetentionDB16 keep the layout's page setup and all columns. Every other
                     ' form in this branch goes portrait and loses the Net column.
-                    Case 146, 239, 324
+                    Case modPublicValues.FormType.RetentionDB05, modPublicValues.FormType.RetentionDB11, modPublicValues.FormType.RetentionDB16
                     Case Else
                         Me.PageHeader.Height = (Me.PageHeader.Height + 0.5)
                         'Change the page settings to portrait
@@ -154,7 +154,7 @@ Public Class ActiveReportRetention
 
                 Me.GroupHeaderType.Visible = False
                 ' This is an absolute position. The footer loop below then moves txtBRIROVIO 3
-                ' inches further left, to X 5.5, and form 146 adds 2.2 more.
+                ' inches further left, to X 5.5, and form RetentionDB05 adds 2.2 more.
                 Me.txtBRIROVIO.Location = New System.Drawing.PointF(8.5, 0.65)
                 Me.txtFormHeading2.Visible = False
                 Me.txtFooterRight.Visible = False
@@ -186,12 +186,12 @@ Public Class ActiveReportRetention
                         '-----------------------------------------------------------------------------------------------------
                         Case "txtIssuedBy", "txtAddress", "txtWorks", "txtSituated"
                         Case "txtFldIssuedBy", "txtFldIssuedByAdd", "txtFldWorksName", "txtFldWorksAdd"
-                            ' Value fields shrink by 2.5 inches. For form 146 they later grow by
+                            ' Value fields shrink by 2.5 inches. For form RetentionDB05 they later grow by
                             ' 1.5, so they end 1.0 inch narrower than the layout.
                             ctr.Width = ctr.Width - 2.5
                         Case Else
                             ' Everything not listed moves 2.5 inches left, including the headings.
-                            ' For form 146 the later 2.2 inch shift leaves a net move of 0.3
+                            ' For form RetentionDB05 the later 2.2 inch shift leaves a net move of 0.3
                             ' inches left.
                             ctr.Left = ctr.Left - 2.5
                             '-----------------------------------------------------------------------------------------------------
@@ -216,7 +216,7 @@ Public Class ActiveReportRetention
                     If TypeOf ctr Is ActiveReports.Line Then
                         ctr.Location = New System.Drawing.PointF(ctr.Location.X - 1, ctr.Location.Y)
                         ' Every footer line is hidden here. Line43 is shown again after this
-                        ' branch, and Line to Line5 are shown again for form 139 in
+                        ' branch, and Line to Line5 are shown again for form StatementOfDeductionsOther in
                         ' PageFooter_Format.
                         ctr.Visible = False
                     Else
@@ -275,7 +275,7 @@ Public Class ActiveReportRetention
         '---------------------------------------------------------------------------------------------------
         ' DB 80 has Note on page 1 of Retention Report. Shift the header to fit this note.
         '---------------------------------------------------------------------------------------------------
-        If m_formType = 146 Or m_formType = 239 Then
+        If m_formType = modPublicValues.FormType.RetentionDB05 Or m_formType = modPublicValues.FormType.RetentionDB11 Then
             ' This shifts the right-hand header block 2.2 inches back to the right and widens the
             ' address fields by 1.5 inches. It must follow the 2.5 inch shifts made above.
             txtFormHeading.Left += 2.2
@@ -380,9 +380,9 @@ Public Class ActiveReportRetention
             End If
 
 
-            ' Form 146 is issued from the contractor (txtIssuedBy reads "From Contractor:"), so it
+            ' Form RetentionDB05 is issued from the contractor (txtIssuedBy reads "From Contractor:"), so it
             ' shows contractor details. Every other form shows the employer.
-            If m_formType = 146 Then
+            If m_formType = modPublicValues.FormType.RetentionDB05 Then
                 Me.txtFldIssuedBy.Text = m_clsData.ContractorName
                 Me.txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(modPublicValues.AddressType.Contractor, False)
             Else
@@ -571,15 +571,15 @@ Public Class ActiveReportRetention
                     AmtRetention, VertLineTop, _
                     AmtRetention, VertLineBottom)
 
-                ' Forms 135, 136, 139, 322 and 323 get only the four retention dividers. Every
-                ' other form, 146 included, also gets the gross, net, previous and balance
+                ' Forms RetentionSBC05, RetentionSBCSCOT05, StatementOfDeductionsOther, RetentionSBC16 and RetentionSBCSCOT16 get only the four retention dividers. Every
+                ' other form, RetentionDB05 included, also gets the gross, net, previous and balance
                 ' dividers.
-                If m_formType = 146 Or _
-                   Not (m_formType = 135 OrElse _
-                        m_formType = 136 OrElse _
-                        m_formType = 139 OrElse _
-                        m_formType = 322 OrElse _
-                        m_formType = 323) Then
+                If m_formType = modPublicValues.FormType.RetentionDB05 Or _
+                   Not (m_formType = modPublicValues.FormType.RetentionSBC05 OrElse _
+                        m_formType = modPublicValues.FormType.RetentionSBCSCOT05 OrElse _
+                        m_formType = modPublicValues.FormType.StatementOfDeductionsOther OrElse _
+                        m_formType = modPublicValues.FormType.RetentionSBC16 OrElse _
+                        m_formType = modPublicValues.FormType.RetentionSBCSCOT16) Then
                     .Item(intPage).DrawLine( _
                       GrossValuation, VertLineTop, _
                       GrossValuation, VertLineBottom)
@@ -637,7 +637,7 @@ Public Class ActiveReportRetention
 
 
     ''' <summary>
-    ''' Only form 139 changes its footer. It becomes 1.688 inches tall, the footer text moves 0.5
+    ''' Only form StatementOfDeductionsOther changes its footer. It becomes 1.688 inches tall, the footer text moves 0.5
     ''' inches down, and the other-deductions block moves 1 inch up and is shown.
     ''' </summary>
     Private Sub PageFooter_Format(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PageFooter.Format
@@ -645,7 +645,7 @@ Public Class ActiveReportRetention
         '---------------------------------------------------------------------------------------------------
         'Change the page footer
         '---------------------------------------------------------------------------------------------------
-        If m_formType = 139 Then
+        If m_formType = modPublicValues.FormType.StatementOfDeductionsOther Then
             Me.PageFooter.Height = 1.688
             Me.txtVAT80.Location = New PointF(Me.txtVAT80.Location.X, _
                                             Me.txtVAT80.Location.Y + 0.5)
@@ -702,7 +702,7 @@ Public Class ActiveReportRetention
                                                    Me.txtGrandTotal.Location.Y - 1)
             Me.txtGrandTotalLeft.Location = New PointF(Me.txtGrandTotalLeft.Location.X, _
                                                  Me.txtGrandTotalLeft.Location.Y - 1)
-            ' This replaces the layout text of txtVAT for form 139 only.
+            ' This replaces the layout text of txtVAT for form StatementOfDeductionsOther only.
             Me.txtVAT.Text = "All amounts are exclusive of relevant sales tax"
 
         End If

@@ -64,75 +64,75 @@ Partial Public Class frmEditorInstruction
       ' These layout changes are never undone here, so a later call for another form type keeps
       ' them. The empty cases leave the designer layout as it is.
       Select Case m_enuFormType
-         Case 2, 3
+         Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionSBC05, CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionSBCSCOT05
             chkSubContractors.Visible = False
             chkSupervisor.Location = New Point(87, 75)
             chkEmpty3.Visible = True
-         Case 13
+         Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionOther
             chkSubContractors.Visible = False
             chkSupervisor.Location = New Point(87, 75)
             chkEmpty3.Visible = True
-         Case 8
+         Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMW05
             chkSubContractors.Visible = False
             chkSupervisor.Location = New Point(87, 75)
             chkEmpty3.Visible = True
-         Case 10
+         Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMWD05
             chkSubContractors.Visible = False
             chkSupervisor.Location = New Point(87, 75)
             chkEmpty3.Visible = True
-         Case 9
+         Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMWSCOT05
             chkSubContractors.Visible = False
             chkSupervisor.Location = New Point(87, 75)
             chkEmpty3.Visible = True
-         Case 11
+         Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMWDSCOT05
             chkSubContractors.Visible = False
             chkSupervisor.Location = New Point(87, 75)
             chkEmpty3.Visible = True
-         Case 5
+         Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionIC05
             chkSubContractors.Visible = False
             chkSupervisor.Location = New Point(87, 75)
             chkEmpty3.Visible = True
-         Case 6
+         Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionICD05
             chkSubContractors.Visible = False
             chkSupervisor.Location = New Point(87, 75)
             chkEmpty3.Visible = True
-         Case 21
+         Case CAFgenConsts.modPublicValues.FormType.CAInstructionMW05
             chkSubContractors.Visible = False
             chkSupervisor.Location = New Point(87, 75)
             chkEmpty3.Visible = True
-         Case 23
+         Case CAFgenConsts.modPublicValues.FormType.CAInstructionMWD05
             chkSubContractors.Visible = False
             chkSupervisor.Location = New Point(87, 75)
             chkEmpty3.Visible = True
-         Case 22
+         Case CAFgenConsts.modPublicValues.FormType.CAInstructionMWSCOT05
             chkSubContractors.Visible = False
             chkSupervisor.Location = New Point(87, 75)
             chkEmpty3.Visible = True
-         Case 24
+         Case CAFgenConsts.modPublicValues.FormType.CAInstructionMWDSCOT05
             chkSubContractors.Visible = False
             chkSupervisor.Location = New Point(87, 75)
             chkEmpty3.Visible = True
-         Case 18
+         Case CAFgenConsts.modPublicValues.FormType.CAInstructionIC05
             chkSubContractors.Visible = False
             chkSupervisor.Location = New Point(87, 75)
             chkEmpty3.Visible = True
-         Case 19
+         Case CAFgenConsts.modPublicValues.FormType.CAInstructionICD05
             chkSubContractors.Visible = False
             chkSupervisor.Location = New Point(87, 75)
             chkEmpty3.Visible = True
-         Case 15, 16
+         Case CAFgenConsts.modPublicValues.FormType.CAInstructionSBC05, CAFgenConsts.modPublicValues.FormType.CAInstructionSBCSCOT05
             chkSubContractors.Visible = False
             chkSupervisor.Location = New Point(87, 75)
             chkEmpty3.Visible = True
-         Case 4
-         Case 7
-         Case 12
-         Case 14
-         Case 17
-         Case 20
+         Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionIFC
+         Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstructionMW
+         Case CAFgenConsts.modPublicValues.FormType.ArchitectsInstruction80
+         Case CAFgenConsts.modPublicValues.FormType.CAInstructionJCT
+         Case CAFgenConsts.modPublicValues.FormType.CAInstructionIFC
+         Case CAFgenConsts.modPublicValues.FormType.CAInstructionMW
          ' For these types the supervisor box is relabelled and also takes the principal
          ' designer entries.
-         Case 252 To 259
+         Case CAFgenConsts.modPublicValues.FormType.ACAInstructionSBC16 To CAFgenConsts.modPublicValues.FormType.ACAInstructionMWDSCOT16
             chkSubContractors.Visible = False
             chkSupervisor.Text = STR_ROLENAME_PRINCIPAL_DESIGNER
             chkSupervisor.Location = New Point(87, 75)

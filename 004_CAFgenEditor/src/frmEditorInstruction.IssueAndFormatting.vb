@@ -810,12 +810,12 @@ Partial Public Class frmEditorInstruction
                     Me.txtFooterNote.Text = "          for DB "
                 End If
 
-            Case 252, 253 ' PPC
+            Case CAFgenConsts.modPublicValues.FormType.ACAInstructionSBC16, CAFgenConsts.modPublicValues.FormType.ACAInstructionSBCSCOT16 ' PPC
                 Me.txtFooterNote.Text = "for SBC   "
-            Case 254, 255 ' PPC
+            Case CAFgenConsts.modPublicValues.FormType.ACAInstructionIC16, CAFgenConsts.modPublicValues.FormType.ACAInstructionICD16 ' PPC
                 Me.txtFooterNote.Text = "for IC/ICD   "
 
-            Case 256, 257, 258, 259 ' PPC
+            Case CAFgenConsts.modPublicValues.FormType.ACAInstructionMW16, CAFgenConsts.modPublicValues.FormType.ACAInstructionMWSCOT16, CAFgenConsts.modPublicValues.FormType.ACAInstructionMWD16, CAFgenConsts.modPublicValues.FormType.ACAInstructionMWDSCOT16 ' PPC
                 Me.txtFooterNote.Text = "for MW/MWD   "
             Case CAFgenConsts.modPublicValues.FormType.InstructionDB16 ' PPC
                 Me.txtFooterNote.Text = "for DB    "

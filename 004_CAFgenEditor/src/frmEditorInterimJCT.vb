@@ -153,12 +153,12 @@ Public Class frmEditorInterimJCT
     End Sub
 
     ''' <summary>
-    ''' Only form type 154 shows the stage/period row. The date picker appears only for a periodic
+    ''' Only form type InterimDB05 shows the stage/period row. The date picker appears only for a periodic
     ''' answer on the 2009 or 2011 revision. Any other answer, including the default call with False
     ''' and "", shows the stage-reached text box.
     ''' </summary>
     Private Sub SetIsPeriodic(formType As modPublicValues.FormType, StageorPeriodic As Boolean, strFormRevision As String)
-        If formType = 154 Then
+        If formType = modPublicValues.FormType.InterimDB05 Then
             If StageorPeriodic = True And strFormRevision = "2009" Then
                 lblStageOrPeriodDesc.Text = String.Format("Periodic payments: {0}Date payment due:", vbTab)
                 lblStageOrPeriodDesc.Visible = True
@@ -200,7 +200,7 @@ Public Class frmEditorInterimJCT
         With UcPaymentHeader1
 
             'set the heading
-            If m_enuFormType = 138 Then
+            If m_enuFormType = modPublicValues.FormType.StagePaymentCertificateOther Then
                 .Heading = "Stage Payment " & Environment.NewLine & "Certificate"
                 .IncreaseHeaderSize()
 
@@ -295,7 +295,7 @@ Public Class frmEditorInterimJCT
         End If
         ' Stage payment certificates show the user-defined clause number box and deduction
         ' wording.
-        If m_enuFormType = 138 Then
+        If m_enuFormType = modPublicValues.FormType.StagePaymentCertificateOther Then
             'print actual certificates
             txtCertificate.Text = "This Stage Payment Certificate is issued under clause" & Environment.NewLine & "of the above-mentioned Contract."
             'UcPaymentHeader.Heading is already assigned: "Stage payment certificate"
@@ -309,7 +309,7 @@ Public Class frmEditorInterimJCT
 
             UcPaymentBodyTop1.WeAreStagePayment()
 
-        ElseIf m_enuFormType = 154 Then
+        ElseIf m_enuFormType = modPublicValues.FormType.InterimDB05 Then
             'MRPD-11 JCT Minor Works form
 
             'Set text strings that are difference
@@ -399,7 +399,7 @@ Public Class frmEditorInterimJCT
                 StageReached = m_clsData.GetStageReached()
                 PeriodDate = m_clsData.GetDatePaymentDue()
             End If
-            ' Type 154 shows the accompanying-document panel in place of the VAT footer. The flag
+            ' Type InterimDB05 shows the accompanying-document panel in place of the VAT footer. The flag
             ' also keeps RecalculateSum from collapsing the bottom panel.
             m_blnShowAssociatedDoc = True
             txtAssociatedDoc.Text = m_clsData.GetAccompanyingDocument()
@@ -422,9 +422,9 @@ Public Class frmEditorInterimJCT
         ' After this, only SetRetentionValues puts non-zero totals in them.
         txtFldRetention.Caption = modPublicValues.FormatValue(0)
 
-        ' A stage payment certificate (138) uses this certificate's own reimbursement. Every other
+        ' A stage payment certificate (StagePaymentCertificateOther) uses this certificate's own reimbursement. Every other
         ' type uses the previous reimbursement figure.
-        If m_enuFormType = 138 Then
+        If m_enuFormType = modPublicValues.FormType.StagePaymentCertificateOther Then
             dVal1 = m_clsData.GetThisReimbursementAmount()
         Else
             dVal1 = m_clsData.GetPreviousReimbursement(True)
@@ -696,8 +696,8 @@ Public Class frmEditorInterimJCT
             End Select
 
 
-            ' Only MW interim and stage payment (138) forms omit the NSC warning.
-            If m_enuFormType = modPublicValues.FormType.InterimSBC05 OrElse m_enuFormType = modPublicValues.FormType.InterimSBC11 Or m_enuFormType = 138 Then
+            ' Only MW interim and stage payment (StagePaymentCertificateOther) forms omit the NSC warning.
+            If m_enuFormType = modPublicValues.FormType.InterimSBC05 OrElse m_enuFormType = modPublicValues.FormType.InterimSBC11 Or m_enuFormType = modPublicValues.FormType.StagePaymentCertificateOther Then
                 strTabName = "Note: " & vbCrLf & strTabName
             Else
                 strTabName = "Note: " & vbCrLf & strTabName & vbCrLf & WARNING_NSC
@@ -803,7 +803,7 @@ Public Class frmEditorInterimJCT
         'UPGRADE_NOTE: Object m_clsData may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
         m_clsData = Nothing
         ' After closing, m_clsData is Nothing, so properties that read it cannot be used.
-        m_enuFormType = 0
+        m_enuFormType = modPublicValues.FormType.Undefined
         'UPGRADE_NOTE: Object m_objCP may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
         m_objCP = Nothing
 

@@ -71,8 +71,8 @@ Public Class frmEditorRetention
         'Calculate height here so the main panel can be resized.
         Me.pnlMain.Height = m_pnlMainHeight
         'SBC05 Changes
-        If formType = 135 Or formType = 136 Or formType = 322 Or formType = 324 Then
-            ' Form types 135, 136, 322 and 324 get the narrow 393-pixel layout. Only the valuation
+        If formType = modPublicValues.FormType.RetentionSBC05 Or formType = modPublicValues.FormType.RetentionSBCSCOT05 Or formType = modPublicValues.FormType.RetentionSBC16 Or formType = modPublicValues.FormType.RetentionDB16 Then
+            ' Form types RetentionSBC05, RetentionSBCSCOT05, RetentionSBC16 and RetentionDB16 get the narrow 393-pixel layout. Only the valuation
             ' and retention columns stay visible, and the totals row is hidden.
             ucRetentionMain.IsSBC05 = True
             UcMiniHeader1.IsSBC05 = True
@@ -92,7 +92,7 @@ Public Class frmEditorRetention
 
         'Makes all necessary changes in interface to display a Statement Of Deductions SBC08 Changes
         '-Statement Other Deductions
-        If formType = 139 Then
+        If formType = modPublicValues.FormType.StatementOfDeductionsOther Then
             ucRetentionMain.IsSBC05 = True
             UcMiniHeader1.IsSBC05 = True
             Me.pnlMain.Width = 393
@@ -106,7 +106,7 @@ Public Class frmEditorRetention
             Me.lblBalance.Visible = False
             Me.lblItemDescription.Visible = False
             ucRetentionTotal.Visible = False
-            ' Type 139 is the only type that shows the other deductions panel. The designer leaves
+            ' Type StatementOfDeductionsOther is the only type that shows the other deductions panel. The designer leaves
             ' it hidden.
             Me.pnlOtherDeductions.Visible = True
 
@@ -351,17 +351,17 @@ Public Class frmEditorRetention
         Dim floFullRetention As Single
         Dim floHalfRetention As Single
 
-        ' Types 146 and 324 take the issuer address from the employer. All other types take it
+        ' Types RetentionDB05 and RetentionDB16 take the issuer address from the employer. All other types take it
         ' from the contractor.
-        If m_enuFormType = 146 Or m_enuFormType = 324 Then
+        If m_enuFormType = modPublicValues.FormType.RetentionDB05 Or m_enuFormType = modPublicValues.FormType.RetentionDB16 Then
             With Me.UcMiniHeader1
                 .lblHeadingTop.Visible = False
                 .lblFormHeading.Text = "Statement of Retention"
                 .lblFormHeading.Size = New System.Drawing.Size(260, MeasureString(.lblFormHeading, .lblFormHeading.Text))
                 .lblFormHeading.Location = New System.Drawing.Point(152, 6)
                 .lblHeadingBottom.Text = ""
-                .IsDB05 = (m_enuFormType = 146)
-                .IsDB16 = (m_enuFormType = 324)
+                .IsDB05 = (m_enuFormType = modPublicValues.FormType.RetentionDB05)
+                .IsDB16 = (m_enuFormType = modPublicValues.FormType.RetentionDB16)
                 .IssuerName = m_clsData.ContractorName
                 .IssuerAdd = m_clsData.GetFormAddress(AddressType.Employer, False)
                 .WorksName = m_clsData.WorksName
@@ -381,7 +381,7 @@ Public Class frmEditorRetention
                 .InstructionNo = m_clsData.InterimCertificateNo
                 .IssueDate = m_clsData.GetIssueDate(clsCAFgenData.DateType.LongDate)
                 .LoadTheme(m_clsData.IsFormIssued, m_objCP)
-                If m_enuFormType = 139 Then
+                If m_enuFormType = modPublicValues.FormType.StatementOfDeductionsOther Then
                     .Heading = "Statement of Deductions"
                 End If
                 .lblHeadingBottom.Location = New System.Drawing.Point(.lblFormHeading.Location.X, .lblHeadingBottom.Location.Y)
