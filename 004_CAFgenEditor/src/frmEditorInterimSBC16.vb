@@ -135,7 +135,7 @@ Public Class frmEditorInterimSBC16
 
     Private Sub SetData()
         Dim strSummary As [String] = m_clsData.FormVersion
-        Dim dblGrossValuation As Decimal
+        Dim dblPreviousReimbursement As Decimal
         Dim dblPreviousCertAmount As Decimal
         Dim intInstructionNo As Integer
         Dim dblPaymentNoticesAmount As Decimal
@@ -243,11 +243,11 @@ Public Class frmEditorInterimSBC16
         txtFldRetention.Caption = FormatValue(0)
 
         ''Get the Reimbursed Amount
-        dblGrossValuation = m_clsData.GetPreviousReimbursement(True, Nothing, False, Nothing)
+        dblPreviousReimbursement = m_clsData.GetPreviousReimbursement(True, Nothing, False, Nothing)
         dblPreviousCertAmount = m_clsData.GetPreviousCertAmount(intInstructionNo)
         dblPaymentNoticesAmount = m_clsData.GetPaymentNoticesAmount
         With UcPaymentBodyTop1
-            .Reimbursement = FormatValue(dblGrossValuation)
+            .Reimbursement = FormatValue(dblPreviousReimbursement)
             .PreviousCertified = FormatValue(dblPreviousCertAmount)
             .PaymentNotices = FormatValue(dblPaymentNoticesAmount)
         End With
