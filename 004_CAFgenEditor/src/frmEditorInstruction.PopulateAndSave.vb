@@ -218,14 +218,14 @@ Partial Public Class frmEditorInstruction
                                           CType(m_strIssuedByAdd, Char()), _
                                           CType(m_strIssuedByName, Char())}
 
-        Me.lblIssuedBy.Text = CStr(m_strIssuedByName)
-        Me.lblIssuedByAdd.Text = CStr(m_strIssuedByAdd)
-        Me.lblEmployer.Text = CStr(m_strEmployerName)
-        Me.lblEmployerAdd.Text = CStr(m_strEmployerAdd)
-        Me.lblContractor.Text = CStr(m_strContractorName)
-        Me.lblContractorAdd.Text = CStr(m_strContractorAdd)
-        Me.lblWorks.Text = CStr(m_strWorksName)
-        Me.lblWorksAdd.Text = CStr(m_strWorksAdd)
+        Me.lblIssuedBy.Text = m_strIssuedByName
+        Me.lblIssuedByAdd.Text = m_strIssuedByAdd
+        Me.lblEmployer.Text = m_strEmployerName
+        Me.lblEmployerAdd.Text = m_strEmployerAdd
+        Me.lblContractor.Text = m_strContractorName
+        Me.lblContractorAdd.Text = m_strContractorAdd
+        Me.lblWorks.Text = m_strWorksName
+        Me.lblWorksAdd.Text = m_strWorksAdd
         Me.lblContractDate.Text = m_strContractDate
 
         ' The labels have just been given their text, so their heights are read after the text
@@ -254,12 +254,12 @@ Partial Public Class frmEditorInstruction
         Me.Label13.Location = New System.Drawing.Point(Me.Label13.Location.X, Me.lblWorksAdd.Location.Y)
         Me.Label16.Location = New System.Drawing.Point(Me.Label16.Location.X, Me.lblContractDate.Location.Y)
 
-        Me.lblJobRef.Text = CStr(m_clsData.ContractReference)
+        Me.lblJobRef.Text = m_clsData.ContractReference
         ' Unissued drafts show "-" instead of an instruction number.
         If Not m_clsData.IsFormIssued Then
             Me.lblInstruction.Text = "-"
         Else
-            Me.lblInstruction.Text = CStr(m_clsData.InstructionNo)
+            Me.lblInstruction.Text = m_clsData.InstructionNo
         End If
         Me.lblDraftNo.Text = CStr(m_clsData.DraftNo)
         Me.lblIssueDate.Text = m_clsData.GetIssueOrCreationDate(clsCAFgenData.DateType.LongDate)
@@ -282,28 +282,28 @@ Partial Public Class frmEditorInstruction
         End If
 
         Dim decTotalAdd As Decimal = m_clsData.GetTotalAdditionsInForm()
-        Me.txtFldTotalAdd.Text = CStr(modPublicValues.FormatValue(decTotalAdd))
+        Me.txtFldTotalAdd.Text = modPublicValues.FormatValue(decTotalAdd)
 
         Dim decTotalOmit As Decimal = m_clsData.GetTotalOmissionsInForm
-        Me.txtFldTotalOmit.Text = CStr(modPublicValues.FormatValue(decTotalOmit))
+        Me.txtFldTotalOmit.Text = modPublicValues.FormatValue(decTotalOmit)
 
         Dim decContractSum As Decimal = m_clsData.ContractSum
-        Me.txtFldContractSum.Text = CStr(modPublicValues.FormatValue(decContractSum))
+        Me.txtFldContractSum.Text = modPublicValues.FormatValue(decContractSum)
 
         Dim decPreviousValue As Decimal = m_clsData.GetAITotalPreviousValue
-        Me.txtFldPreviousIns.Text = CStr(modPublicValues.FormatValue(decPreviousValue))
+        Me.txtFldPreviousIns.Text = modPublicValues.FormatValue(decPreviousValue)
 
         ' Worked example: contract sum 100,000.00, previous instructions 5,000.00, additions
         ' 2,000.00, omissions 500.00 give subtotal 105,000.00, this instruction 1,500.00 and
         ' adjusted total 106,500.00.
         Dim decSubtotal As Decimal = decContractSum + decPreviousValue
-        Me.txtFldSubTotal.Text = CStr(modPublicValues.FormatValue(decSubtotal))
+        Me.txtFldSubTotal.Text = modPublicValues.FormatValue(decSubtotal)
 
         Dim decThisInstruction As Decimal = decTotalAdd - decTotalOmit
-        Me.txtFldThisIns.Text = CStr(modPublicValues.FormatValue(decThisInstruction))
+        Me.txtFldThisIns.Text = modPublicValues.FormatValue(decThisInstruction)
 
         Dim decAdjustedTotal As Decimal = decContractSum + decPreviousValue + decThisInstruction
-        Me.txtFldAdjusted.Text = CStr(modPublicValues.FormatValue(decAdjustedTotal))
+        Me.txtFldAdjusted.Text = modPublicValues.FormatValue(decAdjustedTotal)
 
         ' These totals come from the stored form data, not from the item controls built below;
         ' edits are totalled later by RecalculateSum.
@@ -482,10 +482,10 @@ Partial Public Class frmEditorInstruction
         ' Items are read by a 0-based index from the form data; with no items intCount1 is -1
         ' and the loop does not run.
         For intCount As Integer = 0 To intCount1
-            strItemNo = CStr(m_clsData.AIItemNumber(intCount))
-            strInstructionType = CStr(m_clsData.AIInstructionType(intCount))
-            strItemTitle = CStr(m_clsData.AIItemTitle(intCount)).Trim
-            strItemDescription = CStr(m_clsData.AIItemDescription(intCount))
+            strItemNo = m_clsData.AIItemNumber(intCount)
+            strInstructionType = m_clsData.AIInstructionType(intCount)
+            strItemTitle = m_clsData.AIItemTitle(intCount).Trim
+            strItemDescription = m_clsData.AIItemDescription(intCount)
             decItemOmission = m_clsData.GetAIOmissionItem(intCount)
             decItemAddition = m_clsData.GetAIAdditionItem(intCount)
 
@@ -814,7 +814,7 @@ Partial Public Class frmEditorInstruction
 
         RaiseEvent pnlMainHeightChange(pnlMain.Height)
         RaiseEvent ScrollToBottom()
-        RaiseEvent ItemCountChanged(CInt(m_colAIItem.Count))
+        RaiseEvent ItemCountChanged(m_colAIItem.Count)
 
         MakeDirty()
 
@@ -866,7 +866,7 @@ Partial Public Class frmEditorInstruction
         ItemResize()
         Refresher()
 
-        RaiseEvent ItemCountChanged(CInt(m_colAIItem.Count))
+        RaiseEvent ItemCountChanged(m_colAIItem.Count)
 
         MakeDirty()
 
