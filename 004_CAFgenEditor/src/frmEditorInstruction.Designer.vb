@@ -141,7 +141,7 @@ Partial Class frmEditorInstruction
     Private m_objCP As SynoNia.ColourPalette
     Private m_objContract As CaltaDor.ContractType
     Private blnUsingProgressBar As Boolean
-    Private m_intFirstCall As Boolean
+    Private m_blnFirstCall As Boolean
     Private intTotalAIItems As Integer
     Private m_objItem As SynoNia.AiItem
     Private RelFinished As Boolean

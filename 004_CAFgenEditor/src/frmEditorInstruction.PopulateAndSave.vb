@@ -155,7 +155,7 @@ Partial Public Class frmEditorInstruction
         ' Must be set before SetData and ItemResize: SetData shows the progress bar only on
         ' the first call, and ItemResize uses the larger 100 px margin once and then clears
         ' the flag.
-        m_intFirstCall = True
+        m_blnFirstCall = True
 
         SetData()
         ItemResize()
@@ -276,7 +276,7 @@ Partial Public Class frmEditorInstruction
 
         ' The progress bar is raised only on the first populate and only when there are items;
         ' FillItems and Populate update it only when blnUsingProgressBar is set.
-        If intTotalAIItems > 0 AndAlso m_intFirstCall = True Then
+        If intTotalAIItems > 0 AndAlso m_blnFirstCall = True Then
             RaiseEvent ShowAIProgressBar(intTotalAIItems)
             blnUsingProgressBar = True
         End If
@@ -742,13 +742,13 @@ Partial Public Class frmEditorInstruction
 
             ' The first sizing after Populate uses a 100 px margin; later sizings after adding
             ' or deleting items use 30 px.
-            If m_intFirstCall Then
+            If m_blnFirstCall Then
                 pnlMiddle.Height = intHeight + pnlMiddleTop.Height + 100
             Else
                 pnlMiddle.Height = intHeight + pnlMiddleTop.Height + 30
             End If
 
-            m_intFirstCall = False
+            m_blnFirstCall = False
             AdjustPnlMainHeight()
 
         Catch ex As Exception
