@@ -121,7 +121,7 @@ Public Class ActiveReportSection16
     ''' </summary>
     Private Sub SetDistributionList()
         Dim lngRow As Integer
-        Dim strCheckBox As DataDynamics.ActiveReports.CheckBox
+        Dim chkRole As DataDynamics.ActiveReports.CheckBox
         Dim lngDistributionCount As Integer
         Dim arrDistribution() As modPublicMethods.sttDistribution
 
@@ -142,38 +142,38 @@ Public Class ActiveReportSection16
 
             Select Case arrDistribution(lngRow).Role
                 Case modPublicValues.STR_ROLENAME_ISSUER
-                    strCheckBox = chkFile
+                    chkRole = chkFile
                 Case modPublicValues.STR_ROLENAME_CONTRACTOR
-                    strCheckBox = chkContractor
+                    chkRole = chkContractor
                 Case modPublicValues.STR_ROLENAME_EMPLOYER
-                    strCheckBox = chkEmployer
+                    chkRole = chkEmployer
                 Case modPublicValues.STR_ROLENAME_CLERKOFWORKS
-                    strCheckBox = chkClerk
+                    chkRole = chkClerk
                 Case modPublicValues.STR_ROLENAME_MECONSULTANT
-                    strCheckBox = chkConsultant
+                    chkRole = chkConsultant
                 Case modPublicValues.STR_ROLENAME_PRINCIPAL_DESIGNER
-                    strCheckBox = chkSupervisor
+                    chkRole = chkSupervisor
                 Case modPublicValues.STR_ROLENAME_STRUCTURAL_ENGINEER
-                    strCheckBox = chkEngineer
+                    chkRole = chkEngineer
                 Case modPublicValues.STR_ROLENAME_QUANTITY_SURVEYOR
-                    strCheckBox = chkSurveyor
+                    chkRole = chkSurveyor
                 Case Else
-                    strCheckBox = chkOthers
+                    chkRole = chkOthers
             End Select
 
-            If (strCheckBox Is Nothing) Then
+            If (chkRole Is Nothing) Then
                 GoTo rowNotIssue
             End If
 
-            If (strCheckBox.Checked) Then
+            If (chkRole.Checked) Then
                 ' Reads back the count written at the end of this loop, so a box hit by several
                 ' rows shows the total. Example: text "Other | 2 | " plus HowMany 3 gives 5.
-                lngDistributionCount = CInt(Trim(Split(strCheckBox.Text, "|")(1))) + arrDistribution(lngRow).HowMany
+                lngDistributionCount = CInt(Trim(Split(chkRole.Text, "|")(1))) + arrDistribution(lngRow).HowMany
             Else
                 lngDistributionCount = arrDistribution(lngRow).HowMany
             End If
 
-            strCheckBox.Checked = True
+            chkRole.Checked = True
 
             Dim strRole As String = arrDistribution(lngRow).Role
             Select Case strRole
@@ -185,13 +185,13 @@ Public Class ActiveReportSection16
 
             ' Every row routed to the others box gets the generic label, whatever name the role
             ' mapping above produced.
-            If (strCheckBox Is chkOthers) Then
+            If (chkRole Is chkOthers) Then
                 strRole = modPublicValues.STR_REPORT_OTHER
             End If
 
             ' Keep the count as the second "|" field, because the parse above depends on that
             ' layout when the same box is reached again.
-            strCheckBox.Text = strRole & " | " & lngDistributionCount & " | "
+            chkRole.Text = strRole & " | " & lngDistributionCount & " | "
 
 rowNotIssue:
 

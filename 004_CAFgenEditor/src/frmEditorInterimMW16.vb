@@ -66,15 +66,15 @@ Public Class frmEditorInterimMW16
         ' stored and the sum recalculated.
         Dim strPracticalCompletionDate As String = m_clsData.PracticalCompletionIssuedDate
         ' ParseExact throws if the header date is not in "dd MMMM yyyy" form.
-        Dim strInterimDate As Date = Date.ParseExact(UcPaymentHeader1.IssueDate, "dd MMMM yyyy", System.Globalization.CultureInfo.InvariantCulture)
+        Dim dtmInterimDate As Date = Date.ParseExact(UcPaymentHeader1.IssueDate, "dd MMMM yyyy", System.Globalization.CultureInfo.InvariantCulture)
 
         If Not String.IsNullOrEmpty(strPracticalCompletionDate) Then
             Dim d As Date = Date.Parse(strPracticalCompletionDate)
             ' An issue date before practical completion gives the full retention warning. The same
             ' day or later gives the half retention warning.
-            If DateDiff(DateInterval.Day, d, strInterimDate) < 0 Then
+            If DateDiff(DateInterval.Day, d, dtmInterimDate) < 0 Then
                 MsgBox(WARNING_IC_FULL_RETENTION)
-            ElseIf DateDiff(DateInterval.Day, d, strInterimDate) >= 0 Then
+            ElseIf DateDiff(DateInterval.Day, d, dtmInterimDate) >= 0 Then
                 MsgBox(WARNING_IC_HALF_RETENTION)
             End If
         End If
@@ -263,7 +263,7 @@ Public Class frmEditorInterimMW16
         'This could happen if there is a reduction late in the day which takes the amount payable at (E) below that due on the Certificate in the Operative Clause. We think the forms should round.
 
         'work out the format of the amount to be displayed in retention column
-        Dim strAmountPayable As Decimal
+        Dim decAmountPayable As Decimal
         With UcPaymentBodyMW1
             ' A manual amount is only reformatted here; it is never recalculated from the
             ' percentage.
@@ -278,17 +278,17 @@ Public Class frmEditorInterimMW16
             ' Previous certified amount is taken from the data layer, not from the on-screen
             ' PreviousCertified field. Example: 500 payable less 300 previously certified gives a
             ' subtotal of 200.
-            strAmountPayable = CDec(.AmountPayable - m_clsData.GetInterimPreviousCertifiedAmount2(CInt(m_clsData.InstructionNo), False, False))
-            .SubTotal = FormatValue(strAmountPayable)
+            decAmountPayable = CDec(.AmountPayable - m_clsData.GetInterimPreviousCertifiedAmount2(CInt(m_clsData.InstructionNo), False, False))
+            .SubTotal = FormatValue(decAmountPayable)
 
             ' Payment notices are taken off after the subtotal is shown, so SubTotal never
             ' includes them. Example: subtotal 200 with notices 50 gives a net of 150.
             If .PaymentNotices <> 0 Then
-                strAmountPayable -= .PaymentNotices
+                decAmountPayable -= .PaymentNotices
             End If
 
-            .NetAmount = FormatValue(strAmountPayable)
-            .AmountInWords = m_clsData.GetAmountInWords(strAmountPayable, False)
+            .NetAmount = FormatValue(decAmountPayable)
+            .AmountInWords = m_clsData.GetAmountInWords(decAmountPayable, False)
 
         End With
 
@@ -364,7 +364,7 @@ Public Class frmEditorInterimMW16
 
     Private Function ValidateForm(ByRef strMessage As String) As modPublicMethods.enuFormValidationResult
         Dim strPracticalCompletionDate As String
-        Dim strInterimDate As Date
+        Dim dtmInterimDate As Date
 
         Dim enuResult As modPublicMethods.enuFormValidationResult = modPublicMethods.enuFormValidationResult.OK
 
@@ -381,17 +381,17 @@ Public Class frmEditorInterimMW16
             ' A blank header date falls back to the stored issue date. CDate parses with the
             ' current culture.
             If UcPaymentHeader1.IssueDate = String.Empty Then
-                strInterimDate = CDate(m_clsData.GetIssueDate(clsCAFgenData.DateType.LongDate))
+                dtmInterimDate = CDate(m_clsData.GetIssueDate(clsCAFgenData.DateType.LongDate))
             Else
-                strInterimDate = CDate(UcPaymentHeader1.IssueDate)
+                dtmInterimDate = CDate(UcPaymentHeader1.IssueDate)
             End If
 
             If Not String.IsNullOrEmpty(strPracticalCompletionDate) Then
                 Dim d As DateTime = DateTime.Parse(strPracticalCompletionDate)
 
-                If DateDiff(DateInterval.Day, d, strInterimDate) < 0 Then
+                If DateDiff(DateInterval.Day, d, dtmInterimDate) < 0 Then
                     strMessage = WARNING_IC_FULL_RETENTION
-                ElseIf DateDiff(DateInterval.Day, d, strInterimDate) >= 0 Then
+                ElseIf DateDiff(DateInterval.Day, d, dtmInterimDate) >= 0 Then
                     strMessage = WARNING_IC_HALF_RETENTION
                 End If
 

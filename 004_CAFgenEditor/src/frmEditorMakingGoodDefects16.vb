@@ -158,9 +158,9 @@ Public Class frmEditorMakingGoodDefects16
             .JobReference = m_clsData.ContractReference
 
             'Instruction Number
-            Dim strInstructionNumber As Integer = m_clsData.InstructionNo
+            Dim intInstructionNumber As Integer = m_clsData.InstructionNo
             ' InstructionNo is an Integer even though the variable name suggests a string.
-            .InstructionNo = strInstructionNumber
+            .InstructionNo = intInstructionNumber
             .IssueDate = m_clsData.GetIssueDate(clsCAFgenData.DateType.LongDate)
 
             'issue date

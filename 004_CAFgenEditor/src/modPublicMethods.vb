@@ -310,7 +310,7 @@ Module modPublicMethods
 
     Friend Sub MeasureString(ByVal labels() As Label, ByVal originalText() As String)
         Dim objFont As Font = New Font("Arial", 9, FontStyle.Regular)
-        Dim strMeasure As Graphics
+        Dim objGraphics As Graphics
         Dim objStringFormat As StringFormat = New StringFormat()
 
         ' labels and originalText are parallel arrays, and each label gets the text at the same
@@ -320,14 +320,14 @@ Module modPublicMethods
             Dim sizeF As SizeF = New SizeF(objLabel.Width, objLabel.Height)
             Dim intChars, intLines As Integer
 
-            strMeasure = objLabel.CreateGraphics
+            objGraphics = objLabel.CreateGraphics
 
             ' Measure the string to determine how many lines will be needed.
-            If strMeasure.MeasureString(originalText(intLabel), objLabel.Font).Width <= objLabel.Width Then
+            If objGraphics.MeasureString(originalText(intLabel), objLabel.Font).Width <= objLabel.Width Then
                 objLabel.Text = originalText(intLabel)
             Else
                 ' Measure the string to determine how much of the string can fit in the space allocated.
-                strMeasure.MeasureString(originalText(intLabel), objFont, sizeF, objStringFormat, intChars, intLines)
+                objGraphics.MeasureString(originalText(intLabel), objFont, sizeF, objStringFormat, intChars, intLines)
                 If intChars > 3 Then
                     objLabel.Text = Mid(originalText(intLabel), 1, intChars - 3)
                 End If
