@@ -326,7 +326,7 @@ Partial Public Class clsCAFgenData
     End Function
 
     ''' <summary>Sum of the net payments of the interim certificates issued before certificate intNo.</summary>
-    Public Function GetInterimPreviousCertifiedAmount(ByVal intNo As Integer, Optional ByVal blnUnused1 As Boolean = False, Optional ByVal blnUnused2 As Object = Nothing) As Decimal
+    Public Function GetInterimPreviousCertifiedAmount(ByVal intNo As Integer, Optional ByVal blnUnused1 As Boolean = False, Optional ByVal objUnused As Object = Nothing) As Decimal
         Dim dec As Decimal
         For Each f As Object In EarlierIssued("InterimCertificate", intNo)
             dec += GetMoney(GetNode(f, "Payment"), "NetPayment")
@@ -334,7 +334,7 @@ Partial Public Class clsCAFgenData
         Return dec
     End Function
 
-    Public Function GetInterimPreviousCertifiedAmount2(ByVal intNo As Integer, Optional ByVal blnUnused1 As Boolean = False, Optional ByVal blnUnused2 As Object = Nothing) As Decimal
+    Public Function GetInterimPreviousCertifiedAmount2(ByVal intNo As Integer, Optional ByVal blnUnused1 As Boolean = False, Optional ByVal objUnused As Object = Nothing) As Decimal
         Return GetInterimPreviousCertifiedAmount(intNo)
     End Function
 
@@ -342,9 +342,9 @@ Partial Public Class clsCAFgenData
         Return GetInterimPreviousCertifiedAmount(intNo)
     End Function
 
-    ''' <summary>Reimbursements of advance payment on the interim certificates issued before this one (o2: a sub-contractor's id, on its issued statements).</summary>
-    Public Function GetPreviousReimbursement(Optional ByVal blnUnused1 As Boolean = True, Optional ByVal o1 As Object = Nothing, Optional ByVal blnUnused2 As Boolean = False, Optional ByVal o2 As Object = Nothing) As Decimal
-        If TypeOf o2 Is String AndAlso CStr(o2) <> "" AndAlso CStr(o2) <> "Main" Then Return GetTotalReimbursementOfAdvancePaymentForJIP(CStr(o2))
+    ''' <summary>Reimbursements of advance payment on the interim certificates issued before this one (objContractorID: a sub-contractor's id, on its issued statements).</summary>
+    Public Function GetPreviousReimbursement(Optional ByVal blnUnused1 As Boolean = True, Optional ByVal o1 As Object = Nothing, Optional ByVal blnUnused2 As Boolean = False, Optional ByVal objContractorID As Object = Nothing) As Decimal
+        If TypeOf objContractorID Is String AndAlso CStr(objContractorID) <> "" AndAlso CStr(objContractorID) <> "Main" Then Return GetTotalReimbursementOfAdvancePaymentForJIP(CStr(objContractorID))
         Dim dec As Decimal
         For Each f As Object In EarlierIssued("InterimCertificate", NumberOf(m_objForm))
             dec += GetMoney(f, "ThisReimbursement")
