@@ -1,4 +1,0 @@
-Partial Class frmEditorInstruction
-    Inherits System.Windows.Forms.Form
-
-End Class
