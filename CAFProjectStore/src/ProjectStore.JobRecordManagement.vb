@@ -235,9 +235,9 @@ Partial Public Class ProjectStore
             Dim iProjectType As Integer
             Dim strXML As String
             ' Demo takes precedence over Archived; a job with neither flag is Current.
-            If CType(project.GetContract, ContractType).HasIsDemoJob AndAlso CType(project.GetContract, ContractType).GetIsDemoJob.Value Then
+            If project.GetContract.HasIsDemoJob AndAlso project.GetContract.GetIsDemoJob.Value Then
                 iProjectType = CInt(JobType.Demo)
-            ElseIf CType(project.GetContract, ContractType).HasIsArchivedJob AndAlso CType(project.GetContract, ContractType).GetIsArchivedJob.Value Then
+            ElseIf project.GetContract.HasIsArchivedJob AndAlso project.GetContract.GetIsArchivedJob.Value Then
                 iProjectType = CInt(JobType.Archive)
             Else
                 iProjectType = CInt(JobType.Normal)
@@ -245,8 +245,8 @@ Partial Public Class ProjectStore
             projRow(Me.STR_DBFIELDNAME_PROJECTTYPE) = iProjectType
 
             ' Legal text is reduced to form codes and references
-            If (CType(project.GetContract, ContractType).HasIsConvertedJob AndAlso CType(project.GetContract, ContractType).GetIsConvertedJob.Value) _
-            Or (CType(project.GetContract, ContractType).HasIsDemoJob AndAlso CType(project.GetContract, ContractType).GetIsDemoJob.Value) Then
+            If (project.GetContract.HasIsConvertedJob AndAlso project.GetContract.GetIsConvertedJob.Value) _
+            Or (project.GetContract.HasIsDemoJob AndAlso project.GetContract.GetIsDemoJob.Value) Then
                 Dim xmlTempDoc As New CaltaDorType
                 Dim processedProject As New ProjectType(project.getDOMNode)
                 xmlTempDoc.AddProject(processedProject)
@@ -258,27 +258,27 @@ Partial Public Class ProjectStore
 
             projRow(Me.STR_DBFIELDNAME_CONTENT) = strXML
 
-            Dim strContractType As String = CType(project.GetContract, ContractType).GetContractForm.GetFormOfContractType().ToString()
+            Dim strContractType As String = project.GetContract.GetContractForm.GetFormOfContractType().ToString()
             projRow(Me.STR_DBFIELDNAME_CONTRACTTYPE) = strContractType
-            Dim strContractRef As String = CType(project.GetContract, ContractType).GetReference().ToString()
+            Dim strContractRef As String = project.GetContract.GetReference().ToString()
             projRow(Me.STR_DBFIELDNAME_CONTRACTREF) = strContractRef
-            Dim strWorksName As String = CType(project.GetContract, ContractType).GetWorks.GetCompanyName().ToString()
+            Dim strWorksName As String = project.GetContract.GetWorks.GetCompanyName().ToString()
             projRow(Me.STR_DBFIELDNAME_WORKSNAME) = strWorksName
-            Dim strEditedDate As String = CStr(CType(project.GetContract, ContractType).GetLastEdited.Value)
+            Dim strEditedDate As String = CStr(project.GetContract.GetLastEdited.Value)
             projRow(Me.STR_DBFIELDNAME_EDITEDDATE) = strEditedDate
             Dim strOutputDir As String = project.GetOutputDirectory.ToString
             projRow(Me.STR_DBFIELDNAME_OUTPUTDIRPROJECTS) = strOutputDir
             Dim nIsRecallable As Boolean
-            If Not CType(project.GetContract, ContractType).HasIsRecallable Then
+            If Not project.GetContract.HasIsRecallable Then
                 nIsRecallable = False
             Else
-                nIsRecallable = CType(IIf(CType(project.GetContract, ContractType).GetIsRecallable.Value, 1, 0), Boolean)
+                nIsRecallable = CType(IIf(project.GetContract.GetIsRecallable.Value, 1, 0), Boolean)
             End If
             projRow(Me.STR_DBFIELDNAME_RECALL) = nIsRecallable
 
             Dim strContractVersion As String = ""
-            If CType(project.GetContract, ContractType).HasContractRevision Then
-                strContractVersion = CType(project.GetContract, ContractType).GetContractRevision.ToString
+            If project.GetContract.HasContractRevision Then
+                strContractVersion = project.GetContract.GetContractRevision.ToString
             End If
             projRow(Me.STR_DBFIELDNAME_CONTRACTREV) = strContractVersion
 
@@ -314,8 +314,8 @@ Partial Public Class ProjectStore
 
             ' Each child of DraftForms becomes one row. The form detail strings are shared across
             ' all rows, draft and issued.
-            If (CType(project.GetContract, ContractType)).HasDraftForms() Then
-                For Each oNode As XmlNode In CType(project.GetContract, ContractType).GetDraftForms().getDOMNode.ChildNodes
+            If (project.GetContract).HasDraftForms() Then
+                For Each oNode As XmlNode In project.GetContract.GetDraftForms().getDOMNode.ChildNodes
                     Dim formRow As DataRow = m_FormsInProjectTable.NewRow
 
                     formRow(STR_DBFIELDNAME_PROJECTID) = projectID
@@ -333,9 +333,9 @@ Partial Public Class ProjectStore
 
             End If
 
-            If (CType(project.GetContract, ContractType)).HasIssuedForms() Then
+            If (project.GetContract).HasIssuedForms() Then
 
-                For Each oNode As XmlNode In CType(project.GetContract, ContractType).GetIssuedForms().getDOMNode.ChildNodes
+                For Each oNode As XmlNode In project.GetContract.GetIssuedForms().getDOMNode.ChildNodes
                     Dim formRow As DataRow = m_FormsInProjectTable.NewRow
 
                     formRow(STR_DBFIELDNAME_PROJECTID) = projectID
@@ -591,7 +591,7 @@ Partial Public Class ProjectStore
             xmlTempDoc.AddForm(BuildFormDesc(STR_FORMCODE_ADJUSTMENT_TO_COMPLETION_DATE_MW16, STR_FORMNAME_ADJUSTMENT_TO_COMPLETION_DATE, 0))
 
 
-            CType(project.GetContract, ContractType).AddContractForm(xmlTempDoc)
+            project.GetContract.AddContractForm(xmlTempDoc)
 
             newProjectTransaction = Me.OleDbConnection1.BeginTransaction
 
@@ -619,9 +619,9 @@ Partial Public Class ProjectStore
             contentXML = newLocalXML.getDOMNode.OuterXml
             projRow(Me.STR_DBFIELDNAME_CONTENT) = contentXML
 
-            If CType(project.GetContract, ContractType).HasIsDemoJob AndAlso CType(project.GetContract, ContractType).GetIsDemoJob.Value Then
+            If project.GetContract.HasIsDemoJob AndAlso project.GetContract.GetIsDemoJob.Value Then
                 projectType = CInt(JobType.Demo)
-            ElseIf CType(project.GetContract, ContractType).HasIsArchivedJob AndAlso CType(project.GetContract, ContractType).GetIsArchivedJob.Value Then
+            ElseIf project.GetContract.HasIsArchivedJob AndAlso project.GetContract.GetIsArchivedJob.Value Then
                 projectType = CInt(JobType.Archive)
             Else
                 projectType = CInt(JobType.Normal)
@@ -629,16 +629,16 @@ Partial Public Class ProjectStore
 
             projRow(Me.STR_DBFIELDNAME_PROJECTTYPE) = projectType
 
-            contractType = CType(project.GetContract, ContractType).GetContractForm.GetFormOfContractType.ToString
+            contractType = project.GetContract.GetContractForm.GetFormOfContractType.ToString
             projRow(Me.STR_DBFIELDNAME_CONTRACTTYPE) = contractType
 
-            contractRef = CType(project.GetContract, ContractType).GetReference.ToString
+            contractRef = project.GetContract.GetReference.ToString
             projRow(Me.STR_DBFIELDNAME_CONTRACTREF) = contractRef.ToString
 
-            worksName = CType(project.GetContract, ContractType).GetWorks.GetCompanyName.ToString
+            worksName = project.GetContract.GetWorks.GetCompanyName.ToString
             projRow(Me.STR_DBFIELDNAME_WORKSNAME) = worksName.ToString
 
-            lastEdited = CStr(CType(project.GetContract, ContractType).GetLastEdited.Value)
+            lastEdited = CStr(project.GetContract.GetLastEdited.Value)
             projRow(Me.STR_DBFIELDNAME_EDITEDDATE) = lastEdited.ToString
 
             ' Without an output directory the database field is left unset, while the cached row
@@ -652,8 +652,8 @@ Partial Public Class ProjectStore
             projRow(Me.STR_DBFIELDNAME_RECALL) = 0
 
 
-            If CType(project.GetContract, ContractType).HasContractRevision Then
-                strContractVersion = CType(project.GetContract, ContractType).GetContractRevision.ToString
+            If project.GetContract.HasContractRevision Then
+                strContractVersion = project.GetContract.GetContractRevision.ToString
             Else
                 strContractVersion = ""
             End If

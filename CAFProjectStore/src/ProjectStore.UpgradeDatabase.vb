@@ -372,24 +372,24 @@ Partial Public Class ProjectStore
                 Try
                     xmlProjectDetails.LoadXml(strProjectDetails)
                     Dim projectDOM As New ProjectType(xmlProjectDetails.DocumentElement.FirstChild)
-                    If CType(projectDOM.GetContract, ContractType).HasIsDemoJob AndAlso CType(projectDOM.GetContract, ContractType).GetIsDemoJob.Value = True Then
+                    If projectDOM.GetContract.HasIsDemoJob AndAlso projectDOM.GetContract.GetIsDemoJob.Value = True Then
                         datTempTable.Rows(0).Item(STR_DBFIELDNAME_PROJECTTYPE) = CInt(JobType.Demo)
-                    ElseIf CType(projectDOM.GetContract, ContractType).HasIsArchivedJob AndAlso CType(projectDOM.GetContract, ContractType).GetIsArchivedJob.Value = True Then
+                    ElseIf projectDOM.GetContract.HasIsArchivedJob AndAlso projectDOM.GetContract.GetIsArchivedJob.Value = True Then
                         datTempTable.Rows(0).Item(STR_DBFIELDNAME_PROJECTTYPE) = CInt(JobType.Archive)
                     Else
                         datTempTable.Rows(0).Item(STR_DBFIELDNAME_PROJECTTYPE) = CInt(JobType.Normal)
                     End If
-                    datTempTable.Rows(0).Item(STR_DBFIELDNAME_CONTRACTTYPE) = CType(projectDOM.GetContract, ContractType).GetContractForm.GetFormOfContractType.ToString
-                    datTempTable.Rows(0).Item(STR_DBFIELDNAME_CONTRACTREF) = CType(projectDOM.GetContract, ContractType).GetReference.ToString
-                    datTempTable.Rows(0).Item(STR_DBFIELDNAME_WORKSNAME) = CType(projectDOM.GetContract, ContractType).GetWorks.GetCompanyName.ToString
-                    datTempTable.Rows(0).Item(STR_DBFIELDNAME_EDITEDDATE) = CType(projectDOM.GetContract, ContractType).GetLastEdited.Value
+                    datTempTable.Rows(0).Item(STR_DBFIELDNAME_CONTRACTTYPE) = projectDOM.GetContract.GetContractForm.GetFormOfContractType.ToString
+                    datTempTable.Rows(0).Item(STR_DBFIELDNAME_CONTRACTREF) = projectDOM.GetContract.GetReference.ToString
+                    datTempTable.Rows(0).Item(STR_DBFIELDNAME_WORKSNAME) = projectDOM.GetContract.GetWorks.GetCompanyName.ToString
+                    datTempTable.Rows(0).Item(STR_DBFIELDNAME_EDITEDDATE) = projectDOM.GetContract.GetLastEdited.Value
                     datTempTable.Rows(0).Item(STR_DBFIELDNAME_OUTPUTDIRPROJECTS) = projectDOM.GetOutputDirectory.ToString
                     datTempTable.Rows(0).Item(STR_DBFIELDNAME_RECALL) = IIf(Me.GetJobIsRecallable(projectDOM.GetContract), 1, 0)
-                    If CType(projectDOM.GetContract, ContractType).GetContractConditions.HasPeriodFinalDateOfPayment = False Then
-                        If CType(projectDOM.GetContract, ContractType).GetContractForm.GetFormOfContractType.ToString = STR_CONTRACTFORM_MW98 Then
-                            CType(projectDOM.GetContract, ContractType).GetContractConditions.AddPeriodFinalDateOfPayment(New SchemaInt(14))
+                    If projectDOM.GetContract.GetContractConditions.HasPeriodFinalDateOfPayment = False Then
+                        If projectDOM.GetContract.GetContractForm.GetFormOfContractType.ToString = STR_CONTRACTFORM_MW98 Then
+                            projectDOM.GetContract.GetContractConditions.AddPeriodFinalDateOfPayment(New SchemaInt(14))
                         Else
-                            CType(projectDOM.GetContract, ContractType).GetContractConditions.AddPeriodFinalDateOfPayment(New SchemaInt(28))
+                            projectDOM.GetContract.GetContractConditions.AddPeriodFinalDateOfPayment(New SchemaInt(28))
                         End If
                     End If
                     ' OwnerDocument.OuterXml serialises the whole document, including the
@@ -403,8 +403,8 @@ Partial Public Class ProjectStore
                     Dim rowProjectForms As DataRow
                     ' Draft forms are added first, then issued forms. Each row carries its
                     ' status and the project ID.
-                    If CType(projectDOM.GetContract, ContractType).HasDraftForms Then
-                        Dim elementsFordraftForms As XmlNodeList = CType(projectDOM.GetContract, ContractType).GetDraftForms.getDOMNode.ChildNodes
+                    If projectDOM.GetContract.HasDraftForms Then
+                        Dim elementsFordraftForms As XmlNodeList = projectDOM.GetContract.GetDraftForms.getDOMNode.ChildNodes
                         Dim nodeUAEForm As XmlNode
                         For Each nodeUAEForm In elementsFordraftForms
                             rowProjectForms = datProjectForms.NewRow
@@ -420,8 +420,8 @@ Partial Public Class ProjectStore
                         Next
                     End If
 
-                    If CType(projectDOM.GetContract, ContractType).HasIssuedForms Then
-                        Dim elementsForIssuedForms As XmlNodeList = CType(projectDOM.GetContract, ContractType).GetIssuedForms.getDOMNode.ChildNodes
+                    If projectDOM.GetContract.HasIssuedForms Then
+                        Dim elementsForIssuedForms As XmlNodeList = projectDOM.GetContract.GetIssuedForms.getDOMNode.ChildNodes
                         Dim nodeUAEForm As XmlNode
                         For Each nodeUAEForm In elementsForIssuedForms
                             rowProjectForms = datProjectForms.NewRow

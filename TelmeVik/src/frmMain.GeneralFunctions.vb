@@ -27,7 +27,7 @@ Partial Public Class frmMain
 	Private Function GetDraftsOfSameTypeExists(ByVal enuFormType As CAFgenConsts.modPublicValues.FormType) As Integer
 		Try
 			Dim intCount As Integer
-			Dim objCollection As FormLibType = CType(m_objActiveProject.GetContract, ContractType).GetDraftForms
+			Dim objCollection As FormLibType = m_objActiveProject.GetContract.GetDraftForms
 			Select Case enuFormType
 				Case CAFgenConsts.modPublicValues.FormType.InterimJCT, CAFgenConsts.modPublicValues.FormType.InterimSBC05, CAFgenConsts.modPublicValues.FormType.InterimSBCSCOT05, CAFgenConsts.modPublicValues.FormType.InterimJCT80, CAFgenConsts.modPublicValues.FormType.InterimIFC, CAFgenConsts.modPublicValues.FormType.InterimIC05, CAFgenConsts.modPublicValues.FormType.InterimICD05, CAFgenConsts.modPublicValues.FormType.InterimIFC84, _
 					CAFgenConsts.modPublicValues.FormType.InterimMW, CAFgenConsts.modPublicValues.FormType.InterimMW80, CAFgenConsts.modPublicValues.FormType.InterimMW05, CAFgenConsts.modPublicValues.FormType.InterimMWSCOT05, CAFgenConsts.modPublicValues.FormType.InterimMWD05, CAFgenConsts.modPublicValues.FormType.InterimMWDSCOT05, CAFgenConsts.modPublicValues.FormType.InterimDB05, CAFgenConsts.modPublicValues.FormType.InterimSBC11, CAFgenConsts.modPublicValues.FormType.InterimSBCSCOT11, _
@@ -131,8 +131,8 @@ Partial Public Class frmMain
 	Private Function GetLastIssuedForm(ByRef strFormCode As String, _
 	  ByRef strSeqNumber As String) As XmlNode
 		Try
-			If CType(m_objActiveProject.GetContract, ContractType).HasIssuedForms Then
-				Dim objIssued As XmlNode = CType(m_objActiveProject.GetContract, ContractType).GetIssuedForms.getDOMNode()
+			If m_objActiveProject.GetContract.HasIssuedForms Then
+				Dim objIssued As XmlNode = m_objActiveProject.GetContract.GetIssuedForms.getDOMNode()
 				Dim intCount As Integer = objIssued.ChildNodes.Count
 				If intCount > 0 Then
 					Dim objIssuedForm As XmlNode = objIssued.ChildNodes.Item(intCount - 1)
@@ -311,7 +311,7 @@ Partial Public Class frmMain
 	Private Function HasSharedData(ByVal objForm As Object, ByVal enuFormType As CAFgenConsts.modPublicValues.FormType, _
 	  ByVal strIssueNumber As String) As String()
 		Try
-			Dim objDrafts As FormLibType = CType(m_objActiveProject.GetContract, ContractType).GetDraftForms
+			Dim objDrafts As FormLibType = m_objActiveProject.GetContract.GetDraftForms
 			Dim arrStrs As String() = Nothing
 			Dim I As Integer
 			Dim intCount As Integer

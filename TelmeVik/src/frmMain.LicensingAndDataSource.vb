@@ -692,7 +692,7 @@ Partial Public Class frmMain
 
             HideStartupPage()
 
-            UcJobExplorer1.ActiveJobTitle = CType(m_objActiveProject.GetContract, ContractType).GetWorks.GetCompanyName.ToString
+            UcJobExplorer1.ActiveJobTitle = m_objActiveProject.GetContract.GetWorks.GetCompanyName.ToString
             ShowPanels()
             HideBottomPanel()
             ' hide toolbar in case it was shown -- not sure when it'll ever be visible
