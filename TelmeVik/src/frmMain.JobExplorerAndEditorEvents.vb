@@ -173,7 +173,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub UcJobExplorer1_CreateNewJob() Handles UcJobExplorer1.CreateNewJob
-        If g_intShowingJobsType = 2 Then
+        If g_intShowingJobsType = ShowingJobsType.Demo Then
             CreateNewJob(False, True)
         Else
             CreateNewJob(False, False)

@@ -165,8 +165,8 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub mnuFileNewJob2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileNewJob2.Click
-        ' The second CreateNewJob flag follows whether the jobs view type is 2.
-        If modPublicValues.g_intShowingJobsType = 2 Then
+        ' The second CreateNewJob flag follows whether the jobs view shows the demo jobs.
+        If modPublicValues.g_intShowingJobsType = CAFgenConsts.modPublicValues.ShowingJobsType.Demo Then
             CreateNewJob(False, True)
         Else
             CreateNewJob(False, False)

@@ -770,7 +770,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub CreateJobInProgress()
-        If g_intShowingJobsType = 2 Then
+        If g_intShowingJobsType = CAFgenConsts.modPublicValues.ShowingJobsType.Demo Then
             CreateNewJob(True, True)
         Else
             CreateNewJob(True, False)

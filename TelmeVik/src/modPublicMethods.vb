@@ -522,7 +522,7 @@ Friend Module modPublicMethods
         g_bShowingDemo = False
 
         g_intJobExplorerSortType = 2
-        g_intShowingJobsType = 0
+        g_intShowingJobsType = ShowingJobsType.Real
 
         g_strImportLocation = ""
 
@@ -827,7 +827,7 @@ Friend Module modPublicMethods
         If Not objValue Is Nothing AndAlso objValue > -1 Then
             g_intShowingJobsType = CInt(objValue)
         Else
-            g_intShowingJobsType = 0
+            g_intShowingJobsType = ShowingJobsType.Real
         End If
 
         'read editor window state in from registry and set r
