@@ -634,13 +634,13 @@ Partial Public Class AiItem
     End Sub
 
     Private Sub lblSplitter_MouseDown(sender As Object, e As MouseEventArgs)
-        m_sngMouseY = Windows.Forms.Cursor.Position.Y
+        m_intMouseY = Windows.Forms.Cursor.Position.Y
     End Sub
     Private Sub lblSplitter_MouseUp(sender As Object, e As MouseEventArgs)
         Dim intDifferenceY As Integer
         ' Dragging down makes the difference negative and grows the item. For example, pressing at
         ' Y=300 and releasing at Y=340 adds 40. The height never drops below 50.
-        intDifferenceY = m_sngMouseY - Windows.Forms.Cursor.Position.Y
+        intDifferenceY = m_intMouseY - Windows.Forms.Cursor.Position.Y
         Me.Height = Me.Height - intDifferenceY
         If Me.Height < 50 Then
             Me.Height = 50

@@ -61,7 +61,7 @@ Partial Public Class AiItem
     Public Event PrintForm As PrintFormEventHandler
 
 #Region " Variables "
-    Private m_sngMouseY As Integer   ' for working out splitter movement
+    Private m_intMouseY As Integer   ' for working out splitter movement
     Private m_document As System.Windows.Forms.HtmlDocument
     Private m_body As System.Windows.Forms.HtmlElement
     Private m_spnTitle As System.Windows.Forms.HtmlElement
