@@ -19,7 +19,7 @@ Public Class CAFgen_Button
 
     Dim m_bIsReallyIssued As Boolean = True
     Dim m_strCaption As String
-    Dim m_strCaptionChanged As Boolean = False
+    Dim m_blnCaptionChanged As Boolean = False
     Dim m_bHasElipses As Boolean = True
 
     Dim m_bHasFocus As Boolean = False
@@ -76,7 +76,7 @@ Public Class CAFgen_Button
         End Get
         Set(ByVal value As String)
             ' The flag tells SetElipses to set the tooltip to the full caption.
-            m_strCaptionChanged = True
+            m_blnCaptionChanged = True
             m_strCaption = value
             ' LoadTheme runs before the ellipsis step because it can change the font, for example
             ' to bold. That changes how much text fits.
@@ -132,9 +132,9 @@ Public Class CAFgen_Button
         ' The tooltip is set only on the first pass after a Caption assignment. Any later call,
         ' such as one from Resize, leaves it cleared.
         ToolTip1.RemoveAll()
-        If m_strCaptionChanged Then
+        If m_blnCaptionChanged Then
             ToolTip1.SetToolTip(lblBody, m_strCaption)
-            m_strCaptionChanged = False
+            m_blnCaptionChanged = False
         End If
 
     End Sub
