@@ -46,7 +46,6 @@ Public Class telmeBexSplitContainer
     Public Event Collapse()
     Public Event Expand()
     Private Sub telmeBexSplitContainer_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
-        Dim strDefault As System.Windows.Forms.Cursor = Cursors.Arrow
         If e.Location.X < Width / 2 - 25 Then
         ElseIf e.Location.X > Width / 2 + 25 Then
         Else
