@@ -8,7 +8,7 @@ Public Class frmPreview
   Dim m_strFilePath As String
   Dim m_strFileName As String
   Dim m_strFormTitle As String
-  Dim m_blnIsDistributionList As String
+  Dim m_blnIsDistributionList As Boolean
   Dim m_xmlFormRef As String
 
   Public Sub New()
