@@ -558,8 +558,8 @@ Public Class frmImport
         Dim strTest As String
         Dim i As Integer
         Dim intRowCount As Integer
-        ' Holds the projectType value for RefreshBuilder: 0, 1 or 2.
-        Dim blnIsDemoJob As Integer
+        ' Holds the projectType value for RefreshBuilder, a ProjectStore.JobType.
+        Dim intProjectType As Integer
 
         'Display progress panel only if we can do something
         If lvPickJobs.SelectedItems.Count <> 0 Then
@@ -656,18 +656,18 @@ Public Class frmImport
 
                             ' The demo flag takes precedence over the archived flag.
                             If pType.GetContract.GetIsDemoJob.Value Then
-                                blnIsDemoJob = 2
+                                intProjectType = CAFProjectStore.ProjectStore.JobType.Demo
                             Else
                                 If pType.GetContract.GetIsArchivedJob.Value Then
-                                    blnIsDemoJob = 1
+                                    intProjectType = CAFProjectStore.ProjectStore.JobType.Archive
                                 Else
-                                    blnIsDemoJob = 0
+                                    intProjectType = CAFProjectStore.ProjectStore.JobType.Normal
                                 End If
                             End If
 
                             ' Any state other than Saved is not reported to the user and raises no
                             ' event.
-                            If Me.m_objProjectStore.CheckInProject(pType, False, True, Nothing) = CAFProjectStore.ProjectStore.SaveProjectState.Success Then RaiseEvent RefreshBuilder(pType.GetProjectID.ToString, blnIsDemoJob)
+                            If Me.m_objProjectStore.CheckInProject(pType, False, True, Nothing) = CAFProjectStore.ProjectStore.SaveProjectState.Success Then RaiseEvent RefreshBuilder(pType.GetProjectID.ToString, intProjectType)
 
                         Catch ex As Exception
                             ShowExceptionMessageBox(ex)
