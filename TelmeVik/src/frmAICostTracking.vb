@@ -54,7 +54,7 @@ Public Class frmAICostTracking
 
         m_strSelectedFormID = strSelectedFormID
         ' Replaces the designer heading with one that names the job's works company.
-        Me.lblHeading.Text = "Use the table below to manage cost tracking for all your Contract Administrators/Architects Instructions' items on job: " & CType(objActiveProject.GetContract, CaltaDor.ContractType).GetWorks.GetCompanyName.ToString & "."
+        Me.lblHeading.Text = "Use the table below to manage cost tracking for all your Contract Administrators/Architects Instructions' items on job: " & objActiveProject.GetContract.GetWorks.GetCompanyName.ToString & "."
 
         Dim strAddress As String
         strAddress = GlobalResourcesPath

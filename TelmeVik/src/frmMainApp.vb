@@ -551,13 +551,13 @@ Partial Public Class frmMain
             SetActiveProject(True)
 
             'Set IsArchived to True and unlock/close project
-            If CType(m_objActiveProject.GetContract, CaltaDor.ContractType).HasIsDemoJob Then
-                CType(m_objActiveProject.GetContract, CaltaDor.ContractType).RemoveIsDemoJob()
+            If m_objActiveProject.GetContract.HasIsDemoJob Then
+                m_objActiveProject.GetContract.RemoveIsDemoJob()
             End If
 
             ' Archiving also clears the demo flag, so an archived job is never a demo job.
-            CType(m_objActiveProject.GetContract, CaltaDor.ContractType).AddIsDemoJob(New Altova.Types.SchemaBoolean(False))
-            CType(m_objActiveProject.GetContract, CaltaDor.ContractType).AddIsArchivedJob(New Altova.Types.SchemaBoolean(True))
+            m_objActiveProject.GetContract.AddIsDemoJob(New Altova.Types.SchemaBoolean(False))
+            m_objActiveProject.GetContract.AddIsArchivedJob(New Altova.Types.SchemaBoolean(True))
             SaveProject(False, False, False, False)
 
             ShowAllJobs()
@@ -587,11 +587,11 @@ Partial Public Class frmMain
 
             'Set IsArchived to False, IsDemo to True and unlock/close project
 
-            If CType(m_objActiveProject.GetContract, CaltaDor.ContractType).HasIsArchivedJob Then
-                CType(m_objActiveProject.GetContract, CaltaDor.ContractType).RemoveIsArchivedJob()
+            If m_objActiveProject.GetContract.HasIsArchivedJob Then
+                m_objActiveProject.GetContract.RemoveIsArchivedJob()
             End If
-            CType(m_objActiveProject.GetContract, CaltaDor.ContractType).AddIsArchivedJob(New Altova.Types.SchemaBoolean(False))
-            CType(m_objActiveProject.GetContract, CaltaDor.ContractType).AddIsDemoJob(New Altova.Types.SchemaBoolean(True))
+            m_objActiveProject.GetContract.AddIsArchivedJob(New Altova.Types.SchemaBoolean(False))
+            m_objActiveProject.GetContract.AddIsDemoJob(New Altova.Types.SchemaBoolean(True))
             SaveProject(False, False, False, False)
 
             ShowAllJobs()
@@ -620,17 +620,17 @@ Partial Public Class frmMain
             SetActiveProject(True)
 
             'Set IsArchived and IsDemo to False and unlock/close project
-            If CType(m_objActiveProject.GetContract, CaltaDor.ContractType).HasIsArchivedJob Then
-                CType(m_objActiveProject.GetContract, CaltaDor.ContractType).RemoveIsArchivedJob()
+            If m_objActiveProject.GetContract.HasIsArchivedJob Then
+                m_objActiveProject.GetContract.RemoveIsArchivedJob()
             End If
 
-            CType(m_objActiveProject.GetContract, CaltaDor.ContractType).AddIsArchivedJob(New Altova.Types.SchemaBoolean(False))
+            m_objActiveProject.GetContract.AddIsArchivedJob(New Altova.Types.SchemaBoolean(False))
 
-            If CType(m_objActiveProject.GetContract, CaltaDor.ContractType).HasIsDemoJob Then
-                CType(m_objActiveProject.GetContract, CaltaDor.ContractType).RemoveIsDemoJob()
+            If m_objActiveProject.GetContract.HasIsDemoJob Then
+                m_objActiveProject.GetContract.RemoveIsDemoJob()
             End If
 
-            CType(m_objActiveProject.GetContract, CaltaDor.ContractType).AddIsDemoJob(New Altova.Types.SchemaBoolean(False))
+            m_objActiveProject.GetContract.AddIsDemoJob(New Altova.Types.SchemaBoolean(False))
             SaveProject(False, False, False, False)
 
             ShowAllJobs()
@@ -741,27 +741,27 @@ Partial Public Class frmMain
         End If
 
         ' set issuer IsCA
-        If CType(m_objActiveProject.GetContract, CaltaDor.ContractType).GetIssuer.HasIsCA Then
-            CType(m_objActiveProject.GetContract, CaltaDor.ContractType).GetIssuer.RemoveIsCA()
-            CType(m_objActiveProject.GetContract, CaltaDor.ContractType).GetIssuer.AddIsCA(New Altova.Types.SchemaBoolean(blnIsCA))
+        If m_objActiveProject.GetContract.GetIssuer.HasIsCA Then
+            m_objActiveProject.GetContract.GetIssuer.RemoveIsCA()
+            m_objActiveProject.GetContract.GetIssuer.AddIsCA(New Altova.Types.SchemaBoolean(blnIsCA))
         End If
 
 
         ' if the current contract is DB 05 or DB 16, then the issuer role must be set here, cant add code that heavily on UCcaf
-        If CType(m_objActiveProject.GetContract, CaltaDor.ContractType).GetContractForm.GetFormOfContractType.Value = "DB 05" Or _
-            CType(m_objActiveProject.GetContract, CaltaDor.ContractType).GetContractForm.GetFormOfContractType.Value = "DB 16" Then
-            If CType(m_objActiveProject.GetContract, CaltaDor.ContractType).GetIssuer.HasIssuerRole Then
-                CType(m_objActiveProject.GetContract, CaltaDor.ContractType).GetIssuer.RemoveIssuerRole()
+        If m_objActiveProject.GetContract.GetContractForm.GetFormOfContractType.Value = "DB 05" Or _
+            m_objActiveProject.GetContract.GetContractForm.GetFormOfContractType.Value = "DB 16" Then
+            If m_objActiveProject.GetContract.GetIssuer.HasIssuerRole Then
+                m_objActiveProject.GetContract.GetIssuer.RemoveIssuerRole()
             End If
             ' Add  Issuer object to Project
-            CType(m_objActiveProject.GetContract, CaltaDor.ContractType).GetIssuer.AddIssuerRole(New Altova.Types.SchemaString(strIssuer))
+            m_objActiveProject.GetContract.GetIssuer.AddIssuerRole(New Altova.Types.SchemaString(strIssuer))
         End If
 
         ' This stays empty when the contract has no revision, and is passed on as "".
         Dim strContractRev As String = String.Empty
 
-        If CType(m_objActiveProject.GetContract, CaltaDor.ContractType).HasContractRevision Then
-            strContractRev = CType(m_objActiveProject.GetContract, CaltaDor.ContractType).GetContractRevision.Value
+        If m_objActiveProject.GetContract.HasContractRevision Then
+            strContractRev = m_objActiveProject.GetContract.GetContractRevision.Value
         End If
 
         'set formrefs
