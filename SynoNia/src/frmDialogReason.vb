@@ -4,7 +4,6 @@ Public Class frmDialogReason
     Private m_objColourPalette As ColourPalette = New ColourPalette
 
     Private Sub btnOk_Click(sender As Object, e As EventArgs) Handles btnOk.Click
-        Dim Button As New System.Windows.Forms.Button
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
 
 
@@ -55,7 +54,6 @@ Public Class frmDialogReason
     ''' Every close, including the title-bar X, reports OK, so callers never see Cancel.
     ''' </summary>
     Private Sub frmDialogReason_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        Dim Button As New System.Windows.Forms.Button
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
     End Sub
 
