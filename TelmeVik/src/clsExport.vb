@@ -59,7 +59,6 @@ Public Class clsExport
         Dim iNumberofFilesSaved As Integer
         Dim sSaved As String = ""
         Dim sFileList As String = ""
-        Dim strParentDirectory As String = ""
         Dim strFileExtension As String = ""
         Dim strFullPath As String = ""
 

@@ -107,7 +107,6 @@ Public Class frmAbout
         Dim path As String
         ' Twelve names, indices 0 to 11; grow the bound when adding a file.
         Dim FILES(11) As String
-        Dim date_modified As DateTime
 
         path = System.IO.Directory.GetParent(Application.ExecutablePath).ToString
 

@@ -104,7 +104,6 @@ Public Class frmAddressBook
     End Sub
 
     Private Sub PictureBox2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox2.Click
-        Dim frm As New frmOutlook
         My.Forms.frmOutlook.Show()
     End Sub
 End Class

@@ -70,7 +70,6 @@ Partial Public Class frmMain
         Dim objContract As CaltaDor.ContractType2
         Dim objConditions As CaltaDor.ContractConditionsType
         Dim objWorks As CaltaDor.ContactType
-        Dim strProjectID As String
         Dim strCompanyName As String = "New job"
         Dim strReference As String = ""
 
@@ -93,7 +92,6 @@ Partial Public Class frmMain
                 SwitchToDemoJobsView(False, False)
             End If
 
-            Dim factory As CaltaDor.CaltaDorType = New CaltaDor.CaltaDorType
             objProject = New CaltaDor.ProjectType
             objContract = New CaltaDor.ContractType2
             objWorks = New CaltaDor.ContactType
@@ -191,7 +189,6 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub CreateNewCompany()
 
-        Dim xmlDoc As Xml.XmlDocument = New Xml.XmlDocument
         Dim objCompany As CaltaDor.ContactType = New CaltaDor.ContactType
         Dim objFrmCompany As frmEditorCompany
         Dim g_colColours As ColourPalette
