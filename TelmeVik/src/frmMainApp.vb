@@ -191,15 +191,15 @@ Partial Public Class frmMain
 
         Dim objCompany As CaltaDor.ContactType = New CaltaDor.ContactType
         Dim objFrmCompany As frmEditorCompany
-        Dim g_colColours As ColourPalette
+        Dim objColourPalette As ColourPalette
 
-        g_colColours = ColourPalette.GlobalPallette
+        objColourPalette = ColourPalette.GlobalPallette
 
         'guid
         objCompany.AddGlobalID(New Altova.Types.SchemaString(GetGuid))
         objCompany.AddCompanyName(New Altova.Types.SchemaString("New Company"))
 
-        objFrmCompany = New frmEditorCompany(ProjectStore, objCompany, False, g_colColours)
+        objFrmCompany = New frmEditorCompany(ProjectStore, objCompany, False, objColourPalette)
         AddHandler objFrmCompany.UpdateCompany, AddressOf Me.UpdateCompany
         AddHandler objFrmCompany.ShowAddRole, AddressOf ShowRolesDialog
 
@@ -683,13 +683,13 @@ Partial Public Class frmMain
     Private Sub ShowIssuerDialog()
 
         Dim objFrmCompany As frmEditorCompany
-        Dim g_colColours As ColourPalette
+        Dim objColourPalette As ColourPalette
 
-        g_colColours = ColourPalette.GlobalPallette
+        objColourPalette = ColourPalette.GlobalPallette
 
         objFrmCompany = New frmEditorCompany(ProjectStore, _
                                              ProjectStore.GlobalIssuer, _
-                                             True, g_colColours)
+                                             True, objColourPalette)
 
         m_blnIsIssuerCA = ProjectStore.GlobalIssuer.GetIsCA.Value
 
