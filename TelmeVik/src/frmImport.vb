@@ -622,7 +622,7 @@ Public Class frmImport
                             IO.Directory.CreateDirectory(strTest)
                         End If
 
-                        objCaltaDor.GetProject.GetContract.AddLastEdited(New Altova.Types.SchemaDateTime(CStr(Now.ToLongTimeString)))
+                        objCaltaDor.GetProject.GetContract.AddLastEdited(New Altova.Types.SchemaDateTime(Now.ToLongTimeString))
 
                         'convert global issuer stuff to issuer (just old date)
                         CheckIfIssuerExist(objCaltaDor)

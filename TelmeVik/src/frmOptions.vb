@@ -296,7 +296,7 @@ Public Class frmOptions
 
                 ' Option Compare Text makes this comparison case-insensitive, so a path differing
                 ' only in letter case does not raise ChangeDataStore.
-                If Not DataSourceLocation = CStr(txtStoreLocation.Text) Then
+                If Not DataSourceLocation = txtStoreLocation.Text Then
                     RaiseEvent ChangeDataStore(txtStoreLocation.Text)
                 End If
             End If
@@ -552,7 +552,7 @@ Public Class frmOptions
         Dim vstr_Location As String = ""
 
         ' The text and dirty flag change only when BrowseToDataSourceFile returns True.
-        If BrowseToDataSourceFile(vstr_Location, False, CStr(txtStoreLocation.Text)) Then
+        If BrowseToDataSourceFile(vstr_Location, False, txtStoreLocation.Text) Then
             txtStoreLocation.Text = vstr_Location
             MakeDirty(FormStatus.DataStoreDirty)
         End If
