@@ -118,7 +118,7 @@ Public Class CAFgen_Button
             ' For example, if 20 characters fit, the first 17 are shown. If fewer than 3 fit, the
             ' label keeps whatever text it had before.
             If intChar >= 3 Then
-                lblBody.Text = Mid$(m_strCaption, 1, CInt(intChar - 3)) & "..."
+                lblBody.Text = Mid$(m_strCaption, 1, intChar - 3) & "..."
             End If
         End If
 
