@@ -236,7 +236,7 @@ Public Class ActiveReportDefectMW16
         Dim arrDist() As sttDistribution
         Dim i As Integer
         Dim chkDist As CheckBox
-        Dim curValue As Integer
+        Dim intHowMany As Integer
         Dim strRole As String
         Dim strReportRole As String
 
@@ -278,9 +278,9 @@ Public Class ActiveReportDefectMW16
                 ' box already ticked in the layout must carry text in that form, or the Split
                 ' index fails.
                 If chkDist.Checked = True Then
-                    curValue = CInt(Trim(Split(chkDist.Text, "|")(1))) + arrDist(i).HowMany
+                    intHowMany = CInt(Trim(Split(chkDist.Text, "|")(1))) + arrDist(i).HowMany
                 Else
-                    curValue = arrDist(i).HowMany
+                    intHowMany = arrDist(i).HowMany
                 End If
 
                 '// Set Check Box
@@ -306,7 +306,7 @@ Public Class ActiveReportDefectMW16
                     strReportRole = CAFgenConsts.modPublicValues.STR_REPORT_OTHER
                 End If
                 ' This format is the one parsed back at the top of the loop. Keep both in step.
-                chkDist.Text = strReportRole & " | " & curValue & " | "
+                chkDist.Text = strReportRole & " | " & intHowMany & " | "
             End If
         Next
     End Sub

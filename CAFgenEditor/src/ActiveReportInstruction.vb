@@ -715,7 +715,7 @@ Public Class ActiveReportInstruction
     Private m_decTotalOmissionsBF As Decimal
     Private m_blnHasCosting As Boolean
 
-    Private m_intPageHeaderHeightArray() As System.Single
+    Private m_sngPageHeaderHeightArray() As System.Single
     Private m_strItemNumber As String
     Private m_strItemTitle As String
     Private m_strItemDescription As String
@@ -897,7 +897,7 @@ Public Class ActiveReportInstruction
 
                 sngX1 = LineOuter.X1 + .Item(i).Margins.Left
                 sngX2 = LineInner.X1 + .Item(i).Margins.Left
-                sngY1 = m_intPageHeaderHeightArray(i) + .Item(i).Margins.Top
+                sngY1 = m_sngPageHeaderHeightArray(i) + .Item(i).Margins.Top
                 ' Worked example in inches: on a page 11.69 high with a top margin of 0.5 and a
                 ' footer 3 high, the lines end at 11.69 - 3.5 = 8.19. They start at that page's
                 ' stored header height plus 0.5.
@@ -1056,12 +1056,12 @@ Public Class ActiveReportInstruction
         ' ReportEnd reads one entry of this array per rendered page, indexed from 0. Every page
         ' header that prints must therefore leave its height here. The array grows with the page
         ' number and keeps earlier entries through Preserve.
-        ReDim Preserve m_intPageHeaderHeightArray(Me.PageNumber - 1)
+        ReDim Preserve m_sngPageHeaderHeightArray(Me.PageNumber - 1)
         ' A Static local keeps its value between calls on this instance, so the slot written
         ' follows how many headers have printed. It returns to 0 whenever it reaches PageNumber -
         ' 1.
         Static i As Integer = 0
-        m_intPageHeaderHeightArray(i) = Me.PageHeader.Height
+        m_sngPageHeaderHeightArray(i) = Me.PageHeader.Height
         i += 1
         If i = Me.PageNumber - 1 Then
             i = 0

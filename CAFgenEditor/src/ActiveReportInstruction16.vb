@@ -286,7 +286,7 @@ Public Class ActiveReportInstruction16
        ''' Holds one header height per page, with index 0 for page 1. ReportEnd reads it to start
        ''' the column lines below each header.
        ''' </summary>
-       Private m_intPageHeaderHeightArray() As Single
+       Private m_sngPageHeaderHeightArray() As Single
 
        Private m_strItemNumber As String
        Private m_strItemTitle As String
@@ -588,8 +588,8 @@ Public Class ActiveReportInstruction16
                    ' Page drawing uses absolute page coordinates, so the section-relative heights
                    ' get the margins added. Example: header height 2.5, top margin 0.5, page
                    ' height 11.69 and footer height 3.0 give a line from 3.0 down to 8.19.
-                   .Item(i).DrawLine(sngOuterLineX, m_intPageHeaderHeightArray(i) + .Item(i).Margins.Top, sngOuterLineX, .Item(i).Height - (PageFooter.Height + .Item(i).Margins.Top))
-                   .Item(i).DrawLine(sngInnerLineX, m_intPageHeaderHeightArray(i) + .Item(i).Margins.Top, sngInnerLineX, .Item(i).Height - (PageFooter.Height + .Item(i).Margins.Top))
+                   .Item(i).DrawLine(sngOuterLineX, m_sngPageHeaderHeightArray(i) + .Item(i).Margins.Top, sngOuterLineX, .Item(i).Height - (PageFooter.Height + .Item(i).Margins.Top))
+                   .Item(i).DrawLine(sngInnerLineX, m_sngPageHeaderHeightArray(i) + .Item(i).Margins.Top, sngInnerLineX, .Item(i).Height - (PageFooter.Height + .Item(i).Margins.Top))
                Next i
            End With
        End Sub
@@ -678,13 +678,13 @@ Public Class ActiveReportInstruction16
            'the page number is correct (it is not derived from Me.Document.Pages.Count
            'or Me.Pages.Count until all pages are rendered).
            'Store the header height for this page in an array as it varies from page to page.
-           ReDim Preserve m_intPageHeaderHeightArray(Me.PageNumber - 1)
+           ReDim Preserve m_sngPageHeaderHeightArray(Me.PageNumber - 1)
            ' Static keeps its value between calls for this instance, so the index is not reset by
            ' each header event. It only returns to 0 when it reaches PageNumber - 1.
            Static i As Integer = 0
            ' ReportEnd reads one entry per rendered page by page index, so the array must hold an
            ' entry for every page in Document.Pages.
-           m_intPageHeaderHeightArray(i) = PageHeader.Height
+           m_sngPageHeaderHeightArray(i) = PageHeader.Height
            i += 1
            If i = PageNumber - 1 Then
                i = 0

@@ -365,9 +365,9 @@ Public Class ActiveReportReimburse
         Private Sub ActiveReportReimburse_ReportEnd(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ReportEnd
 
             ' Draw Lines on the page after the Report has been genrated
-            Dim intXDist As Single = 2.125
-            Dim intYStart As Single
-            Dim intYEnd As Single
+            Dim sngXDist As Single = 2.125
+            Dim sngYStart As Single
+            Dim sngYEnd As Single
 
             Dim objPages As DataDynamics.ActiveReports.Document.PagesCollection = Me.Document.Pages
             Dim i As Integer
@@ -381,22 +381,22 @@ Public Class ActiveReportReimburse
                 objPages(i).ForeColor = Color.Black
 
                 ' Calculate the Column Width for the Item Number and Description
-                intXDist += objPages(i).Margins.Left
+                sngXDist += objPages(i).Margins.Left
 
                 ' Draw the Lines for the report
                 For j = 0 To 3
 
                     ' Increment the value by 1 everytime
-                    intXDist += 1
+                    sngXDist += 1
 
                     ' Calculate the Y values for the Line here
-                    intYStart = PageHeader.Height + objPages(i).Margins.Top
+                    sngYStart = PageHeader.Height + objPages(i).Margins.Top
                     ' Lines run from below the page header height to above the page footer height,
                     ' so they stay within the detail area.
-                    intYEnd = objPages(i).Height - (PageFooter.Height + objPages(i).Margins.Top)
+                    sngYEnd = objPages(i).Height - (PageFooter.Height + objPages(i).Margins.Top)
 
                     ' Draw the Line here
-                    objPages(i).DrawLine(intXDist, intYStart, intXDist, intYEnd)
+                    objPages(i).DrawLine(sngXDist, sngYStart, sngXDist, sngYEnd)
 
                 Next
 

@@ -93,21 +93,21 @@ Public Class clsConvertNumbersToWords
             Dim arrWholeNumbersInWords As String() = ArrayToWordsArray(intMain)
 
             ' Format the pound part
-            Dim decPound As Double = Val(strMain)
+            Dim dblPound As Double = Val(strMain)
             ' When the whole part is zero, e.g. "0.50", no pounds text is written and the output
             ' begins with the pence.
-            If decPound = 1 Then
+            If dblPound = 1 Then
                 strOutValue &= InsertAndsPlusMagnitude(intMain, arrWholeNumbersInWords) & " " & strPound
-            ElseIf decPound > 1 Then
+            ElseIf dblPound > 1 Then
                 strOutValue &= InsertAndsPlusMagnitude(intMain, arrWholeNumbersInWords) & " " & strPounds
             End If
 
             ' Format the pence part
-            Dim decPence As Double = Val(strDecimal)             ' convert the decimal string to a number
+            Dim dblPence As Double = Val(strDecimal)             ' convert the decimal string to a number
             ' A whole amount ends in " Only", e.g. "5" gives "Five Pounds Only".
-            If decPence = 0 Then                                 ' If zero, show Only
+            If dblPence = 0 Then                                 ' If zero, show Only
                 strOutValue &= " Only"
-            ElseIf decPence < 10 Then                           ' single-digit pence are spelled out
+            ElseIf dblPence < 10 Then                           ' single-digit pence are spelled out
                 If Val(strMain) > 0 Then
                     If Val(strDecimal) = 1 Then
                         strOutValue &= " and " & ConvertPence(strDecimal) & " " & strPence

@@ -796,8 +796,8 @@ Public Class frmEditorRevisionToCompletion16
     End Property
 
     Private WriteOnly Property DatePrevious() As String
-        Set(ByVal dtmValue As String)
-            txtPreviousCompletionDate.Text = dtmValue
+        Set(ByVal strValue As String)
+            txtPreviousCompletionDate.Text = strValue
         End Set
     End Property
 
