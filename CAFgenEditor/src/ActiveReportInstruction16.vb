@@ -884,10 +884,10 @@ Public Class ActiveReportInstruction16
        Private Sub SetCustomLogo()
            Dim objLogo As Drawing.Image = Nothing
            With m_clsData
-               Dim strLabel As String = ""
+               Dim strLogoPath As String = ""
                ' A True result puts objLogo in the picture box, stretched to the box size, and
                ' leaves the box's visibility as the layout sets it.
-               If .GetIsCustomLogo(objLogo, strLabel) Then
+               If .GetIsCustomLogo(objLogo, strLogoPath) Then
                    picBRIROVIO.Image = objLogo
                    picBRIROVIO.SizeMode = DataDynamics.ActiveReports.SizeModes.Stretch
                Else

@@ -424,11 +424,11 @@ Public Class ActiveReportInterimDB16
 
     Private Sub SetCustomLogo(blnIs80Contract As Boolean)
         Dim imgLogo As Image = Nothing
-        Dim strAltTextIfNoImage As String = ""
+        Dim strLogoPath As String = ""
 
         ' A custom logo replaces the standard crest. Visibility is not set on this branch, so the
         ' picture shows only if the layout leaves it visible.
-        If Me.m_clsData.GetIsCustomLogo(imgLogo, strAltTextIfNoImage) Then
+        If Me.m_clsData.GetIsCustomLogo(imgLogo, strLogoPath) Then
             ' There is a custom logo
             Me.picBRIROVIO.Image = imgLogo
             ' Stretch fills the picture frame without keeping the image's proportions, so the logo

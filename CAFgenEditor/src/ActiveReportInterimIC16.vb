@@ -466,10 +466,10 @@ Public Class ActiveReportInterimIC16
     End Sub
     Private Sub SetCustomLogo(ByVal blnIs80Contract As Boolean)
         Dim imgCustomLogo As Image = Nothing
-        Dim strTextLogo As String = ""
+        Dim strLogoPath As String = ""
         ' A custom logo takes priority, and the crest setting is only consulted when there is
         ' none. Stretch fits the logo to the picture box and can distort its aspect ratio.
-        If m_clsData.GetIsCustomLogo(imgCustomLogo, strTextLogo) Then
+        If m_clsData.GetIsCustomLogo(imgCustomLogo, strLogoPath) Then
             picBRIROVIO.Image = imgCustomLogo
             picBRIROVIO.SizeMode = DataDynamics.ActiveReports.SizeModes.Stretch
         Else

@@ -227,9 +227,9 @@ Public Class ActiveReportPartial16
     Private Sub SetCustomLogo(blnIs80Contract As Boolean)
 
         Dim imgCustom As Drawing.Image = Nothing
-        Dim strLogoText As String = ""
+        Dim strLogoPath As String = ""
 
-        If Me.m_clsData.GetIsCustomLogo(imgCustom, strLogoText) = True Then
+        If Me.m_clsData.GetIsCustomLogo(imgCustom, strLogoPath) = True Then
             Me.picBRIROVIO.Image = imgCustom
             Me.picBRIROVIO.SizeMode = DataDynamics.ActiveReports.SizeModes.Stretch
         Else

@@ -465,9 +465,9 @@ Public Class ActiveReportReimburse
 
             ' Try to get the Logo from the Project Settings
             Dim imgImage As Image = Nothing
-            Dim crestHiddenToolTip As String = ""
+            Dim strLogoPath As String = ""
             ' S004
-            If m_clsData.GetIsCustomLogo(imgImage, crestHiddenToolTip) Then
+            If m_clsData.GetIsCustomLogo(imgImage, strLogoPath) Then
                 Me.picRIBA.Image = imgImage
                 Me.picRIBA.SizeMode = DataDynamics.ActiveReports.SizeModes.Stretch
             Else

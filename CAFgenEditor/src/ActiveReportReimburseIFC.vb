@@ -343,10 +343,10 @@ Public Class ActiveReportReimburseIFC
 
     Private Sub SetCustomLogo()
         Dim objImage As Image = Nothing
-        Dim strIsWhite As String = ""
+        Dim strLogoPath As String = ""
         ' A custom logo replaces the crest image and is stretched to fit. Without one, the crest
         ' shows unless it is set to be hidden.
-        If m_clsData.GetIsCustomLogo(objImage, strIsWhite) Then
+        If m_clsData.GetIsCustomLogo(objImage, strLogoPath) Then
             Me.picBRIROVIO.Image = objImage
             Me.picBRIROVIO.SizeMode = SizeModes.Stretch
         ElseIf Not m_clsData.GetIsBRIROVIOCrestHidden Then
