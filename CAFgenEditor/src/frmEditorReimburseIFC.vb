@@ -332,7 +332,7 @@ Public Class frmEditorReimburseIFC
         Dim clsTempData As clsCAFgenData = m_clsData 'save original
         Dim ctDirty As New System.Xml.XmlDocument
         Dim frmDirty As New System.Xml.XmlDocument
-        Dim strContractXML As String = CType(m_clsData.Contract, CaltaDor.ContractType).getDOMNode().OuterXml
+        Dim strContractXML As String = m_clsData.Contract.getDOMNode().OuterXml
         Call ctDirty.LoadXml(strContractXML)
         Dim ctDirtyChanged As New ContractType(ctDirty)
         Dim strFormXML As String = CType(m_clsData.Form.GetDOMNode(), System.Xml.XmlElement).OuterXml
@@ -361,7 +361,7 @@ Public Class frmEditorReimburseIFC
 
         Me.BackColor = Color.FromArgb(128, 128, 128)
         Dim boolIsIssued As Boolean = m_clsData.IsFormIssued
-        Dim booyIsIssuedOrIssueTime As Boolean
+        Dim blnShowAsIssued As Boolean
         UcMiniHeader1.LoadTheme(boolIsIssued, m_objCP)
 
         If Not m_colAIItem Is Nothing Then
@@ -369,11 +369,11 @@ Public Class frmEditorReimburseIFC
                 ' Once the form is issued, every row takes the issued look. Before that, each row
                 ' follows its own IsIssued flag.
                 If boolIsIssued = True Then
-                    booyIsIssuedOrIssueTime = True
+                    blnShowAsIssued = True
                 Else
-                    booyIsIssuedOrIssueTime = CType(item, ReimbursementRecord).IsIssued
+                    blnShowAsIssued = item.IsIssued
                 End If
-                item.LoadTheme(booyIsIssuedOrIssueTime, objCP)
+                item.LoadTheme(blnShowAsIssued, objCP)
             Next
         End If
 
