@@ -433,7 +433,7 @@ Public Class frmEditorClerkOfWorks
 
         Dim clsData As clsCAFgenData = m_clsData
 
-        Dim strXml As String = CType(CType(m_clsData.Contract, Altova.Node).getDOMNode(), Xml.XmlElement).OuterXml
+        Dim strXml As String = CType(m_clsData.Contract.getDOMNode(), Xml.XmlElement).OuterXml
 
         xDOM.LoadXml(strXml)
 

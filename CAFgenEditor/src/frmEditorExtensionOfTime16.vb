@@ -381,7 +381,7 @@ Public Class frmEditorExtensionOfTime16
         clsOriginalData = m_clsData
         ' The contract and the form are copied through their XML, so SaveForm writes into the
         ' copies. The live data stays untouched until a real save.
-        xmlDoc.LoadXml(CType(CType(m_clsData.Contract, Altova.Node).getDOMNode, Xml.XmlElement).OuterXml)
+        xmlDoc.LoadXml(CType(m_clsData.Contract.getDOMNode, Xml.XmlElement).OuterXml)
         Dim contract As New CaltaDor.ContractType(xmlDoc)
 
         xmlDirtyDoc.LoadXml(CType(m_clsData.Form.GetDOMNode, Xml.XmlElement).OuterXml)

@@ -360,7 +360,7 @@ Public Class frmEditorFailToComplete
 
 		With m_clsData
 			Dim xmlDoc As XmlDocument = New XmlDocument
-			Dim tempContractDOM As String = CType(CType(.Contract, Altova.Node).getDOMNode, XmlElement).OuterXml
+			Dim tempContractDOM As String = CType(.Contract.getDOMNode, XmlElement).OuterXml
 			xmlDoc.LoadXml(tempContractDOM)
 			Dim tempContract As ContractType = New ContractType(xmlDoc)
 

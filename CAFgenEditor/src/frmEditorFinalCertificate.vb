@@ -554,7 +554,7 @@ Public Class frmEditorFinalCertificate
         Dim clsStoredData As clsCAFgenData = m_clsData
         ' Contract and form are deep-copied by re-parsing their OuterXml. SaveForm then writes
         ' into the copies, and the live objects are left as they were.
-        Dim DOMContractString As String = CType(CType(m_clsData.Contract, Altova.Node).getDOMNode(), System.Xml.XmlElement).OuterXml
+        Dim DOMContractString As String = CType(m_clsData.Contract.getDOMNode(), System.Xml.XmlElement).OuterXml
         Dim xmlDocContract As New System.Xml.XmlDocument
         xmlDocContract.LoadXml(DOMContractString)
         Dim contract As New CaltaDor.ContractType(xmlDocContract)

@@ -399,7 +399,7 @@ Public Class frmEditorFinalCertificateIFC
 
 		' Copy the m_clsData to mdom2 so as to get m_clsData out of scope for this
 		' calculation as we dont want to affect m_clsData.
-		Dim _dirtyStr As String = CType(CType(m_clsData.Contract, Altova.Node).getDOMNode(), Xml.XmlElement).OuterXml
+		Dim _dirtyStr As String = CType(m_clsData.Contract.getDOMNode(), Xml.XmlElement).OuterXml
 		_domCAFgenDataClass.LoadXml(_dirtyStr)
 
         ' The contract and the form are rebuilt from their XML, so SaveForm below writes into the

@@ -362,7 +362,7 @@ Public Class frmEditorFinalCertificateMW
 
         ' The contract and form are cloned through their XML, so SaveForm below writes the current
         ' edits into copies and leaves the real data untouched.
-        Dim contractXML As String = DirectCast(CType(m_clsData.Contract, Altova.Node).getDOMNode(), Xml.XmlElement).OuterXml
+        Dim contractXML As String = DirectCast(m_clsData.Contract.getDOMNode(), Xml.XmlElement).OuterXml
         doc.LoadXml(contractXML)
         Dim contract As New CaltaDor.ContractType(doc)
 

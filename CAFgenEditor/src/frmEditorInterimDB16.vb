@@ -548,7 +548,7 @@ Public Class frmEditorInterimDB16
         objCurrentDOM = m_clsData
         ' Clone the contract and form through their XML so the save below writes into copies. The
         ' stored data behind m_clsData stays untouched.
-        strContract = CType(CType(m_clsData.Contract, Altova.Node).getDOMNode(), System.Xml.XmlElement).OuterXml
+        strContract = CType(m_clsData.Contract.getDOMNode(), System.Xml.XmlElement).OuterXml
         docContract.LoadXml(strContract)
         Dim objNewContract As New CaltaDor.ContractType(docContract)
 

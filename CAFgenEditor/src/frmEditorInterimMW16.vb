@@ -432,7 +432,7 @@ Public Class frmEditorInterimMW16
         dataBackup = m_clsData
         ' Contract and form are cloned through their XML so that saving below writes only to the
         ' copies.
-        contractXml = CType(CType(m_clsData.Contract, Altova.Node).getDOMNode(), Xml.XmlElement).OuterXml
+        contractXml = CType(m_clsData.Contract.getDOMNode(), Xml.XmlElement).OuterXml
         xmlDocContract.LoadXml(contractXml)
         contract = New ContractType(xmlDocContract)
 

@@ -201,7 +201,7 @@ Public Class frmEditorMakingGoodDefectsMW
 
         ' The contract and form are copied through their XML, so saving into the copy leaves the
         ' live data untouched.
-        strXMLContract = DirectCast(DirectCast(m_clsData.Contract, Altova.Node).getDOMNode, System.Xml.XmlElement).OuterXml
+        strXMLContract = DirectCast(m_clsData.Contract.getDOMNode, System.Xml.XmlElement).OuterXml
         objXMLDocContract.LoadXml(strXMLContract)
         Dim contractObject As ContractType = New ContractType(objXMLDocContract)
 

@@ -185,7 +185,7 @@ Public Class frmEditorNonCompletionMW
         Dim cXMLd As System.Xml.XmlDocument = New System.Xml.XmlDocument
         ' The contract and form XML are reloaded into new documents, so the copy built below is
         ' separate from the live data.
-        Dim sContractXML As String = CType(CType(m_clsData.Contract, Altova.Node).getDOMNode(), System.Xml.XmlElement).OuterXml
+        Dim sContractXML As String = CType(m_clsData.Contract.getDOMNode(), System.Xml.XmlElement).OuterXml
         cXMLd.LoadXml(sContractXML)
         contract = New ContractType(cXMLd)
 

@@ -182,7 +182,7 @@ Public Class frmEditorNonCompletionMW16
         Dim dummyNewData As New Xml.XmlDocument
 
         'put the contract into the form
-        Dim theOuterXML As String = DirectCast(DirectCast(m_clsData.Contract, Altova.Node).getDOMNode, Xml.XmlElement).OuterXml
+        Dim theOuterXML As String = DirectCast(m_clsData.Contract.getDOMNode, Xml.XmlElement).OuterXml
         ' The contract is loaded into its own XmlDocument, so the returned form shares no nodes
         ' with the live contract.
         dummyOldData.LoadXml(theOuterXML)

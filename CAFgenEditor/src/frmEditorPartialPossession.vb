@@ -278,7 +278,7 @@ Public Class frmEditorPartialPossession
         Dim docForm As New System.Xml.XmlDocument
 
         Dim X As clsCAFgenData = m_clsData
-        Dim strContract As String = CType(CType(m_clsData.Contract, Altova.Node).getDOMNode, System.Xml.XmlElement).OuterXml
+        Dim strContract As String = CType(m_clsData.Contract.getDOMNode, System.Xml.XmlElement).OuterXml
         docContract.LoadXml(strContract)
         Dim dirtyContract As New CaltaDor.ContractType(docContract)
 

@@ -553,7 +553,7 @@ Public Class frmEditorReimburseJCT
     Dim strDocNode As String
     Dim strFormNode As String
 
-    strDocNode = CType(CType(m_clsData.Contract, Altova.Node).getDOMNode, System.Xml.XmlElement).OuterXml()
+    strDocNode = CType(m_clsData.Contract.getDOMNode, System.Xml.XmlElement).OuterXml()
     doc.LoadXml(strDocNode)
     Dim contract As New CaltaDor.ContractType(doc)
     strFormNode = CType(m_clsData.Form.GetDOMNode(), System.Xml.XmlElement).OuterXml()

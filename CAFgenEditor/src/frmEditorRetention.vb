@@ -820,7 +820,7 @@ Public Class frmEditorRetention
 
         ' The contract and the form are rebuilt from their XML so that SaveForm writes into a
         ' separate copy. The form held by the editor is left unchanged.
-        strContractDOM = CType(CType(m_clsData.Contract, Altova.Node).getDOMNode, System.Xml.XmlElement).OuterXml
+        strContractDOM = CType(m_clsData.Contract.getDOMNode, System.Xml.XmlElement).OuterXml
         xmlcontractDoc.LoadXml(strContractDOM)
         Dim objLocalContract As CaltaDor.ContractType = New CaltaDor.ContractType(xmlcontractDoc)
 

@@ -713,7 +713,7 @@ Public Class frmEditorRevisionToCompletion
 
         'create a new clsCAFgenData
         'set the contract and form
-        contractStr = CType(CType(m_clsData.Contract, Altova.Node).getDOMNode(), Xml.XmlElement).OuterXml
+        contractStr = CType(m_clsData.Contract.getDOMNode(), Xml.XmlElement).OuterXml
         contractDoc.LoadXml(contractStr)
 
         Dim contractTypeObj As New CaltaDor.ContractType(contractDoc)

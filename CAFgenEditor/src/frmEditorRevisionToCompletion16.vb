@@ -172,7 +172,7 @@ Public Class frmEditorRevisionToCompletion16
         If m_clsData.IsSection = True Then
             WorksTicked = False
             SectionTicked = True
-            SectionNumber = CStr(m_clsData.SectionNo)
+            SectionNumber = m_clsData.SectionNo
         Else
             WorksTicked = True
             SectionTicked = False

@@ -535,12 +535,12 @@ Public Partial Class frmEditorSubContract
         If m_objContract IsNot Nothing Then
 
             If (m_objContract.HasDraftForms = True) Then
-                Dim i_DraftFormCount As Integer = CType(m_objContract.GetDraftForms, Altova.Node).getDOMNode.ChildNodes.Count
+                Dim i_DraftFormCount As Integer = m_objContract.GetDraftForms.getDOMNode.ChildNodes.Count
             End If
 
             If m_objContract.HasIssuedForms Then
 
-                Dim i_IssuedFormCount As Integer = CType(m_objContract.GetIssuedForms, Altova.Node).getDOMNode.ChildNodes.Count
+                Dim i_IssuedFormCount As Integer = m_objContract.GetIssuedForms.getDOMNode.ChildNodes.Count
 
                 ' Once any form has been issued, every row is locked. The add button is blocked
                 ' only when there is also a final certificate.

@@ -263,7 +263,7 @@ Imports VistaStyle
             ' The issued-forms node is checked for children before final certificates are counted.
             ' Once a final certificate exists, the advance payment can no longer be edited;
             ' nothing here re-enables it.
-            If CType(m_objContract.GetIssuedForms, Altova.Node).getDOMNode.ChildNodes.Count > 0 Then
+            If m_objContract.GetIssuedForms.getDOMNode.ChildNodes.Count > 0 Then
                 If m_objContract.GetIssuedForms.GetFinalCertificateCount > 0 Then
                     txtNSCAdvancePayment.Enabled = False
                 End If
