@@ -997,7 +997,7 @@ Module modPublicMethods
             With objContract.GetJobInProgressForms.GetCertificateOfPracticalCompletionAt(i)
                 If .HasPracticalComp Then
                     If .GetPracticalComp.HasSection Then
-                        If .GetPracticalComp.GetSection.HasIsSection AndAlso CType(.GetPracticalComp.GetSection.GetIsSection, Altova.Types.SchemaBoolean).Value Then
+                        If .GetPracticalComp.GetSection.HasIsSection AndAlso .GetPracticalComp.GetSection.GetIsSection.Value Then
                             If .GetPracticalComp.GetSection.GetsectionRef.ToString = sectionID Then
                                 strLastPracticalCompletionDate = .GetPracticalComp.GetDateAcheived.ToString
                             End If
@@ -1016,7 +1016,7 @@ Module modPublicMethods
                 With objContract.GetIssuedForms.GetCertificateOfPracticalCompletionAt(i)
                     If .HasPracticalComp Then
                         If .GetPracticalComp.HasSection Then
-                            If .GetPracticalComp.GetSection.HasIsSection AndAlso CType(.GetPracticalComp.GetSection.GetIsSection, Altova.Types.SchemaBoolean).Value Then
+                            If .GetPracticalComp.GetSection.HasIsSection AndAlso .GetPracticalComp.GetSection.GetIsSection.Value Then
                                 If .GetPracticalComp.GetSection.GetsectionRef.ToString = sectionID Then
                                     strLastPracticalCompletionDate = .GetPracticalComp.GetDateAcheived.ToString
                                 End If
@@ -1032,7 +1032,7 @@ Module modPublicMethods
                         With objContract.GetIssuedForms.GetPracticalCompletionNSCWorksAt(i)
                             If .HasPracticalComp Then
                                 If .GetPracticalComp.HasSection Then
-                                    If .GetPracticalComp.GetSection.HasIsSection AndAlso CType(.GetPracticalComp.GetSection.GetIsSection, Altova.Types.SchemaBoolean).Value Then
+                                    If .GetPracticalComp.GetSection.HasIsSection AndAlso .GetPracticalComp.GetSection.GetIsSection.Value Then
                                         If .GetPracticalComp.GetSection.GetsectionRef.ToString = sectionID Then
                                             strLastPracticalCompletionDate = .GetPracticalComp.GetDateAcheived.ToString
                                         End If
@@ -1055,7 +1055,7 @@ Module modPublicMethods
                 ' and a date must be set. Issued certificates are read after job-in-progress ones,
                 ' so an issued date always wins when both exist.
                 If .HasPracticalComp AndAlso .GetPracticalComp.HasSection AndAlso .GetPracticalComp.GetSection.HasIsSection AndAlso _
-                CType(.GetPracticalComp.GetSection.GetIsSection, Altova.Types.SchemaBoolean).Value = False Then
+                .GetPracticalComp.GetSection.GetIsSection.Value = False Then
                     If .GetPracticalComp.HasDateAcheived Then
                         strLastPracticalCompletionDate = .GetPracticalComp.GetDateAcheived.ToString
                     End If
@@ -1066,7 +1066,7 @@ Module modPublicMethods
         For i As Integer = 0 To GetTotalIssuedPracticalCompletion(objContract)
             With objContract.GetIssuedForms.GetCertificateOfPracticalCompletionAt(i)
                 If .HasPracticalComp AndAlso .GetPracticalComp.HasSection AndAlso .GetPracticalComp.GetSection.HasIsSection AndAlso _
-                CType(.GetPracticalComp.GetSection.GetIsSection, Altova.Types.SchemaBoolean).Value = False Then
+                .GetPracticalComp.GetSection.GetIsSection.Value = False Then
                     If .GetPracticalComp.HasDateAcheived Then
                         strLastPracticalCompletionDate = .GetPracticalComp.GetDateAcheived.ToString
                     End If
