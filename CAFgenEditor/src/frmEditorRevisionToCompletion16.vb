@@ -172,7 +172,7 @@ Public Class frmEditorRevisionToCompletion16
         If m_clsData.IsSection = True Then
             WorksTicked = False
             SectionTicked = True
-            SectionNumber = CStr(m_clsData.SectionNo)
+            SectionNumber = m_clsData.SectionNo
         Else
             WorksTicked = True
             SectionTicked = False
@@ -796,8 +796,8 @@ Public Class frmEditorRevisionToCompletion16
     End Property
 
     Private WriteOnly Property DatePrevious() As String
-        Set(ByVal dtmValue As String)
-            txtPreviousCompletionDate.Text = dtmValue
+        Set(ByVal strValue As String)
+            txtPreviousCompletionDate.Text = strValue
         End Set
     End Property
 
