@@ -167,10 +167,10 @@ Partial Public Class frmMain
             ' Any error reading these contract flags returns False, after the deletion has already
             ' been saved.
             Try
-                If CType(m_objActiveProject.GetContract, CaltaDor.ContractType).GetContractConditions.GetNominatedSubContractorsAllowed.Value Then
+                If m_objActiveProject.GetContract.GetContractConditions.GetNominatedSubContractorsAllowed.Value Then
                     blnNomSubs = True
                 End If
-                If CType(m_objActiveProject.GetContract, CaltaDor.ContractType).GetContractConditions.GetSectionalCompletionAllowed.Value Then
+                If m_objActiveProject.GetContract.GetContractConditions.GetSectionalCompletionAllowed.Value Then
                     blnSecComp = True
                 End If
             Catch exc As Exception
@@ -211,14 +211,14 @@ Partial Public Class frmMain
     Private Sub SetArchitect_or_CAInCAF(ByVal strContractType As String, ByVal vstrContractRev As String)
         If Not isDB(strContractType) Then
             If Not m_objActiveProject Is Nothing Then
-                If CType(m_objActiveProject.GetContract, CaltaDor.ContractType).GetIssuer.HasIsCA Then
-                    UcCAF1.Filter(strContractType, CType(m_objActiveProject.GetContract, CaltaDor.ContractType).GetIssuer.GetIsCA.Value, "", vstrContractRev)
+                If m_objActiveProject.GetContract.GetIssuer.HasIsCA Then
+                    UcCAF1.Filter(strContractType, m_objActiveProject.GetContract.GetIssuer.GetIsCA.Value, "", vstrContractRev)
                     Exit Sub
                 End If
             End If
         Else
-            If CType(m_objActiveProject.GetContract, CaltaDor.ContractType).GetIssuer.HasIssuerRole Then
-                Dim strOrgRole As String = CType(m_objActiveProject.GetContract, CaltaDor.ContractType).GetIssuer.GetIssuerRole.Value
+            If m_objActiveProject.GetContract.GetIssuer.HasIssuerRole Then
+                Dim strOrgRole As String = m_objActiveProject.GetContract.GetIssuer.GetIssuerRole.Value
                 UcCAF1.Filter(strContractType, ProjectStore.GlobalIssuer.GetIsCA.Value, strOrgRole, vstrContractRev)
                 Exit Sub
             End If

@@ -32,7 +32,7 @@ Partial Public Class frmMain
                 ' If GetContract returns Nothing, the CType yields Nothing and GetReference
                 ' throws, so the whole function returns Nothing. ContractRevision checks for a
                 ' missing contract, but this line does not.
-                strAbbrev = CType(m_objActiveProject.GetContract, CaltaDor.ContractType).GetReference.ToString
+                strAbbrev = m_objActiveProject.GetContract.GetReference.ToString
             End If
 
             ' When objForm is Nothing or has no IsIssued value, strSeq stays empty and the name

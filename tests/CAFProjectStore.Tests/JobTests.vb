@@ -50,7 +50,7 @@ Public Class JobTests
             ai.AddDateCreated(New SchemaString(Date.Today.ToString("yyyy-MM-dd")))
             Dim drafts As New CaltaDor.FormLibType()
             drafts.AddArchitectsInstruction(ai)
-            CType(p.GetContract, CaltaDor.ContractType).AddDraftForms(drafts)
+            p.GetContract.AddDraftForms(drafts)
             p.GetContract.GetWorks.RemoveCompanyName()
             p.GetContract.GetWorks.AddCompanyName(New SchemaString("Town Hall"))
 

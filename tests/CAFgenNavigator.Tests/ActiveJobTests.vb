@@ -24,7 +24,7 @@ Public Class ActiveJobTests
             Dim id As String = t.NewJob("Hall").GetProjectID.ToString
             ' The job gets a draft and an issued instruction; the issued one is the recallable one.
             Dim p As CaltaDor.ProjectType = t.Store.CheckOutProject(id, "anna", "pc1")
-            Dim contract As CaltaDor.ContractType = CType(p.GetContract, CaltaDor.ContractType)
+            Dim contract As CaltaDor.ContractType = p.GetContract
             Dim drafts As New CaltaDor.FormLibType(), issued As New CaltaDor.FormLibType()
             drafts.AddArchitectsInstruction(NewAI(1, True))
             Dim issuedAI As CaltaDor.ArchitectsInstructionType = NewAI(2, False)
