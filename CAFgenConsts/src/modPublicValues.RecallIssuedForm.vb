@@ -130,7 +130,6 @@ Partial Public Module modPublicValues
                         intFormSeqNumber = CInt(GetXMLChildNodeValue(oFormNode, STR_NODE_SEQUENCE_NUMBER))
                         If intFormSeqNumber > intSeqNumber Then
                             intSeqNumber = intFormSeqNumber
-                            Return (intSeqNumber)
                         End If
                     End If
                 Next

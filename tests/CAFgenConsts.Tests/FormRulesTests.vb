@@ -63,4 +63,16 @@ Public Class FormRulesTests
         Assert.True(IsContractOther(Contract("OTHER")))
     End Sub
 
+    <Fact>
+    Public Sub GetSequenceNumberForAI_FollowsHighestJobInProgressNumber()
+        Dim doc As New System.Xml.XmlDocument()
+        doc.LoadXml("<Contract IsJobInProgress=""true""><JobInProgressForms>" &
+                    "<ArchitectsInstruction><Form FormTitle=""AI""/><SeqNumber>2</SeqNumber></ArchitectsInstruction>" &
+                    "<ArchitectsInstruction><Form FormTitle=""AI""/><SeqNumber>5</SeqNumber></ArchitectsInstruction>" &
+                    "</JobInProgressForms></Contract>")
+        Dim objFormDesc As New CaltaDor.FormDescriptor()
+        objFormDesc.AddFormTitle(New Altova.Types.SchemaString("AI"))
+        Assert.Equal(6, GetSequenceNumberForAI(New CaltaDor.ContractType(doc.DocumentElement), objFormDesc))
+    End Sub
+
 End Class
