@@ -77,7 +77,7 @@ Partial Public Module modPublicValues
         objInnerException = ex.InnerException
         Dim strMessage As String = ex.Message
         Do While Not objInnerException Is Nothing
-            strMessage = strMessage & ControlChars.NewLine & objInnerException.Message & ex.StackTrace
+            strMessage = strMessage & ControlChars.NewLine & objInnerException.Message
             objInnerException = objInnerException.InnerException
         Loop
 
