@@ -456,14 +456,16 @@ Partial Public Module modPublicValues
                                  lines)
 
                 'add ... at end
-                .Text = Mid(originalText, 1, chars - 3)
+                .Text = Mid(originalText, 1, Math.Max(chars - 3, 0))
                 ' Three characters are dropped to leave room for the ellipsis. For example 40
                 ' fitting characters become 37 plus "...". RTrim avoids a space before the dots.
                 .Text = RTrim(.Text) & "..."
             End If
-
+            g.Dispose()
 
         End With
+        f.Dispose()
+        sf.Dispose()
 
     End Sub
 
@@ -490,6 +492,8 @@ Partial Public Module modPublicValues
         myGraph.DrawLine(myPen, 0, 0, pnt1.X, 0)
         myGraph.DrawLine(myPen, 0, objPanel.Height - 1, objPanel.Width - 1, _
             objPanel.Height - 1)
+        myPen.Dispose()
+        myGraph.Dispose()
     End Sub
 #End Region
 
@@ -507,6 +511,8 @@ Partial Public Module modPublicValues
 
         myGraph.DrawLine(myPen, 0, objPanel.Height - 1, objPanel.Width - 1, _
             objPanel.Height - 1)
+        myPen.Dispose()
+        myGraph.Dispose()
     End Sub
     'Draws a border around a control object
     Sub DrawBorder2(ByRef myGraph As Graphics, ByRef objPanel As Control, ByVal clrColor As Color)
@@ -520,6 +526,7 @@ Partial Public Module modPublicValues
 
         myGraph.DrawLine(myPen, 0, objPanel.Height - 1, objPanel.Width - 1, _
             objPanel.Height - 1)
+        myPen.Dispose()
     End Sub
 
 #Region "Convert Between Arrays And Collections"
@@ -661,6 +668,11 @@ Partial Public Module modPublicValues
                 strText = Replace(strText, "..", ".")
             Loop
             If Right(strText, 1) = "." Then strText = Left(strText, Len(strText) - 1)
+            If strText = "" Then
+                MsgBox("Please enter a value for the " & Instructions & ".", MsgBoxStyle.Information, ProductName)
+                ctlInput.Focus()
+                Return False
+            End If
             ctlInput.Text = strText
             Return True
         End If
@@ -719,6 +731,7 @@ Partial Public Module modPublicValues
             swStreamWriter.Flush()
             swStreamWriter.Close()
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 #End Region
