@@ -52,7 +52,7 @@ Partial Public Module modConvert
                 objDraftFormsLib = objJobConfig.GetDraftForms
 
                 'Then get the Interim Certificate details
-                rsRecordSet = objDBConn.Execute("SELECT DISTINCT  IC.* FROM [Job Transactions] JT, [Interim Certificate] IC WHERE IC.[Job Reference]  = " & Chr(34) & Replace(objJobConfig.GetReference.ToString, Chr(34), Chr(34) & Chr(34)) & Chr(34), False)
+                rsRecordSet = objDBConn.Execute("SELECT DISTINCT  IC.* FROM [Interim Certificate] IC WHERE IC.[Job Reference]  = " & Chr(34) & Replace(objJobConfig.GetReference.ToString, Chr(34), Chr(34) & Chr(34)) & Chr(34), False)
 
                 ' The query joins [Job Transactions] with no join condition, so each certificate
                 ' row repeats once per transaction row and DISTINCT folds the repeats back into
@@ -143,11 +143,11 @@ Partial Public Module modConvert
                                     ' Every row is matched against every issued certificate by
                                     ' comparing the sequence number and the Certificate Number as
                                     ' text. So 3 matches "3" but not "03", and a null Certificate
-                                    ' Number reads as an empty string. A row updates all matching
-                                    ' forms in both libraries, not only the form it built in the
-                                    ' first pass.
+                                    ' Number reads as an empty string. A row updates only the
+                                    ' matching forms in the library for its own Status, issued or
+                                    ' draft.
                                     For lngCount = 0 To objJobConfig.GetIssuedForms.GetInterimCertificateCount - 1
-                                        If objJobConfig.GetIssuedForms.GetInterimCertificateAt(lngCount).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString Then
+                                        If objJobConfig.GetIssuedForms.GetInterimCertificateAt(lngCount).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString AndAlso .Fields("Status").Value.ToString = STR_ISSUED Then
 
 
                                             ' ISSMS 47 asks that the date be arbitary,
@@ -302,17 +302,12 @@ Partial Public Module modConvert
                                             ' feeding it was null.
                                             objJobConfig.GetIssuedForms.GetInterimCertificateAt(lngCount).AddPayment(objPayme)
 
-
-                                            If ISDBNull(.Fields("Valuation Date")) = False Then
-                                                objJobConfig.GetIssuedForms.GetInterimCertificateAt(lngCount).AddValuationDate(New Altova.Types.SchemaString(.Fields("Valuation Date").Value.ToString))
-                                            End If
-
                                         End If
                                     Next lngCount
                                     ' ISInSite 690
                                     ' Add data for Draft form
                                     For lngCount = 0 To objJobConfig.GetDraftForms.GetInterimCertificateCount - 1
-                                        If objJobConfig.GetDraftForms.GetInterimCertificateAt(lngCount).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString Then
+                                        If objJobConfig.GetDraftForms.GetInterimCertificateAt(lngCount).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString AndAlso .Fields("Status").Value.ToString = STR_DRAFT Then
 
 
                                             ' ISSMS 47 asks that the date be arbitary,
@@ -446,10 +441,6 @@ Partial Public Module modConvert
                                                 objPayme.AddSerialNumber(New Altova.Types.SchemaString(.Fields("Serial Number").Value.ToString))
                                             End If
                                             objJobConfig.GetDraftForms.GetInterimCertificateAt(lngCount).AddPayment(objPayme)
-
-                                            If ISDBNull(.Fields("Valuation Date")) = False Then
-                                                objJobConfig.GetDraftForms.GetInterimCertificateAt(lngCount).AddValuationDate(New Altova.Types.SchemaString(.Fields("Valuation Date").Value.ToString))
-                                            End If
 
                                         End If
                                     Next lngCount
@@ -591,13 +582,13 @@ Partial Public Module modConvert
                                 Try
 
                                     ' Each row with a non-null Direction adds one item, with that
-                                    ' text as its description, to every issued and draft direction
-                                    ' whose sequence number reads the same as the row's
-                                    ' Certificate Number. Items follow recordset order, and rows
-                                    ' identical in every column are folded by DISTINCT, so such a
-                                    ' direction appears once.
+                                    ' text as its description, to every direction in the library
+                                    ' for its own Status whose sequence number reads the same as
+                                    ' the row's Certificate Number. Items follow recordset order,
+                                    ' and rows identical in every column are folded by DISTINCT, so
+                                    ' such a direction appears once.
                                     For lngCount = 0 To objJobConfig.GetIssuedForms.GetClerkOfWorksDirectionCount - 1
-                                        If objJobConfig.GetIssuedForms.GetClerkOfWorksDirectionAt(lngCount).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString Then
+                                        If objJobConfig.GetIssuedForms.GetClerkOfWorksDirectionAt(lngCount).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString AndAlso .Fields("Status").Value.ToString = STR_ISSUED Then
                                             If ISDBNull(.Fields("Direction")) = False Then
                                                 objItem = New CaltaDor.ItemType
 
@@ -610,7 +601,7 @@ Partial Public Module modConvert
                                     Next lngCount
 
                                     For lngCount = 0 To objJobConfig.GetDraftForms.GetClerkOfWorksDirectionCount - 1
-                                        If objJobConfig.GetDraftForms.GetClerkOfWorksDirectionAt(lngCount).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString Then
+                                        If objJobConfig.GetDraftForms.GetClerkOfWorksDirectionAt(lngCount).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString AndAlso .Fields("Status").Value.ToString = STR_DRAFT Then
                                             If ISDBNull(.Fields("Direction")) = False Then
                                                 objItem = New CaltaDor.ItemType
                                                 objItem.AddDesc(New Altova.Types.SchemaString(.Fields("Direction").Value.ToString))
