@@ -13,8 +13,8 @@ Partial Public Module modConvert
     Friend Sub GetAllStatementOfReimbursementForContract(ByVal objDBConn As clsDatabaseConnection, ByVal objCurrentContractDOM As CaltaDorType)
 
         ' Any uncaught error ends the import silently; forms already added stay in the document.
+        Dim objRecordSet As Recordset = Nothing
         Try
-            Dim objRecordSet As Recordset = Nothing
             Dim objSORType As StatementOfReimbursementType
             Dim objContract As ContractType = objCurrentContractDOM.GetProject().GetContract()
             Dim objIssuedForms As FormLibType = objContract.GetIssuedForms()
@@ -57,6 +57,7 @@ Partial Public Module modConvert
 
                         ' CInt throws on a blank or non-numeric certificate number; the inner
                         ' Catch then skips just this record.
+                        bIsStatusIFC = False
                         If HasICWithThisNumber(objContract, CInt(.Fields("Certificate Number").Value.ToString())) = True Then
 
                             bIsStatusIFC = GetIsICIssued(objContract, .Fields("Certificate Number").Value.ToString())
@@ -125,14 +126,19 @@ Partial Public Module modConvert
                 End With
             End While
 
+            If objRecordSet IsNot Nothing AndAlso objRecordSet.State = ObjectStateEnum.adStateOpen Then
+                objRecordSet.Close()
+            End If
+
             ' Now get records that have no match in "Interim Certificate" table but could only be in "Statement of reimbursement" table
             objRecordSet = objDBConn.Execute("SELECT DISTINCT SOR.*, IC.[Status]  " &
                                             "FROM [Interim Certificate]IC, [Statement of reimbursement] SOR " &
                                             "WHERE SOR.[Job Reference]  = """ & objContract.GetReference().ToString().Replace("""", """""") & """ " &
-                                            "AND IC.[Certificate Number] = SOR.[Certificate Number]", False)
+                                            "AND IC.[Certificate Number] = SOR.[Certificate Number] " &
+                                            "AND IC.[Job Reference] = SOR.[Job Reference]", False)
 
             ' RecordCount is -1 when the provider can't count rows, which still passes this check.
-            ' These rows join certificates on number alone, and DISTINCT folds repeated matches
+            ' These rows join certificates of this job only, and DISTINCT folds repeated matches
             ' into one row per reimbursement record.
             If objRecordSet IsNot Nothing AndAlso objRecordSet.RecordCount <> 0 Then
                 objRecordSet.MoveFirst()
@@ -282,14 +288,17 @@ Partial Public Module modConvert
 
             End If
 
-            ' Only the second recordset is open at this point; the first one's reference was
-            ' replaced when the second query ran.
+            ' Only the second recordset is open at this point; the first one was closed
+            ' before the second query ran.
             If objRecordSet.State = ObjectStateEnum.adStateOpen Then
                 objRecordSet.Close()
             End If
             objRecordSet = Nothing
 
         Catch ex As Exception
+            If objRecordSet IsNot Nothing AndAlso objRecordSet.State = ObjectStateEnum.adStateOpen Then
+                objRecordSet.Close()
+            End If
         End Try
 
     End Sub
