@@ -53,6 +53,7 @@ Partial Public Module modConvert
                         ' The certificate lookup guards GetIsICIssued. A certificate number that
                         ' CInt cannot convert throws here and the row is skipped by the Catch
                         ' below.
+                        objDoFromIssued = False
                         If HasICWithThisNumber(objCurrentContractType, CInt(.Fields("Interim Certificate Number").Value.ToString())) = True Then
                             objDoFromIssued = GetIsICIssued(objCurrentContractType, .Fields("Interim Certificate Number").Value.ToString())
                         End If
@@ -116,7 +117,8 @@ Partial Public Module modConvert
             objRecordSet = objDBConn.Execute("SELECT DISTINCT SRT.*, IC.[Half Retention], IC.[Full Retention], IC.[Certificate Number] " &
                                               "FROM [Interim Certificate]IC, [Statement of retention Items] SRT " &
                                               "WHERE SRT.[Job Reference]  = """ & Replace(objCurrentContractType.GetReference().ToString(), """", """""") & """ AND " &
-                                              "IC.[Certificate Number] = SRT.[Interim Certificate Number]", False) 'Updated 21.9.2010
+                                              "IC.[Certificate Number] = SRT.[Interim Certificate Number] AND " &
+                                              "IC.[Job Reference] = SRT.[Job Reference]", False) 'Updated 21.9.2010
             ' This holds the nil-retention amount as text after WeedOutSmallValues, ready for
             ' SchemaDecimal.
             Dim lstrRetention As String
@@ -426,7 +428,7 @@ Partial Public Module modConvert
                                 For objCount = 0 To objCurrentContractType.GetIssuedForms().GetNotificationToNSCCount() - 1
                                     ' Payments are matched to forms by comparing the draft number
                                     ' with the certificate number as text.
-                                    If objCurrentContractType.GetIssuedForms().GetNotificationToNSCAt(objCount).GetDraftNumber().ToString() = objRecordSet.Fields("Certificate Number").Value.ToString() Then
+                                    If objCurrentContractType.GetIssuedForms().GetNotificationToNSCAt(objCount).GetDraftNumber().ToString() = objRecordSet.Fields("Certificate Number").Value.ToString() AndAlso .Fields("Status").Value.ToString() = STR_ISSUED Then
                                         objCurrentNSCPayment = New NSCPaymentType
 
                                         If ISDBNull(objRecordSet.Fields("Sub-Contract")) = False Then
@@ -460,10 +462,9 @@ Partial Public Module modConvert
                                 Next
 
                                 ' This is the draft counterpart of the issued loop above. A row
-                                ' whose number matches forms in both libraries adds a payment to
-                                ' each.
+                                ' adds a payment only to forms in the library for its own Status.
                                 For objCount = 0 To objCurrentContractType.GetDraftForms().GetNotificationToNSCCount() - 1
-                                    If objCurrentContractType.GetDraftForms().GetNotificationToNSCAt(objCount).GetDraftNumber().ToString() = objRecordSet.Fields("Certificate Number").Value.ToString() Then
+                                    If objCurrentContractType.GetDraftForms().GetNotificationToNSCAt(objCount).GetDraftNumber().ToString() = objRecordSet.Fields("Certificate Number").Value.ToString() AndAlso .Fields("Status").Value.ToString() = STR_DRAFT Then
                                         objCurrentNSCPayment = New NSCPaymentType
                                         If ISDBNull(objRecordSet.Fields("Sub-Contract")) = False Then
                                             objCurrentNSCPayment.AddNSCID(New Altova.Types.SchemaString(.Fields("Sub-Contract").Value.ToString()))
