@@ -102,12 +102,12 @@ Partial Public Module modConvert
 
                                 ' Matching compares text, so a Certificate Number of "07" does not
                                 ' match a sequence number whose text is "7". Every matching form
-                                ' gets a payment, and a number found in both the issued and the
-                                ' draft lists is applied to both. Two rows with the same
-                                ' Certificate Number add two payments to the same form.
+                                ' in the list for the row's own Status gets a payment. Two rows
+                                ' with the same Certificate Number and Status add two payments to
+                                ' the same form.
                                 For intCount = 0 To objContract.GetIssuedForms().GetFailureToProvideProofOfPaymentToNSCCount() - 1
 
-                                    If objContract.GetIssuedForms().GetFailureToProvideProofOfPaymentToNSCAt(intCount).GetSeqNumber().ToString() = .Fields("Certificate Number").Value.ToString Then
+                                    If objContract.GetIssuedForms().GetFailureToProvideProofOfPaymentToNSCAt(intCount).GetSeqNumber().ToString() = .Fields("Certificate Number").Value.ToString AndAlso .Fields("Status").Value.ToString = STR_ISSUED Then
                                         objPayment = New CaltaDor.NSCPaymentType
 
                                         If Not ISDBNull(.Fields("Sub Contractor")) Then
@@ -138,7 +138,7 @@ Partial Public Module modConvert
                                 ' so an exception in the issued loop skips this loop too.
                                 For intCount = 0 To objContract.GetDraftForms().GetFailureToProvideProofOfPaymentToNSCCount() - 1
 
-                                    If objContract.GetDraftForms().GetFailureToProvideProofOfPaymentToNSCAt(intCount).GetSeqNumber().ToString() = .Fields("Certificate Number").Value.ToString Then
+                                    If objContract.GetDraftForms().GetFailureToProvideProofOfPaymentToNSCAt(intCount).GetSeqNumber().ToString() = .Fields("Certificate Number").Value.ToString AndAlso .Fields("Status").Value.ToString = STR_DRAFT Then
 
                                         objPayment = New CaltaDor.NSCPaymentType
 
@@ -257,7 +257,7 @@ Partial Public Module modConvert
 
                                 For intCount = 0 To objContract.GetIssuedForms().GetFailureToCompleteNSCWorksCount() - 1
 
-                                    If objContract.GetIssuedForms().GetFailureToCompleteNSCWorksAt(intCount).GetSeqNumber().ToString() = .Fields("Certificate Number").Value.ToString Then
+                                    If objContract.GetIssuedForms().GetFailureToCompleteNSCWorksAt(intCount).GetSeqNumber().ToString() = .Fields("Certificate Number").Value.ToString AndAlso .Fields("Status").Value.ToString = STR_ISSUED Then
 
                                         If Not ISDBNull(.Fields("Sub Contractor")) Then
                                             objContract.GetIssuedForms().GetFailureToCompleteNSCWorksAt(intCount).AddNSCID(New Altova.Types.SchemaString(.Fields("Sub Contractor").Value.ToString))
@@ -283,7 +283,7 @@ Partial Public Module modConvert
 
                                 For intCount = 0 To objContract.GetDraftForms().GetFailureToCompleteNSCWorksCount() - 1
 
-                                    If objContract.GetDraftForms().GetFailureToCompleteNSCWorksAt(intCount).GetSeqNumber().ToString() = .Fields("Certificate Number").Value.ToString Then
+                                    If objContract.GetDraftForms().GetFailureToCompleteNSCWorksAt(intCount).GetSeqNumber().ToString() = .Fields("Certificate Number").Value.ToString AndAlso .Fields("Status").Value.ToString = STR_DRAFT Then
 
                                         If Not ISDBNull(.Fields("Sub Contractor")) Then
                                             objContract.GetDraftForms().GetFailureToCompleteNSCWorksAt(intCount).AddNSCID(New Altova.Types.SchemaString(.Fields("Sub Contractor").Value.ToString))
@@ -401,7 +401,7 @@ Partial Public Module modConvert
 
                                 For intCount = 0 To objContract.GetIssuedForms().GetPracticalCompletionNSCWorksCount() - 1
 
-                                    If objContract.GetIssuedForms().GetPracticalCompletionNSCWorksAt(intCount).GetSeqNumber().ToString() = .Fields("Certificate Number").Value.ToString Then
+                                    If objContract.GetIssuedForms().GetPracticalCompletionNSCWorksAt(intCount).GetSeqNumber().ToString() = .Fields("Certificate Number").Value.ToString AndAlso .Fields("Status").Value.ToString = STR_ISSUED Then
 
                                         Dim objPracComp As New CaltaDor.PracCompType
 
@@ -460,7 +460,7 @@ Partial Public Module modConvert
 
                                 For intCount = 0 To objContract.GetDraftForms().GetPracticalCompletionNSCWorksCount() - 1
 
-                                    If objContract.GetDraftForms().GetPracticalCompletionNSCWorksAt(intCount).GetSeqNumber().ToString() = .Fields("Certificate Number").Value.ToString Then
+                                    If objContract.GetDraftForms().GetPracticalCompletionNSCWorksAt(intCount).GetSeqNumber().ToString() = .Fields("Certificate Number").Value.ToString AndAlso .Fields("Status").Value.ToString = STR_DRAFT Then
 
                                         Dim objPracComp As New CaltaDor.PracCompType
 
@@ -604,7 +604,7 @@ Partial Public Module modConvert
 
                                 For intCount = 0 To objContract.GetIssuedForms().GetPartialPossessionByEmployerCount() - 1
 
-                                    If objContract.GetIssuedForms().GetPartialPossessionByEmployerAt(intCount).GetSeqNumber().ToString() = .Fields("Certificate Number").Value.ToString Then
+                                    If objContract.GetIssuedForms().GetPartialPossessionByEmployerAt(intCount).GetSeqNumber().ToString() = .Fields("Certificate Number").Value.ToString AndAlso .Fields("Status").Value.ToString = STR_ISSUED Then
                                         If Not ISDBNull(.Fields("Description")) Then
                                             objContract.GetIssuedForms().GetPartialPossessionByEmployerAt(intCount).AddPartOfWorks(New Altova.Types.SchemaString(.Fields("Description").Value.ToString))
                                         End If
@@ -618,7 +618,7 @@ Partial Public Module modConvert
 
                                 For intCount = 0 To objContract.GetDraftForms().GetPartialPossessionByEmployerCount() - 1
 
-                                    If objContract.GetDraftForms().GetPartialPossessionByEmployerAt(intCount).GetSeqNumber().ToString() = .Fields("Certificate Number").Value.ToString Then
+                                    If objContract.GetDraftForms().GetPartialPossessionByEmployerAt(intCount).GetSeqNumber().ToString() = .Fields("Certificate Number").Value.ToString AndAlso .Fields("Status").Value.ToString = STR_DRAFT Then
                                         If Not ISDBNull(.Fields("Description")) Then
                                             objContract.GetDraftForms().GetPartialPossessionByEmployerAt(intCount).AddPartOfWorks(New Altova.Types.SchemaString(.Fields("Description").Value.ToString))
                                         End If
