@@ -18,9 +18,9 @@ Partial Public Module modConvert
         ' issued or draft row and adds it to the matching library. The second rewinds and copies
         ' section, completion dates, notes and B choice flags onto the forms whose sequence number
         ' equals the row's Certificate Number. An exception outside a single row ends the load
-        ' silently, keeping whatever was added so far.
+        ' with a trace message, keeping whatever was added so far.
+        Dim objRecordset As ADODB.Recordset = Nothing
         Try
-            Dim objRecordset As ADODB.Recordset
             Dim objRevisionToCompletionDate As CaltaDor.RevisionToCompletionDateType
             Dim objIssuedForms As CaltaDor.FormLibType
             Dim objDraftForms As CaltaDor.FormLibType
@@ -105,7 +105,7 @@ Partial Public Module modConvert
                                 For i = 0 To objContract.GetIssuedForms().GetRevisionToCompletionDateCount() - 1
                                     ' Both sides are compared as text, so a sequence number of 7
                                     ' does not match a certificate number stored as 07.
-                                    If objContract.GetIssuedForms().GetRevisionToCompletionDateAt(i).GetSeqNumber().ToString() = .Fields("Certificate Number").Value.ToString() Then
+                                    If objContract.GetIssuedForms().GetRevisionToCompletionDateAt(i).GetSeqNumber().ToString() = .Fields("Certificate Number").Value.ToString() AndAlso .Fields("Status").Value.ToString() = STR_ISSUED Then
 
                                         Dim objSection As New CaltaDor.SectionType
 
@@ -114,9 +114,8 @@ Partial Public Module modConvert
                                         If Not ISDBNull(.Fields("Section YN")) Then
                                             ' Only the value 2 marks a sectional form, so "2" and
                                             ' "2.0" both count, while 0 or 1 do not. A non-numeric
-                                            ' value throws. The row-level catch then skips the
-                                            ' rest of this row, including the draft loop.
-                                            If CDbl(.Fields("Section YN").Value.ToString()) = 2 Then
+                                            ' value counts as not sectional, like 0 or 1.
+                                            If IsNumeric(.Fields("Section YN").Value.ToString()) AndAlso CDbl(.Fields("Section YN").Value.ToString()) = 2 Then
                                                 ' A section number is recorded only when the section
                                                 ' flag is 2. Otherwise it is ignored even if
                                                 ' present.
@@ -207,14 +206,14 @@ Partial Public Module modConvert
                                 For i = 0 To objContract.GetDraftForms().GetRevisionToCompletionDateCount() - 1
                                     ' Draft forms get exactly the same mapping as the issued forms
                                     ' above, so the two blocks must be kept in step.
-                                    If objContract.GetDraftForms().GetRevisionToCompletionDateAt(i).GetSeqNumber().ToString() = .Fields("Certificate Number").Value.ToString() Then
+                                    If objContract.GetDraftForms().GetRevisionToCompletionDateAt(i).GetSeqNumber().ToString() = .Fields("Certificate Number").Value.ToString() AndAlso .Fields("Status").Value.ToString() = STR_DRAFT Then
 
                                         Dim objSection As New CaltaDor.SectionType
 
                                         'Check section and add values as necessary
 
                                         If Not ISDBNull(.Fields("Section YN")) Then
-                                            If CDbl(.Fields("Section YN").Value.ToString()) = 2 Then
+                                            If IsNumeric(.Fields("Section YN").Value.ToString()) AndAlso CDbl(.Fields("Section YN").Value.ToString()) = 2 Then
                                                 If Not ISDBNull(.Fields("Section number")) Then
                                                     objSection.AddsectionRef(New Altova.Types.SchemaString(.Fields("Section number").Value.ToString()))
                                                 End If
@@ -285,6 +284,7 @@ Partial Public Module modConvert
                                     End If
                                 Next i
                             Catch ex As Exception
+                                System.Diagnostics.Trace.TraceError("Mapping a completion date row failed: " & ex.ToString())
                             End Try
 
                         End With
@@ -301,6 +301,11 @@ Partial Public Module modConvert
             End If
             objRecordset = Nothing
         Catch ex As Exception
+            System.Diagnostics.Trace.TraceError("Loading completion date forms failed: " & ex.ToString())
+            If objRecordset IsNot Nothing AndAlso objRecordset.State = ADODB.ObjectStateEnum.adStateOpen Then
+                objRecordset.Close()
+            End If
+            objRecordset = Nothing
         End Try
 
 
@@ -315,8 +320,8 @@ Partial Public Module modConvert
         ' a RevisionToCompletionDateType in the same issued and draft lists, told apart only by
         ' the form name and code passed to BuildForm. The second pass maps Notes instead of B1
         ' Text and sets no B choice flags.
+        Dim objRecordset As ADODB.Recordset = Nothing
         Try
-            Dim objRecordset As ADODB.Recordset
             Dim objRevisionToCompletionDate As CaltaDor.RevisionToCompletionDateType
             Dim objIssuedForms As CaltaDor.FormLibType
             Dim objDraftForms As CaltaDor.FormLibType
@@ -394,7 +399,7 @@ Partial Public Module modConvert
                                 ' an extension of time Certificate Number therefore receives these
                                 ' values as well.
                                 For i = 0 To objContract.GetIssuedForms().GetRevisionToCompletionDateCount() - 1
-                                    If objContract.GetIssuedForms().GetRevisionToCompletionDateAt(i).GetSeqNumber().ToString() = .Fields("Certificate Number").Value.ToString() Then
+                                    If objContract.GetIssuedForms().GetRevisionToCompletionDateAt(i).GetSeqNumber().ToString() = .Fields("Certificate Number").Value.ToString() AndAlso .Fields("Status").Value.ToString() = STR_ISSUED Then
 
                                         Dim objSection As New CaltaDor.SectionType
 
@@ -402,9 +407,8 @@ Partial Public Module modConvert
 
                                         If Not ISDBNull(.Fields("Section YN")) Then
                                             ' Only the value 2 marks a sectional form. A
-                                            ' non-numeric value throws, and the rest of this row,
-                                            ' including the draft loop, is skipped.
-                                            If CDbl(.Fields("Section YN").Value.ToString()) = 2 Then
+                                            ' non-numeric value counts as not sectional.
+                                            If IsNumeric(.Fields("Section YN").Value.ToString()) AndAlso CDbl(.Fields("Section YN").Value.ToString()) = 2 Then
                                                 If Not ISDBNull(.Fields("Section number")) Then
                                                     objSection.AddsectionRef(New Altova.Types.SchemaString(.Fields("Section number").Value.ToString()))
                                                 End If
@@ -438,14 +442,14 @@ Partial Public Module modConvert
                                 'Drafts
                                 For i = 0 To objContract.GetDraftForms().GetRevisionToCompletionDateCount() - 1
                                     ' Draft forms get the same mapping as the issued forms above.
-                                    If objContract.GetDraftForms().GetRevisionToCompletionDateAt(i).GetSeqNumber().ToString() = .Fields("Certificate Number").Value.ToString() Then
+                                    If objContract.GetDraftForms().GetRevisionToCompletionDateAt(i).GetSeqNumber().ToString() = .Fields("Certificate Number").Value.ToString() AndAlso .Fields("Status").Value.ToString() = STR_DRAFT Then
 
                                         Dim objSection As New CaltaDor.SectionType
 
                                         'Check section and add values as necessary
 
                                         If Not ISDBNull(.Fields("Section YN")) Then
-                                            If CDbl(.Fields("Section YN").Value.ToString()) = 2 Then
+                                            If IsNumeric(.Fields("Section YN").Value.ToString()) AndAlso CDbl(.Fields("Section YN").Value.ToString()) = 2 Then
                                                 If Not ISDBNull(.Fields("Section number")) Then
                                                     objSection.AddsectionRef(New Altova.Types.SchemaString(.Fields("Section number").Value.ToString()))
                                                 End If
@@ -475,6 +479,7 @@ Partial Public Module modConvert
                                     End If
                                 Next i
                             Catch ex As Exception
+                                System.Diagnostics.Trace.TraceError("Mapping an extension of time row failed: " & ex.ToString())
                             End Try
 
                         End With
@@ -489,6 +494,11 @@ Partial Public Module modConvert
             End If
             objRecordset = Nothing
         Catch ex As Exception
+            System.Diagnostics.Trace.TraceError("Loading extension of time forms failed: " & ex.ToString())
+            If objRecordset IsNot Nothing AndAlso objRecordset.State = ADODB.ObjectStateEnum.adStateOpen Then
+                objRecordset.Close()
+            End If
+            objRecordset = Nothing
         End Try
 
 
