@@ -71,9 +71,9 @@ Partial Public Module modConvert
                     rsTemp.MoveFirst()
                     Do While rsTemp.EOF = False
                         With rsTemp
-                            ' A throw here, such as CDbl on non-numeric Section YN text, drops the
-                            ' rest of this row's details, including the draft loop below. The next
-                            ' row is still processed.
+                            ' A throw here drops the rest of this row's details, including the
+                            ' draft loop below. The next row is still processed. Non-numeric
+                            ' Section YN text counts as not sectional rather than throwing.
                             Try
                                 For j = 0 To (objcontract1.GetIssuedForms.GetCancellationNonCompletionCount - 1)
                                     ' The match is a plain text comparison of the form's sequence
@@ -81,7 +81,7 @@ Partial Public Module modConvert
                                     ' 012 does not. Every form with an equal number gets the
                                     ' details, so duplicate numbers each receive their own
                                     ' Section.
-                                    If CStr(objcontract1.GetIssuedForms.GetCancellationNonCompletionAt(j).GetSeqNumber.ToString) = CStr(.Fields("Certificate Number").Value.ToString) Then
+                                    If CStr(objcontract1.GetIssuedForms.GetCancellationNonCompletionAt(j).GetSeqNumber.ToString) = CStr(.Fields("Certificate Number").Value.ToString) AndAlso CStr(.Fields("Status").Value.ToString) = STR_ISSUED Then
                                         If ISDBNull(.Fields("Cancel Serial")) = False Then
                                             ' Added only when Cancel Serial is not null. Without
                                             ' it, the form has no NonCompCertNo.
@@ -92,7 +92,7 @@ Partial Public Module modConvert
                                             ' Only the value 2 sets IsSection True and takes the
                                             ' Section number. Any other number, or a null field,
                                             ' writes IsSection False with no section reference.
-                                            If CDbl(.Fields("Section YN").Value.ToString) = 2 Then
+                                            If IsNumeric(.Fields("Section YN").Value.ToString) AndAlso CDbl(.Fields("Section YN").Value.ToString) = 2 Then
                                                 If ISDBNull(.Fields("Section number")) = False Then
                                                     objnewSection.AddsectionRef(New Altova.Types.SchemaString(CStr(.Fields("Section number").Value.ToString)))
                                                 End If
@@ -113,16 +113,15 @@ Partial Public Module modConvert
                                         End If
                                     End If
                                 Next
-                                ' Same details for draft forms. A certificate number present in
-                                ' both lists is filled in both.
+                                ' Same details for draft forms, from draft rows only.
                                 For j = 0 To (objcontract1.GetDraftForms.GetCancellationNonCompletionCount - 1)
-                                    If CStr(objcontract1.GetDraftForms.GetCancellationNonCompletionAt(j).GetSeqNumber.ToString) = CStr(.Fields("Certificate Number").Value.ToString) Then
+                                    If CStr(objcontract1.GetDraftForms.GetCancellationNonCompletionAt(j).GetSeqNumber.ToString) = CStr(.Fields("Certificate Number").Value.ToString) AndAlso CStr(.Fields("Status").Value.ToString) = STR_DRAFT Then
                                         If ISDBNull(.Fields("Cancel Serial")) = False Then
                                             objcontract1.GetDraftForms.GetCancellationNonCompletionAt(j).AddNonCompCertNo(New Altova.Types.SchemaLong(CStr(.Fields("Cancel Serial").Value.ToString)))
                                         End If
                                         objnewSection = New CaltaDor.SectionType
                                         If ISDBNull(.Fields("Section YN")) = False Then
-                                            If CDbl(.Fields("Section YN").Value.ToString) = 2 Then
+                                            If IsNumeric(.Fields("Section YN").Value.ToString) AndAlso CDbl(.Fields("Section YN").Value.ToString) = 2 Then
                                                 If ISDBNull(.Fields("Section number")) = False Then
                                                     objnewSection.AddsectionRef(New Altova.Types.SchemaString(CStr(.Fields("Section number").Value.ToString)))
                                                 End If
@@ -210,10 +209,10 @@ Partial Public Module modConvert
                                 ' Unlike the cancellation case, no serial or extension is read
                                 ' here, only the section and notes.
                                 For j = 0 To (objcontract1.GetIssuedForms.GetCertificateOfNonCompletionCount - 1)
-                                    If CStr(objcontract1.GetIssuedForms.GetCertificateOfNonCompletionAt(j).GetSeqNumber.ToString) = CStr(.Fields("Certificate Number").Value.ToString) Then
+                                    If CStr(objcontract1.GetIssuedForms.GetCertificateOfNonCompletionAt(j).GetSeqNumber.ToString) = CStr(.Fields("Certificate Number").Value.ToString) AndAlso CStr(.Fields("Status").Value.ToString) = STR_ISSUED Then
                                         objnewSection = New CaltaDor.SectionType
                                         If ISDBNull(.Fields("Section YN")) = False Then
-                                            If CDbl(.Fields("Section YN").Value.ToString) = 2 Then
+                                            If IsNumeric(.Fields("Section YN").Value.ToString) AndAlso CDbl(.Fields("Section YN").Value.ToString) = 2 Then
                                                 If ISDBNull(.Fields("Section number")) = False Then
                                                     objnewSection.AddsectionRef(New Altova.Types.SchemaString(CStr(.Fields("Section number").Value.ToString)))
                                                 End If
@@ -240,10 +239,10 @@ Partial Public Module modConvert
                                     End If
                                 Next
                                 For j = 0 To (objcontract1.GetDraftForms.GetCertificateOfNonCompletionCount - 1)
-                                    If CStr(objcontract1.GetDraftForms.GetCertificateOfNonCompletionAt(j).GetSeqNumber.ToString) = CStr(.Fields("Certificate Number").Value.ToString) Then
+                                    If CStr(objcontract1.GetDraftForms.GetCertificateOfNonCompletionAt(j).GetSeqNumber.ToString) = CStr(.Fields("Certificate Number").Value.ToString) AndAlso CStr(.Fields("Status").Value.ToString) = STR_DRAFT Then
                                         objnewSection = New CaltaDor.SectionType
                                         If ISDBNull(.Fields("Section YN")) = False Then
-                                            If CDbl(.Fields("Section YN").Value.ToString) = 2 Then
+                                            If IsNumeric(.Fields("Section YN").Value.ToString) AndAlso CDbl(.Fields("Section YN").Value.ToString) = 2 Then
                                                 If ISDBNull(.Fields("Section number")) = False Then
                                                     objnewSection.AddsectionRef(New Altova.Types.SchemaString(CStr(.Fields("Section number").Value.ToString)))
                                                 End If
@@ -332,13 +331,13 @@ Partial Public Module modConvert
                         With rsTemp
                             Try
                                 For j = 0 To (objcontract1.GetIssuedForms.GetCertificateOfPracticalCompletionCount - 1)
-                                    If CStr(objcontract1.GetIssuedForms.GetCertificateOfPracticalCompletionAt(j).GetSeqNumber.ToString) = CStr(.Fields("Certificate Number").Value.ToString) Then
+                                    If CStr(objcontract1.GetIssuedForms.GetCertificateOfPracticalCompletionAt(j).GetSeqNumber.ToString) = CStr(.Fields("Certificate Number").Value.ToString) AndAlso CStr(.Fields("Status").Value.ToString) = STR_ISSUED Then
                                         objnewPracComp = New CaltaDor.PracCompType
                                         objnewSection = New CaltaDor.SectionType
                                         ' Only the value 2 in Section makes this sectional. Other
                                         ' values and null give IsSection False.
                                         If ISDBNull(.Fields("Section")) = False Then
-                                            If CDbl(.Fields("Section").Value.ToString) = 2 Then
+                                            If IsNumeric(.Fields("Section").Value.ToString) AndAlso CDbl(.Fields("Section").Value.ToString) = 2 Then
                                                 If ISDBNull(.Fields("Section number")) = False Then
                                                     objnewSection.AddsectionRef(New Altova.Types.SchemaString(CStr(.Fields("Section number").Value.ToString)))
                                                 End If
@@ -376,11 +375,11 @@ Partial Public Module modConvert
                                 Next
                                 ' Same details for draft forms.
                                 For j = 0 To (objcontract1.GetDraftForms.GetCertificateOfPracticalCompletionCount - 1)
-                                    If CStr(objcontract1.GetDraftForms.GetCertificateOfPracticalCompletionAt(j).GetSeqNumber.ToString) = CStr(.Fields("Certificate Number").Value.ToString) Then
+                                    If CStr(objcontract1.GetDraftForms.GetCertificateOfPracticalCompletionAt(j).GetSeqNumber.ToString) = CStr(.Fields("Certificate Number").Value.ToString) AndAlso CStr(.Fields("Status").Value.ToString) = STR_DRAFT Then
                                         objnewPracComp = New CaltaDor.PracCompType
                                         objnewSection = New CaltaDor.SectionType
                                         If ISDBNull(.Fields("Section")) = False Then
-                                            If CDbl(.Fields("Section").Value.ToString) = 2 Then
+                                            If IsNumeric(.Fields("Section").Value.ToString) AndAlso CDbl(.Fields("Section").Value.ToString) = 2 Then
                                                 If ISDBNull(.Fields("Section number")) = False Then
                                                     objnewSection.AddsectionRef(New Altova.Types.SchemaString(CStr(.Fields("Section number").Value.ToString)))
                                                 End If
