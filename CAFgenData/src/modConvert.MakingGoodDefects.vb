@@ -81,7 +81,7 @@ Partial Public Module modConvert
                         Try
                             'See if there is a certificate in the Issued forms collection with that ref and update
                             For intIndex = 0 To objContract.GetIssuedForms.GetCertificateOfCompletionOfMakingGoodDefectsCount - 1
-                                If objContract.GetIssuedForms.GetCertificateOfCompletionOfMakingGoodDefectsAt(intIndex).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString Then
+                                If objContract.GetIssuedForms.GetCertificateOfCompletionOfMakingGoodDefectsAt(intIndex).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString AndAlso .Fields("Status").Value.ToString = STR_ISSUED Then
                                     If Not ISDBnull(.Fields("Option 1")) Then
                                         ' Only the exact text "-1" counts as chosen. Any other
                                         ' non-null value records IsWorks as False, and a null
@@ -93,11 +93,9 @@ Partial Public Module modConvert
                                             ' and date are null, so a chosen option always carries
                                             ' a WorksCert, possibly empty.
                                             objCertRef = New CertRefType
-                                            If Not ISDBnull(.Fields("Option 1 Certificate Number")) Then
-                                                ' If this conversion throws, the inner Catch
-                                                ' abandons the rest of the record. Options and the
-                                                ' completion date after this point stay unset for
-                                                ' the form.
+                                            If Not ISDBnull(.Fields("Option 1 Certificate Number")) AndAlso IsNumeric(.Fields("Option 1 Certificate Number").Value.ToString) Then
+                                                ' Text that is not a number leaves the number out,
+                                                ' so the rest of the record is still read.
                                                 objCertRef.AddCertNo(New Altova.Types.SchemaLong(.Fields("Option 1 Certificate Number").Value.ToString))
                                             End If
                                             If Not ISDBnull(.Fields("Option 1 Certificate Date")) Then
@@ -132,7 +130,7 @@ Partial Public Module modConvert
                                             objContract.GetIssuedForms.GetCertificateOfCompletionOfMakingGoodDefectsAt(intIndex).AddSection(objSection)
 
                                             objCertRef = New CertRefType
-                                            If Not ISDBnull(.Fields("Option 2 Certificate Number")) Then
+                                            If Not ISDBnull(.Fields("Option 2 Certificate Number")) AndAlso IsNumeric(.Fields("Option 2 Certificate Number").Value.ToString) Then
                                                 objCertRef.AddCertNo(New Altova.Types.SchemaLong(.Fields("Option 2 Certificate Number").Value.ToString))
                                             End If
                                             If Not ISDBnull(.Fields("Option 2 Certificate Date")) Then
@@ -146,7 +144,7 @@ Partial Public Module modConvert
                                             objContract.GetIssuedForms.GetCertificateOfCompletionOfMakingGoodDefectsAt(intIndex).AddIsPartOfWorks(New Altova.Types.SchemaBoolean(True))
 
                                             objCertRef = New CertRefType
-                                            If Not ISDBnull(.Fields("Option 3 Certificate Number")) Then
+                                            If Not ISDBnull(.Fields("Option 3 Certificate Number")) AndAlso IsNumeric(.Fields("Option 3 Certificate Number").Value.ToString) Then
                                                 objCertRef.AddCertNo(New Altova.Types.SchemaLong(.Fields("Option 3 Certificate Number").Value.ToString))
                                             End If
                                             If Not ISDBnull(.Fields("Option 3 Certificate Date")) Then
@@ -176,13 +174,13 @@ Partial Public Module modConvert
                             ' This loop repeats the issued update for draft forms. Any change to
                             ' the option handling above must be made in both loops.
                             For intIndex = 0 To objContract.GetDraftForms.GetCertificateOfCompletionOfMakingGoodDefectsCount - 1
-                                If objContract.GetDraftForms.GetCertificateOfCompletionOfMakingGoodDefectsAt(intIndex).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString Then
+                                If objContract.GetDraftForms.GetCertificateOfCompletionOfMakingGoodDefectsAt(intIndex).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString AndAlso .Fields("Status").Value.ToString = STR_DRAFT Then
                                     If Not ISDBnull(.Fields("Option 1")) Then
                                         If .Fields("Option 1").Value.ToString = "-1" Then
                                             objContract.GetDraftForms.GetCertificateOfCompletionOfMakingGoodDefectsAt(intIndex).AddIsWorks(New Altova.Types.SchemaBoolean(True))
 
                                             objCertRef = New CertRefType
-                                            If Not ISDBnull(.Fields("Option 1 Certificate Number")) Then
+                                            If Not ISDBnull(.Fields("Option 1 Certificate Number")) AndAlso IsNumeric(.Fields("Option 1 Certificate Number").Value.ToString) Then
                                                 objCertRef.AddCertNo(New Altova.Types.SchemaLong(.Fields("Option 1 Certificate Number").Value.ToString))
                                             End If
                                             If Not ISDBnull(.Fields("Option 1 Certificate Date")) Then
@@ -211,7 +209,7 @@ Partial Public Module modConvert
                                             objContract.GetDraftForms.GetCertificateOfCompletionOfMakingGoodDefectsAt(intIndex).AddSection(objSection)
 
                                             objCertRef = New CertRefType
-                                            If Not ISDBnull(.Fields("Option 2 Certificate Number")) Then
+                                            If Not ISDBnull(.Fields("Option 2 Certificate Number")) AndAlso IsNumeric(.Fields("Option 2 Certificate Number").Value.ToString) Then
                                                 objCertRef.AddCertNo(New Altova.Types.SchemaLong(.Fields("Option 2 Certificate Number").Value.ToString))
                                             End If
                                             If Not ISDBnull(.Fields("Option 2 Certificate Date")) Then
@@ -225,7 +223,7 @@ Partial Public Module modConvert
                                             objContract.GetDraftForms.GetCertificateOfCompletionOfMakingGoodDefectsAt(intIndex).AddIsPartOfWorks(New Altova.Types.SchemaBoolean(True))
 
                                             objCertRef = New CertRefType
-                                            If Not ISDBnull(.Fields("Option 3 Certificate Number")) Then
+                                            If Not ISDBnull(.Fields("Option 3 Certificate Number")) AndAlso IsNumeric(.Fields("Option 3 Certificate Number").Value.ToString) Then
                                                 objCertRef.AddCertNo(New Altova.Types.SchemaLong(.Fields("Option 3 Certificate Number").Value.ToString))
                                             End If
                                             If Not ISDBnull(.Fields("Option 3 Certificate Date")) Then
