@@ -101,14 +101,14 @@ Partial Public Module modConvert
                     ' added before the failure, then continues with the next row.
                     Try
                         ' Rows are matched to certificates by comparing the sequence number and
-                        ' "Certificate Number" as strings, so "7" and "07" do not match. Every
-                        ' certificate sharing a number is updated from the same row.
+                        ' "Certificate Number" as strings, so "7" and "07" do not match. A row
+                        ' updates only the certificates of its own Status sharing its number.
                         With rsTemp
                             'loop round the issued forms
                             'get number of issued forms we have so far
                             For intCount = 0 To objContract.GetIssuedForms.GetFinalCertificateCount - 1
                                 'check it matches the seq number in the recordset
-                                If objContract.GetIssuedForms.GetFinalCertificateAt(intCount).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString Then
+                                If .Fields("Status").Value.ToString() = STR_ISSUED AndAlso objContract.GetIssuedForms.GetFinalCertificateAt(intCount).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString Then
                                     ' Date Cancelled is stored as the final date of payment,
                                     ' copied as text with no date parsing.
                                     If ISDBNull(.Fields("Date Cancelled")) = False Then
@@ -183,7 +183,7 @@ Partial Public Module modConvert
                                         ' The VAT amount below reads the rate already added to
                                         ' objVAT from Supply VAT, so the rate must be added before
                                         ' this product is taken.
-                                        If IsNumeric(.Fields("Contract Sum Adjusted").Value.ToString) Then
+                                        If IsNumeric(.Fields("Contract Sum Adjusted").Value.ToString) AndAlso ISDBNull(.Fields("Supply VAT")) = False Then
                                             'create new mv object
                                             objMonetaryValue = New MonetaryValueType
                                             ' VAT amount = adjusted contract sum × held VAT rate.
@@ -226,17 +226,6 @@ Partial Public Module modConvert
                                     End If
                                     'add in the payment object
                                     objContract.GetIssuedForms.GetFinalCertificateAt(intCount).AddPayment(objPayment)
-                                    If ISDBNull(.Fields("Contract Sum Adjusted")) = False Then
-                                        'is this a numeric
-                                        If IsNumeric(.Fields("Contract Sum Adjusted").Value.ToString) Then
-                                            'create new mv object
-                                            objMonetaryValue = New MonetaryValueType
-                                            'add in amount
-                                            objMonetaryValue.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Contract Sum Adjusted").Value.ToString))
-                                            'add in to payment cert
-                                            objContract.GetIssuedForms.GetFinalCertificateAt(intCount).AddContractSum(objMonetaryValue)
-                                        End If
-                                    End If
 
                                 End If
                             Next
@@ -245,7 +234,7 @@ Partial Public Module modConvert
                             'get number of draft forms we have so far
                             For intCount = 0 To objContract.GetDraftForms.GetFinalCertificateCount - 1
                                 'check it matches the seq number in the recordset
-                                If objContract.GetDraftForms.GetFinalCertificateAt(intCount).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString Then
+                                If .Fields("Status").Value.ToString() = STR_DRAFT AndAlso objContract.GetDraftForms.GetFinalCertificateAt(intCount).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString Then
                                     ' This is the draft copy of the issued mapping above. Any
                                     ' change to a field's handling has to be made in both loops.
                                     If ISDBNull(.Fields("Date Cancelled")) = False Then
@@ -314,7 +303,7 @@ Partial Public Module modConvert
                                     End If
                                     'is the contract sum field filled in for vat amount
                                     If ISDBNull(.Fields("Contract Sum Adjusted")) = False Then
-                                        If IsNumeric(.Fields("Contract Sum Adjusted").Value.ToString) Then
+                                        If IsNumeric(.Fields("Contract Sum Adjusted").Value.ToString) AndAlso ISDBNull(.Fields("Supply VAT")) = False Then
                                             'create new mv object
                                             objMonetaryValue = New MonetaryValueType
                                             ' As in the issued loop, the Supply VAT rate must be
@@ -352,17 +341,6 @@ Partial Public Module modConvert
                                     End If
                                     'add in the payment object
                                     objContract.GetDraftForms.GetFinalCertificateAt(intCount).AddPayment(objPayment)
-                                    If ISDBNull(.Fields("Contract Sum Adjusted")) = False Then
-                                        'is this a numeric
-                                        If IsNumeric(.Fields("Contract Sum Adjusted").Value.ToString) Then
-                                            'create new mv object
-                                            objMonetaryValue = New MonetaryValueType
-                                            'add in amount
-                                            objMonetaryValue.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Contract Sum Adjusted").Value.ToString))
-                                            'add in to payment cert
-                                            objContract.GetDraftForms.GetFinalCertificateAt(intCount).AddContractSum(objMonetaryValue)
-                                        End If
-                                    End If
                                 End If
                             Next
                         End With
@@ -427,6 +405,7 @@ Partial Public Module modConvert
 
                             'new sub contract
                             objNSC = New NSCType
+                            objContact = Nothing
 
                             'is the sub contractors name there
                             If ISDBNull(.Fields("Sub Contractor Name")) = False Then
@@ -439,8 +418,6 @@ Partial Public Module modConvert
 
                                 'check we have something
                                 If Not objContact Is Nothing Then
-                                    'add in the contact to the sub contract
-                                    objNSC.AddNominatedSubContractor(objContact)
                                     'create the contractors contact type (add in company to sub contract)
                                     objConvertedContract.GetProject.GetContract.GetJobTeam.AddTeamMember(objContact)
                                 End If
@@ -566,6 +543,8 @@ Partial Public Module modConvert
             If rsTemp.State = ADODB.ObjectStateEnum.adStateOpen Then rsTemp.Close()
             rsTemp = Nothing
         Catch excError As Exception
+            If rsCompany IsNot Nothing AndAlso rsCompany.State = ADODB.ObjectStateEnum.adStateOpen Then rsCompany.Close()
+            If rsTemp IsNot Nothing AndAlso rsTemp.State = ADODB.ObjectStateEnum.adStateOpen Then rsTemp.Close()
 
         End Try
 
