@@ -23,8 +23,8 @@ Partial Public Module modConvert
             If objContract.HasDraftForms Then
                 For iInc = 0 To objContract.GetDraftForms.GetStatementOfReimbursementCount - 1
                     ' Certificate numbers are compared as numbers, so "3" and "3.0" both match
-                    ' 3. A value CDbl cannot convert throws, and the Catch then ends the
-                    ' method, so the later steps and the other set are not processed.
+                    ' 3. A value CDbl cannot convert throws, and the Catch passes it on to the
+                    ' caller, so the later steps and the other set are not processed.
                     If CDbl(objContract.GetDraftForms.GetStatementOfReimbursementAt(iInc).GetInterimCertNo.ToString) = intICCertNo Then
                         If strLatestStatus = STR_DRAFT Then
                             Exit For
@@ -71,7 +71,7 @@ Partial Public Module modConvert
                 Next
             End If
         Catch ex As Exception
-
+            Throw
         End Try
 
 
@@ -113,7 +113,7 @@ Partial Public Module modConvert
                 Next
             End If
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub
@@ -152,7 +152,7 @@ Partial Public Module modConvert
                 Next
             End If
         Catch ex As Exception
-
+            Throw
         End Try
 
 
@@ -209,7 +209,7 @@ Partial Public Module modConvert
                 Next
             End If
         Catch ex As Exception
-
+            Throw
         End Try
 
 
