@@ -98,8 +98,8 @@ Partial Public Module modConvert
                     End Try
 
                     Try
-                        If objForm.hascontractconditions = True Then
-                            If objForm.getcontractconditions.hascontractor = True Then
+                        If objContract.HasContractConditions Then
+                            If objContract.GetContractConditions.HasContractor Then
                                 objForm.AddContractor(objContract.GetContractConditions.GetContractor)
                             End If
                         End If
@@ -107,8 +107,8 @@ Partial Public Module modConvert
                     End Try
 
                     Try
-                        If objForm.hascontractconditions = True Then
-                            If objForm.getcontractconditions.hasEmployer = True Then
+                        If objContract.HasContractConditions Then
+                            If objContract.GetContractConditions.HasEmployer Then
                                 objForm.AddEmployer(objContract.GetContractConditions.GetEmployer)
                             End If
                         End If
@@ -116,8 +116,8 @@ Partial Public Module modConvert
                     End Try
 
                     Try
-                        If objForm.hascontractconditions = True Then
-                            If objForm.getcontractconditions.hasDated = True Then
+                        If objContract.HasContractConditions Then
+                            If objContract.GetContractConditions.HasDated Then
                                 objForm.AddContractDated(objContract.GetContractConditions.GetDated)
                             End If
                         End If
