@@ -151,7 +151,7 @@ Partial Public Module modConvert
           End If
           objComplexAddress.AddPostCode(New CaltaDor.PostCodeType(strTemp))
         End If
-        If ISDBNull(.Fields("STD Code")) = False Then
+        If ISDBNull(.Fields("Telephone Number")) = False Then
           strTelNumber = .Fields("Telephone Number").Value.ToString
           ' Telephone and fax numbers are cut to their first 15 characters.
           If strTelNumber.Length > 15 Then
@@ -198,9 +198,9 @@ Partial Public Module modConvert
       If ISDBNull(.Fields("Contact")) = False Then
         objContact.AddContactName(New SchemaString(.Fields("Contact").Value.ToString))
       Else
-        ' a bit nasty! to set contact title to string after, but making
-        ' aware of this here is too much of a distraction
-        objContact.AddContactTitle(New SchemaString(""))
+        ' a null contact name is added as "", so the name
+        ' is always present like the items below
+        objContact.AddContactName(New SchemaString(""))
       End If
       ' Position, salutation and title are always added, as "" when null, so readers can expect
       ' them to be present.
@@ -468,8 +468,8 @@ Partial Public Module modConvert
   End Function
 
   Friend Sub GetAllCompanies(ByVal objDBConn As CAFgenData.clsDatabaseConnection, ByVal objCaltaDor As CaltaDor.CaltaDorType)
+    Dim rsCompany As ADODB.Recordset = Nothing
     Try
-      Dim rsCompany As ADODB.Recordset
       Dim objCompany As CaltaDor.ContactType
       ' This is an inner join, so companies without a row in Contacts By Type are never read. A
       ' company with several types appears once per type.
@@ -492,7 +492,9 @@ Partial Public Module modConvert
       End If
       rsCompany = Nothing
     Catch Exc As Exception
-
+      If rsCompany Is Nothing = False AndAlso rsCompany.State = 1 Then
+        rsCompany.Close()
+      End If
     End Try
 
   End Sub
