@@ -193,6 +193,8 @@ Partial Public Module modConvert
                 End With
             Loop
 
+            If objRS.State = ADODB.ObjectStateEnum.adStateOpen Then objRS.Close()
+            objRS = Nothing
             objForm = Nothing
 
         Catch ex As Exception
