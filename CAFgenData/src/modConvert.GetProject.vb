@@ -100,7 +100,7 @@ Partial Public Module modConvert
 
                     objContract = New CaltaDor.ContractType
                     objContract.AddGUID(New SchemaString(GetGuid()))
-                    objContract.AddLastEdited(New SchemaDateTime(Now.ToLongTimeString))
+                    objContract.AddLastEdited(New SchemaDateTime(Now.ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture)))
                     objContract.AddIsJobInProgress(New SchemaBoolean(False))
 
                     isDemoJob = False
@@ -204,8 +204,8 @@ Partial Public Module modConvert
                         Try
 
                             If Not ISDBNull(.Fields("Allocated Staff")) Then
-                                rsWorksName.MoveFirst()
                                 For naForm = 0 To objIssuer.GetContactCount - 1
+                                    rsWorksName.MoveFirst()
                                     While Not rsWorksName.EOF
                                         ' The match uses exact, case-sensitive text equality of
                                         ' the contact name and Allocated Staff. Each match adds a
@@ -215,6 +215,7 @@ Partial Public Module modConvert
                                             objAllocatedStaff = New ContactType
                                             objAllocatedStaff.AddContact(objIssuer.GetContactAt(naForm))
                                             objContract.AddAllocatedStaff(objAllocatedStaff)
+                                            Exit While
 
 
                                         End If
@@ -266,7 +267,7 @@ Partial Public Module modConvert
                             End If
 
                             If Not ISDBNull(rsSectionValues.Fields("Section Value")) Then
-                                If IsNumeric(rsSectionValues.Fields("Section Value")) Then
+                                If IsNumeric(rsSectionValues.Fields("Section Value").Value.ToString) Then
                                     objValue = New CaltaDor.MonetaryValueType
                                     objValue.AddAmount(New SchemaDecimal(rsSectionValues.Fields("Section Value").Value.ToString))
                                     objSection.AddSectionValue(objValue)
@@ -296,13 +297,13 @@ Partial Public Module modConvert
                             ' field is usable.
                             objDefaultDamages = New DamagesType
                             If Not ISDBNull(rsSectionValues.Fields("Rate of damages")) Then
-                                If IsNumeric(rsSectionValues.Fields("Rate of damages")) Then
+                                If IsNumeric(rsSectionValues.Fields("Rate of damages").Value.ToString) Then
                                     objDefaultDamages.AddAmount(New AmountType(rsSectionValues.Fields("Rate of damages").Value.ToString))
                                 End If
                             End If
 
                             If Not ISDBNull(rsSectionValues.Fields("Rate per")) Then
-                                If IsNumeric(rsSectionValues.Fields("Rate per")) Then
+                                If IsNumeric(rsSectionValues.Fields("Rate per").Value.ToString) Then
                                     objDefaultDamages.AddTimePeriod(New TimePeriodType(rsSectionValues.Fields("Rate per").Value.ToString))
                                 End If
                             End If
@@ -312,16 +313,14 @@ Partial Public Module modConvert
 
                             objDefaultDefects = New DamagesType
 
-                            ' Each section's defects start at 0.00 Months before the Defects
-                            ' Period field is read.
-                            objDefaultDefects.AddAmount(New AmountType("0.00"))
-
+                            ' Each section's defects are in Months, with 0.00 unless the Defects
+                            ' Period field is numeric.
                             objDefaultDefects.AddTimePeriod(New TimePeriodType("Months"))
 
-                            If Not ISDBNull(rsSectionValues.Fields("Defects Period")) Then
-                                If IsNumeric(rsSectionValues.Fields("Defects Period")) Then
-                                    objDefaultDefects.AddAmount(New AmountType(rsSectionValues.Fields("Defects Period").Value.ToString))
-                                End If
+                            If Not ISDBNull(rsSectionValues.Fields("Defects Period")) AndAlso IsNumeric(rsSectionValues.Fields("Defects Period").Value.ToString) Then
+                                objDefaultDefects.AddAmount(New AmountType(rsSectionValues.Fields("Defects Period").Value.ToString))
+                            Else
+                                objDefaultDefects.AddAmount(New AmountType("0.00"))
                             End If
 
                             objSection.AddDefects(objDefaultDefects)
@@ -591,7 +590,7 @@ Partial Public Module modConvert
                             objSelected.AddPractionalCompletionDate(New SchemaString(""))
                         End If
 
-                        If Not ISDBNull(.Fields("Rev Practical Completion")) Then
+                        If Not ISDBNull(.Fields("Ext Practical Completion")) Then
                             objSelected.AddExtendedCompletionDate(New SchemaString(.Fields("Ext Practical Completion").Value.ToString))
                         Else
                             objSelected.AddExtendedCompletionDate(New SchemaString(""))
