@@ -31,7 +31,7 @@ Partial Public Module modConvert
         ByVal objDBConn As clsDatabaseConnection,
         ByVal objCaltaDor As CaltaDorType)
 
-        'If there is an error then do nothing
+        'If there is an error then pass it on to the caller
         Try
 
             'the issuer found so far
@@ -137,6 +137,9 @@ Partial Public Module modConvert
                     ' This variable is reused for both the issuer and contractor wrappers.
                     Dim objNewContact As ContactType
 
+                    'clear the issuer found for any earlier record
+                    objContact = Nothing
+
                     ' The issuer is matched against the issuer of the DOM's current project, not
                     ' against a field of this record, so every converted contract gets the same
                     ' issuer. Every company with that name adds another issuer entry.
@@ -163,9 +166,8 @@ Partial Public Module modConvert
                         'do nothing
                     End Try
 
-                    ' objContact lives outside the record loop. If no issuer matches here, it
-                    ' still holds a company found for an earlier record, including an employer or
-                    ' contractor set further down.
+                    ' objContact lives outside the record loop but is cleared above, so it is set
+                    ' here only when an issuer matches for this record.
                     If Not objContact Is Nothing Then
 
                         'add all staff and special requirements
@@ -189,14 +191,14 @@ Partial Public Module modConvert
                                             'add it to the project
                                             objStaffContact.AddContact(objContact.GetContactAt(q))
 
-                                            'add the staff contact to the contract
-                                            objContract.AddAllocatedStaff(objStaffContact)
-
                                         End If
                                     Catch objException As Exception
                                         'keep going and look for the others
                                     End Try
                                 Next
+
+                                'add the staff contact to the contract
+                                If objStaffContact.GetContactCount > 0 Then objContract.AddAllocatedStaff(objStaffContact)
 
                             End If
                         Catch objException As Exception
@@ -448,7 +450,7 @@ Partial Public Module modConvert
                                         objOverviewContact = New ContactType(objContact)
 
                                         'add the contact to the instruction
-                                        objContractConditions.AddEmployer(objContact)
+                                        objContractConditions.AddEmployer(objOverviewContact)
 
                                         'tidy up and get out
                                         objOverviewContact = Nothing
@@ -787,7 +789,8 @@ Partial Public Module modConvert
             objRS = Nothing
 
         Catch objException As Exception
-            'do nothing
+            'pass the error on to the caller
+            Throw
         End Try
 
     End Sub
