@@ -64,10 +64,10 @@ Partial Public Module modConvert
     ''' </summary>
     Friend Sub GetAllAIsForContract(ByVal objDBConn As clsDatabaseConnection, _
                                             ByVal objCurrentContractDOM As CaltaDor.CaltaDorType)
+        Dim rsListOfArchitectInstructions As Recordset = Nothing
+        Dim rsListOfArchitectInstructionsItem As Recordset = Nothing
         Try
             Dim rsTempConnection As Recordset
-            Dim rsListOfArchitectInstructions As Recordset
-            Dim rsListOfArchitectInstructionsItem As Recordset
             Dim rsInstructionDesc As Recordset = Nothing
             Dim objCurrentArchitectsInstruction As CaltaDor.ArchitectsInstructionType
             'get actual String for Architects Instruction
@@ -319,6 +319,13 @@ Partial Public Module modConvert
             rsListOfArchitectInstructions = Nothing
 
         Catch objException As Exception
+        Finally
+            If rsListOfArchitectInstructionsItem IsNot Nothing AndAlso rsListOfArchitectInstructionsItem.State = ADODB.ObjectStateEnum.adStateOpen Then
+                rsListOfArchitectInstructionsItem.Close()
+            End If
+            If rsListOfArchitectInstructions IsNot Nothing AndAlso rsListOfArchitectInstructions.State = ADODB.ObjectStateEnum.adStateOpen Then
+                rsListOfArchitectInstructions.Close()
+            End If
         End Try
     End Sub
 End Module
