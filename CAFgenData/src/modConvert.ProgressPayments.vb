@@ -20,8 +20,8 @@ Partial Public Module modConvert
     ''' Loads every progress-payment record for the contract's reference into the contract model.
     ''' The first pass creates issued and draft interim certificates by status. The second pass
     ''' fills valuation, payment, VAT, percent payable and retention on the certificates whose
-    ''' sequence number matches. All errors are swallowed, so the caller gets no sign of a failed
-    ''' load.
+    ''' sequence number and status match. All errors are swallowed, so the caller gets no sign of a
+    ''' failed load.
     ''' </summary>
     Friend Sub GetAllProgressPaymentsForContract(ByVal objDBConn As clsDatabaseConnection, ByVal objCurrentContractDOM As CaltaDor.CaltaDorType)
 
@@ -46,11 +46,10 @@ Partial Public Module modConvert
             objPPCollDraft = objContractDom.GetDraftForms()
 
 
-            ' Job Transactions is joined with no condition, so every payment row repeats once per
-            ' transaction row. DISTINCT folds the repeats back to one row each, so each
-            ' certificate is built once. Embedded double quotes in the reference are doubled so it
-            ' stays a single quoted literal.
-            objTemp = objDBConn.Execute("SELECT DISTINCT  IPP.* FROM [Job Transactions] JT, [Interim/Progress Payment] IPP WHERE IPP.[Job Reference] " & " = " & """" & objContractDom.GetReference.ToString().Replace("""", """""") & """", False)
+            ' DISTINCT folds identical payment rows back to one row each, so each certificate is
+            ' built once. Embedded double quotes in the reference are doubled so it stays a single
+            ' quoted literal.
+            objTemp = objDBConn.Execute("SELECT DISTINCT  IPP.* FROM [Interim/Progress Payment] IPP WHERE IPP.[Job Reference] " & " = " & """" & objContractDom.GetReference.ToString().Replace("""", """""") & """", False)
             Do While objTemp.EOF = False
 
 
@@ -119,7 +118,7 @@ Partial Public Module modConvert
 
                                 'update Issued Certificates
                                 For iCount = 0 To objContractDom.GetIssuedForms().GetInterimCertificateCount() - 1
-                                    If objContractDom.GetIssuedForms().GetInterimCertificateAt(iCount).GetSeqNumber.ToString() = .Fields("Certificate Number").Value.ToString() Then
+                                    If .Fields("Status").Value.ToString() = STR_ISSUED AndAlso objContractDom.GetIssuedForms().GetInterimCertificateAt(iCount).GetSeqNumber.ToString() = .Fields("Certificate Number").Value.ToString() Then
                                         If ISDBNull(.Fields("Valuation Date")) = False Then
                                             ' Valuation Date feeds both the final date of payment
                                             ' and the valuation date, stored as text without
@@ -329,11 +328,10 @@ Partial Public Module modConvert
                                     End If
                                 Next
 
-                                ' Same fill as the issued loop, against the draft collection. A
-                                ' record can match in both collections, and then both get the same
-                                ' figures.
+                                ' Same fill as the issued loop, against the draft collection. Only
+                                ' draft records fill draft certificates.
                                 For iCount = 0 To objContractDom.GetDraftForms().GetInterimCertificateCount() - 1
-                                    If objContractDom.GetDraftForms().GetInterimCertificateAt(iCount).GetSeqNumber.ToString() = .Fields("Certificate Number").Value.ToString() Then
+                                    If .Fields("Status").Value.ToString() = STR_DRAFT AndAlso objContractDom.GetDraftForms().GetInterimCertificateAt(iCount).GetSeqNumber.ToString() = .Fields("Certificate Number").Value.ToString() Then
                                         If ISDBNull(.Fields("Valuation Date")) = False Then
                                             objContractDom.GetDraftForms().GetInterimCertificateAt(iCount).AddFinalDateOfPayment(New Altova.Types.SchemaString(.Fields("Valuation Date").Value.ToString()))
                                         End If
