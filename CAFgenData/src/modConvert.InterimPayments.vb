@@ -31,9 +31,8 @@ Partial Public Module modConvert
             Dim draft As CaltaDor.FormLibType = ContractType.GetDraftForms
 
             ' Double quotes in the job reference are doubled so the string literal stays closed.
-            ' [Job Transactions] is listed with no join condition, so without DISTINCT each IPP
-            ' row would come back once per row of that table.
-            rs = objDBConn.Execute("SELECT DISTINCT IPP.* FROM [Job Transactions] AS JT, [Interim/Progress Payment] AS IPP " & _
+            ' Only the payment table is read, so each IPP row comes back once.
+            rs = objDBConn.Execute("SELECT DISTINCT IPP.* FROM [Interim/Progress Payment] AS IPP " & _
                                             "WHERE IPP.[Job reference]=""" & Replace(ContractType.GetReference.ToString, """", """""") & """", False)
 
             Do Until rs.EOF = True
@@ -91,9 +90,10 @@ Partial Public Module modConvert
                                 Dim ReleasedRetentionType As CaltaDor.ReleasedRetentionType
                                 Dim strNetAmountWord As String
 
-                                ' Each record is checked against every certificate in both the
-                                ' issued and the draft library, whatever its own Status. Any
-                                ' certificate whose number matches gets this record's data.
+                                ' Each record is checked against every certificate in the library
+                                ' that matches its own Status. Any certificate there whose number
+                                ' matches gets this record's data.
+                                If Not modDatabase.ISDBNull(.Fields("Status")) AndAlso .Fields("Status").Value.ToString = STR_ISSUED Then
                                 For i = 0 To ContractType.GetIssuedForms.GetInterimCertificateCount() - 1
                                     ' The match compares text, not numbers, so a sequence number
                                     ' "1" does not match a Certificate Number of "01".
@@ -287,8 +287,10 @@ Partial Public Module modConvert
                                         End If
                                     End If
                                 Next
+                                End If
 
                                 'DRAFTS
+                                If Not modDatabase.ISDBNull(.Fields("Status")) AndAlso .Fields("Status").Value.ToString = STR_DRAFT Then
                                 For i = 0 To ContractType.GetDraftForms.GetInterimCertificateCount() - 1
                                     ' Drafts use the same text match on certificate number as
                                     ' issued certificates.
@@ -455,6 +457,7 @@ Partial Public Module modConvert
 
                                     End If
                                 Next
+                                End If
                             Catch ex As Exception
                             End Try
 
