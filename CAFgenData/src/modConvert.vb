@@ -158,8 +158,8 @@ Partial Public Module modConvert
     End Function
 
     ''' <summary>
-    ''' Builds a DOM holding only the companies whose name matches the listing. Every matching row
-    ''' is added, so duplicate names give several companies. Any failure gives Nothing.
+    ''' Builds a DOM holding the company whose name matches the listing. Rows sharing that name
+    ''' give one company. Any failure gives Nothing.
     ''' </summary>
     <CLSCompliant(False)> _
     Public Function ImportOldContactToDom(ByVal objOldDBConn As clsDatabaseConnection, ByVal objCompanyListing As OldDBCompanyListing) As CaltaDorType
@@ -178,15 +178,16 @@ Partial Public Module modConvert
 
             ' Double quotes in the name are doubled, so a name such as A "B" Ltd stays inside the
             ' quoted literal.
+            ' BuildCompany reads every row of the recordset itself and leaves it at its end, so
+            ' it is called once.
             With rsResults
-                Do While Not .EOF
+                If Not .EOF Then
 
                     objCompany = BuildCompany(objOldDBConn, rsResults, True, "")
 
                     objDOM.AddCompany(objCompany)
 
-                    .MoveNext()
-                Loop
+                End If
 
                 If .State = ObjectStateEnum.adStateOpen Then .Close()
             End With
@@ -525,18 +526,17 @@ Partial Public Module modConvert
 
                     Try
                         ' The contractor, employer and dated values are copied from the contract
-                        ' only when the form already carries contract conditions holding that
-                        ' entry.
-                        If objForm.hascontractconditions = True Then
-                            If objForm.getcontractconditions.hascontractor = True Then
+                        ' when its contract conditions hold that entry.
+                        If objContract.HasContractConditions Then
+                            If objContract.GetContractConditions.HasContractor Then
                                 objForm.AddContractor(objContract.GetContractConditions.GetContractor)
                             End If
                         End If
                     Catch ex As Exception
                     End Try
                     Try
-                        If objForm.hascontractconditions = True Then
-                            If objForm.getcontractconditions.hasEmployer = True Then
+                        If objContract.HasContractConditions Then
+                            If objContract.GetContractConditions.HasEmployer Then
                                 objForm.AddEmployer(objContract.GetContractConditions.GetEmployer)
                             End If
                         End If
@@ -544,8 +544,8 @@ Partial Public Module modConvert
                     End Try
 
                     Try
-                        If objForm.hascontractconditions = True Then
-                            If objForm.getcontractconditions.hasDated = True Then
+                        If objContract.HasContractConditions Then
+                            If objContract.GetContractConditions.HasDated Then
                                 objForm.AddContractDated(objContract.GetContractConditions.GetDated)
                             End If
                         End If
@@ -565,7 +565,7 @@ Partial Public Module modConvert
                         If Not ISDBNull(rsResults.Fields("Date Created")) Then
                             objForm.AddDateCreated(New Altova.Types.SchemaString(rsResults.Fields("Date Created").Value.ToString))
                         Else
-                            objForm.AddContractReference(New Altova.Types.SchemaString(""))
+                            objForm.AddDateCreated(New Altova.Types.SchemaString(""))
                         End If
                     Catch ex As Exception
                     End Try
