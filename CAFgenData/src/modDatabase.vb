@@ -136,7 +136,7 @@ Public Module modDatabase
     ''' <summary>
     ''' Compacts strSource into a side file named strDest &amp; "CAR". When source and
     ''' destination are the same path, the compacted copy then replaces the live file. Failures
-    ''' are reported to the user or swallowed, never thrown to the caller.
+    ''' are reported to the user, never thrown to the caller.
     ''' </summary>
     Public Sub CompactAndRepairDatabase(ByVal strSource As String, ByVal strDest As String)
         Try
@@ -148,8 +148,6 @@ Public Module modDatabase
                 ' the one in GetStandardConnectionString.
                 Engine.CompactDatabase("Data Source=" & strSource & "; Jet OLEDB:Database Password=<DB_PASSWORD>;", _
                                         "Data Source=" & strDest & "CAR; Jet OLEDB:Database Password=<DB_PASSWORD>;")
-
-                MessageBox.Show("Compact and repair complete.", ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
             Catch e As Exception
                 MessageBox.Show("Compact and repair failed on the data store at '" & strSource & "'." & vbCrLf & e.Message, ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -170,7 +168,10 @@ Public Module modDatabase
                 System.IO.File.Delete(strSource & "CAR")
             End If
 
+            MessageBox.Show("Compact and repair complete.", ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+
         Catch ex As Exception
+            MessageBox.Show("Compact and repair could not replace the data store at '" & strSource & "'." & vbCrLf & ex.Message, ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
 
     End Sub
@@ -340,7 +341,7 @@ Public Module modDatabase
 
                 'Do the main COMPANY...
                 Dim intIterator As Integer
-                ' ORG, ROLE, NOTE, ADR, NAME, TITLE and EMAIL are each cleared before being
+                ' ORG, ROLE, NOTE, ADR, TEL, NAME, TITLE and EMAIL are each cleared before being
                 ' rebuilt from the CAFgen fields, so mapping twice does not duplicate them.
                 For intIterator = 0 To .GetORGCount - 1
                     .RemoveORG()
@@ -374,6 +375,9 @@ Public Module modDatabase
 
                 For intIterator = 0 To .GetADRCount - 1
                     .RemoveADR()
+                Next
+                For intIterator = 0 To .GetTELCount - 1
+                    .RemoveTEL()
                 Next
                 If .HasPostalAddress Then
 
@@ -445,13 +449,13 @@ Public Module modDatabase
     ''' </summary>
     <CLSCompliant(False)> _
     Function SetInstructionItemInDB(ByVal objDBConn As clsDatabaseConnection, ByVal objInstructionItemType As CaltaDor.InstructionItemType) As Boolean
+        Dim objRS As ADODB.Recordset = Nothing
         Try
             Dim objCAFgen As New CaltaDor.CaltaDorType
             ' The item goes through its string form into a new document, so the stored XML is
             ' a document of its own.
             objCAFgen.AddGlobalInstructionItemType(New CaltaDor.InstructionItemType(objInstructionItemType.ToString))
 
-            Dim objRS As ADODB.Recordset
             Dim strID, strXML, strSql As String
 
             ' The ID is the item's own string form, so two items with the same text share one
@@ -477,6 +481,11 @@ Public Module modDatabase
             Return True
 
         Catch e As Exception
+            If objRS IsNot Nothing AndAlso objRS.State = ADODB.ObjectStateEnum.adStateOpen Then
+                If objRS.EditMode <> ADODB.EditModeEnum.adEditNone Then objRS.CancelUpdate()
+                objRS.Close()
+            End If
+            objRS = Nothing
             Return False
         End Try
     End Function
@@ -487,7 +496,7 @@ Public Module modDatabase
     ''' <remarks>For directly accessed fields only. Arrays need more processing.</remarks>
     Friend Function ISDBNull(ByVal objRSField As ADODB.Field) As Boolean
 
-        If TypeOf CObj(objRSField) Is DBNull Then
+        If TypeOf objRSField.Value Is DBNull Then
             Return True
         Else
             Return False

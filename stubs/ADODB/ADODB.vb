@@ -11,6 +11,12 @@ Namespace Global.ADODB
         adStateOpen = 1
     End Enum
 
+    Public Enum EditModeEnum
+        adEditNone = 0
+        adEditInProgress = 1
+        adEditAdd = 2
+    End Enum
+
     ''' <summary>An open link to a data store; Execute runs one statement.</summary>
     Public Class Connection
         Private m_Connection As OleDbConnection
@@ -204,6 +210,24 @@ Namespace Global.ADODB
             End If
             cmd.ExecuteNonQuery()
             row.AcceptChanges()
+        End Sub
+
+        ''' <summary>Whether the current row holds changes that Update has not written.</summary>
+        Public ReadOnly Property EditMode As EditModeEnum
+            Get
+                If EOF Then Return EditModeEnum.adEditNone
+                Select Case CurrentRow().RowState
+                    Case DataRowState.Added : Return EditModeEnum.adEditAdd
+                    Case DataRowState.Modified : Return EditModeEnum.adEditInProgress
+                    Case Else : Return EditModeEnum.adEditNone
+                End Select
+            End Get
+        End Property
+
+        ''' <summary>Drops the current row's unwritten changes; a row added by AddNew goes.</summary>
+        Public Sub CancelUpdate()
+            Table.RejectChanges()
+            If m_Position > Table.Rows.Count Then m_Position = Table.Rows.Count
         End Sub
 
         Public Sub Close()
