@@ -358,7 +358,7 @@ Public Class ActiveReportDefectMW
 
         Me.txtContractor.Top = Me.txtFldEmployerAdd.Top + Me.txtFldEmployerAdd.Height
         Me.txtFldContractorName.Top = Me.txtContractor.Top
-        Me.txtAddressCon.Top = Me.txtContractor.Top + Me.txtContractor.Height
+        Me.txtAddressCon.Top = Me.txtFldContractorName.Top + Me.txtFldContractorName.Height
         Me.txtFldContractorAdd.Top = Me.txtAddressCon.Top
 
         ' The works block has to follow the contractor address, so these lines must run after the
