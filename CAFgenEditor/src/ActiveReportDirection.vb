@@ -104,6 +104,7 @@ Public Class ActiveReportDirection
     ''' </summary>
     Private m_intItemIndex As Integer
     Private m_intItemCount As Integer
+    Private m_sngItemDescriptionLeft As Single
 
 #Region "Property Variables"
     Private m_strIssuedByName As String
@@ -240,6 +241,7 @@ Public Class ActiveReportDirection
 
         txtFldItemNumber = CType(Me.Detail.Controls(0), DataDynamics.ActiveReports.TextBox)
         txtFldItemDescription = CType(Me.Detail.Controls(1), DataDynamics.ActiveReports.TextBox)
+        m_sngItemDescriptionLeft = txtFldItemDescription.Location.X
 
         TextBox2 = CType(Me.GroupFooterJCT80.Controls(0), DataDynamics.ActiveReports.TextBox)
         Line7 = CType(Me.GroupFooterJCT80.Controls(1), DataDynamics.ActiveReports.Line)
@@ -353,8 +355,10 @@ Public Class ActiveReportDirection
         'only if item is empty
         If txtFldItemNumber.Text = "" Then
             ' A blank item number moves the description's left edge to 1.188 while keeping its
-            ' vertical position. Nothing here moves it back for later rows.
+            ' vertical position. Rows with a number get the layout's left edge back.
             txtFldItemDescription.Location = New PointF(1.188F, txtFldItemDescription.Location.Y)
+        Else
+            txtFldItemDescription.Location = New PointF(m_sngItemDescriptionLeft, txtFldItemDescription.Location.Y)
         End If
     End Sub
 
@@ -374,7 +378,7 @@ Public Class ActiveReportDirection
                 .Item(i).ForeColor = Color.Black
                 nLeft = Line8.X1 + .Item(i).Margins.Left
                 nTop = PageHeader.Height + .Item(i).Margins.Top
-                nBottom = (.Item(i).Height - (PageFooter.Height + .Item(i).Margins.Top))
+                nBottom = (.Item(i).Height - (PageFooter.Height + .Item(i).Margins.Bottom))
                 .Item(i).DrawLine(nLeft, nTop, nLeft, nBottom)
             Next
         End With
@@ -502,8 +506,9 @@ Public Class ActiveReportDirection
     End Sub
 
     ''' <summary>
-    ''' A custom logo is stretched into the active picture, and that picture's visibility is
-    ''' left as it was. Without a custom logo, the crest shows unless it is flagged as hidden.
+    ''' A custom logo is stretched into the active picture. The footer crest's visibility is
+    ''' left as it was, and the group footer picture is shown. Without a custom logo, the crest
+    ''' shows unless it is flagged as hidden.
     ''' The picture in the other footer is always hidden.
     ''' </summary>
     Private Sub SetCustomLogo(ByVal blnIs80Contract As Boolean)
@@ -530,6 +535,7 @@ Public Class ActiveReportDirection
                 ' This branch fills the group footer picture, which only prints for JCT80.
                 Picture1.Image = objImage
                 Picture1.SizeMode = SizeModes.Stretch
+                Picture1.Visible = True
             Else
                 If m_clsData.GetIsBRIROVIOCrestHidden = False Then
                     Picture1.Visible = True
