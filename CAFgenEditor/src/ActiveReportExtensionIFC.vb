@@ -462,9 +462,8 @@ Public Class ActiveReportExtensionIFC
         txtFldEmployerAdd.Top = txtAddressEmp.Top
         txtContractor.Top = txtFldEmployerAdd.Top + txtFldEmployerAdd.Height
         txtFldContractorName.Top = txtContractor.Top
-        ' This block is placed below the contractor caption box, not below the contractor name
-        ' field.
-        txtAddressCon.Top = txtContractor.Top + txtContractor.Height
+        ' This block is placed below the contractor name field, like the blocks above it.
+        txtAddressCon.Top = txtFldContractorName.Top + txtFldContractorName.Height
         txtFldContractorAdd.Top = txtAddressCon.Top
         txtWorks.Top = txtFldContractorAdd.Top + txtFldContractorAdd.Height
         txtFldWorksName.Top = txtWorks.Top
@@ -501,6 +500,7 @@ Public Class ActiveReportExtensionIFC
                 'change image and do not hide BRIROVIO logo!
                 Picture1.Image = objImage
                 Picture1.SizeMode = SizeModes.Stretch
+                Picture1.Visible = True
             Else
                 'logo is default
                 If Not (m_clsData.GetIsBRIROVIOCrestHidden()) Then
