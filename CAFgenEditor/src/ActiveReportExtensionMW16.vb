@@ -360,7 +360,7 @@ Public Class ActiveReportExtensionMW16
         txtContractor.Top = txtFldEmployerAdd.Top + txtFldEmployerAdd.Height
         txtFldContractorName.Top = txtContractor.Top
 
-        txtAddressCon.Top = txtContractor.Top + txtContractor.Height
+        txtAddressCon.Top = txtFldContractorName.Top + txtFldContractorName.Height
         txtFldContractorAdd.Top = txtAddressCon.Top
 
         txtWorks.Top = txtFldContractorAdd.Top + txtFldContractorAdd.Height
