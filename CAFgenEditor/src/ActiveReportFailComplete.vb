@@ -396,9 +396,9 @@ Public Class ActiveReportFailComplete
         Me.txtFldEmployerAdd.Top = Me.txtAddressEmp.Top
         Me.txtContractor.Top = Me.txtFldEmployerAdd.Top + Me.txtFldEmployerAdd.Height
         Me.txtFldContractorName.Top = Me.txtContractor.Top
-        ' The contractor address goes below the contractor label's height, not the name field's.
-        ' Unlike the other rows, a taller name field does not push it down.
-        Me.txtAddressCon.Top = Me.txtContractor.Top + Me.txtContractor.Height
+        ' The contractor address goes below the contractor name field, so a taller name field
+        ' pushes it down, as in the other rows.
+        Me.txtAddressCon.Top = Me.txtFldContractorName.Top + Me.txtFldContractorName.Height
         Me.txtFldContractorAdd.Top = Me.txtAddressCon.Top
         Me.txtWorks.Top = Me.txtFldContractorAdd.Top + Me.txtFldContractorAdd.Height
         Me.txtFldWorksName.Top = Me.txtWorks.Top
@@ -435,6 +435,7 @@ Public Class ActiveReportFailComplete
             If m_clsData.GetIsCustomLogo(objPicture) = True Then
                 Me.Picture1.Image = objPicture
                 Me.Picture1.SizeMode = SizeModes.Stretch
+                Me.Picture1.Visible = True
             Else
                 If (m_clsData.GetIsRIBACrestHidden = False) Then
                     Me.Picture1.Visible = True
