@@ -135,7 +135,7 @@ Public Class ActiveReportFinal16
             dNetAmount = dContractSum - dCertAmnt
         Else
             ' negative
-            dNetAmount = dContractSum + dCertAmnt
+            dNetAmount = dContractSum - dCertAmnt
         End If
         ' The figure is always printed without a sign. The direction of payment is shown only by
         ' which recipient label is struck out below. For example, a sum of 100000 and 105000
@@ -190,7 +190,7 @@ Public Class ActiveReportFinal16
         txtFldEmployerAdd.Top = txtAddressEmp.Top
         txtContractor.Top = txtFldEmployerAdd.Top + txtFldEmployerAdd.Height
         txtFldContractorName.Top = txtContractor.Top
-        txtAddressCon.Top = txtContractor.Top + txtContractor.Height
+        txtAddressCon.Top = txtFldContractorName.Top + txtFldContractorName.Height
         txtFldContractorAdd.Top = txtAddressCon.Top
         txtWorks.Top = txtFldContractorAdd.Top + txtFldContractorAdd.Height
         txtFldWorksName.Top = txtWorks.Top
