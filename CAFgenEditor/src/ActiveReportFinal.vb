@@ -607,13 +607,15 @@ Public Class ActiveReportFinal
         txtFldVATPlusNet.Text = FormatValue(Math.Abs(decVatPlusNet))
 
         ' For 2011 forms the final-date field shows the due date, matching the "Due date:" label
-        ' set in the constructor. Older versions show the issue date and the final date for
-        ' payment.
+        ' set in the constructor. Older versions show the issue date and, except for JCT80, the
+        ' final date for payment.
         If m_clsData.FormVersion = "2011" Then
             txtFldFinalDate.Text = m_clsData.GetDueDate(clsCAFgenData.DateType.LongDate)
         Else
             txtFldIssueDate.Text = m_clsData.GetIssueDate(clsCAFgenData.DateType.LongDate)
-            txtFldFinalDate.Text = m_clsData.GetFinalDateOfPayment(clsCAFgenData.DateType.LongDate)
+            If m_enuFormType <> CAFgenConsts.modPublicValues.FormType.FinalCertJCT80 Then
+                txtFldFinalDate.Text = m_clsData.GetFinalDateOfPayment(clsCAFgenData.DateType.LongDate)
+            End If
         End If
 
     End Sub
@@ -676,8 +678,8 @@ Public Class ActiveReportFinal
 #Region "SetCustomLogo"
 
     ''' <summary>
-    ''' A custom logo takes priority over the crest setting. When one is returned, the picture's
-    ''' visibility is left at its current value and only the image and stretch mode change. The
+    ''' A custom logo takes priority over the crest setting. When one is returned, the page-footer
+    ''' picture's visibility is left at its current value, and picture80 is shown. The
     ''' crest-hidden flag is read only when there is no custom logo. The picture for the other
     ''' footer style is always hidden.
     ''' </summary>
@@ -704,6 +706,7 @@ Public Class ActiveReportFinal
             If m_clsData.GetIsCustomLogo(objImg, "") Then
                 picture80.Image = objImg
                 picture80.SizeMode = SizeModes.Stretch
+                picture80.Visible = True
             Else
                 If m_clsData.GetIsRIBACrestHidden() = False Then
                     picture80.Visible = True
