@@ -571,9 +571,8 @@ Public Class ActiveReportFinal11
         txtContractor.Top = txtFldEmployerAdd.Top + txtFldEmployerAdd.Height
         txtFldContractorName.Top = txtContractor.Top
 
-        ' The contractor address row is placed from the contractor label's height, not from the
-        ' contractor name value.
-        txtAddressCon.Top = txtContractor.Top + txtContractor.Height
+        ' The contractor address row is placed from the contractor name value's height.
+        txtAddressCon.Top = txtFldContractorName.Top + txtFldContractorName.Height
         txtFldContractorAdd.Top = txtAddressCon.Top
 
         txtWorks.Top = txtFldContractorAdd.Top + txtFldContractorAdd.Height
@@ -623,6 +622,7 @@ Public Class ActiveReportFinal11
             If Me.m_clsData.GetIsCustomLogo(imgLogo, String.Empty) Then
                 Me.picture80.Image = imgLogo
                 Me.picture80.SizeMode = DataDynamics.ActiveReports.SizeModes.Stretch
+                Me.picture80.Visible = True
             Else
                 If Not Me.m_clsData.GetIsRIBACrestHidden Then
                     Me.picture80.Visible = True
