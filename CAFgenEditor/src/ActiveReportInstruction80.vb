@@ -460,7 +460,7 @@ Public Class ActiveReportInstruction80
                 sngX1 = LineOuter.X1 + .Item(intCount).Margins.Left
                 sngX2 = LineInner.X1 + .Item(intCount).Margins.Left
                 sngY1 = PageHeader.Height + .Item(intCount).Margins.Top
-                sngY2 = .Item(intCount).Height - (PageFooter.Height + .Item(intCount).Margins.Top)
+                sngY2 = .Item(intCount).Height - (PageFooter.Height + .Item(intCount).Margins.Bottom)
 
                 'paint outer left corner border vertical Line
                 .Item(intCount).DrawLine(sngX1, sngY1, sngX1, sngY2)
