@@ -650,9 +650,8 @@ Public Class ActiveReportInterim
         txtContractor.Top = txtFldEmployerAdd.Top + txtFldEmployerAdd.Height
         txtFldContractorName.Top = txtContractor.Top
 
-        ' This row is measured from the contractor label, not from the contractor name field as
-        ' the other rows are.
-        txtAddressCon.Top = txtContractor.Top + txtContractor.Height
+        ' This row is measured from the contractor name field, as the other rows are.
+        txtAddressCon.Top = txtFldContractorName.Top + txtFldContractorName.Height
         txtFldContractorAdd.Top = txtAddressCon.Top
 
         txtWorks.Top = txtFldContractorAdd.Top + txtFldContractorAdd.Height
@@ -713,11 +712,12 @@ Public Class ActiveReportInterim
             picRIBA80.Visible = False
         Else
             ' Same rules as the branch above, but applied to picRIBA80. When the constructor calls
-            ' this a second time for JCT80, picRIBA80 was hidden by the first call, and this path
-            ' does not set it visible again.
+            ' this a second time for JCT80, picRIBA80 was hidden by the first call, so the custom
+            ' logo path sets it visible again.
             strLogoPath = ""
             If m_clsData.GetIsCustomLogo(m_imgCustomLogo, strLogoPath) Then
                 picRIBA80.Image = m_imgCustomLogo
+                picRIBA80.Visible = True
                 picRIBA80.SizeMode = DataDynamics.ActiveReports.SizeModes.Stretch
             Else
                 If Not m_clsData.GetIsRIBACrestHidden Then
