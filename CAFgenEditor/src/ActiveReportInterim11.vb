@@ -36,8 +36,8 @@ Public Class ActiveReportInterim11
 
             txtNote.Text = "This Interim Certificate is issued under the terms of the above-mentioned Contract."
 
-            txtValuationDate.Text = "Issue date:"
-            txtIssueDate.Text = "Valuation date:"
+            txtValuationDate.Text = "Valuation date:"
+            txtIssueDate.Text = "Issue date:"
             txtFinalDate.Text = "Contract Sum:"
             ' The Detail section with the amounts is hidden for the short form, so FetchData skips
             ' filling those fields for this form type.
@@ -481,7 +481,7 @@ Public Class ActiveReportInterim11
         txtFldEmployerAdd.Top = txtAddressEmp.Top
         txtContractor.Top = txtFldEmployerAdd.Top + txtFldEmployerAdd.Height
         txtFldContractorName.Top = txtContractor.Top
-        txtAddressCon.Top = txtContractor.Top + txtContractor.Height
+        txtAddressCon.Top = txtFldContractorName.Top + txtFldContractorName.Height
         txtFldContractorAdd.Top = txtAddressCon.Top
         txtWorks.Top = txtFldContractorAdd.Top + txtFldContractorAdd.Height
         txtFldWorksName.Top = txtWorks.Top
@@ -506,8 +506,9 @@ Public Class ActiveReportInterim11
     End Sub
     ''' <summary>
     ''' Exactly one of the two logo slots is used. True selects picBRIROVIO80, and the other slot is
-    ''' always hidden. A custom logo is stretched into the chosen slot and its visibility is left as
-    ''' the layout sets it. Without a custom logo, the crest shows unless it is set to be hidden.
+    ''' always hidden. A custom logo is stretched into the chosen slot; picBRIROVIO keeps the
+    ''' layout's visibility and picBRIROVIO80 is shown. Without a custom logo, the crest shows unless
+    ''' it is set to be hidden.
     ''' </summary>
     Private Sub SetCustomLogo(ByVal blnIs80Contract As Boolean)
 
@@ -533,6 +534,7 @@ Public Class ActiveReportInterim11
             If m_clsData.GetIsCustomLogo(oImage, strTemp) Then
                 Me.picBRIROVIO80.Image = oImage
                 Me.picBRIROVIO80.SizeMode = SizeModes.Stretch
+                Me.picBRIROVIO80.Visible = True
             Else
                 If Not m_clsData.GetIsBRIROVIOCrestHidden Then
                     picBRIROVIO80.Visible = True
