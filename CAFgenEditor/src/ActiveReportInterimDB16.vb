@@ -393,9 +393,9 @@ Public Class ActiveReportInterimDB16
         'Move 'Contractor' and address up
         Me.txtContractor.Top = Me.txtFldEmployerAdd.Top + Me.txtFldEmployerAdd.Height
         Me.txtFldContractorName.Top = Me.txtContractor.Top
-        ' The contractor address goes under the label's height, not the name box's, so a taller
-        ' contractor name box does not move it.
-        Me.txtAddressCon.Top = Me.txtContractor.Top + Me.txtContractor.Height
+        ' The contractor address goes under the name box, so a taller contractor name box pushes
+        ' the address down.
+        Me.txtAddressCon.Top = Me.txtFldContractorName.Top + Me.txtFldContractorName.Height
         Me.txtFldContractorAdd.Top = Me.txtAddressCon.Top
 
         'Move 'Works' and address up
