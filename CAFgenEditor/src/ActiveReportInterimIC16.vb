@@ -443,7 +443,7 @@ Public Class ActiveReportInterimIC16
         txtFldEmployerAdd.Top = txtAddressEmp.Top
         txtContractor.Top = txtFldEmployerAdd.Top + txtFldEmployerAdd.Height
         txtFldContractorName.Top = txtContractor.Top
-        txtAddressCon.Top = (txtContractor.Top + 1 * txtContractor.Height)
+        txtAddressCon.Top = (txtFldContractorName.Top + 1 * txtFldContractorName.Height)
         txtFldContractorAdd.Top = txtAddressCon.Top
         txtWorks.Top = txtFldContractorAdd.Top + txtFldContractorAdd.Height
         txtFldWorksName.Top = txtWorks.Top
@@ -502,6 +502,7 @@ Public Class ActiveReportInterimIC16
                     ' Entries not marked to be sent are ignored, even when they have a count.
                     If lstDist(r).IsSend Then
                         ' Under Option Compare Text these role names match regardless of case.
+                        chk = Nothing
                         Select Case lstDist(r).Role
                             Case STR_ROLENAME_ISSUER
                                 chk = chkFile
