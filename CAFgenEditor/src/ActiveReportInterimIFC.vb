@@ -734,7 +734,9 @@ Public Class ActiveReportInterimIFC
         ' Example: 97,500.00 less a reimbursement of 1,000.00 gives 96,500.00.
         CVsubTotal2 = CVsubtotal - CVreimbursement 'get value
         CVpreviousTotal = m_clsData.GetInterimPreviousCertifiedAmount(intCertificateNo, False, False)
-        txtFldIssueDate.Text = m_clsData.GetIssueDate(clsCAFgenData.DateType.LongDate)
+        If Not (m_enuFormType = CAFgenConsts.modPublicValues.FormType.InterimMW80 Or m_enuFormType = CAFgenConsts.modPublicValues.FormType.InterimIFC84) Then
+            txtFldIssueDate.Text = m_clsData.GetIssueDate(clsCAFgenData.DateType.LongDate)
+        End If
 
         'IFC 05 add payment notices in 0.15
         txtFldPaymentNotices.Text = m_clsData.GetPaymentNoticesAmount
@@ -905,7 +907,8 @@ Public Class ActiveReportInterimIFC
         If blnIs80Contract = False Then
             If m_clsData.GetIsCustomLogo(imgCustomLogo, "") Then
                 ' A custom logo is stretched to the picture's box. Visible is left as it was, so
-                ' the logo shows only if the layout has the picture visible.
+                ' the logo shows only if the layout has the picture visible. picRIBA80 is shown
+                ' below, as the first call hid it.
                 picRIBA.Image = imgCustomLogo
                 picRIBA.SizeMode = SizeModes.Stretch
             Else
@@ -922,6 +925,7 @@ Public Class ActiveReportInterimIFC
             If m_clsData.GetIsCustomLogo(imgCustomLogo, "") Then
                 picRIBA80.Image = imgCustomLogo
                 picRIBA80.SizeMode = SizeModes.Stretch
+                picRIBA80.Visible = True
             Else
                 If Not m_clsData.GetIsRIBACrestHidden Then
                     picRIBA80.Visible = True
