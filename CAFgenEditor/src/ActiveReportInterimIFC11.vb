@@ -36,8 +36,8 @@ Public Class ActiveReportInterimIFC11
         Select Case formType
             Case CAFgenConsts.modPublicValues.FormType.InterimIFC84, CAFgenConsts.modPublicValues.FormType.InterimMW80
                 txtFormHeading.Text = "Interim/ Progress Payment"
-                txtDateValuation.Text = "Issue date:"
-                txtDateIssue.Text = "Valuation Date:"
+                txtDateValuation.Text = "Valuation Date:"
+                txtDateIssue.Text = "Issue date:"
                 txtDateFinal.Text = "Contract Sum:"
                 ' IC11 forms hide the whole Detail section, which is why FetchData fills the
                 ' amount fields only for the other form types.
@@ -505,7 +505,7 @@ Public Class ActiveReportInterimIFC11
         txtContractor.Top = txtFldEmployerAdd.Top + txtFldEmployerAdd.Height
         txtFldContractorName.Top = txtContractor.Top
 
-        txtAddressCon.Top = txtContractor.Top + txtContractor.Height
+        txtAddressCon.Top = txtFldContractorName.Top + txtFldContractorName.Height
         txtFldContractorAdd.Top = txtAddressCon.Top
 
         txtWorks.Top = txtFldContractorAdd.Top + txtFldContractorAdd.Height
@@ -536,8 +536,8 @@ Public Class ActiveReportInterimIFC11
 
     ''' <summary>
     ''' The flag chooses which picture is used, and the other picture is always hidden. A custom
-    ''' logo replaces the image and is stretched to fit. Its Visible value is not set in that
-    ''' branch, so it keeps the value from the layout.
+    ''' logo replaces the image and is stretched to fit. In the standard branch its Visible value is
+    ''' not set, so it keeps the value from the layout; in the 80 branch it is shown.
     ''' </summary>
     Private Sub SetCustomLogo(ByVal blnIs80Contract As Boolean)
         Dim imgCustomLogo As System.Drawing.Image = Nothing
@@ -559,6 +559,7 @@ Public Class ActiveReportInterimIFC11
             If m_clsData.GetIsCustomLogo(imgCustomLogo) Then
                 picBRIROVIO80.Image = imgCustomLogo
                 picBRIROVIO80.SizeMode = SizeModes.Stretch
+                picBRIROVIO80.Visible = True
             Else
                 If Not m_clsData.GetIsBRIROVIOCrestHidden() Then
                     picBRIROVIO80.Visible = True
