@@ -181,7 +181,7 @@ Public Class ActiveReportInterimMW16
 
 		Me.txtContractor.Top = Me.txtFldEmployerAdd.Top + Me.txtFldEmployerAdd.Height
 		Me.txtFldContractorName.Top = Me.txtContractor.Top
-		Me.txtAddressCon.Top = Me.txtContractor.Top + Me.txtContractor.Height
+		Me.txtAddressCon.Top = Me.txtFldContractorName.Top + Me.txtFldContractorName.Height
 		Me.txtFldContractorAdd.Top = Me.txtAddressCon.Top
 
 		Me.txtWorks.Top = Me.txtFldContractorAdd.Top + Me.txtFldContractorAdd.Height
@@ -246,6 +246,7 @@ Public Class ActiveReportInterimMW16
 
 					' Issuer copies are ticked in the File box. Each of the other three roles has
 					' its own box.
+					chkCheckBox = Nothing
 					Select Case (Distribution(intListIndex).Role)
 						Case CAFgenConsts.modPublicValues.STR_ROLENAME_ISSUER
 							chkCheckBox = Me.chkFile
