@@ -497,12 +497,13 @@ Public Class ActiveReportJobAICostTracking
                 'Get the number of forms in the array to display
                 intCount = m_objContract.GetIssuedForms.GetArchitectsInstructionCount
 
-                ' One instruction row goes into m_sttTotalCost per issued form, whatever its
-                ' number of items. Its Type is not set here, unlike the category and grand total
+                ' One instruction row goes into m_sttTotalCost per issued form that has at least
+                ' one item. Its Type is not set here, unlike the category and grand total
                 ' rows below.
                 For intForm = 0 To intCount - 1
                     'Get the form from the array to display.
                     Dim objArchitectsInstruction As ArchitectsInstructionType = m_objContract.GetIssuedForms.GetArchitectsInstructionAt(intForm)
+                    If objArchitectsInstruction.GetItemsCount = 0 Then Continue For
 
                     'ReDim the array to hold the instructions
                     ReDim Preserve m_sttTotalCost(0 To intTotal)
@@ -656,6 +657,7 @@ Public Class ActiveReportJobAICostTracking
                 For intForm = 0 To intCount - 1
                     'Go through each of the draft forms to display
                     Dim objArchitectsInstruction As ArchitectsInstructionType = m_objContract.GetDraftForms.GetArchitectsInstructionAt(intForm)
+                    If objArchitectsInstruction.GetItemsCount = 0 Then Continue For
 
                     'ReDim the array to hold the instructions
                     ReDim Preserve m_sttTotalCost(0 To intTotal)

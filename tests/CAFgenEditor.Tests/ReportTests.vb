@@ -369,4 +369,76 @@ Public Class ReportTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub JobActivity_JobInProgress_PreviousCommitmentsRaiseBalance()
+        Using t As New TestStore()
+            Dim id As String = NoticeEditorTests.NewJob(t, STR_CONTRACTFORM_JCT98, False, True)
+            Using h As New EditorHost(t, id)
+                ' Taken over in progress: instructions adding 5,000 and omitting 1,000, 20,000 certified.
+                h.OnDialog = Sub(d)
+                                 EditorHost.Ctl(Of System.Windows.Forms.TextBox)(d, "txtTotEstAdditions").Text = "5000"
+                                 EditorHost.Ctl(Of System.Windows.Forms.TextBox)(d, "txtTotEstOmmissions").Text = "1000"
+                                 EditorHost.Ctl(Of System.Windows.Forms.TextBox)(d, "txtAmountCertToDate").Text = "20000"
+                             End Sub
+                EditorHost.Ctl(Of System.Windows.Forms.Button)(h.Tab.JobDetails, "cmdJobInProgress").PerformClick()
+            End Using
+            ' Then an instruction adding 2,500, issued.
+            Using h As EditorHost = PaymentEditorTests.Editor(t, id, STR_FORMCODE_ARCHITECTS_INSTRUCTION_JCT98)
+                Dim ed As frmEditorInstruction = h.Editor(Of frmEditorInstruction)()
+                Dim item As SynoNia.AiItem = CType(EditorHost.Field(Of Microsoft.VisualBasic.Collection)(ed, "m_colAIItem")(1), SynoNia.AiItem)
+                item.ItemTitle = "Extra door"
+                item.ItemAddition = 2500D
+                EditorHost.Ctl(Of ComboBox)(ed, "cmbCosts").SelectedIndex = 0
+                h.Answer = "Yes"
+                h.Tab.IssueForm()
+                Assert.True(h.Tab.IsReadOnly, String.Join("|", h.Messages))
+                ' Its row's balance: 2,500 + 100,000 + 4,000 - 20,000.
+                AssertHas(Pdf(New ActiveReportJobActivity(h.Stored().GetContract)), "2,500.00", "86,500.00")
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub JobFinancial_InstructionsOnly_TotalsPrinted()
+        Using t As New TestStore()
+            Dim id As String = PaymentEditorTests.NewJob(t, STR_CONTRACTFORM_IC16)
+            Using h As EditorHost = PaymentEditorTests.Editor(t, id, STR_FORMCODE_ARCHITECTS_INSTRUCTION_IC16)
+                Dim ed As frmEditorInstruction = h.Editor(Of frmEditorInstruction)()
+                Dim item As SynoNia.AiItem = CType(EditorHost.Field(Of Microsoft.VisualBasic.Collection)(ed, "m_colAIItem")(1), SynoNia.AiItem)
+                item.ItemTitle = "Extra door"
+                item.ItemAddition = 2500D
+                EditorHost.Ctl(Of ComboBox)(ed, "cmbCosts").SelectedIndex = 0
+                h.Answer = "Yes"
+                h.Tab.IssueForm()
+                Assert.True(h.Tab.IsReadOnly, String.Join("|", h.Messages))
+                ' The instructions' footer totals: omitted 0.00, added 2,500.00, net 2,500.00.
+                AssertHas(Pdf(New ActiveReportJobFinancial(h.Stored().GetContract)), "0.00 2,500.00 2,500.00")
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub JobCostTracking_NewInstructionWithoutItems_TotalsKept()
+        Using t As New TestStore()
+            Dim id As String = PaymentEditorTests.NewJob(t, STR_CONTRACTFORM_IC16)
+            Using h As EditorHost = PaymentEditorTests.Editor(t, id, STR_FORMCODE_ARCHITECTS_INSTRUCTION_IC16)
+                Dim ed As frmEditorInstruction = h.Editor(Of frmEditorInstruction)()
+                Dim item As SynoNia.AiItem = CType(EditorHost.Field(Of Microsoft.VisualBasic.Collection)(ed, "m_colAIItem")(1), SynoNia.AiItem)
+                item.ItemTitle = "Extra door"
+                item.ItemAddition = 2500D
+                EditorHost.Ctl(Of ComboBox)(ed, "cmbCosts").SelectedIndex = 0
+                h.Answer = "Yes"
+                h.Tab.IssueForm()
+                Assert.True(h.Tab.IsReadOnly, String.Join("|", h.Messages))
+            End Using
+            ' A new draft instruction, still without items: it adds no totals row, and the overall
+            ' agreed total stays 2,500.00 rather than tba.
+            Using h As EditorHost = PaymentEditorTests.Editor(t, id, STR_FORMCODE_ARCHITECTS_INSTRUCTION_IC16)
+                Dim text As String = Pdf(New ActiveReportJobAICostTracking(h.Project))
+                AssertHas(text, "2,500.00 2,500.00")
+                Assert.DoesNotContain("no. 2", text)
+            End Using
+        End Using
+    End Sub
+
 End Class
