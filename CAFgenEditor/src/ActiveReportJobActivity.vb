@@ -735,13 +735,13 @@ Public Class ActiveReportJobActivity
             Me.Fields("FormReference").Value = strFormRef
             Me.Fields("FormDescription").Value = strFormDescrip
 
-            ' Balance is the running total plus the contract sum, less advance payment, previous
-            ' commitments and previous certified. For example, with a sum of 100,000, an advance
+            ' Balance is the running total plus the contract sum and previous commitments, less
+            ' advance payment and previous certified. For example, with a sum of 100,000, an advance
             ' of 5,000, previous commitments of 2,000 and previous certified of 10,000, an
-            ' instruction netting 3,000 gives 3,000 + 100,000 - 5,000 - 2,000 - 10,000 = 86,000. A
+            ' instruction netting 3,000 gives 3,000 + 100,000 + 2,000 - 5,000 - 10,000 = 90,000. A
             ' following certificate netting 20,000 leaves the running total at -17,000, so the row
-            ' shows 66,000.
-            Me.Fields("Balance").Value = Me.m_decBalance + Me.m_decContractSum - Me.m_decAdvancePayment - Me.m_decPrevCommitment - Me.m_decPrevCertified
+            ' shows 70,000.
+            Me.Fields("Balance").Value = Me.m_decBalance + Me.m_decContractSum - Me.m_decAdvancePayment + Me.m_decPrevCommitment - Me.m_decPrevCertified
 
     End Sub
 

@@ -369,6 +369,21 @@ Public Class ReportTests
         End Using
     End Sub
 
+    ''' <summary>Issues a new instruction with one item adding 2,500.00; gives the contract as stored then.</summary>
+    Private Shared Function IssueInstruction(ByVal t As TestStore, ByVal id As String, ByVal strCode As String) As ContractType
+        Using h As EditorHost = PaymentEditorTests.Editor(t, id, strCode)
+            Dim ed As frmEditorInstruction = h.Editor(Of frmEditorInstruction)()
+            Dim item As SynoNia.AiItem = CType(EditorHost.Field(Of Microsoft.VisualBasic.Collection)(ed, "m_colAIItem")(1), SynoNia.AiItem)
+            item.ItemTitle = "Extra door"
+            item.ItemAddition = 2500D
+            EditorHost.Ctl(Of ComboBox)(ed, "cmbCosts").SelectedIndex = 0
+            h.Answer = "Yes"
+            h.Tab.IssueForm()
+            Assert.True(h.Tab.IsReadOnly, String.Join("|", h.Messages))
+            Return h.Stored().GetContract
+        End Using
+    End Function
+
     <Fact>
     Public Sub JobActivity_JobInProgress_PreviousCommitmentsRaiseBalance()
         Using t As New TestStore()
@@ -383,18 +398,8 @@ Public Class ReportTests
                 EditorHost.Ctl(Of System.Windows.Forms.Button)(h.Tab.JobDetails, "cmdJobInProgress").PerformClick()
             End Using
             ' Then an instruction adding 2,500, issued.
-            Using h As EditorHost = PaymentEditorTests.Editor(t, id, STR_FORMCODE_ARCHITECTS_INSTRUCTION_JCT98)
-                Dim ed As frmEditorInstruction = h.Editor(Of frmEditorInstruction)()
-                Dim item As SynoNia.AiItem = CType(EditorHost.Field(Of Microsoft.VisualBasic.Collection)(ed, "m_colAIItem")(1), SynoNia.AiItem)
-                item.ItemTitle = "Extra door"
-                item.ItemAddition = 2500D
-                EditorHost.Ctl(Of ComboBox)(ed, "cmbCosts").SelectedIndex = 0
-                h.Answer = "Yes"
-                h.Tab.IssueForm()
-                Assert.True(h.Tab.IsReadOnly, String.Join("|", h.Messages))
-                ' Its row's balance: 2,500 + 100,000 + 4,000 - 20,000.
-                AssertHas(Pdf(New ActiveReportJobActivity(h.Stored().GetContract)), "2,500.00", "86,500.00")
-            End Using
+            ' Its row's balance: 2,500 + 100,000 + 4,000 - 20,000.
+            AssertHas(Pdf(New ActiveReportJobActivity(IssueInstruction(t, id, STR_FORMCODE_ARCHITECTS_INSTRUCTION_JCT98))), "2,500.00", "86,500.00")
         End Using
     End Sub
 
@@ -402,18 +407,8 @@ Public Class ReportTests
     Public Sub JobFinancial_InstructionsOnly_TotalsPrinted()
         Using t As New TestStore()
             Dim id As String = PaymentEditorTests.NewJob(t, STR_CONTRACTFORM_IC16)
-            Using h As EditorHost = PaymentEditorTests.Editor(t, id, STR_FORMCODE_ARCHITECTS_INSTRUCTION_IC16)
-                Dim ed As frmEditorInstruction = h.Editor(Of frmEditorInstruction)()
-                Dim item As SynoNia.AiItem = CType(EditorHost.Field(Of Microsoft.VisualBasic.Collection)(ed, "m_colAIItem")(1), SynoNia.AiItem)
-                item.ItemTitle = "Extra door"
-                item.ItemAddition = 2500D
-                EditorHost.Ctl(Of ComboBox)(ed, "cmbCosts").SelectedIndex = 0
-                h.Answer = "Yes"
-                h.Tab.IssueForm()
-                Assert.True(h.Tab.IsReadOnly, String.Join("|", h.Messages))
-                ' The instructions' footer totals: omitted 0.00, added 2,500.00, net 2,500.00.
-                AssertHas(Pdf(New ActiveReportJobFinancial(h.Stored().GetContract)), "0.00 2,500.00 2,500.00")
-            End Using
+            ' The instructions' footer totals: omitted 0.00, added 2,500.00, net 2,500.00.
+            AssertHas(Pdf(New ActiveReportJobFinancial(IssueInstruction(t, id, STR_FORMCODE_ARCHITECTS_INSTRUCTION_IC16))), "0.00 2,500.00 2,500.00")
         End Using
     End Sub
 
@@ -421,16 +416,7 @@ Public Class ReportTests
     Public Sub JobCostTracking_NewInstructionWithoutItems_TotalsKept()
         Using t As New TestStore()
             Dim id As String = PaymentEditorTests.NewJob(t, STR_CONTRACTFORM_IC16)
-            Using h As EditorHost = PaymentEditorTests.Editor(t, id, STR_FORMCODE_ARCHITECTS_INSTRUCTION_IC16)
-                Dim ed As frmEditorInstruction = h.Editor(Of frmEditorInstruction)()
-                Dim item As SynoNia.AiItem = CType(EditorHost.Field(Of Microsoft.VisualBasic.Collection)(ed, "m_colAIItem")(1), SynoNia.AiItem)
-                item.ItemTitle = "Extra door"
-                item.ItemAddition = 2500D
-                EditorHost.Ctl(Of ComboBox)(ed, "cmbCosts").SelectedIndex = 0
-                h.Answer = "Yes"
-                h.Tab.IssueForm()
-                Assert.True(h.Tab.IsReadOnly, String.Join("|", h.Messages))
-            End Using
+            IssueInstruction(t, id, STR_FORMCODE_ARCHITECTS_INSTRUCTION_IC16)
             ' A new draft instruction, still without items: it adds no totals row, and the overall
             ' agreed total stays 2,500.00 rather than tba.
             Using h As EditorHost = PaymentEditorTests.Editor(t, id, STR_FORMCODE_ARCHITECTS_INSTRUCTION_IC16)
