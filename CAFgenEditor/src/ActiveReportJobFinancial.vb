@@ -669,14 +669,14 @@ Public Class ActiveReportJobFinancial
     End Sub
 
     ''' <summary>
-    ''' Once the cursor has reached the last entry, the totals are hidden. Otherwise they show
-    ''' contract-wide totals for issued instructions, which are queried afresh rather than summed
-    ''' from the printed rows.
+    ''' Once the cursor has reached the last entry and that entry is a certificate, the totals are
+    ''' hidden. Otherwise they show contract-wide totals for issued instructions, which are
+    ''' queried afresh rather than summed from the printed rows.
     ''' </summary>
     Private Sub GroupFooterCategory_Format(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupFooterCategory.Format
 
         If Not m_objForms Is Nothing Then
-            If m_intFormIndex = m_objForms.Length Then
+            If m_intFormIndex = m_objForms.Length AndAlso m_strFormMainDescription <> STR_FORMNAME_ARCHITECTS_INSTRUCTION Then
 
 
                 txtFldTotalReimbursement.Visible = False
