@@ -120,7 +120,7 @@ Public Class ActiveReportJobSubContract
 			Me.Fields("Net").Value = decBalance
 
 		Catch ex As Exception
-
+			eArgs.EOF = True
 		End Try
 	End Sub
 
