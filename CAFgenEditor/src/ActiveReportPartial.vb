@@ -527,7 +527,7 @@ Public Class ActiveReportPartial
         Me.txtFldEmployerAdd.Top = Me.txtAddressEmp.Top
         Me.txtContractor.Top = Me.txtFldEmployerAdd.Top + Me.txtFldEmployerAdd.Height
         Me.txtFldContractorName.Top = Me.txtContractor.Top
-        Me.txtAddressCon.Top = Me.txtContractor.Top + Me.txtContractor.Height
+        Me.txtAddressCon.Top = Me.txtFldContractorName.Top + Me.txtFldContractorName.Height
         Me.txtFldContractorAdd.Top = Me.txtAddressCon.Top
         Me.txtWorks.Top = Me.txtFldContractorAdd.Top + Me.txtFldContractorAdd.Height
         Me.txtFldWorksName.Top = Me.txtWorks.Top
@@ -566,6 +566,7 @@ Public Class ActiveReportPartial
         If m_clsData.GetIsCustomLogo(i, "") Then
             Picture1.Image = i
             Picture1.SizeMode = SizeModes.Stretch
+            Picture1.Visible = True
         Else
             If Not m_clsData.GetIsBRIROVIOCrestHidden() Then
                 Picture1.Visible = True
