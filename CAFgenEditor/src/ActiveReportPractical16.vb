@@ -397,7 +397,7 @@ Public Class ActiveReportPractical16
         txtContractor.Top = txtFldEmployerAdd.Top + txtFldEmployerAdd.Height
 
         txtFldContractorName.Top = txtContractor.Top
-        txtAddressCon.Top = txtContractor.Top + txtContractor.Height
+        txtAddressCon.Top = txtFldContractorName.Top + txtFldContractorName.Height
 
         txtFldContractorAdd.Top = txtAddressCon.Top
 
