@@ -356,9 +356,9 @@ Public Class ActiveReportPracticalContractor
         txtFldEmployerAdd.Top = txtAddressEmp.Top
         txtContractor.Top = txtFldEmployerAdd.Top + txtFldEmployerAdd.Height
         txtFldContractorName.Top = txtContractor.Top
-        ' The contractor address row is placed from the label's height, not from the name field's
+        ' The contractor address row is placed under the name field, so it follows that field's
         ' height.
-        txtAddressCon.Top = txtContractor.Top + txtContractor.Height
+        txtAddressCon.Top = txtFldContractorName.Top + txtFldContractorName.Height
         txtFldContractorAdd.Top = txtAddressCon.Top
         txtWorks.Top = txtFldContractorAdd.Top + txtFldContractorAdd.Height
         txtFldWorksName.Top = txtWorks.Top
@@ -388,6 +388,7 @@ Public Class ActiveReportPracticalContractor
                 'show custom logo
                 Picture1.Image = objImage
                 Picture1.SizeMode = DataDynamics.ActiveReports.SizeModes.Stretch
+                Picture1.Visible = True
             Else
                 'show RIBA crest
                 If Not m_clsData.GetIsRIBACrestHidden Then Picture1.Visible = True Else Picture1.Visible = False
