@@ -395,7 +395,7 @@ Public Class ActiveReportProgress
         Me.txtFldEmployerAdd.Top = Me.txtAddressEmp.Top
         Me.txtContractor.Top = Me.txtFldEmployerAdd.Top + Me.txtFldEmployerAdd.Height
         Me.txtFldContractorName.Top = Me.txtContractor.Top
-        Me.txtAddressCon.Top = Me.txtContractor.Top + Me.txtContractor.Height
+        Me.txtAddressCon.Top = Me.txtFldContractorName.Top + Me.txtFldContractorName.Height
         Me.txtFldContractorAdd.Top = Me.txtAddressCon.Top
         Me.txtWorks.Top = Me.txtFldContractorAdd.Top + Me.txtFldContractorAdd.Height
         Me.txtFldWorksName.Top = Me.txtWorks.Top
