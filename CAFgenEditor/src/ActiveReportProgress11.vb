@@ -475,7 +475,7 @@ Public Class ActiveReportProgress11
 
         Me.txtContractor.Top = Me.txtFldEmployerAdd.Top + Me.txtFldEmployerAdd.Height
         Me.txtFldContractorName.Top = Me.txtContractor.Top
-        Me.txtAddressCon.Top = Me.txtContractor.Top + Me.txtContractor.Height
+        Me.txtAddressCon.Top = Me.txtFldContractorName.Top + Me.txtFldContractorName.Height
         Me.txtFldContractorAdd.Top = Me.txtAddressCon.Top
 
         Me.txtWorks.Top = Me.txtFldContractorAdd.Top + Me.txtFldContractorAdd.Height
