@@ -359,9 +359,9 @@ Public Class ActiveReportProof
         End If
 
         'nominated subcontractor payment
-        If strNSCid <> "" Then
-            ' This runs whenever NSCid is non-empty. When the certificate number was "-",
-            ' intInterimCertNo is still 0 at this point.
+        If strNSCid <> "" AndAlso strNSCid <> "-" Then
+            ' This runs whenever a nominated sub-contractor is chosen. When the certificate number
+            ' was "-", intInterimCertNo is still 0 at this point.
             dcmInterimPayment = m_clsData.GetNSCPayment(intInterimCertNo, strNSCid)
             ' The same formatted amount goes to both layouts.
             txtFldInterimPayment80.Text = FormatValue(dcmInterimPayment)
@@ -500,7 +500,7 @@ Public Class ActiveReportProof
 
         txtContractor.Top = txtFldEmployerAdd.Top + txtFldEmployerAdd.Height
         txtFldContractorName.Top = txtContractor.Top
-        txtAddressCon.Top = txtContractor.Top + txtContractor.Height
+        txtAddressCon.Top = txtFldContractorName.Top + txtFldContractorName.Height
         txtFldContractorAdd.Top = txtAddressCon.Top
 
         txtWorks.Top = txtFldContractorAdd.Top + txtFldContractorAdd.Height
@@ -557,6 +557,7 @@ Public Class ActiveReportProof
             If m_clsData.GetIsCustomLogo(imgBRIROVIO, txtThrowAwayLogoDetailsValue) Then
                 Picture1.Image = imgBRIROVIO
                 Picture1.SizeMode = SizeModes.Stretch
+                Picture1.Visible = True
             ElseIf Not m_clsData.GetIsBRIROVIOCrestHidden Then
                 Picture1.Visible = True
             Else
