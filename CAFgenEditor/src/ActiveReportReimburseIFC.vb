@@ -301,7 +301,7 @@ Public Class ActiveReportReimburseIFC
 
                     X += 1
                     Y1 = Me.PageHeader.Height + .Pages(i).Margins.Top()
-                    Y2 = .Pages(i).Height - (Me.PageFooter.Height + .Pages(i).Margins.Top())
+                    Y2 = .Pages(i).Height - (Me.PageFooter.Height + .Pages(i).Margins.Bottom)
 
                     .Pages(i).DrawLine(X, Y1, X, Y2)
 
