@@ -226,7 +226,7 @@ rowNotIssue:
         txtContractor.Top = txtFldEmployerAdd.Top + txtFldEmployerAdd.Height
         txtFldContractorName.Top = txtContractor.Top
 
-        txtAddressCon.Top = txtContractor.Top + txtContractor.Height
+        txtAddressCon.Top = txtFldContractorName.Top + txtFldContractorName.Height
         txtFldContractorAdd.Top = txtAddressCon.Top
 
         txtWorks.Top = txtFldContractorAdd.Top + txtFldContractorAdd.Height
