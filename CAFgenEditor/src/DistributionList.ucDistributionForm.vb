@@ -109,6 +109,8 @@ Public Class frmEditorDistributionList
         Dim blueBorder As Rectangle = New Rectangle(0, 0, pnlMain.Width - 1, pnlMain.Height - 1)
 
         objGraphics.DrawRectangle(objPenLine, blueBorder)
+        objPenLine.Dispose()
+        objGraphics.Dispose()
 
     End Sub
 
@@ -153,11 +155,13 @@ Public Class frmEditorDistributionList
 
         'replace the current account context objects with the temporarily changed ones
         m_clsData = objClonedAccountContext
-        'save the changes to the form
-        SaveForm()
-
-        'replace the global account context with the uncloned (original) version
-        m_clsData = objOriginalAccountContext
+        Try
+            'save the changes to the form
+            SaveForm()
+        Finally
+            'replace the global account context with the uncloned (original) version
+            m_clsData = objOriginalAccountContext
+        End Try
         Return objClonedForm
     End Function
 
