@@ -115,7 +115,7 @@ Public Class clsConvertNumbersToWords
                         strOutValue &= " and " & ConvertPence(strDecimal) & " " & strPences
                     End If
                 Else
-                    strOutValue &= ConvertPence(strDecimal) & " " & strPence
+                    strOutValue &= ConvertPence(strDecimal) & " " & IIf(Val(strDecimal) = 1, strPence, strPences)
                 End If
             Else
                 ' Only pounds show two-digit pence as numerals, so "and 21p". Euros and dollars
@@ -130,7 +130,7 @@ Public Class clsConvertNumbersToWords
                     If Val(strMain) > 0 Then
                         strOutValue &= " and " & ConvertPence(strDecimal) & " " & strPences
                     Else
-                        strOutValue &= ConvertPence(strDecimal) & " " & strPence
+                        strOutValue &= ConvertPence(strDecimal) & " " & strPences
                     End If
                 End If
             End If
