@@ -28,7 +28,9 @@ Public MustInherit Class clsRegistry
 				objSettingsKey = ParentKey.CreateSubKey(SubKey)
 			End If
 
-			objSettingsKey.SetValue(ValueName, Value)
+			Using objSettingsKey
+				objSettingsKey.SetValue(ValueName, Value)
+			End Using
 
 		Catch ex As Exception
 			'nothing needed to be done
@@ -43,7 +45,9 @@ Public MustInherit Class clsRegistry
 				objSettingsKey = ParentKey.CreateSubKey(SubKey)
 			End If
 
-			objSettingsKey.SetValue(ValueName, Value)
+			Using objSettingsKey
+				objSettingsKey.SetValue(ValueName, Value)
+			End Using
 
 		Catch ex As Exception
 			'nothing needed to be done
@@ -55,7 +59,9 @@ Public MustInherit Class clsRegistry
 			If objSettingsKey Is Nothing Then
 				Throw New Exception("The registry key doesn't exist")
 			Else
-				Value = objSettingsKey.GetValue(ValueName)
+				Using objSettingsKey
+					Value = objSettingsKey.GetValue(ValueName)
+				End Using
 			End If
 
 		Catch ex As Exception
@@ -68,7 +74,9 @@ Public MustInherit Class clsRegistry
 			If objSettingsKey Is Nothing Then
 				Throw New Exception("The registry key doesn't exist")
 			Else
-				Value = CStr(objSettingsKey.GetValue(ValueName))
+				Using objSettingsKey
+					Value = CStr(objSettingsKey.GetValue(ValueName))
+				End Using
 			End If
 
 		Catch ex As Exception
