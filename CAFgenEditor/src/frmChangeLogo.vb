@@ -131,7 +131,9 @@ Public Class frmChangeLogo
         myCallback = New Image.GetThumbnailImageAbort(AddressOf ThumbnailCallback)
         ' Images already within 50x50 in both directions are thumbnailed at their own size and are
         ' never enlarged.
-        Return objImage.GetThumbnailImage(iCurWidth, iCurHeight, myCallback, IntPtr.Zero)
+        Dim objThumb As Image = objImage.GetThumbnailImage(iCurWidth, iCurHeight, myCallback, IntPtr.Zero)
+        objImage.Dispose()
+        Return objThumb
 
     End Function
     ''' <summary>
