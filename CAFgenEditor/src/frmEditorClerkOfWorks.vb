@@ -145,15 +145,23 @@ Public Class frmEditorClerkOfWorks
     End Sub
 
     Private Sub pnlSubAddDelete_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pnlSubAddDelete.Paint
-        With pnlSubAddDelete.CreateGraphics()
-            ' Width - 1 and Height - 1 keep the right and bottom edges of the border inside the
-            ' panel.
-            .DrawRectangle(New Pen(m_objCP.CAF_Gray4, 1), 0, 0, pnlSubAddDelete.Width - 1, pnlSubAddDelete.Height - 1)
-        End With
+        Using penBorder As New Pen(m_objCP.CAF_Gray4, 1)
+            With e.Graphics
+                ' Width - 1 and Height - 1 keep the right and bottom edges of the border inside the
+                ' panel.
+                .DrawRectangle(penBorder, 0, 0, pnlSubAddDelete.Width - 1, pnlSubAddDelete.Height - 1)
+            End With
+        End Using
     End Sub
 
     Private Sub frmEditorInstruction_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         m_objCP = Nothing
+    End Sub
+
+    ' Hosted on a tab the form gets no Closing, so the project store events are released when it
+    ' is destroyed.
+    Private Sub frmEditorClerkOfWorks_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        m_ProjectStore = Nothing
     End Sub
 
     Public Function SaveForm() As Boolean
@@ -284,7 +292,9 @@ Public Class frmEditorClerkOfWorks
             If TypeOf (pnlItems.Controls(intDirectionCount)) Is ucClerkOfWorksDirection _
                     AndAlso CType(pnlItems.Controls(intDirectionCount), ucClerkOfWorksDirection).isBoxTicked _
             Then
-                pnlItems.Controls.Remove(pnlItems.Controls(intDirectionCount))
+                Dim ctlRemoved As Control = pnlItems.Controls(intDirectionCount)
+                pnlItems.Controls.Remove(ctlRemoved)
+                ctlRemoved.Dispose()
                 ' This relies on m_colDirection (1-based) holding the items in the same order as
                 ' pnlItems.Controls, which holds while both are only appended together.
                 m_colDirection.Remove(intDirectionCount + 1)
