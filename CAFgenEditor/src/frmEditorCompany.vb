@@ -19,6 +19,7 @@ Public Class frmEditorCompany
     Private m_bIssuer As Boolean = False
     Private m_bLoaded As Boolean = False
     Private m_bDirty As Boolean = False
+    Private m_bCancelClose As Boolean = False
 
 #Region "HelpVariables"
     '#####################################################################
@@ -310,6 +311,15 @@ Public Class frmEditorCompany
             ' elements, matching element names to the column names above.
             m_dstCAFgenCompanyContacts.ReadXml(objXMLNodeReader, XmlReadMode.Auto)
 
+            ' A contact's telephone number is stored inside its postal address, so it is copied
+            ' into the row for that contact here.
+            For i As Integer = 0 To Math.Min(m_tblTable.Rows.Count, m_objCompany.GetContactCount) - 1
+                Dim cont As CaltaDor.ContactType = m_objCompany.GetContactAt(i)
+                If m_tblTable.Rows(i).Item("TelephoneNumber").ToString = "" AndAlso cont.HasPostalAddress AndAlso cont.GetPostalAddress.HasTelephoneNumber Then
+                    m_tblTable.Rows(i).Item("TelephoneNumber") = CType(cont.GetPostalAddress.GetTelephoneNumber, Altova.Types.SchemaString).ToString
+                End If
+            Next
+
             ' Set the data grid.
             Me.dgdContacts.ParentRowsVisible = False
             ' Tables(0) is the Contact table because it was the first one added.
@@ -319,6 +329,9 @@ Public Class frmEditorCompany
 
             AutoFitCols(dgdContacts, m_tblTable)
         Catch ex As Exception
+            ' Without a table the stored contacts are left as they are when the company is saved.
+            m_tblTable = Nothing
+            ShowExceptionMessageBox(ex)
         End Try
 
 
@@ -438,6 +451,7 @@ Public Class frmEditorCompany
             End If
             Me.m_objCompany.AddFormAddress(BuildFormAddress())
         Catch ex As Exception
+            Throw
         End Try
     End Sub
     Private Sub SaveCompanyContacts()
@@ -489,6 +503,7 @@ Public Class frmEditorCompany
                 End If
             Next
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
@@ -575,7 +590,7 @@ Public Class frmEditorCompany
 
     ' Sizing stuff
     Private Sub AutoFitCols(ByVal dgdGrid As DataGrid, ByVal tblTable As DataTable)
-        dgdGrid.CreateGraphics()
+        dgdGrid.CreateGraphics().Dispose()
         Dim objGridStyle As New DataGridTableStyle
         Dim i As Integer
         Dim intWidth As Integer
@@ -618,6 +633,7 @@ Public Class frmEditorCompany
     ' This manages closing of this form.
     Public Sub DoClose()
         Dim dlgResult As MsgBoxResult
+        m_bCancelClose = False
 
         ' Save any changes or cancel close
         If m_bDirty = True Then
@@ -629,6 +645,8 @@ Public Class frmEditorCompany
                 Me.DialogResult = DialogResult.OK
             ElseIf dlgResult = MsgBoxResult.No Then
                 Me.DialogResult = DialogResult.Cancel
+            Else
+                m_bCancelClose = True
             End If
         End If
     End Sub
@@ -642,6 +660,7 @@ Public Class frmEditorCompany
     ''' </summary>
     Private Sub frmEditorCompany_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         Call DoClose()
+        e.Cancel = m_bCancelClose
     End Sub
 
     Private Sub frmEditorCompany_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -659,10 +678,10 @@ Public Class frmEditorCompany
     End Sub
 
     Private Sub frmEditorCompany_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
-        ' Skipped while minimized, when the grid has no usable width. The dataset is Nothing until
-        ' Load has built it.
+        ' Skipped while minimized, when the grid has no usable width. The table is Nothing until
+        ' Load has built it, or when loading the contacts failed.
         If Not Me.WindowState = FormWindowState.Minimized Then
-            If Not m_dstCAFgenCompanyContacts Is Nothing Then
+            If Not m_tblTable Is Nothing Then
                 AutoFitCols(dgdContacts, m_dstCAFgenCompanyContacts.Tables(0))
             End If
         End If
@@ -802,6 +821,11 @@ Public Class frmEditorCompany
     End Sub
 
     Private Sub AddRole()
+        ' Take the shown roles' current checks before the list is rebuilt.
+        checkedRoles.RemoveAll(Function(r) roles.Items.Contains(r))
+        For Each item As Object In roles.CheckedItems
+            checkedRoles.Add(item.ToString)
+        Next
         RaiseEvent ShowAddRole()
         ' RaiseEvent runs the ShowAddRole handlers synchronously, so the role list is rebuilt
         ' after they return and keeps the current checks.

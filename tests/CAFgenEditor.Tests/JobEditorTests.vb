@@ -227,6 +227,62 @@ Public Class JobEditorTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub CompanyEditor_CancelAtSavePromptOnClose_StaysOpenWithEdits()
+        Using t As TestStore = NewStore()
+            Using h As New EditorHost(t, SavedJob(t))
+                Dim company As CaltaDor.ContactType = t.Store.GetCompany(AddCompany(t, "Surveyors Ltd", "Employer").GetGlobalID.ToString)
+                Dim dlg As New frmEditorCompany(t.Store, company, False, SynoNia.ColourPalette.GlobalPallette)
+                AddHandler dlg.UpdateCompany, AddressOf h.UpdateCompany
+                h.Answer = "Cancel"
+                h.Script = Function(f)
+                               If f IsNot dlg Then
+                                   ' The save prompt is answered Cancel; once it has gone, the editor if still open saves and closes.
+                                   Dim tmr As New Timer With {.Interval = 300}
+                                   AddHandler tmr.Tick, Sub()
+                                                            tmr.Stop()
+                                                            If dlg.Visible Then EditorHost.Ctl(Of Button)(dlg, "cmdSaveClose").PerformClick()
+                                                        End Sub
+                                   tmr.Start()
+                                   Return False
+                               End If
+                               EditorHost.Ctl(Of TextBox)(dlg, "txtCompanyName").Text = "Surveyors Group Ltd"
+                               EditorHost.Ctl(Of Button)(dlg, "cmdClose").PerformClick()
+                               Return True
+                           End Function
+                dlg.ShowDialog()
+                h.Script = Nothing
+                Assert.Contains(h.Messages, Function(m) m.Contains("Save changes to"))
+                Assert.Equal("Surveyors Group Ltd", t.Store.GetCompany(company.GetGlobalID.ToString).GetCompanyName.ToString)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CompanyEditor_RolesChangedThenAddRole_ChecksKeptAndSaved()
+        Using t As TestStore = NewStore()
+            Using h As New EditorHost(t, SavedJob(t))
+                Dim company As CaltaDor.ContactType = t.Store.GetCompany(AddCompany(t, "Surveyors Ltd", "Employer").GetGlobalID.ToString)
+                Dim dlg As New frmEditorCompany(t.Store, company, False, SynoNia.ColourPalette.GlobalPallette)
+                AddHandler dlg.UpdateCompany, AddressOf h.UpdateCompany
+                h.Script = Function(f)
+                               If f IsNot dlg Then Return False
+                               Dim roles As CheckedListBox = EditorHost.Ctl(Of CheckedListBox)(dlg, "roles")
+                               roles.SetItemChecked(roles.Items.IndexOf("Employer"), False)
+                               roles.SetItemChecked(roles.Items.IndexOf("Contractor"), True)
+                               ' Add Role: the roles dialog (frmMain's) may add one, and the list is filled again.
+                               EditorHost.CallPrivate(EditorHost.Ctl(Of SynoNia.CAFgen_Button)(dlg, "cmdAddRole"), "lblBody_Click", Nothing, EventArgs.Empty)
+                               EditorHost.Ctl(Of Button)(dlg, "cmdSaveClose").PerformClick()
+                               Return True
+                           End Function
+                dlg.ShowDialog()
+                h.Script = Nothing
+                Dim saved As CaltaDor.ContactType = t.Store.GetCompany(company.GetGlobalID.ToString)
+                Assert.Equal({"Contractor"}, Enumerable.Range(0, saved.GetCompanyRoleCount).Select(Function(i) saved.GetCompanyRoleAt(i).ToString).ToArray())
+            End Using
+        End Using
+    End Sub
+
 
     <Fact>
     Public Sub SubContractorsAndSections_ItemAddedAndSavedInJob()
