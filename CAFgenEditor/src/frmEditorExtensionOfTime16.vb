@@ -218,6 +218,10 @@ Public Class frmEditorExtensionOfTime16
     Private Sub frmEditorFailure_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         m_objCP = Nothing
     End Sub
+    'Releases the project store events when the form is destroyed; hosted on a tab, it gets no Closing.
+    Private Sub frmEditorExtensionOfTime16_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        m_ProjectStore = Nothing
+    End Sub
     ' Saves the form.
     Public Function SaveForm() As Boolean
         'returns true if saved
