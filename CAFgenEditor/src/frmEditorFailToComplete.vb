@@ -92,6 +92,17 @@ Public Class frmEditorFailToComplete
 
 	End Sub
 
+	''' <summary>
+	''' Detaches the store's event handler from this form when it is destroyed. Hosted on a tab,
+	''' the form gets no Closing.
+	''' </summary>
+	Private Sub frmEditorFailure_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) _
+		Handles Me.Disposed
+
+		m_ProjectStore = Nothing
+
+	End Sub
+
 #Region "Data Manipulation Functions"
 
 
@@ -480,14 +491,16 @@ Public Class frmEditorFailToComplete
 			.ContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor, False)
 		End With
 
-		' Only the names and addresses are refreshed here; the works text and the "number | name"
-		' header format are not rebuilt.
-		Dim strNSCName As String = m_clsData.NSCid
+		' Only the names and addresses are refreshed here; the works text is not rebuilt. The
+		' header keeps the sub-contractor shown, saved or not, as "number | name".
+		If UcNSCHeader1.NSCName <> "-" Then
+			Dim strNSCName As String = Trim$(Split(UcNSCHeader1.NSCName, "|", , CompareMethod.Text)(0))
 
-		Dim NSCDetails As modPublicMethods.sttContractorType = m_clsData.GetNominatedSubContractorDetails(strNSCName, False)
+			Dim NSCDetails As modPublicMethods.sttContractorType = m_clsData.GetNominatedSubContractorDetails(strNSCName, False)
 
-		UcNSCHeader1.NSCName = NSCDetails.ContractorName
-		UcNSCHeader1.NSCAddress = NSCDetails.ContractorAddress
+			UcNSCHeader1.NSCName = strNSCName & " | " & NSCDetails.ContractorName
+			UcNSCHeader1.NSCAddress = NSCDetails.ContractorAddress
+		End If
 	End Sub
 
 #Region "Properties"

@@ -235,6 +235,8 @@ Public Class NoticeEditorTests
             Using h As New EditorHost(t, id, Function(p) AddForm(t, p, STR_FORMCODE_CERTIFICATE_OF_FAILURE_TO_COMPLETE_NSC_WORKS_JCT98))
                 Dim ed As CAFgenEditor.frmEditorFailToComplete = h.Editor(Of CAFgenEditor.frmEditorFailToComplete)()
                 Pick(ed, EditorHost.Ctl(Of SynoNia.CAFgen_Button)(ed, "lblFldNSC"), "NSC001")
+                ' A company is edited in the address book while the certificate is open.
+                h.UpdateCompany(TestStore.NewCompany("Surveyors Ltd", STR_ROLENAME_EMPLOYER))
                 Assert.Equal("NSC001 | Glazing Ltd", EditorHost.Ctl(Of SynoNia.CAFgen_Button)(ed, "lblFldNSC").Caption)
                 EditorHost.Ctl(Of RadioButton)(ed, "rdbPartOfWorks").Checked = True
                 EditorHost.Ctl(Of Control)(ed, "rtfWorksPart").Text = "North elevation glazing"
@@ -260,6 +262,8 @@ Public Class NoticeEditorTests
 
                 Pick(ed, EditorHost.Ctl(Of SynoNia.CAFgen_Button)(ed, "txtFldCertificateNo"), "1")
                 Pick(ed, EditorHost.Ctl(Of SynoNia.CAFgen_Button)(ed, "lblFldNSC"), "NSC001")
+                ' A company is edited in the address book while the certificate is open.
+                h.UpdateCompany(TestStore.NewCompany("Surveyors Ltd", STR_ROLENAME_EMPLOYER))
                 Assert.Equal("4,000.00", EditorHost.Ctl(Of Control)(ed, "txtFldPayment").Text)
                 h.ClickSave()
                 Assert.Equal(1, h.Saves)
