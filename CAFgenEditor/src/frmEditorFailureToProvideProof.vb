@@ -190,6 +190,10 @@ Public Class frmEditorFailureToProvideProof
         'this routine disposes of objects created by classes outside the project
         m_objCP = Nothing
     End Sub
+    'hosted on a tab the form gets no Closing, so the project store events are released when it is destroyed
+    Private Sub frmEditorFailure_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        m_ProjectStore = Nothing
+    End Sub
     Public Function SaveForm() As Boolean
         Dim strTempNSC As String = ""
         Dim intTempCert As Integer
@@ -477,10 +481,12 @@ Public Class frmEditorFailureToProvideProof
         Dim NSCDetails As sttContractorType
         ' NSC heading
         With UcNSCHeader1
-            strTempNSC = m_clsData.NSCid
-            NSCDetails = m_clsData.GetNominatedSubContractorDetails(strTempNSC, False)
-            .NSCName = NSCDetails.ContractorName
-            .NSCAddress = NSCDetails.ContractorAddress
+            If .NSCName <> "-" Then
+                strTempNSC = Trim(Split(.NSCName, "|")(0))
+                NSCDetails = m_clsData.GetNominatedSubContractorDetails(strTempNSC, False)
+                .NSCName = strTempNSC & " | " & NSCDetails.ContractorName
+                .NSCAddress = NSCDetails.ContractorAddress
+            End If
         End With
         ' Table rows have no address information - so that's it
     End Sub
