@@ -27,8 +27,8 @@ Public Class frmEditorFinalCertificate
         m_clsData = New clsCAFgenData(contract, ps, True)
         m_clsData.Form = form
         LoadTheme(m_objCP)
-        ' SetData runs after LoadTheme, so its per-version settings override the theme. For 2011
-        ' certificates it makes the previously certified amount editable.
+        ' SetData runs after LoadTheme, so its per-version settings override the theme. For unissued
+        ' 2011 certificates it makes the previously certified amount editable.
         SetData()
     End Sub
 
@@ -230,9 +230,11 @@ Public Class frmEditorFinalCertificate
                     .dpIssueDate.Visible = True
                     .IssueDate = Me.m_clsData.GetIssueDate(clsCAFgenData.DateType.LongDate)
                     .lblFinalPayment2011.Visible = True
-                    ' 2011 certificates let the user override the previously certified amount.
-                    Me.txtFldAmountPreviouslyCertified.ReadOnly = False
-                    Me.txtFldAmountPreviouslyCertified.BorderStyle = BorderStyle.FixedSingle
+                    ' Unissued 2011 certificates let the user override the previously certified amount.
+                    If Not m_clsData.IsFormIssued Then
+                        Me.txtFldAmountPreviouslyCertified.ReadOnly = False
+                        Me.txtFldAmountPreviouslyCertified.BorderStyle = BorderStyle.FixedSingle
+                    End If
                     Me.txtCertificate.Text = "This Final Certificate is issued under the terms of the above-mentioned Contract."
                     Me.txtContractSum.Text = "Contract Sum adjusted in accordance with the contract" & vbCrLf &
                                     "(calculation attached) ........................................................................................................"
@@ -591,6 +593,12 @@ Public Class frmEditorFinalCertificate
     Private Sub m_ProjectStore_CompanyDetailsChanged(ByVal strCompanyID As String, ByVal company As CaltaDor.ContactType) Handles m_ProjectStore.CompanyDetailsChanged
         ' An issued form keeps the party names and addresses it was issued with.
         If Not Me.IsReadOnly Then Me.UpdateCompaniesOnInterface()
+    End Sub
+
+    ' Hosted on a tab the form gets no Closing, so the project store events are released when it
+    ' is destroyed.
+    Private Sub frmEditorFinalCertificate_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        m_ProjectStore = Nothing
     End Sub
 
     Private Sub UcPaymentHeader1_Dirty() Handles UcPaymentHeader1.Dirty
