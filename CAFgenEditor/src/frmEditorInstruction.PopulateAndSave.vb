@@ -136,9 +136,9 @@ Partial Public Class frmEditorInstruction
 
     Public ReadOnly Property LastAIItem() As Object
         Get
-            ' Collection is 1-based, so Item(Count) is the last item; with one item or none
-            ' this returns Nothing.
-            If m_colAIItem.Count > 1 Then
+            ' Collection is 1-based, so Item(Count) is the last item; with no items this
+            ' returns Nothing.
+            If m_colAIItem.Count > 0 Then
                 Return m_colAIItem.Item(m_colAIItem.Count)
             End If
 
@@ -552,13 +552,14 @@ Partial Public Class frmEditorInstruction
 #Region " Paint Events "
     'Override the paint events to draw the tops
     Private Sub pnlSubtotal_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pnlSubtotal.Paint
-        Dim objGraphics As Graphics = pnlSubtotal.CreateGraphics
-        Dim objPen As New Pen(m_objCP.CAF_Gray4, 1)
-        With pnlSubtotal
-            ' DrawRectangle covers width + 1 by height + 1 pixels, so x = 1 with Width - 2 and
-            ' Height - 1 keeps the border inside the panel's client area.
-            objGraphics.DrawRectangle(objPen, 1, 0, .Width - 2, .Height - 1)
-        End With
+        Dim objGraphics As Graphics = e.Graphics
+        Using objPen As New Pen(m_objCP.CAF_Gray4, 1)
+            With pnlSubtotal
+                ' DrawRectangle covers width + 1 by height + 1 pixels, so x = 1 with Width - 2 and
+                ' Height - 1 keeps the border inside the panel's client area.
+                objGraphics.DrawRectangle(objPen, 1, 0, .Width - 2, .Height - 1)
+            End With
+        End Using
     End Sub
 #End Region
 
@@ -567,6 +568,14 @@ Partial Public Class frmEditorInstruction
     Private Sub frmEditorInstruction_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
 
         m_objCP = Nothing
+
+    End Sub
+
+    ' Hosted on a tab the form gets no Closing, so the project store events are released when it
+    ' is destroyed.
+    Private Sub frmEditorInstruction_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+
+        m_objProjectStore = Nothing
 
     End Sub
 
