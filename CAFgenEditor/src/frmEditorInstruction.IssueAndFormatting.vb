@@ -475,9 +475,9 @@ Partial Public Class frmEditorInstruction
         LoadLogo()
         lblOmit.Text = (m_clsData.GetCurrency + " omit")
         lblAdd.Text = (m_clsData.GetCurrency + " add")
-        txtPreviousIns.Text = (m_clsData.GetCurrency + " Approximate value of previous issued Instructions " + ChrW(163))
+        txtPreviousIns.Text = (m_clsData.GetCurrency + " Approximate value of previous issued Instructions ")
         txtSubTotal.Text = (m_clsData.GetCurrency + " Sub-total")
-        txtThisIns.Text = (m_clsData.GetCurrency + " Approximate value of this Instruction  " + ChrW(163))
+        txtThisIns.Text = (m_clsData.GetCurrency + " Approximate value of this Instruction  ")
         txtAdjustedTotal.Text = (m_clsData.GetCurrency + " Approximate adjusted total")
     End Sub
 
@@ -563,6 +563,7 @@ Partial Public Class frmEditorInstruction
                 c1 = .ColorTable.ToolStripGradientMiddle
                 c2 = .ColorTable.ToolStripGradientBegin
             End With
+            ts.Dispose()
         Else
             c1 = Color.White
             c2 = c1
@@ -578,7 +579,11 @@ Partial Public Class frmEditorInstruction
         rect1 = New Rectangle(0, 0, control.Width, control.Height)
         Dim g As Graphics = Graphics.FromImage(bitmap)
         g.FillRectangle(gradientBrush, rect1)
+        g.Dispose()
+        gradientBrush.Dispose()
+        Dim oldImage As Image = control.BackgroundImage
         control.BackgroundImage = bitmap
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         With control
             .BackgroundImage.RotateFlip(RotateFlipType.Rotate90FlipNone)
             .BackgroundImageLayout = ImageLayout.Stretch
