@@ -276,7 +276,7 @@ Partial Public Class frmEditorInstruction
 
    Private Sub pic_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picCrest.Click
 
-      Dim dlgChangeLogo As New frmChangeLogo(m_objContract.GetIssuer)
+      Using dlgChangeLogo As New frmChangeLogo(m_objContract.GetIssuer)
       ' Only OK changes the contract. Cancel leaves the issuer, logo and dirty state as they
       ' were.
       If dlgChangeLogo.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -286,6 +286,7 @@ Partial Public Class frmEditorInstruction
          Me.LoadLogo()
          Me.MakeDirty()
       End If
+      End Using
 
    End Sub
 
@@ -325,7 +326,7 @@ Partial Public Class frmEditorInstruction
 
    Private Function SetThumbnail(ByVal strPath As String) As Image
 
-      Dim imgSource As Image = Image.FromFile(strPath)
+      Using imgSource As Image = Image.FromFile(strPath)
       'Here we will set the size of the thumbnail image
       Dim heightTemp As Integer = 50 'Height of thumbnail
       Dim widthTemp As Integer = 50 'Width of thumbnail
@@ -348,6 +349,7 @@ Partial Public Class frmEditorInstruction
 
       Dim myCallback As New Image.GetThumbnailImageAbort(AddressOf ThumbnailCallback)
       Return imgSource.GetThumbnailImage(widthSource, heightSource, myCallback, IntPtr.Zero)
+      End Using
 
    End Function
 
