@@ -563,8 +563,11 @@ Public Class frmEditorInterimDB16
         ' Point m_clsData at the copy only for the SaveForm call. It must be restored straight
         ' after, or later edits and issuing would act on the copy.
         m_clsData = objNewDOM
-        SaveForm()
-        m_clsData = objCurrentDOM
+        Try
+            SaveForm()
+        Finally
+            m_clsData = objCurrentDOM
+        End Try
 
         Return objForm
     End Function
@@ -586,6 +589,11 @@ Public Class frmEditorInterimDB16
         m_clsData = Nothing
         m_enuFormType = Nothing
         m_objCP = Nothing
+    End Sub
+
+    Private Sub frmEditorInterimDB16_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        ' The host disposes the editor without closing it, so the shared project store is released here.
+        m_ProjectStore = Nothing
     End Sub
 
 #Region "New Project Store"
