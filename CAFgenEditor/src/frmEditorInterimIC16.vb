@@ -556,9 +556,12 @@ Public Class frmEditorInterimIC16
         ' cloned form. The clone is built with no project store.
         m_clsData = New clsCAFgenData(clonedContract, Nothing, False)
         m_clsData.Form = CloneForm
-        Me.SaveForm()
-        ' Restore the live data object so later edits and saves go to the real form again.
-        m_clsData = oldData
+        Try
+            Me.SaveForm()
+        Finally
+            ' Restore the live data object so later edits and saves go to the real form again.
+            m_clsData = oldData
+        End Try
         Return CloneForm
     End Function
 
@@ -625,6 +628,7 @@ Public Class frmEditorInterimIC16
         AddHandler frmOptions.SetRetentionAmount, AddressOf SetRetentionAmount
         frmOptions.LoadTheme(Me.IsReadOnly, Nothing)
         frmOptions.ShowDialog()
+        frmOptions.Dispose()
     End Sub
 
     Private Sub SetRetentionAmount(ByVal isManual As Boolean, ByVal retentionAmount As Decimal)
@@ -674,6 +678,11 @@ Public Class frmEditorInterimIC16
             .ContractorName = m_clsData.ContractorName
             .ContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor, False)
         End With
+    End Sub
+
+    Private Sub frmEditorInterimIC16_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        ' The host disposes the editor without closing it, so the shared project store is released here.
+        m_ProjectStore = Nothing
     End Sub
 
     Private Sub m_ProjectStore_CompanyDetailsChanged(strCompanyID As String, company As ContactType) Handles m_ProjectStore.CompanyDetailsChanged
