@@ -207,7 +207,7 @@ Public Class frmEditorInterimIFC
                             .IssueDateMinValue = m_clsData.LastIssuedCertificateDate
                         End If
                         .HeadingBottom = ""
-                        .FinalDate = m_clsData.GetDueDate(clsCAFgenData.DateType.ShortDate)
+                        .FinalDate = m_clsData.GetDueDate(clsCAFgenData.DateType.LongDate)
                         .txtFinalDate.Text = ":Due date"
                         .dpValuationDate.Visible = True
                         .dpFinalDate.Visible = True
@@ -593,11 +593,13 @@ Public Class frmEditorInterimIFC
         Dim clsCAFgenDataOnInterface = Me.m_clsData
         Me.m_clsData = clsCAFgenData
 
-        SaveForm()
-
-        ' Restores the live data object. Every later call must see the original form, not the
-        ' copy.
-        Me.m_clsData = clsCAFgenDataOnInterface
+        Try
+            SaveForm()
+        Finally
+            ' Restores the live data object. Every later call must see the original form, not the
+            ' copy.
+            Me.m_clsData = clsCAFgenDataOnInterface
+        End Try
 
         Return objForm
     End Function
@@ -679,6 +681,8 @@ Public Class frmEditorInterimIFC
 
         objForm.LoadTheme(IsReadOnly, Nothing)
         objForm.ShowDialog()
+        RemoveHandler objForm.SetRetentionAmount, AddressOf SetRetentionAmount
+        objForm.Dispose()
 
     End Sub
     ''' <summary>
@@ -729,6 +733,11 @@ Public Class frmEditorInterimIFC
             .ContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor, False)
 
         End With
+    End Sub
+
+    Private Sub frmEditorInterimIFC_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        ' The host disposes the editor without closing it, so the shared project store is released here.
+        m_ProjectStore = Nothing
     End Sub
 
     ''' <summary>
