@@ -776,12 +776,13 @@ Public Class frmEditorInterimJCT
         ' call. The original must be put back afterwards, or later saves and issues would go to
         ' the copy.
         m_clsData = clsDirtyData
-
-        'call saveform
-        SaveForm()
-
-        'set back old data class
-        m_clsData = clsData
+        Try
+            'call saveform
+            SaveForm()
+        Finally
+            'set back old data class
+            m_clsData = clsData
+        End Try
 
         Return objDirtyForm
 
@@ -807,6 +808,11 @@ Public Class frmEditorInterimJCT
         'UPGRADE_NOTE: Object m_objCP may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
         m_objCP = Nothing
 
+    End Sub
+
+    Private Sub frmEditorInterimJCT_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        ' The host disposes the editor without closing it, so the shared project store is released here.
+        m_ProjectStore = Nothing
     End Sub
 
     Public Sub UpdateCompaniesOnInterface()
