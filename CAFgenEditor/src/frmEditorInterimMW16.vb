@@ -447,8 +447,11 @@ Public Class frmEditorInterimMW16
         ' afterwards. SaveForm must not be left writing to the live data.
         m_clsData = dataCopy
         ' An issued form is returned as stored, without saving the screen values into it.
-        If Not m_clsData.IsFormIssued Then SaveForm()
-        m_clsData = dataBackup
+        Try
+            If Not m_clsData.IsFormIssued Then SaveForm()
+        Finally
+            m_clsData = dataBackup
+        End Try
 
 
         Return formCopy
@@ -472,6 +475,8 @@ Public Class frmEditorInterimMW16
             ' This call blocks until the dialog closes. Any exception from building or showing it
             ' is swallowed, and the form is left as it was.
             objForm.ShowDialog()
+            RemoveHandler objForm.SetRetentionAmount, AddressOf SetRetentionAmount
+            objForm.Dispose()
         Catch ex As Exception
 
         End Try
@@ -500,6 +505,11 @@ Public Class frmEditorInterimMW16
             .ContractorName = m_clsData.ContractorName                  ' contract > employer > company name > text value
             .ContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor)   ' contract > employer > address
         End With
+    End Sub
+
+    Private Sub frmEditorInterimMW16_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        ' The host disposes the editor without closing it, so the shared project store is released here.
+        m_ProjectStore = Nothing
     End Sub
 
     Private Sub m_ProjectStore_CompanyDetailsChanged(ByVal strCompanyID As String, ByVal company As CaltaDor.ContactType) Handles m_ProjectStore.CompanyDetailsChanged

@@ -265,4 +265,21 @@ Public Class PaymentEditorTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub InterimMW16_PrintFailsOnTextInAmount_LaterEditStillSaved()
+        Using t As New TestStore(), h As EditorHost = Editor(t, NewJob(t, STR_CONTRACTFORM_MW16), STR_FORMCODE_CERTIFICATE_FOR_PROGRESS_PAYMENT_MW16)
+            Dim ed As CAFgenEditor.frmEditorInterimMW16 = h.Editor(Of CAFgenEditor.frmEditorInterimMW16)()
+            Dim gross As TextBox = EditorHost.Ctl(Of TextBox)(ed, "txtFldGrossValuation")
+            ' frmMain prints the copy the host's PrintForm event hands it.
+            AddHandler h.Tab.PrintForm, Sub(f As Object, blnDist As Boolean, blnRet As Boolean, blnReimb As Boolean) Exit Sub
+            ' Print pressed while the box still holds text that is no amount: the print copy cannot be made.
+            gross.Text = "10000x"
+            Assert.ThrowsAny(Of Exception)(Sub() h.Tab.RaisePrintFormEvent())
+            Type(gross, "10000")
+            h.ClickSave()
+            Assert.Equal(1, h.Saves)
+            Assert.Equal(10000D, CType(Stored(h, "InterimCertificate"), InterimCertificateType).GetGrossValuation.GetAmount.Value)
+        End Using
+    End Sub
+
 End Class
