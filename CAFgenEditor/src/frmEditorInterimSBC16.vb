@@ -513,11 +513,13 @@ Public Class frmEditorInterimSBC16
         ' SaveForm always writes through m_clsData, so pointing it at the copy redirects the save.
         m_clsData = copyData
 
-        SaveForm()
-
-        ' m_clsData must be put back, or later edits and saves would go to the copy instead of the
-        ' real form.
-        m_clsData = tempData
+        Try
+            SaveForm()
+        Finally
+            ' m_clsData must be put back, or later edits and saves would go to the copy instead of the
+            ' real form.
+            m_clsData = tempData
+        End Try
 
         Return newForm
 
@@ -541,6 +543,11 @@ Public Class frmEditorInterimSBC16
         m_clsData = Nothing
         m_enuFormType = Nothing
         m_objCP = Nothing
+    End Sub
+
+    Private Sub frmEditorInterimSBC16_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        ' The host disposes the editor without closing it, so the shared project store is released here.
+        m_ProjectStore = Nothing
     End Sub
 #End Region
 
