@@ -176,6 +176,7 @@ Partial Public Class frmEditorJobDetails
 
             AddHandler cmdPickEmployer.SelectedValueChanged, AddressOf cmdPickContractor_SelectedValueChanged
         Catch ex As Exception
+            ShowExceptionMessageBox(ex)
         End Try
     End Sub
 
@@ -254,7 +255,7 @@ Partial Public Class frmEditorJobDetails
                 End If
             End If
         Catch ex As Exception
-
+            ShowExceptionMessageBox(ex)
         End Try
     End Sub
 
@@ -439,6 +440,7 @@ Partial Public Class frmEditorJobDetails
                 txtOther.Visible = True
             End If
         Catch ex As Exception
+            ShowExceptionMessageBox(ex)
         End Try
     End Sub
 
@@ -537,7 +539,7 @@ Partial Public Class frmEditorJobDetails
             lblExtendedCompletionDate.Text = objCAFgenData.GetCompletionDateRevisedOfJob(clsCAFgenData.DateType.LongDate)
             lblAdvancePayment.Text = FormatValue(CDec(GetTotalAdvancePayment(m_objContract)))
         Catch ex As Exception
-
+            ShowExceptionMessageBox(ex)
         End Try
     End Sub
 
