@@ -115,7 +115,8 @@ Partial Public Class frmEditorJobDetails
             Return bAns
 
         Catch ex As Exception
-
+            strErr &= ex.Message & vbCrLf
+            Return False
         End Try
     End Function
 
@@ -259,6 +260,7 @@ Partial Public Class frmEditorJobDetails
 
         Catch ex As Exception
             Dim ex1 = New Exception("frmJobDetails.ApplyChangesToDOM:", ex)
+            MsgBox(ex1.Message & " " & ex.Message)
             Return False
         End Try
 
