@@ -396,7 +396,6 @@ Partial Public Class frmEditorJobDetails
                             'First check to see if it is part of the contract and if not add the default form
                             For j = 0 To Me.m_objContract.GetContractForm.GetFormCount() - 1
                                 If CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_RETENTION = Me.m_objContract.GetContractForm.GetFormAt(j).GetFormTitle.ToString Or
-                                    CAFgenConsts.modPublicValues.STR_FORMNAME_RECORD_OF_REIMBURSEMENT = Me.m_objContract.GetContractForm.GetFormAt(j).GetFormTitle.ToString Or
                                     CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_DEDUCTIONS_GENERIC = Me.m_objContract.GetContractForm.GetFormAt(j).GetFormTitle.ToString Then
                                     objFormDescriptor = Me.m_objContract.GetContractForm.GetFormAt(j)
                                     Exit For
