@@ -128,6 +128,11 @@ Public Class frmEditorJobTeam
         pnlAddMember.Location = New Point(0, pnlTeamMemberControls.Location.Y + pnlTeamMemberControls.Height)
     End Sub
 
+    Private Sub frmEditorJobTeam_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        ' The host disposes the editor without closing it, so the shared project store is released here.
+        m_ProjectStore = Nothing
+    End Sub
+
     Private Sub m_ProjectStore_CompanyDetailsChanged(ByVal strCompanyID As String, ByVal company As ContactType) Handles m_ProjectStore.CompanyDetailsChanged
         ' Refreshes the issuer's copied contact fields from the selected contact whenever company
         ' details change in the store.
@@ -380,8 +385,8 @@ Public Class frmEditorJobTeam
 
     ''' <summary>
     ''' Rebuilds the panel from the collection. For "DB 05" and "DB 16" the issuer-role row is
-    ''' locked. Every other row is unlocked, so locks set by DoGreyOuts do not survive a later call
-    ''' to this method.
+    ''' locked. Every other row is unlocked, and the locks set by DoGreyOuts are then applied
+    ''' again.
     ''' </summary>
     Public Sub PopulateTMPanel()
 
@@ -411,6 +416,8 @@ Public Class frmEditorJobTeam
 
             End If
         Next
+
+        DoGreyOuts()
 
         pnlTeamMemberControls.ResumeLayout()
         ' Each row is counted as 40 high, with 190 added for the headers and the add-member strip.
@@ -531,7 +538,7 @@ Public Class frmEditorJobTeam
 
         Dim blnIssuerSet As Boolean
         blnIssuerSet = False
-        For j As Int16 = 0 To m_objContract.GetJobTeam.GetTeamMemberCount - 1
+        For j As Int16 = 0 To If(m_objContract.HasJobTeam, m_objContract.GetJobTeam.GetTeamMemberCount, 0) - 1
 
             ' The first member whose role is "Issuer" wins. If there is none, the project store's
             ' global issuer is used.
@@ -637,7 +644,7 @@ Public Class frmEditorJobTeam
         If r_strContractType.Contains("DB") Then
             UcIssuer1.IsDesignAndBuild = True
 
-            If m_objContract.GetIssuer.HasIssuerRole Then
+            If m_objContract.HasIssuer AndAlso m_objContract.GetIssuer.HasIssuerRole Then
                 m_objContract.GetIssuer.GetIssuerRole.Value.ToString()
             End If
         Else
@@ -690,8 +697,10 @@ Public Class frmEditorJobTeam
             For i = 1 To .Count
                 If CStr(m_colTeamMemberControls(i).id) = strTempID Then
 
+                    Dim objRemoved As ucTeamMember = m_colTeamMemberControls(i)
                     m_colTeamMemberControls.Remove(i)
                     PopulateTMPanel()
+                    Me.BeginInvoke(New Action(AddressOf objRemoved.Dispose))
                     MakeDirty()
                     Exit Sub
                 End If
