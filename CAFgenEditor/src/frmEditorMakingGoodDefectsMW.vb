@@ -130,6 +130,11 @@ Public Class frmEditorMakingGoodDefectsMW
         m_objCP = Nothing
     End Sub
 
+    Private Sub frmEditorMakingGoodDefectsMW_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        ' The host disposes the editor without closing it, so the shared project store is released here.
+        m_ProjectStore = Nothing
+    End Sub
+
     Public Function SaveForm() As Boolean
         ' " " and "-" are the placeholders the setter and the designer leave when no date has been
         ' chosen.
