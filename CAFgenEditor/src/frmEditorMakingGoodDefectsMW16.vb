@@ -143,6 +143,11 @@ Public Class frmEditorMakingGoodDefectsMW16
         m_objCP = Nothing
     End Sub
 
+    ' form is disposed by its host (it is not closed), so stop listening to the shared project store
+    Private Sub frmEditorFailure_Disposed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        m_ProjectStore = Nothing
+    End Sub
+
 #End Region
 
 #Region "Save Data"
