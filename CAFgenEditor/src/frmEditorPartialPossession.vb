@@ -176,6 +176,11 @@ Public Class frmEditorPartialPossession
         m_objCP = Nothing
     End Sub
 
+    Private Sub frmEditorPartialPossession_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyClass.Disposed
+        ' Detaches from the shared project store so it no longer calls into this form.
+        m_ProjectStore = Nothing
+    End Sub
+
     Public Function SaveForm() As Boolean
         Dim partOfWorks, possessionDate As String
 
