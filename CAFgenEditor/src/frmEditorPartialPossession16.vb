@@ -236,6 +236,11 @@ Public Class frmEditorPartialPossession16
         m_objCP = Nothing
     End Sub
 
+    Private Sub frmEditorPartialPossession16_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        ' The host disposes the editor without closing it, so the shared project store is released here.
+        m_ProjectStore = Nothing
+    End Sub
+
 #Region "JCT Form Stuff"
 
     ''' <summary>
