@@ -519,6 +519,7 @@ Public Class frmEditorPracticalCompletionMain
         ' An issued form is not saved again, so the draft is an unchanged copy of what was stored.
         If Not m_clsData.IsFormIssued() Then
             If SaveForm() = False Then
+                m_clsData = clsData
                 Return Nothing
             End If
         End If
@@ -595,6 +596,11 @@ Public Class frmEditorPracticalCompletionMain
     End Sub
 
 #Region "Project Store Delegates"
+    Private Sub frmEditorPracticalCompletionMain_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        ' The host disposes the editor without closing it, so the shared project store is released here.
+        m_ProjectStore = Nothing
+    End Sub
+
     Private Sub m_ProjectStore_CompanyDetailsChanged(strCompanyID As String, company As ContactType) Handles m_ProjectStore.CompanyDetailsChanged
         ' An issued form keeps the company names and addresses it was issued with; only editable
         ' forms follow later changes.
