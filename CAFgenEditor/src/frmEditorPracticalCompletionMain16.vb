@@ -273,6 +273,11 @@ Public Class frmEditorPracticalCompletionMain16
         m_objCP = Nothing
     End Sub
 
+    Private Sub frmEditorPracticalCompletionMain16_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        ' The host disposes the editor without closing it, so the shared project store is released here.
+        m_ProjectStore = Nothing
+    End Sub
+
     ''' <summary>
     ''' Returns False, and saves nothing, when section level is chosen without a section number.
     ''' </summary>
