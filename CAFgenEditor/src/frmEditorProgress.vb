@@ -489,12 +489,14 @@ Public Class frmEditorProgress
         ' on-screen values into the copy. The stored form stays as it was until the original is
         ' restored below.
         m_clsData = tempData
-        If m_clsData.IsFormIssued = False Then
-            SaveForm()
-        End If
-
-        'Restore the original client data
-        m_clsData = clientData
+        Try
+            If m_clsData.IsFormIssued = False Then
+                SaveForm()
+            End If
+        Finally
+            'Restore the original client data
+            m_clsData = clientData
+        End Try
 
         Return tempForm
 
@@ -507,10 +509,12 @@ Public Class frmEditorProgress
             With UcPaymentBodyMW1
                 ' A new options form is created on each call, so the handler is attached once per
                 ' dialog.
-                Dim frmOptions As New frmEditorRetentionOptions(m_objContract, blnIsFormIssued, m_blnIsRetentionManual, CDec(.AmountPayable), CDec(.GrossValuation), CSng(.RetentionPercentage))
-                AddHandler frmOptions.SetRetentionAmount, AddressOf SetRetentionAmount
-                frmOptions.LoadTheme(Me.IsReadOnly, Nothing)
-                frmOptions.ShowDialog()
+                Using frmOptions As New frmEditorRetentionOptions(m_objContract, blnIsFormIssued, m_blnIsRetentionManual, CDec(.AmountPayable), CDec(.GrossValuation), CSng(.RetentionPercentage))
+                    AddHandler frmOptions.SetRetentionAmount, AddressOf SetRetentionAmount
+                    frmOptions.LoadTheme(Me.IsReadOnly, Nothing)
+                    frmOptions.ShowDialog()
+                    RemoveHandler frmOptions.SetRetentionAmount, AddressOf SetRetentionAmount
+                End Using
             End With
         Catch ex As Exception
         End Try
@@ -544,6 +548,11 @@ Public Class frmEditorProgress
             .ContractorAdd = m_clsData.GetFormAddress(CAFgenConsts.modPublicValues.AddressType.Contractor)
         End With
 
+    End Sub
+
+    Private Sub frmEditorProgress_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        ' The host disposes the editor without closing it, so the shared project store is released here.
+        m_ProjectStore = Nothing
     End Sub
 
     Private Sub m_ProjectStore_CompanyDetailsChanged(ByVal strCompanyID As String, ByVal company As CaltaDor.ContactType) Handles m_ProjectStore.CompanyDetailsChanged
