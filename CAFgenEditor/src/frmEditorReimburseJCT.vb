@@ -784,6 +784,11 @@ Public Class frmEditorReimburseJCT
     m_strExistingNSC = Nothing
   End Sub
 
+  Private Sub frmEditorReimburseJCT_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+    ' The host disposes the editor without closing it, so the shared project store is released here.
+    m_ProjectStore = Nothing
+  End Sub
+
 #End Region
 
   Private Function GetCumulativeReimbursement() As Decimal
