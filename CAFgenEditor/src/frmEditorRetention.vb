@@ -665,12 +665,12 @@ Public Class frmEditorRetention
         End With
 
         Try
-            ' Only the main contractor's retention is added here, not the sub-contractor retention
-            ' held in ucRetentionTotal. An empty or non-numeric amount makes CDec throw, and the
-            ' fallback shows the main contractor's retention alone.
-            Me.lblTotal.Text = ucRetentionMain.TotalRetention + CDec(Me.txtOtherDeductionsAmount.Text)
+            ' The overall retention held in ucRetentionTotal, sub-contractors included, is added
+            ' here. An empty or non-numeric amount makes CDec throw, and the fallback shows the
+            ' overall retention alone.
+            Me.lblTotal.Text = ucRetentionTotal.TotalRetention + CDec(Me.txtOtherDeductionsAmount.Text)
         Catch ex As Exception
-            Me.lblTotal.Text = ucRetentionMain.TotalRetention
+            Me.lblTotal.Text = ucRetentionTotal.TotalRetention
         End Try
 
     End Sub
@@ -682,6 +682,7 @@ Public Class frmEditorRetention
     ''' <remarks></remarks>
     Public Overloads Sub IssueForm(Optional ByRef strIssueDate As String = "")
 
+        If Not Me.SaveForm() Then Exit Sub
         Me.UcMiniHeader1.IssueDate = strIssueDate
         ' Issuing comes before saving so that the save is made against the issue date, as the
         ' comment below says. LoadTheme then reads IsFormIssued again, which disables the items
@@ -1030,6 +1031,7 @@ Public Class frmEditorRetention
             AddHandler objRetentionOptionsForm.SetRetentionAmount, AddressOf SetRetentionAmount
             objRetentionOptionsForm.LoadTheme(Me.IsReadOnly)
             objRetentionOptionsForm.ShowDialog()
+            objRetentionOptionsForm.Dispose()
         End With
     End Sub
     ''' <summary>
@@ -1075,6 +1077,14 @@ Public Class frmEditorRetention
             UpdateCompaniesOnInterface()
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' The editor tab disposes its editors without closing them, so the store's company events are
+    ''' released here.
+    ''' </summary>
+    Private Sub frmEditorRetention_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        m_ProjectStore = Nothing
     End Sub
 
     ''' <summary>
