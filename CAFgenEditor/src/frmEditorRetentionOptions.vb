@@ -17,8 +17,10 @@ Public Class frmEditorRetentionOptions
     <CLSCompliant(False)>
     Public Sub New(ByVal contract As CaltaDor.ContractType)
 
+        m_objContract = contract
         ' The following call is required by the Windows Form Designer.
         InitializeComponent()
+        m_decTotalSubjectedRetention = Decimal.MaxValue
 
     End Sub
 
