@@ -462,6 +462,14 @@ Public Class frmEditorRevisionToCompletion
     End Sub
 
     ''' <summary>
+    ''' The editor tab disposes its editors without closing them, so the store's company events are
+    ''' released here.
+    ''' </summary>
+    Private Sub frmEditorRevisionToCompletion_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        m_ProjectStore = Nothing
+    End Sub
+
+    ''' <summary>
     ''' Every check below is run, so the user sees all problems at once. If any check fails, the
     ''' form is still saved with an empty new date and False is returned. The other edits are kept
     ''' but no invalid date is stored.
@@ -562,7 +570,10 @@ Public Class frmEditorRevisionToCompletion
                 rtfRelevantEvents.Text = AxSpellicanCtrl1.CheckSpelling(rtfRelevantEvents.Text)
             End If
 
+            Return True
+
         Catch ex As Exception
+            Return False
         End Try
 
     End Function
@@ -814,7 +825,10 @@ Public Class frmEditorRevisionToCompletion
     ''' A change anywhere in the later/earlier/confirmed group always fires at least one of the
     ''' handled buttons. All three sections are therefore reformatted here.
     ''' </summary>
-    Private Sub rdbFixedEarlier_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdbFixedEarlier.CheckedChanged, rdbFixedEarlier.CheckedChanged, rdbHerebyConfirmed.CheckedChanged
+    Private Sub rdbFixedEarlier_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdbFixedLater.CheckedChanged, rdbFixedEarlier.CheckedChanged, rdbHerebyConfirmed.CheckedChanged
+        ' The designer ticks the later button before the form data exists; LoadTheme formats the
+        ' sections once it does.
+        If m_clsData Is Nothing Then Exit Sub
 
         FormatSection(rdbFixedLater.Checked, m_fsFixedLater, m_blnIsIssued)
         FormatSection(rdbFixedEarlier.Checked, m_fsFixedEarlier, m_blnIsIssued)
