@@ -338,6 +338,14 @@ Public Class frmEditorRevisionToCompletion16
     End Sub
 
     ''' <summary>
+    ''' The editor tab disposes its editors without closing them, so the store's company events are
+    ''' released here.
+    ''' </summary>
+    Private Sub frmEditorRevisionToCompletion16_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        m_ProjectStore = Nothing
+    End Sub
+
+    ''' <summary>
     ''' Saves the screen values into the form data. Returns False when a check fails, after showing
     ''' a message, and True otherwise.
     ''' </summary>
@@ -653,10 +661,12 @@ Public Class frmEditorRevisionToCompletion16
         MakeDirty()
     End Sub
     ''' <summary>
-    ''' rdbFixedLater is not listed here. Any change among the three buttons also changes
-    ''' rdbFixedEarlier or rdbHerebyConfirmed, so this handler still runs.
+    ''' Handles a change to any of the three later, earlier and confirmed buttons.
     ''' </summary>
-    Private Sub rdbFixedEarlier_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles rdbFixedEarlier.CheckedChanged, rdbFixedEarlier.CheckedChanged, rdbHerebyConfirmed.CheckedChanged
+    Private Sub rdbFixedEarlier_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles rdbFixedLater.CheckedChanged, rdbFixedEarlier.CheckedChanged, rdbHerebyConfirmed.CheckedChanged
+        ' The designer ticks the later button before the form data exists; LoadTheme formats the
+        ' sections once it does.
+        If m_clsData Is Nothing Then Exit Sub
         Call FormatSection(rdbFixedLater.Checked, m_fsFixedLater, m_blnIsIssued, False, False)
         Call FormatSection(rdbFixedEarlier.Checked, m_fsFixedEarlier, m_blnIsIssued, False, False)
         Call FormatSection(rdbHerebyConfirmed.Checked, m_fsHerebyConfirmed, m_blnIsIssued, False, False)
