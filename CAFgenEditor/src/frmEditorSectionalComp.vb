@@ -83,9 +83,8 @@ Public Class frmEditorSectionalComp
 
     Public Sub CurrencyChanged(ByVal Currency As String)
 
-        ' Currency must be non-empty. Only its first character is kept here, while section
-        ' controls receive the full string.
-        m_strCurrency = Currency.Substring(0, 1)
+        ' The full string is kept here, matching what section controls receive.
+        m_strCurrency = Currency
 
         Dim con As ucSection
         ' Every control in this panel is a ucSection, because only AddSectionControl adds to it.
@@ -222,6 +221,9 @@ Public Class frmEditorSectionalComp
             End If
         Next
         PopulateSectionPanel()
+        RemoveHandler ucSec.Dirty, AddressOf MakeDirty
+        RemoveHandler ucSec.RemoveMe, AddressOf RemoveSectionControl
+        ucSec.Dispose()
         MakeDirty()
     End Sub
 
@@ -237,6 +239,7 @@ Public Class frmEditorSectionalComp
         For i = 1 To m_colSectionControls.Count
             AddSectionControl(m_colSectionControls(i))
         Next
+        If m_colSectionControls.Count = 0 Then pnlSecControls.Height = 0
         pnlSecControls.ResumeLayout()
 
         pnlMain.Height = pnlSecControls.Height + pnlTop.Height + 10
