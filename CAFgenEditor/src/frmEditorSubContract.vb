@@ -123,6 +123,10 @@ Public Partial Class frmEditorSubContract
         ' The ID is taken from the rows that exist before this one is added.
         objNSC = CreateNewNSC()
 
+        If objNSC Is Nothing Then
+            Exit Sub
+        End If
+
         ucNSC = New ucNomSubContract(m_objProjectStore, m_objContract, objNSC, m_objCP, m_blnIsDemoOrArchive, m_strCurrency)
 
         Call AddAllHandlers(ucNSC)
@@ -279,12 +283,16 @@ Public Partial Class frmEditorSubContract
 
             ' The new number is one more than the highest three-digit suffix among the current
             ' rows. For example, suffixes 001 and 007 give 008, and no rows at all give 001. A
-            ' suffix that CInt cannot parse makes the function return Nothing.
+            ' suffix that is no number is skipped.
             iTotal = m_colNSCControls.Count
             ' Iterate to find highest id number
             For iCount = 1 To iTotal
 
                 strNSCRef = m_colNSCControls.Item(iCount).NomSubContractRef()
+
+                ' A reference shorter than three characters, or whose last three are no number, plays
+                ' no part in finding the highest number.
+                If strNSCRef.Length < 3 OrElse Not IsNumeric(strNSCRef.Substring(strNSCRef.Length - 3, 3)) Then Continue For
 
                 ' Jobs converted from Pro 2 using the PDB get sub-contractor IDs truncated to maximus 10 digits to
                 ' remove possible duplicates, e.g. ABC123456789 and ABC123456789B both end up as ABC1234568, realising
@@ -337,6 +345,7 @@ Public Partial Class frmEditorSubContract
 
         Catch objException As Exception
 
+            Call ShowExceptionMessageBox(objException)
             Return Nothing
 
         End Try
@@ -357,6 +366,10 @@ Public Partial Class frmEditorSubContract
     Private Function CreateNewNSC() As NSCType
         Dim objNSC As New NSCType
         Dim strID As String = GetUniqueNSCID()
+
+        If strID Is Nothing Then
+            Return Nothing
+        End If
 
         objNSC.AddReference(New Altova.Types.SchemaString(strID))
 
@@ -407,6 +420,9 @@ Public Partial Class frmEditorSubContract
             If m_colNSCControls.Item(iNSC) Is ucNSC Then
 
                 m_colNSCControls.Remove(iNSC)
+                RemoveHandler ucNSC.Dirty, AddressOf MakeDirty
+                RemoveHandler ucNSC.RemoveMe, AddressOf RemoveNSCControl
+                RemoveHandler ucNSC.ContractorChanged, AddressOf RaiseSubContractorsChangedEvent
                 Exit For
 
             End If
@@ -434,6 +450,9 @@ Public Partial Class frmEditorSubContract
 
         ' - added for autoscroll to work
         RaiseEvent pnlMainHeightChange(pnlMain.Height)
+
+        ' Disposed once the row's own event handling has returned
+        Me.BeginInvoke(New MethodInvoker(AddressOf ucNSC.Dispose))
 
     End Sub
 

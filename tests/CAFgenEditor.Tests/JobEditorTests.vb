@@ -283,6 +283,29 @@ Public Class JobEditorTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub SubContractor_AddedToConvertedJob_GetsItsOwnReference()
+        Using t As New TestStore()
+            Dim id As String = NoticeEditorTests.NSCJob(t)
+            ' A job converted from the earlier program, whose sub-contract kept its old reference.
+            Dim p As CaltaDor.ProjectType = t.Store.CheckOutProject(id, CAFgenConsts.modPublicValues.GetCurrentUser(), CAFgenConsts.modPublicValues.GetMachineID)
+            p.GetContract.RemoveIsConvertedJob() : p.GetContract.AddIsConvertedJob(New SchemaBoolean(True))
+            p.GetContract.GetNominatedSubContractAt(0).RemoveReference() : p.GetContract.GetNominatedSubContractAt(0).AddReference(New SchemaString("ROOFING"))
+            t.Store.CheckInProject(p, False, False, Nothing)
+            AddCompany(t, "Lifts Ltd", "Sub-Contractor")
+            Using h As New EditorHost(t, id)
+                h.Tab.SwitchToNSC()
+                EditorHost.Click(h.Ctl(Of Control)("cmdAddNSC").Controls.Find("lblBody", True)(0))
+                Dim nsc As ucNomSubContract = h.Editor(Of frmEditorSubContract)().Controls.Find("pnlNSCControls", True)(0).Controls.OfType(Of ucNomSubContract).Single(Function(n) n.NomSubContractRef <> "ROOFING")
+                Pick(EditorHost.Ctl(Of ComboBox)(nsc, "cmdPickContractor"), "Lifts Ltd")
+                h.ClickSave()
+                Assert.Equal(1, h.Saves)
+                Assert.Empty(h.Messages)
+                Dim c As CaltaDor.ContractType = h.Stored().GetContract()
+                Assert.Equal({"ROOFING", "NSC001"}, Enumerable.Range(0, c.GetNominatedSubContractCount).Select(Function(i) c.GetNominatedSubContractAt(i).GetReference.ToString))
+            End Using
+        End Using
+    End Sub
 
     <Fact>
     Public Sub SubContractorsAndSections_ItemAddedAndSavedInJob()

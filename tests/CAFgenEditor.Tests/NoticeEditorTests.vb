@@ -210,7 +210,7 @@ Public Class NoticeEditorTests
     ''' A JCT 98 job allowing sub-contractors, with one added as the user adds it: the job editor's
     ''' sub-contractors tab, "yes", Add, the company picked from the address book, works, Save.
     ''' </summary>
-    Private Shared Function NSCJob(ByVal t As TestStore) As String
+    Friend Shared Function NSCJob(ByVal t As TestStore) As String
         Dim id As String = NewJob(t, STR_CONTRACTFORM_JCT98, True)
         Dim nsc As ContactType = TestStore.NewCompany("Glazing Ltd", STR_ROLENAME_SUBCONTRACTOR)
         t.Store.UpdateCompany(nsc, False)
