@@ -119,7 +119,7 @@ Public Class frmJobInProgress
                     ' one in the collection wins. With no matching certificate, the defaults set
                     ' above stay: No and a blank date.
                     For i = 0 To m_objContract.GetJobInProgressForms().GetCertificateOfPracticalCompletionCount - 1
-                        If m_objContract.GetJobInProgressForms().GetCertificateOfPracticalCompletion().HasPracticalComp = True Then
+                        If m_objContract.GetJobInProgressForms().GetCertificateOfPracticalCompletionAt(i).HasPracticalComp = True Then
 
                             ' Only whole-contract certificates count here: those with no section,
                             ' or whose section is flagged as not a section. Or evaluates both
@@ -172,6 +172,9 @@ Public Class frmJobInProgress
 
             '"NOMINATED SUBCONTRACT" SECTION
             'Empty all controls from the placeholder
+            For i = pnlNSCsControls.Controls.Count - 1 To 0 Step -1
+                pnlNSCsControls.Controls(i).Dispose()
+            Next
             pnlNSCsControls.Controls.Clear()
 
             'Add a NSC in progress form for each NSC element
@@ -195,6 +198,9 @@ Public Class frmJobInProgress
 
             '"SECTION" SECTION
             'Empty all controls from the placeholder
+            For i = pnlSectionsControls.Controls.Count - 1 To 0 Step -1
+                pnlSectionsControls.Controls(i).Dispose()
+            Next
             pnlSectionsControls.Controls.Clear()
             max = m_objContract.GetContractSectionCount - 1
 
@@ -276,7 +282,7 @@ Public Class frmJobInProgress
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
@@ -314,7 +320,7 @@ Public Class frmJobInProgress
 
             Return intBasejipNum
         Catch ex As Exception
-
+            Return 1
         End Try
 
     End Function
@@ -806,7 +812,6 @@ Public Class frmJobInProgress
         Else
             e.CancelEdit = True
         End If
-        MakeDirty()
     End Sub
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
