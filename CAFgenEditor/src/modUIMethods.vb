@@ -48,9 +48,8 @@ Public Module modUIMethods
                 Else
                     dteBox.BackColor = Color.WhiteSmoke
                 End If
-                ' The same expression, so this also reduces to reliesOnPicker Or Not isChecked;
-                ' included sections that do not rely on the picker get a disabled picker.
-                dteBox.Enabled = reliesOnPicker Or (Not isChecked Xor reliesOnPicker) And Not isChecked
+                ' The picker is enabled only when the section is included.
+                dteBox.Enabled = isChecked
                 If isIssued Then
                     dteBox.BackColor = Color.WhiteSmoke
                     dteBox.Enabled() = False
@@ -66,7 +65,8 @@ Public Module modUIMethods
             ElseIf TypeOf ctl Is RadioButton Then
                 Dim radBox As RadioButton = DirectCast(ctl, RadioButton)
                 radBox.Enabled = Not isIssued
-                radBox.TabStop = (radBox.TabStop = Not isIssued)
+                ' An issued button loses its tab stop; otherwise the button keeps the one it has.
+                radBox.TabStop = radBox.TabStop And Not isIssued
             ElseIf TypeOf ctl Is RichTextBox Then
                 Dim rtxtBox As RichTextBox = DirectCast(ctl, RichTextBox)
                 If isChecked Then
