@@ -26,9 +26,10 @@ Public Class ucFailProofBody
 
     Friend Property Payment() As Decimal
         Get
-            ' Relies on implicit String-to-Decimal conversion, so text that does not parse as a
-            ' number throws instead of returning zero.
-            Return txtFldPayment.Text
+            ' Text that does not parse as a number returns zero.
+            Dim result As Decimal
+            If Decimal.TryParse(txtFldPayment.Text, System.Globalization.NumberStyles.Any, System.Globalization.CultureInfo.CurrentCulture, result) Then Return result
+            Return 0D
         End Get
         Set(ByVal Value As Decimal)
             txtFldPayment.Text = CAFgenConsts.FormatValue(Value)
