@@ -19,12 +19,13 @@ Public Class ucFinalCertificateBody
     End Property
     Private _is2016 As Boolean = False
     ''' <summary>
-    ''' Set this before ToContractor or ToEmployer. The setter resets both direction labels to
+    ''' Set this before ToContractor or ToEmployer. Setting it to True resets both direction labels to
     ''' Regular, which clears any strikeout already applied.
     ''' </summary>
     Public WriteOnly Property is2016 As Boolean
         Set
             _is2016 = Value
+            If Value Then
             TextBox1.Font = New Font("Arial", 9, FontStyle.Bold, GraphicsUnit.Point, 0)
             lblCertification.Font = New Font("Arial", 9, FontStyle.Regular, GraphicsUnit.Point, 0)
             TextBox11.Font = New Font("Arial", 9, FontStyle.Regular, GraphicsUnit.Point, 0)
@@ -37,6 +38,7 @@ Public Class ucFinalCertificateBody
             ' TextBox19 carries both VAT sentences in this edition, so Label6 is hidden rather
             ' than shown beside it.
             TextBox19.Text = "All amounts are exclusive ot VAT." & vbNewLine & "The Employer shall in addition pay the amount of VAT properly chargeable."
+            End If
         End Set
     End Property
 
