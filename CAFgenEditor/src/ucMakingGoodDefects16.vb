@@ -258,13 +258,13 @@ Public Class ucMakingGoodDefects16
     End Sub
 
     Private Sub chkFullWorks_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkFullWorks.CheckedChanged
-        FormatSection(Me.chkFullWorks.Checked, m_fsTopPanel, m_blnIsIssued, False, False)
+        FormatSection(Me.chkFullWorks.Checked, m_fsTopPanel, m_blnIsIssued, False, m_blnISDB05)
         ' Ticking or unticking a row counts as an unsaved change.
         RaiseEvent Dirty()
     End Sub
 
     Private Sub chkSection_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkSection.CheckedChanged
-        FormatSection(Me.chkSection.Checked, m_fsMiddlePanel, m_blnIsIssued, True, False)
+        FormatSection(Me.chkSection.Checked, m_fsMiddlePanel, m_blnIsIssued, False, m_blnISDB05)
         RaiseEvent Dirty()
     End Sub
 
