@@ -132,11 +132,11 @@ Public Class ucNSCAmendFields
         'advance payment cannot be less than the reimbursement
         If sender Is txtAdvancePayment Then
             If IsNumeric(txtAdvancePayment.Text) Then
-                ' An amount equal to the total reimbursed is allowed; only a lower amount is reset
-                ' to zero.
+                ' An amount equal to the total reimbursed is allowed; only a lower amount is raised
+                ' to the total reimbursed.
                 If m_decTotReimbursementAdvPayment > CDec(txtAdvancePayment.Text) Then
                     MessageBox.Show("Reimbursement cannot be cannot be more than the Advance Payment.", CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                    txtAdvancePayment.Text = FormatValue(CDec("0.00"))
+                    txtAdvancePayment.Text = FormatValue(m_decTotReimbursementAdvPayment)
                 End If
             End If
         End If
