@@ -121,8 +121,8 @@ Public Class ucPaymentHeader
     Friend WriteOnly Property IssueDateMinValue() As DateTime
         Set(ByVal Value As DateTime)
             ' Gives a minimum of the day after Value, at midnight. For example, 3 May 14:30 gives
-            ' 4 May 00:00. The round trip through text drops the time part.
-            Dim maxAllowedAsDateTime As DateTime = DateTime.Parse(String.Format("{0:dd/MM/yyyy} 00:00:00", DateAdd(DateInterval.Day, 1, Value)))
+            ' 4 May 00:00. Taking the Date part drops the time part.
+            Dim maxAllowedAsDateTime As DateTime = DateAdd(DateInterval.Day, 1, Value).Date
             ' MinDate can only move later. A smaller value later on leaves the earlier limit in
             ' place, and a picker whose date falls below the new limit is moved up to it.
             If maxAllowedAsDateTime > dpIssueDate.MinDate Then
@@ -343,6 +343,8 @@ Public Class ucPaymentHeader
         Else
             lblIssueDateLabel.Text = ":Issue date"
             lblDraft.Visible = False
+            dpIssueDate.Visible = True
+            dpFinalDate.Visible = True
 
             ' Override initial setting for pre 2014 cert revisions - must always show final date for payment
             lblFinalPayment2011.Visible = mbln_is2011Revision
