@@ -18,6 +18,7 @@ Public Class ucPickerList
     Private m_intNewItemHovered As Integer = 0
     Private m_objProjectStore As CAFProjectStore.ProjectStore
     Public DisabledList As New List(Of String)
+    Private m_lstEmptyLabels As New List(Of Label)
 
 
 #Region "Overloads"
@@ -279,6 +280,11 @@ Public Class ucPickerList
 
     'Converts the list items to a Label control instead of showing a list, for read purposes only
     Public Sub ConvertListToLabels()
+        For Each lblOld As Label In m_lstEmptyLabels
+            Me.pnlEmpty.Controls.Remove(lblOld)
+            lblOld.Dispose()
+        Next
+        m_lstEmptyLabels.Clear()
 
         ' Walks the items from last to first because controls docked to the top stack with the
         ' most recently added on top, so item 0 ends up as the topmost label.
@@ -292,6 +298,7 @@ Public Class ucPickerList
             lblNewLabel.Height = 14
             lblNewLabel.Dock = System.Windows.Forms.DockStyle.Top
             Me.pnlEmpty.Controls.Add(lblNewLabel)
+            m_lstEmptyLabels.Add(lblNewLabel)
         Next
     End Sub
 
@@ -321,7 +328,7 @@ Public Class ucPickerList
                 Me.lvList.ShowItemToolTips = True
 
             Case ucPickerList.LType.EmptyPicker
-                ' Labels are appended for the current items on every call, not replaced.
+                ' Labels for the current items replace any added by an earlier call.
                 ConvertListToLabels()
                 Me.pnlEmpty.BringToFront()
 
@@ -336,7 +343,7 @@ Public Class ucPickerList
     Public Sub AutoSizeWidth(ByVal intIndexOfItem As Integer)
         'To be amended - I need to iterate through every item to display
         Try
-            Dim g As System.Drawing.Graphics = Me.lvList.CreateGraphics
+            Using g As System.Drawing.Graphics = Me.lvList.CreateGraphics
             Dim fnt As Drawing.Font = lvList.Font
             Dim sf As New System.Drawing.StringFormat
             If Me.lvList.Items.Count = 0 Then
@@ -349,6 +356,7 @@ Public Class ucPickerList
             Me.lvList.Columns(0).Width = intStringPixelLength + 10
 
             Me.Width = intStringPixelLength + pnlList.DockPadding.Left + pnlList.DockPadding.Right + 30
+            End Using
         Catch ex As Exception
 
         End Try
@@ -373,7 +381,7 @@ Public Class ucPickerList
     ''' </summary>
     Public Sub AutoSizeHeight(ByVal intMaxVisibleValues As Integer)
         Try
-            Dim g As System.Drawing.Graphics = Me.lvList.CreateGraphics
+            Using g As System.Drawing.Graphics = Me.lvList.CreateGraphics
             Dim fnt As Drawing.Font = lvList.Font
 
 
@@ -402,6 +410,7 @@ Public Class ucPickerList
                 'added 30 to height just to make sure....taking the top pnl
                 Me.Height = pnlToolbar.Height + pnlList.DockPadding.Top + pnlList.DockPadding.Bottom + (intLVHeight * intHeightStringPixelLength) + 30
             End If
+            End Using
         Catch ex As Exception
 
         End Try
@@ -479,7 +488,7 @@ Public Class ucPickerList
     End Sub
 
     Private Sub lvList_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawListViewItemEventArgs) Handles lvList.DrawItem
-        Dim itemFont As Font = New System.Drawing.Font("Arial", 8.0!, FontStyle.Regular)
+        Using itemFont As Font = New System.Drawing.Font("Arial", 8.0!, FontStyle.Regular)
         Dim lstView As ListView = DirectCast(sender, ListView)
         Dim itemString As String = lstView.Items(e.ItemIndex).Text
 
@@ -500,6 +509,7 @@ Public Class ucPickerList
                 e.Graphics.DrawString(itemString, itemFont, singleClor, e.Bounds.X, e.Bounds.Y)
             End Using
         End If
+        End Using
     End Sub
 
     Private Sub lvList_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvList.SelectedIndexChanged
