@@ -243,9 +243,9 @@ Public Class ucPracticalCompletionBodyMain
         End Get
         Set(ByVal Value As String)
 
-            ' Both "" and "-" mean no date. Today is stored only so the picker holds a legal
+            ' Blank text and "-" mean no date. Today is stored only so the picker holds a legal
             ' value, and the getter then returns the blank display text rather than "-".
-            If Value = "-" Or Value = "" Then
+            If Value = "-" Or Trim(Value) = "" Then
                 Me.dtpPracticalCompletionDate.CustomFormat = " " 'this will prevent any date showing with the following line:
                 Me.dtpPracticalCompletionDate.Value = Today
             Else
