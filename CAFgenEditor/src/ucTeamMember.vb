@@ -151,13 +151,13 @@ Public Class ucTeamMember
         Dim strPictureName As String = pbPicture.Name
 
         ' When the picker text is "Team Member", only the delete box changes image.
-        If cmdPickTeamMember.SelectedText <> "Team Member" Then
+        If cmdPickTeamMember.Text <> "Team Member" Then
             If strPictureName = "pbContactsEdit" Then
                 lst = ImageList1
             Else
                 lst = ImageList2
             End If
-        ElseIf cmdPickTeamMember.SelectedText = "Team Member" Then
+        ElseIf cmdPickTeamMember.Text = "Team Member" Then
             If strPictureName = "pbContactsDelete" Then
                 lst = ImageList2
             End If
@@ -204,8 +204,8 @@ Public Class ucTeamMember
         Dim strRole As String
         Dim strCompany As String
 
-        If cmdPickTeamMember.SelectedText <> "Team Member" Then
-            strRole = cmdPickTeamMember.SelectedText
+        If cmdPickTeamMember.Text <> "Team Member" Then
+            strRole = cmdPickTeamMember.Text
             strCompany = cmdPickAllocStaff.SelectedValue
 
             pbContactsEdit.Image = ImageList1.Images(0)
@@ -227,7 +227,7 @@ Public Class ucTeamMember
 
         ' For control captions that can be user selected, the next line retieves the selected item from the control
         ' and then retrieves the appropriate information from the Data layer.
-        If cmdPickTeamMember.SelectedText = "Team Member" Then
+        If cmdPickTeamMember.Text = "Team Member" Then
             If blnForceUpdate = True Then
                 pbContactsDelete.Image = ImageList2.Images(0)
                 pbContactsDelete.Refresh()
