@@ -57,6 +57,11 @@ Public Class PictureCell
             MyBase.PaintForeground(e)
         End If
 
+        boxgrey.Dispose()
+        boxyellow.Dispose()
+        boxgreyBord.Dispose()
+        boxyellowBord.Dispose()
+
     End Sub
 
 
