@@ -2,7 +2,7 @@ Option Compare Text
 
 Module modPublicMethods
 
-    Private Declare Function SendMessageAPI Lib "user32" Alias "SendMessageA" (ByVal hWnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, lParam As Long) As Long
+    Private Declare Function SendMessageAPI Lib "user32" Alias "SendMessageA" (ByVal hWnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
     Private Const WM_SETREDRAW = 11
     ''' <summary>
     ''' Enables temporarily disabling painting of the target control to prevent flickering.
@@ -14,9 +14,9 @@ Module modPublicMethods
                 If Value = True Then
                     ' wParam 0 stops redrawing; set False afterwards or the control stays
                     ' unpainted.
-                    Call SendMessageAPI(vControl.Handle.ToInt32, WM_SETREDRAW, 0, 0)
+                    Call SendMessageAPI(vControl.Handle, WM_SETREDRAW, IntPtr.Zero, IntPtr.Zero)
                 Else
-                    Call SendMessageAPI(vControl.Handle.ToInt32, WM_SETREDRAW, 1, 0)
+                    Call SendMessageAPI(vControl.Handle, WM_SETREDRAW, New IntPtr(1), IntPtr.Zero)
                 End If
             Catch ex As Exception
 
