@@ -292,11 +292,19 @@ Public Class ucAddressBook
         ' current row. The last selected ID and name are then kept.
         If x Is Nothing Then Exit Sub
 
-        ' The grid row only sets the ID and name fields. It never sets m_objSelectedCompany, which
-        ' the toolbar and context menu states depend on.
+        ' The grid row sets the ID and name fields and the selected company wrapper, which the
+        ' toolbar and context menu states depend on.
         m_strSelectedCompanyID = x.Cells("ID").Value
         ' The cell values convert implicitly to String. A DBNull value would fail that conversion.
         m_strSelectedCompanyName = x.Cells("CompanyName").Value
+
+        Dim objcNavWrapper As New clsNavWrapper
+        objcNavWrapper.Title = m_strSelectedCompanyName
+        objcNavWrapper.CompanyID = m_strSelectedCompanyID
+        objcNavWrapper.CompanyName = m_strSelectedCompanyName
+        objcNavWrapper.enNavItemType = clsNavWrapper.NavItemType.Company
+        m_objSelectedCompany = objcNavWrapper
+        DoToolBarGreyouts()
 
     End Sub
 End Class
