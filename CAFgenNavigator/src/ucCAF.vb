@@ -201,31 +201,30 @@ Partial Public Class ucCAF
         'Filters based on user level and form of contract type
         Dim dt As DataTable = m_ProjectStore.GetFormsOfContractType(strContractForm, vstrIssuerRole, vstrContractRev)
 
-        For Each drow As DataRow In dt.Rows
+        For Each drow As DataRow In dt.Select()
             ' Option Compare Text makes these title comparisons case-insensitive. The revision
             ' check is an exact string match against "2016".
             If drow("FormTitle") = "Contract Administrators Instruction" Then
                 'remove this row entirely
                 If blnIsCA = False Or vstrContractRev = "2016" Then
-                    ' Exit For is needed because a row cannot be removed while dt.Rows is being
-                    ' enumerated. So each call removes at most one of the three instruction
-                    ' titles, the first match in row order.
+                    ' The loop walks a snapshot from dt.Select(), so rows can be removed from
+                    ' dt.Rows as they are found. Continue For moves on once a row is removed.
                     dt.Rows.Remove(drow)
-                    Exit For
+                    Continue For
                 End If
             End If
             If drow("FormTitle") = "Architects Instruction" Then
                 'remove this row entirely
                 If blnIsCA = True Or vstrContractRev = "2016" Then
                     dt.Rows.Remove(drow)
-                    Exit For
+                    Continue For
                 End If
             End If
             If drow("FormTitle") = "Architects / Contract Administartors Instruction" Then
                 'remove this row entirely
                 If vstrContractRev <> "2016" Then
                     dt.Rows.Remove(drow)
-                    Exit For
+                    Continue For
                 End If
             End If
         Next
@@ -240,6 +239,7 @@ Partial Public Class ucCAF
         m_dtFormLib = dt.Copy
         RaiseEvent ResizeFrmMainThing()
 
+        If Me.pnlMain.Controls.ContainsKey("txtNoForms") Then Me.pnlMain.Controls("txtNoForms").Dispose()
         If Me.dgv.Rows.Count > 0 Then
             Me.dgv.Visible = True
             'clear any initial selection
@@ -250,6 +250,7 @@ Partial Public Class ucCAF
             ' With no forms, the grid is hidden and this message takes its place in pnlMain.
             Dim txtbox As New TextBox
             With txtbox
+                .Name = "txtNoForms"
                 .Multiline = True
                 .ReadOnly = True
                 .WordWrap = True
@@ -339,7 +340,7 @@ Partial Public Class ucCAF
 
     Private Sub dgv_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgv.CellDoubleClick
         ' Double-click inserts by title, which only reaches rows that are not dead.
-        If e.RowIndex > -1 And Me.dgv.Rows(e.RowIndex).Tag <> "dead" Then FireInsertRequest(dgv.SelectedRows(0).Cells("FormTitle").Value.ToString())
+        If e.RowIndex > -1 AndAlso Me.dgv.Rows(e.RowIndex).Tag <> "dead" Then FireInsertRequest(dgv.SelectedRows(0).Cells("FormTitle").Value.ToString())
 
     End Sub
 
@@ -401,7 +402,7 @@ Partial Public Class ucCAF
 
     Private Sub dgv_CellToolTipTextNeeded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellToolTipTextNeededEventArgs) Handles dgv.CellToolTipTextNeeded
 
-        If Me.dgv.Rows(e.RowIndex).Tag = "dead" Then
+        If e.RowIndex > -1 AndAlso Me.dgv.Rows(e.RowIndex).Tag = "dead" Then
             ' A dead row's tooltip names the form, so the user knows which draft blocks it.
             e.ToolTipText = "Form unavailable. Edit, issue or delete the " & Me.dgv.Rows(e.RowIndex).Cells("FormTitle").Value.ToString & " with draft status in your active job."
         End If
@@ -451,7 +452,7 @@ Partial Public Class ucCAF
                 ' Only repaint when the pointer crosses into another row, so each move inside a
                 ' row costs nothing.
                 If info.RowIndex <> OldRow1 Then
-                    If OldRow1 <> -1 Then
+                    If OldRow1 <> -1 AndAlso OldRow1 < dgv.Rows.Count Then
                         HighlightRow(dgv.Rows(OldRow1), False)
                     End If
 
@@ -463,7 +464,7 @@ Partial Public Class ucCAF
                     OldRow1 = info.RowIndex
                 End If
             Else
-                If OldRow1 <> -1 And dgv.Rows.Count > 0 Then
+                If OldRow1 <> -1 AndAlso OldRow1 < dgv.Rows.Count Then
                     HighlightRow(dgv.Rows(OldRow1), False)
                 End If
                 OldRow1 = -1
@@ -585,7 +586,7 @@ Partial Public Class ucCAF
 
     Private Sub ucCAF_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Right Then
-            Dim info As DataGridView.HitTestInfo = sender.HitTest(e.X, e.Y)
+            Dim info As DataGridView.HitTestInfo = dgv.HitTest(dgv.PointToClient(Me.PointToScreen(e.Location)).X, dgv.PointToClient(Me.PointToScreen(e.Location)).Y)
             If info.Type = DataGridViewHitTestType.Cell Then
                 If Not dgv.Rows(info.RowIndex).Selected Then
                     dgv.ClearSelection()
