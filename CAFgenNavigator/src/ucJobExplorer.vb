@@ -512,7 +512,7 @@ Public Class ucJobExplorer
                 If selItems Is Nothing Then
                     Return False
                 End If
-                RowChanged(selItems, strNewID)
+                RowChanged(selItems)
                 Return True
             Else
                 Return False

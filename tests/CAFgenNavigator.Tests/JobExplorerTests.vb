@@ -56,4 +56,22 @@ Public Class JobExplorerTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub JobList_SelectNextJobWithAnUnlistedID_SelectsTheFirstJob()
+        Using t As New NavStore()
+            Dim live As String = t.NewJob("Library").GetProjectID.ToString
+            Dim uc As ucJobExplorer = t.Show(New ucJobExplorer())
+            uc.JobType = ProjectStore.JobType.Normal
+            uc.Clear()
+            uc.ProjectStore(False) = t.Store
+            Dim selected As New List(Of String)
+            AddHandler uc.SelectJob, Sub(id, title, form, recall, e) selected.Add(id)
+
+            ' A job ID the list does not hold (e.g. one given on the command line and since deleted).
+            Assert.True(uc.SelectNextJob(Guid.NewGuid().ToString))
+            Assert.Equal({live}, selected)
+            Assert.Equal("Library", uc.SelectedJobTitle)
+        End Using
+    End Sub
+
 End Class
