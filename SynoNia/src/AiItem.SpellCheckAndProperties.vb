@@ -18,6 +18,7 @@ Partial Public Class AiItem
     Private m_objItemTypes As New DataTable
     Private m_strOriginalTimerTitle As String = ""
     Private m_strOriginalTimerDescription As String = ""
+    Private m_ttToolTip As ToolTip
     ''' <summary>
     ''' Both styles keep the same size, margin and border, so switching between placeholder and
     ''' content changes only the colour and slant.
@@ -281,9 +282,9 @@ Partial Public Class AiItem
                 Me.rtfTitle.SetBodyText("Title")
             Else
                 Me.rtfTitle.BodyStyle = m_strWithContentStyle
+                Me.rtfTitle.BodyHtml = Me.TrimHTML2(value)
             End If
 
-            Me.rtfTitle.BodyHtml = Me.TrimHTML2(value)
             Me.rtfTitle.AdjustEditorHeight()
 
         End Set
@@ -304,8 +305,8 @@ Partial Public Class AiItem
                 Me.rtfBody.SetBodyText("Description")
             Else
                 Me.rtfBody.BodyStyle = m_strWithContentStyle
+                Me.rtfBody.BodyHtml = TrimHTML2(value)
             End If
-            Me.rtfBody.BodyHtml = TrimHTML2(value)
             Me.rtfBody.AdjustEditorHeight()
         End Set
 
@@ -415,9 +416,10 @@ Partial Public Class AiItem
         Dim intOpenBodyTagEndPoint As Integer
 
         strHTML = TrimHTML(rstrHTML)
-        intOpenBodyTagEndPoint = GetOpenBodyTagEndPoint(rstrHTML)
+        If strHTML Is Nothing Then strHTML = ""
+        intOpenBodyTagEndPoint = GetOpenBodyTagEndPoint(strHTML)
         If intOpenBodyTagEndPoint > 0 Then
-            strHTML = rstrHTML.Substring(intOpenBodyTagEndPoint, rstrHTML.Length - intOpenBodyTagEndPoint)
+            strHTML = strHTML.Substring(intOpenBodyTagEndPoint, strHTML.Length - intOpenBodyTagEndPoint)
         End If
 
         'final trim to remove closing body/head/html tags
@@ -496,9 +498,13 @@ Partial Public Class AiItem
     End Sub
 
     Private Sub loadToolTip()
-        Dim ttToolTip As New ToolTip
-        ttToolTip.SetToolTip(Me.cmbType, "Click here to select an instruction type")
-        ttToolTip.SetToolTip(Me.rtfNumber, "Number")
+        If m_ttToolTip Is Nothing Then m_ttToolTip = New ToolTip
+        m_ttToolTip.SetToolTip(Me.cmbType, "Click here to select an instruction type")
+        m_ttToolTip.SetToolTip(Me.rtfNumber, "Number")
+    End Sub
+
+    Private Sub AiItem_DisposeToolTip(sender As Object, e As System.EventArgs) Handles Me.Disposed
+        If m_ttToolTip IsNot Nothing Then m_ttToolTip.Dispose()
     End Sub
 
     Public Property isSelected() As Boolean
@@ -652,9 +658,9 @@ Partial Public Class AiItem
     Private Function ConvertToHex(ByVal color As Color) As String
 
         Dim strR, strG, strB As String
-        strR = Hex(color.R)
-        strG = Hex(color.G)
-        strB = Hex(color.B)
+        strR = Hex(color.R).PadLeft(2, "0"c)
+        strG = Hex(color.G).PadLeft(2, "0"c)
+        strB = Hex(color.B).PadLeft(2, "0"c)
 
 
         Return strR & strG & strB
@@ -837,12 +843,17 @@ Partial Public Class AiItem
             gradientMode)
 
         Dim gradient As New Bitmap(Me.pnlColour.Width, Me.pnlColour.Height)
-        Graphics.FromImage(gradient).FillRectangle(brsh, New Rectangle(0, 0, Me.pnlColour.Width, Me.pnlColour.Height))
+        Using g As Graphics = Graphics.FromImage(gradient)
+            g.FillRectangle(brsh, New Rectangle(0, 0, Me.pnlColour.Width, Me.pnlColour.Height))
+        End Using
+        brsh.Dispose()
+        Dim oldImage As Image = Me.pnlColour.BackgroundImage
         With Me.pnlColour
             .BackgroundImage = gradient
             ' Stretch lets the gradient scale when the panel is resized later.
             .BackgroundImageLayout = ImageLayout.Stretch
         End With
+        If oldImage IsNot Nothing Then oldImage.Dispose()
 
 
     End Sub
