@@ -488,7 +488,7 @@ Partial Public Class AiItem
 
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         'OnPaint is overriden. If the item is not yet shown it is made clean and the load is marked complete;
-        'otherwise the IsShown flag is reset.
+        'otherwise the IsShown flag stays set.
         MyBase.OnPaint(e)
         If Not Me.IsShown Then
             ' Values set before the first paint never leave the item dirty: the flag is cleared
@@ -502,7 +502,7 @@ Partial Public Class AiItem
             Me.IsShown = True
             Exit Sub
         Else
-            Me.IsShown = False
+            Me.IsShown = True
         End If
     End Sub
 

@@ -64,6 +64,25 @@ Public Class ItemControlTests
     End Sub
 
     <Fact>
+    Public Sub AiItem_EditedItemStaysDirtyOverRepaints()
+        Dim item As New AiItem("1", "Variation", "", "", 0D, 0D, Types())
+        Using f As New Form
+            f.Controls.Add(item)
+            f.Show()
+            Application.DoEvents()
+            item.Refresh()
+            Dim cleaned As Integer = 0
+            AddHandler item.MakeClean, Sub(b) cleaned += 1
+            ' An edit makes the editor dirty all its items (DirtyAllItems); the item then repaints.
+            item.IsDirty = True
+            item.Refresh()
+            item.Refresh()
+            Assert.True(item.IsDirty)
+            Assert.Equal(0, cleaned)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RetentionItem_TakesValuesAndWorksOutRetentionNetAndBalance()
         Dim item As New RetentionItem("N1", "Acme Ltd", "Roofing", 0D, 0D, 0D, 0D, 0D,
                                       10000D, 6000D, 2000D, 0D, 0D, 0D, 5000D, 0D, 5.0F, 2.5F,
