@@ -173,7 +173,7 @@ Public Class ColourPalette
     ''' <remarks></remarks>
     Public ReadOnly Property CAF_Disabled As Color
         Get
-            Return G01
+            Return G03
         End Get
 
     End Property
