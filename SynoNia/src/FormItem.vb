@@ -94,7 +94,7 @@ Public Class FormItem
         myColourPalette = New ColourPalette
         loadTheme()
     End Sub
-    Private Sub AllinternalControls_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MouseLeave, pnlLeft.MouseLeave, pnlRight.MouseLeave, lblLeft.MouseEnter, lblRight.MouseEnter
+    Private Sub AllinternalControls_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MouseEnter, pnlLeft.MouseEnter, pnlRight.MouseEnter, lblLeft.MouseEnter, lblRight.MouseEnter
         Me.loadHoverTheme()
     End Sub
 
@@ -117,9 +117,10 @@ Public Class FormItem
     ''' The 1 px white line lies inside the 2 px top padding, above both panels.
     ''' </summary>
     Private Sub FormItem_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
-        Dim myGraph As Graphics = Me.CreateGraphics
-        Dim myPen As Pen = New Pen(Color.White, 1)
-        myGraph.DrawLine(myPen, 0, 0, Me.Width, 0)
+        Dim myGraph As Graphics = e.Graphics
+        Using myPen As Pen = New Pen(Color.White, 1)
+            myGraph.DrawLine(myPen, 0, 0, Me.Width, 0)
+        End Using
     End Sub
 
     Private Sub AllInternalControls_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove, pnlLeft.MouseMove, pnlRight.MouseMove, lblLeft.MouseMove, lblRight.MouseMove
