@@ -8,6 +8,7 @@ Partial Public Class item
     Private myColourPalette As ColourPalette
     Private m_bIsMarked As Boolean
     Private m_bIsDragable As Boolean
+    Private m_bIsSelected As Boolean
     Public Event Selected(ByVal sender As item)
     Public Event Activated(ByVal sender As item)
     Public Event RightClicked(ByVal sender As item)
@@ -28,7 +29,7 @@ Partial Public Class item
             If m_bIsMarked = True Then
                 Me.lblMarker.BackColor = myColourPalette.CAF_Marker
             Else
-                Me.lblMarker.BackColor = myColourPalette.CAF_Gray2
+                Me.lblMarker.BackColor = If(m_bIsSelected, myColourPalette.CAF_Gray3, myColourPalette.CAF_Gray2)
             End If
         End Set
     End Property
@@ -48,6 +49,7 @@ Partial Public Class item
     ''' when selected, Gray2 when not.
     ''' </summary>
     Public Sub loadSelectedTheme()
+        m_bIsSelected = True
         Me.BackColor = myColourPalette.CAF_Gray3
         pnlLeft.BackColor = myColourPalette.CAF_Gray2
         lblRight1.BackColor = myColourPalette.CAF_Gray2
@@ -59,6 +61,7 @@ Partial Public Class item
         End If
     End Sub
     Public Sub unloadSelectedTheme()
+        m_bIsSelected = False
         Me.BackColor = myColourPalette.CAF_Gray2
         pnlLeft.BackColor = Color.White
         lblRight1.BackColor = Color.White
@@ -124,10 +127,11 @@ Partial Public Class item
     Private Sub Item_Paint(ByVal sender As System.Object, _
                                 ByVal e As System.Windows.Forms.PaintEventArgs) _
                                 Handles MyBase.Paint
-        Dim g As Graphics = Me.CreateGraphics
+        Dim g As Graphics = e.Graphics
         Dim pn As Pen = New Pen(System.Drawing.Color.White, 1.0!)
         ' One-pixel white line across the top edge, inside the 2-pixel top dock padding.
         g.DrawLine(pn, 0, 0, Me.Width, 0)
+        pn.Dispose()
     End Sub
 
     Private Sub Item_MouseUp(ByVal sender As System.Object, _
