@@ -33,6 +33,5 @@ Public Class QUAVOVEXComboBox
         ' A recreated handle has no cue banner, so it is sent again each time the handle is
         ' created.
         SetCueBanner(cuebanner_)
-        Me.Items.Add(New System.Windows.Forms.Button())
     End Sub
 End Class
