@@ -6,7 +6,7 @@ Public Class ReimbursementItem
 
     Public Sub New(ByVal contractorId As String, ByVal contractorName As String, ByVal contractorWorks As String, ByVal advancePayment As Decimal, ByVal prevReimbursement As Decimal, ByVal thisReimbursement As Decimal, ByVal isIssued As Boolean, ByVal objCP As ColourPalette, ByVal isInPrevious As Boolean)
         InitializeComponent()
-        lblNSCid.Text = contractorId
+        Me.ContractorId = contractorId
         lblNSCname.Caption = contractorName
         lblNSCworks.Text = contractorWorks
         txtAdvancePayment.Text = FormatValue(advancePayment)
@@ -36,6 +36,8 @@ Public Class ReimbursementItem
     Private m_ActivatedReadonly As Boolean = False
     Private m_blnIsIssued As Boolean = False
     Private m_objCP As New ColourPalette
+    Private m_tlt As ToolTip
+    Private m_tlt2 As ToolTip
 
     Public Sub LoadTheme(ByVal isIssued As Boolean, Optional ByVal objCP As ColourPalette = Nothing)
         If objCP Is Nothing Then
@@ -187,10 +189,10 @@ Public Class ReimbursementItem
     End Property
 
     Private Sub LoadToolTip()
-        Dim tlt As New ToolTip
-        tlt.SetToolTip(lblNSCname, "Click here to select a nominated sub-contractor")
-        Dim tlt2 As New ToolTip
-        tlt2.SetToolTip(lblNSCid, "Click on the blue arrow to select a nominated sub-contractor")
+        If m_tlt Is Nothing Then m_tlt = New ToolTip
+        m_tlt.SetToolTip(lblNSCname, "Click here to select a nominated sub-contractor")
+        If m_tlt2 Is Nothing Then m_tlt2 = New ToolTip
+        m_tlt2.SetToolTip(lblNSCid, "Click on the blue arrow to select a nominated sub-contractor")
     End Sub
 
     Private Function FormatValue(ByVal value As Decimal) As String
