@@ -25,16 +25,16 @@ Public Class ReimbursementRecord
         Try
             Me.txtCertificateNum.Text = certificateID
 
-            ' If the date cannot be converted, the rest of the fields keep their designer
-            ' defaults. LoadTheme still runs below.
-            Me.txtCertificateDate.Text = FormatDateTime(CDate(certificateDate), DateFormat.ShortDate)
-
             Me.txtAdvancePayment.Text = FormatValue(advancePayment)
 
             Me.txtTotPreviousReimb.Text = FormatValue(previousReimb)
             Me.txtAppReimbursement.Text = FormatValue(appReimbursement)
             Me.txtCumulativeReimb.Text = FormatValue(cumReimbursement)
             Me.txtOutstanding.Text = FormatValue(amountOutstanding)
+
+            ' If the date cannot be converted, the date field keeps its designer
+            ' default. LoadTheme still runs below.
+            Me.txtCertificateDate.Text = FormatDateTime(CDate(certificateDate), DateFormat.ShortDate)
 
         Catch ex As Exception
             ' do nothing
@@ -69,8 +69,8 @@ Public Class ReimbursementRecord
         End Get
 
         Set(ByVal Value As String)
-            ' The value must be numeric and is shown with two decimals, e.g. 12 becomes 12.00.
-            Me.txtCertificateNum.Text = FormatValue(CDec(Value))
+            ' The value is shown as given.
+            Me.txtCertificateNum.Text = Value
         End Set
     End Property
 

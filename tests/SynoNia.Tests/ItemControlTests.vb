@@ -114,4 +114,14 @@ Public Class ItemControlTests
         Assert.Equal(850D, rec.CumulativeReimbursement)
         Assert.True(rec.IsIssued)
     End Sub
+
+    <Fact>
+    Public Sub ReimbursementRecord_DraftWithNoIssueDate_KeepsItsAmounts()
+        ' A draft has no issue date yet, so its certificate date comes as "".
+        Dim rec As New ReimbursementRecord("2", "", 1000D, 600D, 250D, 850D, 150D, False, New ColourPalette)
+        Assert.Equal(1000D, rec.AdvancePayment)
+        Assert.Equal(250D, rec.ThisReimbursement)
+        Assert.Equal(850D, rec.CumulativeReimbursement)
+        Assert.Equal(150D, rec.AmountOutstanding)
+    End Sub
 End Class
