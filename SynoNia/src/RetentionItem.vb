@@ -82,15 +82,12 @@ Public Class RetentionItem
         ' RecalculateSum below uses these, so they must be set before it.
         m_decFullPercentage = fullPercent
         m_decHalfPercentage = halfPercent
+        IsRetentionManual = retentionManual
 
         'so as not to raise dirty flag unnecessarilty...
         If Not IsReallyIssued Then
             RecalculateSum()
         End If
-
-        ' This is set after the recalculation above, so that recalculation always works from the
-        ' percentages rather than the stored caption.
-        IsRetentionManual = retentionManual
     End Sub
 
     Public Sub New()
@@ -459,6 +456,7 @@ Public Class RetentionItem
 
         ' This clears only the parameter, and m_objCP still holds the palette.
         objCP = Nothing
+        FocusToolTip.Dispose()
     End Sub
 
     Private Sub LoadToolTip()

@@ -102,6 +102,17 @@ Public Class ItemControlTests
     End Sub
 
     <Fact>
+    Public Sub RetentionItem_LoadedWithManualRetention_KeepsTheStoredAmount()
+        ' A saved row whose retention was entered by hand (RetentionAmountManual), as FillItems loads it.
+        Dim item As New RetentionItem("N1", "Acme Ltd", "Roofing", 0D, 0D, 0D, 0D, 0D,
+                                      10000D, 6000D, 2000D, 2000D, 100D, 9900D, 5000D, 4900D, 5.0F, 2.5F,
+                                      False, New ColourPalette, False, True)
+        Assert.Equal(100D, item.TotalRetention)
+        Assert.Equal(9900D, item.NetValuation)
+        Assert.Equal(4900D, item.BalanceDue)
+    End Sub
+
+    <Fact>
     Public Sub Reimbursements_TakeValuesAndGiveBackCumulative()
         Dim item As New ReimbursementItem("N2", "Bolt & Co", "Steel", 1000D, 600D, 250D, False, New ColourPalette, False)
         Assert.Equal(1000D, item.AdvancePayment)
