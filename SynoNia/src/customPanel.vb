@@ -77,8 +77,11 @@ Public Class CustomPanel
         'We can use the Pen Class to draw the line
         Dim brdPen As New Pen(Me._BorderColour, 1)
         e.Graphics.DrawRectangle(brdPen, WholeRectangle)
+        brdPen.Dispose()
         'When drawing the border, we actually draw a frame (as above), so now
         ' we make the drawing area smaller before we can fill 
+        WholeRectangle.X += 1
+        WholeRectangle.Y += 1
         WholeRectangle.Width -= 1
         WholeRectangle.Height -= 1
 
@@ -86,6 +89,7 @@ Public Class CustomPanel
         Dim backBrush As New SolidBrush(Me._BackColour1)
 
         e.Graphics.FillRectangle(backBrush, WholeRectangle)
+        backBrush.Dispose()
 
 
     End Sub
