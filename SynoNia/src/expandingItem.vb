@@ -134,9 +134,11 @@ Public Class ExpandingItem
         If expandedStatus Then
             collapsePanel()
         Else
-            ' Raised before the height changes, and also when disabled, where expandPanel does
-            ' nothing.
-            RaiseEvent ItemExpanded()
+            ' Raised before the height changes, and only when enabled, since expandPanel does
+            ' nothing otherwise.
+            If m_bEnabled Then
+                RaiseEvent ItemExpanded()
+            End If
             expandPanel()
         End If
     End Sub
