@@ -112,6 +112,17 @@ Public Class frmTabEditor
         MyGraphics.DrawLine(myPen7, 8, myPanel.Height - 2, myPanel.Width - 2, myPanel.Height - 2)
         MyGraphics.DrawLine(myPen8, 8, myPanel.Height - 1, myPanel.Width - 1, myPanel.Height - 1)
 
+        myBrush.Dispose()
+        myPen1.Dispose()
+        myPen2.Dispose()
+        myPen3.Dispose()
+        myPen4.Dispose()
+        myPen5.Dispose()
+        myPen6.Dispose()
+        myPen7.Dispose()
+        myPen8.Dispose()
+        MyGraphics.Dispose()
+
         myPanel = Nothing
 
     End Sub
