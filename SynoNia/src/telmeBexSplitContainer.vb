@@ -115,6 +115,13 @@ Public Class telmeBexSplitContainer
                     e.Graphics.DrawLine(cpenWhite, intX - 1, SplitterDistance + 2, intX + 1, SplitterDistance + 2)
                     e.Graphics.DrawLine(cpenWhite, intX - 2, SplitterDistance + 1, intX + 2, SplitterDistance + 1)
             End Select
+
+            cpenNavy.Dispose()
+            cpenSteel.Dispose()
+            cpenBlue.Dispose()
+            cpenBlueLight.Dispose()
+            cpenBlueLightest.Dispose()
+            cpenWhite.Dispose()
         Catch x As Exception
         End Try
     End Sub
