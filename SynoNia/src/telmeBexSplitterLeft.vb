@@ -202,6 +202,13 @@ Public Class telmeBexSplitterLeft
 
             End Select
 
+            penLine.Dispose()
+            penA.Dispose()
+            penB.Dispose()
+            penC.Dispose()
+            penD.Dispose()
+            penE.Dispose()
+
         Catch ex As Exception
 
         End Try
