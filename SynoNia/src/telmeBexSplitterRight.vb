@@ -137,16 +137,16 @@ Public Class telmeBexSplitterRight
 
     Private Sub telmeBexSplitter_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
 
+        Dim penLine As New Pen(Color.FromArgb(90, 100, 110)) '90 100 110
+        Dim penA As New Pen(Color.FromArgb(130, 136, 136)) '130 136 136
+        Dim penB As New Pen(Color.FromArgb(164, 170, 170)) '164 170 170
+        Dim penC As New Pen(Color.FromArgb(178, 182, 183)) '178 182 183
+        Dim penD As New Pen(Color.FromArgb(222, 224, 223)) '222 224 223
+        Dim penE As New Pen(Color.FromArgb(255, 255, 255)) '255 255 255
+
         Try
 
             e.Graphics.Clear(Me.BackColor)
-
-            Dim penLine As New Pen(Color.FromArgb(90, 100, 110)) '90 100 110
-            Dim penA As New Pen(Color.FromArgb(130, 136, 136)) '130 136 136
-            Dim penB As New Pen(Color.FromArgb(164, 170, 170)) '164 170 170
-            Dim penC As New Pen(Color.FromArgb(178, 182, 183)) '178 182 183
-            Dim penD As New Pen(Color.FromArgb(222, 224, 223)) '222 224 223
-            Dim penE As New Pen(Color.FromArgb(255, 255, 255)) '255 255 255
 
             ' Width - 1 and Height - 1 keep the outline inside the bar, because DrawRectangle
             ' covers width + 1 pixels.
@@ -203,6 +203,15 @@ Public Class telmeBexSplitterRight
             End Select
 
         Catch ex As Exception
+
+        Finally
+
+            penLine.Dispose()
+            penA.Dispose()
+            penB.Dispose()
+            penC.Dispose()
+            penD.Dispose()
+            penE.Dispose()
 
         End Try
 
