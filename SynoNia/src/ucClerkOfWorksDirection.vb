@@ -24,6 +24,7 @@ Public Class ucClerkOfWorksDirection
       Me.Number = strItemNum
       Me.Direction = strDirection
       Me.AxSpellicanCtrl1.AttachWindow(Me.rtfItem.Handle.ToInt32)
+      LoadTheme(isIssued, objCP)
    End Sub
 
    Public Function DoSpellCheck() As Boolean
