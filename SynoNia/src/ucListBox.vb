@@ -65,8 +65,8 @@ Inherits ListView
     ' take a look in the commctrl.h file in the Visual C/C++ 4.0
     ' include directory.
     Private Structure NMHDR
-        Friend hWndFrom As Int32 ' The Window handle of the control sending this notification.
-        Friend idfrom As Int32   ' The resource ID of the listview.
+        Friend hWndFrom As IntPtr ' The Window handle of the control sending this notification.
+        Friend idfrom As IntPtr   ' The resource ID of the listview.
         Friend code As Int32     ' The notification number sent.
     End Structure
     Dim m_ActivatedBox As ActivatedBox
@@ -180,6 +180,8 @@ Inherits ListView
         ' area, and adding it puts it on top, as on Windows, so a click on the copies reaches it.
         Me.Controls.Remove(m_ActivatedBox.activeBox)
         Me.Controls.Add(m_ActivatedBox.activeBox)
+        RemoveHandler m_ActivatedBox.activeBox.TextChanged, AddressOf TextBox_TextChanged
+        RemoveHandler m_ActivatedBox.activeBox.LostFocus, AddressOf TextBoxLostFocus
         AddHandler m_ActivatedBox.activeBox.TextChanged, AddressOf TextBox_TextChanged
         AddHandler m_ActivatedBox.activeBox.LostFocus, AddressOf TextBoxLostFocus
         ' Ticks only raise Dirty after this flag is set, so check states applied before the first
