@@ -58,6 +58,7 @@ Public Class ucTab_button
             ' The width follows the measured caption plus 3 pixels. A caption measuring 57.6 wide
             ' gives CInt 58 and a Width of 61.
             stringSize = myGraphics.MeasureString(Me.lblButtonArea.Text, Me.lblButtonArea.Font).Width
+            myGraphics.Dispose()
             Me.setWidth(CInt(stringSize))
         End Set
     End Property
@@ -98,7 +99,7 @@ Public Class ucTab_button
         Me.lblButtonArea.ForeColor = Color.Black
         If m_bIsMarked = False Then
             Me.lblButtonArea.BackColor = myColourPalette.CAF_Gray1
-            Me.pnlBorder.DockPadding.Bottom = 0
+            Me.pnlBorder.DockPadding.Bottom = 1
         End If
 
     End Sub
@@ -138,6 +139,7 @@ Public Class ucTab_button
 
         Dim myGraphics As Graphics = Me.lblButtonArea.CreateGraphics()
         stringSize = myGraphics.MeasureString(Me.lblButtonArea.Text, Me.lblButtonArea.Font()).Width
+        myGraphics.Dispose()
         Me.setWidth(stringSize)
 
         ' setup the initial tooltip
@@ -176,6 +178,8 @@ Public Class ucTab_button
 
         Dim g As Graphics = Me.CreateGraphics()
         Dim myPen As New Pen(Color.White, 1)
+        myPen.Dispose()
+        g.Dispose()
 
     End Sub
 
