@@ -1,4 +1,5 @@
 Imports Xunit
+Imports CAFgenConsts.modPublicValues
 
 ''' <summary>Creating, checking, opening and upgrading a data store.</summary>
 Public Class DataStoreTests
@@ -22,6 +23,26 @@ Public Class DataStoreTests
             Assert.NotNull(t.Store.GetAddressBook().Tables("Companies").Rows.Find("d6687cb4-245b-4ed2-a0dd-9d3f3deb522e"))
         End Using
     End Sub
+
+    ''' <summary>A new store gives the contractor the practical completion copies of the 2011 minor works
+    ''' editions, as it does for the 2005 ones.</summary>
+    <Fact>
+    Public Sub CreateNewDatabase_RoleFormsCountMinorWorks11PracticalCompletion()
+        Using t As New TestStore()
+            Dim contractor As CaltaDor.RoleFormType = t.Store.GetRoleForm(STR_ROLENAME_CONTRACTOR)
+            Assert.Equal(CLng(INT_ROLECOPY_CONTRACTOR_PRACTICAL_COMPLETION), HowMany(contractor, STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_MW05))
+            Assert.Equal(CLng(INT_ROLECOPY_CONTRACTOR_PRACTICAL_COMPLETION), HowMany(contractor, STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_MW11))
+            Assert.Equal(CLng(INT_ROLECOPY_CONTRACTOR_PRACTICAL_COMPLETION), HowMany(contractor, STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_MWSCOT11))
+        End Using
+    End Sub
+
+    ''' <summary>Copies a role gets of a form code; -1 when the role's list lacks the form.</summary>
+    Friend Shared Function HowMany(ByVal role As CaltaDor.RoleFormType, ByVal formCode As String) As Long
+        For i As Integer = 0 To role.GetFormCount - 1
+            If role.GetFormAt(i).GetFormCode.ToString = formCode Then Return role.GetFormAt(i).GetHowMany.Value
+        Next
+        Return -1
+    End Function
 
     <Fact>
     Public Sub CheckDatabaseValidity_JudgesStoreFile()
