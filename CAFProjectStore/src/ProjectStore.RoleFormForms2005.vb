@@ -469,7 +469,7 @@ Partial Public Class ProjectStore
                                 STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT, _
                                 GetHowMany(objRoleForm, CAFgenConsts.modPublicValues.STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBC05)))
         Else
-            objRoleForm.AddForm(BuildFormDesc(CAFgenConsts.modPublicValues.STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_JCT98, _
+            objRoleForm.AddForm(BuildFormDesc(CAFgenConsts.modPublicValues.STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBC05, _
                                 STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT, _
                                 0))
         End If

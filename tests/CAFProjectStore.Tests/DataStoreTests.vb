@@ -36,6 +36,14 @@ Public Class DataStoreTests
         End Using
     End Sub
 
+    ''' <summary>A role barred from the SBC 05 reimbursement statement still lists it, with no copies.</summary>
+    <Fact>
+    Public Sub CreateNewDatabase_ClerkOfWorksListsSBC05ReimbursementWithNoCopies()
+        Using t As New TestStore()
+            Assert.Equal(0L, HowMany(t.Store.GetRoleForm(STR_ROLENAME_CLERKOFWORKS), STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBC05))
+        End Using
+    End Sub
+
     ''' <summary>Copies a role gets of a form code; -1 when the role's list lacks the form.</summary>
     Friend Shared Function HowMany(ByVal role As CaltaDor.RoleFormType, ByVal formCode As String) As Long
         For i As Integer = 0 To role.GetFormCount - 1
