@@ -262,7 +262,7 @@ Partial Public Class ProjectStore
                 End If
 
             Catch ex As Exception
-                m_ProjectsTable = Nothing
+                m_RoleFormsTable = Nothing
                 Throw New ProjectStoreException("Could not read job details", ex)
             End Try
 
@@ -816,8 +816,12 @@ Partial Public Class ProjectStore
                     resRow.Item(STR_DESC_HTML) = ""
                 End If
 
-                resRow.Item(STR_ADDITION) = objAIItem.GetAddition.GetAmount.Value
-                resRow.Item(STR_OMISSION) = objAIItem.GetOmission.GetAmount.Value
+                If objAIItem.HasAddition Then
+                    resRow.Item(STR_ADDITION) = objAIItem.GetAddition.GetAmount.Value
+                End If
+                If objAIItem.HasOmission Then
+                    resRow.Item(STR_OMISSION) = objAIItem.GetOmission.GetAmount.Value
+                End If
 
                 ' Detailed cost figures win. When they are present, only the estimated, claimed
                 ' and agreed parts that exist are set. Otherwise the plain omission amount stands

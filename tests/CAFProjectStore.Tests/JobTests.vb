@@ -81,4 +81,18 @@ Public Class JobTests
         End Using
     End Sub
 
+    ''' <summary>An instruction item that has an omission but no addition is listed, its addition left empty.</summary>
+    <Fact>
+    Public Sub GetArchitectsFormsInProject_ItemWithoutAddition()
+        Using t As New TestStore()
+            Dim p As CaltaDor.ProjectType = t.Store.GetProject("357e5287-a20f-4c54-9dd4-78132e065df2")
+            Dim ai As CaltaDor.ArchitectsInstructionType = p.GetContract.GetIssuedForms.GetArchitectsInstructionAt(0)
+            ai.GetItemsAt(0).RemoveAddition()
+            Dim ds As AICostTracking = t.Store.GetArchitectsFormsInProject(p)
+            Dim row As DataRow = ds.Items.Rows.Cast(Of DataRow).Single(Function(r) CStr(r("FormRef")) = ai.GetForm.GetFormRef.ToString)
+            Assert.True(IsDBNull(row(ProjectStore.STR_ADDITION)))
+            Assert.Equal(ai.GetItemsAt(0).GetOmission.GetAmount.Value, CDec(row(ProjectStore.STR_OMISSION)))
+        End Using
+    End Sub
+
 End Class
