@@ -601,7 +601,8 @@ Partial Public Class ProjectStore
 
             ' This creates the empty database file before CreateBaseTables opens it and adds the
             ' tables.
-            Call New ADOX.Catalog().Create(ConnectionString(strDatasourceLocation))
+            Dim objCatalogConnection As Object = New ADOX.Catalog().Create(ConnectionString(strDatasourceLocation))
+            VB.CallByName(objCatalogConnection, "Close", VB.CallType.Method)
 
             If CreateBaseTables(strDatasourceLocation, objIssuer) Then
 

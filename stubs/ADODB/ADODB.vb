@@ -242,7 +242,7 @@ End Namespace
 Namespace Global.ADOX
 
     Public Class Catalog
-        ''' <summary>Creates a new, empty data store file at the connection string's Data Source.</summary>
+        ''' <summary>Creates a new, empty data store file at the connection string's Data Source, and returns an open connection to it.</summary>
         Public Function Create(ByVal connectString As String) As Object
             Dim path As String = JetSql.LocalPath(JetSql.DataSourceOf(connectString))
             If IO.File.Exists(path) Then Throw New Runtime.InteropServices.COMException("Database already exists.", -2147217897)
@@ -252,7 +252,9 @@ Namespace Global.ADOX
                     cmd.ExecuteNonQuery()
                 End Using
             End Using
-            Return Nothing
+            Dim objConnection As New ADODB.Connection()
+            objConnection.Open(connectString)
+            Return objConnection
         End Function
     End Class
 
