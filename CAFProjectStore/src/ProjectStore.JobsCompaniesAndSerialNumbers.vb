@@ -110,14 +110,14 @@ Partial Public Class ProjectStore
             oleDbDataAdapter = Nothing
 
             drCompaniesRow = Me.AddressBookDataSet.Companies.FindByID(company.GetGlobalID().ToString())
-            drCompaniesRow.CompanyName = company.GetCompanyName().ToString()
+            If drCompaniesRow IsNot Nothing Then drCompaniesRow.CompanyName = company.GetCompanyName().ToString()
 
             drCA_Roles = Me.AddressBookDataSet.Companies_and_Roles.Select("CompanyID='" & company.GetGlobalID().ToString() & "'")
             For intCA_RolesIndex As Integer = 0 To drCA_Roles.Length - 1
                 Me.AddressBookDataSet.Companies_and_Roles.RemoveCompanies_and_RolesRow(DirectCast(drCA_Roles(intCA_RolesIndex), AddressBookDataSet.Companies_and_RolesRow))
             Next
             Me.AddressBookDataSet.Companies.FindByID(company.GetGlobalID().ToString())
-            Me.AddressBookDataSet.Companies.RemoveCompaniesRow(drCompaniesRow)
+            If drCompaniesRow IsNot Nothing Then Me.AddressBookDataSet.Companies.RemoveCompaniesRow(drCompaniesRow)
             DBTrans.Commit()
         Catch ex As Exception
             If DBTrans IsNot Nothing Then DBTrans.Rollback()
@@ -178,6 +178,7 @@ Partial Public Class ProjectStore
     End Sub
 
     Public Sub RepairDemoCompany(ByVal dbname As String)
+        Dim oleDbDataReader As OleDbDataReader = Nothing
 
         Try
             Connect(dbname)
@@ -190,7 +191,7 @@ Partial Public Class ProjectStore
             oleDbCommand.CommandText = "SELECT ID, CONTENT FROM Companies"
             ' Matching rows are copied into dtbl1 so the reader can be closed before UpdateCompany
             ' runs its own commands on the same connection.
-            Dim oleDbDataReader As OleDbDataReader = oleDbCommand.ExecuteReader
+            oleDbDataReader = oleDbCommand.ExecuteReader
             While oleDbDataReader.Read
                 Dim dom As New System.Xml.XmlDocument
                 dom.LoadXml(oleDbDataReader.GetString(1))
@@ -219,6 +220,8 @@ Partial Public Class ProjectStore
 
             OleDbConnection1.Close()
         Catch ex As Exception
+            If oleDbDataReader IsNot Nothing Then oleDbDataReader.Close()
+            OleDbConnection1.Close()
             Throw New ProjectStoreException("Error while trying to repair corrupted company.", ex)
         End Try
     End Sub
@@ -226,7 +229,7 @@ Partial Public Class ProjectStore
     <CLSCompliant(False)> _
     Public Sub UpdateCompany(ByVal company As CaltaDor.ContactType, ByVal blnIsEditorOpened As Boolean)
         Dim dtblCompany As New DataTable
-        Dim DBTrans As OleDbTransaction
+        Dim DBTrans As OleDbTransaction = Nothing
         Dim drNewRow As DataRow
         Dim blnFound As Boolean = False
         Dim blnAddedNewIssuer As Boolean = False
@@ -327,6 +330,7 @@ Partial Public Class ProjectStore
             oleDbDataAdapter = Nothing
 
             DBTrans.Commit()
+            DBTrans = Nothing
 
             ' The in-memory address book is touched only after the commit has succeeded.
             If Not m_blnIsAddressBookInitialised Then
@@ -376,8 +380,8 @@ Partial Public Class ProjectStore
             End If
 
         Catch ex As Exception
-            ' DBTrans is reached here through the UpdateCommand it was assigned to above.
-            CompanyAdapter.UpdateCommand.Transaction.Rollback()
+            ' DBTrans is Nothing here once committed or when it was never begun.
+            If DBTrans IsNot Nothing Then DBTrans.Rollback()
             Throw New ProjectStoreException("Error updating/adding company details.", ex)
         End Try
     End Sub
