@@ -440,7 +440,7 @@ Partial Public Class ProjectStore
             OleDbConnection1.Close()
 
         Catch ex As Exception
-            cmd.Transaction.Rollback()
+            If cmd.Transaction IsNot Nothing AndAlso cmd.Transaction.Connection IsNot Nothing Then cmd.Transaction.Rollback()
             OleDbConnection1.Close()
             ' A progress value of -1 tells listeners the upgrade failed.
             RaiseEvent UpgradeDatabaseStatusReport(STR_DATABASE_UPGRADE_FAILED, -1)
@@ -475,6 +475,7 @@ Partial Public Class ProjectStore
         ' to 1.5.0 already had it applied by UpgradeDatabaseTo2007 before it calls this method
         ' with the same version.
         RaiseEvent UpgradeDatabaseStatusReport("Database upgrade to 1.6.0 started...", status)
+        Try
         'MODIFY
         If strCurrentDatabaseVersion = "1.5.0" Then
 
@@ -489,10 +490,8 @@ Partial Public Class ProjectStore
         'make table for custom logos
         MakeCustomLogoTable(cmd)
 
-        ' The three schema steps above run before this Try, so their failures reach the caller
-        ' without this method's rollback. When called from UpgradeDatabaseTo2007, that method's
-        ' handler rolls back.
-        Try
+        ' The three schema steps above run inside the Try, so their failures are rolled back by
+        ' this method's handler.
 
             'MODIFY
             'now need to update the Contract Forms table
