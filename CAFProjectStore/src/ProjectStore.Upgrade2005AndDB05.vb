@@ -422,7 +422,7 @@ Partial Public Class ProjectStore
         Catch ex As Exception
 
             ' Roll back the transaction; we are dropping out due to an error
-            cmd.Transaction.Rollback()
+            If cmd.Transaction IsNot Nothing AndAlso cmd.Transaction.Connection IsNot Nothing Then cmd.Transaction.Rollback()
             ' Rollback covers every step that ran on cmd, including work done inside
             ' UpgradeDatabaseTo2007.
             OleDbConnection1.Close()
