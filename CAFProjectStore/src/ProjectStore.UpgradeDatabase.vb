@@ -369,6 +369,7 @@ Partial Public Class ProjectStore
                 Dim strProjectDetails As String = datTempTable.Rows(0).Item(STR_DBFIELDNAME_CONTENT)
 
                 Dim xmlProjectDetails As New XmlDocument
+                Dim intFormRowsBefore As Integer = datProjectForms.Rows.Count
                 Try
                     xmlProjectDetails.LoadXml(strProjectDetails)
                     Dim projectDOM As New ProjectType(xmlProjectDetails.DocumentElement.FirstChild)
@@ -443,6 +444,9 @@ Partial Public Class ProjectStore
 
                 Catch exb As Exception
                     Dim strProjectID As String = rowsProjects.Item(i).Item(STR_DBFIELDNAME_ID)
+                    For intFormRow As Integer = datProjectForms.Rows.Count - 1 To intFormRowsBefore Step -1
+                        datProjectForms.Rows.RemoveAt(intFormRow)
+                    Next
                     ' Ref and title come from whatever the row held when the failure happened.
                     ' DBNull becomes an empty string.
                     Dim strProjectRef As String = IIf(IsDBNull(datTempTable.Rows(0).Item(STR_DBFIELDNAME_CONTRACTREF)), "", datTempTable.Rows(0).Item(STR_DBFIELDNAME_CONTRACTREF))
@@ -487,7 +491,7 @@ Partial Public Class ProjectStore
             OleDbConnection1.Close()
 
         Catch ex As Exception
-            cmd.Transaction.Rollback()
+            If cmd.Transaction IsNot Nothing AndAlso cmd.Transaction.Connection IsNot Nothing Then cmd.Transaction.Rollback()
             OleDbConnection1.Close()
             RaiseEvent UpgradeDatabaseStatusReport(STR_DATABASE_UPGRADE_FAILED, -1)
             Throw New ProjectStoreException("Failed to upgrade database to 1.2.0.", ex)
@@ -496,7 +500,7 @@ Partial Public Class ProjectStore
 
     ''' <summary>
     ''' Appends one entry per failed job to UpgradeTo1_2.log. The file is created if missing.
-    ''' The name is relative, so it resolves against the process working directory.
+    ''' The file is placed in the folder that holds the database.
     ''' </summary>
     Private Sub CreateUpgradeLogFile(ByVal strErrorMessage As String, ByVal dbname As String, ByVal strJobID As String, ByVal strJobRef As String, ByVal strJobTitle As String)
         Dim arrPath() As String = Split(dbname, "\")
@@ -505,7 +509,7 @@ Partial Public Class ProjectStore
             strPath = strPath & Trim(arrPath(i)) & "\"
         Next
 
-        Dim fsUpgradeLogFile As New FileStream("UpgradeTo1_2.log", FileMode.Append, FileAccess.Write)
+        Dim fsUpgradeLogFile As New FileStream(strPath & "UpgradeTo1_2.log", FileMode.Append, FileAccess.Write)
         Dim strWriterLog As New StreamWriter(fsUpgradeLogFile)
         With strWriterLog
             .WriteLine("Job ID : " & strJobID)
@@ -545,10 +549,11 @@ Partial Public Class ProjectStore
         ' Filling by the issuer's ID gives the table its schema for NewRow.
         Me.CompanyAdapter.Fill(datCompaniesTable)
 
-        Dim rowIssuer As DataRow = datCompaniesTable.NewRow
+        Dim rowIssuer As DataRow
         cmd.CommandText = "SELECT ID, Content FROM Issuer"
         Dim dataReaderIssuer As OleDb.OleDbDataReader = cmd.ExecuteReader
         While dataReaderIssuer.Read
+            rowIssuer = datCompaniesTable.NewRow
             rowIssuer.Item(STR_DBFIELDNAME_ID) = dataReaderIssuer.Item(STR_DBFIELDNAME_ID)
             Dim strIssuerDetails As String = dataReaderIssuer.Item(STR_DBFIELDNAME_CONTENT)
             ' Only the exact tags "<Issuer>" and "</Issuer>" are renamed. A tag with
