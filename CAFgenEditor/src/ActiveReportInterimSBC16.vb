@@ -400,9 +400,8 @@ Public Class ActiveReportInterimSBC16
         txtFldEmployerAdd.Top = txtAddressEmp.Top
         txtContractor.Top = txtFldEmployerAdd.Top + txtFldEmployerAdd.Height
         txtFldContractorName.Top = txtContractor.Top
-        ' This row is placed from the contractor label's Top and Height, not from the contractor
-        ' name field.
-        txtAddressCon.Top = txtContractor.Top + txtContractor.Height
+        ' This row is placed from the contractor name field, as the other rows are.
+        txtAddressCon.Top = txtFldContractorName.Top + txtFldContractorName.Height
         txtFldContractorAdd.Top = txtAddressCon.Top
         txtWorks.Top = txtFldContractorAdd.Top + txtFldContractorAdd.Height
         txtFldWorksName.Top = txtWorks.Top
