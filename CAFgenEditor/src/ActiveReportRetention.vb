@@ -551,7 +551,7 @@ Public Class ActiveReportRetention
                 Dim VertLineTop As Single = PageHeader.Height + .Item(intPage).Margins.Top + _
                                             GroupHeader.Height
                 Dim VertLineBottom As Single = (.Item(intPage).Height - (PageFooter.Height + _
-                                                               .Item(intPage).Margins.Top))
+                                                               .Item(intPage).Margins.Bottom))
 
                 ' The colour must be set before DrawLine so the dividers come out black.
                 .Item(intPage).ForeColor = Color.Black
@@ -713,9 +713,9 @@ Public Class ActiveReportRetention
 #Region "Custom Logo Code"
 
     ''' <summary>
-    ''' A custom logo is stretched into the chosen picture and leaves its visibility as the layout
-    ''' has it. Without one, the crest setting decides visibility. The other picture is always
-    ''' hidden.
+    ''' A custom logo is stretched into the chosen picture; picBRIROVIO keeps the layout's
+    ''' visibility and picBRIROVIO80 is shown. Without one, the crest setting decides visibility.
+    ''' The other picture is always hidden.
     ''' </summary>
     Private Sub SetCustomLogo(ByVal blnIs80Contract As Boolean)
 
@@ -740,6 +740,7 @@ Public Class ActiveReportRetention
             If m_clsData.GetIsCustomLogo(imgcustLogo, strImageFileName) = True Then
                 Me.picBRIROVIO80.Image = imgcustLogo
                 Me.picBRIROVIO80.SizeMode = ActiveReports.SizeModes.Stretch
+                Me.picBRIROVIO80.Visible = True
             Else
                 If m_clsData.GetIsBRIROVIOCrestHidden = False Then
                     Me.picBRIROVIO80.Visible = True
