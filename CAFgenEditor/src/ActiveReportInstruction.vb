@@ -898,10 +898,10 @@ Public Class ActiveReportInstruction
                 sngX1 = LineOuter.X1 + .Item(i).Margins.Left
                 sngX2 = LineInner.X1 + .Item(i).Margins.Left
                 sngY1 = m_sngPageHeaderHeightArray(i) + .Item(i).Margins.Top
-                ' Worked example in inches: on a page 11.69 high with a top margin of 0.5 and a
-                ' footer 3 high, the lines end at 11.69 - 3.5 = 8.19. They start at that page's
-                ' stored header height plus 0.5.
-                sngY2 = .Item(i).Height - (PageFooter.Height + .Item(i).Margins.Top)
+                ' Worked example in inches: on a page 11.69 high with top and bottom margins of
+                ' 0.5 and a footer 3 high, the lines end at 11.69 - 3.5 = 8.19. They start at that
+                ' page's stored header height plus 0.5.
+                sngY2 = .Item(i).Height - (PageFooter.Height + .Item(i).Margins.Bottom)
 
                 .Item(i).DrawLine(sngX1, sngY1, sngX1, sngY2)
                 .Item(i).DrawLine(sngX2, sngY1, sngX2, sngY2)
