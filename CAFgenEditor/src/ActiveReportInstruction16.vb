@@ -586,10 +586,10 @@ Public Class ActiveReportInstruction16
                    sngOuterLineX = LineOuter.X1 + .Item(i).Margins.Left
                    sngInnerLineX = LineInner.X1 + .Item(i).Margins.Left
                    ' Page drawing uses absolute page coordinates, so the section-relative heights
-                   ' get the margins added. Example: header height 2.5, top margin 0.5, page
-                   ' height 11.69 and footer height 3.0 give a line from 3.0 down to 8.19.
-                   .Item(i).DrawLine(sngOuterLineX, m_sngPageHeaderHeightArray(i) + .Item(i).Margins.Top, sngOuterLineX, .Item(i).Height - (PageFooter.Height + .Item(i).Margins.Top))
-                   .Item(i).DrawLine(sngInnerLineX, m_sngPageHeaderHeightArray(i) + .Item(i).Margins.Top, sngInnerLineX, .Item(i).Height - (PageFooter.Height + .Item(i).Margins.Top))
+                   ' get the margins added. Example: header height 2.5, top and bottom margins
+                   ' 0.5, page height 11.69 and footer height 3.0 give a line from 3.0 down to 8.19.
+                   .Item(i).DrawLine(sngOuterLineX, m_sngPageHeaderHeightArray(i) + .Item(i).Margins.Top, sngOuterLineX, .Item(i).Height - (PageFooter.Height + .Item(i).Margins.Bottom))
+                   .Item(i).DrawLine(sngInnerLineX, m_sngPageHeaderHeightArray(i) + .Item(i).Margins.Top, sngInnerLineX, .Item(i).Height - (PageFooter.Height + .Item(i).Margins.Bottom))
                Next i
            End With
        End Sub
