@@ -393,7 +393,7 @@ Public Class ActiveReportReimburse
                     sngYStart = PageHeader.Height + objPages(i).Margins.Top
                     ' Lines run from below the page header height to above the page footer height,
                     ' so they stay within the detail area.
-                    sngYEnd = objPages(i).Height - (PageFooter.Height + objPages(i).Margins.Top)
+                    sngYEnd = objPages(i).Height - (PageFooter.Height + objPages(i).Margins.Bottom)
 
                     ' Draw the Line here
                     objPages(i).DrawLine(sngXDist, sngYStart, sngXDist, sngYEnd)
