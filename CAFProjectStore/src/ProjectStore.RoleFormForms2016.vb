@@ -320,7 +320,7 @@ Partial Public Class ProjectStore
             objRoleForm.AddForm(BuildFormDesc(STR_FORMCODE_FINAL_CERTIFICATE_SBC16,
                                               STR_FORMNAME_FINAL_CERTIFICATE,
                                               0))
-            objRoleForm.AddForm(BuildFormDesc(STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_JCT98,
+            objRoleForm.AddForm(BuildFormDesc(STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBC16,
                                               STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT,
                                               0))
             objRoleForm.AddForm(BuildFormDesc(STR_FORMCODE_STATEMENT_OF_RETENTION_DB16,
