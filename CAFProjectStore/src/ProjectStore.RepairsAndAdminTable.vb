@@ -41,15 +41,18 @@ Partial Public Class ProjectStore
         duplicatedcompanysData.Columns.Add(STR_DBFIELDNAME_COMPANYID)
         duplicatedcompanysData.Columns.Add(STR_DBFIELDNAME_CONTACTNAME)
         With reader
-            While .Read()
-                Dim rowData As DataRow = duplicatedcompanysData.NewRow
-                rowData(STR_DBFIELDNAME_COMPANYID) = .GetString(0)
-                rowData(STR_DBFIELDNAME_CONTACTNAME) = .GetString(1)
-                duplicatedcompanysData.Rows.Add(rowData)
-            End While
-            ' The reader must be closed before the same command runs the DELETE below, because
-            ' a connection with an open data reader is busy for every other command.
-            .Close()
+            Try
+                While .Read()
+                    Dim rowData As DataRow = duplicatedcompanysData.NewRow
+                    rowData(STR_DBFIELDNAME_COMPANYID) = .GetString(0)
+                    rowData(STR_DBFIELDNAME_CONTACTNAME) = .GetString(1)
+                    duplicatedcompanysData.Rows.Add(rowData)
+                End While
+            Finally
+                ' The reader must be closed before the same command runs the DELETE below, because
+                ' a connection with an open data reader is busy for every other command.
+                .Close()
+            End Try
         End With
 
         For i = 0 To duplicatedcompanysData.Rows.Count - 1
@@ -148,6 +151,7 @@ Partial Public Class ProjectStore
                 End Try
 
             Next
+            CompanyContactsAdapter.InsertCommand.Transaction = cmd.Transaction
             CompanyContactsAdapter.Update(CompanyRepairData)
         Next
         ' CompanyContactsAdapter is shared. Leaving the repair command in place would make
@@ -178,15 +182,18 @@ Partial Public Class ProjectStore
         duplicatedcompanysData.Columns.Add(STR_DBFIELDNAME_COMPANYID)
         duplicatedcompanysData.Columns.Add(STR_DBFIELDNAME_COMPANYROLE)
         With reader
-            While .Read()
-                Dim rowData As DataRow = duplicatedcompanysData.NewRow
-                ' GetString needs both columns to hold text. A NULL in either column throws
-                ' before any repair is done.
-                rowData(STR_DBFIELDNAME_COMPANYID) = .GetString(0)
-                rowData(STR_DBFIELDNAME_COMPANYROLE) = .GetString(1)
-                duplicatedcompanysData.Rows.Add(rowData)
-            End While
-            .Close()
+            Try
+                While .Read()
+                    Dim rowData As DataRow = duplicatedcompanysData.NewRow
+                    ' GetString needs both columns to hold text. A NULL in either column throws
+                    ' before any repair is done.
+                    rowData(STR_DBFIELDNAME_COMPANYID) = .GetString(0)
+                    rowData(STR_DBFIELDNAME_COMPANYROLE) = .GetString(1)
+                    duplicatedcompanysData.Rows.Add(rowData)
+                End While
+            Finally
+                .Close()
+            End Try
         End With
 
         For i = 0 To duplicatedcompanysData.Rows.Count - 1
@@ -240,6 +247,8 @@ Partial Public Class ProjectStore
             'recreate single copies of roles in Companies_and_Roles
             Dim CompanyRepairData As New DataTable
             With RolesForCompanysAdapter
+                .SelectCommand.Transaction = cmd.Transaction
+                .InsertCommand.Transaction = cmd.Transaction
                 .Fill(CompanyRepairData)
             End With
             ' insert into specific table 
@@ -284,13 +293,16 @@ Partial Public Class ProjectStore
         duplicatedProjectsData.Columns.Add(STR_DBFIELDNAME_PROJECTID)
         duplicatedProjectsData.Columns.Add("FormRef")
         With reader
-            While .Read()
-                Dim rowData As DataRow = duplicatedProjectsData.NewRow
-                rowData(STR_DBFIELDNAME_PROJECTID) = .GetString(0)
-                rowData("FormRef") = .GetString(1)
-                duplicatedProjectsData.Rows.Add(rowData)
-            End While
-            .Close()
+            Try
+                While .Read()
+                    Dim rowData As DataRow = duplicatedProjectsData.NewRow
+                    rowData(STR_DBFIELDNAME_PROJECTID) = .GetString(0)
+                    rowData("FormRef") = .GetString(1)
+                    duplicatedProjectsData.Rows.Add(rowData)
+                End While
+            Finally
+                .Close()
+            End Try
         End With
 
         Dim formnode As XmlNode
@@ -298,6 +310,13 @@ Partial Public Class ProjectStore
         For i = 0 To duplicatedProjectsData.Rows.Count - 1
             strProjectID = CStr(duplicatedProjectsData.Rows(i)(STR_DBFIELDNAME_PROJECTID))
             strFormRef = CStr(duplicatedProjectsData.Rows(i)("FormRef"))
+
+            strCommand = "SELECT [" & STR_DBFIELDNAME_FORMSTATUS & "] FROM Projects_and_Forms where ProjectID = ? AND FormRef = ?"
+            cmd.CommandText = strCommand
+            cmd.Parameters.AddWithValue("@ProjectID", strProjectID)
+            cmd.Parameters.AddWithValue("@FormRef", strFormRef)
+            bIsDraftForm = (CStr(cmd.ExecuteScalar()) = STR_DRAFT)
+            cmd.Parameters.Clear()
 
             'Delete all rows from Projects_and_Forms associated with the projectid
             strCommand = "DELETE FROM Projects_and_Forms where ProjectID = ?"
@@ -326,7 +345,11 @@ Partial Public Class ProjectStore
                 'delete copies of forms in the project
                 Dim bDeleted As Boolean = False
                 If bIsDraftForm Then
+                    Dim draftNodes As New List(Of XmlNode)
                     For Each formnode In projType.GetContract().GetDraftForms().getDOMNode().ChildNodes
+                        draftNodes.Add(formnode)
+                    Next
+                    For Each formnode In draftNodes
                         SetFormDetails(formnode, formCode, Nothing, Nothing, Nothing, Nothing, False)
                         If formCode = strFormRef Then
                             If Not bDeleted Then
@@ -339,7 +362,11 @@ Partial Public Class ProjectStore
                 Else
                     ' Among the issued forms whose code equals strFormRef, the first is kept
                     ' and any later one is removed.
+                    Dim issuedNodes As New List(Of XmlNode)
                     For Each formnode In projType.GetContract().GetIssuedForms().getDOMNode().ChildNodes
+                        issuedNodes.Add(formnode)
+                    Next
+                    For Each formnode In issuedNodes
                         SetFormDetails(formnode, formCode, Nothing, Nothing, Nothing, Nothing, False)
                         If formCode = strFormRef Then
                             If Not bDeleted Then
@@ -357,6 +384,8 @@ Partial Public Class ProjectStore
             'recreate single instance of asscoiatoins in projects_and_forms
             Dim projectAndFormRepairData As New DataTable
             With ProjectsAndFormsAdapter
+                .SelectCommand.Transaction = cmd.Transaction
+                .InsertCommand.Transaction = cmd.Transaction
                 .Fill(projectAndFormRepairData)
             End With
             ' insert into specific table 

@@ -91,4 +91,47 @@ Public Class DataStoreTests
         End Using
     End Sub
 
+    ''' <summary>The 1.2.0 upgrade's repair of the job-and-forms table, given a job whose draft and issued
+    ''' forms are each stored three times, keeps one of each, in the job and in the table.</summary>
+    <Fact>
+    Public Sub RepairProjectsAndFormsTable_KeepsOneCopyOfEachDraftAndIssuedForm()
+        Using t As New TestStore()
+            Const demoId As String = "357e5287-a20f-4c54-9dd4-78132e065df2"
+            Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+            Dim conn As Object = GetType(CAFProjectStore.ProjectStore).GetProperty("OleDbConnection1", flags).GetValue(t.Store)
+            Dim cmd As Object = conn.CreateCommand()
+            ' The table as the upgrade makes it, without its keys until the repair has run.
+            t.Store.ExecuteScalar("DROP TABLE [Projects_and_Forms]")
+            t.Store.MakeProjectsAndFormsTable(cmd, True)
+            Dim job As CaltaDor.ProjectType = t.Store.GetProject(demoId)
+            cmd.CommandText = "INSERT INTO [Projects_and_Forms] (ProjectID, FormRef, FormStatus) VALUES (?, ?, ?)"
+            For Each forms As Xml.XmlNode In {job.GetContract.GetDraftForms.getDOMNode, job.GetContract.GetIssuedForms.getDOMNode}
+                forms.AppendChild(forms.FirstChild.CloneNode(True))
+                forms.AppendChild(forms.FirstChild.CloneNode(True))
+                For Each form As Xml.XmlElement In forms.SelectNodes("*/Form")
+                    cmd.Parameters.Clear()
+                    cmd.Parameters.AddWithValue("@ProjectID", demoId)
+                    cmd.Parameters.AddWithValue("@FormRef", form.GetAttribute("FormRef"))
+                    cmd.Parameters.AddWithValue("@FormStatus", If(forms.Name = "DraftForms", "Draft", "Issued"))
+                    cmd.ExecuteNonQuery()
+                Next
+            Next
+            cmd.Parameters.Clear()
+            cmd.CommandText = "UPDATE [Projects] SET [Content] = ? WHERE [ID] = ?"
+            cmd.Parameters.AddWithValue("@Content", job.getDOMNode.OwnerDocument.OuterXml)
+            cmd.Parameters.AddWithValue("@ID", demoId)
+            cmd.ExecuteNonQuery()
+            cmd.Parameters.Clear()
+
+            cmd.Transaction = conn.BeginTransaction()
+            GetType(CAFProjectStore.ProjectStore).GetMethod("RepairProjectsAndFormsTable", flags).Invoke(t.Store, {cmd})
+            cmd.Transaction.Commit()
+
+            Assert.Equal(2, t.Store.GetFormsInProject(demoId).Rows.Count)
+            Dim repaired As CaltaDor.ContractType = t.Store.GetProject(demoId).GetContract
+            Assert.Equal(1, repaired.GetDraftForms.getDOMNode.ChildNodes.Count)
+            Assert.Equal(1, repaired.GetIssuedForms.getDOMNode.ChildNodes.Count)
+        End Using
+    End Sub
+
 End Class
