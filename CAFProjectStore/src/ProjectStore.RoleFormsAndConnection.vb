@@ -130,6 +130,7 @@ Partial Public Class ProjectStore
         If Not roleFormTable Is Nothing Then
             For ctr = 0 To roleFormTable.Rows.Count - 1
                 roleFormString = CStr(roleFormTable.Rows(ctr)(STR_DBFIELDNAME_CONTENT))
+                xmlDoc = New Xml.XmlDocument
                 xmlDoc.LoadXml(roleFormString)
                 CurrentRoleForm = New RoleFormType(xmlDoc.DocumentElement.FirstChild)
                 ' The array grows by one per row. With an empty table it stays Nothing, so the
