@@ -54,6 +54,7 @@ Partial Public Class ProjectStore
             Return projectType
         End If
 
+        Dim trans As OleDbTransaction = Nothing
         Try
             'Clean the table for the Inserts to work
             Me.m_UsersTable.Clear()
@@ -62,7 +63,8 @@ Partial Public Class ProjectStore
 
             ' Use the transaction to avoid checking in a project twice
             Dim cmd As OleDbCommand = Me.OleDbConnection1.CreateCommand
-            cmd.Transaction = Me.OleDbConnection1.BeginTransaction
+            trans = Me.OleDbConnection1.BeginTransaction
+            cmd.Transaction = trans
             Me.UsersAdapter.InsertCommand.Transaction() = cmd.Transaction
             Me.UsersAdapter.UpdateCommand.Transaction() = cmd.Transaction
 
@@ -96,7 +98,7 @@ Partial Public Class ProjectStore
         Catch ex As Exception
             ' InsertCommand holds the same transaction that cmd began, so this undoes the checkout
             ' row.
-            Me.UsersAdapter.InsertCommand.Transaction.Rollback()
+            If trans IsNot Nothing Then trans.Rollback()
             Throw New ProjectStoreException("Could not check out project", ex)
         End Try
     End Function
@@ -109,6 +111,7 @@ Partial Public Class ProjectStore
         If Me.m_UsersTable Is Nothing Then
             Me.m_UsersTable = New DataTable
         End If
+        Dim trans As OleDbTransaction = Nothing
 
         Try
             ' These parameters limit the fill to this job's "Project" checkout rows, so only those
@@ -125,7 +128,8 @@ Partial Public Class ProjectStore
                 Return False
             End If
 
-            Me.UsersAdapter.DeleteCommand.Transaction() = Me.OleDbConnection1.BeginTransaction
+            trans = Me.OleDbConnection1.BeginTransaction
+            Me.UsersAdapter.DeleteCommand.Transaction() = trans
             ' Rows loaded by Fill are only marked as deleted, so indexing by position stays valid
             ' until Update sends the deletes.
             For i As Integer = 0 To Me.m_UsersTable.Rows.Count - 1
@@ -136,7 +140,7 @@ Partial Public Class ProjectStore
             Return True
 
         Catch ex As Exception
-            Me.UsersAdapter.DeleteCommand.Transaction.Rollback()
+            If trans IsNot Nothing Then trans.Rollback()
             Throw New ProjectStoreException("Error undoing project checkout", ex)
         End Try
     End Function
@@ -407,7 +411,7 @@ Partial Public Class ProjectStore
         Catch ex As Exception
             ' When a caller supplied tr, this rolls back the caller's transaction as well, not
             ' only work begun here.
-            trans.Rollback()
+            If trans IsNot Nothing Then trans.Rollback()
             Throw New ProjectStoreException("Error checking-in project, changes not saved.", ex)
         End Try
 
@@ -422,9 +426,9 @@ Partial Public Class ProjectStore
         If contract.HasLastEdited Then
             contract.RemoveLastEdited()
         End If
-        ' ToLongTimeString gives only the time of day, in the current culture's long time format.
+        ' The sortable format gives the date and the time of day, independent of the current culture.
         ' Any existing LastEdited is removed first so the contract holds a single value.
-        contract.AddLastEdited(New SchemaDateTime(Now.ToLongTimeString))
+        contract.AddLastEdited(New SchemaDateTime(Now.ToString("s")))
     End Sub
 
     '*******************************************************************************************
@@ -688,7 +692,7 @@ Partial Public Class ProjectStore
 
             Me.m_ProjectsTable.Rows.Add(projectRow)
         Catch ex As Exception
-            newProjectTransaction.Rollback()
+            If newProjectTransaction IsNot Nothing Then newProjectTransaction.Rollback()
             Throw New ProjectStoreException("Error creating new job.", ex)
         End Try
 
