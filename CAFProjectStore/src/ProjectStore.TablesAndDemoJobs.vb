@@ -81,9 +81,9 @@ Partial Public Class ProjectStore
                 ElseIf sFormTitle = modPublicValues.STR_FORMNAME_FAILURE_TO_PROVIDE_PROOF_OF_DISCHARGE_TO_SUBCONTRACTOR Then
                     row.Item(sSortCol) = 7
                 ElseIf sFormTitle = modPublicValues.STR_FORMNAME_FAILURE_TO_COMPLETE_NOMINATED_SUBCONTRACT_WORKS Then
-                    row.Item(sSortCol) = 8
-                ElseIf sFormTitle = modPublicValues.STR_FORMNAME_PRACTICAL_COMPLETION_OF_NOMINATED_SUBCONTRACT_WORKS Then
                     row.Item(sSortCol) = 9
+                ElseIf sFormTitle = modPublicValues.STR_FORMNAME_PRACTICAL_COMPLETION_OF_NOMINATED_SUBCONTRACT_WORKS Then
+                    row.Item(sSortCol) = 8
                 ElseIf sFormTitle = modPublicValues.STR_FORMNAME_PARTIAL_POSSESSION_BY_EMPLOYER Then
                     row.Item(sSortCol) = 10
                 ElseIf sFormTitle = modPublicValues.STR_FORMNAME_REVISION_TO_COMPLETION_DATE _
