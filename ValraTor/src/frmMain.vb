@@ -281,7 +281,6 @@ Public Class frmMain
 
     Private Sub cmdExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExit.Click
 
-        SaveOfficeSettingsXml()
         Me.Close()
 
     End Sub
@@ -316,7 +315,7 @@ Public Class frmMain
 
         If Not chkReplace.Checked Then
             objFileDialog = New SaveFileDialog
-            objFileDialog.InitialDirectory = System.IO.Directory.GetParent(m_strDataSourceLocation).ToString
+            If Not String.IsNullOrEmpty(m_strDataSourceLocation) Then objFileDialog.InitialDirectory = System.IO.Directory.GetParent(m_strDataSourceLocation).ToString
             objFileDialog.Filter = "Contract Administrator Data Store (*.cadb)|*.cadb"
             If objFileDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
                 CompactAndRepairDatabase(m_strDataSourceLocation, objFileDialog.FileName)
@@ -404,7 +403,11 @@ Public Class frmMain
         loadXmlFile = New StreamReader(dirPath & "\Resources\OfficeSettings.xml")
         xmlDeserializer = New System.Xml.Serialization.XmlSerializer(GetType(OfficeSettings))
         Dim objOfficeSettings As New OfficeSettings
-        objOfficeSettings = CType(xmlDeserializer.Deserialize(loadXmlFile), OfficeSettings)
+        Try
+            objOfficeSettings = CType(xmlDeserializer.Deserialize(loadXmlFile), OfficeSettings)
+        Finally
+            loadXmlFile.Close()
+        End Try
 
         txtProxyAddress.Text = objOfficeSettings.Address
         txtProxyPort.Text = objOfficeSettings.Port
@@ -424,8 +427,6 @@ Public Class frmMain
             rdbBasic.Checked = False
         End If
 
-        loadXmlFile.Close()
-
     End Sub
 
     Private Sub frmMain_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
@@ -436,6 +437,7 @@ Public Class frmMain
         End If
 
         SetDataSourceLocationInRegistry()
+        SaveOfficeSettingsXml()
 
     End Sub
 

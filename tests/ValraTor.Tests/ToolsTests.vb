@@ -88,6 +88,18 @@ Public Class ToolsTests
     End Sub
 
     <Fact>
+    Public Sub CompactAndRepair_NoStoreSet_AsksWhereToSave()
+        SetSavedStore(Nothing)
+        Dim f As frmMain = OpenMain()
+        ClickTab(f, "lblCAR")
+        Using answer As New ModalAnswerer(Sub(w) ModalAnswerer.Press(w, "Cancel"))
+            Ctl(Of Button)(f, "cmdCAR").PerformClick()
+            Assert.Equal("Save As: DialogForm", Assert.Single(answer.Seen))
+        End Using
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Licensing_ViewerSaysNoLicenceStore()
         SetSavedStore(NewStore())
         Dim f As frmMain = OpenMain()
@@ -130,6 +142,19 @@ Public Class ToolsTests
         End Using
         Assert.Equal({"True", "127.0.0.1", "8080", "False", "alice", "secret"},
                      {saved.UseServer, saved.Address, saved.Port, saved.UseBasicAuth, saved.UserName, frmMain.SimpleCrypt(saved.Password)})
+    End Sub
+
+    <Fact>
+    Public Sub LanSettings_SavedWhenTheWindowIsClosed()
+        SetSavedStore(NewStore())
+        Dim f As frmMain = OpenMain()
+        ClickTab(f, "lblLANsettings")
+        Ctl(Of TextBox)(f, "txtProxyPort").Text = "8081"
+        f.Close()
+
+        Using r As New IO.StreamReader(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "Resources", "OfficeSettings.xml"))
+            Assert.Equal("8081", CType(New Xml.Serialization.XmlSerializer(GetType(OfficeSettings)).Deserialize(r), OfficeSettings).Port)
+        End Using
     End Sub
 
     <Fact>
