@@ -128,6 +128,7 @@ Public Class ucGuidance
     Public Sub DisplayBlankPage()
         m_bDisplayingBlankPage = True
         m_strURL = m_strBlankURL
+        Call Me.NavigateTo(m_strURL)
     End Sub
 
     Public Sub DisplayGuidance(ByVal strPageToShowID As String)
