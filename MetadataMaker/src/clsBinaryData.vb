@@ -79,15 +79,16 @@ Public Class clsBinaryData
 
             ' The file must already exist, and its size must fit in an Int32. This function never
             ' returns False: every error is rethrown.
-            Dim fs As New FileStream(filename, FileMode.Open)
+            Using fs As New FileStream(filename, FileMode.Open, FileAccess.Read)
 
-            Dim reader As New BinaryReader(fs)
+                Dim reader As New BinaryReader(fs)
 
-            ReDim m_buffer(Convert.ToInt32(fs.Length - 1))
+                ReDim m_buffer(Convert.ToInt32(fs.Length - 1))
 
-            reader.Read(m_buffer, 0, Convert.ToInt32(fs.Length))
+                reader.Read(m_buffer, 0, Convert.ToInt32(fs.Length))
 
-            reader.Close()
+                reader.Close()
+            End Using
 
             Return True
 
@@ -120,7 +121,7 @@ Public Class clsBinaryData
                 End If
                 j += 1
             End While
-            If found Then
+            If found AndAlso j = s.Length Then
                 '
                 '   substring found !, return the position that the substring starts at
                 '
@@ -159,13 +160,14 @@ Public Class clsBinaryData
                 End If
                 j += 1
             End While
-            If found Then
+            If found AndAlso j = s.Length Then
                 '
                 '   substring found !, return the position that the substring starts at
                 '
                 Return i1
             Else
-                i1 = Array.LastIndexOf(m_buffer, b(0), i1 - 1)
+                found = False
+                i1 = If(i1 > 0, Array.LastIndexOf(m_buffer, b(0), i1 - 1), -1)
             End If
         End While
 
@@ -193,12 +195,12 @@ Public Class clsBinaryData
     Public Function startOfNextLine(ByVal start As Integer) As Integer
         If start >= 0 And start < m_buffer.Length Then
             Dim p As Integer = start
-            While m_buffer(p) <> 10 AndAlso m_buffer(p) <> 13 And ' return or line feed
-                    p > 0
+            While p < m_buffer.Length AndAlso ' return or line feed
+                    m_buffer(p) <> 10 AndAlso m_buffer(p) <> 13
                 p += 1
             End While
-            While m_buffer(p) = 10 OrElse m_buffer(p) = 13 And ' return or line feed
-                    p > 0
+            While p < m_buffer.Length AndAlso ' return or line feed
+                    (m_buffer(p) = 10 OrElse m_buffer(p) = 13)
                 p += 1
             End While
             Return p
@@ -214,8 +216,8 @@ Public Class clsBinaryData
                     p > 0
                 p -= 1
             End While
-            While m_buffer(p) = 10 OrElse m_buffer(p) = 13 And ' return or line feed
-                    p > 0
+            While p > 0 AndAlso ' return or line feed
+                    (m_buffer(p) = 10 OrElse m_buffer(p) = 13)
                 p -= 1
             End While
             Return p
@@ -255,6 +257,7 @@ Public Class clsBinaryData
                 p += 1
             End While
             length = supn.Length
+            If supn.Length = 0 Then Return -1
             Return supn
         Else
             Return -1
@@ -348,7 +351,7 @@ Public Class clsBinaryData
         Return bytes
     End Function
     Public Function nextNonSpaceChar(ByVal p As Integer) As Integer
-        While Chr(m_buffer(p)) = " " And p < m_buffer.Length
+        While p < m_buffer.Length AndAlso Chr(m_buffer(p)) = " "
             p += 1
         End While
         If p = m_buffer.Length Then
