@@ -50,8 +50,8 @@ Public Class clsCAMetadataCompiler
             Dim contractNode As XmlNode = jobXML.SelectSingleNode("/Project/Contract")
             Dim seRef As String = contractNode.Attributes("Reference").Value
 
-            ' Both loops reuse these. When GetFilename cannot build a name it leaves them
-            ' unchanged, so the form keeps the previous form's paths, or "" for the first form.
+            ' Both loops reuse these. When GetFilename cannot build a name it sets them to "",
+            ' so the form's paths cannot be loaded and are counted as failures.
             Dim draftPDF As String = ""
             Dim draftTransPDF As String = ""
 
@@ -190,7 +190,7 @@ Public Class clsCAMetadataCompiler
     ''' <summary>
     ''' Example: a draft InterimCertificate with reference "J1" and SeqNumber 3 gives
     ''' CAFs\J1_Interim_3_D.pdf and CAFs\J1_Interim_3_D_T.pdf. Issued, it gives J1_Interim_3.pdf.
-    ''' Any exception is swallowed and leaves both output paths as they were.
+    ''' Any exception is swallowed and sets both output paths to "".
     ''' </summary>
     Private Sub GetFilename(strJobRef As String, ByRef formElement As XmlNode, projectDir As String, bDraft As Boolean, ByRef strFileName As String, ByRef strTransmittalFilename As String)
         Try
@@ -227,7 +227,8 @@ Public Class clsCAMetadataCompiler
             strTransmittalFilename = IO.Path.Combine(formsDir, strJobRef & strCAFname & seqOrDraftNum & "_T.pdf")
             strFileName = IO.Path.Combine(formsDir, strJobRef & strCAFname & seqOrDraftNum & ".pdf")
         Catch ex As Exception
-
+            strFileName = ""
+            strTransmittalFilename = ""
         End Try
     End Sub
 

@@ -91,4 +91,29 @@ Public Class MetadataTests
             Directory.Delete(dir, True)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub AssignAllMetadata_FormWithoutFormElement_FailsAndLeavesTheOtherFormsPdfs()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "mdtest_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(dir, "CAFs"))
+        Try
+            Dim pdf As String = Path.Combine(dir, "CAFs", "J1_Interim_3_D.pdf")
+            WriteSmallPdf(pdf)
+            WriteSmallPdf(Path.Combine(dir, "CAFs", "J1_Interim_3_D_T.pdf"))
+            ' The second form has no Form element, so no file name can be made for it.
+            Dim jobData As String = Path.Combine(dir, "JobData.xml")
+            File.WriteAllText(jobData, "<Project OutputDirectory=""" & dir & """><Contract Reference=""J1""><DraftForms>" &
+                "<InterimCertificate><Form FormCode=""SBC 05 IC"" FormRef=""F-0001""/><SeqNumber>3</SeqNumber></InterimCertificate>" &
+                "<StatementOfRetention><SeqNumber>1</SeqNumber></StatementOfRetention></DraftForms></Contract></Project>")
+            Dim colSuccesses As New Collection, colFailures As New Collection
+            Dim compiler As New clsCAMetadataCompiler
+
+            compiler.AssignAllMetadata(jobData, colSuccesses, colFailures)
+
+            Assert.Equal({2, 2}, {colSuccesses.Count, colFailures.Count})
+            Assert.Contains("<nbsca:FormRef>F-0001</nbsca:FormRef>", compiler.ReadMetadata(pdf))
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
 End Class
