@@ -58,7 +58,7 @@ Public Class frmQUAVOVEXMsgBox
         SetIconStyle(nMsgBoxStyle)
         SetExtraMessage(strExtraMessage)
 
-        Me.StartPosition = FormStartPosition.CenterScreen
+        If bCenterInScreen Then Me.StartPosition = FormStartPosition.CenterScreen
 
         m_DialogResult = DialogResult.Cancel
 
@@ -168,7 +168,7 @@ Public Class frmQUAVOVEXMsgBox
 
     Private Sub ShowHelp(ByVal strHelpLink As String)
         Try
-            ShowHelp(strHelpLink)
+            Process.Start(strHelpLink)
         Catch ex As Exception
             MsgBox("It was not possible to launch the help." & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Information, Me.Text)
         End Try
