@@ -141,6 +141,13 @@ Public Class clsExport
                     ' and set only for xls.
                     _render.UseCellMerging = True
                     _render.RemoveVerticalSpace = True
+                Case Else
+                    ' Any other or missing extension falls back to the requested export type.
+                    If exportType = clsExport.ExportType.Excel Then
+                        _render = New DataDynamics.ActiveReports.Export.Xls.XlsExport
+                    Else
+                        _render = New DataDynamics.ActiveReports.Export.Pdf.PdfExport
+                    End If
             End Select
 
             'Export the report to the chosen file type

@@ -448,6 +448,20 @@ Public Class MainMenuTests
         End Using
     End Sub
 
+    ''' <summary>The preview's Export saved under a name whose extension is neither pdf nor xls ("Certificate 1.2"): the export asked for (PDF) is written.</summary>
+    <Fact>
+    Public Sub PreviewExport_NameWithAnotherExtension_WritesThePdf()
+        Dim strDir As String = IO.Path.Combine(IO.Path.GetTempPath(), "TelmeVik.Tests", Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(IO.Path.Combine(strDir, STR_DIRECTORY_CAF))
+        Dim rep As New DataDynamics.ActiveReports.ActiveReport
+        rep.Run()
+        Using d As New WindowDriver(Function(f) WindowDriver.Click(f, If(TypeOf f.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(f) Is SaveFileDialog, "Save", "No")))
+            GetType(TelmeVik.clsExport).GetMethod("Export", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(New TelmeVik.clsExport, {TelmeVik.clsExport.ExportType.PDF, strDir, "Certificate 1.2", "Certificate", False, True, "", rep})
+        End Using
+        Assert.StartsWith("%PDF", IO.File.ReadAllText(IO.Path.Combine(strDir, STR_DIRECTORY_CAF, "Certificate 1.2")))
+        IO.Directory.Delete(strDir, True)
+    End Sub
+
     ''' <summary>The toolbar's Print and the form editor's Print print the selected form on the printer
     ''' (its print dialog answered OK): the printed page carries the words of the form's PDF export,
     ''' with the values entered in the editor, the parties and the amounts; from the editor's
