@@ -350,6 +350,9 @@ Public Class clsGuidanceView
             Case "DB 16", "cmdShowDB16GuidanceTopics"
                 setGuidanceLibraryName("DB 16")
                 DisplayFormGuidance("DB 16 contract type", "HelpHome")
+            Case "SBC/SCOT 16", "cmdShowSBCSCOT16GuidanceTopics"
+                setGuidanceLibraryName("SBC/SCOT 16")
+                DisplayFormGuidance("SBC/SCOT 16 contract type", "HelpHome")
         End Select
 
     End Sub
@@ -395,7 +398,7 @@ Public Class clsGuidanceView
                 ShowFieldStartupPage()
             Case "DB 11", "SBC 11", "IC 11", "ICD 11", "MW 11", "MWD 11", "SBC/SCOT 11", "MW/SCOT 11", "MWD/SCOT 11"
                 ShowFieldStartupPage()
-            Case "MW 16", "MWD 16", "SBC 16", "MW/SCOT 16", "MWD/SCOT 16", "IC 16", "ICD 16", "DB 16"
+            Case "MW 16", "MWD 16", "SBC 16", "MW/SCOT 16", "MWD/SCOT 16", "SBC/SCOT 16", "IC 16", "ICD 16", "DB 16"
                 ShowFieldStartupPage()
         End Select
 
