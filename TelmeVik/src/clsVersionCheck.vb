@@ -138,6 +138,9 @@ Public Class clsVersionCheck
 
     Private Sub PopulateMembers()
         m_pdtProductinfo = GetProductTypeArray()
+        If m_pdtProductinfo Is Nothing Then
+            Exit Sub
+        End If
         m_strCurrentVersionNumber = m_pdtProductinfo.Version
         m_strRequiredVersionNumber = m_pdtProductinfo.RequiredVersion
         m_strUpdateURL = m_pdtProductinfo.URLDownload
@@ -180,10 +183,11 @@ Public Class clsVersionCheck
 
         Try
             Dim FILE_NAME As String = Path.GetDirectoryName(System.Windows.Forms.Application.ExecutablePath) & "\Resources\OfficeSettings.xml"
-            Dim TextReader As New System.IO.StreamReader(FILE_NAME)
             Dim mySerializer As XmlSerializer = New XmlSerializer(GetType(OfficeSettings))
             Dim myoffice As New OfficeSettings
-            myoffice = DirectCast(mySerializer.Deserialize(TextReader), OfficeSettings)
+            Using TextReader As New System.IO.StreamReader(FILE_NAME)
+                myoffice = DirectCast(mySerializer.Deserialize(TextReader), OfficeSettings)
+            End Using
 
             Dim strUseBasicAuth As String
             Dim strUseServer As String
@@ -228,9 +232,12 @@ Public Class clsVersionCheck
         Dim prodtype As myVersionWS.ProductType
 
         For Each prodtype In thetypes
-            If System.Enum.Parse(GetType(enuProductNames), prodtype.ID) = m_pdnProduct Then
-                Return prodtype
-            End If
+            Try
+                If System.Enum.Parse(GetType(enuProductNames), prodtype.ID) = m_pdnProduct Then
+                    Return prodtype
+                End If
+            Catch ex As ArgumentException
+            End Try
         Next
 
         Return Nothing

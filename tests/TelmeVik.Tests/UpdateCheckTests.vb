@@ -53,6 +53,26 @@ Public Class UpdateCheckTests
         End Try
     End Sub
 
+    ''' <summary>The service lists a product this program doesn't know (one added since) before its own: its own entry is still read.</summary>
+    <Fact>
+    Public Sub VersionCheck_UnknownProductListedFirst_OwnVersionRead()
+        Dim intPort As Integer = FreePort()
+        Dim settings As Configuration.ApplicationSettingsBase = GetType(TelmeVik.frmMain).Assembly.GetType("TelmeVik.My.MySettings").GetProperty("Default").GetValue(Nothing)
+        settings("TelmeVik_myVersionWS_Service") = "http://127.0.0.1:" & intPort & "/Service.asmx"
+        Dim strVersions As String = Path.GetTempFileName()
+        File.WriteAllText(strVersions, "<Versions><Product><ID>NewProduct</ID><Version>1.0.0.0</Version></Product><Product><ID>TelmeVik</ID><Version>9.8.7.6</Version></Product></Versions>")
+        Dim strOldKey As String = LicenceKeyString
+        LicenceKeyString = "placeholder"
+        Try
+            Using server As New VersionServer(intPort, strVersions)
+                Assert.Equal("9.8.7.6", New TelmeVik.clsVersionCheck(TelmeVik.clsVersionCheck.enuProductNames.TelmeVik).CurrentVersionNo)
+            End Using
+        Finally
+            LicenceKeyString = strOldKey
+            File.Delete(strVersions)
+        End Try
+    End Sub
+
     ''' <summary>Runs CheckForUpdates again as the start runs it (on a task) and waits for the status bar.</summary>
     Private Shared Function CheckAgain(ByVal s As StartBehindLicence, ByVal status As ToolStripDropDownButton) As String
         status.Text = ""
