@@ -47,6 +47,7 @@ Public Class frmAbout
     Public Const SHGFI_OPENICON As Integer = &H2
 
     Private Declare Auto Function SHGetFileInfo Lib "shell32.dll" (ByVal pszPath As String, ByVal dwFileAttributes As Integer, ByRef psfi As SHFILEINFO, ByVal cbFileInfo As Integer, ByVal uFlags As Integer) As IntPtr
+    Private Declare Auto Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
 
     Private m_str01KeyCode, m_str02KeyCode, m_str03KeyCode As String
 
@@ -254,6 +255,7 @@ Public Class frmAbout
             GetIconForPath = bmpFinal
 
         End Using
+        DestroyIcon(shInfo.hIcon)
 
     End Function
 
