@@ -66,6 +66,7 @@ Public Class frmAddressBook
 
     Private Sub cmdDeleteCompany_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDeleteCompany.Click
         Dim clickedRow As Xceed.Grid.DataRow = GridControl1.CurrentRow
+        If clickedRow Is Nothing Then Exit Sub
         Dim companyID As String
         ' Rows in the roles detail grid carry CompanyID instead of ID, and both hold the company's
         ' ID. Option Compare Text makes this match ignore case.
@@ -86,6 +87,7 @@ Public Class frmAddressBook
 
     Private Sub cmdEditCompany_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEditCompany.Click
         Dim clickedRow As Xceed.Grid.DataRow = GridControl1.CurrentRow
+        If clickedRow Is Nothing Then Exit Sub
         Dim companyID As String
         If clickedRow.ParentGroup.AccessibleName = "Detail grid" Then
             companyID = clickedRow.Cells("CompanyID").Value
