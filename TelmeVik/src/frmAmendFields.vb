@@ -154,6 +154,13 @@ Public Class frmAmendFields
         Try
 
             ' Main Contractor's Advance Payment
+            Dim clsM As New MonetaryValueType
+            ' The box text is parsed here as a decimal, so it has to stay numeric. The LostFocus
+            ' handler puts a formatted value back in place of anything that isn't.
+            clsM.AddAmount(New Altova.Types.SchemaDecimal(txtAdvancePayment.Text))
+            Dim clsFullRet As New FullRetentionPercentageType(txtFullRet.Text)
+            Dim clsHalfRet As New HalfRetentionType(txtHalfRet.Text)
+
             If m_objContract.GetContractConditions.HasMainContractorAdvancePayment Then
                 ' The old element is removed before a new one is added, so the contract keeps a
                 ' single advance payment. The amount is rewritten on every OK, even when it is
@@ -161,19 +168,15 @@ Public Class frmAmendFields
                 m_objContract.GetContractConditions.RemoveMainContractorAdvancePayment()
             End If
 
-            Dim clsM As New MonetaryValueType
-            ' The box text is parsed here as a decimal, so it has to stay numeric. The LostFocus
-            ' handler puts a formatted value back in place of anything that isn't.
-            clsM.AddAmount(New Altova.Types.SchemaDecimal(txtAdvancePayment.Text))
             m_objContract.GetContractConditions.AddMainContractorAdvancePayment(clsM)
 
             If m_objContract.GetContractConditions.HasFullRetentionPercentage Then _
                 m_objContract.GetContractConditions.RemoveFullRetentionPercentage()
-            m_objContract.GetContractConditions.AddFullRetentionPercentage(New FullRetentionPercentageType(txtFullRet.Text))
+            m_objContract.GetContractConditions.AddFullRetentionPercentage(clsFullRet)
 
             If m_objContract.GetContractConditions.HasHalfRetention Then _
                 m_objContract.GetContractConditions.RemoveHalfRetention()
-            m_objContract.GetContractConditions.AddHalfRetention(New HalfRetentionType(txtHalfRet.Text))
+            m_objContract.GetContractConditions.AddHalfRetention(clsHalfRet)
 
             ' Nominated Subcontractors.  Advance Payments.
             Dim clsNSC As ucNSCAmendFields
@@ -189,14 +192,15 @@ Public Class frmAmendFields
                 ' zero, blank or non-numeric entry leaves whatever the contract already holds.
                 If IsNumeric(clsNSC.txtAdvancePayment.Text) AndAlso CType(clsNSC.txtAdvancePayment.Text, Decimal) > 0 Then
 
+                    clsM = New MonetaryValueType
+                    clsM.AddAmount(New Altova.Types.SchemaDecimal(clsNSC.txtAdvancePayment.Text))
+
                     If m_objContract.HasNominatedSubContract Then
                         If m_objContract.GetNominatedSubContractAt(i).HasNSCAdvancePayment Then
                             m_objContract.GetNominatedSubContractAt(i).RemoveNSCAdvancePayment()
                         End If
                     End If
 
-                    clsM = New MonetaryValueType
-                    clsM.AddAmount(New Altova.Types.SchemaDecimal(clsNSC.txtAdvancePayment.Text))
                     m_objContract.GetNominatedSubContractAt(i).AddNSCAdvancePayment(clsM)
 
                 End If
@@ -204,7 +208,8 @@ Public Class frmAmendFields
             Next
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OK)
+            Me.DialogResult = DialogResult.None
         End Try
 
     End Sub
@@ -287,7 +292,8 @@ Public Class frmAmendFields
     '##ModelId=3C2256D900D8
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         ' The designer gives cmdOK a DialogResult of OK, so the form closes once this handler
-        ' returns. Cancel never calls ApplyChangesToDOM, so the contract is left untouched.
+        ' returns, unless ApplyChangesToDOM fails. Cancel never calls ApplyChangesToDOM, so the
+        ' contract is left untouched.
         ApplyChangesToDOM()
     End Sub
 
