@@ -188,7 +188,7 @@ Public Class frmDistributionList
                 Me.lvFormsOther.Items.Add(lvItem)
             ElseIf IsNothing(Me.lvFormsSBC05.FindItemWithText(sFormTitle)) AndAlso (CAFgenConsts.modPublicValues.IsFormSBC05(sFormCode) Or CAFgenConsts.modPublicValues.IsFormSBC16(sFormCode)) Then
                 Me.lvFormsSBC05.Items.Add(lvItem)
-            ElseIf IsNothing(Me.lvFormsSBCSCOT05.FindItemWithText(sFormTitle)) AndAlso (CAFgenConsts.modPublicValues.IsFormSBCSCOT05(sFormCode) Or CAFgenConsts.modPublicValues.IsFormSBC16(sFormCode)) Then
+            ElseIf IsNothing(Me.lvFormsSBCSCOT05.FindItemWithText(sFormTitle)) AndAlso (CAFgenConsts.modPublicValues.IsFormSBCSCOT05(sFormCode) Or CAFgenConsts.modPublicValues.IsFormSBCSCOT16(sFormCode)) Then
                 Me.lvFormsSBCSCOT05.Items.Add(lvItem)
             ElseIf IsNothing(Me.lvFormsMWSCOT05.FindItemWithText(sFormTitle)) AndAlso (CAFgenConsts.modPublicValues.IsFormMWSCOT05(sFormCode) Or CAFgenConsts.modPublicValues.IsFormMWSCOT16(sFormCode)) Then
                 Me.lvFormsMWSCOT05.Items.Add(lvItem)
