@@ -106,9 +106,10 @@ Public Class frmInstructionItemTypes
                         MessageBoxDefaultButton.Button1)
             Me.txtType.Focus()
         Else
+            Me.m_bDirty = False
             Me.AddNewIntructionItemType()
-            ' m_bDirty is never reset here, so once any add or delete has succeeded, the box is
-            ' cleared after every later add.
+            ' m_bDirty is reset before the add, so the box is cleared only when this add
+            ' succeeded.
             If Me.m_bDirty = True Then
                 Me.txtType.Text = ""
             End If
