@@ -274,9 +274,9 @@ Partial Public Class frmMain
                     ' fails, so this test passes in that case too.
                     If strGuidanceKey IsNot Nothing Then
 
-                        ' The short form code is built from the contract form as stored, without
-                        ' the 2011 rewrite that ShowFieldGuidance applies.
-                        strContractFormType = objForm.getForm.GetFormTitle().ToString() + " " + GetShortFormCode(CType(objContract.GetContractForm().GetFormOfContractType(), SchemaString).ToString(), objForm.getForm.GetFormCode().ToString())
+                        ' The short form code is built from the contract form after the 2011
+                        ' rewrite, as in ShowFieldGuidance.
+                        strContractFormType = objForm.getForm.GetFormTitle().ToString() + " " + GetShortFormCode(strLongContractForm, objForm.getForm.GetFormCode().ToString())
 
                         'show formguidance html
                         m_objGuidanceView.DisplayFormGuidance(strContractFormType, strGuidanceKey)
@@ -434,15 +434,14 @@ Partial Public Class frmMain
 
             ' The branch is chosen from the active project's contract form as stored, without the
             ' 2011 rewrite, so both 05 and 11 names are listed. strContractForm is only used in
-            ' the Events branch. SBC/SCOT 16 is not in the second list and takes the Events
-            ' branch.
+            ' the Events branch.
             If strActiveContractForm = "DB 05" OrElse strActiveContractForm = "DB 11" OrElse strActiveContractForm = "DB 16" Then
 
                 ' For example, DB 11 with an employer issuer and title "Interim Certificate" gives
                 ' "Employer forms/Why/Administration forms/InterimCertificate".
                 Return GetDB05GuidanceFolder() + "Why/Administration forms/" + strTitle.Replace(" ", "")
 
-            ElseIf strActiveContractForm = "IC 05" OrElse strActiveContractForm = "ICD 05" OrElse strActiveContractForm = "SBC 05" OrElse strActiveContractForm = "MW 05" OrElse strActiveContractForm = "MWD 05" OrElse strActiveContractForm = "MWD/SCOT 05" OrElse strActiveContractForm = "MW/SCOT 05" OrElse strActiveContractForm = "SBC/SCOT 05" OrElse strActiveContractForm = "IC 11" OrElse strActiveContractForm = "ICD 11" OrElse strActiveContractForm = "SBC 11" OrElse strActiveContractForm = "MW 11" OrElse strActiveContractForm = "MWD 11" OrElse strActiveContractForm = "MWD/SCOT 11" OrElse strActiveContractForm = "MW/SCOT 11" OrElse strActiveContractForm = "SBC/SCOT 11" OrElse strActiveContractForm = "MW 16" OrElse strActiveContractForm = "MWD 16" OrElse strActiveContractForm = "IC 16" OrElse strActiveContractForm = "ICD 16" OrElse strActiveContractForm = "SBC 16" OrElse strActiveContractForm = "MW/SCOT 16" OrElse strActiveContractForm = "MWD/SCOT 16" Then
+            ElseIf strActiveContractForm = "IC 05" OrElse strActiveContractForm = "ICD 05" OrElse strActiveContractForm = "SBC 05" OrElse strActiveContractForm = "MW 05" OrElse strActiveContractForm = "MWD 05" OrElse strActiveContractForm = "MWD/SCOT 05" OrElse strActiveContractForm = "MW/SCOT 05" OrElse strActiveContractForm = "SBC/SCOT 05" OrElse strActiveContractForm = "IC 11" OrElse strActiveContractForm = "ICD 11" OrElse strActiveContractForm = "SBC 11" OrElse strActiveContractForm = "MW 11" OrElse strActiveContractForm = "MWD 11" OrElse strActiveContractForm = "MWD/SCOT 11" OrElse strActiveContractForm = "MW/SCOT 11" OrElse strActiveContractForm = "SBC/SCOT 11" OrElse strActiveContractForm = "MW 16" OrElse strActiveContractForm = "MWD 16" OrElse strActiveContractForm = "IC 16" OrElse strActiveContractForm = "ICD 16" OrElse strActiveContractForm = "SBC 16" OrElse strActiveContractForm = "MW/SCOT 16" OrElse strActiveContractForm = "MWD/SCOT 16" OrElse strActiveContractForm = "SBC/SCOT 16" Then
 
                 Return "Why/Administration forms/" + strTitle.Replace(" ", "")
 
@@ -479,7 +478,7 @@ Partial Public Class frmMain
 
                 Return GetDB05GuidanceFolder() + "How/Administration forms/" + strTitle.Replace(" ", "")
 
-            ElseIf strActiveContractForm = "IC 05" OrElse strActiveContractForm = "ICD 05" OrElse strActiveContractForm = "SBC 05" OrElse strActiveContractForm = "MW 05" OrElse strActiveContractForm = "MWD 05" OrElse strActiveContractForm = "MWD/SCOT 05" OrElse strActiveContractForm = "MW/SCOT 05" OrElse strActiveContractForm = "SBC/SCOT 05" OrElse strActiveContractForm = "IC 11" OrElse strActiveContractForm = "ICD 11" OrElse strActiveContractForm = "SBC 11" OrElse strActiveContractForm = "MW 11" OrElse strActiveContractForm = "MWD 11" OrElse strActiveContractForm = "MWD/SCOT 11" OrElse strActiveContractForm = "MW/SCOT 11" OrElse strActiveContractForm = "SBC/SCOT 11" OrElse strActiveContractForm = "MW 16" OrElse strActiveContractForm = "MWD 16" OrElse strActiveContractForm = "IC 16" OrElse strActiveContractForm = "ICD 16" OrElse strActiveContractForm = "SBC 16" OrElse strActiveContractForm = "MW/SCOT 16" OrElse strActiveContractForm = "MWD/SCOT 16" Then
+            ElseIf strActiveContractForm = "IC 05" OrElse strActiveContractForm = "ICD 05" OrElse strActiveContractForm = "SBC 05" OrElse strActiveContractForm = "MW 05" OrElse strActiveContractForm = "MWD 05" OrElse strActiveContractForm = "MWD/SCOT 05" OrElse strActiveContractForm = "MW/SCOT 05" OrElse strActiveContractForm = "SBC/SCOT 05" OrElse strActiveContractForm = "IC 11" OrElse strActiveContractForm = "ICD 11" OrElse strActiveContractForm = "SBC 11" OrElse strActiveContractForm = "MW 11" OrElse strActiveContractForm = "MWD 11" OrElse strActiveContractForm = "MWD/SCOT 11" OrElse strActiveContractForm = "MW/SCOT 11" OrElse strActiveContractForm = "SBC/SCOT 11" OrElse strActiveContractForm = "MW 16" OrElse strActiveContractForm = "MWD 16" OrElse strActiveContractForm = "IC 16" OrElse strActiveContractForm = "ICD 16" OrElse strActiveContractForm = "SBC 16" OrElse strActiveContractForm = "MW/SCOT 16" OrElse strActiveContractForm = "MWD/SCOT 16" OrElse strActiveContractForm = "SBC/SCOT 16" Then
 
                 Return "How/Administration forms/" + strTitle.Replace(" ", "")
 
@@ -563,6 +562,10 @@ Partial Public Class frmMain
             End If
 
         End With
+
+        RemoveHandler frmOptions.UpdateIssuer, AddressOf UpdateCompany
+        RemoveHandler frmOptions.ChangeDataStore, AddressOf ChangeDataSource
+        frmOptions.Dispose()
 
     End Sub
 
