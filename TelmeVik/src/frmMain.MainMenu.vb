@@ -65,12 +65,15 @@ Partial Public Class frmMain
 
         ' If the conditions cannot be read, for example when checkout returned Nothing, both flags
         ' stay False. The middle grid then loads without the sectional completion and nominated
-        ' subcontractor entries.
+        ' subcontractor entries. A flag that cannot be read keeps its False default.
         Try
             If m_objActiveProject.GetContract.GetContractConditions.GetNominatedSubContractorsAllowed.Value = True Then
                 blnHasNominatedSubcontractorsAllowed = True
             End If
-
+        Catch ex As Exception
+            Dim m As String = ex.Message
+        End Try
+        Try
             If m_objActiveProject.GetContract.GetContractConditions.GetSectionalCompletionAllowed.Value = True Then
                 blnHasSectionalCompletionAllowed = True
             End If
@@ -718,6 +721,7 @@ Partial Public Class frmMain
         'For Deliberate Crash Test
         Dim oColection As New Microsoft.VisualBasic.Collection
         oColection.Add("Should Crash Here")
+        oColection.Remove(2)
     End Sub
 #End Region
 
