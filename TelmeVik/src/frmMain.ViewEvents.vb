@@ -399,7 +399,8 @@ Partial Public Class frmMain
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show("The last issued form could not be recalled." & vbNewLine & ex.Message, _
+                            "Recall last issued form", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
         End Try
 
     End Sub
