@@ -116,12 +116,14 @@ Partial Public Class frmMain
                     If m_objActiveProject Is Nothing = False Then 'if was not saved then undo
                         UndoCheckoutProject(False)
                     End If
+                Else
+                    Exit Sub
                 End If
             Else
                 'job already open...
                 If Not IsEditorJobDetails() Then
                     'different editor is open so close it down. But not removing any lock.
-                    CloseEditor(True, False, False) 'don't do any more undos - leave unlocked if cancel (which it can't be)
+                    If Not CloseEditor(True, False, False) Then Exit Sub 'don't do any more undos - leave unlocked if cancel
                 End If
             End If
         End If
@@ -339,7 +341,7 @@ Partial Public Class frmMain
                 'Refresh Job Explorer
                 Me.UcJobExplorer1.SelectJobInGrid(m_strSelectedJobID)
                 UcActiveJob1.LoadImages()
-                blnIsSuccess = True
+                blnIsSuccess = Not bCancel.Cancel
 
             Catch ex As Exception
                 ShowExceptionMessageBox(ex)

@@ -87,6 +87,22 @@ Public Class ToolbarTests
         End Using
     End Sub
 
+    ''' <summary>A changed form open, the job list's Edit pressed and the question to save answered Cancel: the form's editor stays
+    ''' the only one open, and no job details open beside it.</summary>
+    <Fact>
+    Public Sub JobListEdit_FormChanged_CancelKeepsTheFormOpen()
+        Using s As StartBehindLicence = IssueTests.OpenJob(JobStore(STR_CONTRACTFORM_SBC16)), d As New WindowDriver(Function(f) TypeOf f Is CAFgenEditor.frmEditorTab OrElse (f.Text.StartsWith("Adding") AndAlso WindowDriver.Click(f, "OK")))
+            Dim ed As Control = IssueTests.AddForm(s, "Architects/Contract Administrators Instruction")
+            ed.Controls.Find("rtfAdd", True)(0).Text = "100"
+            Dim je As Control = WindowDriver.Ctl(Of Control)(s.Main, "UcJobExplorer1")
+            je.GetType().GetMethod("TB_JobExplorerTools1_EditClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(je, {je, EventArgs.Empty})
+            StartBehindLicence.Pump(400)
+            Assert.Contains("MessageBoxForm: " & ProductName, d.Seen)
+            Assert.Equal({ed}, CType(s.Field("SplitContainer1"), SplitContainer).Panel1.Controls.OfType(Of CAFgenEditor.frmEditorTab)())
+            Assert.Same(ed, Editor(s))
+        End Using
+    End Sub
+
     ''' <summary>A form dragged from the add-form list (ucCAF) and dropped on the active job (ucActiveJob) is added to the job as a draft; the forms list's toolbar opens and deletes it.</summary>
     <Fact>
     Public Sub FormDraggedIntoActiveJob_IsAddedAsDraft()
