@@ -200,6 +200,7 @@ Partial Public Class frmMain
             Return bReturnValue
 
         Catch ex As Exception
+            strExplanation &= Microsoft.VisualBasic.vbNewLine & "The job details could not be checked: " & ex.Message & Microsoft.VisualBasic.vbNewLine
             Return False
         End Try
     End Function
