@@ -170,7 +170,7 @@ Partial Public Class frmMain
 			' The selected contact is kept only if its name equals one of the new contact names.
 			' Option Compare Text makes this comparison case-insensitive.
 			For intctr = 0 To objUpToDate.GetContactCount - 1
-				If objOutofDate.GetContactName.ToString = objUpToDate.GetContactAt(intctr).GetContactName.ToString Then
+				If objUpToDate.GetContactAt(intctr).HasContactName AndAlso objOutofDate.GetContactName.ToString = objUpToDate.GetContactAt(intctr).GetContactName.ToString Then
 					blnIsMatch = True
 					Exit For
 				End If
@@ -263,6 +263,7 @@ Partial Public Class frmMain
 			' method. This detaches both handlers once the dialog has closed.
 			RemoveHandler objfrmAICostTracking.UpdateCostTracking, New TelmeVik.frmAICostTracking.UpdateCostTrackingEventHandler(AddressOf Me.UpdateCostTracking)
 			RemoveHandler objfrmAICostTracking.RunReport, New TelmeVik.frmAICostTracking.RunReportEventHandler(AddressOf Me.RunCostTrackingReport)
+			objfrmAICostTracking.Dispose()
 
 		Catch ex As Exception
 			' Any failure, including one from SetActiveProject, undoes the project checkout before
@@ -356,11 +357,17 @@ Partial Public Class frmMain
 
 		' The prompt value is created as True only when the key is missing, so the first run shows
 		' the confirmation dialog.
-		If IsNothing(Registry.CurrentUser.OpenSubKey("Software\QUAVABEX Ltd.\QUAVOVEX Contract Administrator\Options\DontShowAgain", True)) Then
-			Registry.CurrentUser.CreateSubKey("Software\QUAVABEX Ltd.\QUAVOVEX Contract Administrator\Options\DontShowAgain").SetValue("Online Update Prompt", "True")
-		End If
+		Using objOptKey As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\QUAVABEX Ltd.\QUAVOVEX Contract Administrator\Options\DontShowAgain", True)
+			If IsNothing(objOptKey) Then
+				Using objNewKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\QUAVABEX Ltd.\QUAVOVEX Contract Administrator\Options\DontShowAgain")
+					objNewKey.SetValue("Online Update Prompt", "True")
+				End Using
+			End If
+		End Using
 
-		strShowDlg = CType(Registry.CurrentUser.OpenSubKey("Software\QUAVABEX Ltd.\QUAVOVEX Contract Administrator\Options\DontShowAgain", False).GetValue("Online Update Prompt"), String)
+		Using objReadKey As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\QUAVABEX Ltd.\QUAVOVEX Contract Administrator\Options\DontShowAgain", False)
+			strShowDlg = CType(objReadKey.GetValue("Online Update Prompt"), String)
+		End Using
 
 		dlgresult = DialogResult.OK
 
@@ -964,12 +971,14 @@ Partial Public Class frmMain
 		DeleteForm(True)
 
 		Try
-			' Both flags start False. If reading either one throws, the grid loads with whatever
-			' was set before the failure.
+			' Both flags start False. A flag that cannot be read keeps its False default.
 			If m_objActiveProject.GetContract().GetContractConditions().GetNominatedSubContractorsAllowed().Value = True Then
 				blnNSC = True
 			End If
-
+		Catch ex As Exception
+			Dim str As String = ex.Message
+		End Try
+		Try
 			If m_objActiveProject.GetContract().GetContractConditions().GetSectionalCompletionAllowed().Value = True Then
 				blnSCH = True
 			End If
