@@ -425,7 +425,7 @@ Partial Public Class frmMain
 
     Private Sub Splitter1_SplitterMoved(ByVal sender As System.Object, ByVal e As System.Windows.Forms.SplitterEventArgs) Handles Splitter1.SplitterMoved
         g_intCafPanelHeight = pnlBuilderViewBottom.Height
-        FormsCAFPanelPercentage = Math.Round((pnlBuilderViewBottom.Width / Me.Height) * 100, 0)
+        FormsCAFPanelPercentage = Math.Round((pnlBuilderViewBottom.Height / Me.Height) * 100, 0)
     End Sub
 
 #End Region
