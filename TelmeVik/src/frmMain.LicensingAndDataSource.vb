@@ -464,7 +464,7 @@ Partial Public Class frmMain
 
     Private Sub ChangeDataSource(ByVal strNewLocation As String)
 
-        Dim PrevLoc As String = ""
+        Dim PrevLoc As String = DataSourceLocation
         Try
             If IsEditorOpen() Then
                 If MessageBox.Show("Open editors must be closed to allow you to switch to the new data store " _
@@ -509,6 +509,7 @@ Partial Public Class frmMain
             ProjectStore.Connect(DataSourceLocation)
             UcJobExplorer1.ProjectStore = ProjectStore
             UcJobExplorer1.DoToolBarGreyouts()
+            ShowExceptionMessageBox(ex)
 
         End Try
     End Sub
@@ -717,7 +718,11 @@ Partial Public Class frmMain
                 RemoveHandler objEditor.ChangeTitlesAndGuidanceForJob, AddressOf ChangeTitlesAndGuidanceForJob
                 RemoveHandler objEditor.SwitchToDemoJobs, AddressOf SwitchToDemoJobsView
                 RemoveHandler objEditor.SwitchToRealJobs, AddressOf SwitchToRealJobsView
+                RemoveHandler objEditor.SwitchToArchiveJobs, AddressOf SwitchToArchivedJobsView
                 RemoveHandler objEditor.ShowNSCSection, AddressOf ShowNSCSection
+                RemoveHandler objEditor.ShowAddRole, AddressOf ShowRolesDialog
+                SplitContainer1.Panel1.Controls.Remove(objEditor)
+                objEditor.Dispose()
                 m_frmEditorTab = Nothing
             End If
             Return False
