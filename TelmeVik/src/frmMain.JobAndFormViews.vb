@@ -235,10 +235,13 @@ Partial Public Class frmMain
             End If
             Dim blnHasNSC As Boolean = False
             Dim blnHasSC As Boolean = False
-            ' If either flag cannot be read, both keep their False defaults for any not yet read,
-            ' and the error is swallowed.
+            ' If a flag cannot be read, it keeps its False default, and the error is swallowed.
             Try
                 blnHasNSC = m_objActiveProject.GetContract().GetContractConditions().GetNominatedSubContractorsAllowed().Value
+            Catch ex As Exception
+                Dim msg As String = ex.Message
+            End Try
+            Try
                 blnHasSC = m_objActiveProject.GetContract().GetContractConditions().GetSectionalCompletionAllowed.Value
             Catch ex As Exception
                 Dim msg As String = ex.Message
@@ -543,10 +546,12 @@ Partial Public Class frmMain
                 x.DontShowMe = DontShowMe.Equals("True")
                 x.LoadStartUpPage()
                 x.ShowDialog()
-                ' Only "True" is written here. Clearing the box in the dialog does not write
+                ' "True" is written when the box is ticked. Clearing the box in the dialog writes
                 ' "False" back.
                 If x.DontShowMe Then
                     SetRegistryItem("StartUpHelp", "True")
+                Else
+                    SetRegistryItem("StartUpHelp", "False")
                 End If
 
             End Using
