@@ -130,7 +130,7 @@ Partial Public Class frmMain
 
 
             mnuFileDeleteJob2.Text = "Delete " & strJobTitle
-            mnuFileDeleteJob2.Enabled = True
+            mnuFileDeleteJob2.Enabled = (strJobTitle <> "" AndAlso Not IsEditorJobDetails())
             mnuFileMoveJobTo2.Text = "Move " & strJobTitle & " To"
             mnuFileMoveJobTo2.Enabled = True
 
@@ -339,9 +339,9 @@ Partial Public Class frmMain
                 With dlgOpenFile
                     .Filter = "Applications (*exe)|*exe"
                     .Title = "Browse for QUAVOVEX Assistant - Assistant.exe"
-                    ' This is the full file path when a location is configured and empty
+                    ' This is the configured folder when a location is configured and empty
                     ' otherwise.
-                    .InitialDirectory = strAssistantPath
+                    .InitialDirectory = g_strQUAVOVEXAssistantExeLocation
 
                     ' Cancelling leaves strAssistantPath unchanged, and the existence check at the
                     ' end decides whether anything starts.

@@ -92,6 +92,20 @@ Public Class MainMenuTests
         End Using
     End Sub
 
+    ''' <summary>File > New Job opens the job details: Delete Job is withheld while they are open, as Open Job is.</summary>
+    <Fact>
+    Public Sub File_NewJob_DeleteJobWithheldWhileJobDetailsOpen()
+        Using s As New StartBehindLicence(NewStore())
+            Using d As New WindowDriver(Answer(Function(f) WindowDriver.Click(f, "No")))
+                Assert.True(s.RunStart(), String.Join("; ", d.Seen))
+                Click(s, "mnuFileNewJob2")
+                Assert.True(CType(s.Field("m_frmEditorTab"), CAFgenEditor.frmEditorTab).IsThisAJobEditor)
+                Assert.False(Item(s, "mnuFileOpenJob2").Enabled)
+                Assert.False(Item(s, "mnuFileDeleteJob2").Enabled)
+            End Using
+        End Using
+    End Sub
+
     ''' <summary>A new job's details filled in: reference, works, an SBC 16 contract, Client Ltd employing Builder Ltd.</summary>
     Friend Shared Sub FillNewJob(ByVal ed As Control, ByVal strRef As String, ByVal strWorks As String)
         WindowDriver.Ctl(Of TextBox)(ed, "txtJobRef").Text = strRef
