@@ -329,7 +329,11 @@ Partial Public Class frmMain
             End If
 
             'Get the ouputdir
-            strOutputDir = m_objActiveProject.GetOutputDirectory.ToString
+            If (m_objActiveProject Is Nothing = False) Then
+                strOutputDir = m_objActiveProject.GetOutputDirectory.ToString
+            Else
+                strOutputDir = ""
+            End If
 
             ' The export path reads the form reference from objForm, so exporting needs a
             ' form-based report.
@@ -363,12 +367,14 @@ Partial Public Class frmMain
             rep = Nothing
             If Not objPreview Is Nothing Then
                 objPreview.Close()
+                objPreview.Dispose()
                 objPreview = Nothing
             End If
         Catch ex As Exception
-            Throw ex
+            Throw
+        Finally
+            Me.Cursor = Cursors.Default
         End Try
-        Me.Cursor = Cursors.Default
     End Sub
 
 #End Region
