@@ -48,9 +48,9 @@ Partial Public Class frmMain
         ' In Visual Basic, comparing Nothing to "" gives True, so a missing title gets the
         ' fallback as well as an empty one.
         If strJobTitle = "" Then
-            With New Font("Arial", 14)
+            Using New Font("Arial", 14)
                 strJobTitle = "untitled job"
-            End With
+            End Using
         End If
 
         ' Option Compare Text makes this match ignore case. A form code that differs only in
