@@ -11,7 +11,7 @@ Public Class frmMessageBox
 #Region " Windows Form Designer generated code "
 
     ''' <summary>
-    ''' InitializeCustom lays out buttons for Ok, OkCancel, YesNo and RetryCancel.
+    ''' InitializeCustom lays out buttons for Ok, OkOnly, OkCancel, YesNo and RetryCancel.
     ''' </summary>
     Public Enum CustomMessageType As Integer
         '*********************************************************
@@ -59,6 +59,9 @@ Public Class frmMessageBox
 
     Public Sub New()
         MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
     End Sub
 
     '******************************************************************
@@ -178,7 +181,7 @@ Public Class frmMessageBox
                 btnYes.Location = New System.Drawing.Point(intLeft, intTop)
                 btnNo.Location = New System.Drawing.Point(intLeft + btnYes.Width + 4, intTop)
 
-            Case frmMessageBox.CustomMessageType.Ok
+            Case frmMessageBox.CustomMessageType.Ok, frmMessageBox.CustomMessageType.OkOnly
                 btnOk.Visible = True
                 ' A single button is centred with no gap term.
                 intLeft = (Me.Width - btnOk.Width - 3) / 2
