@@ -206,10 +206,14 @@ Public Class frmOptions
         If objRegKey Is Nothing Then
             objRegSubKey = Registry.CurrentUser.CreateSubKey("Software\QUAVABEX Ltd.\NBS Contract Administrator\Options\DontShowAgain")
             objRegSubKey.SetValue(vstr_Keyname, vstr_DefaultValue)
+            objRegSubKey.Close()
+        Else
+            objRegKey.Close()
         End If
         objRegKey = Registry.CurrentUser.OpenSubKey("Software\QUAVABEX Ltd.\NBS Contract Administrator\Options\DontShowAgain", False)
 
         strRegValue = CStr(objRegKey.GetValue(vstr_Keyname))
+        objRegKey.Close()
 
         ' In VB an empty string equals Nothing, so both a missing and an empty value return the
         ' default.
@@ -229,8 +233,10 @@ Public Class frmOptions
         If objRegKey Is Nothing Then
             objRegSubKey = Registry.CurrentUser.CreateSubKey("Software\QUAVABEX Ltd.\NBS Contract Administrator\Options\DontShowAgain")
             objRegSubKey.SetValue(vstr_Keyname, vstr_KeyValue)
+            objRegSubKey.Close()
         Else
             objRegKey.SetValue(vstr_Keyname, vstr_KeyValue)
+            objRegKey.Close()
         End If
 
     End Sub
@@ -420,6 +426,7 @@ Public Class frmOptions
                     Dim myCallback As New System.Drawing.Image.GetThumbnailImageAbort(AddressOf ThumbnailCallback)
 
                     picLogo.Image = im.GetThumbnailImage(imgwidth, imgheight, myCallback, New System.IntPtr)
+                    im.Dispose()
 
                 End If
             End If
@@ -469,6 +476,7 @@ Public Class frmOptions
                         Dim myCallback As New System.Drawing.Image.GetThumbnailImageAbort(AddressOf ThumbnailCallback)
 
                         picLogo.Image = im.GetThumbnailImage(imgwidth, imgheight, myCallback, New System.IntPtr)
+                        im.Dispose()
                     End If
                 End If
             End If
@@ -529,10 +537,12 @@ Public Class frmOptions
 
                 Dim myCallback As New System.Drawing.Image.GetThumbnailImageAbort(AddressOf ThumbnailCallback)
 
+                myImage.Dispose()
                 myImage = im.GetThumbnailImage(imgwidth, imgheight, myCallback, New System.IntPtr)
             End If
 
             picLogo.Image = myImage
+            im.Dispose()
         End If
     End Sub
 
@@ -567,7 +577,7 @@ Public Class frmOptions
 
         If fd.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' A trailing backslash is appended, for example "C:\Out" becomes "C:\Out\".
-            txtOutputDirectory.Text = fd.SelectedPath + "\"
+            txtOutputDirectory.Text = fd.SelectedPath.TrimEnd("\"c) + "\"
             MakeDirty(FormStatus.FileLocationDirty)
         End If
 
