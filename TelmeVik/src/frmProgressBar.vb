@@ -2,9 +2,12 @@ Imports VB = Microsoft.VisualBasic
 
 Public Class frmProgressBar
 
+  Private mValueSet As Boolean
+
   Friend Sub SetPBValue(ByVal value As Integer)
 
     Me.UcProgressBar1.Value = value
+    mValueSet = True
 
     ' Lets the bar repaint while the caller keeps the UI thread busy.
     Application.DoEvents()
@@ -14,6 +17,7 @@ Public Class frmProgressBar
     If value >= UcProgressBar1.MaxValue OrElse value < 0 Then
       Me.Timer1.Enabled = True
     Else
+      Me.Timer1.Enabled = False
       Me.Visible = True
     End If
 
@@ -32,7 +36,7 @@ Public Class frmProgressBar
   End Sub
 
   Private Sub frmProgressBar_Shown(sender As Object, e As System.EventArgs) Handles MyBase.Shown
-    Me.UcProgressBar1.Value = 0
+    If Not mValueSet Then Me.UcProgressBar1.Value = 0
   End Sub
 
   Private Sub Timer1_Tick(sender As Object, e As System.EventArgs) Handles Timer1.Tick

@@ -342,6 +342,22 @@ Public Class MainMenuTests
         End Using
     End Sub
 
+    ''' <summary>An instruction's items loaded (the editor's progress: 3 of 3 ends the bar), and within the second
+    ''' another instruction's items start loading (1 of 3): the bar stays shown while the second loads.</summary>
+    <Fact>
+    Public Sub Job_InstructionItemsLoadedRightAfterAnother_ProgressStaysShown()
+        Using s As New StartBehindLicence(Nothing)
+            s.Call("ShowAIProgressBar", 3)
+            s.Call("UpdateAIProgressBar", 3)
+            s.Call("ShowAIProgressBar", 3)
+            s.Call("UpdateAIProgressBar", 1)
+            StartBehindLicence.Pump(1500)
+            Dim progress As Form = CType(s.Field("m_frmProgress"), Form)
+            Assert.True(progress.Visible)
+            progress.Close()
+        End Using
+    End Sub
+
     ''' <summary>Job > Add Team Member (with the job team open) adds a row for the role; the company
     ''' picked in it is in the job team the store holds once the job is saved.</summary>
     <Fact>
