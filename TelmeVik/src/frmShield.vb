@@ -23,7 +23,7 @@ Public Structure MARGINS
 
     ''brings the parent form back to front....
     Private Sub frmShield_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Click
-        If Me.HasChildren Then
+        If Me.OwnedForms.Length > 0 Then
             For Each f As Form In Me.OwnedForms
                 f.BringToFront()
                 f.Focus()
@@ -52,8 +52,10 @@ Public Structure MARGINS
         ' A new snapshot is taken only while the owner is visible; otherwise the last snapshot
         ' stays as the background. Owner must be set before the shield is activated.
         If Owner.Visible Then
+            Dim oldBitmap As Bitmap = Me.m_PrintBitmap
             Me.m_PrintBitmap = Me.GetDecoratedFormImage(Owner)
             Me.BackgroundImage = m_PrintBitmap
+            If oldBitmap IsNot Nothing Then oldBitmap.Dispose()
         End If
 
 
@@ -85,6 +87,10 @@ Public Structure MARGINS
 
     <DllImport("user32", ExactSpelling:=True, CharSet:=CharSet.Ansi, SetLastError:=True)> _
     Public Shared Function GetWindowDC(ByVal hwnd As IntPtr) As IntPtr
+    End Function
+
+    <DllImport("user32.dll")> _
+    Private Shared Function ReleaseDC(ByVal hWnd As IntPtr, ByVal hDC As IntPtr) As Integer
     End Function
 
     ''' <summary>
@@ -122,7 +128,10 @@ Public Structure MARGINS
         ' and Height rather than ClientSize.
         Dim dc2 As IntPtr = GetWindowDC(rfrmSource.Handle)
         BitBlt(dc1, 0, 0, rfrmSource.Width, rfrmSource.Height, dc2, 0, 0, SRCCOPY)
+        ReleaseDC(rfrmSource.Handle, dc2)
         g2.ReleaseHdc(dc1)
+        g2.Dispose()
+        g.Dispose()
         Return bmp
     End Function
 
@@ -143,7 +152,7 @@ Public Structure MARGINS
         System.Windows.Forms.Application.DoEvents()
     End Sub
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        If Me.Opacity <= 100 Then
+        If Me.Opacity < 1.0 Then
             Me.Opacity += 10
         Else
             Timer1.Enabled = False
