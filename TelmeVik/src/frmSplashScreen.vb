@@ -48,7 +48,7 @@ Public Class frmSplashScreen
         ' Copy the bitmap to the form 
         g.DrawImage(myImage, New Rectangle(0, 0, Me.Width, Me.Height))
         myImage.Dispose()
-        g.Dispose()
+        fntVersion.Dispose()
     End Sub
 
     ''' <summary>
@@ -60,13 +60,13 @@ Public Class frmSplashScreen
 
             Dim sze As SizeF
             Dim flags As TextFormatFlags = TextFormatFlags.HorizontalCenter Or _
-                                          TextFormatFlags.SingleLine
+                                          TextFormatFlags.SingleLine Or TextFormatFlags.NoClipping
 
             sze = gForm.MeasureString([text], font, objImage.PhysicalDimension, StringFormat.GenericTypographic)
 
             ' Background colour is sampled from the bitmap at the text origin to blend with the
             ' picture; Left and Top must lie inside the bitmap.
-            TextRenderer.DrawText(g, [text], font, New Rectangle(Left, Top, CInt(sze.Width + Left), CInt(sze.Height)), ForeColour, objImage.GetPixel(Left, Top), flags)
+            TextRenderer.DrawText(g, [text], font, New Rectangle(Left, Top, CInt(sze.Width), CInt(sze.Height)), ForeColour, objImage.GetPixel(Left, Top), flags)
 
         End Using
         Return objImage
