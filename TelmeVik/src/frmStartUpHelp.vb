@@ -213,7 +213,7 @@ Public Class frmStartUpHelp
             ' Plain concatenation is used here, so GlobalResourcesPath must end with a path
             ' separator, unlike the Path.Combine call in LoadStartUpPage.
             Help.ShowHelp(Me, CAFgenConsts.modPublicValues.GlobalResourcesPath & "CA_Help.chm", _
-                            "CAhelp_Welcome.htm")
+                            value)
 
         Catch ex As Exception
             MsgBox("It was not possible to launch the help." & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Information, "QUAVOVEX Contract Administrator")
