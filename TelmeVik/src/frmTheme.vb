@@ -90,18 +90,18 @@ Public Class frmTheme
         Me.lblDark5.BackColor = m_objColorPallete.altdark5
         Me.lblLight5.BackColor = m_objColorPallete.altlight5
 
-        ' A preset is matched on the dark colour only, and custom colours that match no preset
-        ' leave every radio unchecked. Checking a radio raises CheckedChanged, which also
+        ' A preset is matched on both the dark and light colours, and custom colours that match
+        ' no preset leave every radio unchecked. Checking a radio raises CheckedChanged, which also
         ' overwrites CAF_Light with that preset's light colour.
-        If m_objColorPallete.CAF_Dark.ToArgb = Me.lblDark1.BackColor.ToArgb Then
+        If m_objColorPallete.CAF_Dark.ToArgb = Me.lblDark1.BackColor.ToArgb AndAlso m_objColorPallete.CAF_Light.ToArgb = Me.lblLight1.BackColor.ToArgb Then
             radTheme1.Checked = True
-        ElseIf m_objColorPallete.CAF_Dark.ToArgb = Me.lblDark2.BackColor.ToArgb Then
+        ElseIf m_objColorPallete.CAF_Dark.ToArgb = Me.lblDark2.BackColor.ToArgb AndAlso m_objColorPallete.CAF_Light.ToArgb = Me.lblLight2.BackColor.ToArgb Then
             radTheme2.Checked = True
-        ElseIf m_objColorPallete.CAF_Dark.ToArgb = Me.lblDark3.BackColor.ToArgb Then
+        ElseIf m_objColorPallete.CAF_Dark.ToArgb = Me.lblDark3.BackColor.ToArgb AndAlso m_objColorPallete.CAF_Light.ToArgb = Me.lblLight3.BackColor.ToArgb Then
             radTheme3.Checked = True
-        ElseIf m_objColorPallete.CAF_Dark.ToArgb = Me.lblDark4.BackColor.ToArgb Then
+        ElseIf m_objColorPallete.CAF_Dark.ToArgb = Me.lblDark4.BackColor.ToArgb AndAlso m_objColorPallete.CAF_Light.ToArgb = Me.lblLight4.BackColor.ToArgb Then
             radTheme4.Checked = True
-        ElseIf m_objColorPallete.CAF_Dark.ToArgb = Me.lblDark5.BackColor.ToArgb Then
+        ElseIf m_objColorPallete.CAF_Dark.ToArgb = Me.lblDark5.BackColor.ToArgb AndAlso m_objColorPallete.CAF_Light.ToArgb = Me.lblLight5.BackColor.ToArgb Then
             radTheme5.Checked = True
         End If
 
