@@ -13,6 +13,7 @@ Public Class frmUpdConfirm
         Else
             oRegistry.SetValue("Online Update Prompt", "True")
         End If
+        oRegistry.Close()
         DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 
