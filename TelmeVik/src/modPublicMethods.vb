@@ -657,6 +657,7 @@ Friend Module modPublicMethods
 
 
         'read in window width
+        objValue = -1
         ReadRegistry(Registry.CurrentUser, REGLOC_DISPLAY_SETTINGS, "WindowWidth", objValue)
         ' A missing value or -1 gives 800. Any other value not above 200 becomes 200, e.g. 150
         ' gives 200.
@@ -669,6 +670,7 @@ Friend Module modPublicMethods
         End If
 
         'read in window height
+        objValue = -1
         ReadRegistry(Registry.CurrentUser, REGLOC_DISPLAY_SETTINGS, "WindowHeight", objValue)
         ' Height follows the same rule: a missing value or -1 gives 600, and any other value not
         ' above 160 becomes 160.
@@ -831,6 +833,7 @@ Friend Module modPublicMethods
         End If
 
         'read editor window state in from registry and set r
+        objValue = -1
         ReadRegistry(Registry.CurrentUser, REGLOC_DISPLAY_SETTINGS, "EditorWindowState", objValue)
         ' Only Normal (0) and Maximized (2) are taken. Minimized (1) or any other value leaves
         ' g_intEditorWindowState unchanged.
@@ -938,14 +941,16 @@ Friend Module modPublicMethods
         ' GetTempFileName has already created an empty file at this path. It is removed here, and
         ' the StreamWriter recreates it.
         If System.IO.File.Exists(resPath) Then System.IO.File.Delete(resPath)
-        Dim objReader As New System.IO.StreamReader(reader)
-        Dim objWriter As New System.IO.StreamWriter(resPath)
+        Using objReader As New System.IO.StreamReader(reader)
+            Using objWriter As New System.IO.StreamWriter(resPath)
 
-        ' Peek returns -1 at the end of the stream, which ends the copy.
-        While objReader.Peek > -1
-            objWriter.WriteLine(objReader.ReadLine())
-        End While
-        objWriter.Close()
+                ' Peek returns -1 at the end of the stream, which ends the copy.
+                While objReader.Peek > -1
+                    objWriter.WriteLine(objReader.ReadLine())
+                End While
+                objWriter.Close()
+            End Using
+        End Using
 
         Return resPath
     End Function
@@ -996,12 +1001,14 @@ Friend Module modPublicMethods
             objRegistryKey = Registry.CurrentUser.CreateSubKey("Software\QUAVABEX Ltd.\QUAVOVEX Contract Administrator\Options\DontShowAgain")
             objRegistryKey.SetValue(vstr_Keyname, vstr_DefaultValue)
         End If
+        objRegistryKey.Close()
 
         'Saved reg values
         objRegistryKey = Registry.CurrentUser.OpenSubKey("Software\QUAVABEX Ltd.\QUAVOVEX Contract Administrator\Options\DontShowAgain", False)
 
         'Get the value from the Registry
         str_KeyValue = objRegistryKey.GetValue(vstr_Keyname)
+        objRegistryKey.Close()
 
         ' This covers both a missing value (Nothing) and a stored empty string.
         If String.IsNullOrEmpty(str_KeyValue) Then
@@ -1028,6 +1035,7 @@ Friend Module modPublicMethods
         Else
             vobj_RegistryKey.SetValue(vstr_Keyname, vstr_KeyValue)
         End If
+        vobj_RegistryKey.Close()
 
     End Sub
 
