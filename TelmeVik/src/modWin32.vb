@@ -21,7 +21,9 @@ Module modWin32
             'If the key doesn't exist then create it
             If key Is Nothing Then key = ParentKey.CreateSubKey(SubKey)
             'Write the value to the key
-            key.SetValue(ValueName, Value)
+            Using key
+                key.SetValue(ValueName, Value)
+            End Using
         Catch ex As Exception
             'Since this isn't a Win32 database table to put this in would be 
             'Sheer folly!!!!
@@ -43,12 +45,14 @@ Module modWin32
         ' If the key is missing or any error occurs, Value keeps whatever the caller passed in, so
         ' callers should set a default before calling.
         Try
-            Dim key As RegistryKey = ParentKey.OpenSubKey(SubKey, True)
+            Dim key As RegistryKey = ParentKey.OpenSubKey(SubKey, False)
             'If the key doesn't exist then give up
             If key Is Nothing Then Throw New System.Exception("The registry key doesn't exist")
             ' GetValue gives Nothing when the value name is absent, so in that case Value is
             ' overwritten with Nothing rather than left unchanged.
-            Value = key.GetValue(ValueName)
+            Using key
+                Value = key.GetValue(ValueName)
+            End Using
         Catch ex As Exception
             'Since this isn't a Win32 database table to put this in would be 
             'Sheer folly!!!!
