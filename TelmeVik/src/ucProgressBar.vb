@@ -35,6 +35,7 @@ Public Class ucProgressBar
     ''' resize.
     ''' </summary>
     Protected Overrides Sub OnResize(ByVal e As System.EventArgs)
+        MyBase.OnResize(e)
         Me.Invalidate()
     End Sub
 
@@ -45,7 +46,8 @@ Public Class ucProgressBar
         Dim br As New SolidBrush(Me.barColor)
         ' In VB, Integer / Integer gives a Double, so the fraction is kept before conversion to
         ' Decimal.
-        Dim pct As Decimal = CDec((val - min) / (max - min))
+        Dim pct As Decimal = 0D
+        If max <> min Then pct = CDec((val - min) / (max - min))
         Dim rec As Rectangle = Me.ClientRectangle
         'Fill The text box to the percentage value
         rec.Width = CInt(rec.Width * pct)
@@ -63,9 +65,11 @@ Public Class ucProgressBar
         'By Option hide the drawing of the percentage
         If m_blnShowPercent = False Then
             lblPercent.Visible = False
+        Else
+            lblPercent.Visible = True
         End If
         br.Dispose()
-        gr.Dispose()
+        MyBase.OnPaint(e)
     End Sub
 
     ''' <summary>
@@ -86,7 +90,7 @@ Public Class ucProgressBar
         Set(ByVal Value As Integer)
             ' Negative values are stored as 0.
             If Value < 0 Then Me.min = 0
-            If Value > Me.max Then Me.min = Value
+            If Value > Me.max Then Me.max = Value : Me.min = Value
             If Value >= 0 AndAlso Value <= Me.max Then Me.min = Value
             ' Value is pulled up so it stays at or above the new Minimum.
             If Me.val < Me.min Then Me.val = Me.min
@@ -141,11 +145,13 @@ Public Class ucProgressBar
             Dim oldValueRect As Rectangle = Me.ClientRectangle
 
             'Use a new value to calculate the rectangle for progress
-            pct = CDec((Me.val - Me.min) / (Me.max - Me.min))
+            pct = 0D
+            If Me.max <> Me.min Then pct = CDec((Me.val - Me.min) / (Me.max - Me.min))
             newValueRect.Width = CInt(newValueRect.Width * pct)
 
             'Use an old value to calculate the rectangle for progress
-            pct = CDec((oldValue - Me.min) / (Me.max - Me.min))
+            pct = 0D
+            If Me.max <> Me.min Then pct = CDec((oldValue - Me.min) / (Me.max - Me.min))
             oldValueRect.Width = CInt(oldValueRect.Width * pct)
 
             'Calculate the invalidating rectangle depending on the new 
