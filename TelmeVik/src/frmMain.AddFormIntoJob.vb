@@ -153,9 +153,14 @@ Partial Public Class frmMain
             Dim bNominatedSubContractorsAllowed As Boolean = False
             Dim bSectionalCompletionAllowed As Boolean = False
             ' Missing contract conditions are ignored. Both flags then stay False, so the middle
-            ' grid loads without sectional completion or nominated sub-contractor entries.
+            ' grid loads without sectional completion or nominated sub-contractor entries. A flag
+            ' that cannot be read keeps its False default.
             Try
                 If m_objActiveProject.GetContract().GetContractConditions().GetNominatedSubContractorsAllowed().Value Then bNominatedSubContractorsAllowed = True
+            Catch ex As Exception
+                Dim strError As String = ex.Message
+            End Try
+            Try
                 If m_objActiveProject.GetContract().GetContractConditions().GetSectionalCompletionAllowed().Value Then bSectionalCompletionAllowed = True
 
             Catch ex As Exception
