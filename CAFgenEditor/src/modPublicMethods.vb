@@ -814,11 +814,13 @@ Module modPublicMethods
             RegKey = Registry.CurrentUser.CreateSubKey("Software\QUAVABEX Ltd.\QUAVOVEX Contract Administrator\Options\DontShowAgain")
             RegKey.SetValue(vstr_Keyname, vstr_DefaultValue)
         End If
+        RegKey.Close()
 
         ' Reopened read-only for the read. A value that is missing or empty falls back to the
         ' default without being written.
         RegKey = Registry.CurrentUser.OpenSubKey("Software\QUAVABEX Ltd.\QUAVOVEX Contract Administrator\Options\DontShowAgain", False)
         str = CType(RegKey.GetValue(vstr_Keyname), String)
+        RegKey.Close()
         'check to see if there is a valid str, if not then set this to the Default
         If String.IsNullOrEmpty(str) Then
             str = vstr_DefaultValue
@@ -837,6 +839,7 @@ Module modPublicMethods
         Else
             RegKey.SetValue(vstr_Keyname, vstr_KeyValue)
         End If
+        RegKey.Close()
     End Sub
 
     Public Function ShowIssueReasonInputBox(ByVal objCP As ColourPalette) As String
