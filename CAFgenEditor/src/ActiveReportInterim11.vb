@@ -513,10 +513,10 @@ Public Class ActiveReportInterim11
     Private Sub SetCustomLogo(ByVal blnIs80Contract As Boolean)
 
         Dim oImage As Image = Nothing
-        Dim strTemp As String = ""
+        Dim strLogoPath As String = ""
 
         If Not blnIs80Contract Then
-            If m_clsData.GetIsCustomLogo(oImage, strTemp) Then
+            If m_clsData.GetIsCustomLogo(oImage, strLogoPath) Then
                 Me.picBRIROVIO.Image = oImage
                 Me.picBRIROVIO.SizeMode = SizeModes.Stretch
             Else
@@ -531,7 +531,7 @@ Public Class ActiveReportInterim11
         Else
 
 
-            If m_clsData.GetIsCustomLogo(oImage, strTemp) Then
+            If m_clsData.GetIsCustomLogo(oImage, strLogoPath) Then
                 Me.picBRIROVIO80.Image = oImage
                 Me.picBRIROVIO80.SizeMode = SizeModes.Stretch
                 Me.picBRIROVIO80.Visible = True

@@ -521,11 +521,11 @@ Public Class ActiveReportProgress11
     Private Sub SetCustomLogo()
 
         Dim img As Image = Nothing
-        Dim strDescription As String = ""
+        Dim strLogoPath As String = ""
 
-        If Me.m_clsData.GetIsCustomLogo(img, strDescription) Then
+        If Me.m_clsData.GetIsCustomLogo(img, strLogoPath) Then
 
-            ' Uses the image handed back through img by GetIsCustomLogo. strDescription is not
+            ' Uses the image handed back through img by GetIsCustomLogo. strLogoPath is not
             ' used here.
             Me.picBRIROVIO.Image = img
             Me.picBRIROVIO.SizeMode = SizeModes.Stretch

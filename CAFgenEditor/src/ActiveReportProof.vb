@@ -533,11 +533,11 @@ Public Class ActiveReportProof
     Private Sub SetCustomLogo(ByVal blnIs80Contract As Boolean)
 
         Dim imgBRIROVIO As Image = Nothing
-        Dim txtThrowAwayLogoDetailsValue As String = ""
+        Dim strLogoPath As String = ""
 
         If Not blnIs80Contract Then
-            ' The custom image comes back through imgBRIROVIO. The logo details are discarded.
-            If m_clsData.GetIsCustomLogo(imgBRIROVIO, txtThrowAwayLogoDetailsValue) Then
+            ' The custom image comes back through imgBRIROVIO. The logo's file path is not used.
+            If m_clsData.GetIsCustomLogo(imgBRIROVIO, strLogoPath) Then
                 picBRIROVIO.Image = imgBRIROVIO
                 ' Stretch fills the picture frame whatever the image's proportions.
                 picBRIROVIO.SizeMode = SizeModes.Stretch
@@ -554,7 +554,7 @@ Public Class ActiveReportProof
 
         Else
 
-            If m_clsData.GetIsCustomLogo(imgBRIROVIO, txtThrowAwayLogoDetailsValue) Then
+            If m_clsData.GetIsCustomLogo(imgBRIROVIO, strLogoPath) Then
                 Picture1.Image = imgBRIROVIO
                 Picture1.SizeMode = SizeModes.Stretch
                 Picture1.Visible = True
