@@ -443,8 +443,8 @@ Public Class ActiveReportInterimSBC16
     End Sub
 
     Private Sub SetDistributionList()
-        Dim lngCount As Integer
-        Dim enuControlID As DataDynamics.ActiveReports.CheckBox = Nothing
+        Dim intIndex As Integer
+        Dim chkRole As DataDynamics.ActiveReports.CheckBox = Nothing
         Dim sttTemp As sttDistribution()
         Dim strRole As String
         Dim intCount As Integer
@@ -453,32 +453,32 @@ Public Class ActiveReportInterimSBC16
         ' With no distribution list, every checkbox keeps its layout state.
         If sttTemp Is Nothing Then Exit Sub
 
-        For lngCount = 0 To sttTemp.GetUpperBound(0)
+        For intIndex = 0 To sttTemp.GetUpperBound(0)
             ' Entries not marked for sending never check a box or change a count.
-            If sttTemp(lngCount).IsSend = True Then
+            If sttTemp(intIndex).IsSend = True Then
                 ' Option Compare Text makes these role matches case-insensitive.
-                Select Case sttTemp(lngCount).Role
+                Select Case sttTemp(intIndex).Role
                     Case STR_ROLENAME_ISSUER
-                        enuControlID = chkFile
+                        chkRole = chkFile
                     Case STR_ROLENAME_CONTRACTOR
-                        enuControlID = chkContractor
+                        chkRole = chkContractor
                     Case STR_ROLENAME_EMPLOYER
-                        enuControlID = chkEmployer
+                        chkRole = chkEmployer
                     Case STR_ROLENAME_QUANTITY_SURVEYOR
-                        enuControlID = chkSurveyor
+                        chkRole = chkSurveyor
                 End Select
-                If enuControlID IsNot Nothing Then
-                    If enuControlID.Checked = True Then
+                If chkRole IsNot Nothing Then
+                    If chkRole.Checked = True Then
                         ' The checkbox caption holds "role | count | ". Element 1 of the split is
                         ' the copy count already shown, so repeated entries for one role add up.
                         ' For example, "Contractor | 2 | " plus HowMany 1 gives 3. A box that is
                         ' already checked must carry this format, or CInt throws.
-                        intCount = CInt(Trim(Split(enuControlID.Text, "|", -1, CompareMethod.Text)(1))) + sttTemp(lngCount).HowMany
+                        intCount = CInt(Trim(Split(chkRole.Text, "|", -1, CompareMethod.Text)(1))) + sttTemp(intIndex).HowMany
                     Else
-                        intCount = sttTemp(lngCount).HowMany
+                        intCount = sttTemp(intIndex).HowMany
                     End If
-                    enuControlID.Checked = True
-                    strRole = sttTemp(lngCount).Role
+                    chkRole.Checked = True
+                    strRole = sttTemp(intIndex).Role
                     Select Case strRole
                         Case STR_ROLENAME_ISSUER
                             ' The issuer's copy is labelled as the file copy.
@@ -488,9 +488,9 @@ Public Class ActiveReportInterimSBC16
                     End Select
                     ' Rewriting the caption in the same format lets a later entry for the same box
                     ' add to this count.
-                    enuControlID.Text = strRole & " | " & intCount & " | "
+                    chkRole.Text = strRole & " | " & intCount & " | "
                 End If
             End If
-        Next lngCount
+        Next intIndex
     End Sub
 End Class

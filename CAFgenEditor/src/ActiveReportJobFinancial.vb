@@ -354,7 +354,7 @@ Public Class ActiveReportJobFinancial
     ''' </summary>
     Private Sub SetForms()
 
-        Dim lngI As Integer
+        Dim intI As Integer
         Dim intIndx As Integer
         Dim intLastIndx As Integer
 
@@ -363,9 +363,9 @@ Public Class ActiveReportJobFinancial
         m_sttInstructionTypes = m_clsData.GetInstructionTypesInContract
 
         If m_sttInstructionTypes IsNot Nothing Then
-            For lngI = 0 To m_sttInstructionTypes.Length - 1
+            For intI = 0 To m_sttInstructionTypes.Length - 1
                 ReDim Preserve m_objForms(intIndx)
-                m_objForms(intIndx) = m_sttInstructionTypes(lngI)
+                m_objForms(intIndx) = m_sttInstructionTypes(intI)
                 intIndx = intIndx + 1
             Next
         End If
@@ -379,9 +379,9 @@ Public Class ActiveReportJobFinancial
             If m_objContract.GetIssuedForms.HasInterimCertificate = True Then
                 objFormLib = m_objContract.GetIssuedForms
                 intLastIndx = objFormLib.GetInterimCertificateCount - 1
-                For lngI = 0 To intLastIndx
+                For intI = 0 To intLastIndx
                     ReDim Preserve m_objForms(intIndx)
-                    m_objForms(intIndx) = objFormLib.GetInterimCertificateAt(lngI)
+                    m_objForms(intIndx) = objFormLib.GetInterimCertificateAt(intI)
                     intIndx = intIndx + 1
                 Next
                 objFormLib = Nothing
@@ -390,9 +390,9 @@ Public Class ActiveReportJobFinancial
             If m_objContract.GetIssuedForms.HasFinalCertificate = True Then
                 m_blnIsFinalCertExist = True
                 intLastIndx = m_objContract.GetIssuedForms.GetFinalCertificateCount - 1
-                For lngI = 0 To intLastIndx
+                For intI = 0 To intLastIndx
                     ReDim Preserve m_objForms(intIndx)
-                    m_objForms(intIndx) = m_objContract.GetIssuedForms.GetFinalCertificateAt(lngI)
+                    m_objForms(intIndx) = m_objContract.GetIssuedForms.GetFinalCertificateAt(intI)
                     intIndx = intIndx + 1
                 Next
             End If

@@ -234,7 +234,7 @@ Public Class ActiveReportPracticalContractor
         Dim objDistributionData() As sttDistribution
         Dim strRoleName As String
         Dim chkBox As DataDynamics.ActiveReports.CheckBox
-        Dim lngHowMany As Integer
+        Dim intHowMany As Integer
         Dim idxGroup As Integer
 
         objDistributionData = m_clsData.GetDistributionList
@@ -303,9 +303,9 @@ Public Class ActiveReportPracticalContractor
                             'needed in case this is being reused.
                             'need to retain the values but tick the boxes
                             'rely on the fact that delimiter is the same
-                            lngHowMany = CInt(Trim(Split(chkBox.Text, "|", -1, CompareMethod.Text)(1))) + objDistributionData(idxGroup).HowMany
+                            intHowMany = CInt(Trim(Split(chkBox.Text, "|", -1, CompareMethod.Text)(1))) + objDistributionData(idxGroup).HowMany
                         Else
-                            lngHowMany = objDistributionData(idxGroup).HowMany
+                            intHowMany = objDistributionData(idxGroup).HowMany
                         End If
                         chkBox.Checked = True
                         strRoleName = objDistributionData(idxGroup).Role
@@ -325,7 +325,7 @@ Public Class ActiveReportPracticalContractor
                             strRoleName = STR_REPORT_OTHER
                         End If
                         'format is determined by the delimiter used
-                        chkBox.Text = strRoleName & strBoxLinker & lngHowMany & strBoxLinker
+                        chkBox.Text = strRoleName & strBoxLinker & intHowMany & strBoxLinker
                     End If
                 End If
             Next

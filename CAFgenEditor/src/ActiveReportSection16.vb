@@ -120,9 +120,9 @@ Public Class ActiveReportSection16
     ''' text.
     ''' </summary>
     Private Sub SetDistributionList()
-        Dim lngRow As Integer
+        Dim intRow As Integer
         Dim chkRole As DataDynamics.ActiveReports.CheckBox
-        Dim lngDistributionCount As Integer
+        Dim intDistributionCount As Integer
         Dim arrDistribution() As modPublicMethods.sttDistribution
 
 
@@ -133,14 +133,14 @@ Public Class ActiveReportSection16
             Exit Sub
         End If
 
-        For lngRow = 0 To arrDistribution.GetUpperBound(0)
+        For intRow = 0 To arrDistribution.GetUpperBound(0)
 
             ' Rows that were not sent leave their box unchanged.
-            If (Not arrDistribution(lngRow).IsSend) Then
+            If (Not arrDistribution(intRow).IsSend) Then
                 GoTo rowNotIssue
             End If
 
-            Select Case arrDistribution(lngRow).Role
+            Select Case arrDistribution(intRow).Role
                 Case modPublicValues.STR_ROLENAME_ISSUER
                     chkRole = chkFile
                 Case modPublicValues.STR_ROLENAME_CONTRACTOR
@@ -168,14 +168,14 @@ Public Class ActiveReportSection16
             If (chkRole.Checked) Then
                 ' Reads back the count written at the end of this loop, so a box hit by several
                 ' rows shows the total. Example: text "Other | 2 | " plus HowMany 3 gives 5.
-                lngDistributionCount = CInt(Trim(Split(chkRole.Text, "|")(1))) + arrDistribution(lngRow).HowMany
+                intDistributionCount = CInt(Trim(Split(chkRole.Text, "|")(1))) + arrDistribution(intRow).HowMany
             Else
-                lngDistributionCount = arrDistribution(lngRow).HowMany
+                intDistributionCount = arrDistribution(intRow).HowMany
             End If
 
             chkRole.Checked = True
 
-            Dim strRole As String = arrDistribution(lngRow).Role
+            Dim strRole As String = arrDistribution(intRow).Role
             Select Case strRole
                 Case modPublicValues.STR_ROLENAME_ISSUER
                     strRole = modPublicValues.STR_REPORT_FILE
@@ -191,7 +191,7 @@ Public Class ActiveReportSection16
 
             ' Keep the count as the second "|" field, because the parse above depends on that
             ' layout when the same box is reached again.
-            chkRole.Text = strRole & " | " & lngDistributionCount & " | "
+            chkRole.Text = strRole & " | " & intDistributionCount & " | "
 
 rowNotIssue:
 

@@ -174,7 +174,7 @@ Public Class frmEditorDistributionList
             Dim strRole As String = lvDistributionList.GetRole(x)
             Dim strCompany As String = lvDistributionList.GetCompany(x)
             ' A blank or non-numeric copy cell makes CInt throw here, before anything is saved.
-            Dim lngCopy As Integer = CInt(lvDistributionList.GetCopy(x))
+            Dim intCopy As Integer = CInt(lvDistributionList.GetCopy(x))
             Dim strAttentionOf As String = lvDistributionList.GetAttention(x)
 
             ' Grows the array by one per row. With no rows it stays Nothing, and Nothing is what
@@ -187,7 +187,7 @@ Public Class frmEditorDistributionList
                 If strRole = "File Copy" Then strRole = "Issuer"
                 .Role = strRole
                 .CompanyName = strCompany
-                .HowMany = lngCopy
+                .HowMany = intCopy
                 .ContactName = strAttentionOf
             End With
         Next x

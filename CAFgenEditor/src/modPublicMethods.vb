@@ -304,8 +304,8 @@ Module modPublicMethods
         ' 5-character source, 2.5 rounds to 2, so the result has 2 spaces on each side and is 9
         ' characters long. A source longer than width gets no padding, as a negative padding makes
         ' PadLeft throw.
-        Dim lngPadding As Integer = Math.Max(0, (width - source.Length) / 2)
-        Return String.Format("{0}{1}{0}", (String.Empty.PadLeft(lngPadding)), source)
+        Dim intPadding As Integer = Math.Max(0, (width - source.Length) / 2)
+        Return String.Format("{0}{1}{0}", (String.Empty.PadLeft(intPadding)), source)
     End Function
 
     Friend Sub MeasureString(ByVal labels() As Label, ByVal originalText() As String)
