@@ -357,15 +357,15 @@ Public Class ActiveReportRetention
         Dim strContractorID As String
         Dim strContractorName As String
         Dim strContractorWorks As String
-        Dim dblGrossValuation As Decimal
-        Dim dblFullRetention As Decimal
-        Dim dblHalfRetention As Decimal
-        Dim dblNilRetention As Decimal
-        Dim dblRetentionAmount As Decimal
-        Dim dblNetValuation As Decimal
-        Dim dblPreviouslyCertified As Decimal
-        Dim dblBalanceDue As Decimal
-        Dim m_strTableText As String
+        Dim decGrossValuation As Decimal
+        Dim decFullRetention As Decimal
+        Dim decHalfRetention As Decimal
+        Dim decNilRetention As Decimal
+        Dim decRetentionAmount As Decimal
+        Dim decNetValuation As Decimal
+        Dim decPreviouslyCertified As Decimal
+        Dim decBalanceDue As Decimal
+        Dim strTableText As String
 
         '---------------------------------------------------------------------------------------------------
         'Retrieve the header data.
@@ -398,13 +398,13 @@ Public Class ActiveReportRetention
             Me.txtFldInstructionNo.Text = m_clsData.InterimCertificateNo
             Me.txtFldIssueDate.Text = m_clsData.GetIssueDate(clsCAFgenData.DateType.LongDate)
 
-            Dim ftfrPercent As Single = _
+            Dim sngFullRetentionPercent As Single = _
                 Convert.ToSingle(m_clsData.FullRetentionPercentage)
-            Dim htfrPercent As Single = _
+            Dim sngHalfRetentionPercent As Single = _
                 Convert.ToSingle(m_clsData.HalfRetentionPercentage)
 
-            Me.txtFldFullPercent.Text = FormatValue(ftfrPercent)
-            Me.txtFldHalfPercent.Text = FormatValue(htfrPercent)
+            Me.txtFldFullPercent.Text = FormatValue(sngFullRetentionPercent)
+            Me.txtFldHalfPercent.Text = FormatValue(sngHalfRetentionPercent)
 
             ' With no retention rows there are no groups, so the subcontractor title is hidden.
             If m_sttRetention Is Nothing Then
@@ -428,14 +428,14 @@ Public Class ActiveReportRetention
                 strContractorID = .ContratorID
                 strContractorName = .ContractorName
                 strContractorWorks = .ContractorWorks
-                dblGrossValuation = .GrossValuation
-                dblFullRetention = .FullRetention
-                dblHalfRetention = .HalfRetention
-                dblNilRetention = .NilRetention
-                dblRetentionAmount = .RetentionAmount
-                dblNetValuation = .NetValuation
-                dblPreviouslyCertified = .PreviouslyCertified
-                dblBalanceDue = .BalanceDue
+                decGrossValuation = .GrossValuation
+                decFullRetention = .FullRetention
+                decHalfRetention = .HalfRetention
+                decNilRetention = .NilRetention
+                decRetentionAmount = .RetentionAmount
+                decNetValuation = .NetValuation
+                decPreviouslyCertified = .PreviouslyCertified
+                decBalanceDue = .BalanceDue
 
             End With
 
@@ -444,14 +444,14 @@ Public Class ActiveReportRetention
             If m_sttRetention(m_intItemIndex - 1).ContratorID = "Main" Then
                 ' "Main" or "NSC" becomes the ItemDescription value, which is the GroupHeaderType
                 ' grouping key.
-                m_strTableText = "Main"
+                strTableText = "Main"
                 Me.txtSubContractor.Visible = False
                 Me.txtFldContractorId.Visible = False
                 Me.txtFldContractorName.Text = "Main Contractor"
                 Me.txtFldContractorName.Font = New System.Drawing.Font(txtFldContractorName.Font, FontStyle.Bold)
                 Me.txtFldContractorWorks.Text = ("")
             Else
-                m_strTableText = "NSC"
+                strTableText = "NSC"
                 Me.txtSubContractor.Visible = True
                 Me.txtFldContractorId.Visible = True
                 Me.txtFldContractorId.Text = strContractorID
@@ -460,26 +460,26 @@ Public Class ActiveReportRetention
                 Me.txtFldContractorWorks.Text = strContractorWorks
             End If
 
-            Me.txtFldGrossValuation.Text = FormatValue(dblGrossValuation)
-            Me.txtFldFullRetention.Text = FormatValue(dblFullRetention)
-            Me.txtFldHalfRetention.Text = FormatValue(dblHalfRetention)
-            Me.txtFldNilRetention.Text = FormatValue(dblNilRetention)
-            Me.txtFldRetentionAmount.Text = FormatValue(dblRetentionAmount)
-            Me.txtFldNetValuation.Text = FormatValue(dblNetValuation)
-            Me.txtFldPreviousCertified.Text = FormatValue(dblPreviouslyCertified)
-            Me.txtFldBalanceDue.Text = FormatValue(dblBalanceDue)
+            Me.txtFldGrossValuation.Text = FormatValue(decGrossValuation)
+            Me.txtFldFullRetention.Text = FormatValue(decFullRetention)
+            Me.txtFldHalfRetention.Text = FormatValue(decHalfRetention)
+            Me.txtFldNilRetention.Text = FormatValue(decNilRetention)
+            Me.txtFldRetentionAmount.Text = FormatValue(decRetentionAmount)
+            Me.txtFldNetValuation.Text = FormatValue(decNetValuation)
+            Me.txtFldPreviousCertified.Text = FormatValue(decPreviouslyCertified)
+            Me.txtFldBalanceDue.Text = FormatValue(decBalanceDue)
             '---------------------------------------------------------------------------------------------------
             'Save the data in the report cache for the group footer
             '---------------------------------------------------------------------------------------------------
-            Me.Fields("ItemDescription").Value = m_strTableText
-            Me.Fields("GrossValuation").Value = dblGrossValuation
-            Me.Fields("FullRetention").Value = dblFullRetention
-            Me.Fields("HalfRetention").Value = dblHalfRetention
-            Me.Fields("NilRetention").Value = dblNilRetention
-            Me.Fields("Retention").Value = dblRetentionAmount
-            Me.Fields("Net").Value = dblNetValuation
-            Me.Fields("TotalPreviousInstructions").Value = dblPreviouslyCertified
-            Me.Fields("Balance").Value = dblBalanceDue
+            Me.Fields("ItemDescription").Value = strTableText
+            Me.Fields("GrossValuation").Value = decGrossValuation
+            Me.Fields("FullRetention").Value = decFullRetention
+            Me.Fields("HalfRetention").Value = decHalfRetention
+            Me.Fields("NilRetention").Value = decNilRetention
+            Me.Fields("Retention").Value = decRetentionAmount
+            Me.Fields("Net").Value = decNetValuation
+            Me.Fields("TotalPreviousInstructions").Value = decPreviouslyCertified
+            Me.Fields("Balance").Value = decBalanceDue
 
         End If
 
@@ -508,25 +508,25 @@ Public Class ActiveReportRetention
             Me.txtFldContractorName.Location = New System.Drawing.PointF(0.188, txtFldContractorName.Location.Y)
         End If
 
-        Dim dblTotalRetention As Decimal
+        Dim decTotalRetention As Decimal
 
         ' txtFldTotalRetention is hidden on most forms but is still bound, and its text feeds the
         ' grand total here. Text that is empty or not numeric counts as 0.
         If IsNumeric(Me.txtFldTotalRetention.Text) = True Then
-            dblTotalRetention = Me.txtFldTotalRetention.Text
+            decTotalRetention = Me.txtFldTotalRetention.Text
         End If
 
-        Dim dblOtherDeduction As Decimal
+        Dim decOtherDeduction As Decimal
 
         If IsNumeric(Me.txtOtherValue.Text) = True Then
-            dblOtherDeduction = Me.txtOtherValue.Text
+            decOtherDeduction = Me.txtOtherValue.Text
         End If
 
-        Dim dblGrandTotal As Decimal
+        Dim decGrandTotal As Decimal
         ' For example, a retention total of 1250.00 plus other deductions of 300 gives 1550.00.
         ' The result is written with Decimal.ToString and no currency format.
-        dblGrandTotal = dblTotalRetention + dblOtherDeduction
-        Me.txtGrandTotal.Text = dblGrandTotal.ToString
+        decGrandTotal = decTotalRetention + decOtherDeduction
+        Me.txtGrandTotal.Text = decGrandTotal.ToString
 
     End Sub
 
