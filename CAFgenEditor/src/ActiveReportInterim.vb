@@ -692,15 +692,15 @@ Public Class ActiveReportInterim
     ''' The crest-hidden setting only applies when there is no custom logo.
     ''' </summary>
     Private Sub SetCustomLogo(ByVal blnIs80Contract As Boolean)
-        Dim m_imgCustomLogo As Image = Nothing
+        Dim imgCustomLogo As Image = Nothing
         Dim strLogoPath As String
         If Not blnIs80Contract Then
-            ' The path is reset before each lookup. Only the image handed back in m_imgCustomLogo
+            ' The path is reset before each lookup. Only the image handed back in imgCustomLogo
             ' is used.
             strLogoPath = ""
-            If m_clsData.GetIsCustomLogo(m_imgCustomLogo, strLogoPath) Then
+            If m_clsData.GetIsCustomLogo(imgCustomLogo, strLogoPath) Then
                 ' On this path the picture's visibility is left as it was.
-                picRIBA.Image = m_imgCustomLogo
+                picRIBA.Image = imgCustomLogo
                 picRIBA.SizeMode = DataDynamics.ActiveReports.SizeModes.Stretch
             Else
                 If Not m_clsData.GetIsRIBACrestHidden Then
@@ -715,8 +715,8 @@ Public Class ActiveReportInterim
             ' this a second time for JCT80, picRIBA80 was hidden by the first call, so the custom
             ' logo path sets it visible again.
             strLogoPath = ""
-            If m_clsData.GetIsCustomLogo(m_imgCustomLogo, strLogoPath) Then
-                picRIBA80.Image = m_imgCustomLogo
+            If m_clsData.GetIsCustomLogo(imgCustomLogo, strLogoPath) Then
+                picRIBA80.Image = imgCustomLogo
                 picRIBA80.Visible = True
                 picRIBA80.SizeMode = DataDynamics.ActiveReports.SizeModes.Stretch
             Else
