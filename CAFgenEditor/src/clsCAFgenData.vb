@@ -297,7 +297,7 @@ Partial Public Class clsCAFgenData
             ps.IncrementSerialNumber()
         End If
         Dim objNode As Xml.XmlNode = CType(m_objForm, Altova.Node).getDOMNode()
-        If m_objContract IsNot Nothing AndAlso m_objContract.HasDraftForms AndAlso objNode.ParentNode Is CType(m_objContract.GetDraftForms(), Altova.Node).getDOMNode() Then
+        If m_objContract IsNot Nothing AndAlso m_objContract.HasDraftForms AndAlso objNode.ParentNode Is m_objContract.GetDraftForms().getDOMNode() Then
             If Not m_objContract.HasIssuedForms Then m_objContract.AddIssuedForms(New CaltaDor.FormLibType())
             CallByName(m_objContract.GetIssuedForms(), "Add" & objNode.LocalName, CallType.Method, m_objForm)
             objNode.ParentNode.RemoveChild(objNode)

@@ -888,10 +888,10 @@ Module modPublicMethods
                 If objContract.HasContractConditions Then
                     If objContract.GetContractConditions.HasDefects Then
                         If objContract.GetContractConditions.GetDefects.HasAmount Then
-                            strDLPPeriod = CStr(CType(objContract.GetContractConditions.GetDefects.GetAmount(), Altova.Types.SchemaDecimal).Value)
+                            strDLPPeriod = CStr(objContract.GetContractConditions.GetDefects.GetAmount().Value)
                         End If
                         If objContract.GetContractConditions.GetDefects.HasTimePeriod Then
-                            strDLPTimePeriod = CType(objContract.GetContractConditions.GetDefects.GetTimePeriod(), Altova.Types.SchemaString).Value
+                            strDLPTimePeriod = objContract.GetContractConditions.GetDefects.GetTimePeriod().Value
                         End If
                     End If
                 End If
@@ -902,10 +902,10 @@ Module modPublicMethods
                         If objContract.GetContractSectionAt(iCount).GetReference.ToString = sectionID Then
                             If objContract.GetContractSectionAt(iCount).HasDefects Then
                                 If objContract.GetContractSectionAt(iCount).GetDefects.HasAmount Then
-                                    strDLPPeriod = CStr(CType(objContract.GetContractSectionAt(iCount).GetDefects.GetAmount(), Altova.Types.SchemaDecimal).Value)
+                                    strDLPPeriod = CStr(objContract.GetContractSectionAt(iCount).GetDefects.GetAmount().Value)
                                 End If
                                 If objContract.GetContractSectionAt(iCount).GetDefects.HasTimePeriod Then
-                                    strDLPTimePeriod = CType(objContract.GetContractSectionAt(iCount).GetDefects.GetTimePeriod(), Altova.Types.SchemaString).Value
+                                    strDLPTimePeriod = objContract.GetContractSectionAt(iCount).GetDefects.GetTimePeriod().Value
                                 End If
                             End If
                         End If
@@ -959,10 +959,10 @@ Module modPublicMethods
                             ' CInt rounds half to even, so a fractional amount is shown rounded:
                             ' 2.5 gives "2" and 3.5 gives "4". The text is then joined with the
                             ' unit, for example "6 Months".
-                            strDLPPeriodNumber = CStr(CInt(CType(objContract.GetContractConditions.GetDefects.GetAmount(), Altova.Types.SchemaDecimal).Value))
+                            strDLPPeriodNumber = CStr(CInt(objContract.GetContractConditions.GetDefects.GetAmount().Value))
                         End If
                         If objContract.GetContractConditions.GetDefects.HasTimePeriod Then
-                            strDLPTimePeriod = CType(objContract.GetContractConditions.GetDefects.GetTimePeriod(), Altova.Types.SchemaString).Value
+                            strDLPTimePeriod = objContract.GetContractConditions.GetDefects.GetTimePeriod().Value
                         End If
                     End If
                 End If
@@ -973,10 +973,10 @@ Module modPublicMethods
                         If objContract.GetContractSectionAt(iCount).GetReference.ToString = sectionID Then
                             If objContract.GetContractSectionAt(iCount).HasDefects Then
                                 If objContract.GetContractSectionAt(iCount).GetDefects.HasAmount Then
-                                    strDLPPeriodNumber = CStr(CInt(CType(objContract.GetContractSectionAt(iCount).GetDefects.GetAmount(), Altova.Types.SchemaDecimal).Value))
+                                    strDLPPeriodNumber = CStr(CInt(objContract.GetContractSectionAt(iCount).GetDefects.GetAmount().Value))
                                 End If
                                 If objContract.GetContractSectionAt(iCount).GetDefects.HasTimePeriod Then
-                                    strDLPTimePeriod = CType(objContract.GetContractSectionAt(iCount).GetDefects.GetTimePeriod(), Altova.Types.SchemaString).Value
+                                    strDLPTimePeriod = objContract.GetContractSectionAt(iCount).GetDefects.GetTimePeriod().Value
                                 End If
                             End If
                         End If
@@ -1014,7 +1014,7 @@ Module modPublicMethods
         ' take section completion dates from the NSC works practical completion certificates
         ' instead of the issued practical completion certificates. Job-in-progress certificates
         ' above are read in both cases, and any issued match overrides them.
-        If InStr(CType(objContract.GetContractForm.GetFormOfContractType, Altova.Types.SchemaString).ToString, "05") = 0 Then
+        If InStr(objContract.GetContractForm.GetFormOfContractType.ToString, "05") = 0 Then
             For i As Integer = 0 To GetTotalIssuedPracticalCompletion(objContract)
                 With objContract.GetIssuedForms.GetCertificateOfPracticalCompletionAt(i)
                     If .HasPracticalComp Then
@@ -1111,10 +1111,10 @@ Module modPublicMethods
         If objContract.HasContractConditions Then
             If objContract.GetContractConditions.HasDefects Then
                 If objContract.GetContractConditions.GetDefects.HasAmount Then
-                    strDLPPeriod = CStr(CType(objContract.GetContractConditions.GetDefects.GetAmount(), Altova.Types.SchemaDecimal).Value)
+                    strDLPPeriod = CStr(objContract.GetContractConditions.GetDefects.GetAmount().Value)
                 End If
                 If objContract.GetContractConditions.GetDefects.HasTimePeriod Then
-                    strDLPTimePeriod = CType(objContract.GetContractConditions.GetDefects.GetTimePeriod(), Altova.Types.SchemaString).Value
+                    strDLPTimePeriod = objContract.GetContractConditions.GetDefects.GetTimePeriod().Value
                 End If
             End If
         End If
