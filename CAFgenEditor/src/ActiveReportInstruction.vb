@@ -889,7 +889,7 @@ Public Class ActiveReportInstruction
         Dim sngY2 As Single
 
         With Me.Document.Pages
-            For i As Int32 = 0 To CType(.Count - 1, Int32)
+            For i As Int32 = 0 To .Count - 1
                 'Set forecolor to black as it appears that on each page the forecolor is set back to white
                 .Item(i).ForeColor = System.Drawing.Color.Black
 

@@ -232,18 +232,18 @@ Public Class ActiveReportInterimDB
     ''' it ends, so a tall address pushes the following rows down.
     ''' </summary>
     Private Sub PageHeader_BeforePrint(ByVal sender As Object, ByVal e As System.EventArgs) Handles PageHeader.BeforePrint
-        txtSerial.Top = 1.063 * CDbl(1.00)
-        txtJobRef.Top = 1.313 * CDbl(1.00)
-        txtCertNo.Top = 1.563 * CDbl(1.00)
-        txtValuationDate.Top = 1.813 * CDbl(1.00)
-        txtIssueDate.Top = 2.063 * CDbl(1.00)
-        txtFinalDate.Top = 2.313 * CDbl(1.00)
-        txtFldSerialNo.Top = 1.063 * CDbl(1.00)
-        txtFldJobRef.Top = 1.313 * CDbl(1.00)
-        txtFldInstructionNo.Top = 1.563 * CDbl(1.00)
-        txtFldValuationDate.Top = 1.813 * CDbl(1.00)
-        txtFldIssueDate.Top = 2.063 * CDbl(1.00)
-        txtFldFinalDate.Top = 2.313 * CDbl(1.00)
+        txtSerial.Top = 1.063
+        txtJobRef.Top = 1.313
+        txtCertNo.Top = 1.563
+        txtValuationDate.Top = 1.813
+        txtIssueDate.Top = 2.063
+        txtFinalDate.Top = 2.313
+        txtFldSerialNo.Top = 1.063
+        txtFldJobRef.Top = 1.313
+        txtFldInstructionNo.Top = 1.563
+        txtFldValuationDate.Top = 1.813
+        txtFldIssueDate.Top = 2.063
+        txtFldFinalDate.Top = 2.313
 
         txtAddress.Top = txtFldIssuedBy.Top + txtFldIssuedBy.Height
         txtFldIssuedByAdd.Top = txtAddress.Top

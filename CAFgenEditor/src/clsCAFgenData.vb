@@ -98,7 +98,7 @@ Partial Public Class clsCAFgenData
         If o Is Nothing Then Return 0D
         If TypeOf o Is CaltaDor.MonetaryValueType Then
             If Not CType(o, CaltaDor.MonetaryValueType).HasAmount Then Return 0D
-            Return CDec(CType(o, CaltaDor.MonetaryValueType).GetAmount().Value)
+            Return CType(o, CaltaDor.MonetaryValueType).GetAmount().Value
         End If
         Return ToDec(o.ToString())
     End Function
