@@ -546,12 +546,12 @@ Module modPublicMethods
     ''' Populates the editor form picklist containers with a list of companies.
     ''' </summary>
     ''' <param name="selectedValue"></param>
-    ''' <param name="m_ProjectStore"></param>
+    ''' <param name="objPS"></param>
     ''' <param name="CompanyContactsComboBox"></param>
     ''' <param name="initialValue"></param>
     ''' <remarks></remarks>
-    Friend Sub PopulatePickListWithCompanyContacts(ByVal selectedValue As Object, ByVal m_ProjectStore As CAFProjectStore.ProjectStore, ByRef CompanyContactsComboBox As ComboBox, ByVal initialValue As String)
-        Dim lstCompanyRoles As New List(Of String)
+    Friend Sub PopulatePickListWithCompanyContacts(ByVal selectedValue As Object, ByVal objPS As CAFProjectStore.ProjectStore, ByRef CompanyContactsComboBox As ComboBox, ByVal initialValue As String)
+        Dim lstContactNames As New List(Of String)
         Try
             ' The DataSource must be cleared before Items.Clear, because Windows Forms does not
             ' allow changes to Items while a data source is bound.
@@ -563,15 +563,15 @@ Module modPublicMethods
                 ' The initialValue placeholder is always the first entry, so the list is never
                 ' empty and SelectedIndex 0 selects the placeholder. When selectedValue is
                 ' Nothing, only the placeholder is listed.
-                lstCompanyRoles.Add(initialValue)
+                lstContactNames.Add(initialValue)
                 If selectedValue Is Nothing = False Then
-                    Dim drCompanyContacts As DataRowCollection = m_ProjectStore.GetCompanyContacts(selectedValue).Rows
+                    Dim drCompanyContacts As DataRowCollection = objPS.GetCompanyContacts(selectedValue).Rows
                     For Each drCompanyContact As DataRow In drCompanyContacts
-                        lstCompanyRoles.Add(drCompanyContact.Item("ContactName"))
+                        lstContactNames.Add(drCompanyContact.Item("ContactName"))
                     Next
                 End If
-                If lstCompanyRoles.Count > 0 Then
-                    .DataSource = lstCompanyRoles
+                If lstContactNames.Count > 0 Then
+                    .DataSource = lstContactNames
                 End If
                 .SelectedIndex = 0
             End With
@@ -586,11 +586,11 @@ Module modPublicMethods
     ''' <summary>
     ''' Populates the editor form picklist containers with a list of non-critical roles
     ''' </summary>
-    ''' <param name="m_ProjectStore"></param>
+    ''' <param name="objPS"></param>
     ''' <param name="RolesComboBox"></param>
     ''' <param name="initialValue"></param>
     ''' <remarks></remarks>
-    Friend Sub PopulatePickListWithNonCriticalRoles(ByVal m_ProjectStore As CAFProjectStore.ProjectStore, ByRef RolesComboBox As ComboBox, ByVal initialValue As String)
+    Friend Sub PopulatePickListWithNonCriticalRoles(ByVal objPS As CAFProjectStore.ProjectStore, ByRef RolesComboBox As ComboBox, ByVal initialValue As String)
         Dim lstCompanyRoles As New List(Of String)
         Try
 
@@ -603,7 +603,7 @@ Module modPublicMethods
                 .SuspendLayout()
                 .Items.Clear()
                 ' The roles table is bound directly, with ID as the value.
-                Dim drCompanyContacts As DataTable = m_ProjectStore.GetNonCriticalRoles
+                Dim drCompanyContacts As DataTable = objPS.GetNonCriticalRoles
                 .DataSource = drCompanyContacts
                 .ValueMember = "ID"
             End With
