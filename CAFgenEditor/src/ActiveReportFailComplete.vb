@@ -265,8 +265,7 @@ Public Class ActiveReportFailComplete
         ' the layout gives them.
         If s <> "-" Then
             Dim sttNSC As sttContractorType = m_clsData.GetNominatedSubContractorDetails(s, False)
-            Dim nsc As String = sttNSC.ContractorName
-            txtFldNSCname.Text = nsc
+            txtFldNSCname.Text = sttNSC.ContractorName
             txtFldNSCaddress.Text = sttNSC.ContractorAddress
             txtFldNSCworks.Text = sttNSC.ContractorWorks
         End If

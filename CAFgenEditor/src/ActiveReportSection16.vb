@@ -104,8 +104,7 @@ Public Class ActiveReportSection16
         txtFldInstructionNo.Text = m_clsData.InstructionNo
         txtFldIssueDate.Text = m_clsData.GetIssueDate(clsCAFgenData.DateType.LongDate)
 
-        Dim strNo As String = m_clsData.SectionNo
-        txtFldSectionNo.Text = strNo
+        txtFldSectionNo.Text = m_clsData.SectionNo
 
         Dim strDate As String = m_clsData.PracticalCompletionDate
         txtFldCompletionDate.Text = strDate

@@ -182,8 +182,7 @@ Partial Public Class clsCAFgenData
     ''' <summary>The serial number printed on a payment form (given at issue; empty on a draft).</summary>
     Public ReadOnly Property SerialNo() As String
         Get
-            Dim s As String = GetText(GetNode(m_objForm, "Payment"), "SerialNumber")
-            Return s
+            Return GetText(GetNode(m_objForm, "Payment"), "SerialNumber")
         End Get
     End Property
 

@@ -603,8 +603,7 @@ Module modPublicMethods
                 .SuspendLayout()
                 .Items.Clear()
                 ' The roles table is bound directly, with ID as the value.
-                Dim drCompanyContacts As DataTable = objPS.GetNonCriticalRoles
-                .DataSource = drCompanyContacts
+                .DataSource = objPS.GetNonCriticalRoles
                 .ValueMember = "ID"
             End With
         Catch ex As Exception
@@ -857,8 +856,7 @@ Module modPublicMethods
                 If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                     If .DontShowMe = "False" Then
                         strFileName = "Issue Reason Prompt"
-                        Dim strText As String = "False"
-                        SetRegistryItem(strFileName, strText)
+                        SetRegistryItem(strFileName, "False")
                     End If
                     Return .IssueReason
                 Else
