@@ -262,7 +262,7 @@ Public Class ActiveReportDefectMW
         Dim distlist() As modPublicMethods.sttDistribution
         Dim i, n As Integer
         Dim chk As DataDynamics.ActiveReports.CheckBox
-        Dim strMsg As String
+        Dim strRole As String
 
         distlist = m_clsData.GetDistributionList
 
@@ -311,21 +311,21 @@ Public Class ActiveReportDefectMW
 
                         Select Case distlist(i).Role
                             Case STR_ROLENAME_ISSUER
-                                strMsg = STR_REPORT_FILE
+                                strRole = STR_REPORT_FILE
                             Case STR_ROLENAME_SUBCONTRACTOR
-                                strMsg = STR_REPORT_NSC
+                                strRole = STR_REPORT_NSC
                             Case Else
-                                strMsg = distlist(i).Role
+                                strRole = distlist(i).Role
                         End Select
                         'the following 0if result in the letter "O" being shown for the default value of the Other DL entry.
                         ' so there is now a replacement using OTHER if the distlist role is not one of ISSUER, NSC, SUBCONTRACTOR
                         If chk Is Me.chkOthers Then
-                            strMsg = STR_REPORT_OTHER
+                            strRole = STR_REPORT_OTHER
                         End If
 
                         ' The trailing " | " keeps this text in the same form that the parse above
                         ' expects. Change both places together.
-                        chk.Text = strMsg & " | " & CStr(n) & " | "
+                        chk.Text = strRole & " | " & CStr(n) & " | "
                     End If
                 End If
             Next i

@@ -366,7 +366,7 @@ Public Class ActiveReportExtensionIFC
     ''' </summary>
     Private Sub SetDistributionList()
 
-        Dim nli As Integer
+        Dim nIndex As Integer
         Dim chkCurrent As DataDynamics.ActiveReports.CheckBox
 
         Dim sttDistriList() As modPublicMethods.sttDistribution
@@ -376,12 +376,12 @@ Public Class ActiveReportExtensionIFC
 
             ' A list with no entries has an upper bound of -1, so the loop body never runs. A list
             ' of Nothing is skipped by the check above.
-            For nli = 0 To sttDistriList.GetUpperBound(0)
-                If sttDistriList(nli).IsSend Then
+            For nIndex = 0 To sttDistriList.GetUpperBound(0)
+                If sttDistriList(nIndex).IsSend Then
                     'set correct checkboxes for given role
                     If m_enuFormType = modPublicValues.FormType.ExtensionOfTimeIFCMW80 Then
                         ' Option Compare Text makes these role matches case-insensitive.
-                        Select Case sttDistriList(nli).Role
+                        Select Case sttDistriList(nIndex).Role
                             Case modPublicValues.STR_ROLENAME_ISSUER : chkCurrent = chkFile80
                             Case modPublicValues.STR_ROLENAME_CONTRACTOR : chkCurrent = chkContractor80
                             Case modPublicValues.STR_ROLENAME_EMPLOYER : chkCurrent = chkEmployer80
@@ -391,7 +391,7 @@ Public Class ActiveReportExtensionIFC
                             Case Else : chkCurrent = Nothing
                         End Select
                     Else
-                        Select Case sttDistriList(nli).Role
+                        Select Case sttDistriList(nIndex).Role
                             Case modPublicValues.STR_ROLENAME_ISSUER : chkCurrent = chkFile
                             Case modPublicValues.STR_ROLENAME_CONTRACTOR : chkCurrent = chkContractor
                             Case modPublicValues.STR_ROLENAME_EMPLOYER : chkCurrent = chkEmployer
@@ -413,12 +413,12 @@ Public Class ActiveReportExtensionIFC
                             ' relies on the "Role | n | " format written below. For example, "File
                             ' | 2 | " plus HowMany 1 gives 3. Checked = True is what marks that
                             ' this pass has already written that text.
-                            nValue = CInt(Trim(Split(chkCurrent.Text, "|")(1))) + sttDistriList(nli).HowMany
+                            nValue = CInt(Trim(Split(chkCurrent.Text, "|")(1))) + sttDistriList(nIndex).HowMany
                         Else
-                            nValue = sttDistriList(nli).HowMany
+                            nValue = sttDistriList(nIndex).HowMany
                         End If
                         chkCurrent.Checked = True
-                        Dim strRoleName As String = sttDistriList(nli).Role
+                        Dim strRoleName As String = sttDistriList(nIndex).Role
                         If strRoleName = modPublicValues.STR_ROLENAME_ISSUER Then
                             strRoleName = modPublicValues.STR_REPORT_FILE
                         ElseIf strRoleName = modPublicValues.STR_ROLENAME_SUBCONTRACTOR Then

@@ -700,7 +700,7 @@ Public Class ActiveReportInstruction16
        Private Sub SetDistributionList()
            Dim i As Integer
            Dim chk As DataDynamics.ActiveReports.CheckBox
-           Dim strRep As String
+           Dim strRole As String
            Dim intHowMany As Integer
 
            'Place a tick in a check box if a form has been circulated to it.
@@ -750,17 +750,17 @@ Public Class ActiveReportInstruction16
                        'Make the label display the same text as the role unless it is Subcontractor, etc
                        Select Case arr(i).Role
                            Case STR_ROLENAME_ISSUER
-                               strRep = CAFgenConsts.modPublicValues.STR_REPORT_FILE
+                               strRole = CAFgenConsts.modPublicValues.STR_REPORT_FILE
                            Case STR_ROLENAME_SUBCONTRACTOR
-                               strRep = CAFgenConsts.modPublicValues.STR_REPORT_NSC
+                               strRole = CAFgenConsts.modPublicValues.STR_REPORT_NSC
                            Case Else
-                               strRep = arr(i).Role
+                               strRole = arr(i).Role
                        End Select
                        ' Every role on the Others box gets the same label, not its own role name.
                        If chk Is chkOthers Then
-                           strRep = CAFgenConsts.modPublicValues.STR_REPORT_OTHER
+                           strRole = CAFgenConsts.modPublicValues.STR_REPORT_OTHER
                        End If
-                       chk.Text = strRep & " | " & intHowMany & " | "
+                       chk.Text = strRole & " | " & intHowMany & " | "
                    End If
                End If
            Next

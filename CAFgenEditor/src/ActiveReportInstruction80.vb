@@ -581,17 +581,17 @@ Public Class ActiveReportInstruction80
 
         Dim intCount As Integer
         Dim objChk As DataDynamics.ActiveReports.CheckBox
-        Dim msrtDistribution() As sttDistribution
+        Dim arrDistribution() As sttDistribution
 
-        msrtDistribution = m_clsData.GetDistributionList()
+        arrDistribution = m_clsData.GetDistributionList()
 
         ' With no distribution list, the checkboxes keep their layout state.
-        If msrtDistribution Is Nothing Then Exit Sub
+        If arrDistribution Is Nothing Then Exit Sub
 
-        For intCount = 0 To msrtDistribution.GetUpperBound(0) Step 1
+        For intCount = 0 To arrDistribution.GetUpperBound(0) Step 1
 
-            If msrtDistribution(intCount).IsSend Then
-                Select Case msrtDistribution(intCount).Role
+            If arrDistribution(intCount).IsSend Then
+                Select Case arrDistribution(intCount).Role
 
                     Case STR_ROLENAME_ISSUER
                         objChk = chkFile80
@@ -626,16 +626,16 @@ Public Class ActiveReportInstruction80
                 ' stay in step, because Split takes the second "|" field as the number.
                 If objChk.Checked = True Then
                     'This should show with copies of same role added together
-                    intAdd = CInt(Trim(Split(objChk.Text, "|")(1))) + msrtDistribution(intCount).HowMany
+                    intAdd = CInt(Trim(Split(objChk.Text, "|")(1))) + arrDistribution(intCount).HowMany
                 Else
                     ' This is the first entry for this role, so its count starts from this entry's
                     ' copies.
-                    intAdd = msrtDistribution(intCount).HowMany
+                    intAdd = arrDistribution(intCount).HowMany
                 End If
 
                 objChk.Checked = True
 
-                Dim strRole As String = msrtDistribution(intCount).Role
+                Dim strRole As String = arrDistribution(intCount).Role
 
                 Select Case strRole
                     Case STR_ROLENAME_ISSUER

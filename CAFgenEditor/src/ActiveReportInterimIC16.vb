@@ -491,7 +491,7 @@ Public Class ActiveReportInterimIC16
         Dim lstDist() As sttDistribution
         Dim r As Integer
         Dim strRole As String
-        Dim iTmp As Integer
+        Dim intHowMany As Integer
         Dim chk As DataDynamics.ActiveReports.CheckBox
 
         lstDist = m_clsData.GetDistributionList()
@@ -520,9 +520,9 @@ Public Class ActiveReportInterimIC16
                                 ' keep the "role | n | " shape written below. Several entries for
                                 ' one role therefore add up: text "Contractor | 2 | " plus HowMany
                                 ' 3 gives "Contractor | 5 | ".
-                                iTmp = CInt(Trim(Split(chk.Text, "|")(1))) + lstDist(r).HowMany
+                                intHowMany = CInt(Trim(Split(chk.Text, "|")(1))) + lstDist(r).HowMany
                             Else
-                                iTmp = lstDist(r).HowMany
+                                intHowMany = lstDist(r).HowMany
                             End If
                             chk.Checked = True
                             strRole = lstDist(r).Role
@@ -536,7 +536,7 @@ Public Class ActiveReportInterimIC16
                             End Select
                             ' This format is what the Split on "|" above parses, so any change to
                             ' it must change that parse too.
-                            chk.Text = strRole & " " & "| " & iTmp & " | "
+                            chk.Text = strRole & " " & "| " & intHowMany & " | "
                         End If
                     End If
                 Next r

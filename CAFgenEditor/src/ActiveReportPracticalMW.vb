@@ -385,7 +385,7 @@ Public Class ActiveReportPracticalMW
     Private Sub SetDistributionList()
         Dim Index As Integer
         Dim arrDistributionList() As modPublicMethods.sttDistribution
-        Dim udtCheckbox As DataDynamics.ActiveReports.CheckBox
+        Dim chkBox As DataDynamics.ActiveReports.CheckBox
 
         arrDistributionList = m_clsData.GetDistributionList
         If arrDistributionList IsNot Nothing Then
@@ -397,48 +397,48 @@ Public Class ActiveReportPracticalMW
                     ' Option Compare Text makes these role matches case-insensitive. Any unlisted
                     ' role, including a subcontractor, lands on chkOthers.
                     Select Case arrDistributionList(Index).Role
-                        Case CAFgenConsts.modPublicValues.STR_ROLENAME_ISSUER : udtCheckbox = chkFile
-                        Case CAFgenConsts.modPublicValues.STR_ROLENAME_CONTRACTOR : udtCheckbox = chkContractor
-                        Case CAFgenConsts.modPublicValues.STR_ROLENAME_EMPLOYER : udtCheckbox = chkEmployer
-                        Case CAFgenConsts.modPublicValues.STR_ROLENAME_CLERKOFWORKS : udtCheckbox = chkClerk
-                        Case CAFgenConsts.modPublicValues.STR_ROLENAME_MECONSULTANT : udtCheckbox = chkConsultant
-                        Case CAFgenConsts.modPublicValues.STR_ROLENAME_PLANNING_SUPERVISOR : udtCheckbox = chkSupervisor
-                        Case CAFgenConsts.modPublicValues.STR_ROLENAME_STRUCTURAL_ENGINEER : udtCheckbox = chkEngineer
-                        Case CAFgenConsts.modPublicValues.STR_ROLENAME_QUANTITY_SURVEYOR : udtCheckbox = chkSurveyor
-                        Case Else : udtCheckbox = chkOthers
+                        Case CAFgenConsts.modPublicValues.STR_ROLENAME_ISSUER : chkBox = chkFile
+                        Case CAFgenConsts.modPublicValues.STR_ROLENAME_CONTRACTOR : chkBox = chkContractor
+                        Case CAFgenConsts.modPublicValues.STR_ROLENAME_EMPLOYER : chkBox = chkEmployer
+                        Case CAFgenConsts.modPublicValues.STR_ROLENAME_CLERKOFWORKS : chkBox = chkClerk
+                        Case CAFgenConsts.modPublicValues.STR_ROLENAME_MECONSULTANT : chkBox = chkConsultant
+                        Case CAFgenConsts.modPublicValues.STR_ROLENAME_PLANNING_SUPERVISOR : chkBox = chkSupervisor
+                        Case CAFgenConsts.modPublicValues.STR_ROLENAME_STRUCTURAL_ENGINEER : chkBox = chkEngineer
+                        Case CAFgenConsts.modPublicValues.STR_ROLENAME_QUANTITY_SURVEYOR : chkBox = chkSurveyor
+                        Case Else : chkBox = chkOthers
                     End Select
 
-                    If udtCheckbox IsNot Nothing Then
+                    If chkBox IsNot Nothing Then
                         Dim iHowMany As Integer
-                        If udtCheckbox.Checked = True Then
+                        If chkBox.Checked = True Then
                             ' Several roles can share one checkbox (all the "others"), so counts
                             ' add up. This reads the count back from text shaped "name | n | ", as
                             ' written below. Split gives "name ", " n ", " ", and index 1 trimmed
                             ' is the count. For example, "Others | 2 | " plus a role sending 3
                             ' gives 5. A box already checked must have text in that shape, or CInt
                             ' fails.
-                            iHowMany = CInt(Trim(Split(udtCheckbox.Text, "|")(1))) + arrDistributionList(Index).HowMany
+                            iHowMany = CInt(Trim(Split(chkBox.Text, "|")(1))) + arrDistributionList(Index).HowMany
                         Else
                             iHowMany = arrDistributionList(Index).HowMany
                         End If
                         ' Checked is set after the count is computed, because the branch above
                         ' uses the previous state to decide whether to add.
-                        udtCheckbox.Checked = True
+                        chkBox.Checked = True
 
-                        Dim aString As String
-                        aString = arrDistributionList(Index).Role
+                        Dim strRole As String
+                        strRole = arrDistributionList(Index).Role
                         ' checks for bespoke name for 'Issuer'
-                        If aString = CAFgenConsts.modPublicValues.STR_ROLENAME_ISSUER Then
-                            aString = CAFgenConsts.modPublicValues.STR_REPORT_FILE
-                        ElseIf aString = CAFgenConsts.modPublicValues.STR_ROLENAME_SUBCONTRACTOR Then
-                            aString = CAFgenConsts.modPublicValues.STR_REPORT_NSC
+                        If strRole = CAFgenConsts.modPublicValues.STR_ROLENAME_ISSUER Then
+                            strRole = CAFgenConsts.modPublicValues.STR_REPORT_FILE
+                        ElseIf strRole = CAFgenConsts.modPublicValues.STR_ROLENAME_SUBCONTRACTOR Then
+                            strRole = CAFgenConsts.modPublicValues.STR_REPORT_NSC
                         End If
                         ' Every role routed to chkOthers is labelled with the generic text,
                         ' overriding the role names set above.
-                        If udtCheckbox Is chkOthers Then aString = CAFgenConsts.modPublicValues.STR_REPORT_OTHER
+                        If chkBox Is chkOthers Then strRole = CAFgenConsts.modPublicValues.STR_REPORT_OTHER
                         ' The trailing " | " keeps the three-part shape that the parse above
                         ' relies on when a later role adds to this box.
-                        udtCheckbox.Text = aString & " | " & CStr(iHowMany) & " | "
+                        chkBox.Text = strRole & " | " & CStr(iHowMany) & " | "
                     End If
                 End If
             Next
