@@ -92,13 +92,13 @@ Public Module modUIMethods
                     End If
                 End If
             ElseIf TypeOf ctl Is Panel Then
-                Dim pnlAmdtBase As Panel = DirectCast(ctl, Panel)
+                Dim pnlBox As Panel = DirectCast(ctl, Panel)
                 If isIssued Then
-                    pnlAmdtBase.BackColor = Color.White
+                    pnlBox.BackColor = Color.White
                 Else
-                    pnlAmdtBase.BackColor = Color.Black
+                    pnlBox.BackColor = Color.Black
                 End If
-                pnlAmdtBase.TabStop = CanTabStop(isChecked, isIssued)
+                pnlBox.TabStop = CanTabStop(isChecked, isIssued)
             ElseIf TypeOf ctl Is SynoNia.CAFgen_Button Then
                 Dim objBtn As SynoNia.CAFgen_Button = DirectCast(ctl, SynoNia.CAFgen_Button)
                 ' The button is treated as issued both when the document is issued and when the
@@ -189,18 +189,18 @@ Public Module modUIMethods
     ''' <returns>whether or not the thing will fit on the screen below the control being typed into true/false</returns>
     Public Function WillFitOnBottom(objClientControl As Object, objThingToFit As Object, objParentControl As Object) As Boolean
         Try
-            Dim intYVisibleDisplayClientWidth As Integer
+            Dim intYVisibleDisplayBottom As Integer
             Dim intThingToFitY As Integer
 
             ' The limit is the screen Y of objParentControl's top plus the height of its
             ' container. For example, 100 + 600 = 700.
-            intYVisibleDisplayClientWidth = objParentControl.parent.PointToScreen(objParentControl.location).Y + objParentControl.parent.height 'get the bottom of the display that is visible get the distance from the top of the screen of this parentcontrol
+            intYVisibleDisplayBottom = objParentControl.parent.PointToScreen(objParentControl.location).Y + objParentControl.parent.height 'get the bottom of the display that is visible get the distance from the top of the screen of this parentcontrol
             intThingToFitY = objClientControl.Parent.PointToScreen(objClientControl.Location).Y + objClientControl.height + CInt(objThingToFit.height) 'get the distance from the top of the screen plus the height of the object to fit
 
             ' For example, a client at Y 400 with height 20 and a list 250 high reaches 670, which
             ' is below the 700 limit, so it fits. Reaching exactly the limit counts as not
             ' fitting.
-            If intYVisibleDisplayClientWidth > intThingToFitY Then
+            If intYVisibleDisplayBottom > intThingToFitY Then
                 WillFitOnBottom = True 'return true if the other cbo or thing will fit on the screen below the control we are currently typing into
             Else
                 WillFitOnBottom = False 'return false if the other cbo or thing will not fit on the screen below the control we are currently typing into
