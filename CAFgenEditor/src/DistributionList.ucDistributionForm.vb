@@ -106,9 +106,9 @@ Public Class frmEditorDistributionList
         Dim objPenLine As New Pen(objCP.CAF_Gray4, 1)
         ' DrawRectangle covers width + 1 pixels, so a 580-wide panel needs a width of 579 to stay
         ' inside it.
-        Dim blueBorder As Rectangle = New Rectangle(0, 0, pnlMain.Width - 1, pnlMain.Height - 1)
+        Dim objBorder As Rectangle = New Rectangle(0, 0, pnlMain.Width - 1, pnlMain.Height - 1)
 
-        objGraphics.DrawRectangle(objPenLine, blueBorder)
+        objGraphics.DrawRectangle(objPenLine, objBorder)
         objPenLine.Dispose()
         objGraphics.Dispose()
 
