@@ -194,7 +194,7 @@ Public Class ActiveReportInterimMW16
 
 #Region "Methods & Functions"
 
-#Region "CUSCC"
+#Region "Currency and logo"
   Private Sub SetCurrency()
     txtPoundDetail1.Text = m_clsData.GetCurrency()
     txtPoundDetail2.Text = m_clsData.GetCurrency()
@@ -223,7 +223,7 @@ Public Class ActiveReportInterimMW16
 
 #End Region
 
-#Region "CoInsert"
+#Region "Distribution list"
 
 	''' <summary>
 	''' Retrieves Distribution List of all parties who are set to receive a copy of the certificate
