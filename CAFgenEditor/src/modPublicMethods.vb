@@ -842,8 +842,8 @@ Module modPublicMethods
     End Sub
 
     Public Function ShowIssueReasonInputBox(ByVal objCP As ColourPalette) As String
-        Dim strFileName As String = "Issue Reason Prompt"
-        Dim strResult As String = GetRegistryItem(strFileName, "True")
+        Dim strKeyName As String = "Issue Reason Prompt"
+        Dim strResult As String = GetRegistryItem(strKeyName, "True")
         ' The dialog appears only while the stored choice is "True". Once the user ticks "don't
         ' show" and presses OK, "False" is stored, and later calls return "" without prompting.
         If strResult = "True" Then
@@ -855,8 +855,8 @@ Module modPublicMethods
                 .loadtheme(objCP)
                 If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                     If .DontShowMe = "False" Then
-                        strFileName = "Issue Reason Prompt"
-                        SetRegistryItem(strFileName, "False")
+                        strKeyName = "Issue Reason Prompt"
+                        SetRegistryItem(strKeyName, "False")
                     End If
                     Return .IssueReason
                 Else
