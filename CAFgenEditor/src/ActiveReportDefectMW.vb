@@ -377,11 +377,11 @@ Public Class ActiveReportDefectMW
     ''' </summary>
     Private Sub SetCustomLogo()
         Dim blnDefaultBRIROVIO As Boolean
-        Dim i As Image = Nothing
+        Dim img As Image = Nothing
         Dim strFile As String = ""
 
-        If m_clsData.GetIsCustomLogo(i, strFile) Then
-            picBRIROVIO.Image = i
+        If m_clsData.GetIsCustomLogo(img, strFile) Then
+            picBRIROVIO.Image = img
             picBRIROVIO.SizeMode = DataDynamics.ActiveReports.SizeModes.Stretch
         Else
             blnDefaultBRIROVIO = Not m_clsData.GetIsBRIROVIOCrestHidden()

@@ -211,12 +211,12 @@ Public Class ActiveReportFinal16
     Private Sub SetCustomLogo()
         '    If there is a custom logo then use it, else show or hide the crest
         Dim bIsCustom As Boolean
-        Dim pic As System.Drawing.Image = Nothing
+        Dim img As System.Drawing.Image = Nothing
         Dim strLogoPath As String = ""
         With m_clsData
-            bIsCustom = .GetIsCustomLogo(pic, strLogoPath)
+            bIsCustom = .GetIsCustomLogo(img, strLogoPath)
             If bIsCustom Then
-                picBRIROVIO.Image = pic
+                picBRIROVIO.Image = img
                 picBRIROVIO.SizeMode = DataDynamics.ActiveReports.SizeModes.Stretch
             Else
                 If m_clsData.GetIsBRIROVIOCrestHidden = False Then

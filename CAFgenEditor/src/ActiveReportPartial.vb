@@ -542,14 +542,14 @@ Public Class ActiveReportPartial
     ''' </summary>
     Private Sub SetCustomLogo(blnIs80Contract As Boolean)
 
-        Dim i As Image = Nothing
+        Dim img As Image = Nothing
 
         If Not blnIs80Contract Then
             ' A custom logo takes precedence over the crest setting. When the call returns True,
-            ' the image it hands back in i is shown, stretched to the picture frame. This branch
+            ' the image it hands back in img is shown, stretched to the picture frame. This branch
             ' does not change Visible, so the picture keeps its current visibility.
-            If m_clsData.GetIsCustomLogo(i, "") Then
-                picBRIROVIO.Image = i
+            If m_clsData.GetIsCustomLogo(img, "") Then
+                picBRIROVIO.Image = img
                 picBRIROVIO.SizeMode = SizeModes.Stretch
             Else
                 If Not m_clsData.GetIsBRIROVIOCrestHidden() Then
@@ -563,8 +563,8 @@ Public Class ActiveReportPartial
             Exit Sub
         End If
 
-        If m_clsData.GetIsCustomLogo(i, "") Then
-            Picture1.Image = i
+        If m_clsData.GetIsCustomLogo(img, "") Then
+            Picture1.Image = img
             Picture1.SizeMode = SizeModes.Stretch
             Picture1.Visible = True
         Else
