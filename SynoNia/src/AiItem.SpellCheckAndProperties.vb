@@ -363,21 +363,21 @@ Partial Public Class AiItem
     ''' returns 0.
     ''' </summary>
     Public Function GetPTagEndPoint(ByVal rstrHTML As String) As Integer
-        Dim intOpenBodyTagStartPoint As Integer
+        Dim intOpenPTagStartPoint As Integer
         Dim intLength As Integer
-        Dim strOpenBodyTagAndContent As String
-        Dim intOpenBodyTagEndPoint As Integer = 0
+        Dim strOpenPTagAndContent As String
+        Dim intOpenPTagEndPoint As Integer = 0
 
         If Not String.IsNullOrEmpty(rstrHTML) AndAlso rstrHTML.ToUpper.StartsWith("<P") Then
-            intOpenBodyTagStartPoint = rstrHTML.ToUpper.IndexOf("<P")
-            If intOpenBodyTagStartPoint <> -1 Then
-                intLength = rstrHTML.Length - intOpenBodyTagStartPoint
-                strOpenBodyTagAndContent = rstrHTML.Substring(intOpenBodyTagStartPoint, intLength)
-                intOpenBodyTagEndPoint = intOpenBodyTagStartPoint + strOpenBodyTagAndContent.IndexOf(">") + 1
+            intOpenPTagStartPoint = rstrHTML.ToUpper.IndexOf("<P")
+            If intOpenPTagStartPoint <> -1 Then
+                intLength = rstrHTML.Length - intOpenPTagStartPoint
+                strOpenPTagAndContent = rstrHTML.Substring(intOpenPTagStartPoint, intLength)
+                intOpenPTagEndPoint = intOpenPTagStartPoint + strOpenPTagAndContent.IndexOf(">") + 1
             End If
         End If
 
-        GetPTagEndPoint = intOpenBodyTagEndPoint
+        GetPTagEndPoint = intOpenPTagEndPoint
     End Function
 
     ''' <summary>
