@@ -166,7 +166,7 @@ Partial Public Class AiItem
     ''' Title and description are not written to the editors here. They are held in fields while
     ''' tmrPopulate runs at a 500 ms interval.
     ''' </summary>
-    Public Sub New(ByRef sNumber As String, ByRef sItemType As String, ByRef sItemTitle As String, ByRef sItemDescription As String, ByRef sOmit As Decimal, ByRef sAdd As Decimal, ByRef dtTypes As DataTable, Optional ByVal isFormIssued As Boolean = False, Optional ByVal isNewItem As Boolean = False)
+    Public Sub New(ByRef sNumber As String, ByRef sItemType As String, ByRef sItemTitle As String, ByRef sItemDescription As String, ByRef decOmit As Decimal, ByRef decAdd As Decimal, ByRef dtTypes As DataTable, Optional ByVal isFormIssued As Boolean = False, Optional ByVal isNewItem As Boolean = False)
 
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
@@ -200,8 +200,8 @@ Partial Public Class AiItem
 
         ' Amounts are shown with thousands separators and two decimals, for example 1234.5 becomes
         ' "1,234.50".
-        rtfOmit.Text = FormatValue(sOmit)
-        rtfAdd.Text = FormatValue(sAdd)
+        rtfOmit.Text = FormatValue(decOmit)
+        rtfAdd.Text = FormatValue(decAdd)
         ' A new item starts highlighted and selected.
         If isNewItem Then
             HighlightMe(True)
