@@ -98,20 +98,20 @@ Public Class CAFgen_Button
         Dim objFont As Font = lblBody.Font
         Dim objSize As New SizeF(lblBody.Width, lblBody.Height)
         Dim Format As New StringFormat
-        Dim fmtstring As Graphics
-        fmtstring = Me.lblBody.CreateGraphics
+        Dim objGraphics As Graphics
+        objGraphics = Me.lblBody.CreateGraphics
         Format.FormatFlags = StringFormatFlags.NoWrap 'Determines Elipses...
         Dim intChar As Integer
         Dim intLine As Integer
 
         ' If the whole caption fits, it is shown as is, so a short caption never gets an ellipsis.
-        If fmtstring.MeasureString(m_strCaption, lblBody.Font).Width <= lblBody.Width Then
+        If objGraphics.MeasureString(m_strCaption, lblBody.Font).Width <= lblBody.Width Then
             lblBody.Text = m_strCaption
         Else
 
             ' With NoWrap and the label's size as the bounds, intChar is the number of characters
             ' that fit on one line.
-            fmtstring.MeasureString(m_strCaption, objFont, objSize, Format, _
+            objGraphics.MeasureString(m_strCaption, objFont, objSize, Format, _
             intChar, intLine)
 
             ' This keeps intChar - 3 characters and adds "...", so the length stays at what fits.
