@@ -52,8 +52,8 @@ Public Class clsCAMetadataCompiler
 
             ' Both loops reuse these. When GetFilename cannot build a name it sets them to "",
             ' so the form's paths cannot be loaded and are counted as failures.
-            Dim draftPDF As String = ""
-            Dim draftTransPDF As String = ""
+            Dim formPDF As String = ""
+            Dim transmittalPDF As String = ""
 
             '   Process draft forms
             Dim draftForms As XmlNodeList = contractNode.SelectNodes("DraftForms/*")
@@ -63,17 +63,17 @@ Public Class clsCAMetadataCompiler
 
                 Dim formCodeNode As XmlNode = draftFormNode.SelectSingleNode("Form")
                 '   Derive filename
-                GetFilename(seRef, draftFormNode, projectDirectory, True, draftPDF, draftTransPDF)
+                GetFilename(seRef, draftFormNode, projectDirectory, True, formPDF, transmittalPDF)
                 '   Apply metadata
-                If AssignMetadataToForm(draftFormNode, draftPDF, draftPDF) Then
-                    colSuccesses.Add(draftPDF)
+                If AssignMetadataToForm(draftFormNode, formPDF, formPDF) Then
+                    colSuccesses.Add(formPDF)
                 Else
-                    colFailures.Add(draftPDF)
+                    colFailures.Add(formPDF)
                 End If
-                If AssignMetadataToForm(draftFormNode, draftTransPDF, draftTransPDF) Then
-                    colSuccesses.Add(draftTransPDF)
+                If AssignMetadataToForm(draftFormNode, transmittalPDF, transmittalPDF) Then
+                    colSuccesses.Add(transmittalPDF)
                 Else
-                    colFailures.Add(draftTransPDF)
+                    colFailures.Add(transmittalPDF)
                 End If
             Next
 
@@ -87,17 +87,17 @@ Public Class clsCAMetadataCompiler
                 Dim oElement As XmlNode
                 oElement = issuedFormNode.SelectSingleNode("Form")
                 '   Derive filename
-                GetFilename(seRef, issuedFormNode, projectDirectory, False, draftPDF, draftTransPDF)
+                GetFilename(seRef, issuedFormNode, projectDirectory, False, formPDF, transmittalPDF)
                 '   Apply metadata
-                If AssignMetadataToForm(issuedFormNode, draftPDF, draftPDF) Then
-                    colSuccesses.Add(draftPDF)
+                If AssignMetadataToForm(issuedFormNode, formPDF, formPDF) Then
+                    colSuccesses.Add(formPDF)
                 Else
-                    colFailures.Add(draftPDF)
+                    colFailures.Add(formPDF)
                 End If
-                If AssignMetadataToForm(issuedFormNode, draftTransPDF, draftTransPDF) Then
-                    colSuccesses.Add(draftTransPDF)
+                If AssignMetadataToForm(issuedFormNode, transmittalPDF, transmittalPDF) Then
+                    colSuccesses.Add(transmittalPDF)
                 Else
-                    colFailures.Add(draftTransPDF)
+                    colFailures.Add(transmittalPDF)
                 End If
             Next
         Catch ex As Exception
