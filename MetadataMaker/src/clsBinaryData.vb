@@ -247,18 +247,18 @@ Public Class clsBinaryData
     End Function
     '
     Public Function readNumber(ByVal start As Integer, ByRef length As Integer) As Integer
-        Dim supn As String = ""
+        Dim digits As String = ""
         If start >= 0 And start < m_buffer.Length Then
             Dim p As Integer = start
             While p < m_buffer.Length AndAlso
                     (m_buffer(p) >= 48 AndAlso
                     m_buffer(p) <= 57)
-                supn &= Chr(m_buffer(p))
+                digits &= Chr(m_buffer(p))
                 p += 1
             End While
-            length = supn.Length
-            If supn.Length = 0 Then Return -1
-            Return supn
+            length = digits.Length
+            If digits.Length = 0 Then Return -1
+            Return digits
         Else
             Return -1
         End If
