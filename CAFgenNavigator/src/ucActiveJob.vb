@@ -1115,9 +1115,6 @@ Public Class ucActiveJob
     Private Sub ActiveJobItemRightClicked(ByVal sender As SynoNia.item)
         'used when icons in sidebar are used
 
-        Dim p As Point = New Point(System.Windows.Forms.Cursor.Position.X, _
-                                   System.Windows.Forms.Cursor.Position.Y)
-
         ContextMenu1.Show(sender, sender.PointToClient(System.Windows.Forms.Cursor.Position))
     End Sub
 
@@ -1337,9 +1334,6 @@ Public Class ucActiveJob
                 dgv.ClearSelection()
                 dgv.Rows(hti.RowIndex).Selected = True
                 DoToolBarGreyouts()
-
-                Dim p As Point = New Point(System.Windows.Forms.Cursor.Position.X, _
-                                           System.Windows.Forms.Cursor.Position.Y)
 
                 ContextMenu1.Show(sender, sender.PointToClient(System.Windows.Forms.Cursor.Position))
             End If

@@ -256,7 +256,6 @@ Public Class ucAddressBook
     Private Sub lvCompanies_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
 
         If e.Button() = MouseButtons.Right Then
-            Dim p As New Point(Cursor.Position.X, Cursor.Position.Y)
             Me.ContextMenu1.Show(sender, sender.PointToClient(Cursor.Position))
         End If
 

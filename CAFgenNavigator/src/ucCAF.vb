@@ -109,8 +109,6 @@ Partial Public Class ucCAF
                 m_dtFormLib = Nothing
             End If
 
-            Dim iRows As Integer = dtFormsOfContractType.Rows.Count
-
             objCAFList = New Collection
 
             For Each dRow As DataRow In dtFormsOfContractType.Rows
@@ -567,7 +565,6 @@ Partial Public Class ucCAF
 
     Private Sub CAFFormItemRightClicked(ByVal sender As SynoNia.FormItem)
 
-        Dim myPointy As New Point(Cursor.Position.X, Cursor.Position.Y)
         Me.ContextMenu2.Show(sender, sender.PointToClient(Cursor.Position))
         Me.MenuItem2.Tag = sender
 

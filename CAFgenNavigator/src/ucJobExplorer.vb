@@ -686,7 +686,6 @@ Public Class ucJobExplorer
                 dgv.ClearSelection()
                 dgv.Rows(ht.RowIndex).Cells(ht.ColumnIndex).Selected = True
 
-                Dim location As New Point(Cursor.Position.X, Cursor.Position.Y)
                 Me.ContextMenu1.Show(sender, sender.PointToClient(Cursor.Position))
             End If
         End If

@@ -61,7 +61,6 @@ Public Class clsCAMetadataCompiler
                 '   The following variables are set in the GetFilename procedure
                 '       so no need to pre-set on DraftHT creation....unless already using them somewhere.....
 
-                Dim formCodeNode As XmlNode = draftFormNode.SelectSingleNode("Form")
                 '   Derive filename
                 GetFilename(seRef, draftFormNode, projectDirectory, True, formPDF, transmittalPDF)
                 '   Apply metadata
@@ -84,8 +83,6 @@ Public Class clsCAMetadataCompiler
             For Each issuedFormNode As XmlNode In issuedForms
                 '   The following variables are set in the GetFilename procedure
                 '       so no need to pre-set on DraftHT creation....unless already using them somewhere.....
-                Dim oElement As XmlNode
-                oElement = issuedFormNode.SelectSingleNode("Form")
                 '   Derive filename
                 GetFilename(seRef, issuedFormNode, projectDirectory, False, formPDF, transmittalPDF)
                 '   Apply metadata
@@ -176,7 +173,6 @@ Public Class clsCAMetadataCompiler
 
     Public Function IsNBSCA(ByVal pdfFilename As String) As Boolean
         Try
-            Dim bIsNBSCA As Boolean = False
             Dim pdfDom As New clsPDFDOM
             If pdfDom.load(pdfFilename) Then
                 Return pdfDom.ContainsNBSCAMetadata

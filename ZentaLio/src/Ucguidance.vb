@@ -279,9 +279,6 @@ Public Class ucGuidance
 
 
     Private Function IsMouseOverButton(ByVal sender As System.Windows.Forms.LinkLabel) As Boolean
-        Dim pointWithCursor As Point
-        pointWithCursor = New Point(System.Windows.Forms.Cursor.Position.X, System.Windows.Forms.Cursor.Position.Y)
-
         With sender
             If sender.PointToClient(Cursor.Position).X > 0 And sender.PointToClient(Cursor.Position).X < sender.Width Then
                 If sender.PointToClient(Cursor.Position).Y > 0 And sender.PointToClient(Cursor.Position).Y < sender.Height Then
