@@ -1060,7 +1060,7 @@ Public Class ucActiveJob
         If IsValidFormSelected Then
             mnuEdit.Enabled = True
             mnuPrintPreview.Enabled = True
-            If CBool(m_objSelectedItem.Marked) = True Then
+            If m_objSelectedItem.Marked = True Then
                 mnuDelete.Enabled = True
             Else
                 mnuDelete.Enabled = False
