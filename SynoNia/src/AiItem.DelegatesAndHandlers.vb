@@ -348,11 +348,9 @@ Partial Public Class AiItem
 
     ' Sets the item type to initial text, in gray and italic.
     Private Sub SetInitialItemType()
-        Const strText As String = STR_INITIAL_TYPE_TEXT
-
         ' Insert at the top of the list
         With Me.cmbType
-            .Items.Insert(0, strText)
+            .Items.Insert(0, STR_INITIAL_TYPE_TEXT)
 
             ' Gray and italic
             .ForeColor = Color.Gray

@@ -521,8 +521,7 @@ Partial Public Class AiItem
 
     Private Function FormatValue(ByVal value As Decimal) As String
 
-        Dim str As String = Format(value, "#,##0.00")
-        Return str
+        Return Format(value, "#,##0.00")
 
     End Function
 

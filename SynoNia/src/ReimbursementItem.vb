@@ -197,8 +197,7 @@ Public Class ReimbursementItem
 
     Private Function FormatValue(ByVal value As Decimal) As String
         ' For example, 1234.5 becomes "1,234.50".
-        Dim formattedValue As String = Format(value, "#,##0.00")
-        Return formattedValue
+        Return Format(value, "#,##0.00")
     End Function
 
     'checks if the value in the textbox

@@ -210,13 +210,9 @@ Public Class ReimbursementRecord
     End Sub
 
     Private Function FormatValue(ByVal value As Decimal) As String
-        Dim strValue As String
-
         ' Two decimals with thousands grouping, e.g. 1234.5 becomes 1,234.50. The getters read
         ' this text back with CDec or IsNumeric.
-        strValue = Format(value, "#,##0.00")
-
-        Return strValue
+        Return Format(value, "#,##0.00")
     End Function
 
     Private Function ValidateValue(ByVal textbox As TextBox) As Boolean

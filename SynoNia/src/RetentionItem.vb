@@ -473,9 +473,7 @@ Public Class RetentionItem
     ''' </summary>
     Private Function FormatValue(ByVal value As Decimal) As String
         'alters the display of a number to appear as a string formatted as a currency amount
-        Dim strValue As String = Format(value, "#,##0.00")
-
-        Return strValue
+        Return Format(value, "#,##0.00")
     End Function
     Private Function ValidateValue(ByVal txtBox As TextBox) As Boolean
         'checks that textbox entries are purely numeric

@@ -25,10 +25,8 @@ Public Class frmDialogReason
     ''Property to be used when showing the message option to show to Issue Report
     Public Property DontShowMe() As String
         Get
-            Dim strDontShowMe As String
             ' A ticked box returns "False", meaning do not show again.
-            strDontShowMe = IIf(chkDontShowAgain.Checked = True, "False", "True")
-            Return strDontShowMe
+            Return IIf(chkDontShowAgain.Checked = True, "False", "True")
         End Get
         Set(ByVal value As String)
             ' Only the exact string "False" ticks the box; any other value clears it.
@@ -38,10 +36,8 @@ Public Class frmDialogReason
     ''Readonly property to be used when showing the issue reason to the Issue Form
     ReadOnly Property IssueReason() As String
         Get
-            Dim IssReason As String
             ' A typed reason outside the list is returned as entered.
-            IssReason = cmbResult.Text
-            Return IssReason
+            Return cmbResult.Text
         End Get
     End Property
     Public Sub loadtheme(objColorPalette As ColourPalette)

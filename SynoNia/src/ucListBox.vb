@@ -286,10 +286,7 @@ Inherits ListView
     ''' Rounds to a whole number with thousands separators: 1234.6 gives "1,235" and 7 gives "7".
     ''' </summary>
     Private Function FormatValue(ByVal value As Decimal) As String
-        Dim sFormat As String
-
-        sFormat = Format(value, "#,##0")
-        FormatValue = sFormat
+        FormatValue = Format(value, "#,##0")
 
     End Function
     ' This sub will initialise the themeing for the control
