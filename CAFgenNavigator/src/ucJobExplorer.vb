@@ -459,12 +459,12 @@ Public Class ucJobExplorer
     ''' selected. When strNewID is given, the comparison uses it, but the stored ID is always read
     ''' from the row.
     ''' </summary>
-    Private Sub RowChanged(ByVal selItems As Windows.Forms.DataGridViewRow, Optional ByVal strNewID As String = "")
+    Private Sub RowChanged(ByVal selRow As Windows.Forms.DataGridViewRow, Optional ByVal strNewID As String = "")
         Dim args As New System.ComponentModel.CancelEventArgs
         Dim tempJobID As String = ""
 
         If strNewID = "" Then
-            tempJobID = CType(selItems.Cells("ID").Value, String)
+            tempJobID = CType(selRow.Cells("ID").Value, String)
         Else
             tempJobID = strNewID
         End If
@@ -472,12 +472,12 @@ Public Class ucJobExplorer
         ' case-insensitive. Nothing also compares equal to "", so a first row whose ID is empty
         ' raises no SelectJob.
         If m_strSelectedJobID <> tempJobID Then
-            dgv.Rows.Item(selItems.Index).Selected = True
+            dgv.Rows.Item(selRow.Index).Selected = True
             args.Cancel = False
-            m_strSelectedJobID = CType(selItems.Cells("ID").Value, String)
-            m_selectedTitle = CType(selItems.Cells("WorksName").Value, String)
-            m_currentIndex = selItems.Index
-            RaiseEvent SelectJob(tempJobID, m_selectedTitle, CType(selItems.Cells("FormOfContractType").Value, String), CType(selItems.Cells("IsRecallable").Value, Boolean), args)
+            m_strSelectedJobID = CType(selRow.Cells("ID").Value, String)
+            m_selectedTitle = CType(selRow.Cells("WorksName").Value, String)
+            m_currentIndex = selRow.Index
+            RaiseEvent SelectJob(tempJobID, m_selectedTitle, CType(selRow.Cells("FormOfContractType").Value, String), CType(selRow.Cells("IsRecallable").Value, Boolean), args)
         End If
     End Sub
 
@@ -508,11 +508,11 @@ Public Class ucJobExplorer
                     dgv.Rows.Item(0).Selected = True
                 End If
 
-                Dim selItems As Windows.Forms.DataGridViewRow = Me.dgv.SelectedRows.Item(0)
-                If selItems Is Nothing Then
+                Dim selRow As Windows.Forms.DataGridViewRow = Me.dgv.SelectedRows.Item(0)
+                If selRow Is Nothing Then
                     Return False
                 End If
-                RowChanged(selItems)
+                RowChanged(selRow)
                 Return True
             Else
                 Return False
@@ -562,23 +562,23 @@ Public Class ucJobExplorer
     ''' </summary>
     Private Sub dgv_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) _
                                                     Handles dgv.KeyDown
-        Dim selItems, tempRow As System.Windows.Forms.DataGridViewRow
+        Dim selRow, tempRow As System.Windows.Forms.DataGridViewRow
 
 
         If Me.dgv.Rows.Count > 0 Then
 
-            selItems = Me.dgv.CurrentRow
+            selRow = Me.dgv.CurrentRow
             Dim firstRow As System.Windows.Forms.DataGridViewRow = Me.dgv.Rows(0)
             Dim lastRow As System.Windows.Forms.DataGridViewRow = Me.dgv.Rows(Me.dgv.Rows.Count - 1)
             If e.KeyCode = Keys.Up Then
-                If selItems.Cells("ID").Value <> firstRow.Cells("ID").Value Then
-                    tempRow = dgv.Rows(selItems.Index - 1)
+                If selRow.Cells("ID").Value <> firstRow.Cells("ID").Value Then
+                    tempRow = dgv.Rows(selRow.Index - 1)
                     RowChanged(tempRow)
                 End If
 
             ElseIf e.KeyCode = Keys.Down Then
-                If selItems.Cells("ID").Value <> lastRow.Cells("ID").Value Then
-                    tempRow = dgv.Rows(selItems.Index + 1)
+                If selRow.Cells("ID").Value <> lastRow.Cells("ID").Value Then
+                    tempRow = dgv.Rows(selRow.Index + 1)
                     RowChanged(tempRow)
                 End If
             ElseIf e.KeyCode = Keys.Delete Then
