@@ -225,7 +225,7 @@ Public Class ReimbursementItem
         RaiseEvent Dirty()
     End Sub
 
-    Private Sub pbxArrow_Click(ByVal button As CAFgen_Button) Handles lblNSCname.ButtonClicked
+    Private Sub lblNSCname_ButtonClicked(ByVal button As CAFgen_Button) Handles lblNSCname.ButtonClicked
 
         ' Activated is raised first so listeners know which row the contractor list belongs to.
         RaiseEvent Activated(Me)
