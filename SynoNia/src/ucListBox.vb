@@ -229,7 +229,7 @@ Inherits ListView
     ''' ItemCheck is raised before the check state changes, and it is counted as a change at that
     ''' point.
     ''' </summary>
-    Private Sub TextBox_CheckChanged(ByVal sender As System.Object, ByVal ev As System.Windows.Forms.ItemCheckEventArgs) Handles Me.ItemCheck
+    Private Sub ucListBox_ItemCheck(ByVal sender As System.Object, ByVal ev As System.Windows.Forms.ItemCheckEventArgs) Handles Me.ItemCheck
         If m_blnIssued = False And m_blnIsLoaded = True Then
             RaiseEvent Dirty()
         End If
