@@ -48,7 +48,7 @@ Public Class clsCAMetadataCompiler
             jobXML.Load(jobXMLfilename)
             Dim projectDirectory As String = getProjectDirectory(jobXML)
             Dim contractNode As XmlNode = jobXML.SelectSingleNode("/Project/Contract")
-            Dim seRef As String = contractNode.Attributes("Reference").Value
+            Dim jobRef As String = contractNode.Attributes("Reference").Value
 
             ' Both loops reuse these. When GetFilename cannot build a name it sets them to "",
             ' so the form's paths cannot be loaded and are counted as failures.
@@ -62,7 +62,7 @@ Public Class clsCAMetadataCompiler
                 '       so no need to pre-set on DraftHT creation....unless already using them somewhere.....
 
                 '   Derive filename
-                GetFilename(seRef, draftFormNode, projectDirectory, True, formPDF, transmittalPDF)
+                GetFilename(jobRef, draftFormNode, projectDirectory, True, formPDF, transmittalPDF)
                 '   Apply metadata
                 If AssignMetadataToForm(draftFormNode, formPDF, formPDF) Then
                     colSuccesses.Add(formPDF)
@@ -84,7 +84,7 @@ Public Class clsCAMetadataCompiler
                 '   The following variables are set in the GetFilename procedure
                 '       so no need to pre-set on DraftHT creation....unless already using them somewhere.....
                 '   Derive filename
-                GetFilename(seRef, issuedFormNode, projectDirectory, False, formPDF, transmittalPDF)
+                GetFilename(jobRef, issuedFormNode, projectDirectory, False, formPDF, transmittalPDF)
                 '   Apply metadata
                 If AssignMetadataToForm(issuedFormNode, formPDF, formPDF) Then
                     colSuccesses.Add(formPDF)
