@@ -4,7 +4,7 @@ Public Class frmTabEditor
     Private bTabPageShadow2 As Boolean = False
     Private bTabPageShadow3 As Boolean = False
     Private bTabPageShadow4 As Boolean = False
-    Private myColouPalette As New ColourPalette
+    Private myColourPalette As New ColourPalette
 
     Public Property TopTitle() As String
         Get
@@ -196,11 +196,11 @@ Public Class frmTabEditor
     ''' Palette colours replace the designer colours when the form loads.
     ''' </summary>
     Private Sub LoadTheme()
-        pnlTabButtons.BackColor = myColouPalette.CAF_Gray2
-        pnlTabButtonsOut.BackColor = myColouPalette.CAF_Gray4
-        pnlFillerOut.BackColor = myColouPalette.CAF_Gray4
-        pnlFiller.BackColor = myColouPalette.CAF_Gray2
-        pnlToolBar.BackColor = myColouPalette.CAF_Gray4
+        pnlTabButtons.BackColor = myColourPalette.CAF_Gray2
+        pnlTabButtonsOut.BackColor = myColourPalette.CAF_Gray4
+        pnlFillerOut.BackColor = myColourPalette.CAF_Gray4
+        pnlFiller.BackColor = myColourPalette.CAF_Gray2
+        pnlToolBar.BackColor = myColourPalette.CAF_Gray4
 
     End Sub
 
