@@ -6,7 +6,7 @@ Imports System.Collections.ObjectModel
 Public Class ucGuidance
     Private m_strURL As String
     Private m_strGuidanceLibraryFileUrl As String
-    Private m_strResoucesFilePath As String
+    Private m_strResourcesFilePath As String
     Private m_strGuidanceLibName As String
     Private m_strPageToShowID As String
     Private m_colHistory As New Collection
@@ -69,10 +69,10 @@ Public Class ucGuidance
 
     Public Property ResourcesPath() As String
         Get
-            Return m_strResoucesFilePath
+            Return m_strResourcesFilePath
         End Get
         Set(ByVal value As String)
-            m_strResoucesFilePath = value
+            m_strResourcesFilePath = value
         End Set
     End Property
 
@@ -135,7 +135,7 @@ Public Class ucGuidance
         ' The path and the library name are joined with no separator, so ResourcesPath must end
         ' with one. For example, "C:\Res\" with "guide.chm" and page "p1" gives
         ' "mk:@MSITStore:C:\Res\guide.chm::/p1.htm".
-        m_strGuidanceLibraryFileUrl = "mk:@MSITStore:" & m_strResoucesFilePath & m_strGuidanceLibName
+        m_strGuidanceLibraryFileUrl = "mk:@MSITStore:" & m_strResourcesFilePath & m_strGuidanceLibName
         m_strPageToShowID = strPageToShowID
         ' An empty page ID shows the blank page instead of navigating into the library.
         If strPageToShowID = "" Then
@@ -163,7 +163,7 @@ Public Class ucGuidance
     End Function
 
     Private Function IsLibSelected() As Boolean
-        If System.IO.File.Exists(m_strResoucesFilePath & m_strGuidanceLibName) = True Then
+        If System.IO.File.Exists(m_strResourcesFilePath & m_strGuidanceLibName) = True Then
             IsLibSelected = True
         Else
             IsLibSelected = False
@@ -273,7 +273,7 @@ Public Class ucGuidance
         If Me.IsLibSelected Then
             ' Opens the help library's search outside the browser, and only when the library file
             ' exists.
-            System.Windows.Forms.Help.ShowHelp(Me, m_strResoucesFilePath & m_strGuidanceLibName, HelpNavigator.Find, "")
+            System.Windows.Forms.Help.ShowHelp(Me, m_strResourcesFilePath & m_strGuidanceLibName, HelpNavigator.Find, "")
         End If
     End Sub
 
