@@ -94,7 +94,7 @@ Partial Public Class frmMain
             strJobInProgressToWrite = ""
             ' The job-in-progress line is listed only when the contract is flagged as a job in
             ' progress.
-            If CType(m_objActiveProject.GetContract(), CaltaDor.ContractType).GetIsJobInProgress.Value Then
+            If m_objActiveProject.GetContract().GetIsJobInProgress.Value Then
                 strJobInProgressToWrite = "Job in progress details" + Constants.vbCrLf
             End If
 

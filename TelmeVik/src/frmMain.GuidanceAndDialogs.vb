@@ -396,12 +396,12 @@ Partial Public Class frmMain
 
         ' Each link of the chain is checked first, so a missing project, contract, issuer or role
         ' yields "" and callers fall back to the root folders.
-        If Not m_objActiveProject Is Nothing AndAlso m_objActiveProject.HasContract() AndAlso CType(m_objActiveProject.GetContract(), ContractType).HasIssuer AndAlso CType(m_objActiveProject.GetContract(), ContractType).GetIssuer().HasIssuerRole() Then
+        If Not m_objActiveProject Is Nothing AndAlso m_objActiveProject.HasContract() AndAlso m_objActiveProject.GetContract().HasIssuer AndAlso m_objActiveProject.GetContract().GetIssuer().HasIssuerRole() Then
 
 
             ' Any role other than the contractor role, compared without regard to case, selects
             ' the employer folder.
-            If CType(m_objActiveProject.GetContract(), ContractType).GetIssuer().GetIssuerRole().Value = STR_ROLENAME_CONTRACTOR Then
+            If m_objActiveProject.GetContract().GetIssuer().GetIssuerRole().Value = STR_ROLENAME_CONTRACTOR Then
                 strGuidanceFoldeName = "Contractor forms/"
 
             Else
@@ -430,7 +430,7 @@ Partial Public Class frmMain
 
         Try
 
-            Dim strActiveContractForm As String = CType(CType(m_objActiveProject.GetContract(), CaltaDor.ContractType).GetContractForm().GetFormOfContractType(), SchemaString).ToString()
+            Dim strActiveContractForm As String = CType(m_objActiveProject.GetContract().GetContractForm().GetFormOfContractType(), SchemaString).ToString()
 
             ' The branch is chosen from the active project's contract form as stored, without the
             ' 2011 rewrite, so both 05 and 11 names are listed. strContractForm is only used in
@@ -469,7 +469,7 @@ Partial Public Class frmMain
 
         Try
 
-            Dim strActiveContractForm As String = CType(CType(m_objActiveProject.GetContract(), CaltaDor.ContractType).GetContractForm().GetFormOfContractType(), SchemaString).ToString()
+            Dim strActiveContractForm As String = CType(m_objActiveProject.GetContract().GetContractForm().GetFormOfContractType(), SchemaString).ToString()
 
 
             ' Keep these lists in step with GetFormGuidanceKey so that the form pane and the field

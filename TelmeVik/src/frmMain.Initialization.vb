@@ -74,12 +74,12 @@ Partial Public Class frmMain
             ' With no active project, both flags stay False and the middle grid loads without
             ' sectional completion or nominated sub-contractors.
             If Not IsNothing(m_objActiveProject) Then
-                ' A contract that is not a ContractType, or a condition with no value, throws
+                ' A job with no contract or conditions, or a condition with no value, throws
                 ' here. The catch then leaves the flags as far as they got.
-                If CType(m_objActiveProject.GetContract(), ContractType).GetContractConditions().GetNominatedSubContractorsAllowed.Value Then
+                If m_objActiveProject.GetContract().GetContractConditions().GetNominatedSubContractorsAllowed.Value Then
                     bHasNomiatedSubContractors = True
                 End If
-                If CType(m_objActiveProject.GetContract(), ContractType).GetContractConditions().GetSectionalCompletionAllowed.Value Then
+                If m_objActiveProject.GetContract().GetContractConditions().GetSectionalCompletionAllowed.Value Then
                     bHasSectionalCompletion = True
                 End If
             End If

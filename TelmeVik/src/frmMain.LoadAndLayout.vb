@@ -338,8 +338,8 @@ Partial Public Class frmMain
                 UcActiveJob1.Populate("666", m_objActiveProject, "")
                 ' If there is no active project, or its issuer has no IsCA value, the global
                 ' issuer's IsCA is used instead. That value is read without a HasIsCA check.
-                If Not m_objActiveProject Is Nothing AndAlso CType(m_objActiveProject.GetContract(), ContractType).GetIssuer().HasIsCA() Then
-                    UcCAF1.Filter("666", CType(m_objActiveProject.GetContract(), ContractType).GetIssuer().GetIsCA().Value, "", "")
+                If Not m_objActiveProject Is Nothing AndAlso m_objActiveProject.GetContract().GetIssuer().HasIsCA() Then
+                    UcCAF1.Filter("666", m_objActiveProject.GetContract().GetIssuer().GetIsCA().Value, "", "")
                 Else
                     UcCAF1.Filter("666", ProjectStore.GlobalIssuer.GetIsCA.Value, "", "")
                 End If
