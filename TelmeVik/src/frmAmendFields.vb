@@ -106,13 +106,13 @@ Public Class frmAmendFields
 
         txtFullRet.Text = FormatValue("0")
         If m_objContract.GetContractConditions.HasFullRetentionPercentage Then
-            txtFullRet.Text = FormatValue(CType(CType(m_objContract.GetContractConditions.GetFullRetentionPercentage, Altova.Types.SchemaDecimal).ToString, Decimal))
+            txtFullRet.Text = FormatValue(CType(m_objContract.GetContractConditions.GetFullRetentionPercentage.ToString, Decimal))
         End If
 
         ' Retention post practical completion
         txtHalfRet.Text = FormatValue("0")
         If m_objContract.GetContractConditions.HasHalfRetention Then
-            txtHalfRet.Text = FormatValue(CType(CType(m_objContract.GetContractConditions.GetHalfRetention, Altova.Types.SchemaDecimal).ToString, Decimal))
+            txtHalfRet.Text = FormatValue(CType(m_objContract.GetContractConditions.GetHalfRetention.ToString, Decimal))
         End If
 
         ' Nominated Subcontract Control(s)

@@ -748,7 +748,7 @@ Public Class frmImport
             intCount = objContract.GetJobTeam.GetTeamMemberCount() - 1
 
             For c = 0 To intCount
-                strTxt = CType(objContract.GetJobTeam.GetTeamMemberAt(c).GetCompanyRole, Altova.Types.SchemaString).ToString
+                strTxt = objContract.GetJobTeam.GetTeamMemberAt(c).GetCompanyRole.ToString
 
                 ' Option Compare Text makes this match case-insensitive.
                 If strTxt = STR_ROLENAME_ISSUER Then

@@ -67,7 +67,7 @@ Partial Public Class frmMain
             End If
 
             'form of contract
-            Dim FormOfContract As String = CType(objContract.GetContractForm.GetFormOfContractType(), Altova.Types.SchemaString).ToString
+            Dim FormOfContract As String = objContract.GetContractForm.GetFormOfContractType().ToString
 
             ' Strips revision suffixes so one name covers all revisions, e.g. "XYZ 16" becomes
             ' "XYZ". String.Replace is case-sensitive, unlike the "OTHER" test below, which
@@ -532,7 +532,7 @@ Partial Public Class frmMain
                     ' A role stored as "Planning Supervisor" is replaced at index 0 with
                     ' STR_ROLENAME_PLANNING_SUPERVISOR before the company refresh. Under Option
                     ' Compare Text the match ignores case.
-                    If CType(objContract.GetJobTeam.GetTeamMemberAt(nT).GetCompanyRole, Altova.Types.SchemaString).Value = "Planning Supervisor" Then
+                    If objContract.GetJobTeam.GetTeamMemberAt(nT).GetCompanyRole.Value = "Planning Supervisor" Then
                         objRole = New CaltaDor.Role(STR_ROLENAME_PLANNING_SUPERVISOR)
 
                         objContract.GetJobTeam.GetTeamMemberAt(nT).ReplaceCompanyRoleAt(objRole, 0)

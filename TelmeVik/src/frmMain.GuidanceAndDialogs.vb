@@ -33,8 +33,7 @@ Partial Public Class frmMain
             If m_objGuidanceView IsNot Nothing Then
 
                 'get the contract forms
-                Dim strLongContractForm As String = CType(objContract.GetContractForm().GetFormOfContractType(),  _
-                SchemaString).ToString()
+                Dim strLongContractForm As String = objContract.GetContractForm().GetFormOfContractType().ToString()
 
                 ' Only revision "2011" is rewritten. For example, "SBC 05" becomes "SBC 11". Other
                 ' revisions keep the stored name.
@@ -217,7 +216,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub ShowGuidanceForAllFormsInJob(ByVal objContract As ContractType)
 
-        Dim strContractType As String = CType(objContract.GetContractForm().GetFormOfContractType(), SchemaString).ToString()
+        Dim strContractType As String = objContract.GetContractForm().GetFormOfContractType().ToString()
 
         If objContract.HasContractRevision AndAlso objContract.GetContractRevision.ToString() = "2011" Then
             'change 05 forms to 11 forms
@@ -244,8 +243,7 @@ Partial Public Class frmMain
             Dim strGuidanceKey As String
 
             ' get the contract forms
-            strLongContractForm = CType(objContract.GetContractForm().GetFormOfContractType(), _
-            SchemaString).ToString()
+            strLongContractForm = objContract.GetContractForm().GetFormOfContractType().ToString()
 
             If objContract.HasContractRevision() AndAlso objContract.GetContractRevision.ToString() = "2011" Then
                 'change 05 forms to 11 forms
@@ -303,8 +301,7 @@ Partial Public Class frmMain
             Dim strGuidanceKey As String
 
             'get the contract forms
-            strLongContractForm = CType(objContract.GetContractForm().GetFormOfContractType(),  _
-            SchemaString).ToString()
+            strLongContractForm = objContract.GetContractForm().GetFormOfContractType().ToString()
 
 
             If objContract.HasContractRevision() AndAlso objContract.GetContractRevision.ToString() = "2011" Then
@@ -331,8 +328,7 @@ Partial Public Class frmMain
                     If strGuidanceKey IsNot Nothing Then
 
                         Dim strContractForm As String
-                        strContractForm = CType(objContract.GetContractForm().GetFormOfContractType(),  _
-                        SchemaString).ToString()
+                        strContractForm = objContract.GetContractForm().GetFormOfContractType().ToString()
 
 
                         If objContract.HasContractRevision() AndAlso objContract.GetContractRevision.ToString() = "2011" Then
@@ -430,7 +426,7 @@ Partial Public Class frmMain
 
         Try
 
-            Dim strActiveContractForm As String = CType(m_objActiveProject.GetContract().GetContractForm().GetFormOfContractType(), SchemaString).ToString()
+            Dim strActiveContractForm As String = m_objActiveProject.GetContract().GetContractForm().GetFormOfContractType().ToString()
 
             ' The branch is chosen from the active project's contract form as stored, without the
             ' 2011 rewrite, so both 05 and 11 names are listed. strContractForm is only used in
@@ -469,7 +465,7 @@ Partial Public Class frmMain
 
         Try
 
-            Dim strActiveContractForm As String = CType(m_objActiveProject.GetContract().GetContractForm().GetFormOfContractType(), SchemaString).ToString()
+            Dim strActiveContractForm As String = m_objActiveProject.GetContract().GetContractForm().GetFormOfContractType().ToString()
 
 
             ' Keep these lists in step with GetFormGuidanceKey so that the form pane and the field
