@@ -27,14 +27,14 @@ Partial Public Class frmMain
         ' Draft forms lock the advance payment field, so the user is told to delete them rather
         ' than being offered the edit. An empty draft container counts as no drafts.
         If (m_objActiveProject.GetContract.HasDraftForms() AndAlso _
-            CType(m_objActiveProject.GetContract.GetDraftForms, Altova.Node).getDOMNode.ChildNodes.Count > 0) Then
+            m_objActiveProject.GetContract.GetDraftForms.getDOMNode.ChildNodes.Count > 0) Then
             strMessage = m_objActiveProject.GetContract.GetWorks.GetCompanyName.ToString & " has no record of an advance payment. A Statement of Reimbursement can only be added to a job with a recorded advance payment. To unlock the advance payment field, please delete all contract administration forms in " & m_objActiveProject.GetContract.GetWorks.GetCompanyName.ToString
             bFireEdit = False
         End If
         ' This check runs after the draft check, so when a job has both drafts and issued forms,
         ' this message and False win. Issued forms give no route to unlock the field.
         If (m_objActiveProject.GetContract.HasIssuedForms AndAlso _
-            CType(m_objActiveProject.GetContract.GetIssuedForms, Altova.Node).getDOMNode.ChildNodes.Count > 0) Then
+            m_objActiveProject.GetContract.GetIssuedForms.getDOMNode.ChildNodes.Count > 0) Then
             strMessage = m_objActiveProject.GetContract.GetWorks.GetCompanyName.ToString & " has no record of an advance payment. A Statement of Reimbursement can only be added to a job with a recorded advance payment."
             bFireEdit = False
         End If
