@@ -248,7 +248,7 @@ Partial Public Class frmMain
 
         ' A zero or negative saved height keeps the designer height of UcGuidance1.
         If g_intGuidanceTopHeight > 0 Then
-            CType(Me.UcGuidance1, Control).Height = g_intGuidanceTopHeight
+            Me.UcGuidance1.Height = g_intGuidanceTopHeight
 
         End If
 
