@@ -245,8 +245,8 @@ Public Class frmAICostTracking
         row = Me.GridControl1.CurrentRow
         ' A PictureRow leaves both values at "", so the later selection matches no item.
         If Not TypeOf row Is CAFgenNavigator.PictureRow Then
-            strFormRef = CStr(CType(row, Xceed.Grid.CellRow).Cells("FormRef").Value)
-            strItemNumber = CStr(CType(row, Xceed.Grid.CellRow).Cells("Number").Value)
+            strFormRef = CStr(row.Cells("FormRef").Value)
+            strItemNumber = CStr(row.Cells("Number").Value)
         End If
     End Sub
 
@@ -259,7 +259,7 @@ Public Class frmAICostTracking
             ' items list.
             If Not row.DetailGrids(0).Collapsed Then
                 ReDim Preserve aTempAllRows(intRowCount)
-                aTempAllRows(intRowCount) = CStr(CType(row, Xceed.Grid.CellRow).Cells("FormRef").Value)
+                aTempAllRows(intRowCount) = CStr(row.Cells("FormRef").Value)
                 intRowCount = intRowCount + 1
             End If
         Next
@@ -272,7 +272,7 @@ Public Class frmAICostTracking
         For indx = 0 To strAIFormRefToExpand.Length - 1
             For Each row As Xceed.Grid.DataRow In Me.GridControl1.DataRows
                 ' Option Compare Text makes this FormRef match case-insensitive.
-                If CType(row, Xceed.Grid.CellRow).Cells("FormRef").Value = strAIFormRefToExpand(indx) Then
+                If row.Cells("FormRef").Value = strAIFormRefToExpand(indx) Then
                     row.DetailGrids(0).Expand()
                 End If
             Next
@@ -282,7 +282,7 @@ Public Class frmAICostTracking
 
     Private Sub SetExpandedGrid(ByVal strAIFormRefToExpand As String)
         For Each row As Xceed.Grid.DataRow In Me.GridControl1.DataRows
-            If CType(row, Xceed.Grid.CellRow).Cells("FormRef").Value = strAIFormRefToExpand Then
+            If row.Cells("FormRef").Value = strAIFormRefToExpand Then
                 row.DetailGrids(0).Expand()
             End If
         Next
@@ -291,11 +291,11 @@ Public Class frmAICostTracking
     Public Sub SelectForm(ByVal strFormRef As String, ByVal strItemNumber As String)
         Try
             For Each rowForm As Xceed.Grid.DataRow In Me.GridControl1.DataRows
-                If CType(rowForm, Xceed.Grid.CellRow).Cells("FormRef").Value = strFormRef Then
+                If rowForm.Cells("FormRef").Value = strFormRef Then
                     ' Exit For leaves only this item loop. The outer loop still checks the
                     ' remaining forms.
                     For Each rowItem As Xceed.Grid.DataRow In rowForm.DetailGrids(0).DataRows
-                        If CType(rowItem, Xceed.Grid.CellRow).Cells("Number").Value = strItemNumber Then
+                        If rowItem.Cells("Number").Value = strItemNumber Then
                             ' The item's grid is expanded before it becomes current, so
                             ' BringIntoView can scroll to a visible row.
                             rowItem.ParentGrid.Expand()

@@ -36,8 +36,8 @@ Public Class frmAddressBook
             GridControl1.DataSource = m_ProjectStore.GetAddressBook
             ' Hooking the row template cells makes a double-click on a company cell act like Edit
             ' company.
-            For Each cell As Xceed.Grid.DataCell In DirectCast(GridControl1.DataRowTemplate, Xceed.Grid.CellRow).Cells
-                AddHandler CType(cell, Xceed.Grid.VisualGridElement).DoubleClick, AddressOf cmdEditCompany_Click
+            For Each cell As Xceed.Grid.DataCell In GridControl1.DataRowTemplate.Cells
+                AddHandler cell.DoubleClick, AddressOf cmdEditCompany_Click
             Next
             GridControl1.EndInit()
             ' Column 1 is the company name. It fills the grid less 35 pixels, so at the designer
