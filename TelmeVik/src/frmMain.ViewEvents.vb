@@ -371,11 +371,12 @@ Partial Public Class frmMain
 
                 'if the form type is a CC or SC then we want to make the revised completion date the same as the previous
                 Select Case enuFormType
-                    ' The ranges are inclusive, so 28 To 30 covers 28, 29 and 30. A new form type
-                    ' that needs the previous revised completion date must have its value added
-                    ' here.
-                    Case 28 To 30, 37 To 39, 41 To 45, 149, 150 _
-      , 260, 261, 264 To 269, 333
+                    ' The ranges are inclusive and follow the FormType order, so CompletionDate To
+                    ' CompletionDateSBCSCOT05 covers CompletionDateSBC05 too. A new form type that
+                    ' needs the previous revised completion date must be added here.
+                    Case CAFgenConsts.modPublicValues.FormType.CompletionDate To CAFgenConsts.modPublicValues.FormType.CompletionDateSBCSCOT05, CAFgenConsts.modPublicValues.FormType.ExtensionOfTimeIFC To CAFgenConsts.modPublicValues.FormType.ExtensionOfTimeICD05, _
+      CAFgenConsts.modPublicValues.FormType.ExtensionOfTimeMW To CAFgenConsts.modPublicValues.FormType.ExtensionOfTimeMWDSCOT05, CAFgenConsts.modPublicValues.FormType.RevisionToCompletionDateDB05, CAFgenConsts.modPublicValues.FormType.RevisionToCompletionDateSectionDB05 _
+      , CAFgenConsts.modPublicValues.FormType.CompletionDateSBC16, CAFgenConsts.modPublicValues.FormType.CompletionDateSBCSCOT16, CAFgenConsts.modPublicValues.FormType.AdjustmentToCompletionDateIC16 To CAFgenConsts.modPublicValues.FormType.AdjustmentToCompletionDateMWDSCOT16, CAFgenConsts.modPublicValues.FormType.AdjustmentToCompletionDateDB16
                         Dim objData As clsCAFgenData = New clsCAFgenData(m_objActiveProject.GetContract(), Nothing, False)
                         objData.SetPreviousRevisedCompletionDate(objRevisedCompletionDate)
 

@@ -57,7 +57,7 @@ Public Class ucProgressBar
         'Draw the fill bar
         gr.FillRectangle(br, rec)
         'Draw the Border
-        If m_enuBorderStyle = 0 Then
+        If m_enuBorderStyle = BorderType.Flat Then
             Draw2DBorder(gr)
         Else
             Draw3DBorder(gr)
