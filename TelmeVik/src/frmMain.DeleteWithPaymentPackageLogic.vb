@@ -24,7 +24,7 @@ Partial Public Class frmMain
         Dim strJobTitle As String
         Dim strFormCode As String
         Dim strFormTitle As String
-        Dim intFormNumber As String
+        Dim strFormNumber As String
         Dim strFormRef As String
 
         ' This default is only overridden when the user answers No. Cases that skip the prompt, or
@@ -42,7 +42,7 @@ Partial Public Class frmMain
         strFormTitle = UcActiveJob1.SelectedFormTitle
         ' This variable holds the form number as text. It is shown in the prompt and passed to
         ' GetFormRef, so each companion must carry the same number as the selected form.
-        intFormNumber = UcActiveJob1.SelectedFormNo
+        strFormNumber = UcActiveJob1.SelectedFormNo
         strFormRef = UcActiveJob1.SelectedFormRef
 
         ' In Visual Basic, comparing Nothing to "" gives True, so a missing title gets the
@@ -67,7 +67,7 @@ Partial Public Class frmMain
                     ' Worked prompt: with number "4", title T and job J, the first line reads "Are
                     ' you sure you want to delete '4. T' from J?". A second line then names the
                     ' companions.
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & " and " _
@@ -84,13 +84,13 @@ Partial Public Class frmMain
                         ' code and the selected form's number. For example, retention statement 4
                         ' is paired with certificate 4.
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_JCT98, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_JCT98, strFormNumber)
                         ' This method has no error handling. If this or a later DeleteCAF throws,
                         ' the forms already deleted stay deleted and the exception passes to the
                         ' caller.
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_JCT98, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_JCT98, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         ' This path deletes nothing and is the only way to return DONOTDELETE from
@@ -100,7 +100,7 @@ Partial Public Class frmMain
 
                 Else
                     ' Only delete one CAF
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & ".", _
@@ -111,7 +111,7 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_JCT98, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_JCT98, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -122,7 +122,7 @@ Partial Public Class frmMain
             ' the companions.
             Case STR_FORMCODE_INTERIM_CERTIFICATE_SBC05
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & " and " _
@@ -133,10 +133,10 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_SBC05, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_SBC05, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBC05, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBC05, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -144,7 +144,7 @@ Partial Public Class frmMain
 
                 Else
                     ' Only delete one CAF
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & ".", _
@@ -154,7 +154,7 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_SBC05, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_SBC05, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -165,7 +165,7 @@ Partial Public Class frmMain
             ' the companions.
             Case STR_FORMCODE_INTERIM_CERTIFICATE_SBC16
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & " and " _
@@ -176,10 +176,10 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_SBC16, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_SBC16, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBC16, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBC16, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -187,7 +187,7 @@ Partial Public Class frmMain
 
                 Else
                     ' Only delete one CAF
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & ".", _
@@ -197,7 +197,7 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_SBC16, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_SBC16, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -208,7 +208,7 @@ Partial Public Class frmMain
             ' for the companions.
             Case STR_FORMCODE_INTERIM_CERTIFICATE_SBCSCOT05
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & " and " _
@@ -219,10 +219,10 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_SBCSCOT05, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_SBCSCOT05, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBCSCOT05, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBCSCOT05, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -230,7 +230,7 @@ Partial Public Class frmMain
 
                 Else
                     ' Only delete one CAF
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & ".", _
@@ -240,7 +240,7 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_SBCSCOT05, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_SBCSCOT05, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -250,7 +250,7 @@ Partial Public Class frmMain
             ' A generic stage payment certificate is always paired with its statement of
             ' deductions. No advance-payment check is made.
             Case STR_FORMCODE_STAGE_PAYMENT_CERTIFICATE_GENERIC
-                If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                         & strJobTitle & "?" & vbCrLf _
                         & "This will also delete the associated " _
                         & STR_FORMNAME_STATEMENT_OF_DEDUCTIONS_GENERIC & ".", _
@@ -262,7 +262,7 @@ Partial Public Class frmMain
                     UcActiveJob1.SelectForm(strFormRef)
                     DeleteCAF(strFormRef)
                     strFormRef = ProjectStore.GetFormRef _
-                            (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_DEDUCTIONS_GENERIC, intFormNumber)
+                            (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_DEDUCTIONS_GENERIC, strFormNumber)
                     DeleteCAF(strFormRef)
                 Else
                     DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -273,7 +273,7 @@ Partial Public Class frmMain
             ' reimbursement statement.
             Case STR_FORMCODE_STATEMENT_OF_RETENTION_JCT98
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE & " and " _
@@ -283,10 +283,10 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_JCT98, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_JCT98, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_JCT98, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_JCT98, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -295,7 +295,7 @@ Partial Public Class frmMain
                 Else
                     ' Without an advance payment, only the interim certificate is named in the
                     ' prompt and deleted.
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE & ".", _
@@ -304,10 +304,10 @@ Partial Public Class frmMain
 
                         ' This path selects by form code and number instead of by ref. strFormRef
                         ' still holds the selected form's own ref for the delete on the next line.
-                        UcActiveJob1.SelectForm(strFormCode, intFormNumber)
+                        UcActiveJob1.SelectForm(strFormCode, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_JCT98, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_JCT98, strFormNumber)
                         DeleteCAF(strFormRef)
 
                     Else
@@ -319,7 +319,7 @@ Partial Public Class frmMain
             ' prompt names the certificate with the short form name.
             Case STR_FORMCODE_STATEMENT_OF_RETENTION_SBC05
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & " and " _
@@ -329,17 +329,17 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_SBC05, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_SBC05, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBC05, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBC05, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
                     End If
 
                 Else
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & ".", _
@@ -348,10 +348,10 @@ Partial Public Class frmMain
 
                         ' Selects by code and number; the delete below still uses the selected
                         ' form's ref captured at the start.
-                        UcActiveJob1.SelectForm(strFormCode, intFormNumber)
+                        UcActiveJob1.SelectForm(strFormCode, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_SBC05, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_SBC05, strFormNumber)
                         DeleteCAF(strFormRef)
 
                     Else
@@ -362,7 +362,7 @@ Partial Public Class frmMain
             ' Same package rules as the JCT98 retention statement, with the SBC16 codes.
             Case STR_FORMCODE_STATEMENT_OF_RETENTION_SBC16
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & " and " _
@@ -372,27 +372,27 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_SBC16, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_SBC16, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBC16, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBC16, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
                     End If
 
                 Else
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & ".", _
                             CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                                 = Windows.Forms.DialogResult.Yes Then
 
-                        UcActiveJob1.SelectForm(strFormCode, intFormNumber)
+                        UcActiveJob1.SelectForm(strFormCode, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_SBC16, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_SBC16, strFormNumber)
                         DeleteCAF(strFormRef)
 
                     Else
@@ -403,7 +403,7 @@ Partial Public Class frmMain
             ' Same package rules as the JCT98 retention statement, with the SBCSCOT05 codes.
             Case STR_FORMCODE_STATEMENT_OF_RETENTION_SBCSCOT05
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & " and " _
@@ -413,27 +413,27 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_SBCSCOT05, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_SBCSCOT05, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBCSCOT05, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBCSCOT05, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
                     End If
 
                 Else
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & ".", _
                             CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                                 = Windows.Forms.DialogResult.Yes Then
 
-                        UcActiveJob1.SelectForm(strFormCode, intFormNumber)
+                        UcActiveJob1.SelectForm(strFormCode, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_SBCSCOT05, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_SBCSCOT05, strFormNumber)
                         DeleteCAF(strFormRef)
 
                     Else
@@ -444,7 +444,7 @@ Partial Public Class frmMain
             ' A generic statement of deductions is always paired with its stage payment
             ' certificate. No advance-payment check is made.
             Case STR_FORMCODE_STATEMENT_OF_DEDUCTIONS_GENERIC
-                If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                         & strJobTitle & "?" & vbCrLf _
                         & "This will also delete the associated " _
                         & STR_FORMNAME_STAGE_PAYMENT_CERTIFICATE_GENERIC & ".", _
@@ -452,10 +452,10 @@ Partial Public Class frmMain
                             = Windows.Forms.DialogResult.Yes Then
                     ' Selects by code and number; strFormRef is only replaced after the selected
                     ' form has been deleted.
-                    UcActiveJob1.SelectForm(strFormCode, intFormNumber)
+                    UcActiveJob1.SelectForm(strFormCode, strFormNumber)
                     DeleteCAF(strFormRef)
                     strFormRef = ProjectStore.GetFormRef _
-                            (m_strSelectedJobID, STR_FORMCODE_STAGE_PAYMENT_CERTIFICATE_GENERIC, intFormNumber)
+                            (m_strSelectedJobID, STR_FORMCODE_STAGE_PAYMENT_CERTIFICATE_GENERIC, strFormNumber)
                     DeleteCAF(strFormRef)
                 Else
                     DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -466,7 +466,7 @@ Partial Public Class frmMain
             ' nothing and returns DELETECONFIRMED.
             Case STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_JCT98
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE & " and " _
@@ -478,10 +478,10 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_JCT98, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_JCT98, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_JCT98, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_JCT98, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -492,7 +492,7 @@ Partial Public Class frmMain
             ' advance payment, nothing is shown or deleted.
             Case STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBC05
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & " and " _
@@ -502,10 +502,10 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_SBC05, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_SBC05, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_SBC05, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_SBC05, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -516,7 +516,7 @@ Partial Public Class frmMain
             ' advance payment, nothing is shown or deleted.
             Case STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBC16
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & " and " _
@@ -526,10 +526,10 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_SBC16, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_SBC16, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_SBC16, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_SBC16, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -540,7 +540,7 @@ Partial Public Class frmMain
             ' an advance payment, nothing is shown or deleted.
             Case STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBCSCOT05
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & " and " _
@@ -550,10 +550,10 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_SBCSCOT05, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_SBCSCOT05, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_SBCSCOT05, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_SBCSCOT05, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -564,7 +564,7 @@ Partial Public Class frmMain
             ' advance payment, nothing is shown or deleted.
             Case STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBC11
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & " and " _
@@ -574,10 +574,10 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_SBC11, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_SBC11, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_SBC11, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_SBC11, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -588,7 +588,7 @@ Partial Public Class frmMain
             ' an advance payment, nothing is shown or deleted.
             Case STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBCSCOT11
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & " and " _
@@ -598,10 +598,10 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_SBCSCOT11, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_SBCSCOT11, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_SBCSCOT11, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_SBCSCOT11, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -612,7 +612,7 @@ Partial Public Class frmMain
             ' reimbursement. Without one, it is deleted alone below and no prompt is shown.
             Case STR_FORMCODE_INTERIM_PAYMENT_IFC98
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_RECORD_OF_REIMBURSEMENT & ".", _
@@ -621,10 +621,10 @@ Partial Public Class frmMain
 
                         ' Selects by code and number. The selected form's ref, captured at the
                         ' start, is used for the delete that follows.
-                        UcActiveJob1.SelectForm(strFormCode, intFormNumber)
+                        UcActiveJob1.SelectForm(strFormCode, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_RECORD_OF_REIMBURSEMENT_IFC98, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_RECORD_OF_REIMBURSEMENT_IFC98, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -642,17 +642,17 @@ Partial Public Class frmMain
             ' Without an advance payment it deletes the form alone with no prompt.
             Case STR_FORMCODE_INTERIM_CERTIFICATE_IC05
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_RECORD_OF_REIMBURSEMENT & ".", _
                             CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
 
-                        UcActiveJob1.SelectForm(strFormCode, intFormNumber)
+                        UcActiveJob1.SelectForm(strFormCode, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_RECORD_OF_REIMBURSEMENT_IC05, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_RECORD_OF_REIMBURSEMENT_IC05, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -668,17 +668,17 @@ Partial Public Class frmMain
             ' Without an advance payment it deletes the form alone with no prompt.
             Case STR_FORMCODE_INTERIM_CERTIFICATE_ICD05
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_RECORD_OF_REIMBURSEMENT & ".", _
                             CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
 
-                        UcActiveJob1.SelectForm(strFormCode, intFormNumber)
+                        UcActiveJob1.SelectForm(strFormCode, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_RECORD_OF_REIMBURSEMENT_ICD05, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_RECORD_OF_REIMBURSEMENT_ICD05, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -694,17 +694,17 @@ Partial Public Class frmMain
             ' certificate. Without one, the certificate is deleted alone with no prompt.
             Case STR_FORMCODE_INTERIM_CERTIFICATE_IC16
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & ".", _
                             CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
 
-                        UcActiveJob1.SelectForm(strFormCode, intFormNumber)
+                        UcActiveJob1.SelectForm(strFormCode, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_RECORD_OF_REIMBURSEMENT_IC16, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_RECORD_OF_REIMBURSEMENT_IC16, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -719,17 +719,17 @@ Partial Public Class frmMain
             ' certificate. Without one, the certificate is deleted alone with no prompt.
             Case STR_FORMCODE_INTERIM_CERTIFICATE_ICD16
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT & ".", _
                             CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then
 
-                        UcActiveJob1.SelectForm(strFormCode, intFormNumber)
+                        UcActiveJob1.SelectForm(strFormCode, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_RECORD_OF_REIMBURSEMENT_ICD16, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_RECORD_OF_REIMBURSEMENT_ICD16, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -745,7 +745,7 @@ Partial Public Class frmMain
             ' DELETECONFIRMED is returned.
             Case STR_FORMCODE_RECORD_OF_REIMBURSEMENT_IFC98
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_PAYMENT & ".", _
@@ -754,7 +754,7 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_PAYMENT_IFC98, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_PAYMENT_IFC98, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -765,7 +765,7 @@ Partial Public Class frmMain
             ' advance payment, nothing is shown or deleted.
             Case STR_FORMCODE_RECORD_OF_REIMBURSEMENT_IC05
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & ".", _
@@ -774,7 +774,7 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_IC05, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_IC05, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -787,7 +787,7 @@ Partial Public Class frmMain
             ' advance payment, nothing is shown or deleted.
             Case STR_FORMCODE_RECORD_OF_REIMBURSEMENT_ICD05
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & ".", _
@@ -796,7 +796,7 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_ICD05, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_ICD05, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -809,7 +809,7 @@ Partial Public Class frmMain
             ' record of reimbursement when the job has an advance payment.
             Case STR_FORMCODE_INTERIM_PAYMENT_DB05
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & " and " _
@@ -821,17 +821,17 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_DB05, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_DB05, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_RECORD_OF_REIMBURSEMENT_DB05, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_RECORD_OF_REIMBURSEMENT_DB05, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
                     End If
 
                 Else
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & ".", _
@@ -841,7 +841,7 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_DB05, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_DB05, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -852,7 +852,7 @@ Partial Public Class frmMain
             ' reimbursement form when the job has an advance payment.
             Case STR_FORMCODE_INTERIM_PAYMENT_DB16
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & " and " _
@@ -862,17 +862,17 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_DB16, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_DB16, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_DB16, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_DB16, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
                     End If
 
                 Else
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & ".", _
@@ -881,7 +881,7 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_DB16, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_DB16, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -892,7 +892,7 @@ Partial Public Class frmMain
             ' record of reimbursement when the job has an advance payment.
             Case STR_FORMCODE_STATEMENT_OF_RETENTION_DB05
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_PAYMENT & " and " _
@@ -902,17 +902,17 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_PAYMENT_DB05, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_PAYMENT_DB05, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_RECORD_OF_REIMBURSEMENT_DB05, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_RECORD_OF_REIMBURSEMENT_DB05, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
                     End If
 
                 Else
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_PAYMENT & ".", _
@@ -921,10 +921,10 @@ Partial Public Class frmMain
 
                         ' Selects by code and number; strFormRef still refers to the selected
                         ' retention statement for this delete.
-                        UcActiveJob1.SelectForm(strFormCode, intFormNumber)
+                        UcActiveJob1.SelectForm(strFormCode, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_PAYMENT_DB05, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_PAYMENT_DB05, strFormNumber)
                         DeleteCAF(strFormRef)
 
                     Else
@@ -936,7 +936,7 @@ Partial Public Class frmMain
             ' reimbursement form when the job has an advance payment.
             Case STR_FORMCODE_STATEMENT_OF_RETENTION_DB16
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_PAYMENT_NOTICE & " and " _
@@ -946,17 +946,17 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_PAYMENT_DB16, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_PAYMENT_DB16, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_DB16, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_DB16, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
                     End If
 
                 Else
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_PAYMENT_NOTICE & ".", _
@@ -964,10 +964,10 @@ Partial Public Class frmMain
                             = Windows.Forms.DialogResult.Yes Then
                         ' Selects by code and number; strFormRef still refers to the selected
                         ' retention statement for this delete.
-                        UcActiveJob1.SelectForm(strFormCode, intFormNumber)
+                        UcActiveJob1.SelectForm(strFormCode, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_PAYMENT_DB16, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_PAYMENT_DB16, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -979,7 +979,7 @@ Partial Public Class frmMain
             ' DELETECONFIRMED is returned.
             Case STR_FORMCODE_RECORD_OF_REIMBURSEMENT_DB05
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_PAYMENT & " and " _
@@ -989,10 +989,10 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_DB05, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_DB05, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_PAYMENT_DB05, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_PAYMENT_DB05, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -1006,7 +1006,7 @@ Partial Public Class frmMain
             ' returned.
             Case STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_DB16
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_PAYMENT_NOTICE & " and " _
@@ -1016,10 +1016,10 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_DB16, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_DB16, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_PAYMENT_DB16, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_PAYMENT_DB16, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -1032,7 +1032,7 @@ Partial Public Class frmMain
             ' certificate. Otherwise nothing is shown or deleted.
             Case STR_FORMCODE_RECORD_OF_REIMBURSEMENT_IC16
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & ".", _
@@ -1041,7 +1041,7 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_IC16, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_IC16, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -1054,7 +1054,7 @@ Partial Public Class frmMain
             ' interim certificate. Otherwise nothing is shown or deleted.
             Case STR_FORMCODE_RECORD_OF_REIMBURSEMENT_ICD16
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_CERTIFICATE_SHORT & ".", _
@@ -1063,7 +1063,7 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_ICD16, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_CERTIFICATE_ICD16, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -1076,7 +1076,7 @@ Partial Public Class frmMain
             ' record of reimbursement when the job has an advance payment.
             Case STR_FORMCODE_INTERIM_PAYMENT_DB11
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & " and " _
@@ -1086,17 +1086,17 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_DB11, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_DB11, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_RECORD_OF_REIMBURSEMENT_DB11, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_RECORD_OF_REIMBURSEMENT_DB11, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
                     End If
 
                 Else
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_STATEMENT_OF_RETENTION & ".", _
@@ -1105,7 +1105,7 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_DB11, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_DB11, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -1116,7 +1116,7 @@ Partial Public Class frmMain
             ' record of reimbursement when the job has an advance payment.
             Case STR_FORMCODE_STATEMENT_OF_RETENTION_DB11
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_PAYMENT & " and " _
@@ -1126,17 +1126,17 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_PAYMENT_DB11, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_PAYMENT_DB11, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_RECORD_OF_REIMBURSEMENT_DB11, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_RECORD_OF_REIMBURSEMENT_DB11, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
                     End If
 
                 Else
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_PAYMENT & ".", _
@@ -1145,10 +1145,10 @@ Partial Public Class frmMain
 
                         ' Selects by code and number; strFormRef still refers to the selected
                         ' retention statement for this delete.
-                        UcActiveJob1.SelectForm(strFormCode, intFormNumber)
+                        UcActiveJob1.SelectForm(strFormCode, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_PAYMENT_DB11, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_PAYMENT_DB11, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -1160,7 +1160,7 @@ Partial Public Class frmMain
             ' DELETECONFIRMED is returned.
             Case STR_FORMCODE_RECORD_OF_REIMBURSEMENT_DB11
                 If DoesJobHaveAnyAdvancePayment(objContract) = True Then
-                    If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                    If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                             & strJobTitle & "?" & vbCrLf _
                             & "This will also delete the associated " _
                             & STR_FORMNAME_INTERIM_PAYMENT & " and " _
@@ -1170,10 +1170,10 @@ Partial Public Class frmMain
                         UcActiveJob1.SelectForm(strFormRef)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_DB11, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_STATEMENT_OF_RETENTION_DB11, strFormNumber)
                         DeleteCAF(strFormRef)
                         strFormRef = ProjectStore.GetFormRef _
-                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_PAYMENT_DB11, intFormNumber)
+                                (m_strSelectedJobID, STR_FORMCODE_INTERIM_PAYMENT_DB11, strFormNumber)
                         DeleteCAF(strFormRef)
                     Else
                         DeleteWithPaymentPackageLogic = DONOTDELETE
@@ -1186,7 +1186,7 @@ Partial Public Class frmMain
             ' This includes the SBC11 and SBCSCOT11 interim certificate and retention statement
             ' codes, which have no case of their own.
             Case Else
-                If MessageBox.Show("Are you sure you want to delete '" & intFormNumber & ". " & strFormTitle & "' from " _
+                If MessageBox.Show("Are you sure you want to delete '" & strFormNumber & ". " & strFormTitle & "' from " _
                         & strJobTitle & "?", _
                         CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) _
                             = Windows.Forms.DialogResult.Yes Then

@@ -335,7 +335,7 @@ Partial Public Class frmMain
     ''' </summary>
     Public Sub UpdateCreateJobTitle(ByVal strTitle As String, ByVal Show As Boolean)
 
-        Dim lngRow As Integer
+        Dim intRow As Integer
 
         If dgvJobs.Rows.Count = 3 Then
             'We are creating a new job already!
@@ -353,11 +353,11 @@ Partial Public Class frmMain
 
             ' With the None filter, GetLastRow returns the last row whatever its state, which is
             ' the row just added.
-            lngRow = dgvJobs.Rows.Count - 1
+            intRow = dgvJobs.Rows.Count - 1
 
-            dgvJobs.Rows(lngRow).Cells(0).Value = imlJobs.Images(1)
-            dgvJobs.Rows(lngRow).Cells(1).Value = strTitle
-            dgvJobs.Rows(lngRow).Cells(2).Value = (NoArrow)
+            dgvJobs.Rows(intRow).Cells(0).Value = imlJobs.Images(1)
+            dgvJobs.Rows(intRow).Cells(1).Value = strTitle
+            dgvJobs.Rows(intRow).Cells(2).Value = (NoArrow)
 
             dgvJobs.Rows(0).Selected = False
 
@@ -372,7 +372,7 @@ Partial Public Class frmMain
 
     Private Sub UpdateCreateJIPTitle()
 
-        Dim lngRow As Integer
+        Dim intRow As Integer
 
         ' Only AllJobs and Demos add an in-progress row; other job types add none.
         Select Case g_intShowingJobsType
@@ -381,11 +381,11 @@ Partial Public Class frmMain
 
                 dgvJobs.Rows.Add() 'Adds a new empty row to the grid
 
-                lngRow = dgvJobs.Rows.Count - 1
+                intRow = dgvJobs.Rows.Count - 1
 
-                dgvJobs.Rows(lngRow).Cells(0).Value = imlJobs.Images(2)
-                dgvJobs.Rows(lngRow).Cells(1).Value = "Create new job in progress"
-                dgvJobs.Rows(lngRow).Cells(2).Value = (NoArrow)
+                dgvJobs.Rows(intRow).Cells(0).Value = imlJobs.Images(2)
+                dgvJobs.Rows(intRow).Cells(1).Value = "Create new job in progress"
+                dgvJobs.Rows(intRow).Cells(2).Value = (NoArrow)
 
                 dgvJobs.Columns(1).Resizable = DataGridViewTriState.False
                 Me.tsbNewJob.ToolTipText = "New job"
@@ -394,11 +394,11 @@ Partial Public Class frmMain
 
                 dgvJobs.Rows.Add() 'Adds a new empty row to the grid
 
-                lngRow = dgvJobs.Rows.Count - 1
+                intRow = dgvJobs.Rows.Count - 1
 
-                dgvJobs.Rows(lngRow).Cells(0).Value = imlJobs.Images(2)
-                dgvJobs.Rows(lngRow).Cells(1).Value = "Create new demo in progress"
-                dgvJobs.Rows(lngRow).Cells(2).Value = (NoArrow)
+                dgvJobs.Rows(intRow).Cells(0).Value = imlJobs.Images(2)
+                dgvJobs.Rows(intRow).Cells(1).Value = "Create new demo in progress"
+                dgvJobs.Rows(intRow).Cells(2).Value = (NoArrow)
 
                 dgvJobs.Columns(1).Resizable = DataGridViewTriState.False
                 Me.tsbNewJob.ToolTipText = "New demo"

@@ -112,7 +112,7 @@ Public Class frmMain
 
     Private Sub PopulateLockList()
 
-        Dim lngCount As Integer
+        Dim intCount As Integer
         Dim objItem As ListViewItem
         Dim objLock As DBLockListing
         Dim colRecords As Collection
@@ -127,8 +127,8 @@ Public Class frmMain
             colRecords = GetRecordLockListing(m_objCAFTabDBConnection)
             If Not colRecords Is Nothing Then
                 With colRecords
-                    For lngCount = 1 To .Count
-                        objLock = .Item(lngCount)
+                    For intCount = 1 To .Count
+                        objLock = .Item(intCount)
                         objItem = Me.lvLocks.Items.Add(objLock.ID)
                         objItem.SubItems.Add(objLock.Type)
                         objItem.SubItems.Add(objLock.LockedBy)
@@ -140,7 +140,7 @@ Public Class frmMain
                             objItem.SubItems.Add(objLock.TimeLastUsed, m_objColorPallette.CAF_Gray4, Color.White, lvLocks.Font)
                         End If
                         objItem.Tag = objLock
-                    Next lngCount
+                    Next intCount
                 End With
             End If
 
@@ -157,13 +157,13 @@ Public Class frmMain
 
     Private Sub RemoveLocks()
 
-        Dim lngCount As Integer
+        Dim intCount As Integer
         Dim objLock As DBLockListing
 
         Try
 
-            For lngCount = 0 To Me.lvLocks.SelectedItems.Count - 1
-                objLock = Me.lvLocks.SelectedItems(lngCount).Tag
+            For intCount = 0 To Me.lvLocks.SelectedItems.Count - 1
+                objLock = Me.lvLocks.SelectedItems(intCount).Tag
                 If objLock.TimeLastUsed > Now.AddMinutes(-1) Then
                     If MessageBox.Show("The project " & objLock.ID & " may still be in use by " & objLock.MachineID & "\" & objLock.LockedBy & vbCrLf & vbCrLf & "Are you sure you want to remove this lock?", CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
                         DeleteLockOnProject(m_objCAFTabDBConnection, objLock.ID)
@@ -171,7 +171,7 @@ Public Class frmMain
                 Else
                     DeleteLockOnProject(m_objCAFTabDBConnection, objLock.ID)
                 End If
-            Next lngCount
+            Next intCount
 
             PopulateLockList()
 
