@@ -388,7 +388,7 @@ Partial Public Class frmMain
     Private Function GetDB05GuidanceFolder() As String
 
 
-        Dim strGuidanceFoldeName As String
+        Dim strGuidanceFolderName As String
 
         ' Each link of the chain is checked first, so a missing project, contract, issuer or role
         ' yields "" and callers fall back to the root folders.
@@ -398,21 +398,21 @@ Partial Public Class frmMain
             ' Any role other than the contractor role, compared without regard to case, selects
             ' the employer folder.
             If m_objActiveProject.GetContract().GetIssuer().GetIssuerRole().Value = STR_ROLENAME_CONTRACTOR Then
-                strGuidanceFoldeName = "Contractor forms/"
+                strGuidanceFolderName = "Contractor forms/"
 
             Else
 
-                strGuidanceFoldeName = "Employer forms/"
+                strGuidanceFolderName = "Employer forms/"
             End If
 
         Else
 
-            strGuidanceFoldeName = ""
+            strGuidanceFolderName = ""
 
         End If
 
 
-        Return strGuidanceFoldeName
+        Return strGuidanceFolderName
 
     End Function
 

@@ -68,7 +68,7 @@ Partial Public Class frmMain
         Me.UcActiveJobExplorer1.ProjectID = Me.UcJobExplorer1.SelectedJobID
 
 
-        Dim bHasNomiatedSubContractors As Boolean = False
+        Dim bHasNominatedSubContractors As Boolean = False
         Dim bHasSectionalCompletion As Boolean = False
         Try
             ' With no active project, both flags stay False and the middle grid loads without
@@ -77,7 +77,7 @@ Partial Public Class frmMain
                 ' A job with no contract or conditions, or a condition with no value, throws
                 ' here. The catch then leaves the flags as far as they got.
                 If m_objActiveProject.GetContract().GetContractConditions().GetNominatedSubContractorsAllowed.Value Then
-                    bHasNomiatedSubContractors = True
+                    bHasNominatedSubContractors = True
                 End If
                 If m_objActiveProject.GetContract().GetContractConditions().GetSectionalCompletionAllowed.Value Then
                     bHasSectionalCompletion = True
@@ -87,7 +87,7 @@ Partial Public Class frmMain
             Dim s As String = ex.Message
         End Try
 
-        Me.UcActiveJobExplorer1.LoadMiddleGrid(bHasSectionalCompletion, bHasNomiatedSubContractors)
+        Me.UcActiveJobExplorer1.LoadMiddleGrid(bHasSectionalCompletion, bHasNominatedSubContractors)
 
         Me.HideBottomPanel()
         Me.DoGreyOuts()
@@ -103,9 +103,9 @@ Partial Public Class frmMain
 
     Private m_blnLoading As Boolean = True
 
-    Private m_strAIProgessBarTitle As String = "Retrieving instruction item:"
+    Private m_strAIProgressBarTitle As String = "Retrieving instruction item:"
 
-    Private m_strJobToopen As String = ""
+    Private m_strJobToOpen As String = ""
 
 #End Region
 

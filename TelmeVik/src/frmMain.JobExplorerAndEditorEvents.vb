@@ -52,7 +52,7 @@ Partial Public Class frmMain
         ' iCount is both the next free slot and the number of dependents found so far, so each
         ' ReDim sizes the array to hold one more entry.
         Dim iCount As Int32
-        Dim arrDependens As String() = Nothing
+        Dim arrDependents As String() = Nothing
         ' Each label reads "sequence. form name", for example "4. " followed by the statement
         ' name, all using the recalled form's own sequence number.
         If enuFormType = CAFgenConsts.modPublicValues.FormType.InterimJCT OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.InterimJCT80 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.InterimSBC05 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.InterimSBCSCOT05 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.InterimIC05 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.InterimICD05 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.InterimSBC11 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.InterimSBCSCOT11 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.InterimIC11 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.InterimICD11 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.InterimSBC16 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.InterimSBCSCOT16 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.InterimIC16 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.InterimICD16 Then
@@ -60,35 +60,35 @@ Partial Public Class frmMain
             If CType(FindAForm(m_objActiveProject.GetContract(), CAFgenConsts.modPublicValues.FormType.Retention, CInt(strSeq)), StatementOfRetentionType) IsNot Nothing Then
                 ' A plain ReDim is enough here because this is always the first entry in this
                 ' branch.
-                ReDim arrDependens(iCount)
-                arrDependens(iCount) = strSeq & ". " & CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_RETENTION
+                ReDim arrDependents(iCount)
+                arrDependents(iCount) = strSeq & ". " & CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_RETENTION
                 iCount += 1
             End If
             If CType(FindAForm(m_objActiveProject.GetContract(), CAFgenConsts.modPublicValues.FormType.ReimbursementJCT, CInt(strSeq)), StatementOfReimbursementType) IsNot Nothing Then
                 ' Preserve is needed because the retention entry may already be in slot 0.
-                ReDim Preserve arrDependens(iCount)
-                arrDependens(iCount) = strSeq & ". " & CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
+                ReDim Preserve arrDependents(iCount)
+                arrDependents(iCount) = strSeq & ". " & CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT
                 iCount += 1
             End If
         ElseIf enuFormType = CAFgenConsts.modPublicValues.FormType.FinalCertIFC OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.FinalCertIC05 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.FinalCertICD05 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.FinalCertIC11 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.FinalCertICD11 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.FinalCertIC16 OrElse enuFormType = CAFgenConsts.modPublicValues.FormType.FinalCertICD16 Then
             If CType(FindAForm(m_objActiveProject.GetContract(), CAFgenConsts.modPublicValues.FormType.ReimbursementIFC, CInt(strSeq)), StatementOfReimbursementType) IsNot Nothing Then
-                ReDim Preserve arrDependens(iCount)
-                arrDependens(iCount) = strSeq & ". " & CAFgenConsts.modPublicValues.STR_FORMNAME_RECORD_OF_REIMBURSEMENT
+                ReDim Preserve arrDependents(iCount)
+                arrDependents(iCount) = strSeq & ". " & CAFgenConsts.modPublicValues.STR_FORMNAME_RECORD_OF_REIMBURSEMENT
             End If
         ElseIf enuFormType = CAFgenConsts.modPublicValues.FormType.StagePaymentCertificateOther Then
             'Check for possibly unissued forms
             If CType(FindAForm(m_objActiveProject.GetContract(), CAFgenConsts.modPublicValues.FormType.StatementOfDeductionsOther, CInt(strSeq)), StatementOfRetentionType) IsNot Nothing Then
                 ' This is the only possible entry for a suspension notice, so a plain ReDim starts
                 ' the array.
-                ReDim arrDependens(iCount)
-                arrDependens(iCount) = strSeq & ". " & STR_FORMNAME_STATEMENT_OF_DEDUCTIONS_GENERIC
+                ReDim arrDependents(iCount)
+                arrDependents(iCount) = strSeq & ". " & STR_FORMNAME_STATEMENT_OF_DEDUCTIONS_GENERIC
                 iCount += 1
             End If
         End If
 
         strFormTitle = strSeq & ". " & strFormTitle
-        ' arrDependens stays Nothing when no dependent form was found.
-        Dim msgRet As New frmNBSMsgBox(strFormTitle, bHasSharedData, bHasSerialNumber, "Recall report", arrDependens, strSharedData, False, False, "", "", "", m_objActiveProject.GetOutputDirectory().ToString().Trim())
+        ' arrDependents stays Nothing when no dependent form was found.
+        Dim msgRet As New frmNBSMsgBox(strFormTitle, bHasSharedData, bHasSerialNumber, "Recall report", arrDependents, strSharedData, False, False, "", "", "", m_objActiveProject.GetOutputDirectory().ToString().Trim())
 
         If msgRet.ShowDialog() = Windows.Forms.DialogResult.Yes Then
             Return True
@@ -188,13 +188,13 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' A pending m_strJobToopen overrides the explorer selection. The editor is reopened only when
+    ''' A pending m_strJobToOpen overrides the explorer selection. The editor is reopened only when
     ''' job details aren't already showing that same job. Option Compare Text makes the ID
     ''' comparison case-insensitive.
     ''' </summary>
     Public Sub UcJobExplorer1_EditJobDetails() Handles UcJobExplorer1.EditJobDetails
-        If m_strJobToopen <> "" Then
-            m_strSelectedJobID = m_strJobToopen
+        If m_strJobToOpen <> "" Then
+            m_strSelectedJobID = m_strJobToOpen
         End If
         If IsEditorJobDetails() = False OrElse m_strSelectedJobID <> m_objActiveProject.GetProjectID.ToString() Then
             EditJobDetails(False, False)

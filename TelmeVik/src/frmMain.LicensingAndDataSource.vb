@@ -210,7 +210,7 @@ Partial Public Class frmMain
         If System.Environment.OSVersion.Platform = PlatformID.Win32NT AndAlso System.Environment.OSVersion.Version.Major < 6 Then
             ShowShield()
         End If
-        ShowProgressBar(m_strAIProgessBarTitle, 0, vintNumAIItems)
+        ShowProgressBar(m_strAIProgressBarTitle, 0, vintNumAIItems)
 
     End Sub
 
@@ -285,7 +285,7 @@ Partial Public Class frmMain
     Private Sub UpdateAIProgressBar(ByVal incrementer As Integer)
         If m_frmProgress IsNot Nothing Then
             If incrementer <> 0 Then
-                m_frmProgress.Text = m_strAIProgessBarTitle & " " & incrementer & _
+                m_frmProgress.Text = m_strAIProgressBarTitle & " " & incrementer & _
                     " of " & m_frmProgress.UcProgressBar1.MaxValue & " item(s)"
                 Application.DoEvents()
                 m_frmProgress.SetPBValue(incrementer)

@@ -289,7 +289,7 @@ Partial Public Class frmMain
                         Exit Sub
                     Else
                         ' The job name goes through row change, next-job selection and grid
-                        ' selection in that order. It is then stored in m_strJobToopen before
+                        ' selection in that order. It is then stored in m_strJobToOpen before
                         ' UcJobExplorer1_EditJobDetails is called.
                         UcJobExplorer1.RowChangedCommandLine(My.Application.CommandLineArgs(0))
 
@@ -298,7 +298,7 @@ Partial Public Class frmMain
 
                         UcJobExplorer1.SelectJobInGrid(My.Application.CommandLineArgs(0))
 
-                        m_strJobToopen = My.Application.CommandLineArgs(0)
+                        m_strJobToOpen = My.Application.CommandLineArgs(0)
 
                         UcJobExplorer1_EditJobDetails()
                     End If
