@@ -178,8 +178,8 @@ Public Class clsVersionCheck
             End Try
         End With
 
-        Dim QUAVOVEXArry As New myVersionWS.Service
-        QUAVOVEXArry.clsSoapHeaderAuthValue = dAuth
+        Dim objVersionService As New myVersionWS.Service
+        objVersionService.clsSoapHeaderAuthValue = dAuth
 
         Try
             Dim FILE_NAME As String = Path.GetDirectoryName(System.Windows.Forms.Application.ExecutablePath) & "\Resources\OfficeSettings.xml"
@@ -210,25 +210,25 @@ Public Class clsVersionCheck
                     'Use default windows crediantials
                     Dim proxy As New WebProxy(strAddress & ":" & strPort & "/", True)
                     proxy.Credentials = System.Net.CredentialCache.DefaultCredentials
-                    QUAVOVEXArry.Proxy = proxy
+                    objVersionService.Proxy = proxy
                 Else
                     'Use Specified username and password
                     Dim proxy As New WebProxy(strAddress & ":" & strPort & "/", True)
                     Dim oCredential As NetworkCredential = New NetworkCredential(strProxyUserName, strProxyPassword)
                     proxy.Credentials = oCredential
-                    QUAVOVEXArry.Proxy = proxy
+                    objVersionService.Proxy = proxy
                 End If
             Else
-                QUAVOVEXArry.Proxy = WebRequest.DefaultWebProxy
-                QUAVOVEXArry.Proxy.Credentials = CredentialCache.DefaultCredentials
+                objVersionService.Proxy = WebRequest.DefaultWebProxy
+                objVersionService.Proxy.Credentials = CredentialCache.DefaultCredentials
             End If
 
         Catch ex As Exception
-            QUAVOVEXArry.Proxy = WebRequest.DefaultWebProxy
-            QUAVOVEXArry.Proxy.Credentials = CredentialCache.DefaultCredentials
+            objVersionService.Proxy = WebRequest.DefaultWebProxy
+            objVersionService.Proxy.Credentials = CredentialCache.DefaultCredentials
         End Try
 
-        Dim thetypes() As myVersionWS.ProductType = QUAVOVEXArry.GetVersions
+        Dim thetypes() As myVersionWS.ProductType = objVersionService.GetVersions
         Dim prodtype As myVersionWS.ProductType
 
         For Each prodtype In thetypes

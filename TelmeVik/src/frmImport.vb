@@ -555,7 +555,7 @@ Public Class frmImport
         Dim objCurrentJob As CAFgenData.modConvert.OldDBJobListing
         Dim objCaltaDor As CaltaDor.CaltaDorType = Nothing
         Dim strTxt As String
-        Dim strTest As String
+        Dim strCAFDirectory As String
         Dim i As Integer
         Dim intRowCount As Integer
         ' Holds the projectType value for RefreshBuilder, a ProjectStore.JobType.
@@ -614,12 +614,12 @@ Public Class frmImport
                         objCaltaDor.GetProject.AddOutputDirectory(New Altova.Types.SchemaString(GetUniqueOutputPath(objCaltaDor.GetProject.GetContract.GetReference.ToString)))
 
                         'create an output directory for this job
-                        strTest = IO.Path.Combine(objCaltaDor.GetProject.GetOutputDirectory.ToString, STR_DIRECTORY_CAF)
+                        strCAFDirectory = IO.Path.Combine(objCaltaDor.GetProject.GetOutputDirectory.ToString, STR_DIRECTORY_CAF)
 
                         ' CreateDirectory also creates the job's output directory above
                         ' STR_DIRECTORY_CAF when that is missing.
-                        If Not IO.Directory.Exists(strTest) Then
-                            IO.Directory.CreateDirectory(strTest)
+                        If Not IO.Directory.Exists(strCAFDirectory) Then
+                            IO.Directory.CreateDirectory(strCAFDirectory)
                         End If
 
                         objCaltaDor.GetProject.GetContract.AddLastEdited(New Altova.Types.SchemaDateTime(Now.ToLongTimeString))

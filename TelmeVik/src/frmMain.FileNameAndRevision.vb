@@ -20,8 +20,8 @@ Partial Public Class frmMain
 
         Try
 
-            Dim strAbbrev As String = ""
-            Dim strNoSC As String = ""
+            Dim strReference As String = ""
+            Dim strShortCode As String = ""
             Dim strSeq As String = ""
             Dim strReturnValue As String = ""
             ' Read once here because only the progress payment group below depends on the edition.
@@ -32,7 +32,7 @@ Partial Public Class frmMain
                 ' If GetContract returns Nothing, the CType yields Nothing and GetReference
                 ' throws, so the whole function returns Nothing. ContractRevision checks for a
                 ' missing contract, but this line does not.
-                strAbbrev = m_objActiveProject.GetContract.GetReference.ToString
+                strReference = m_objActiveProject.GetContract.GetReference.ToString
             End If
 
             ' When objForm is Nothing or has no IsIssued value, strSeq stays empty and the name
@@ -63,106 +63,106 @@ Partial Public Class frmMain
                 End If
             End If
 
-            ' Form types not listed in any Case leave strNoSC empty, so the name is just the
+            ' Form types not listed in any Case leave strShortCode empty, so the name is just the
             ' reference followed by the sequence part. Several groups share one code, e.g.
             ' STR_SHORT_INSTRUCTION and STR_SHORT_INTERIM. Moving a type to another Case changes
             ' its file name.
             Select Case enmFormType
                 Case FormType.ArchitectsInstructionJCT, FormType.ArchitectsInstructionSBC05, FormType.ArchitectsInstructionSBCSCOT05, FormType.ArchitectsInstructionIFC, FormType.ArchitectsInstructionIC05, FormType.ArchitectsInstructionICD05, FormType.ArchitectsInstructionMW, FormType.ArchitectsInstructionMW05, FormType.ArchitectsInstructionMWSCOT05, FormType.ArchitectsInstructionMWD05, FormType.ArchitectsInstructionMWDSCOT05, FormType.ArchitectsInstruction80, FormType.ArchitectsInstructionSBC11, FormType.ArchitectsInstructionSBCSCOT11, FormType.ArchitectsInstructionIC11, FormType.ArchitectsInstructionICD11, FormType.ArchitectsInstructionMW11, FormType.ArchitectsInstructionMWSCOT11, FormType.ArchitectsInstructionMWD11, FormType.ArchitectsInstructionMWDSCOT11, FormType.ACAInstructionSBC16, FormType.ACAInstructionSBCSCOT16, FormType.ACAInstructionIC16, FormType.ACAInstructionICD16, FormType.ACAInstructionMW16, FormType.ACAInstructionMWSCOT16, FormType.ACAInstructionMWD16, FormType.ACAInstructionMWDSCOT16
-                    strNoSC = STR_SHORT_ARCHITECT_INSTRUCTION
+                    strShortCode = STR_SHORT_ARCHITECT_INSTRUCTION
                 ' This group and the next one both map to STR_SHORT_INSTRUCTION. Keeping them
                 ' apart only affects readability, not the result.
                 Case FormType.InstructionDB05, FormType.InstructionDB11, FormType.InstructionDB16
-                    strNoSC = STR_SHORT_INSTRUCTION
+                    strShortCode = STR_SHORT_INSTRUCTION
                 Case FormType.ArchitectsInstructionOther
-                    strNoSC = STR_SHORT_INSTRUCTION
+                    strShortCode = STR_SHORT_INSTRUCTION
                 Case FormType.CAInstructionJCT, FormType.CAInstructionSBC05, FormType.CAInstructionSBCSCOT05, FormType.CAInstructionIFC, FormType.CAInstructionIC05, FormType.CAInstructionICD05, FormType.CAInstructionMW, FormType.CAInstructionMW05, FormType.CAInstructionMWSCOT05, FormType.CAInstructionMWD05, FormType.CAInstructionMWDSCOT05, FormType.CAInstruction80, FormType.CAInstructionSBC11, FormType.CAInstructionSBCSCOT11, FormType.CAInstructionIC11, FormType.CAInstructionICD11, FormType.CAInstructionMW11, FormType.CAInstructionMWSCOT11, FormType.CAInstructionMWD11, FormType.CAInstructionMWDSCOT11
-                    strNoSC = STR_SHORT_CA_INSTRUCTION
+                    strShortCode = STR_SHORT_CA_INSTRUCTION
                 Case FormType.InterimJCT, FormType.InterimJCT80, FormType.InterimSBC05, FormType.InterimSBCSCOT05, FormType.InterimIFC, FormType.InterimIC05, FormType.InterimICD05, FormType.InterimIFC84,
                      FormType.InterimSBC11, FormType.InterimSBCSCOT11, FormType.InterimIC11, FormType.InterimICD11, FormType.InterimSBC16, FormType.InterimSBCSCOT16, FormType.InterimIC16, FormType.InterimICD16
-                    strNoSC = STR_SHORT_INTERIM
+                    strShortCode = STR_SHORT_INTERIM
                 Case FormType.InterimMW, FormType.InterimMW80, FormType.InterimMW05, FormType.InterimMWSCOT05, FormType.InterimMWD05, FormType.InterimMWDSCOT05, FormType.InterimMW11, FormType.InterimMWSCOT11, FormType.InterimMWD11, FormType.InterimMWDSCOT11, FormType.InterimMW16, FormType.InterimMWSCOT16, FormType.InterimMWD16, FormType.InterimMWDSCOT16
                     ' Under Option Compare Text this comparison ignores case. Any revision other
                     ' than "2011", including an empty one, gets the progress payment code. Only
                     ' the 2011 edition gets the interim code.
                     If (strRevision <> "2011") Then
-                        strNoSC = STR_SHORT_PROGRESS_PAYMENT
+                        strShortCode = STR_SHORT_PROGRESS_PAYMENT
                     Else
-                        strNoSC = STR_SHORT_INTERIM
+                        strShortCode = STR_SHORT_INTERIM
                     End If
                 Case FormType.InterimDB05, FormType.InterimDB11, FormType.PaymentNoticeDB16 ' Added for UAT #2628
-                    strNoSC = STR_SHORT_INTERIM
+                    strShortCode = STR_SHORT_INTERIM
                 Case FormType.StagePaymentCertificateOther
-                    strNoSC = STR_SHORT_STAGE_PAYMENT
+                    strShortCode = STR_SHORT_STAGE_PAYMENT
                 Case FormType.Retention, FormType.RetentionSBC05, FormType.RetentionSBCSCOT05, FormType.RetentionJCT80, FormType.RetentionDB05, FormType.RetentionSBC11, FormType.RetentionSBCSCOT11, FormType.RetentionDB11, FormType.RetentionSBC16, FormType.RetentionSBCSCOT16, FormType.RetentionDB16
-                    strNoSC = STR_SHORT_RETENTION
+                    strShortCode = STR_SHORT_RETENTION
                 Case FormType.StatementOfDeductionsOther
-                    strNoSC = STR_SHORT_DEDUCTIONS
+                    strShortCode = STR_SHORT_DEDUCTIONS
                 Case FormType.ReimbursementJCT, FormType.ReimbursementSBC05, FormType.ReimbursementSBCSCOT05, FormType.ReimbursementIFC, FormType.ReimbursementIC05, FormType.ReimbursementICD05, FormType.ReimbursementDB05, FormType.ReimbursementSBC11,
                      FormType.ReimbursementSBCSCOT11, FormType.ReimbursementIC11, FormType.ReimbursementICD11, FormType.ReimbursementDB11, FormType.ReimbursementSBC16, FormType.ReimbursementSBCSCOT16, FormType.ReimbursementIC16, FormType.ReimbursementICD16, FormType.ReimbursementDB16
-                    strNoSC = STR_SHORT_REIMBURSEMENT
+                    strShortCode = STR_SHORT_REIMBURSEMENT
                 Case FormType.Notification, FormType.NotificationJCT80
-                    strNoSC = STR_SHORT_NOTIFICATION_NSC
+                    strShortCode = STR_SHORT_NOTIFICATION_NSC
                 Case FormType.ClerkDirectionJCT, FormType.ClerkDirectionSBC05, FormType.ClerkDirectionSBCSCOT05, FormType.ClerkDirectionJCT80, FormType.ClerkDirectionSBC11, FormType.ClerkDirectionSBCSCOT11, FormType.ClerkDirectionSBC16, FormType.ClerkDirectionSBCSCOT16
-                    strNoSC = STR_SHORT_CLERK_DIRECTION
+                    strShortCode = STR_SHORT_CLERK_DIRECTION
                 Case FormType.FailToProof, FormType.FailToProofJCT80
-                    strNoSC = STR_SHORT_FAIL_TO_PROOF
+                    strShortCode = STR_SHORT_FAIL_TO_PROOF
                 Case FormType.FinalCertJCT, FormType.FinalCertJCT80, FormType.FinalCertSBC05, FormType.FinalCertSBCSCOT05, FormType.FinalCertIFC, FormType.FinalCertIC05, FormType.FinalCertICD05,
                      FormType.FinalCertMW, FormType.FinalCertMW05, FormType.FinalCertMWSCOT05, FormType.FinalCertMWD05, FormType.FinalCertMWDSCOT05, FormType.FinalCertSBC11, FormType.FinalCertSBCSCOT11,
                      FormType.FinalCertIC11, FormType.FinalCertICD11, FormType.FinalCertMW11, FormType.FinalCertMWSCOT11, FormType.FinalCertMWD11, FormType.FinalCertMWDSCOT11, FormType.FinalCertSBC16,
                      FormType.FinalCertSBCSCOT16, FormType.FinalCertIC16, FormType.FinalCertICD16, FormType.FinalCertMW16, FormType.FinalCertMWSCOT16, FormType.FinalCertMWD16, FormType.FinalCertMWDSCOT16
-                    strNoSC = STR_SHORT_FINAL_CERT
+                    strShortCode = STR_SHORT_FINAL_CERT
                 Case FormType.FinalStatementDB05, FormType.FinalStatementContractorDB05, FormType.FinalStatementDB11, FormType.FinalStatementContractorDB11, FormType.FinalStatementDB16
-                    strNoSC = STR_SHORT_FINAL_STATEMENT
+                    strShortCode = STR_SHORT_FINAL_STATEMENT
                 Case FormType.FailToComplete, FormType.FailToCompleteJCT80
-                    strNoSC = STR_SHORT_FAIL_TO_COMPLETE
+                    strShortCode = STR_SHORT_FAIL_TO_COMPLETE
                 Case FormType.NonCompletionJCT, FormType.NonCompletionSBC05, FormType.NonCompletionSBCSCOT05, FormType.NonCompletionIFC, FormType.NonCompletionIC05, FormType.NonCompletionICD05, FormType.NonCompletionMW, FormType.NonCompletionMW05, FormType.NonCompletionMWSCOT05, FormType.NonCompletionMWD05,
                      FormType.NonCompletionMWDSCOT05, FormType.NonCompletionJCT80, FormType.NonCompletionIFCMW80, FormType.NonCompletionDB05, FormType.NonCompletionSBC11, FormType.NonCompletionSBCSCOT11, FormType.NonCompletionIC11, FormType.NonCompletionICD11, FormType.NonCompletionMW11, FormType.NonCompletionMWSCOT11, FormType.NonCompletionMWD11,
                      FormType.NonCompletionMWDSCOT11, FormType.NonCompletionDB11, FormType.NonCompletionSBC16, FormType.NonCompletionSBCSCOT16, FormType.NonCompletionIC16, FormType.NonCompletionICD16, FormType.NonCompletionMW16, FormType.NonCompletionMWSCOT16, FormType.NonCompletionMWD16, FormType.NonCompletionMWDSCOT16, FormType.NonCompletionDB16
-                    strNoSC = STR_SHORT_NON_COMPLETION
+                    strShortCode = STR_SHORT_NON_COMPLETION
                 Case FormType.PracticalCompletionJCT, FormType.PracticalCompletionSBC05, FormType.PracticalCompletionSBCSCOT05, FormType.PracticalCompletionIFC, FormType.PracticalCompletionIC05, FormType.PracticalCompletionICD05, FormType.PracticalCompletionMW,
                      FormType.PracticalCompletionMW05, FormType.PracticalCompletionMWSCOT05, FormType.PracticalCompletionMWD05, FormType.PracticalCompletionMWDSCOT05, FormType.PracticalCompletionJCT80, FormType.PracticalCompletionDB05, FormType.PracticalCompletionSBC11, FormType.PracticalCompletionSBCSCOT11,
                      FormType.PracticalCompletionIC11, FormType.PracticalCompletionICD11, FormType.PracticalCompletionMW11, FormType.PracticalCompletionMWSCOT11, FormType.PracticalCompletionMWD11, FormType.PracticalCompletionMWDSCOT11, FormType.PracticalCompletionDB11, FormType.PracticalCompletionSBC16,
                      FormType.PracticalCompletionSBCSCOT16, FormType.PracticalCompletionIC16, FormType.PracticalCompletionICD16, FormType.PracticalCompletionMW16, FormType.PracticalCompletionMWSCOT16, FormType.PracticalCompletionMWD16, FormType.PracticalCompletionMWDSCOT16, FormType.PracticalCompletionDB16
-                    strNoSC = STR_SHORT_PRACTICAL_COMPLETION
+                    strShortCode = STR_SHORT_PRACTICAL_COMPLETION
                 Case FormType.CompletionCertificateOther
-                    strNoSC = STR_SHORT_COMPLETION
+                    strShortCode = STR_SHORT_COMPLETION
                 Case FormType.SectionCompletionSBC05, FormType.SectionCompletionSBCSCOT05, FormType.SectionCompletionIC05, FormType.SectionCompletionICD05, FormType.SectionCompletionDB05, FormType.SectionCompletionSBC11, FormType.SectionCompletionSBCSCOT11, FormType.SectionCompletionIC11, FormType.SectionCompletionICD11, FormType.SectionCompletionDB11, FormType.SectionCompletionSBC16, FormType.SectionCompletionSBCSCOT16, FormType.SectionCompletionIC16, FormType.SectionCompletionICD16, FormType.SectionCompletionDB16
-                    strNoSC = STR_SHORT_SECTION_COMPLETION
+                    strShortCode = STR_SHORT_SECTION_COMPLETION
                 Case FormType.PracticalCompletionCon, FormType.PracticalCompletionConJCT80
-                    strNoSC = STR_SHORT_PRACTICAL_COMPLETION_NSC
+                    strShortCode = STR_SHORT_PRACTICAL_COMPLETION_NSC
                 Case FormType.MakingGoodDefect, FormType.MakingGoodDefectJCT80, FormType.MakingGoodDefectSBC05, FormType.MakingGoodDefectSBCSCOT05, FormType.MakingGoodDefectIFC, FormType.MakingGoodDefectIC05, FormType.MakingGoodDefectICD05, FormType.MakingGoodDefectMW, FormType.MakingGoodDefectMW05, FormType.MakingGoodDefectMWSCOT05, FormType.MakingGoodDefectMWD05, FormType.MakingGoodDefectMWDSCOT05, FormType.MakingGoodDefectDB05, FormType.MakingGoodDefectSBC11, FormType.MakingGoodDefectSBCSCOT11,
                      FormType.MakingGoodDefectIC11, FormType.MakingGoodDefectICD11, FormType.MakingGoodDefectMW11, FormType.MakingGoodDefectMWSCOT11, FormType.MakingGoodDefectMWD11, FormType.MakingGoodDefectMWDSCOT11, FormType.MakingGoodDefectDB11, FormType.MakingGoodDefectSBC16, FormType.MakingGoodDefectSBCSCOT16, FormType.MakingGoodDefectIC16, FormType.MakingGoodDefectICD16, FormType.MakingGoodDefectMW16, FormType.MakingGoodDefectMWSCOT16, FormType.MakingGoodDefectMWD16, FormType.MakingGoodDefectMWDSCOT16, FormType.MakingGoodDefectDB16
-                    strNoSC = STR_SHORT_MAKE_GOOD_DEFECTS
+                    strShortCode = STR_SHORT_MAKE_GOOD_DEFECTS
                 Case FormType.ExtensionOfTimeIFC, FormType.ExtensionOfTimeIC05, FormType.ExtensionOfTimeICD05, FormType.ExtensionOfTimeIFCMW80, FormType.ExtensionOfTimeMW, FormType.ExtensionOfTimeMW05, FormType.ExtensionOfTimeMWSCOT05, FormType.ExtensionOfTimeMWD05, FormType.ExtensionOfTimeMWDSCOT05, FormType.ExtensionOfTimeIC11, FormType.ExtensionOfTimeICD11, FormType.ExtensionOfTimeMW11, FormType.ExtensionOfTimeMWSCOT11, FormType.ExtensionOfTimeMWD11, FormType.ExtensionOfTimeMWDSCOT11
-                    strNoSC = STR_SHORT_EXTENSION_OF_TIME
+                    strShortCode = STR_SHORT_EXTENSION_OF_TIME
                 Case FormType.AdjustmentToCompletionDateIC16, FormType.AdjustmentToCompletionDateICD16, FormType.AdjustmentToCompletionDateMW16, FormType.AdjustmentToCompletionDateMWSCOT16, FormType.AdjustmentToCompletionDateMWD16, FormType.AdjustmentToCompletionDateMWDSCOT16, FormType.AdjustmentToCompletionDateDB16, FormType.CompletionDateSBC16, FormType.CompletionDateSBCSCOT16
-                    strNoSC = STR_SHORT_ADJUSTED_DATE
+                    strShortCode = STR_SHORT_ADJUSTED_DATE
                 Case FormType.CompletionDate, FormType.CompletionDateJCT80, FormType.CompletionDateSBC05, FormType.CompletionDateSBCSCOT05, FormType.CompletionDateSBC11, FormType.CompletionDateSBCSCOT11, FormType.RevisionToCompletionDateDB05, FormType.RevisionToCompletionDateSectionDB05, FormType.RevisionToCompletionDateDB11, FormType.RevisionToCompletionDateSectionDB11
-                    strNoSC = STR_SHORT_REVISION_TO_COMPLETION
+                    strShortCode = STR_SHORT_REVISION_TO_COMPLETION
                 Case FormType.CancellationJCT80, FormType.CancellationIFC84
-                    strNoSC = STR_SHORT_CANCELLATION
+                    strShortCode = STR_SHORT_CANCELLATION
                 Case FormType.PartialPossessionJCT, FormType.PartialPossessionSBC05, FormType.PartialPossessionSBCSCOT05, FormType.PartialPossessionIFC, FormType.PartialPossessionIC05, FormType.PartialPossessionICD05, FormType.PartialPossessionJCT80, FormType.PartialPossessionDB05, FormType.PartialPossessionSBC11,
                      FormType.PartialPossessionSBCSCOT11, FormType.PartialPossessionIC11, FormType.PartialPossessionICD11, FormType.PartialPossessionDB11, FormType.PartialPossessionSBC16, FormType.PartialPossessionSBCSCOT16, FormType.PartialPossessionIC16, FormType.PartialPossessionICD16, FormType.PartialPossessionDB16
-                    strNoSC = STR_SHORT_PARTIAL_POSSESSION
+                    strShortCode = STR_SHORT_PARTIAL_POSSESSION
                 Case FormType.JobInstructionReport
-                    strNoSC = STR_SHORT_JOB_INSTRUCTION
+                    strShortCode = STR_SHORT_JOB_INSTRUCTION
                 Case FormType.JobActivityReport
-                    strNoSC = STR_SHORT_JOB_ACTIVITY
+                    strShortCode = STR_SHORT_JOB_ACTIVITY
                 Case FormType.JobValuationReport
-                    strNoSC = STR_SHORT_JOB_VALUATION
+                    strShortCode = STR_SHORT_JOB_VALUATION
                 Case FormType.JobFinancialStatement
-                    strNoSC = STR_SHORT_JOB_FINANCIAL
+                    strShortCode = STR_SHORT_JOB_FINANCIAL
                 Case FormType.JobCostTrackingReport
-                    strNoSC = STR_SHORT_JOB_COST_TRACKING
+                    strShortCode = STR_SHORT_JOB_COST_TRACKING
             End Select
 
             If blnIsDistribution Then
-                ' For example, reference "ABC" and sequence "12_D" give "ABC" & strNoSC &
+                ' For example, reference "ABC" and sequence "12_D" give "ABC" & strShortCode &
                 ' "12_D_T". The "_T" always comes after any "_D".
-                strReturnValue = strAbbrev & strNoSC & strSeq & "_T"
+                strReturnValue = strReference & strShortCode & strSeq & "_T"
             Else
-                strReturnValue = strAbbrev & strNoSC & strSeq
+                strReturnValue = strReference & strShortCode & strSeq
             End If
 
             Return strReturnValue

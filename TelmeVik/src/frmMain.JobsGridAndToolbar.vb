@@ -322,12 +322,12 @@ Partial Public Class frmMain
 	End Sub
 
 	Private Sub HandleError(ByVal objException As System.Exception)
-		Dim dateNow As Integer 'No longer a parameter in CreateExceptionLog
+		Dim intUpdateNumber As Integer 'No longer a parameter in CreateExceptionLog
 		Dim objErrorDictionary As New Dictionary(Of String, String)
 
 		DropShield()
 
-		Dim objCrash As New frmCrashReport(objException, dateNow, objErrorDictionary)
+		Dim objCrash As New frmCrashReport(objException, intUpdateNumber, objErrorDictionary)
 		' After the crash dialog closes, End stops the application, so nothing after this call
 		' runs.
 		objCrash.ShowDialog(Me)
@@ -916,14 +916,14 @@ Partial Public Class frmMain
 	End Sub
 
 	Private Sub ShowExportError(Optional ByVal text As String = Nothing)
-		Dim strMessage As StringBuilder = New StringBuilder
-		strMessage.Append("There was a problem generating the PDF")
+		Dim sbMessage As StringBuilder = New StringBuilder
+		sbMessage.Append("There was a problem generating the PDF")
 		' For a String, Nothing equals "", so empty text adds no second line.
 		If (text <> Nothing) Then
-			strMessage.Append(Environment.NewLine)
-			strMessage.Append(text)
+			sbMessage.Append(Environment.NewLine)
+			sbMessage.Append(text)
 		End If
-		MessageBox.Show(strMessage.ToString, "QUAVOVEX Contract Administrator", MessageBoxButtons.OK, MessageBoxIcon.Error)
+		MessageBox.Show(sbMessage.ToString, "QUAVOVEX Contract Administrator", MessageBoxButtons.OK, MessageBoxIcon.Error)
 	End Sub
 
 	Private Sub tsbissue_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbissue.Click
