@@ -29,9 +29,8 @@ Partial Public Class frmMain
             Dim strRevision As String = Me.ContractRevision
 
             If m_objActiveProject IsNot Nothing Then
-                ' If GetContract returns Nothing, the CType yields Nothing and GetReference
-                ' throws, so the whole function returns Nothing. ContractRevision checks for a
-                ' missing contract, but this line does not.
+                ' If the job has no contract, GetContract throws, so the whole function returns
+                ' Nothing. ContractRevision checks for a missing contract, but this line does not.
                 strReference = m_objActiveProject.GetContract.GetReference.ToString
             End If
 
