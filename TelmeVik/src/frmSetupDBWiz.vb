@@ -176,9 +176,7 @@ Public Class frmSetupDBWiz
 
         cboOtherRole.SelectedItem = STR_ROLENAME_ARCHITECT
 
-        Dim strValue As String = STR_ROLENAME_EMPLOYER_AGENT
-
-        cboDB05Role.SelectedItem = strValue
+        cboDB05Role.SelectedItem = STR_ROLENAME_EMPLOYER_AGENT
 
         ' Makes "existing" the default choice; this raises radChoice_CheckedChanged.
         radExisting.Checked = True

@@ -25,14 +25,11 @@ Friend Module modPublicMethods
     ''' returned both when there is no match and when any exception occurs, such as a null DOM.
     ''' </summary>
     Public Function FindProject(ByVal objCaltaDor As CaltaDorType, ByVal strID As String) As ProjectType
-        Dim objProject As ProjectType
-
         Try
             If objCaltaDor.HasProject() Then
                 For i As Integer = 0 To objCaltaDor.GetProjectCount() - 1
                     If objCaltaDor.GetProjectAt(i).GetProjectID().ToString() = strID Then
-                        objProject = objCaltaDor.GetProjectAt(i)
-                        Return objProject
+                        Return objCaltaDor.GetProjectAt(i)
                     End If
                 Next
             End If
