@@ -211,10 +211,10 @@ Public Class frmSetupDBWiz
             cbxNetworkDrives.Text = cbxNetworkDrives.Text & " ("
             cbxLocalDrives.Text = cbxLocalDrives.Text & " ("
 
-            For Each objDrive As String In strDrives
+            For Each strDrive As String In strDrives
 
                 ' WMI device ids have no trailing backslash, so "C:\" becomes "C:".
-                strDriveName = Replace(objDrive, "\", "")
+                strDriveName = Replace(strDrive, "\", "")
 
                 If GetDriveType(strDriveName) = DriveType.NetworkDrive Then
                     cbxNetworkDrives.Text = cbxNetworkDrives.Text & strDriveName & ", "
@@ -227,9 +227,9 @@ Public Class frmSetupDBWiz
                 ' Every combo item starts with the drive's root, such as "C:\" (or "/").
                 ' SearchSelectedDrives takes it back as the text before " - ".
                 If GetDriveFullName(strDriveName) = "" Then
-                    cbxDrives.Items.Add(objDrive)
+                    cbxDrives.Items.Add(strDrive)
                 Else
-                    cbxDrives.Items.Add(objDrive & " - " & GetDriveFullName(strDriveName))
+                    cbxDrives.Items.Add(strDrive & " - " & GetDriveFullName(strDriveName))
                 End If
 
             Next
