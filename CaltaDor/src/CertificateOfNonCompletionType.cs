@@ -279,7 +279,7 @@ namespace CaltaDor
 	public void AddIsConvertedForm(SchemaBoolean newValue) {
 		// The value is cast to object so the object-level ToString override is called. That
 		// override gives the text form stored in the attribute.
-		AppendDomChild(NodeType.Attribute, "", "IsConvertedForm", ((object)newValue).ToString());
+		AppendDomChild(NodeType.Attribute, "", "IsConvertedForm", newValue.ToString());
 	}
 
 	/// <summary>
@@ -288,14 +288,14 @@ namespace CaltaDor
 	public void InsertIsConvertedFormAt(SchemaBoolean newValue, int index) {
 		// For an attribute, index positions beyond 0 have little meaning, since at most one
 		// attribute of this name can exist.
-		InsertDomChildAt(NodeType.Attribute, "", "IsConvertedForm", index, ((object)newValue).ToString());
+		InsertDomChildAt(NodeType.Attribute, "", "IsConvertedForm", index, newValue.ToString());
 	}
 
 	/// <summary>
 	/// Replaces occurence #i of IsConvertedForm in this element (i is a zero-based index).
 	/// </summary>
 	public void ReplaceIsConvertedFormAt(SchemaBoolean newValue, int index) {
-		ReplaceDomChildAt(NodeType.Attribute, "", "IsConvertedForm", index, ((object)newValue).ToString());
+		ReplaceDomChildAt(NodeType.Attribute, "", "IsConvertedForm", index, newValue.ToString());
 	}
 #endregion // IsConvertedForm accessor methods
 	#region Form accessor methods
@@ -473,21 +473,21 @@ namespace CaltaDor
 	public void AddIssueDate(SchemaString newValue) {
 		// The string form of newValue is stored as the element text without any check of its
 		// format.
-		AppendDomChild(NodeType.Element, "", "IssueDate", ((object)newValue).ToString());
+		AppendDomChild(NodeType.Element, "", "IssueDate", newValue.ToString());
 	}
 
 	/// <summary>
 	/// Inserts a new occurence of IssueDate to this element as the occurence #i (i is a zero-based index)
 	/// </summary>
 	public void InsertIssueDateAt(SchemaString newValue, int index) {
-		InsertDomChildAt(NodeType.Element, "", "IssueDate", index, ((object)newValue).ToString());
+		InsertDomChildAt(NodeType.Element, "", "IssueDate", index, newValue.ToString());
 	}
 
 	/// <summary>
 	/// Replaces occurence #i of IssueDate in this element (i is a zero-based index).
 	/// </summary>
 	public void ReplaceIssueDateAt(SchemaString newValue, int index) {
-		ReplaceDomChildAt(NodeType.Element, "", "IssueDate", index, ((object)newValue).ToString());
+		ReplaceDomChildAt(NodeType.Element, "", "IssueDate", index, newValue.ToString());
 	}
 #endregion // IssueDate accessor methods
 	#region SeqNumber accessor methods
@@ -563,21 +563,21 @@ namespace CaltaDor
 	public void AddSeqNumber(SchemaLong newValue) {
 		// Stores the number's text form. Adding when one already exists exceeds the maximum of 1,
 		// because no count check is made.
-		AppendDomChild(NodeType.Element, "", "SeqNumber", ((object)newValue).ToString());
+		AppendDomChild(NodeType.Element, "", "SeqNumber", newValue.ToString());
 	}
 
 	/// <summary>
 	/// Inserts a new occurence of SeqNumber to this element as the occurence #i (i is a zero-based index)
 	/// </summary>
 	public void InsertSeqNumberAt(SchemaLong newValue, int index) {
-		InsertDomChildAt(NodeType.Element, "", "SeqNumber", index, ((object)newValue).ToString());
+		InsertDomChildAt(NodeType.Element, "", "SeqNumber", index, newValue.ToString());
 	}
 
 	/// <summary>
 	/// Replaces occurence #i of SeqNumber in this element (i is a zero-based index).
 	/// </summary>
 	public void ReplaceSeqNumberAt(SchemaLong newValue, int index) {
-		ReplaceDomChildAt(NodeType.Element, "", "SeqNumber", index, ((object)newValue).ToString());
+		ReplaceDomChildAt(NodeType.Element, "", "SeqNumber", index, newValue.ToString());
 	}
 #endregion // SeqNumber accessor methods
 	#region IssuedBy accessor methods
@@ -1110,21 +1110,21 @@ namespace CaltaDor
 	/// </summary>
 	public void AddContractDated(SchemaString newValue) {
 		// Stores the text unchecked. Adding while one exists exceeds the maximum of 1.
-		AppendDomChild(NodeType.Element, "", "ContractDated", ((object)newValue).ToString());
+		AppendDomChild(NodeType.Element, "", "ContractDated", newValue.ToString());
 	}
 
 	/// <summary>
 	/// Inserts a new occurence of ContractDated to this element as the occurence #i (i is a zero-based index)
 	/// </summary>
 	public void InsertContractDatedAt(SchemaString newValue, int index) {
-		InsertDomChildAt(NodeType.Element, "", "ContractDated", index, ((object)newValue).ToString());
+		InsertDomChildAt(NodeType.Element, "", "ContractDated", index, newValue.ToString());
 	}
 
 	/// <summary>
 	/// Replaces occurence #i of ContractDated in this element (i is a zero-based index).
 	/// </summary>
 	public void ReplaceContractDatedAt(SchemaString newValue, int index) {
-		ReplaceDomChildAt(NodeType.Element, "", "ContractDated", index, ((object)newValue).ToString());
+		ReplaceDomChildAt(NodeType.Element, "", "ContractDated", index, newValue.ToString());
 	}
 #endregion // ContractDated accessor methods
 	#region ContractReference accessor methods
@@ -1199,21 +1199,21 @@ namespace CaltaDor
 	public void AddContractReference(SchemaString newValue) {
 		// Adding while one exists exceeds the maximum of 1. Use ReplaceContractReferenceAt(value,
 		// 0) to change it.
-		AppendDomChild(NodeType.Element, "", "ContractReference", ((object)newValue).ToString());
+		AppendDomChild(NodeType.Element, "", "ContractReference", newValue.ToString());
 	}
 
 	/// <summary>
 	/// Inserts a new occurence of ContractReference to this element as the occurence #i (i is a zero-based index)
 	/// </summary>
 	public void InsertContractReferenceAt(SchemaString newValue, int index) {
-		InsertDomChildAt(NodeType.Element, "", "ContractReference", index, ((object)newValue).ToString());
+		InsertDomChildAt(NodeType.Element, "", "ContractReference", index, newValue.ToString());
 	}
 
 	/// <summary>
 	/// Replaces occurence #i of ContractReference in this element (i is a zero-based index).
 	/// </summary>
 	public void ReplaceContractReferenceAt(SchemaString newValue, int index) {
-		ReplaceDomChildAt(NodeType.Element, "", "ContractReference", index, ((object)newValue).ToString());
+		ReplaceDomChildAt(NodeType.Element, "", "ContractReference", index, newValue.ToString());
 	}
 #endregion // ContractReference accessor methods
 	#region DateCreated accessor methods
@@ -1287,21 +1287,21 @@ namespace CaltaDor
 	/// </summary>
 	public void AddDateCreated(SchemaString newValue) {
 		// Adding while one exists exceeds the maximum of 1.
-		AppendDomChild(NodeType.Element, "", "DateCreated", ((object)newValue).ToString());
+		AppendDomChild(NodeType.Element, "", "DateCreated", newValue.ToString());
 	}
 
 	/// <summary>
 	/// Inserts a new occurence of DateCreated to this element as the occurence #i (i is a zero-based index)
 	/// </summary>
 	public void InsertDateCreatedAt(SchemaString newValue, int index) {
-		InsertDomChildAt(NodeType.Element, "", "DateCreated", index, ((object)newValue).ToString());
+		InsertDomChildAt(NodeType.Element, "", "DateCreated", index, newValue.ToString());
 	}
 
 	/// <summary>
 	/// Replaces occurence #i of DateCreated in this element (i is a zero-based index).
 	/// </summary>
 	public void ReplaceDateCreatedAt(SchemaString newValue, int index) {
-		ReplaceDomChildAt(NodeType.Element, "", "DateCreated", index, ((object)newValue).ToString());
+		ReplaceDomChildAt(NodeType.Element, "", "DateCreated", index, newValue.ToString());
 	}
 #endregion // DateCreated accessor methods
 	#region DraftNumber accessor methods
@@ -1376,21 +1376,21 @@ namespace CaltaDor
 	/// </summary>
 	public void AddDraftNumber(SchemaLong newValue) {
 		// Adding while one exists exceeds the maximum of 1.
-		AppendDomChild(NodeType.Element, "", "DraftNumber", ((object)newValue).ToString());
+		AppendDomChild(NodeType.Element, "", "DraftNumber", newValue.ToString());
 	}
 
 	/// <summary>
 	/// Inserts a new occurence of DraftNumber to this element as the occurence #i (i is a zero-based index)
 	/// </summary>
 	public void InsertDraftNumberAt(SchemaLong newValue, int index) {
-		InsertDomChildAt(NodeType.Element, "", "DraftNumber", index, ((object)newValue).ToString());
+		InsertDomChildAt(NodeType.Element, "", "DraftNumber", index, newValue.ToString());
 	}
 
 	/// <summary>
 	/// Replaces occurence #i of DraftNumber in this element (i is a zero-based index).
 	/// </summary>
 	public void ReplaceDraftNumberAt(SchemaLong newValue, int index) {
-		ReplaceDomChildAt(NodeType.Element, "", "DraftNumber", index, ((object)newValue).ToString());
+		ReplaceDomChildAt(NodeType.Element, "", "DraftNumber", index, newValue.ToString());
 	}
 #endregion // DraftNumber accessor methods
 	#region IsIssued accessor methods
@@ -1464,21 +1464,21 @@ namespace CaltaDor
 	/// </summary>
 	public void AddIsIssued(SchemaBoolean newValue) {
 		// Writes the boolean's text form. To change the flag, replace index 0 rather than adding.
-		AppendDomChild(NodeType.Element, "", "IsIssued", ((object)newValue).ToString());
+		AppendDomChild(NodeType.Element, "", "IsIssued", newValue.ToString());
 	}
 
 	/// <summary>
 	/// Inserts a new occurence of IsIssued to this element as the occurence #i (i is a zero-based index)
 	/// </summary>
 	public void InsertIsIssuedAt(SchemaBoolean newValue, int index) {
-		InsertDomChildAt(NodeType.Element, "", "IsIssued", index, ((object)newValue).ToString());
+		InsertDomChildAt(NodeType.Element, "", "IsIssued", index, newValue.ToString());
 	}
 
 	/// <summary>
 	/// Replaces occurence #i of IsIssued in this element (i is a zero-based index).
 	/// </summary>
 	public void ReplaceIsIssuedAt(SchemaBoolean newValue, int index) {
-		ReplaceDomChildAt(NodeType.Element, "", "IsIssued", index, ((object)newValue).ToString());
+		ReplaceDomChildAt(NodeType.Element, "", "IsIssued", index, newValue.ToString());
 	}
 #endregion // IsIssued accessor methods
 	#region IssueReason accessor methods
@@ -1552,21 +1552,21 @@ namespace CaltaDor
 	/// </summary>
 	public void AddIssueReason(SchemaString newValue) {
 		// Adding while one exists exceeds the maximum of 1.
-		AppendDomChild(NodeType.Element, "", "IssueReason", ((object)newValue).ToString());
+		AppendDomChild(NodeType.Element, "", "IssueReason", newValue.ToString());
 	}
 
 	/// <summary>
 	/// Inserts a new occurence of IssueReason to this element as the occurence #i (i is a zero-based index)
 	/// </summary>
 	public void InsertIssueReasonAt(SchemaString newValue, int index) {
-		InsertDomChildAt(NodeType.Element, "", "IssueReason", index, ((object)newValue).ToString());
+		InsertDomChildAt(NodeType.Element, "", "IssueReason", index, newValue.ToString());
 	}
 
 	/// <summary>
 	/// Replaces occurence #i of IssueReason in this element (i is a zero-based index).
 	/// </summary>
 	public void ReplaceIssueReasonAt(SchemaString newValue, int index) {
-		ReplaceDomChildAt(NodeType.Element, "", "IssueReason", index, ((object)newValue).ToString());
+		ReplaceDomChildAt(NodeType.Element, "", "IssueReason", index, newValue.ToString());
 	}
 #endregion // IssueReason accessor methods
 	#region IsRIBACrestHidden accessor methods
@@ -1641,21 +1641,21 @@ namespace CaltaDor
 	/// </summary>
 	public void AddIsRIBACrestHidden(SchemaBoolean newValue) {
 		// Adding while one exists exceeds the maximum of 1.
-		AppendDomChild(NodeType.Element, "", "IsRIBACrestHidden", ((object)newValue).ToString());
+		AppendDomChild(NodeType.Element, "", "IsRIBACrestHidden", newValue.ToString());
 	}
 
 	/// <summary>
 	/// Inserts a new occurence of IsRIBACrestHidden to this element as the occurence #i (i is a zero-based index)
 	/// </summary>
 	public void InsertIsRIBACrestHiddenAt(SchemaBoolean newValue, int index) {
-		InsertDomChildAt(NodeType.Element, "", "IsRIBACrestHidden", index, ((object)newValue).ToString());
+		InsertDomChildAt(NodeType.Element, "", "IsRIBACrestHidden", index, newValue.ToString());
 	}
 
 	/// <summary>
 	/// Replaces occurence #i of IsRIBACrestHidden in this element (i is a zero-based index).
 	/// </summary>
 	public void ReplaceIsRIBACrestHiddenAt(SchemaBoolean newValue, int index) {
-		ReplaceDomChildAt(NodeType.Element, "", "IsRIBACrestHidden", index, ((object)newValue).ToString());
+		ReplaceDomChildAt(NodeType.Element, "", "IsRIBACrestHidden", index, newValue.ToString());
 	}
 #endregion // IsRIBACrestHidden accessor methods
 	#region IssuedFormLogoID accessor methods
@@ -1730,21 +1730,21 @@ namespace CaltaDor
 	/// </summary>
 	public void AddIssuedFormLogoID(SchemaString newValue) {
 		// Adding while one exists exceeds the maximum of 1.
-		AppendDomChild(NodeType.Element, "", "IssuedFormLogoID", ((object)newValue).ToString());
+		AppendDomChild(NodeType.Element, "", "IssuedFormLogoID", newValue.ToString());
 	}
 
 	/// <summary>
 	/// Inserts a new occurence of IssuedFormLogoID to this element as the occurence #i (i is a zero-based index)
 	/// </summary>
 	public void InsertIssuedFormLogoIDAt(SchemaString newValue, int index) {
-		InsertDomChildAt(NodeType.Element, "", "IssuedFormLogoID", index, ((object)newValue).ToString());
+		InsertDomChildAt(NodeType.Element, "", "IssuedFormLogoID", index, newValue.ToString());
 	}
 
 	/// <summary>
 	/// Replaces occurence #i of IssuedFormLogoID in this element (i is a zero-based index).
 	/// </summary>
 	public void ReplaceIssuedFormLogoIDAt(SchemaString newValue, int index) {
-		ReplaceDomChildAt(NodeType.Element, "", "IssuedFormLogoID", index, ((object)newValue).ToString());
+		ReplaceDomChildAt(NodeType.Element, "", "IssuedFormLogoID", index, newValue.ToString());
 	}
 #endregion // IssuedFormLogoID accessor methods
 	#region Section accessor methods
@@ -1910,21 +1910,21 @@ namespace CaltaDor
 	public void AddNotes(SchemaString newValue) {
 		// Adding while Notes exists exceeds the maximum of 1. Replace index 0 to edit the existing
 		// note.
-		AppendDomChild(NodeType.Element, "", "Notes", ((object)newValue).ToString());
+		AppendDomChild(NodeType.Element, "", "Notes", newValue.ToString());
 	}
 
 	/// <summary>
 	/// Inserts a new occurence of Notes to this element as the occurence #i (i is a zero-based index)
 	/// </summary>
 	public void InsertNotesAt(SchemaString newValue, int index) {
-		InsertDomChildAt(NodeType.Element, "", "Notes", index, ((object)newValue).ToString());
+		InsertDomChildAt(NodeType.Element, "", "Notes", index, newValue.ToString());
 	}
 
 	/// <summary>
 	/// Replaces occurence #i of Notes in this element (i is a zero-based index).
 	/// </summary>
 	public void ReplaceNotesAt(SchemaString newValue, int index) {
-		ReplaceDomChildAt(NodeType.Element, "", "Notes", index, ((object)newValue).ToString());
+		ReplaceDomChildAt(NodeType.Element, "", "Notes", index, newValue.ToString());
 	}
 #endregion // Notes accessor methods
 	#region CompletionDate accessor methods
@@ -1999,21 +1999,21 @@ namespace CaltaDor
 	/// </summary>
 	public void AddCompletionDate(SchemaString newValue) {
 		// Adding while one exists exceeds the maximum of 1.
-		AppendDomChild(NodeType.Element, "", "CompletionDate", ((object)newValue).ToString());
+		AppendDomChild(NodeType.Element, "", "CompletionDate", newValue.ToString());
 	}
 
 	/// <summary>
 	/// Inserts a new occurence of CompletionDate to this element as the occurence #i (i is a zero-based index)
 	/// </summary>
 	public void InsertCompletionDateAt(SchemaString newValue, int index) {
-		InsertDomChildAt(NodeType.Element, "", "CompletionDate", index, ((object)newValue).ToString());
+		InsertDomChildAt(NodeType.Element, "", "CompletionDate", index, newValue.ToString());
 	}
 
 	/// <summary>
 	/// Replaces occurence #i of CompletionDate in this element (i is a zero-based index).
 	/// </summary>
 	public void ReplaceCompletionDateAt(SchemaString newValue, int index) {
-		ReplaceDomChildAt(NodeType.Element, "", "CompletionDate", index, ((object)newValue).ToString());
+		ReplaceDomChildAt(NodeType.Element, "", "CompletionDate", index, newValue.ToString());
 	}
 #endregion // CompletionDate accessor methods
 	}

@@ -204,7 +204,7 @@ namespace CaltaDor
 		/// </summary>
 		public void AddFN(Altova.Types.SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "FN", ((Object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "FN", newValue.ToString());
 		}
 
 		/// <summary>
@@ -212,7 +212,7 @@ namespace CaltaDor
 		/// </summary>
 		public void InsertFNAt(Altova.Types.SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "FN", index, ((Object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "FN", index, newValue.ToString());
 		}
 
 		/// <summary>
@@ -220,7 +220,7 @@ namespace CaltaDor
 		/// </summary>
 		public void ReplaceFNAt(Altova.Types.SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "FN", index, ((Object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "FN", index, newValue.ToString());
 		}
 		#endregion // FN accessor methods
 
@@ -269,17 +269,17 @@ namespace CaltaDor
 		}
 		public void AddROLE(Altova.Types.SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "ROLE", ((Object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "ROLE", newValue.ToString());
 		}
 
 		public void InsertROLEAt(Altova.Types.SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "ROLE", index, ((Object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "ROLE", index, newValue.ToString());
 		}
 
 		public void ReplaceROLEAt(Altova.Types.SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "ROLE", index, ((Object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "ROLE", index, newValue.ToString());
 		}
 		#endregion // ROLE accessor methods
 
@@ -494,17 +494,17 @@ namespace CaltaDor
 		}
 		public void AddCATEGORIES(Altova.Types.SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "CATEGORIES", ((Object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "CATEGORIES", newValue.ToString());
 		}
 
 		public void InsertCATEGORIESAt(Altova.Types.SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "CATEGORIES", index, ((Object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "CATEGORIES", index, newValue.ToString());
 		}
 
 		public void ReplaceCATEGORIESAt(Altova.Types.SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "CATEGORIES", index, ((Object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "CATEGORIES", index, newValue.ToString());
 		}
 		#endregion // CATEGORIES accessor methods
 
@@ -562,17 +562,17 @@ namespace CaltaDor
 		/// </summary>
 		public void AddCLASS2(Altova.Types.SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "CLASS", ((Object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "CLASS", newValue.ToString());
 		}
 
 		public void InsertCLASS2At(Altova.Types.SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "CLASS", index, ((Object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "CLASS", index, newValue.ToString());
 		}
 
 		public void ReplaceCLASS2At(Altova.Types.SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "CLASS", index, ((Object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "CLASS", index, newValue.ToString());
 		}
 		#endregion // CLASS2 accessor methods
 
@@ -834,17 +834,17 @@ namespace CaltaDor
 		}
 		public void AddLOGO(Altova.Types.SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "LOGO", ((Object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "LOGO", newValue.ToString());
 		}
 
 		public void InsertLOGOAt(Altova.Types.SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "LOGO", index, ((Object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "LOGO", index, newValue.ToString());
 		}
 
 		public void ReplaceLOGOAt(Altova.Types.SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "LOGO", index, ((Object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "LOGO", index, newValue.ToString());
 		}
 		#endregion // LOGO accessor methods
 
@@ -943,17 +943,17 @@ namespace CaltaDor
 		}
 		public void AddNAME(Altova.Types.SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "NAME", ((Object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "NAME", newValue.ToString());
 		}
 
 		public void InsertNAMEAt(Altova.Types.SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "NAME", index, ((Object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "NAME", index, newValue.ToString());
 		}
 
 		public void ReplaceNAMEAt(Altova.Types.SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "NAME", index, ((Object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "NAME", index, newValue.ToString());
 		}
 		#endregion // NAME accessor methods
 
@@ -1048,17 +1048,17 @@ namespace CaltaDor
 		}
 		public void AddPRODID(Altova.Types.SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "PRODID", ((Object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "PRODID", newValue.ToString());
 		}
 
 		public void InsertPRODIDAt(Altova.Types.SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "PRODID", index, ((Object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "PRODID", index, newValue.ToString());
 		}
 
 		public void ReplacePRODIDAt(Altova.Types.SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "PRODID", index, ((Object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "PRODID", index, newValue.ToString());
 		}
 		#endregion // PRODID accessor methods
 
@@ -1099,17 +1099,17 @@ namespace CaltaDor
 		}
 		public void AddNOTE(Altova.Types.SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "NOTE", ((Object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "NOTE", newValue.ToString());
 		}
 
 		public void InsertNOTEAt(Altova.Types.SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "NOTE", index, ((Object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "NOTE", index, newValue.ToString());
 		}
 
 		public void ReplaceNOTEAt(Altova.Types.SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "NOTE", index, ((Object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "NOTE", index, newValue.ToString());
 		}
 		#endregion // NOTE accessor methods
 
@@ -1153,17 +1153,17 @@ namespace CaltaDor
 		}
 		public void AddREV(Altova.Types.SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "REV", ((Object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "REV", newValue.ToString());
 		}
 
 		public void InsertREVAt(Altova.Types.SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "REV", index, ((Object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "REV", index, newValue.ToString());
 		}
 
 		public void ReplaceREVAt(Altova.Types.SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "REV", index, ((Object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "REV", index, newValue.ToString());
 		}
 		#endregion // REV accessor methods
 
@@ -1204,17 +1204,17 @@ namespace CaltaDor
 		}
 		public void AddTITLE(Altova.Types.SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "TITLE", ((Object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "TITLE", newValue.ToString());
 		}
 
 		public void InsertTITLEAt(Altova.Types.SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "TITLE", index, ((Object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "TITLE", index, newValue.ToString());
 		}
 
 		public void ReplaceTITLEAt(Altova.Types.SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "TITLE", index, ((Object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "TITLE", index, newValue.ToString());
 		}
 		#endregion // TITLE accessor methods
 
@@ -1266,17 +1266,17 @@ namespace CaltaDor
 		}
 		public void AddUID(Altova.Types.SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "UID", ((Object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "UID", newValue.ToString());
 		}
 
 		public void InsertUIDAt(Altova.Types.SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "UID", index, ((Object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "UID", index, newValue.ToString());
 		}
 
 		public void ReplaceUIDAt(Altova.Types.SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "UID", index, ((Object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "UID", index, newValue.ToString());
 		}
 		#endregion // UID accessor methods
 
@@ -1331,17 +1331,17 @@ namespace CaltaDor
 		/// </summary>
 		public void AddSORT_STRING(Altova.Types.SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "SORT-STRING", ((Object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "SORT-STRING", newValue.ToString());
 		}
 
 		public void InsertSORT_STRINGAt(Altova.Types.SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "SORT-STRING", index, ((Object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "SORT-STRING", index, newValue.ToString());
 		}
 
 		public void ReplaceSORT_STRINGAt(Altova.Types.SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "SORT-STRING", index, ((Object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "SORT-STRING", index, newValue.ToString());
 		}
 		#endregion // SORT_STRING accessor methods
 

@@ -141,7 +141,7 @@ namespace CaltaDor
 		/// </summary>
 		public void AddFamily(SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "Family", ((object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "Family", newValue.ToString());
 		}
 
 		/// <summary>
@@ -150,7 +150,7 @@ namespace CaltaDor
 		/// </summary>
 		public void InsertFamilyAt(SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "Family", index, ((object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "Family", index, newValue.ToString());
 		}
 
 		/// <summary>
@@ -158,7 +158,7 @@ namespace CaltaDor
 		/// </summary>
 		public void ReplaceFamilyAt(SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "Family", index, ((object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "Family", index, newValue.ToString());
 		}
 		#endregion // Family accessor methods
 
@@ -212,17 +212,17 @@ namespace CaltaDor
 
 		public void AddGiven(SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "Given", ((object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "Given", newValue.ToString());
 		}
 
 		public void InsertGivenAt(SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "Given", index, ((object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "Given", index, newValue.ToString());
 		}
 
 		public void ReplaceGivenAt(SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "Given", index, ((object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "Given", index, newValue.ToString());
 		}
 		#endregion // Given accessor methods
 
@@ -276,17 +276,17 @@ namespace CaltaDor
 
 		public void AddOther(SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "Other", ((object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "Other", newValue.ToString());
 		}
 
 		public void InsertOtherAt(SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "Other", index, ((object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "Other", index, newValue.ToString());
 		}
 
 		public void ReplaceOtherAt(SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "Other", index, ((object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "Other", index, newValue.ToString());
 		}
 		#endregion // Other accessor methods
 
@@ -340,17 +340,17 @@ namespace CaltaDor
 
 		public void AddPrefix(SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "Prefix", ((object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "Prefix", newValue.ToString());
 		}
 
 		public void InsertPrefixAt(SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "Prefix", index, ((object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "Prefix", index, newValue.ToString());
 		}
 
 		public void ReplacePrefixAt(SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "Prefix", index, ((object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "Prefix", index, newValue.ToString());
 		}
 		#endregion // Prefix accessor methods
 
@@ -404,17 +404,17 @@ namespace CaltaDor
 
 		public void AddSuffix(SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "Suffix", ((object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "Suffix", newValue.ToString());
 		}
 
 		public void InsertSuffixAt(SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "Suffix", index, ((object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "Suffix", index, newValue.ToString());
 		}
 
 		public void ReplaceSuffixAt(SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "Suffix", index, ((object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "Suffix", index, newValue.ToString());
 		}
 		#endregion // Suffix accessor methods
 	}

@@ -109,17 +109,17 @@ namespace CaltaDor
 
 		public void AddOrgname(SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "Orgname", ((object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "Orgname", newValue.ToString());
 		}
 
 		public void InsertOrgnameAt(SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "Orgname", index, ((object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "Orgname", index, newValue.ToString());
 		}
 
 		public void ReplaceOrgnameAt(SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "Orgname", index, ((object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "Orgname", index, newValue.ToString());
 		}
 		#endregion // Orgname accessor methods
 
@@ -174,17 +174,17 @@ namespace CaltaDor
 
 		public void AddOrgunit(SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "Orgunit", ((object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "Orgunit", newValue.ToString());
 		}
 
 		public void InsertOrgunitAt(SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "Orgunit", index, ((object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "Orgunit", index, newValue.ToString());
 		}
 
 		public void ReplaceOrgunitAt(SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "Orgunit", index, ((object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "Orgunit", index, newValue.ToString());
 		}
 		#endregion // Orgunit accessor methods
 	}

@@ -159,17 +159,17 @@ namespace CaltaDor
 		/// </summary>
 		public void AddPractionalCompletionDate(SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Attribute, "", "PractionalCompletionDate", ((object)newValue).ToString());
+			AppendDomChild(NodeType.Attribute, "", "PractionalCompletionDate", newValue.ToString());
 		}
 
 		public void InsertPractionalCompletionDateAt(SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Attribute, "", "PractionalCompletionDate", index, ((object)newValue).ToString());
+			InsertDomChildAt(NodeType.Attribute, "", "PractionalCompletionDate", index, newValue.ToString());
 		}
 
 		public void ReplacePractionalCompletionDateAt(SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Attribute, "", "PractionalCompletionDate", index, ((object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Attribute, "", "PractionalCompletionDate", index, newValue.ToString());
 		}
 		#endregion // PractionalCompletionDate accessor methods
 
@@ -223,17 +223,17 @@ namespace CaltaDor
 
 		public void AddExtendedCompletionDate(SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Attribute, "", "ExtendedCompletionDate", ((object)newValue).ToString());
+			AppendDomChild(NodeType.Attribute, "", "ExtendedCompletionDate", newValue.ToString());
 		}
 
 		public void InsertExtendedCompletionDateAt(SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Attribute, "", "ExtendedCompletionDate", index, ((object)newValue).ToString());
+			InsertDomChildAt(NodeType.Attribute, "", "ExtendedCompletionDate", index, newValue.ToString());
 		}
 
 		public void ReplaceExtendedCompletionDateAt(SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Attribute, "", "ExtendedCompletionDate", index, ((object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Attribute, "", "ExtendedCompletionDate", index, newValue.ToString());
 		}
 		#endregion // ExtendedCompletionDate accessor methods
 
@@ -287,17 +287,17 @@ namespace CaltaDor
 
 		public void AddEndOfDefectsLiabilityPeriod(SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Attribute, "", "EndOfDefectsLiabilityPeriod", ((object)newValue).ToString());
+			AppendDomChild(NodeType.Attribute, "", "EndOfDefectsLiabilityPeriod", newValue.ToString());
 		}
 
 		public void InsertEndOfDefectsLiabilityPeriodAt(SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Attribute, "", "EndOfDefectsLiabilityPeriod", index, ((object)newValue).ToString());
+			InsertDomChildAt(NodeType.Attribute, "", "EndOfDefectsLiabilityPeriod", index, newValue.ToString());
 		}
 
 		public void ReplaceEndOfDefectsLiabilityPeriodAt(SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Attribute, "", "EndOfDefectsLiabilityPeriod", index, ((object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Attribute, "", "EndOfDefectsLiabilityPeriod", index, newValue.ToString());
 		}
 		#endregion // EndOfDefectsLiabilityPeriod accessor methods
 

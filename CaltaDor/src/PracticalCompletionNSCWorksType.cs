@@ -222,18 +222,18 @@ namespace CaltaDor {
 		{
 			// The value is stored as its ToString text. Adding when one is already present gives a
 			// second copy, beyond the maximum of 1.
-			AppendDomChild(NodeType.Attribute, "", "IsConvertedForm", ((object)newValue).ToString());
+			AppendDomChild(NodeType.Attribute, "", "IsConvertedForm", newValue.ToString());
 		}
 		// Method to insert IsConvertedForm at given index
 		public void InsertIsConvertedFormAt(SchemaBoolean newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Attribute, "", "IsConvertedForm", index, ((object)newValue).ToString());
+			InsertDomChildAt(NodeType.Attribute, "", "IsConvertedForm", index, newValue.ToString());
 		}
 
 		// Method to replace IsConvertedForm at given index
 		public void ReplaceIsConvertedFormAt(SchemaBoolean newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Attribute, "", "IsConvertedForm", index, ((object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Attribute, "", "IsConvertedForm", index, newValue.ToString());
 		}
 		// Form accessor methods
 		// Method to get minimum occurrence of Form
@@ -363,18 +363,18 @@ namespace CaltaDor {
 		// Method to add IssueDate
 		public void AddIssueDate(SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "IssueDate", ((object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "IssueDate", newValue.ToString());
 		}
 		// Method to insert IssueDate at given index
 		public void InsertIssueDateAt(SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "IssueDate", index, ((object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "IssueDate", index, newValue.ToString());
 		}
 
 		// Method to replace IssueDate at given index
 		public void ReplaceIssueDateAt(SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "IssueDate", index, ((object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "IssueDate", index, newValue.ToString());
 		}
 		// SeqNumber accessor methods
 		// Method to get minimum occurrence of SeqNumber
@@ -431,18 +431,18 @@ namespace CaltaDor {
 		// Method to add SeqNumber
 		public void AddSeqNumber(SchemaLong newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "SeqNumber", ((object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "SeqNumber", newValue.ToString());
 		}
 		// Method to insert SeqNumber at given index
 		public void InsertSeqNumberAt(SchemaLong newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "SeqNumber", index, ((object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "SeqNumber", index, newValue.ToString());
 		}
 
 		// Method to replace SeqNumber at given index
 		public void ReplaceSeqNumberAt(SchemaLong newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "SeqNumber", index, ((object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "SeqNumber", index, newValue.ToString());
 		}
 		// IssuedBy accessor methods
 		// Method to get minimum occurrence of IssuedBy
@@ -844,18 +844,18 @@ namespace CaltaDor {
 		// Method to add ContractDated
 		public void AddContractDated(SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "ContractDated", ((object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "ContractDated", newValue.ToString());
 		}
 		// Method to insert ContractDated at given index
 		public void InsertContractDatedAt(SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "ContractDated", index, ((object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "ContractDated", index, newValue.ToString());
 		}
 
 		// Method to replace ContractDated at given index
 		public void ReplaceContractDatedAt(SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "ContractDated", index, ((object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "ContractDated", index, newValue.ToString());
 		}
 		// ContractReference accessor methods
 		// Method to get minimum occurrence of ContractReference
@@ -911,18 +911,18 @@ namespace CaltaDor {
 		// Method to add ContractReference
 		public void AddContractReference(SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "ContractReference", ((object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "ContractReference", newValue.ToString());
 		}
 		// Method to insert ContractReference at given index
 		public void InsertContractReferenceAt(SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "ContractReference", index, ((object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "ContractReference", index, newValue.ToString());
 		}
 
 		// Method to replace ContractReference at given index
 		public void ReplaceContractReferenceAt(SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "ContractReference", index, ((object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "ContractReference", index, newValue.ToString());
 		}
 		// DateCreated accessor methods
 		// Method to get minimum occurrence of DateCreated
@@ -980,18 +980,18 @@ namespace CaltaDor {
 		// Method to add DateCreated
 		public void AddDateCreated(SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "DateCreated", ((object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "DateCreated", newValue.ToString());
 		}
 		// Method to insert DateCreated at given index
 		public void InsertDateCreatedAt(SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "DateCreated", index, ((object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "DateCreated", index, newValue.ToString());
 		}
 
 		// Method to replace DateCreated at given index
 		public void ReplaceDateCreatedAt(SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "DateCreated", index, ((object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "DateCreated", index, newValue.ToString());
 		}
 		// DraftNumber accessor methods
 		// Method to get minimum occurrence of DraftNumber
@@ -1048,18 +1048,18 @@ namespace CaltaDor {
 		// Method to add DraftNumber
 		public void AddDraftNumber(SchemaLong newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "DraftNumber", ((object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "DraftNumber", newValue.ToString());
 		}
 		// Method to insert DraftNumber at given index
 		public void InsertDraftNumberAt(SchemaLong newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "DraftNumber", index, ((object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "DraftNumber", index, newValue.ToString());
 		}
 
 		// Method to replace DraftNumber at given index
 		public void ReplaceDraftNumberAt(SchemaLong newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "DraftNumber", index, ((object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "DraftNumber", index, newValue.ToString());
 		}
 		// IsIssued accessor methods
 		// Method to get minimum occurrence of IsIssued
@@ -1117,18 +1117,18 @@ namespace CaltaDor {
 		// Method to add IsIssued
 		public void AddIsIssued(SchemaBoolean newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "IsIssued", ((object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "IsIssued", newValue.ToString());
 		}
 		// Method to insert IsIssued at given index
 		public void InsertIsIssuedAt(SchemaBoolean newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "IsIssued", index, ((object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "IsIssued", index, newValue.ToString());
 		}
 
 		// Method to replace IsIssued at given index
 		public void ReplaceIsIssuedAt(SchemaBoolean newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "IsIssued", index, ((object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "IsIssued", index, newValue.ToString());
 		}
 		// IssueReason accessor methods
 		// Method to get minimum occurrence of IssueReason
@@ -1184,18 +1184,18 @@ namespace CaltaDor {
 		// Method to add IssueReason
 		public void AddIssueReason(SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "IssueReason", ((object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "IssueReason", newValue.ToString());
 		}
 		// Method to insert IssueReason at given index
 		public void InsertIssueReasonAt(SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "IssueReason", index, ((object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "IssueReason", index, newValue.ToString());
 		}
 
 		// Method to replace IssueReason at given index
 		public void ReplaceIssueReasonAt(SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "IssueReason", index, ((object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "IssueReason", index, newValue.ToString());
 		}
 		// IsRIBACrestHidden accessor methods
 		// Method to get minimum occurrence of IsRIBACrestHidden
@@ -1253,18 +1253,18 @@ namespace CaltaDor {
 		// Method to add IsRIBACrestHidden
 		public void AddIsRIBACrestHidden(SchemaBoolean newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "IsRIBACrestHidden", ((object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "IsRIBACrestHidden", newValue.ToString());
 		}
 		// Method to insert IsRIBACrestHidden at given index
 		public void InsertIsRIBACrestHiddenAt(SchemaBoolean newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "IsRIBACrestHidden", index, ((object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "IsRIBACrestHidden", index, newValue.ToString());
 		}
 
 		// Method to replace IsRIBACrestHidden at given index
 		public void ReplaceIsRIBACrestHiddenAt(SchemaBoolean newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "IsRIBACrestHidden", index, ((object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "IsRIBACrestHidden", index, newValue.ToString());
 		}
 		// IssuedFormLogoID accessor methods
 		// Method to get minimum occurrence of IssuedFormLogoID
@@ -1320,18 +1320,18 @@ namespace CaltaDor {
 		// Method to add IssuedFormLogoID
 		public void AddIssuedFormLogoID(SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "IssuedFormLogoID", ((object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "IssuedFormLogoID", newValue.ToString());
 		}
 		// Method to insert IssuedFormLogoID at given index
 		public void InsertIssuedFormLogoIDAt(SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "IssuedFormLogoID", index, ((object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "IssuedFormLogoID", index, newValue.ToString());
 		}
 
 		// Method to replace IssuedFormLogoID at given index
 		public void ReplaceIssuedFormLogoIDAt(SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "IssuedFormLogoID", index, ((object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "IssuedFormLogoID", index, newValue.ToString());
 		}
 		// PracticalComp accessor methods
 		// Method to get minimum occurrence of PracticalComp

@@ -48,17 +48,17 @@ namespace CaltaDor
 		{
 			// Appends without checking the count, so calling it when the attribute already exists
 			// can exceed the allowed maximum of 1; remove first to replace.
-			AppendDomChild(NodeType.Attribute, "", "IsConvertedForm", ((System.Object)newValue).ToString());
+			AppendDomChild(NodeType.Attribute, "", "IsConvertedForm", newValue.ToString());
 		}
 
 		public void InsertIsConvertedFormAt(Altova.Types.SchemaBoolean newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Attribute, "", "IsConvertedForm", index, ((System.Object)newValue).ToString());
+			InsertDomChildAt(NodeType.Attribute, "", "IsConvertedForm", index, newValue.ToString());
 		}
 
 		public void ReplaceIsConvertedFormAt(Altova.Types.SchemaBoolean newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Attribute, "", "IsConvertedForm", index, ((System.Object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Attribute, "", "IsConvertedForm", index, newValue.ToString());
 		}
 				
 		/// <summary>
@@ -129,17 +129,17 @@ namespace CaltaDor
 		
 		public void AddIssueDate(Altova.Types.SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "IssueDate", ((System.Object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "IssueDate", newValue.ToString());
 		}
 
 		public void InsertIssueDateAt(Altova.Types.SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "IssueDate", index, ((System.Object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "IssueDate", index, newValue.ToString());
 		}
 
 		public void ReplaceIssueDateAt(Altova.Types.SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "IssueDate", index, ((System.Object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "IssueDate", index, newValue.ToString());
 		}
 				
 		/// <summary>
@@ -170,17 +170,17 @@ namespace CaltaDor
 		{
 			// The value is stored as its string form, so what ends up in the XML is whatever
 			// ToString gives for the schema type.
-			AppendDomChild(NodeType.Element, "", "SeqNumber", ((System.Object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "SeqNumber", newValue.ToString());
 		}
 
 		public void InsertSeqNumberAt(Altova.Types.SchemaLong newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "SeqNumber", index, ((System.Object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "SeqNumber", index, newValue.ToString());
 		}
 
 		public void ReplaceSeqNumberAt(Altova.Types.SchemaLong newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "SeqNumber", index, ((System.Object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "SeqNumber", index, newValue.ToString());
 		}
 				
 		public ContactType GetIssuedByAt(int index)
@@ -393,17 +393,17 @@ namespace CaltaDor
 		
 		public void AddContractDated(Altova.Types.SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "ContractDated", ((System.Object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "ContractDated", newValue.ToString());
 		}
 
 		public void InsertContractDatedAt(Altova.Types.SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "ContractDated", index, ((System.Object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "ContractDated", index, newValue.ToString());
 		}
 
 		public void ReplaceContractDatedAt(Altova.Types.SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "ContractDated", index, ((System.Object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "ContractDated", index, newValue.ToString());
 		}
 				
 		public Altova.Types.SchemaString GetContractReferenceAt(int index)
@@ -428,17 +428,17 @@ namespace CaltaDor
 		
 		public void AddContractReference(Altova.Types.SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "ContractReference", ((System.Object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "ContractReference", newValue.ToString());
 		}
 
 		public void InsertContractReferenceAt(Altova.Types.SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "ContractReference", index, ((System.Object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "ContractReference", index, newValue.ToString());
 		}
 
 		public void ReplaceContractReferenceAt(Altova.Types.SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "ContractReference", index, ((System.Object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "ContractReference", index, newValue.ToString());
 		}
 				
 		public Altova.Types.SchemaString GetDateCreatedAt(int index)
@@ -463,17 +463,17 @@ namespace CaltaDor
 		
 		public void AddDateCreated(Altova.Types.SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "DateCreated", ((System.Object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "DateCreated", newValue.ToString());
 		}
 
 		public void InsertDateCreatedAt(Altova.Types.SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "DateCreated", index, ((System.Object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "DateCreated", index, newValue.ToString());
 		}
 
 		public void ReplaceDateCreatedAt(Altova.Types.SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "DateCreated", index, ((System.Object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "DateCreated", index, newValue.ToString());
 		}
 				
 		/// <summary>
@@ -501,17 +501,17 @@ namespace CaltaDor
 		
 		public void AddDraftNumber(Altova.Types.SchemaLong newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "DraftNumber", ((System.Object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "DraftNumber", newValue.ToString());
 		}
 
 		public void InsertDraftNumberAt(Altova.Types.SchemaLong newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "DraftNumber", index, ((System.Object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "DraftNumber", index, newValue.ToString());
 		}
 
 		public void ReplaceDraftNumberAt(Altova.Types.SchemaLong newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "DraftNumber", index, ((System.Object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "DraftNumber", index, newValue.ToString());
 		}
 				
 		public Altova.Types.SchemaBoolean GetIsIssuedAt(int index)
@@ -536,17 +536,17 @@ namespace CaltaDor
 		
 		public void AddIsIssued(Altova.Types.SchemaBoolean newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "IsIssued", ((System.Object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "IsIssued", newValue.ToString());
 		}
 
 		public void InsertIsIssuedAt(Altova.Types.SchemaBoolean newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "IsIssued", index, ((System.Object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "IsIssued", index, newValue.ToString());
 		}
 
 		public void ReplaceIsIssuedAt(Altova.Types.SchemaBoolean newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "IsIssued", index, ((System.Object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "IsIssued", index, newValue.ToString());
 		}
 				
 		public Altova.Types.SchemaString GetIssueReasonAt(int index)
@@ -571,17 +571,17 @@ namespace CaltaDor
 		
 		public void AddIssueReason(Altova.Types.SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "IssueReason", ((System.Object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "IssueReason", newValue.ToString());
 		}
 
 		public void InsertIssueReasonAt(Altova.Types.SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "IssueReason", index, ((System.Object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "IssueReason", index, newValue.ToString());
 		}
 
 		public void ReplaceIssueReasonAt(Altova.Types.SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "IssueReason", index, ((System.Object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "IssueReason", index, newValue.ToString());
 		}
 				
 		public Altova.Types.SchemaBoolean GetIsRIBACrestHiddenAt(int index)
@@ -606,17 +606,17 @@ namespace CaltaDor
 		
 		public void AddIsRIBACrestHidden(Altova.Types.SchemaBoolean newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "IsRIBACrestHidden", ((System.Object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "IsRIBACrestHidden", newValue.ToString());
 		}
 
 		public void InsertIsRIBACrestHiddenAt(Altova.Types.SchemaBoolean newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "IsRIBACrestHidden", index, ((System.Object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "IsRIBACrestHidden", index, newValue.ToString());
 		}
 
 		public void ReplaceIsRIBACrestHiddenAt(Altova.Types.SchemaBoolean newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "IsRIBACrestHidden", index, ((System.Object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "IsRIBACrestHidden", index, newValue.ToString());
 		}
 				
 		public Altova.Types.SchemaString GetIssuedFormLogoIDAt(int index)
@@ -641,17 +641,17 @@ namespace CaltaDor
 		
 		public void AddIssuedFormLogoID(Altova.Types.SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "IssuedFormLogoID", ((System.Object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "IssuedFormLogoID", newValue.ToString());
 		}
 
 		public void InsertIssuedFormLogoIDAt(Altova.Types.SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "IssuedFormLogoID", index, ((System.Object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "IssuedFormLogoID", index, newValue.ToString());
 		}
 
 		public void ReplaceIssuedFormLogoIDAt(Altova.Types.SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "IssuedFormLogoID", index, ((System.Object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "IssuedFormLogoID", index, newValue.ToString());
 		}
 				
 		public Altova.Types.SchemaString GetInterimCertNoAt(int index)
@@ -676,17 +676,17 @@ namespace CaltaDor
 		
 		public void AddInterimCertNo(Altova.Types.SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, "", "InterimCertNo", ((System.Object)newValue).ToString());
+			AppendDomChild(NodeType.Element, "", "InterimCertNo", newValue.ToString());
 		}
 
 		public void InsertInterimCertNoAt(Altova.Types.SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, "", "InterimCertNo", index, ((System.Object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, "", "InterimCertNo", index, newValue.ToString());
 		}
 
 		public void ReplaceInterimCertNoAt(Altova.Types.SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, "", "InterimCertNo", index, ((System.Object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, "", "InterimCertNo", index, newValue.ToString());
 		}
 				
 		/// <summary>

@@ -34,7 +34,7 @@ namespace CaltaDor
 		
 		public void setValue(Altova.Types.SchemaString newValue)
 		{
-		  Altova.Node.SetDomNodeValue(domNode, ((object)newValue).ToString());
+		  Altova.Node.SetDomNodeValue(domNode, newValue.ToString());
 		}
 		
 		#endregion // ValueOf / NodeValueOf
@@ -112,17 +112,17 @@ namespace CaltaDor
 		/// </summary>
 		public void AddTelTYPE(TelTYPEType newValue)
 		{
-			AppendDomChild(NodeType.Element, ""/*No target namespace*/, "TelTYPE", ((object)newValue).ToString());
+			AppendDomChild(NodeType.Element, ""/*No target namespace*/, "TelTYPE", newValue.ToString());
 		}
 
 		public void InsertTelTYPEAt(TelTYPEType newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, ""/*No target namespace*/, "TelTYPE", index, ((object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, ""/*No target namespace*/, "TelTYPE", index, newValue.ToString());
 		}
 
 		public void ReplaceTelTYPEAt(TelTYPEType newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, ""/*No target namespace*/, "TelTYPE", index, ((object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, ""/*No target namespace*/, "TelTYPE", index, newValue.ToString());
 		}
 
 		#endregion // TelTYPE accessor methods

@@ -34,7 +34,7 @@ namespace CaltaDor
 		
 		public void setValue(Altova.Types.SchemaString newValue)
 		{
-		  Altova.Node.SetDomNodeValue(domNode, ((object)newValue).ToString());
+		  Altova.Node.SetDomNodeValue(domNode, newValue.ToString());
 		}
 		
 		#endregion // ValueOf / NodeValueOf
@@ -110,17 +110,17 @@ namespace CaltaDor
 		/// </summary>
 		public void AddTzTYPE(TzTYPEType newValue)
 		{
-			AppendDomChild(NodeType.Element, ""/*No target namespace*/, "TzTYPE", ((object)newValue).ToString());
+			AppendDomChild(NodeType.Element, ""/*No target namespace*/, "TzTYPE", newValue.ToString());
 		}
 
 		public void InsertTzTYPEAt(TzTYPEType newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, ""/*No target namespace*/, "TzTYPE", index, ((object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, ""/*No target namespace*/, "TzTYPE", index, newValue.ToString());
 		}
 
 		public void ReplaceTzTYPEAt(TzTYPEType newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, ""/*No target namespace*/, "TzTYPE", index, ((object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, ""/*No target namespace*/, "TzTYPE", index, newValue.ToString());
 		}
 
 		#endregion // TzTYPE accessor methods

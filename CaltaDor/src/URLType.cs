@@ -34,7 +34,7 @@ namespace CaltaDor
 		
 		public void setValue(Altova.Types.SchemaString newValue)
 		{
-		  Altova.Node.SetDomNodeValue(domNode, ((object)newValue).ToString());
+		  Altova.Node.SetDomNodeValue(domNode, newValue.ToString());
 		}
 		
 		#endregion // ValueOf / NodeValueOf
@@ -111,17 +111,17 @@ namespace CaltaDor
 		/// </summary>
 		public void AddURLType(Altova.Types.SchemaString newValue)
 		{
-			AppendDomChild(NodeType.Element, ""/*No target namespace*/, "URLType", ((object)newValue).ToString());
+			AppendDomChild(NodeType.Element, ""/*No target namespace*/, "URLType", newValue.ToString());
 		}
 
 		public void InsertURLTypeAt(Altova.Types.SchemaString newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, ""/*No target namespace*/, "URLType", index, ((object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, ""/*No target namespace*/, "URLType", index, newValue.ToString());
 		}
 
 		public void ReplaceURLTypeAt(Altova.Types.SchemaString newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, ""/*No target namespace*/, "URLType", index, ((object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, ""/*No target namespace*/, "URLType", index, newValue.ToString());
 		}
 
 		#endregion // URLType accessor methods

@@ -131,17 +131,17 @@ namespace CaltaDor
 		/// </summary>
 		public void AddVATRate(VATRateType newValue)
 		{
-			AppendDomChild(NodeType.Element, ""/*No target namespace*/, "VATRate", ((object)newValue).ToString());
+			AppendDomChild(NodeType.Element, ""/*No target namespace*/, "VATRate", newValue.ToString());
 		}
 
 		public void InsertVATRateAt(VATRateType newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, ""/*No target namespace*/, "VATRate", index, ((object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, ""/*No target namespace*/, "VATRate", index, newValue.ToString());
 		}
 
 		public void ReplaceVATRateAt(VATRateType newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, ""/*No target namespace*/, "VATRate", index, ((object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, ""/*No target namespace*/, "VATRate", index, newValue.ToString());
 		}
 
 		#endregion // VATRate accessor methods
@@ -192,17 +192,17 @@ namespace CaltaDor
 
 		public void AddAltProvisions(Altova.Types.SchemaBoolean newValue)
 		{
-			AppendDomChild(NodeType.Element, ""/*No target namespace*/, "AltProvisions", ((object)newValue).ToString());
+			AppendDomChild(NodeType.Element, ""/*No target namespace*/, "AltProvisions", newValue.ToString());
 		}
 
 		public void InsertAltProvisionsAt(Altova.Types.SchemaBoolean newValue, int index)
 		{
-			InsertDomChildAt(NodeType.Element, ""/*No target namespace*/, "AltProvisions", index, ((object)newValue).ToString());
+			InsertDomChildAt(NodeType.Element, ""/*No target namespace*/, "AltProvisions", index, newValue.ToString());
 		}
 
 		public void ReplaceAltProvisionsAt(Altova.Types.SchemaBoolean newValue, int index)
 		{
-			ReplaceDomChildAt(NodeType.Element, ""/*No target namespace*/, "AltProvisions", index, ((object)newValue).ToString());
+			ReplaceDomChildAt(NodeType.Element, ""/*No target namespace*/, "AltProvisions", index, newValue.ToString());
 		}
 
 		#endregion // AltProvisions accessor methods
