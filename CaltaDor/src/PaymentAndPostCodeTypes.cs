@@ -911,11 +911,11 @@ namespace CaltaDor {
 			}
 		}
 		public int GetMinLength() {
-			return (int)0;
+			return 0;
 		}
 		public int GetMaxLength() {
 			// Maximum is inclusive: Value.Length equal to 8 is accepted.
-			return (int)8;
+			return 8;
 		}
 	} // end class PostCodeType
 
