@@ -510,10 +510,10 @@ namespace CaltaDor {
 		}
 
 		/// <summary>
-		/// 2147483647 is int.MaxValue, which stands for no upper limit on occurrences.
+		/// int.MaxValue stands for no upper limit on occurrences.
 		/// </summary>
 		public int GetIssuedToMaxCount() { // Returns maximum number of occurrences of the element.
-			return 2147483647;
+			return int.MaxValue;
 		}
 
 		public int GetIssuedToCount() { // Returns the current number of element occurrences.
