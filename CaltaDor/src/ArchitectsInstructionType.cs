@@ -49,8 +49,8 @@ namespace CaltaDor
 				// Form, IssuedBy, IssuedTo, Employer, Contractor, Works, Items and
 				// AdjustedContractSum have their own structure, so their descendants need the same
 				// prefix pass. Simple-valued children stop after their own node.
-				FormDescriptor domNode = new FormDescriptor(DOMNode);
-				domNode.AdjustPrefix();
+				FormDescriptor tmp = new FormDescriptor(DOMNode);
+				tmp.AdjustPrefix();
 			}
 
 			// IssueDate
@@ -76,8 +76,8 @@ namespace CaltaDor
 				System.Xml.XmlNode DOMNode = GetDomChildAt(NodeType.Element, "", "IssuedBy", i);
 				InternalAdjustPrefix(DOMNode, true);
 
-				ContactType domNode = new ContactType(DOMNode);
-				domNode.AdjustPrefix();
+				ContactType tmp = new ContactType(DOMNode);
+				tmp.AdjustPrefix();
 			}
 
 			// IssuedTo
@@ -87,8 +87,8 @@ namespace CaltaDor
 				System.Xml.XmlNode DOMNode = GetDomChildAt(NodeType.Element, "", "IssuedTo", i);
 				InternalAdjustPrefix(DOMNode, true);
 
-				IssuedToType domNode = new IssuedToType(DOMNode);
-				domNode.AdjustPrefix();
+				IssuedToType tmp = new IssuedToType(DOMNode);
+				tmp.AdjustPrefix();
 			}
 
 			// Employer
@@ -98,8 +98,8 @@ namespace CaltaDor
 				System.Xml.XmlNode DOMNode = GetDomChildAt(NodeType.Element, "", "Employer", i);
 				InternalAdjustPrefix(DOMNode, true);
 
-				ContactType domNode = new ContactType(DOMNode);
-				domNode.AdjustPrefix();
+				ContactType tmp = new ContactType(DOMNode);
+				tmp.AdjustPrefix();
 			}
 
 			// Contractor
@@ -109,8 +109,8 @@ namespace CaltaDor
 				System.Xml.XmlNode DOMNode = GetDomChildAt(NodeType.Element, "", "Contractor", i);
 				InternalAdjustPrefix(DOMNode, true);
 
-				ContactType domNode = new ContactType(DOMNode);
-				domNode.AdjustPrefix();
+				ContactType tmp = new ContactType(DOMNode);
+				tmp.AdjustPrefix();
 			}
 
 			// Works
@@ -120,8 +120,8 @@ namespace CaltaDor
 				System.Xml.XmlNode DOMNode = GetDomChildAt(NodeType.Element, "", "Works", i);
 				InternalAdjustPrefix(DOMNode, true);
 
-				ContactType domNode = new ContactType(DOMNode);
-				domNode.AdjustPrefix();
+				ContactType tmp = new ContactType(DOMNode);
+				tmp.AdjustPrefix();
 			}
 
 			// ContractDated
@@ -195,8 +195,8 @@ namespace CaltaDor
 				System.Xml.XmlNode DOMNode = GetDomChildAt(NodeType.Element, "", "Items", i);
 				InternalAdjustPrefix(DOMNode, true);
 
-				ItemType domNode = new ItemType(DOMNode);
-				domNode.AdjustPrefix();
+				ItemType tmp = new ItemType(DOMNode);
+				tmp.AdjustPrefix();
 			}
 
 			// AdjustedContractSum
@@ -206,8 +206,8 @@ namespace CaltaDor
 				System.Xml.XmlNode DOMNode = GetDomChildAt(NodeType.Element, "", "AdjustedContractSum", i);
 				InternalAdjustPrefix(DOMNode, true);
 
-				MonetaryValueType domNode = new MonetaryValueType(DOMNode);
-				domNode.AdjustPrefix();
+				MonetaryValueType tmp = new MonetaryValueType(DOMNode);
+				tmp.AdjustPrefix();
 			}
 
 			// HasCosting

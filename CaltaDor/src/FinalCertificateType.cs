@@ -63,8 +63,8 @@ namespace CaltaDor {
 				InternalAdjustPrefix(DOMNode, true);
 				// The wrapper is built only to recurse into the node's children. It holds no state
 				// worth keeping.
-				FormDescriptor newDOM = new FormDescriptor(DOMNode);
-				newDOM.AdjustPrefix();
+				FormDescriptor tmp = new FormDescriptor(DOMNode);
+				tmp.AdjustPrefix();
 			}
 			// Simple-valued elements such as this date need only their own prefix adjusted. They
 			// have no children to walk.
@@ -87,8 +87,8 @@ namespace CaltaDor {
 			{
 				XmlNode DOMNode = GetDomChildAt(NodeType.Element, "", "IssuedBy", i);
 				InternalAdjustPrefix(DOMNode, true);
-				ContactType newDOM = new ContactType(DOMNode);
-				newDOM.AdjustPrefix();
+				ContactType tmp = new ContactType(DOMNode);
+				tmp.AdjustPrefix();
 			}
 			// IssuedTo may repeat without limit, so every instance found is adjusted, not just the
 			// first.
@@ -97,32 +97,32 @@ namespace CaltaDor {
 			{
 				XmlNode DOMNode = GetDomChildAt(NodeType.Element, "", "IssuedTo", i);
 				InternalAdjustPrefix(DOMNode, true);
-				IssuedToType newDOM = new IssuedToType(DOMNode);
-				newDOM.AdjustPrefix();
+				IssuedToType tmp = new IssuedToType(DOMNode);
+				tmp.AdjustPrefix();
 			}
 			nCount = DomChildCount(NodeType.Element, "", "Employer");
 			for (int i = 0; i < nCount; i++)
 			{
 				XmlNode DOMNode = GetDomChildAt(NodeType.Element, "", "Employer", i);
 				InternalAdjustPrefix(DOMNode, true);
-				ContactType newDOM = new ContactType(DOMNode);
-				newDOM.AdjustPrefix();
+				ContactType tmp = new ContactType(DOMNode);
+				tmp.AdjustPrefix();
 			}
 			nCount = DomChildCount(NodeType.Element, "", "Contractor");
 			for (int i = 0; i < nCount; i++)
 			{
 				XmlNode DOMNode = GetDomChildAt(NodeType.Element, "", "Contractor", i);
 				InternalAdjustPrefix(DOMNode, true);
-				ContactType newDOM = new ContactType(DOMNode);
-				newDOM.AdjustPrefix();
+				ContactType tmp = new ContactType(DOMNode);
+				tmp.AdjustPrefix();
 			}
 			nCount = DomChildCount(NodeType.Element, "", "Works");
 			for (int i = 0; i < nCount; i++)
 			{
 				XmlNode DOMNode = GetDomChildAt(NodeType.Element, "", "Works", i);
 				InternalAdjustPrefix(DOMNode, true);
-				ContactType newDOM = new ContactType(DOMNode);
-				newDOM.AdjustPrefix();
+				ContactType tmp = new ContactType(DOMNode);
+				tmp.AdjustPrefix();
 			}
 			nCount = DomChildCount(NodeType.Element, "", "ContractDated");
 			for (int i = 0; i < nCount; i++)
@@ -179,24 +179,24 @@ namespace CaltaDor {
 			{
 				XmlNode DOMNode = GetDomChildAt(NodeType.Element, "", "VAT", i);
 				InternalAdjustPrefix(DOMNode, true);
-				VATType newDOM = new VATType(DOMNode);
-				newDOM.AdjustPrefix();
+				VATType tmp = new VATType(DOMNode);
+				tmp.AdjustPrefix();
 			}
 			nCount = DomChildCount(NodeType.Element, "", "ContractSum");
 			for (int i = 0; i < nCount; i++)
 			{
 				XmlNode DOMNode = GetDomChildAt(NodeType.Element, "", "ContractSum", i);
 				InternalAdjustPrefix(DOMNode, true);
-				MonetaryValueType newDOM = new MonetaryValueType(DOMNode);
-				newDOM.AdjustPrefix();
+				MonetaryValueType tmp = new MonetaryValueType(DOMNode);
+				tmp.AdjustPrefix();
 			}
 			nCount = DomChildCount(NodeType.Element, "", "Payment");
 			for (int i = 0; i < nCount; i++)
 			{
 				XmlNode DOMNode = GetDomChildAt(NodeType.Element, "", "Payment", i);
 				InternalAdjustPrefix(DOMNode, true);
-				PaymentType newDOM = new PaymentType(DOMNode);
-				newDOM.AdjustPrefix();
+				PaymentType tmp = new PaymentType(DOMNode);
+				tmp.AdjustPrefix();
 			}
 			nCount = DomChildCount(NodeType.Element, "", "ToContractor");
 			for (int i = 0; i < nCount; i++)

@@ -47,8 +47,8 @@ namespace CaltaDor {
 				XmlNode theNode = GetDomChildAt(NodeType.Element, "", "Form", i);
 				InternalAdjustPrefix(theNode, true);
 				// The wrapper shares theNode, so its AdjustPrefix edits this same document.
-				FormDescriptor newVal = new FormDescriptor(theNode);
-				newVal.AdjustPrefix();
+				FormDescriptor tmp = new FormDescriptor(theNode);
+				tmp.AdjustPrefix();
 			}
 			nCount = DomChildCount(NodeType.Element, "", "IssueDate");
 			for (int i = 0; i < nCount; i++)
@@ -67,8 +67,8 @@ namespace CaltaDor {
 				// that type's AdjustPrefix affects all four parties.
 				XmlNode theNode = GetDomChildAt(NodeType.Element, "", "IssuedBy", i);
 				InternalAdjustPrefix(theNode, true);
-				ContactType newVal = new ContactType(theNode);
-				newVal.AdjustPrefix();
+				ContactType tmp = new ContactType(theNode);
+				tmp.AdjustPrefix();
 			}
 			nCount = DomChildCount(NodeType.Element, "", "IssuedTo");
 			for (int i = 0; i < nCount; i++)
@@ -77,24 +77,24 @@ namespace CaltaDor {
 				InternalAdjustPrefix(theNode, true);
 				// IssuedTo may repeat without limit, so every copy gets its own wrapper and
 				// recursive pass.
-				IssuedToType newVal = new IssuedToType(theNode);
-				newVal.AdjustPrefix();
+				IssuedToType tmp = new IssuedToType(theNode);
+				tmp.AdjustPrefix();
 			}
 			nCount = DomChildCount(NodeType.Element, "", "Employer");
 			for (int i = 0; i < nCount; i++)
 			{
 				XmlNode theNode = GetDomChildAt(NodeType.Element, "", "Employer", i);
 				InternalAdjustPrefix(theNode, true);
-				ContactType newVal = new ContactType(theNode);
-				newVal.AdjustPrefix();
+				ContactType tmp = new ContactType(theNode);
+				tmp.AdjustPrefix();
 			}
 			nCount = DomChildCount(NodeType.Element, "", "Contractor");
 			for (int i = 0; i < nCount; i++)
 			{
 				XmlNode theNode = GetDomChildAt(NodeType.Element, "", "Contractor", i);
 				InternalAdjustPrefix(theNode, true);
-				ContactType newVal = new ContactType(theNode);
-				newVal.AdjustPrefix();
+				ContactType tmp = new ContactType(theNode);
+				tmp.AdjustPrefix();
 			}
 			nCount = DomChildCount(NodeType.Element, "", "Works");
 			for (int i = 0; i < nCount; i++)
@@ -103,8 +103,8 @@ namespace CaltaDor {
 				// own. Its children are therefore walked by ContactType's rules.
 				XmlNode theNode = GetDomChildAt(NodeType.Element, "", "Works", i);
 				InternalAdjustPrefix(theNode, true);
-				ContactType newVal = new ContactType(theNode);
-				newVal.AdjustPrefix();
+				ContactType tmp = new ContactType(theNode);
+				tmp.AdjustPrefix();
 			}
 			// ContractDated, IssueDate and DateCreated are plain text elements with no children,
 			// so only their own prefix needs setting.
@@ -155,8 +155,8 @@ namespace CaltaDor {
 				// elements.
 				XmlNode theNode = GetDomChildAt(NodeType.Element, "", "PracticalComp", i);
 				InternalAdjustPrefix(theNode, true);
-				PracCompType newVal = new PracCompType(theNode);
-				newVal.AdjustPrefix();
+				PracCompType tmp = new PracCompType(theNode);
+				tmp.AdjustPrefix();
 			}
 		}
 		// IsConvertedForm accessor methods

@@ -52,8 +52,8 @@ namespace CaltaDor
 				InternalAdjustPrefix(DOMNode, true);
 				// The wrapper only serves the recursive call and is dropped once AdjustPrefix
 				// returns.
-				FormDescriptor tempform = new FormDescriptor(DOMNode);
-				tempform.AdjustPrefix();
+				FormDescriptor tmp = new FormDescriptor(DOMNode);
+				tmp.AdjustPrefix();
 			}
 			}
 			{
@@ -78,8 +78,8 @@ namespace CaltaDor
 			{
 				System.Xml.XmlNode DOMNode = GetDomChildAt(NodeType.Element, "", "IssuedBy", i);
 				InternalAdjustPrefix(DOMNode, true);
-				ContactType tempform = new ContactType(DOMNode);
-				tempform.AdjustPrefix();
+				ContactType tmp = new ContactType(DOMNode);
+				tmp.AdjustPrefix();
 			}
 			}
 			{
@@ -88,8 +88,8 @@ namespace CaltaDor
 			{
 				System.Xml.XmlNode DOMNode = GetDomChildAt(NodeType.Element, "", "IssuedTo", i);
 				InternalAdjustPrefix(DOMNode, true);
-				IssuedToType tempform = new IssuedToType(DOMNode);
-				tempform.AdjustPrefix();
+				IssuedToType tmp = new IssuedToType(DOMNode);
+				tmp.AdjustPrefix();
 			}
 			}
 			{
@@ -98,8 +98,8 @@ namespace CaltaDor
 			{
 				System.Xml.XmlNode DOMNode = GetDomChildAt(NodeType.Element, "", "Employer", i);
 				InternalAdjustPrefix(DOMNode, true);
-				ContactType tempform = new ContactType(DOMNode);
-				tempform.AdjustPrefix();
+				ContactType tmp = new ContactType(DOMNode);
+				tmp.AdjustPrefix();
 			}
 			}
 			{
@@ -108,8 +108,8 @@ namespace CaltaDor
 			{
 				System.Xml.XmlNode DOMNode = GetDomChildAt(NodeType.Element, "", "Contractor", i);
 				InternalAdjustPrefix(DOMNode, true);
-				ContactType tempform = new ContactType(DOMNode);
-				tempform.AdjustPrefix();
+				ContactType tmp = new ContactType(DOMNode);
+				tmp.AdjustPrefix();
 			}
 			}
 			{
@@ -120,8 +120,8 @@ namespace CaltaDor
 				InternalAdjustPrefix(DOMNode, true);
 				// Works uses the same ContactType wrapper as the parties above, so it is adjusted
 				// the same way as IssuedBy, Employer and Contractor.
-				ContactType tempform = new ContactType(DOMNode);
-				tempform.AdjustPrefix();
+				ContactType tmp = new ContactType(DOMNode);
+				tmp.AdjustPrefix();
 			}
 			}
 			{
@@ -196,8 +196,8 @@ namespace CaltaDor
 			{
 				System.Xml.XmlNode DOMNode = GetDomChildAt(NodeType.Element, "", "Section", i);
 				InternalAdjustPrefix(DOMNode, true);
-				SectionType tempform = new SectionType(DOMNode);
-				tempform.AdjustPrefix();
+				SectionType tmp = new SectionType(DOMNode);
+				tmp.AdjustPrefix();
 			}
 			}
 			{
@@ -246,8 +246,8 @@ namespace CaltaDor
 			{
 				System.Xml.XmlNode DOMNode = GetDomChildAt(NodeType.Element, "", "IsRelEvent", i);
 				InternalAdjustPrefix(DOMNode, true);
-				IsRelEventType tempform = new IsRelEventType(DOMNode);
-				tempform.AdjustPrefix();
+				IsRelEventType tmp = new IsRelEventType(DOMNode);
+				tmp.AdjustPrefix();
 			}
 			}
 			{
@@ -256,8 +256,8 @@ namespace CaltaDor
 			{
 				System.Xml.XmlNode DOMNode = GetDomChildAt(NodeType.Element, "", "IsInstruction", i);
 				InternalAdjustPrefix(DOMNode, true);
-				IsInstructionType tempform = new IsInstructionType(DOMNode);
-				tempform.AdjustPrefix();
+				IsInstructionType tmp = new IsInstructionType(DOMNode);
+				tmp.AdjustPrefix();
 			}
 			}
 			{
