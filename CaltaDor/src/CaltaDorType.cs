@@ -37,41 +37,41 @@ namespace CaltaDor
 				// Each child element gets its own prefix adjusted first, then is wrapped so that
 				// its own children are adjusted in turn. The walk therefore reaches the whole
 				// subtree.
-				XmlNode ctl = GetDomChildAt(NodeType.Element, "", "Company", i);
-	            InternalAdjustPrefix(ctl, true);
-				ContactType tmp = new ContactType(ctl);
+				XmlNode domNode = GetDomChildAt(NodeType.Element, "", "Company", i);
+	            InternalAdjustPrefix(domNode, true);
+				ContactType tmp = new ContactType(domNode);
 				tmp.AdjustPrefix();
 			}
 			count = DomChildCount(NodeType.Element, "", "Project");
 			for (int i = 0; i < count; ++i)
 			{
-				XmlNode ctl = GetDomChildAt(NodeType.Element, "", "Project", i);
-	            InternalAdjustPrefix(ctl, true);
-				ProjectType tmp = new ProjectType(ctl);
+				XmlNode domNode = GetDomChildAt(NodeType.Element, "", "Project", i);
+	            InternalAdjustPrefix(domNode, true);
+				ProjectType tmp = new ProjectType(domNode);
 				tmp.AdjustPrefix();
 			}
 			count = DomChildCount(NodeType.Element, "", "ContractForm");
 			for (int i = 0; i < count; ++i)
 			{
-				XmlNode ctl = GetDomChildAt(NodeType.Element, "", "ContractForm", i);
-	            InternalAdjustPrefix(ctl, true);
-				ContractFormType tmp = new ContractFormType(ctl);
+				XmlNode domNode = GetDomChildAt(NodeType.Element, "", "ContractForm", i);
+	            InternalAdjustPrefix(domNode, true);
+				ContractFormType tmp = new ContractFormType(domNode);
 				tmp.AdjustPrefix();
 			}
 			count = DomChildCount(NodeType.Element, "", "RoleForm");
 			for (int i = 0; i < count; ++i)
 			{
-				XmlNode ctl = GetDomChildAt(NodeType.Element, "", "RoleForm", i);
-	            InternalAdjustPrefix(ctl, true);
-				RoleFormType tmp = new RoleFormType(ctl);
+				XmlNode domNode = GetDomChildAt(NodeType.Element, "", "RoleForm", i);
+	            InternalAdjustPrefix(domNode, true);
+				RoleFormType tmp = new RoleFormType(domNode);
 				tmp.AdjustPrefix();
 			}
 			count = DomChildCount(NodeType.Element, "", "Form");
 			for (int i = 0; i < count; ++i)
 			{
-				XmlNode ctl = GetDomChildAt(NodeType.Element, "", "Form", i);
-	            InternalAdjustPrefix(ctl, true);
-				FormDescriptor tmp = new FormDescriptor(ctl);
+				XmlNode domNode = GetDomChildAt(NodeType.Element, "", "Form", i);
+	            InternalAdjustPrefix(domNode, true);
+				FormDescriptor tmp = new FormDescriptor(domNode);
 				tmp.AdjustPrefix();
 			}
 			// GlobalInstructionItemType values are plain text with no child nodes, so they get a

@@ -44,25 +44,25 @@ namespace CaltaDor
 			{
 				// The child's own prefix is fixed first, and only then is it wrapped and its
 				// subtree adjusted.
-				System.Xml.XmlNode vADR____ = GetDomChildAt(NodeType.Element, "", "ADR", i);
-				Altova.Node.InternalAdjustPrefix(vADR____, true);
-				new CaltaDor.ADRType(vADR____).AdjustPrefix();
+				System.Xml.XmlNode domNode = GetDomChildAt(NodeType.Element, "", "ADR", i);
+				Altova.Node.InternalAdjustPrefix(domNode, true);
+				new CaltaDor.ADRType(domNode).AdjustPrefix();
 			}
 
 			count = DomChildCount(NodeType.Element, "", "TEL");
 			for (i = 0; i < count; ++i)
 			{
-				System.Xml.XmlNode vTEL____ = GetDomChildAt(NodeType.Element, "", "TEL", i);
-				Altova.Node.InternalAdjustPrefix(vTEL____, true);
-				new CaltaDor.TELType(vTEL____).AdjustPrefix();
+				System.Xml.XmlNode domNode = GetDomChildAt(NodeType.Element, "", "TEL", i);
+				Altova.Node.InternalAdjustPrefix(domNode, true);
+				new CaltaDor.TELType(domNode).AdjustPrefix();
 			}
 
 			count = DomChildCount(NodeType.Element, "", "URL");
 			for (i = 0; i < count; ++i)
 			{
-				System.Xml.XmlNode vURL____ = GetDomChildAt(NodeType.Element, "", "URL", i);
-				Altova.Node.InternalAdjustPrefix(vURL____, true);
-				new CaltaDor.URLType(vURL____).AdjustPrefix();
+				System.Xml.XmlNode domNode = GetDomChildAt(NodeType.Element, "", "URL", i);
+				Altova.Node.InternalAdjustPrefix(domNode, true);
+				new CaltaDor.URLType(domNode).AdjustPrefix();
 			}
 
 			count = DomChildCount(NodeType.Element, "", "CATEGORIES");
@@ -76,33 +76,33 @@ namespace CaltaDor
 			count = DomChildCount(NodeType.Element, "", "AGENT");
 			for (i = 0; i < count; ++i)
 			{
-				System.Xml.XmlNode vAGENT____ = GetDomChildAt(NodeType.Element, "", "AGENT", i);
-				Altova.Node.InternalAdjustPrefix(vAGENT____, true);
-				new CaltaDor.AGENTType(vAGENT____).AdjustPrefix();
+				System.Xml.XmlNode domNode = GetDomChildAt(NodeType.Element, "", "AGENT", i);
+				Altova.Node.InternalAdjustPrefix(domNode, true);
+				new CaltaDor.AGENTType(domNode).AdjustPrefix();
 			}
 
 			count = DomChildCount(NodeType.Element, "", "EMAIL");
 			for (i = 0; i < count; ++i)
 			{
-				System.Xml.XmlNode vEMAIL____ = GetDomChildAt(NodeType.Element, "", "EMAIL", i);
-				Altova.Node.InternalAdjustPrefix(vEMAIL____, true);
-				new CaltaDor.EMAILType(vEMAIL____).AdjustPrefix();
+				System.Xml.XmlNode domNode = GetDomChildAt(NodeType.Element, "", "EMAIL", i);
+				Altova.Node.InternalAdjustPrefix(domNode, true);
+				new CaltaDor.EMAILType(domNode).AdjustPrefix();
 			}
 
 			count = DomChildCount(NodeType.Element, "", "GROUP");
 			for (i = 0; i < count; ++i)
 			{
-				System.Xml.XmlNode vGROUP____ = GetDomChildAt(NodeType.Element, "", "GROUP", i);
-				Altova.Node.InternalAdjustPrefix(vGROUP____, true);
-				new CaltaDor.GROUPType(vGROUP____).AdjustPrefix();
+				System.Xml.XmlNode domNode = GetDomChildAt(NodeType.Element, "", "GROUP", i);
+				Altova.Node.InternalAdjustPrefix(domNode, true);
+				new CaltaDor.GROUPType(domNode).AdjustPrefix();
 			}
 
 			count = DomChildCount(NodeType.Element, "", "LABEL");
 			for (i = 0; i < count; ++i)
 			{
-				System.Xml.XmlNode vLABEL____ = GetDomChildAt(NodeType.Element, "", "LABEL", i);
-				Altova.Node.InternalAdjustPrefix(vLABEL____, true);
-				new CaltaDor.LABELType(vLABEL____).AdjustPrefix();
+				System.Xml.XmlNode domNode = GetDomChildAt(NodeType.Element, "", "LABEL", i);
+				Altova.Node.InternalAdjustPrefix(domNode, true);
+				new CaltaDor.LABELType(domNode).AdjustPrefix();
 			}
 
 			count = DomChildCount(NodeType.Element, "", "LOGO");
@@ -111,9 +111,9 @@ namespace CaltaDor
 			count = DomChildCount(NodeType.Element, "", "N");
 			for (i = 0; i < count; ++i)
 			{
-				System.Xml.XmlNode vN____ = GetDomChildAt(NodeType.Element, "", "N", i);
-				Altova.Node.InternalAdjustPrefix(vN____, true);
-				new CaltaDor.NType(vN____).AdjustPrefix();
+				System.Xml.XmlNode domNode = GetDomChildAt(NodeType.Element, "", "N", i);
+				Altova.Node.InternalAdjustPrefix(domNode, true);
+				new CaltaDor.NType(domNode).AdjustPrefix();
 			}
 
 			count = DomChildCount(NodeType.Element, "", "NAME");
@@ -122,9 +122,9 @@ namespace CaltaDor
 			count = DomChildCount(NodeType.Element, "", "ORG");
 			for (i = 0; i < count; ++i)
 			{
-				System.Xml.XmlNode vORG____ = GetDomChildAt(NodeType.Element, "", "ORG", i);
-				Altova.Node.InternalAdjustPrefix(vORG____, true);
-				new CaltaDor.ORGType(vORG____).AdjustPrefix();
+				System.Xml.XmlNode domNode = GetDomChildAt(NodeType.Element, "", "ORG", i);
+				Altova.Node.InternalAdjustPrefix(domNode, true);
+				new CaltaDor.ORGType(domNode).AdjustPrefix();
 			}
 
 			count = DomChildCount(NodeType.Element, "", "PRODID");
