@@ -119,7 +119,7 @@ Namespace Global.System.Data.OleDb
             Return name.Trim().Trim("["c, "]"c, "`"c)
         End Function
 
-        Private Function B(ByVal name As String) As String
+        Private Function Bracketed(ByVal name As String) As String
             Return "[" & Unquote(name) & "]"
         End Function
 
@@ -160,7 +160,7 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Private Function Columns(ByVal conn As OleDbConnection, ByVal table As String) As DataTable
-            Dim t As DataTable = Query(conn, "PRAGMA table_info(" & B(table) & ")")
+            Dim t As DataTable = Query(conn, "PRAGMA table_info(" & Bracketed(table) & ")")
             If t.Rows.Count = 0 Then Throw New OleDbException("Cannot find table '" & Unquote(table) & "'.", DB_E_NOTABLE, Nothing)
             Return t
         End Function
@@ -170,7 +170,7 @@ Namespace Global.System.Data.OleDb
             If Query(conn, "SELECT name FROM sqlite_master WHERE type='index' AND name=?", indexName).Rows.Count > 0 Then
                 Throw New OleDbException(exists, DB_E_ERRORSINCOMMAND, Nothing)
             End If
-            Exec(conn, "CREATE " & If(unique, "UNIQUE ", "") & "INDEX [" & indexName & "] ON " & B(table) & " (" & cols & ")")
+            Exec(conn, "CREATE " & If(unique, "UNIQUE ", "") & "INDEX [" & indexName & "] ON " & Bracketed(table) & " (" & cols & ")")
         End Sub
 
         Private Sub AddPrimaryKey(ByVal conn As OleDbConnection, ByVal table As String, ByVal cols As String)
@@ -195,9 +195,9 @@ Namespace Global.System.Data.OleDb
             If Not found Then Throw New OleDbException("Field '" & Unquote(column) & "' does not exist.", DB_E_ERRORSINCOMMAND, Nothing)
             Dim indexes As DataTable = Query(conn, "SELECT sql FROM sqlite_master WHERE type='index' AND tbl_name=? AND sql IS NOT NULL", Unquote(table))
             Exec(conn, "CREATE TABLE [" & REBUILD & "] (" & String.Join(", ", defs) & ")")
-            Exec(conn, "INSERT INTO [" & REBUILD & "] SELECT * FROM " & B(table))
-            Exec(conn, "DROP TABLE " & B(table))
-            Exec(conn, "ALTER TABLE [" & REBUILD & "] RENAME TO " & B(table))
+            Exec(conn, "INSERT INTO [" & REBUILD & "] SELECT * FROM " & Bracketed(table))
+            Exec(conn, "DROP TABLE " & Bracketed(table))
+            Exec(conn, "ALTER TABLE [" & REBUILD & "] RENAME TO " & Bracketed(table))
             For Each r As DataRow In indexes.Rows
                 Exec(conn, CStr(r("sql")))
             Next
@@ -212,12 +212,12 @@ Namespace Global.System.Data.OleDb
 
             m = Regex.Match(sql, "^CREATE\s+TABLE\s+" & NAME & "\s*$", OPTS)
             If m.Success Then
-                Exec(conn, "CREATE TABLE " & B(m.Groups(1).Value) & " ([" & NO_COLUMNS & "] INT)")
+                Exec(conn, "CREATE TABLE " & Bracketed(m.Groups(1).Value) & " ([" & NO_COLUMNS & "] INT)")
                 Return True
             End If
             m = Regex.Match(sql, "^CREATE\s+TABLE\s+" & NAME & "\s*\((.*)\)$", OPTS)
             If m.Success Then
-                Exec(conn, "CREATE TABLE " & B(m.Groups(1).Value) & " (" & MapTypes(m.Groups(2).Value) & ")")
+                Exec(conn, "CREATE TABLE " & Bracketed(m.Groups(1).Value) & " (" & MapTypes(m.Groups(2).Value) & ")")
                 Return True
             End If
             m = Regex.Match(sql, "^ALTER\s+TABLE\s+" & NAME & "\s+ADD\s+CONSTRAINT\s+" & NAME & "\s+PRIMARY\s+KEY\s*\((.*)\)$", OPTS)
@@ -235,10 +235,10 @@ Namespace Global.System.Data.OleDb
             m = Regex.Match(sql, "^ALTER\s+TABLE\s+" & NAME & "\s+ADD\s+(?:COLUMN\s+)?(?!CONSTRAINT\b)" & NAME & "\s+(.*?)" & KEY & "$", OPTS)
             If m.Success Then
                 Dim table As String = m.Groups(1).Value
-                Exec(conn, "ALTER TABLE " & B(table) & " ADD COLUMN " & B(m.Groups(2).Value) & " " & MapTypes(m.Groups(3).Value))
-                If m.Groups(4).Success Then AddPrimaryKey(conn, table, B(m.Groups(2).Value))
+                Exec(conn, "ALTER TABLE " & Bracketed(table) & " ADD COLUMN " & Bracketed(m.Groups(2).Value) & " " & MapTypes(m.Groups(3).Value))
+                If m.Groups(4).Success Then AddPrimaryKey(conn, table, Bracketed(m.Groups(2).Value))
                 For Each r As DataRow In Columns(conn, table).Rows
-                    If CStr(r("name")) = NO_COLUMNS Then Exec(conn, "ALTER TABLE " & B(table) & " DROP COLUMN [" & NO_COLUMNS & "]")
+                    If CStr(r("name")) = NO_COLUMNS Then Exec(conn, "ALTER TABLE " & Bracketed(table) & " DROP COLUMN [" & NO_COLUMNS & "]")
                 Next
                 Return True
             End If
@@ -246,7 +246,7 @@ Namespace Global.System.Data.OleDb
             If m.Success Then
                 Dim table As String = m.Groups(1).Value
                 AlterColumn(conn, table, m.Groups(2).Value, MapTypes(m.Groups(3).Value).Trim())
-                If m.Groups(4).Success Then AddPrimaryKey(conn, table, B(m.Groups(2).Value))
+                If m.Groups(4).Success Then AddPrimaryKey(conn, table, Bracketed(m.Groups(2).Value))
                 Return True
             End If
             m = Regex.Match(sql, "^CREATE\s+PROC(?:EDURE)?\s+" & NAME & "\s*(?:\((.*?)\))?\s+AS\s+(.*)$", OPTS)
