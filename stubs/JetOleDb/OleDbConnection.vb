@@ -1,7 +1,7 @@
 ' Stand-in for the Jet OLE DB provider behind System.Data.OleDb, which can't be had here: Mono's
 ' System.Data.OleDb is not implemented. Same type names, over one SQLite file (Mono.Data.Sqlite).
 ' Linked as source into each project that uses System.Data.OleDb; only the members called.
-' Types are Friend; a project whose public members expose them (007) defines JET_OLEDB_PUBLIC.
+' Types are Friend; a project whose public members expose them (CAFProjectStore) defines JET_OLEDB_PUBLIC.
 Imports System.Data.Common
 Imports Mono.Data.Sqlite
 
