@@ -61,7 +61,7 @@ Public Class MainMenuTests
 
     Private Shared Function Forms(ByVal s As StartBehindLicence) As List(Of String)
         Dim dgv As DataGridView = WindowDriver.Ctl(Of DataGridView)(WindowDriver.Ctl(Of Control)(s.Main, "UcActiveJob1"), "dgv")
-        Return dgv.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) CStr(If(c.Value Is Nothing OrElse TypeOf c.Value Is System.Drawing.Image, "", c.Value.ToString))))).ToList()
+        Return dgv.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) If(c.Value Is Nothing OrElse TypeOf c.Value Is System.Drawing.Image, "", c.Value.ToString)))).ToList()
     End Function
 
     Private Shared Function Answer(ByVal script As Func(Of Form, Boolean)) As Func(Of Form, Boolean)
