@@ -71,8 +71,7 @@ Public Class JobDetailsTests
                 "txtWorksAddr3", "txtWorksAddr4", "txtWorksAddr5", "txtWorksPostCode", "txtWorksPhoneNo", "txtWorksFaxNo", "txtEmail",
                 "txtContractSum", "txtAdvancePayment", "txtVATRate", "txtFullRetention", "txtHalfRetention", "txtDefectsPeriod",
                 "txtPeriodFinalPayment", "txtRateofDamages"}
-            Dim n As String = name
-            edits.Add(n, Sub() C(Of TextBox)(n).Text = "7")
+            edits.Add(name, Sub() C(Of TextBox)(name).Text = "7")
         Next
         For Each kvp In edits
             Dim before As Integer = m_dirty
