@@ -30,14 +30,14 @@ Partial Public Module modConvert
             ' so each certificate row repeats once per matching transaction row. DISTINCT folds
             ' those repeats back to one row per certificate. If no transaction carries this form
             ' type, the query returns no rows at all.
-            rsTemp = objDBConn.Execute("SELECT DISTINCT  CNC.* FROM [Job Transactions] JT, [Cancellation of Non-Completion] CNC WHERE CNC.[Job Reference]  = """ & Replace(CStr(objcontract1.GetReference.ToString), """", """""") & """ AND JT.[Form Reference] IN (SELECT CFT.[Form Reference] FROM [CAFgen Form Types] CFT WHERE CFT.Description = """ & STR_FORMNAME_CANCELATION_OF_NON_COMPLETION & """)", False)
+            rsTemp = objDBConn.Execute("SELECT DISTINCT  CNC.* FROM [Job Transactions] JT, [Cancellation of Non-Completion] CNC WHERE CNC.[Job Reference]  = """ & Replace(objcontract1.GetReference.ToString, """", """""") & """ AND JT.[Form Reference] IN (SELECT CFT.[Form Reference] FROM [CAFgen Form Types] CFT WHERE CFT.Description = """ & STR_FORMNAME_CANCELATION_OF_NON_COMPLETION & """)", False)
             Do While rsTemp.EOF = False
                 With rsTemp
                     ' Each row has its own Try, and MoveNext sits outside it. A row that throws is
                     ' skipped and the loop still advances instead of stopping on that record.
                     Try
                         If ISDBNull(.Fields("Status")) = False Then
-                            If CStr(.Fields("Status").Value.ToString) = STR_ISSUED Then
+                            If .Fields("Status").Value.ToString = STR_ISSUED Then
                                 objnewCancOfNonComp = New CaltaDor.CancellationNonCompletionType
                                 ' The issued call passes True in this argument and the draft call
                                 ' passes False; the last argument is False in both. The fresh
@@ -49,7 +49,7 @@ Partial Public Module modConvert
                                     objnewIssCancNonComp.AddCancellationNonCompletion(objnewCancOfNonComp)
                                 End If
                                 objnewCancOfNonComp = Nothing
-                            ElseIf CStr(.Fields("Status").Value.ToString) = STR_DRAFT Then
+                            ElseIf .Fields("Status").Value.ToString = STR_DRAFT Then
                                 objnewCancOfNonComp = New CaltaDor.CancellationNonCompletionType
                                 objnewCancOfNonComp = CType(BuildForm(rsTemp, objCurrentContractDOM, objcontract1, objnewCancOfNonComp, STR_FORMNAME_CANCELATION_OF_NON_COMPLETION, GetCorrectFormCode(objCurrentContractDOM, STR_FORMNAME_CANCELATION_OF_NON_COMPLETION), False, False), CaltaDor.CancellationNonCompletionType)
                                 If objnewCancOfNonComp Is Nothing = False Then
@@ -81,11 +81,11 @@ Partial Public Module modConvert
                                     ' 012 does not. Every form with an equal number gets the
                                     ' details, so duplicate numbers each receive their own
                                     ' Section.
-                                    If CStr(objcontract1.GetIssuedForms.GetCancellationNonCompletionAt(j).GetSeqNumber.ToString) = CStr(.Fields("Certificate Number").Value.ToString) AndAlso CStr(.Fields("Status").Value.ToString) = STR_ISSUED Then
+                                    If objcontract1.GetIssuedForms.GetCancellationNonCompletionAt(j).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString AndAlso .Fields("Status").Value.ToString = STR_ISSUED Then
                                         If ISDBNull(.Fields("Cancel Serial")) = False Then
                                             ' Added only when Cancel Serial is not null. Without
                                             ' it, the form has no NonCompCertNo.
-                                            objcontract1.GetIssuedForms.GetCancellationNonCompletionAt(j).AddNonCompCertNo(New Altova.Types.SchemaLong(CStr(.Fields("Cancel Serial").Value.ToString)))
+                                            objcontract1.GetIssuedForms.GetCancellationNonCompletionAt(j).AddNonCompCertNo(New Altova.Types.SchemaLong(.Fields("Cancel Serial").Value.ToString))
                                         End If
                                         objnewSection = New CaltaDor.SectionType
                                         If ISDBNull(.Fields("Section YN")) = False Then
@@ -94,7 +94,7 @@ Partial Public Module modConvert
                                             ' writes IsSection False with no section reference.
                                             If IsNumeric(.Fields("Section YN").Value.ToString) AndAlso CDbl(.Fields("Section YN").Value.ToString) = 2 Then
                                                 If ISDBNull(.Fields("Section number")) = False Then
-                                                    objnewSection.AddsectionRef(New Altova.Types.SchemaString(CStr(.Fields("Section number").Value.ToString)))
+                                                    objnewSection.AddsectionRef(New Altova.Types.SchemaString(.Fields("Section number").Value.ToString))
                                                 End If
                                                 objnewSection.AddIsSection(New Altova.Types.SchemaBoolean(True))
                                             Else
@@ -109,21 +109,21 @@ Partial Public Module modConvert
                                         If ISDBNull(.Fields("Extension Time")) = False Then
                                             ' Extension Time is written as RevCompCertNo only when
                                             ' it is not null.
-                                            objcontract1.GetIssuedForms.GetCancellationNonCompletionAt(j).AddRevCompCertNo(New Altova.Types.SchemaLong(CStr(.Fields("Extension Time").Value.ToString)))
+                                            objcontract1.GetIssuedForms.GetCancellationNonCompletionAt(j).AddRevCompCertNo(New Altova.Types.SchemaLong(.Fields("Extension Time").Value.ToString))
                                         End If
                                     End If
                                 Next
                                 ' Same details for draft forms, from draft rows only.
                                 For j = 0 To (objcontract1.GetDraftForms.GetCancellationNonCompletionCount - 1)
-                                    If CStr(objcontract1.GetDraftForms.GetCancellationNonCompletionAt(j).GetSeqNumber.ToString) = CStr(.Fields("Certificate Number").Value.ToString) AndAlso CStr(.Fields("Status").Value.ToString) = STR_DRAFT Then
+                                    If objcontract1.GetDraftForms.GetCancellationNonCompletionAt(j).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString AndAlso .Fields("Status").Value.ToString = STR_DRAFT Then
                                         If ISDBNull(.Fields("Cancel Serial")) = False Then
-                                            objcontract1.GetDraftForms.GetCancellationNonCompletionAt(j).AddNonCompCertNo(New Altova.Types.SchemaLong(CStr(.Fields("Cancel Serial").Value.ToString)))
+                                            objcontract1.GetDraftForms.GetCancellationNonCompletionAt(j).AddNonCompCertNo(New Altova.Types.SchemaLong(.Fields("Cancel Serial").Value.ToString))
                                         End If
                                         objnewSection = New CaltaDor.SectionType
                                         If ISDBNull(.Fields("Section YN")) = False Then
                                             If IsNumeric(.Fields("Section YN").Value.ToString) AndAlso CDbl(.Fields("Section YN").Value.ToString) = 2 Then
                                                 If ISDBNull(.Fields("Section number")) = False Then
-                                                    objnewSection.AddsectionRef(New Altova.Types.SchemaString(CStr(.Fields("Section number").Value.ToString)))
+                                                    objnewSection.AddsectionRef(New Altova.Types.SchemaString(.Fields("Section number").Value.ToString))
                                                 End If
                                                 objnewSection.AddIsSection(New Altova.Types.SchemaBoolean(True))
                                             Else
@@ -134,7 +134,7 @@ Partial Public Module modConvert
                                         End If
                                         objcontract1.GetDraftForms.GetCancellationNonCompletionAt(j).AddSection(objnewSection)
                                         If ISDBNull(.Fields("Extension Time")) = False Then
-                                            objcontract1.GetDraftForms.GetCancellationNonCompletionAt(j).AddRevCompCertNo(New Altova.Types.SchemaLong(CStr(.Fields("Extension Time").Value.ToString)))
+                                            objcontract1.GetDraftForms.GetCancellationNonCompletionAt(j).AddRevCompCertNo(New Altova.Types.SchemaLong(.Fields("Extension Time").Value.ToString))
                                         End If
                                     End If
                                 Next
@@ -173,19 +173,19 @@ Partial Public Module modConvert
             objnewDraftCertNonComp = objcontract1.GetDraftForms
             ' Same query shape as the cancellation query, reading the Non-Completion table.
             ' DISTINCT is what keeps one row per certificate.
-            rsTemp = objDBConn.Execute("SELECT DISTINCT  CNC.* FROM [Job Transactions] JT, [Non-Completion] CNC WHERE CNC.[Job Reference]  = """ & Replace(CStr(objcontract1.GetReference.ToString), """", """""") & """ AND JT.[Form Reference] IN (SELECT CFT.[Form Reference] FROM [CAFgen Form Types] CFT WHERE CFT.Description = """ & STR_FORMNAME_NON_COMPLETION & """)", False)
+            rsTemp = objDBConn.Execute("SELECT DISTINCT  CNC.* FROM [Job Transactions] JT, [Non-Completion] CNC WHERE CNC.[Job Reference]  = """ & Replace(objcontract1.GetReference.ToString, """", """""") & """ AND JT.[Form Reference] IN (SELECT CFT.[Form Reference] FROM [CAFgen Form Types] CFT WHERE CFT.Description = """ & STR_FORMNAME_NON_COMPLETION & """)", False)
             Do While rsTemp.EOF = False
                 With rsTemp
                     Try
                         If ISDBNull(.Fields("Status")) = False Then
-                            If CStr(.Fields("Status").Value.ToString) = STR_ISSUED Then
+                            If .Fields("Status").Value.ToString = STR_ISSUED Then
                                 objnewCertOfNonComp = New CaltaDor.CertificateOfNonCompletionType
                                 objnewCertOfNonComp = CType(BuildForm(rsTemp, objCurrentContractDOM, objcontract1, objnewCertOfNonComp, STR_FORMNAME_NON_COMPLETION, GetCorrectFormCode(objCurrentContractDOM, STR_FORMNAME_NON_COMPLETION), True, False), CaltaDor.CertificateOfNonCompletionType)
                                 If objnewCertOfNonComp Is Nothing = False Then
                                     objnewIssCertNonComp.AddCertificateOfNonCompletion(objnewCertOfNonComp)
                                 End If
                                 objnewCertOfNonComp = Nothing
-                            ElseIf CStr(.Fields("Status").Value.ToString) = STR_DRAFT Then
+                            ElseIf .Fields("Status").Value.ToString = STR_DRAFT Then
                                 objnewCertOfNonComp = New CaltaDor.CertificateOfNonCompletionType
                                 objnewCertOfNonComp = CType(BuildForm(rsTemp, objCurrentContractDOM, objcontract1, objnewCertOfNonComp, STR_FORMNAME_NON_COMPLETION, GetCorrectFormCode(objCurrentContractDOM, STR_FORMNAME_NON_COMPLETION), False, False), CaltaDor.CertificateOfNonCompletionType)
                                 If objnewCertOfNonComp Is Nothing = False Then
@@ -209,12 +209,12 @@ Partial Public Module modConvert
                                 ' Unlike the cancellation case, no serial or extension is read
                                 ' here, only the section and notes.
                                 For j = 0 To (objcontract1.GetIssuedForms.GetCertificateOfNonCompletionCount - 1)
-                                    If CStr(objcontract1.GetIssuedForms.GetCertificateOfNonCompletionAt(j).GetSeqNumber.ToString) = CStr(.Fields("Certificate Number").Value.ToString) AndAlso CStr(.Fields("Status").Value.ToString) = STR_ISSUED Then
+                                    If objcontract1.GetIssuedForms.GetCertificateOfNonCompletionAt(j).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString AndAlso .Fields("Status").Value.ToString = STR_ISSUED Then
                                         objnewSection = New CaltaDor.SectionType
                                         If ISDBNull(.Fields("Section YN")) = False Then
                                             If IsNumeric(.Fields("Section YN").Value.ToString) AndAlso CDbl(.Fields("Section YN").Value.ToString) = 2 Then
                                                 If ISDBNull(.Fields("Section number")) = False Then
-                                                    objnewSection.AddsectionRef(New Altova.Types.SchemaString(CStr(.Fields("Section number").Value.ToString)))
+                                                    objnewSection.AddsectionRef(New Altova.Types.SchemaString(.Fields("Section number").Value.ToString))
                                                 End If
                                                 objnewSection.AddIsSection(New Altova.Types.SchemaBoolean(True))
                                             Else
@@ -230,21 +230,21 @@ Partial Public Module modConvert
                                         ' element is still added.
                                         strtempforNotes = ""
                                         If ISDBNull(.Fields("Item 4 Description")) = False Then
-                                            strtempforNotes = strtempforNotes & CStr(.Fields("Item 4 Description").Value.ToString) & vbNewLine
+                                            strtempforNotes = strtempforNotes & .Fields("Item 4 Description").Value.ToString & vbNewLine
                                         End If
                                         If ISDBNull(.Fields("Notes")) = False Then
-                                            strtempforNotes &= CStr(.Fields("Notes").Value.ToString)
+                                            strtempforNotes &= .Fields("Notes").Value.ToString
                                         End If
                                         objcontract1.GetIssuedForms.GetCertificateOfNonCompletionAt(j).AddNotes(New Altova.Types.SchemaString(strtempforNotes))
                                     End If
                                 Next
                                 For j = 0 To (objcontract1.GetDraftForms.GetCertificateOfNonCompletionCount - 1)
-                                    If CStr(objcontract1.GetDraftForms.GetCertificateOfNonCompletionAt(j).GetSeqNumber.ToString) = CStr(.Fields("Certificate Number").Value.ToString) AndAlso CStr(.Fields("Status").Value.ToString) = STR_DRAFT Then
+                                    If objcontract1.GetDraftForms.GetCertificateOfNonCompletionAt(j).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString AndAlso .Fields("Status").Value.ToString = STR_DRAFT Then
                                         objnewSection = New CaltaDor.SectionType
                                         If ISDBNull(.Fields("Section YN")) = False Then
                                             If IsNumeric(.Fields("Section YN").Value.ToString) AndAlso CDbl(.Fields("Section YN").Value.ToString) = 2 Then
                                                 If ISDBNull(.Fields("Section number")) = False Then
-                                                    objnewSection.AddsectionRef(New Altova.Types.SchemaString(CStr(.Fields("Section number").Value.ToString)))
+                                                    objnewSection.AddsectionRef(New Altova.Types.SchemaString(.Fields("Section number").Value.ToString))
                                                 End If
                                                 objnewSection.AddIsSection(New Altova.Types.SchemaBoolean(True))
                                             Else
@@ -256,10 +256,10 @@ Partial Public Module modConvert
                                         objcontract1.GetDraftForms.GetCertificateOfNonCompletionAt(j).AddSection(objnewSection)
                                         strtempforNotes = ""
                                         If ISDBNull(.Fields("Item 4 Description")) = False Then
-                                            strtempforNotes = strtempforNotes & CStr(.Fields("Item 4 Description").Value.ToString) & vbNewLine
+                                            strtempforNotes = strtempforNotes & .Fields("Item 4 Description").Value.ToString & vbNewLine
                                         End If
                                         If ISDBNull(.Fields("Notes")) = False Then
-                                            strtempforNotes &= CStr(.Fields("Notes").Value.ToString)
+                                            strtempforNotes &= .Fields("Notes").Value.ToString
                                         End If
                                         objcontract1.GetDraftForms.GetCertificateOfNonCompletionAt(j).AddNotes(New Altova.Types.SchemaString(strtempforNotes))
                                     End If
@@ -297,19 +297,19 @@ Partial Public Module modConvert
             objnewDraftCertPracComp = objcontract1.GetDraftForms
             ' Same query shape, reading the Practical Completion table. Its sectional flag is in
             ' the Section column, not in Section YN.
-            rsTemp = objDBConn.Execute("SELECT DISTINCT  CPC.* FROM [Job Transactions] JT, [Practical Completion] CPC WHERE CPC.[Job Reference]  = """ & Replace(CStr(objcontract1.GetReference.ToString), """", """""") & """ AND JT.[Form Reference] IN (SELECT CFT.[Form Reference] FROM [CAFgen Form Types] CFT WHERE CFT.Description = """ & STR_FORMNAME_PRACTICAL_COMPLETION & """)", False)
+            rsTemp = objDBConn.Execute("SELECT DISTINCT  CPC.* FROM [Job Transactions] JT, [Practical Completion] CPC WHERE CPC.[Job Reference]  = """ & Replace(objcontract1.GetReference.ToString, """", """""") & """ AND JT.[Form Reference] IN (SELECT CFT.[Form Reference] FROM [CAFgen Form Types] CFT WHERE CFT.Description = """ & STR_FORMNAME_PRACTICAL_COMPLETION & """)", False)
             Do While rsTemp.EOF = False
                 With rsTemp
                     Try
                         If ISDBNull(.Fields("Status")) = False Then
-                            If CStr(.Fields("Status").Value.ToString) = STR_ISSUED Then
+                            If .Fields("Status").Value.ToString = STR_ISSUED Then
                                 objnewCertPracComp = New CaltaDor.CertificateOfPracticalCompletionType
                                 objnewCertPracComp = CType(BuildForm(rsTemp, objCurrentContractDOM, objcontract1, objnewCertPracComp, STR_FORMNAME_PRACTICAL_COMPLETION, GetCorrectFormCode(objCurrentContractDOM, STR_FORMNAME_PRACTICAL_COMPLETION), True, False), CaltaDor.CertificateOfPracticalCompletionType)
                                 If objnewCertPracComp Is Nothing = False Then
                                     objnewIssCertPracComp.AddCertificateOfPracticalCompletion(objnewCertPracComp)
                                 End If
                                 objnewCertPracComp = Nothing
-                            ElseIf CStr(.Fields("Status").Value.ToString) = STR_DRAFT Then
+                            ElseIf .Fields("Status").Value.ToString = STR_DRAFT Then
                                 objnewCertPracComp = New CaltaDor.CertificateOfPracticalCompletionType
                                 objnewCertPracComp = CType(BuildForm(rsTemp, objCurrentContractDOM, objcontract1, objnewCertPracComp, STR_FORMNAME_PRACTICAL_COMPLETION, GetCorrectFormCode(objCurrentContractDOM, STR_FORMNAME_PRACTICAL_COMPLETION), False, False), CaltaDor.CertificateOfPracticalCompletionType)
                                 If objnewCertPracComp Is Nothing = False Then
@@ -331,7 +331,7 @@ Partial Public Module modConvert
                         With rsTemp
                             Try
                                 For j = 0 To (objcontract1.GetIssuedForms.GetCertificateOfPracticalCompletionCount - 1)
-                                    If CStr(objcontract1.GetIssuedForms.GetCertificateOfPracticalCompletionAt(j).GetSeqNumber.ToString) = CStr(.Fields("Certificate Number").Value.ToString) AndAlso CStr(.Fields("Status").Value.ToString) = STR_ISSUED Then
+                                    If objcontract1.GetIssuedForms.GetCertificateOfPracticalCompletionAt(j).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString AndAlso .Fields("Status").Value.ToString = STR_ISSUED Then
                                         objnewPracComp = New CaltaDor.PracCompType
                                         objnewSection = New CaltaDor.SectionType
                                         ' Only the value 2 in Section makes this sectional. Other
@@ -339,7 +339,7 @@ Partial Public Module modConvert
                                         If ISDBNull(.Fields("Section")) = False Then
                                             If IsNumeric(.Fields("Section").Value.ToString) AndAlso CDbl(.Fields("Section").Value.ToString) = 2 Then
                                                 If ISDBNull(.Fields("Section number")) = False Then
-                                                    objnewSection.AddsectionRef(New Altova.Types.SchemaString(CStr(.Fields("Section number").Value.ToString)))
+                                                    objnewSection.AddsectionRef(New Altova.Types.SchemaString(.Fields("Section number").Value.ToString))
                                                 End If
                                                 objnewSection.AddIsSection(New Altova.Types.SchemaBoolean(True))
                                             Else
@@ -361,12 +361,12 @@ Partial Public Module modConvert
                                         ' When the field holds a Date, its format follows the
                                         ' current culture.
                                         If ISDBNull(.Fields("Practical Completion Date")) = False Then
-                                            objnewPracComp.AddDateAcheived(New Altova.Types.SchemaString(CStr(.Fields("Practical Completion Date").Value.ToString)))
+                                            objnewPracComp.AddDateAcheived(New Altova.Types.SchemaString(.Fields("Practical Completion Date").Value.ToString))
                                         End If
                                         ' Notes go out as a single OutstandingItem, and only when
                                         ' Notes is not null.
                                         If ISDBNull(.Fields("Notes")) = False Then
-                                            objnewPracComp.AddOutstandingItem(New Altova.Types.SchemaString(CStr(.Fields("Notes").Value.ToString)))
+                                            objnewPracComp.AddOutstandingItem(New Altova.Types.SchemaString(.Fields("Notes").Value.ToString))
                                         End If
                                         ' Each match appends a new PracComp, so a repeated
                                         ' certificate number gives one block per match.
@@ -375,13 +375,13 @@ Partial Public Module modConvert
                                 Next
                                 ' Same details for draft forms.
                                 For j = 0 To (objcontract1.GetDraftForms.GetCertificateOfPracticalCompletionCount - 1)
-                                    If CStr(objcontract1.GetDraftForms.GetCertificateOfPracticalCompletionAt(j).GetSeqNumber.ToString) = CStr(.Fields("Certificate Number").Value.ToString) AndAlso CStr(.Fields("Status").Value.ToString) = STR_DRAFT Then
+                                    If objcontract1.GetDraftForms.GetCertificateOfPracticalCompletionAt(j).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString AndAlso .Fields("Status").Value.ToString = STR_DRAFT Then
                                         objnewPracComp = New CaltaDor.PracCompType
                                         objnewSection = New CaltaDor.SectionType
                                         If ISDBNull(.Fields("Section")) = False Then
                                             If IsNumeric(.Fields("Section").Value.ToString) AndAlso CDbl(.Fields("Section").Value.ToString) = 2 Then
                                                 If ISDBNull(.Fields("Section number")) = False Then
-                                                    objnewSection.AddsectionRef(New Altova.Types.SchemaString(CStr(.Fields("Section number").Value.ToString)))
+                                                    objnewSection.AddsectionRef(New Altova.Types.SchemaString(.Fields("Section number").Value.ToString))
                                                 End If
                                                 objnewSection.AddIsSection(New Altova.Types.SchemaBoolean(True))
                                             Else
@@ -397,10 +397,10 @@ Partial Public Module modConvert
                                             objnewPracComp.AddIsHealthy(New Altova.Types.SchemaBoolean(False))
                                         End If
                                         If ISDBNull(.Fields("Practical Completion Date")) = False Then
-                                            objnewPracComp.AddDateAcheived(New Altova.Types.SchemaString(CStr(.Fields("Practical Completion Date").Value.ToString)))
+                                            objnewPracComp.AddDateAcheived(New Altova.Types.SchemaString(.Fields("Practical Completion Date").Value.ToString))
                                         End If
                                         If ISDBNull(.Fields("Notes")) = False Then
-                                            objnewPracComp.AddOutstandingItem(New Altova.Types.SchemaString(CStr(.Fields("Notes").Value.ToString)))
+                                            objnewPracComp.AddOutstandingItem(New Altova.Types.SchemaString(.Fields("Notes").Value.ToString))
                                         End If
                                         objcontract1.GetDraftForms.GetCertificateOfPracticalCompletionAt(j).AddPracticalComp(objnewPracComp)
                                     End If
