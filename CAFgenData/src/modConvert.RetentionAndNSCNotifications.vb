@@ -168,7 +168,7 @@ Partial Public Module modConvert
                                 If ISDBNull(objRecordSet.Fields("Gross Valuation")) = False Then
                                     If IsNumeric(.Fields("Gross Valuation").Value.ToString()) = True Then
                                         objMonVal = New MonetaryValueType
-                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(CType(.Fields("Gross Valuation").Value.ToString(), String)))
+                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Gross Valuation").Value.ToString()))
                                         objRetention.AddGrossValue(objMonVal)
                                     End If
                                 End If
@@ -176,7 +176,7 @@ Partial Public Module modConvert
 
                                     If IsNumeric(.Fields("Net Valuation").Value.ToString()) = True Then
                                         objMonVal = New MonetaryValueType
-                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(CType(.Fields("Net Valuation").Value.ToString(), String)))
+                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Net Valuation").Value.ToString()))
                                         objRetention.AddNetValue(objMonVal)
                                     End If
                                 End If
@@ -184,21 +184,21 @@ Partial Public Module modConvert
                                 If ISDBNull(objRecordSet.Fields("Previously Certified")) = False Then
                                     If IsNumeric(.Fields("Previously Certified").Value.ToString()) = True Then
                                         objMonVal = New MonetaryValueType
-                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(CType(.Fields("Previously Certified").Value.ToString(), String)))
+                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Previously Certified").Value.ToString()))
                                         objRetention.AddPrevCert(objMonVal)
                                     End If
                                 End If
                                 If ISDBNull(objRecordSet.Fields("Amount Subjected to Full Retention")) = False Then
                                     If IsNumeric(.Fields("Amount Subjected to Full Retention").Value.ToString()) = True Then
                                         objMonVal = New MonetaryValueType
-                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(CType(.Fields("Amount Subjected to Full Retention").Value.ToString(), String)))
+                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Amount Subjected to Full Retention").Value.ToString()))
                                         objRetention.AddSubjectToFull(objMonVal)
                                     End If
                                 End If
                                 If ISDBNull(objRecordSet.Fields("Amount Subjected to Half Retention")) = False Then
                                     If IsNumeric(.Fields("Amount Subjected to Half Retention").Value.ToString()) = True Then
                                         objMonVal = New MonetaryValueType
-                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(CType(.Fields("Amount Subjected to Half Retention").Value.ToString(), String)))
+                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Amount Subjected to Half Retention").Value.ToString()))
                                         objRetention.AddSubjectToHalf(objMonVal)
                                     End If
                                 End If
@@ -219,7 +219,7 @@ Partial Public Module modConvert
                                 If ISDBNull(objRecordSet.Fields("Balance Due")) = False Then
                                     If IsNumeric(.Fields("Balance Due").Value.ToString()) = True Then
                                         objMonVal = New MonetaryValueType
-                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(CType(.Fields("Balance Due").Value.ToString(), String)))
+                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Balance Due").Value.ToString()))
                                         objRetention.AddBalDue(objMonVal)
                                     End If
                                 End If
@@ -228,7 +228,7 @@ Partial Public Module modConvert
                                 If ISDBNull(objRecordSet.Fields("Amount of retention")) = False Then
                                     If IsNumeric(.Fields("Amount of retention").Value.ToString()) = True Then
                                         objMonVal = New MonetaryValueType
-                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(CType(.Fields("Amount of retention").Value.ToString(), String)))
+                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Amount of retention").Value.ToString()))
                                         objRetention.AddRetAmount(objMonVal)
                                     End If
                                 End If
@@ -268,7 +268,7 @@ Partial Public Module modConvert
                                 If ISDBNull(objRecordSet.Fields("Gross Valuation")) = False Then
                                     If IsNumeric(.Fields("Gross Valuation").Value.ToString()) = True Then
                                         objMonVal = New MonetaryValueType
-                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(CType(.Fields("Gross Valuation").Value.ToString(), String)))
+                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Gross Valuation").Value.ToString()))
                                         objRetention.AddGrossValue(objMonVal)
                                     End If
                                 End If
@@ -276,7 +276,7 @@ Partial Public Module modConvert
 
                                     If IsNumeric(.Fields("Net Valuation").Value.ToString()) = True Then
                                         objMonVal = New MonetaryValueType
-                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(CType(.Fields("Net Valuation").Value.ToString(), String)))
+                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Net Valuation").Value.ToString()))
                                         objRetention.AddNetValue(objMonVal)
                                     End If
                                 End If
@@ -284,21 +284,21 @@ Partial Public Module modConvert
                                 If ISDBNull(objRecordSet.Fields("Previously Certified")) = False Then
                                     If IsNumeric(.Fields("Previously Certified").Value.ToString()) = True Then
                                         objMonVal = New MonetaryValueType
-                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(CType(.Fields("Previously Certified").Value.ToString(), String)))
+                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Previously Certified").Value.ToString()))
                                         objRetention.AddPrevCert(objMonVal)
                                     End If
                                 End If
                                 If ISDBNull(objRecordSet.Fields("Amount Subjected to Full Retention")) = False Then
                                     If IsNumeric(.Fields("Amount Subjected to Full Retention").Value.ToString()) = True Then
                                         objMonVal = New MonetaryValueType
-                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(CType(.Fields("Amount Subjected to Full Retention").Value.ToString(), String)))
+                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Amount Subjected to Full Retention").Value.ToString()))
                                         objRetention.AddSubjectToFull(objMonVal)
                                     End If
                                 End If
                                 If ISDBNull(objRecordSet.Fields("Amount Subjected to Half Retention")) = False Then
                                     If IsNumeric(.Fields("Amount Subjected to Half Retention").Value.ToString()) = True Then
                                         objMonVal = New MonetaryValueType
-                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(CType(.Fields("Amount Subjected to Half Retention").Value.ToString(), String)))
+                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Amount Subjected to Half Retention").Value.ToString()))
                                         objRetention.AddSubjectToHalf(objMonVal)
                                     End If
                                 End If
@@ -306,7 +306,7 @@ Partial Public Module modConvert
                                 If ISDBNull(objRecordSet.Fields("Amount Subjected to Nil Retention")) = False Then
                                     If IsNumeric(.Fields("Amount Subjected to Nil Retention").Value.ToString()) = True Then
                                         objMonVal = New MonetaryValueType
-                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(CType(.Fields("Amount Subjected to Nil Retention").Value.ToString(), String)))
+                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Amount Subjected to Nil Retention").Value.ToString()))
                                         objRetention.AddSubjectToNil(objMonVal)
                                     End If
                                 End If
@@ -314,7 +314,7 @@ Partial Public Module modConvert
                                 If ISDBNull(objRecordSet.Fields("Balance Due")) = False Then
                                     If IsNumeric(.Fields("Balance Due").Value.ToString()) = True Then
                                         objMonVal = New MonetaryValueType
-                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(CType(.Fields("Balance Due").Value.ToString(), String)))
+                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Balance Due").Value.ToString()))
                                         objRetention.AddBalDue(objMonVal)
                                     End If
                                 End If
@@ -323,7 +323,7 @@ Partial Public Module modConvert
                                 If ISDBNull(objRecordSet.Fields("Amount of retention")) = False Then
                                     If IsNumeric(.Fields("Amount of retention").Value.ToString()) = True Then
                                         objMonVal = New MonetaryValueType
-                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(CType(.Fields("Amount of retention").Value.ToString(), String)))
+                                        objMonVal.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Amount of retention").Value.ToString()))
                                         objRetention.AddRetAmount(objMonVal)
                                     End If
                                 End If
