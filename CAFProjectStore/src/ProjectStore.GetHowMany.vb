@@ -76,7 +76,7 @@ Partial Public Class ProjectStore
                 ' stored role name must match one of the STR_ROLENAME_ constants as a string to
                 ' get a non-zero count. Every branch repeats this conversion, so a change to how
                 ' the role is read has to be made in each one.
-                Select Case (CType(objRoleForm.GetRole, Altova.Types.SchemaString)).ToString
+                Select Case objRoleForm.GetRole.ToString
                     Case STR_ROLENAME_ISSUER
                         ' The issuer receives the family's FILECOPY count. No separate issuer
                         ' constant exists.
@@ -113,7 +113,7 @@ Partial Public Class ProjectStore
             ' DB11 and DB16 as well. Only this branch lists the architect among the instruction
             ' recipients.
             Case STR_FORMCODE_INSTRUCTION_DB05, STR_FORMCODE_INSTRUCTION_DB11, STR_FORMCODE_INSTRUCTION_DB16
-                Select Case (CType(objRoleForm.GetRole, Altova.Types.SchemaString)).ToString
+                Select Case objRoleForm.GetRole.ToString
                     Case STR_ROLENAME_ISSUER
                         ' The DB instruction issuer reuses the architect's instruction file copy
                         ' constant, so changing that constant also changes the DB instruction
@@ -135,7 +135,7 @@ Partial Public Class ProjectStore
             ' This family has no principal designer case, so that role gets 0 for these forms.
             Case STR_FORMCODE_CANCELATION_OF_CERTIFICATE_OF_NON_COMPLETION_IFC84,
             STR_FORMCODE_CANCELATION_OF_CERTIFICATE_OF_NON_COMPLETION_JCT80
-                Select Case (CType(objRoleForm.GetRole, Altova.Types.SchemaString)).ToString
+                Select Case objRoleForm.GetRole.ToString
                     Case STR_ROLENAME_ISSUER
                         GetHowMany = INT_ROLECOPY_FILECOPY_CANCELLATION_OF_NON_COMPLETION
                     Case STR_ROLENAME_CLERKOFWORKS
@@ -177,7 +177,7 @@ Partial Public Class ProjectStore
                STR_FORMCODE_INTERIM_CERTIFICATE_IC16, STR_FORMCODE_INTERIM_CERTIFICATE_ICD16, STR_FORMCODE_INTERIM_CERTIFICATE_SBC16, STR_FORMCODE_INTERIM_CERTIFICATE_SBCSCOT16,
                STR_FORMCODE_CERTIFICATE_FOR_PROGRESS_PAYMENT_MWD16, STR_FORMCODE_CERTIFICATE_FOR_PROGRESS_PAYMENT_MW16, STR_FORMCODE_CERTIFICATE_FOR_PROGRESS_PAYMENT_MWSCOT16, STR_FORMCODE_CERTIFICATE_FOR_PROGRESS_PAYMENT_MWDSCOT16,
                STR_FORMCODE_INTERIM_PAYMENT_DB16, STR_FORMCODE_STATEMENT_OF_RETENTION_DB16, STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_DB16
-                Select Case (CType(objRoleForm.GetRole, Altova.Types.SchemaString)).ToString
+                Select Case objRoleForm.GetRole.ToString
                     Case STR_ROLENAME_ISSUER
                         GetHowMany = INT_ROLECOPY_FILECOPY_INTERIM_CERTIFICATE
                     Case STR_ROLENAME_CLERKOFWORKS
@@ -207,7 +207,7 @@ Partial Public Class ProjectStore
             ' sit in the interim certificate list above, not here.
             Case STR_FORMCODE_INTERIM_PAYMENT_DB05, STR_FORMCODE_STATEMENT_OF_RETENTION_DB05, STR_FORMCODE_RECORD_OF_REIMBURSEMENT_DB05,
                  STR_FORMCODE_INTERIM_PAYMENT_DB11, STR_FORMCODE_STATEMENT_OF_RETENTION_DB11, STR_FORMCODE_RECORD_OF_REIMBURSEMENT_DB11
-                Select Case (CType(objRoleForm.GetRole, Altova.Types.SchemaString)).ToString
+                Select Case objRoleForm.GetRole.ToString
                     Case STR_ROLENAME_ISSUER
                         GetHowMany = INT_ROLECOPY_FILECOPY_INTERIM_CERTIFICATE
                     ' This single Case matches either role name, so both roles always get the same
@@ -236,7 +236,7 @@ Partial Public Class ProjectStore
                STR_FORMCODE_CERTIFICATE_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_SBCSCOT16, STR_FORMCODE_CERTIFICATE_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_MWD16,
                STR_FORMCODE_CERTIFICATE_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_MWDSCOT16, STR_FORMCODE_CERTIFICATE_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_ICD16,
                STR_FORMCODE_NOTICE_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_DB16
-                Select Case (CType(objRoleForm.GetRole, Altova.Types.SchemaString)).ToString
+                Select Case objRoleForm.GetRole.ToString
                     Case STR_ROLENAME_ISSUER
                         GetHowMany = INT_ROLECOPY_FILECOPY_CERT_OF_COMPLETION_OF_MGD
                     Case STR_ROLENAME_CLERKOFWORKS
@@ -266,7 +266,7 @@ Partial Public Class ProjectStore
                 End Select
             ' There is no principal designer case here, so that role gets 0.
             Case STR_FORMCODE_CERTIFICATE_OF_FAILURE_TO_COMPLETE_NSC_WORKS_JCT80, STR_FORMCODE_CERTIFICATE_OF_FAILURE_TO_COMPLETE_NSC_WORKS_JCT98
-                Select Case (CType(objRoleForm.GetRole, Altova.Types.SchemaString)).ToString
+                Select Case objRoleForm.GetRole.ToString
                     Case STR_ROLENAME_ISSUER
                         GetHowMany = INT_ROLECOPY_FILECOPY_FAILURE_TO_COMPLETE_NOMINATED_SUBCONTRACT_WORKS
                     Case STR_ROLENAME_CLERKOFWORKS
@@ -291,7 +291,7 @@ Partial Public Class ProjectStore
             ' There is no principal designer case here, so that role gets 0.
             Case STR_FORMCODE_CERTIFICATE_OF_FAILURE_TO_PROVIDE_PROOF_OF_DISCHARGE_OF_PAYMENT_TO_NSC_JCT80,
                STR_FORMCODE_CERTIFICATE_OF_FAILURE_TO_PROVIDE_PROOF_OF_DISCHARGE_OF_PAYMENT_TO_NSC_JCT98
-                Select Case (CType(objRoleForm.GetRole, Altova.Types.SchemaString)).ToString
+                Select Case objRoleForm.GetRole.ToString
                     Case STR_ROLENAME_ISSUER
                         GetHowMany = INT_ROLECOPY_FILECOPY_FAILURE_TO_PROVIDE_PROOF
                     Case STR_ROLENAME_CLERKOFWORKS
@@ -327,7 +327,7 @@ Partial Public Class ProjectStore
                STR_FORMCODE_CERTIFICATE_OF_NON_COMPLETION_MW16, STR_FORMCODE_CERTIFICATE_OF_NON_COMPLETION_MWSCOT16,
                STR_FORMCODE_CERTIFICATE_OF_NON_COMPLETION_MWD16, STR_FORMCODE_CERTIFICATE_OF_NON_COMPLETION_MWDSCOT16,
                STR_FORMCODE_CERTIFICATE_OF_NON_COMPLETION_IC16, STR_FORMCODE_CERTIFICATE_OF_NON_COMPLETION_SBC16, STR_FORMCODE_CERTIFICATE_OF_NON_COMPLETION_SBCSCOT16, STR_FORMCODE_CERTIFICATE_OF_NON_COMPLETION_ICD16
-                Select Case (CType(objRoleForm.GetRole, Altova.Types.SchemaString)).ToString
+                Select Case objRoleForm.GetRole.ToString
                     Case STR_ROLENAME_ISSUER
                         GetHowMany = INT_ROLECOPY_FILECOPY_NON_COMPLETION
                     Case STR_ROLENAME_CLERKOFWORKS
@@ -358,7 +358,7 @@ Partial Public Class ProjectStore
             ' This role table matches the DB16 branch below. A change to one mapping has to be
             ' repeated there. Roles other than these five get 0.
             Case STR_FORMCODE_NOTICE_OF_NON_COMPLETION_DB05
-                Select Case (CType(objRoleForm.GetRole, Altova.Types.SchemaString)).ToString
+                Select Case objRoleForm.GetRole.ToString
                     Case STR_ROLENAME_ISSUER
                         GetHowMany = INT_ROLECOPY_FILECOPY_NON_COMPLETION
                     Case STR_ROLENAME_CONTRACTOR
@@ -372,7 +372,7 @@ Partial Public Class ProjectStore
                 End Select
             ' This branch is kept separate from the DB05 branch above, with identical mappings.
             Case STR_FORMCODE_NOTICE_OF_NON_COMPLETION_DB16
-                Select Case (CType(objRoleForm.GetRole, Altova.Types.SchemaString)).ToString
+                Select Case objRoleForm.GetRole.ToString
                     Case STR_ROLENAME_ISSUER
                         GetHowMany = INT_ROLECOPY_FILECOPY_NON_COMPLETION
                     Case STR_ROLENAME_CONTRACTOR
@@ -405,7 +405,7 @@ Partial Public Class ProjectStore
                STR_FORMCODE_CERTIFICATE_OF_SECTION_COMPLETION_SBC16, STR_FORMCODE_CERTIFICATE_OF_SECTION_COMPLETION_IC16, STR_FORMCODE_CERTIFICATE_OF_SECTION_COMPLETION_ICD16,
                STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_MW16, STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_MWSCOT16, STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_MWD16, STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_MWDSCOT16,
                STR_FORMCODE_STATEMENT_OF_PRACTICAL_COMPLETION_DB16, STR_FORMCODE_STATEMENT_OF_SECTION_COMPLETION_DB16
-                Select Case (CType(objRoleForm.GetRole, Altova.Types.SchemaString)).ToString
+                Select Case objRoleForm.GetRole.ToString
                     Case STR_ROLENAME_ISSUER
                         GetHowMany = INT_ROLECOPY_FILECOPY_PRACTICAL_COMPLETION
                     Case STR_ROLENAME_CLERKOFWORKS
@@ -437,7 +437,7 @@ Partial Public Class ProjectStore
             ' this family, separate from its count in other families.
             Case STR_FORMCODE_CLERK_OF_WORKS_DIRECTION_JCT80, STR_FORMCODE_CLERK_OF_WORKS_DIRECTION_JCT98, STR_FORMCODE_CLERK_OF_WORKS_DIRECTION_SBC05,
                STR_FORMCODE_CLERK_OF_WORKS_DIRECTION_SBCSCOT05, STR_FORMCODE_CLERK_OF_WORKS_DIRECTION_SBC11, STR_FORMCODE_CLERK_OF_WORKS_DIRECTION_SBCSCOT11
-                Select Case (CType(objRoleForm.GetRole, Altova.Types.SchemaString)).ToString
+                Select Case objRoleForm.GetRole.ToString
                     Case STR_ROLENAME_ISSUER
                         GetHowMany = INT_ROLECOPY_FILECOPY_CLERKOFWORKS
                     Case STR_ROLENAME_CLERKOFWORKS
@@ -474,7 +474,7 @@ Partial Public Class ProjectStore
                STR_FORMCODE_FINAL_CERTIFICATE_MW16, STR_FORMCODE_FINAL_CERTIFICATE_IC16, STR_FORMCODE_FINAL_CERTIFICATE_SBC16,
                STR_FORMCODE_FINAL_CERTIFICATE_MWD16, STR_FORMCODE_FINAL_CERTIFICATE_ICD16, STR_FORMCODE_FINAL_CERTIFICATE_SBCSCOT16,
                STR_FORMCODE_FINAL_CERTIFICATE_MWSCOT16, STR_FORMCODE_FINAL_CERTIFICATE_MWDSCOT16, STR_FORMCODE_FINAL_STATEMENT_DB16
-                Select Case (CType(objRoleForm.GetRole, Altova.Types.SchemaString)).ToString
+                Select Case objRoleForm.GetRole.ToString
                     Case STR_ROLENAME_ISSUER
                         GetHowMany = INT_ROLECOPY_FILECOPY_FINAL_CERTIFICATE
                     Case STR_ROLENAME_CLERKOFWORKS
@@ -503,7 +503,7 @@ Partial Public Class ProjectStore
             ' shares the employer count. The DB16 final statement is in the branch above and uses
             ' the full final certificate table.
             Case STR_FORMCODE_FINAL_STATEMENT_CONTRACTOR_DB05, STR_FORMCODE_FINAL_STATEMENT_CONTRACTOR_DB11
-                Select Case (CType(objRoleForm.GetRole, Altova.Types.SchemaString)).ToString
+                Select Case objRoleForm.GetRole.ToString
                     Case STR_ROLENAME_ISSUER
                         GetHowMany = INT_ROLECOPY_FILECOPY_FINAL_CERTIFICATE
                     Case STR_ROLENAME_EMPLOYER, STR_ROLENAME_EMPLOYER_AGENT
@@ -527,7 +527,7 @@ Partial Public Class ProjectStore
                STR_FORMCODE_NOTIFICATION_OF_AN_EXTENSION_OF_TIME_MWDSCOT11, STR_FORMCODE_NOTIFICATION_OF_AN_EXTENSION_OF_TIME_ICD11,
                STR_FORMCODE_ADJUSTMENT_TO_COMPLETION_DATE_MW16, STR_FORMCODE_ADJUSTMENT_TO_COMPLETION_DATE_MWD16, STR_FORMCODE_ADJUSTMENT_TO_COMPLETION_DATE_MWSCOT16, STR_FORMCODE_ADJUSTMENT_TO_COMPLETION_DATE_MWDSCOT16,
                STR_FORMCODE_ADJUSTMENT_TO_COMPLETION_DATE_SBC16, STR_FORMCODE_ADJUSTMENT_TO_COMPLETION_DATE_SBCSCOT16, STR_FORMCODE_ADJUSTMENT_TO_COMPLETION_DATE_IC16, STR_FORMCODE_ADJUSTMENT_TO_COMPLETION_DATE_ICD16, STR_FORMCODE_ADJUSTMENT_TO_COMPLETION_DATE_DB16
-                Select Case (CType(objRoleForm.GetRole, Altova.Types.SchemaString)).ToString
+                Select Case objRoleForm.GetRole.ToString
                     Case STR_ROLENAME_ISSUER
                         GetHowMany = INT_ROLECOPY_FILECOPY_REVISION_TO_COMPLETION_DATE
                     Case STR_ROLENAME_CLERKOFWORKS
@@ -557,7 +557,7 @@ Partial Public Class ProjectStore
             ' role table.
             Case STR_FORMCODE_REVISION_TO_COMPLETION_DB05, STR_FORMCODE_REVISION_TO_COMPLETION_SECTION_DB05,
                STR_FORMCODE_REVISION_TO_COMPLETION_DB11, STR_FORMCODE_REVISION_TO_COMPLETION_SECTION_DB11
-                Select Case (CType(objRoleForm.GetRole, Altova.Types.SchemaString)).ToString
+                Select Case objRoleForm.GetRole.ToString
                     Case STR_ROLENAME_ISSUER
                         GetHowMany = INT_ROLECOPY_FILECOPY_REVISION_TO_COMPLETION_DATE
                     Case STR_ROLENAME_CONTRACTOR
@@ -570,7 +570,7 @@ Partial Public Class ProjectStore
             ' This family has a principal designer case, unlike the other two-code JCT-only
             ' families above.
             Case STR_FORMCODE_NOTIFICATION_TO_NSC_OF_AMOUNT_INCLUDED_JCT80, STR_FORMCODE_NOTIFICATION_TO_NSC_OF_AMOUNT_INCLUDED_JCT98
-                Select Case (CType(objRoleForm.GetRole, Altova.Types.SchemaString)).ToString
+                Select Case objRoleForm.GetRole.ToString
                     Case STR_ROLENAME_ISSUER
                         GetHowMany = INT_ROLECOPY_FILECOPY_NOTIFICATION_TO_NSC
                     Case STR_ROLENAME_CLERKOFWORKS
@@ -602,7 +602,7 @@ Partial Public Class ProjectStore
                STR_FORMCODE_RECORD_OF_REIMBURSEMENT_ICD05, STR_FORMCODE_RECORD_OF_REIMBURSEMENT_IC11, STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBC11,
                STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBCSCOT11, STR_FORMCODE_RECORD_OF_REIMBURSEMENT_ICD11,
                STR_FORMCODE_RECORD_OF_REIMBURSEMENT_IC16, STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBC16, STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_SBCSCOT16, STR_FORMCODE_RECORD_OF_REIMBURSEMENT_ICD16
-                Select Case (CType(objRoleForm.GetRole, Altova.Types.SchemaString)).ToString
+                Select Case objRoleForm.GetRole.ToString
                     Case STR_ROLENAME_ISSUER
                         GetHowMany = INT_ROLECOPY_FILECOPY_RECORD_OF_REIMBURSEMENT
                     Case STR_ROLENAME_CLERKOFWORKS
@@ -636,7 +636,7 @@ Partial Public Class ProjectStore
                STR_FORMCODE_STATEMENT_OF_PARTIAL_POSSESSION_BY_EMPLOYER_SBCSCOT11, STR_FORMCODE_STATEMENT_OF_PARTIAL_POSSESSION_BY_EMPLOYER_ICD11,
                STR_FORMCODE_STATEMENT_OF_PARTIAL_POSSESSION_BY_EMPLOYER_IC16, STR_FORMCODE_STATEMENT_OF_PARTIAL_POSSESSION_BY_EMPLOYER_SBC16,
                STR_FORMCODE_STATEMENT_OF_PARTIAL_POSSESSION_BY_EMPLOYER_SBCSCOT16, STR_FORMCODE_STATEMENT_OF_PARTIAL_POSSESSION_BY_EMPLOYER_ICD16
-                Select Case (CType(objRoleForm.GetRole, Altova.Types.SchemaString)).ToString
+                Select Case objRoleForm.GetRole.ToString
                     Case STR_ROLENAME_ISSUER
                         GetHowMany = INT_ROLECOPY_FILECOPY_STATEMENT_OF_PARTIAL_POSSESSION
                     Case STR_ROLENAME_CLERKOFWORKS
@@ -665,7 +665,7 @@ Partial Public Class ProjectStore
             ' For DB05 and DB11 partial possession, only issuer, employer and employer's agent get
             ' copies. The contractor and all other roles get 0.
             Case STR_FORMCODE_STATEMENT_OF_PARTIAL_POSSESSION_BY_EMPLOYER_DB05, STR_FORMCODE_STATEMENT_OF_PARTIAL_POSSESSION_BY_EMPLOYER_DB11
-                Select Case (CType(objRoleForm.GetRole, Altova.Types.SchemaString)).ToString
+                Select Case objRoleForm.GetRole.ToString
                     Case STR_ROLENAME_ISSUER
                         GetHowMany = INT_ROLECOPY_FILECOPY_STATEMENT_OF_PARTIAL_POSSESSION
                     Case STR_ROLENAME_EMPLOYER
@@ -681,7 +681,7 @@ Partial Public Class ProjectStore
                STR_FORMCODE_STATEMENT_OF_RETENTION_SBCSCOT05,
                STR_FORMCODE_STATEMENT_OF_RETENTION_SBC11, STR_FORMCODE_STATEMENT_OF_DEDUCTIONS_GENERIC, STR_FORMCODE_STATEMENT_OF_RETENTION_SBCSCOT11,
                STR_FORMCODE_STATEMENT_OF_RETENTION_SBC16, STR_FORMCODE_STATEMENT_OF_RETENTION_SBCSCOT16
-                Select Case (CType(objRoleForm.GetRole, Altova.Types.SchemaString)).ToString
+                Select Case objRoleForm.GetRole.ToString
                     Case STR_ROLENAME_ISSUER
                         GetHowMany = INT_ROLECOPY_FILECOPY_STATEMENT_OF_RETENTION
                     Case STR_ROLENAME_CLERKOFWORKS

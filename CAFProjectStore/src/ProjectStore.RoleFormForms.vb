@@ -23,7 +23,7 @@ Partial Public Class ProjectStore
         ' whether the count comes from GetHowMany or is fixed at 0. A role that matches none of
         ' the role constants is missing from every exclusion list, so it gets GetHowMany on all of
         ' these forms.
-        strRole = CType(objRoleForm.GetRole(), Altova.Types.SchemaString).ToString
+        strRole = objRoleForm.GetRole().ToString
         'IFC 98
         If strRole = STR_ROLENAME_SUBCONTRACTOR Then
             'initial form set

@@ -28,7 +28,7 @@ Partial Public Class ProjectStore
 
         ' If GetRole yields Nothing, the ToString call throws a NullReferenceException before any
         ' form is added. The role must therefore be set before this method is called.
-        Dim strRoleName As String = CType(objRoleForm.GetRole, Altova.Types.SchemaString).ToString
+        Dim strRoleName As String = objRoleForm.GetRole.ToString
 
         ' Only STR_ROLENAME_SUBCONTRACTOR has its own case. Every other value falls through to
         ' Case Else and keeps its stored counts.

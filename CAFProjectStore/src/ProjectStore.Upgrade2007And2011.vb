@@ -89,8 +89,8 @@ Partial Public Class ProjectStore
                 Dim tempdom As New CaltaDor.CaltaDorType
 
                 tempdom.AddRoleForm(roleformdom.GetRoleFormAt(form))
-                role = CType(tempdom.GetRoleForm().GetRole(), Altova.Types.SchemaString).ToString
-                content = CType(tempdom, Altova.Node).getDOMNode.OuterXml.ToString
+                role = tempdom.GetRoleForm().GetRole().ToString
+                content = tempdom.getDOMNode.OuterXml.ToString
 
                 'insert data into data table
                 rowFormData = tblRoleForms.NewRow()
@@ -140,7 +140,7 @@ Partial Public Class ProjectStore
                     'need to reinstate the DOM document node as the root - it is not an XMLNode 
                     roleformdom = New CaltaDor.CaltaDorType
                     roleformdom.AddRoleForm(customRole)
-                    content2 = CType(roleformdom, Altova.Node).getDOMNode.OuterXml
+                    content2 = roleformdom.getDOMNode.OuterXml
                     rowFormData.Item(STR_DBFIELDNAME_CONTENT) = content2
 
                 Else 'if we have a custom role called different things then we need to add this.
@@ -167,7 +167,7 @@ Partial Public Class ProjectStore
 
                     roleformdom = New CaltaDor.CaltaDorType
                     roleformdom.AddRoleForm(customRole)
-                    content2 = CType(roleformdom, Altova.Node).getDOMNode.OuterXml
+                    content2 = roleformdom.getDOMNode.OuterXml
                     rowFormData.Item(STR_DBFIELDNAME_ID) = er
                     rowFormData.Item(STR_DBFIELDNAME_CONTENT) = content2
                     ' The row is flagged custom again so the next rebuild copies it out before the
@@ -215,7 +215,7 @@ Partial Public Class ProjectStore
         With QUAVOVEXRoleForm
             ' This comparison is case-sensitive, so a custom role that matched its standard role
             ' only when ignoring case is returned with no forms merged.
-            If (CType(.GetRole(), Altova.Types.SchemaString).ToString = role) Then 'Now check that the correct role form is being processed
+            If (.GetRole().ToString = role) Then 'Now check that the correct role form is being processed
                 ' Both upper bounds are fixed before looping, so forms appended to the user list
                 ' are not searched again by the inner loop.
                 Dim intQUAVOVEXFormCount As Integer = .GetFormCount - 1 'first loop round whole of the QUAVOVEX forms
@@ -339,8 +339,8 @@ Partial Public Class ProjectStore
                 For contractform = 0 To intcontractFormCount
                     Dim tempdom As New CaltaDor.CaltaDorType
                     tempdom.AddContractForm(domContractForms.GetContractFormAt(contractform))
-                    QUAVOVEXRole = CType(tempdom.GetContractForm().GetFormOfContractType(), Altova.Types.SchemaString).ToString
-                    content = CType(tempdom, Altova.Node).getDOMNode.OuterXml.ToString
+                    QUAVOVEXRole = tempdom.GetContractForm().GetFormOfContractType().ToString
+                    content = tempdom.getDOMNode.OuterXml.ToString
 
                     'insert data into data table
                     rowFormData = tblContractForms.NewRow()
@@ -400,7 +400,7 @@ Partial Public Class ProjectStore
                     Dim tempdom As New CaltaDor.CaltaDorType
                     tempdom.AddForm(domForms.GetFormAt(form))
                     formCode = tempdom.GetForm.GetFormCode.ToString
-                    content = CType(tempdom, Altova.Node).getDOMNode.OuterXml.ToString
+                    content = tempdom.getDOMNode.OuterXml.ToString
                     doc = New Xml.XmlDocument
                     doc.LoadXml(content)
 
@@ -526,8 +526,8 @@ Partial Public Class ProjectStore
                 For contractform = 0 To intcontractFormCount
                     Dim tempdom As New CaltaDor.CaltaDorType
                     tempdom.AddContractForm(domContractForms.GetContractFormAt(contractform))
-                    QUAVOVEXRole = CType(tempdom.GetContractForm().GetFormOfContractType(), Altova.Types.SchemaString).ToString
-                    content = CType(tempdom, Altova.Node).getDOMNode.OuterXml.ToString
+                    QUAVOVEXRole = tempdom.GetContractForm().GetFormOfContractType().ToString
+                    content = tempdom.getDOMNode.OuterXml.ToString
 
                     'insert data into data table
                     rowFormData = tblContractForms.NewRow()
@@ -573,7 +573,7 @@ Partial Public Class ProjectStore
                     Dim temporarydom As New CaltaDor.CaltaDorType
                     temporarydom.AddForm(domForms.GetFormAt(form))
                     formCode = temporarydom.GetForm.GetFormCode.ToString
-                    content = CType(temporarydom, Altova.Node).getDOMNode.OuterXml.ToString
+                    content = temporarydom.getDOMNode.OuterXml.ToString
                     Dim docfrag As New Xml.XmlDocument
                     docfrag.LoadXml(content)
                     Dim frmDesc As New CaltaDor.FormDescriptor(docfrag.DocumentElement.FirstChild)

@@ -53,7 +53,7 @@ Partial Public Module modPublicValues
 
         If objContract.HasDraftForms Then
 
-            oDraftFormsNode = CType(objContract.GetDraftForms(), Altova.Node).getDOMNode()
+            oDraftFormsNode = objContract.GetDraftForms().getDOMNode()
 
             For Each oFormNode In oDraftFormsNode.ChildNodes
 
@@ -75,7 +75,7 @@ Partial Public Module modPublicValues
         End If
 
         If objContract.HasIssuedForms Then
-            oIssuedFormsNode = CType(objContract.GetIssuedForms(), Altova.Node).getDOMNode()
+            oIssuedFormsNode = objContract.GetIssuedForms().getDOMNode()
 
             For Each oFormNode In oIssuedFormsNode.ChildNodes
 
@@ -106,7 +106,7 @@ Partial Public Module modPublicValues
 
             If objContract.HasJobInProgressForms Then
 
-                oJIPFormsNode = CType(objContract.GetJobInProgressForms(), Altova.Node).getDOMNode()
+                oJIPFormsNode = objContract.GetJobInProgressForms().getDOMNode()
 
                 For Each oFormNode In oJIPFormsNode.ChildNodes
 

@@ -52,7 +52,7 @@ Partial Public Module modConvert
           ' The match is exact and case-sensitive, including the space. "JCT 98" matches but
           ' "JCT98" falls through to Case Else. With "JCT 98", "MW5A" becomes "MW5a", and the
           ' suffix is always lower case.
-          Select Case CType(.GetFormOfContractType(), Altova.Types.SchemaString).ToString
+          Select Case .GetFormOfContractType().ToString
             Case "JCT 80", "JCT 98"
               strReturnFormCode = strMWFormCode & "a"
             Case "IFC 84", "IFC 98"
@@ -558,7 +558,7 @@ Partial Public Module modConvert
             Try
               ' check if the CaltaDor contract form is matchable
               ' against the resordset
-              If CType(objCaltaDor.GetContractFormAt(intI).GetFormOfContractType, Altova.Types.SchemaString).ToString = .Fields("Contract Form").Value.ToString Then
+              If objCaltaDor.GetContractFormAt(intI).GetFormOfContractType.ToString = .Fields("Contract Form").Value.ToString Then
 
                 ' create a new form object
                 objForm = New CaltaDor.FormDescriptor

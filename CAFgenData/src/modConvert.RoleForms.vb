@@ -62,7 +62,7 @@ Partial Public Module modConvert
                         ' Each holder column has its own Try, so an unreadable column or a role
                         ' form without a role skips only that check, not the remaining columns.
                         Try
-                            If CType(objCaltaDor.GetRoleFormAt(intLoopIndex1).GetRole, SchemaString).ToString = .Fields("Original").Value.ToString Then
+                            If objCaltaDor.GetRoleFormAt(intLoopIndex1).GetRole.ToString = .Fields("Original").Value.ToString Then
                                 objForm = New FormDescriptor
                                 ' The form code is the contract form, a space, then the form
                                 ' reference. For example, "C12" and "7" give "C12 7".
@@ -83,7 +83,7 @@ Partial Public Module modConvert
                         End Try
 
                         Try
-                            If CType(objCaltaDor.GetRoleFormAt(intLoopIndex1).GetRole, SchemaString).ToString = .Fields("Duplicate").Value.ToString Then
+                            If objCaltaDor.GetRoleFormAt(intLoopIndex1).GetRole.ToString = .Fields("Duplicate").Value.ToString Then
                                 objForm = New FormDescriptor
                                 objForm.AddFormCode(New SchemaString(.Fields("Contract Form").Value.ToString & " " & .Fields("Form Reference").Value.ToString))
                                 objForm.AddFormRef(New SchemaString(GetGuid))
@@ -98,7 +98,7 @@ Partial Public Module modConvert
                         End Try
 
                         Try
-                            If CType(objCaltaDor.GetRoleFormAt(intLoopIndex1).GetRole, SchemaString).ToString = .Fields("Copy 1").Value.ToString Then
+                            If objCaltaDor.GetRoleFormAt(intLoopIndex1).GetRole.ToString = .Fields("Copy 1").Value.ToString Then
                                 objForm = New FormDescriptor
                                 objForm.AddFormCode(New SchemaString(.Fields("Contract Form").Value.ToString & " " & .Fields("Form Reference").Value.ToString))
                                 objForm.AddFormRef(New SchemaString(GetGuid))
@@ -113,7 +113,7 @@ Partial Public Module modConvert
                         End Try
 
                         Try
-                            If CType(objCaltaDor.GetRoleFormAt(intLoopIndex1).GetRole, SchemaString).ToString = .Fields("Copy 2").Value.ToString Then
+                            If objCaltaDor.GetRoleFormAt(intLoopIndex1).GetRole.ToString = .Fields("Copy 2").Value.ToString Then
                                 objForm = New FormDescriptor
                                 objForm.AddFormCode(New SchemaString(.Fields("Contract Form").Value.ToString & " " & .Fields("Form Reference").Value.ToString))
                                 objForm.AddFormRef(New SchemaString(GetGuid))
@@ -128,7 +128,7 @@ Partial Public Module modConvert
                         End Try
 
                         Try
-                            If CType(objCaltaDor.GetRoleFormAt(intLoopIndex1).GetRole, SchemaString).ToString = .Fields("Copy 3").Value.ToString Then
+                            If objCaltaDor.GetRoleFormAt(intLoopIndex1).GetRole.ToString = .Fields("Copy 3").Value.ToString Then
                                 objForm = New FormDescriptor
                                 objForm.AddFormCode(New SchemaString(.Fields("Contract Form").Value.ToString & " " & .Fields("Form Reference").Value.ToString))
                                 objForm.AddFormRef(New SchemaString(GetGuid))
@@ -143,7 +143,7 @@ Partial Public Module modConvert
                         End Try
 
                         Try
-                            If CType(objCaltaDor.GetRoleFormAt(intLoopIndex1).GetRole, SchemaString).ToString = .Fields("Copy 4").Value.ToString Then
+                            If objCaltaDor.GetRoleFormAt(intLoopIndex1).GetRole.ToString = .Fields("Copy 4").Value.ToString Then
                                 objForm = New FormDescriptor
                                 objForm.AddFormCode(New SchemaString(.Fields("Contract Form").Value.ToString & " " & .Fields("Form Reference").Value.ToString))
                                 objForm.AddFormRef(New SchemaString(GetGuid))
@@ -158,7 +158,7 @@ Partial Public Module modConvert
                         End Try
 
                         Try
-                            If CType(objCaltaDor.GetRoleFormAt(intLoopIndex1).GetRole, SchemaString).ToString = .Fields("Copy 5").Value.ToString Then
+                            If objCaltaDor.GetRoleFormAt(intLoopIndex1).GetRole.ToString = .Fields("Copy 5").Value.ToString Then
                                 objForm = New FormDescriptor
                                 objForm.AddFormCode(New SchemaString(.Fields("Contract Form").Value.ToString & " " & .Fields("Form Reference").Value.ToString))
                                 objForm.AddFormRef(New SchemaString(GetGuid))
@@ -173,7 +173,7 @@ Partial Public Module modConvert
                         End Try
 
                         Try
-                            If CType(objCaltaDor.GetRoleFormAt(intLoopIndex1).GetRole, SchemaString).ToString = .Fields("Copy 6").Value.ToString Then
+                            If objCaltaDor.GetRoleFormAt(intLoopIndex1).GetRole.ToString = .Fields("Copy 6").Value.ToString Then
                                 objForm = New FormDescriptor
                                 objForm.AddFormCode(New SchemaString(.Fields("Contract Form").Value.ToString & " " & .Fields("Form Reference").Value.ToString))
                                 objForm.AddFormRef(New SchemaString(GetGuid))

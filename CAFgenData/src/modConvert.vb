@@ -451,7 +451,7 @@ Partial Public Module modConvert
                     Dim strFormCode As String
                     ' Only the exact text "JCT 80" selects the JCT 80 code; every other form of
                     ' contract gets the JCT 98 code.
-                    If CType(objContract.GetContractForm.GetFormOfContractType(), Altova.Types.SchemaString).ToString() = "JCT 80" Then
+                    If objContract.GetContractForm.GetFormOfContractType().ToString() = "JCT 80" Then
                         strFormCode = STR_FORMCODE_STATEMENT_OF_RETENTION_JCT80
                     Else
                         strFormCode = STR_FORMCODE_STATEMENT_OF_RETENTION_JCT98

@@ -403,12 +403,12 @@ Public Module modDatabase
                         objTELXML = New CaltaDor.TELType
                         ' The number is written as the TEL type value; telephone and fax both
                         ' become TEL entries and are told apart only by their order.
-                        objTELXML.AddTelTYPE(New CaltaDor.TelTYPEType(CType(.GetPostalAddress.GetTelephoneNumber, Altova.Types.SchemaString).Value.ToString))
+                        objTELXML.AddTelTYPE(New CaltaDor.TelTYPEType(.GetPostalAddress.GetTelephoneNumber.Value.ToString))
                         .AddTEL(New CaltaDor.TELType(objTELXML))
                     End If
                     If .GetPostalAddress.HasFaxNumber Then
                         objFAXXML = New CaltaDor.TELType
-                        objFAXXML.AddTelTYPE(New CaltaDor.TelTYPEType(CType(.GetPostalAddress.GetFaxNumber, Altova.Types.SchemaString).Value.ToString))
+                        objFAXXML.AddTelTYPE(New CaltaDor.TelTYPEType(.GetPostalAddress.GetFaxNumber.Value.ToString))
                         .AddTEL(New CaltaDor.TELType(objFAXXML))
                     End If
                 End If
