@@ -272,13 +272,13 @@ Partial Public Class ProjectStore
             projRow(Me.STR_DBFIELDNAME_EDITEDDATE) = strEditedDate
             Dim strOutputDir As String = project.GetOutputDirectory.ToString
             projRow(Me.STR_DBFIELDNAME_OUTPUTDIRPROJECTS) = strOutputDir
-            Dim nIsRecallable As Boolean
+            Dim blnIsRecallable As Boolean
             If Not project.GetContract.HasIsRecallable Then
-                nIsRecallable = False
+                blnIsRecallable = False
             Else
-                nIsRecallable = CType(IIf(project.GetContract.GetIsRecallable.Value, 1, 0), Boolean)
+                blnIsRecallable = CType(IIf(project.GetContract.GetIsRecallable.Value, 1, 0), Boolean)
             End If
-            projRow(Me.STR_DBFIELDNAME_RECALL) = nIsRecallable
+            projRow(Me.STR_DBFIELDNAME_RECALL) = blnIsRecallable
 
             Dim strContractVersion As String = ""
             If project.GetContract.HasContractRevision Then
@@ -390,7 +390,7 @@ Partial Public Class ProjectStore
                 projectRow(Me.STR_DBFIELDNAME_WORKSNAME) = strWorksName
                 projectRow(Me.STR_DBFIELDNAME_EDITEDDATE) = strEditedDate
                 projectRow(Me.STR_DBFIELDNAME_OUTPUTDIRPROJECTS) = strOutputDir
-                projectRow(Me.STR_DBFIELDNAME_RECALL) = nIsRecallable
+                projectRow(Me.STR_DBFIELDNAME_RECALL) = blnIsRecallable
                 projectRow(Me.STR_DBFIELDNAME_CONTRACTREV) = strContractVersion
 
                 ' The version suffix is rewritten only in the cached row; the database keeps the

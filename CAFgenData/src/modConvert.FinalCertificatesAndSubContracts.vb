@@ -563,9 +563,9 @@ Partial Public Module modConvert
                                                       strGrossVal As String)
         ' The sng prefix stands, but these are Decimal, so the retention arithmetic is exact
         ' decimal arithmetic rather than single precision.
-        Dim sngRetentionAmount As Decimal
-        Dim sngRetentionPercent As Decimal
-        Dim sngGrossValue As Decimal
+        Dim decRetentionAmount As Decimal
+        Dim decRetentionPercent As Decimal
+        Dim decGrossValue As Decimal
         Dim objMonetaryValue As MonetaryValueType
 
         Try
@@ -574,15 +574,15 @@ Partial Public Module modConvert
             If IsNumeric(strPercPayable) And IsNumeric(strGrossVal) Then
                 ' IsNumeric and CDec both follow the current culture, so the decimal separator in
                 ' the strings must match it.
-                sngGrossValue = CDec(strGrossVal)
-                sngRetentionPercent = CDec(strPercPayable)
+                decGrossValue = CDec(strGrossVal)
+                decRetentionPercent = CDec(strPercPayable)
 
                 'reverse retention percent if ifc 84 or similar contract
                 If IsContractIFC84(objCurrentContract) Or IsContractIFC98(objCurrentContract) Or IsContractMW80(objCurrentContract) Then
                     ' For IFC 84, IFC 98 and MW 80 contracts the incoming value is the percentage
                     ' payable, so it is turned into the percentage retained. A payable value of 95
                     ' becomes 5.
-                    sngRetentionPercent = (100 - sngRetentionPercent)
+                    decRetentionPercent = (100 - decRetentionPercent)
                 ElseIf IsContractMW98(objCurrentContract) Then
                     ' do nothing with it
                 End If
@@ -590,10 +590,10 @@ Partial Public Module modConvert
                 ' Retention amount = retained percent × gross ÷ 100. For example, payable 95 on an
                 ' IFC 84 contract with gross 20000 gives (100 − 95) × 20000 / 100 = 1000. For MW
                 ' 98 or any other contract, a value of 5 on 20000 also gives 1000.
-                sngRetentionAmount = ((sngRetentionPercent * sngGrossValue) / 100)
+                decRetentionAmount = ((decRetentionPercent * decGrossValue) / 100)
 
                 objMonetaryValue = New MonetaryValueType
-                objMonetaryValue.AddAmount(New Altova.Types.SchemaDecimal(sngRetentionAmount.ToString()))
+                objMonetaryValue.AddAmount(New Altova.Types.SchemaDecimal(decRetentionAmount.ToString()))
                 ' The amount is added to the interim certificate passed in; the contract itself is
                 ' only read to pick the rule above.
                 objPaymentCert.AddRetentionAmount(objMonetaryValue)
@@ -611,7 +611,7 @@ Partial Public Module modConvert
     Friend Sub CAFgenSpecialUpdateRetPerc(objCurrentContractDOM As CaltaDorType, strFullRetPerc As String)
 
         'local variables
-        Dim sngFullRetPerc As Decimal
+        Dim decFullRetPerc As Decimal
 
         ' Any exception, including a contract without conditions, ends the method silently with
         ' whatever changes were already made.
@@ -620,13 +620,13 @@ Partial Public Module modConvert
             ' Non-numeric input changes nothing, and the existing full and half retention values
             ' stay as they were.
             If IsNumeric(strFullRetPerc) Then
-                sngFullRetPerc = CDec(strFullRetPerc)
+                decFullRetPerc = CDec(strFullRetPerc)
                 ' Values above 50 are read as the percentage payable. For example, 98 becomes 2
                 ' retained per certificate with a half retention of 1. Values of 50 or less,
                 ' including exactly 50, are used as given, so 5 gives a half retention of 2.5.
-                If sngFullRetPerc > 50 Then
+                If decFullRetPerc > 50 Then
                     'we come in with a number like  98% retention
-                    sngFullRetPerc = 100 - sngFullRetPerc '(100 - 98 = 2% removing per cert)
+                    decFullRetPerc = 100 - decFullRetPerc '(100 - 98 = 2% removing per cert)
                 End If
                 ' The existing full and half retention values are removed first, so the values
                 ' added below replace them rather than sitting beside them. The adds run whether
@@ -645,9 +645,9 @@ Partial Public Module modConvert
                 End If
 
                 'add full retention percentage
-                objCurrentContractDOM.GetProject.GetContract.GetContractConditions.AddFullRetentionPercentage(New FullRetentionPercentageType(CStr(sngFullRetPerc)))
+                objCurrentContractDOM.GetProject.GetContract.GetContractConditions.AddFullRetentionPercentage(New FullRetentionPercentageType(CStr(decFullRetPerc)))
                 'add half retention percentage
-                objCurrentContractDOM.GetProject.GetContract.GetContractConditions.AddHalfRetention(New HalfRetentionType(CStr(sngFullRetPerc / 2)))
+                objCurrentContractDOM.GetProject.GetContract.GetContractConditions.AddHalfRetention(New HalfRetentionType(CStr(decFullRetPerc / 2)))
             End If
         Catch excError As Exception
 

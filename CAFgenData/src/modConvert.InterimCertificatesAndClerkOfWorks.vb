@@ -36,7 +36,7 @@ Partial Public Module modConvert
             Dim objMone As CaltaDor.MonetaryValueType
             Dim objPayme As CaltaDor.PaymentType
             Dim Words As String
-            Dim dblSub As Decimal
+            Dim decSub As Decimal
 
             ' Any error outside the per-row handlers ends here silently. The caller gets no signal
             ' and keeps whatever forms were added before the failure.
@@ -230,8 +230,8 @@ Partial Public Module modConvert
                                                     ' is added only when both fields are non-null and
                                                     ' numeric, so a certificate missing either has no
                                                     ' SubTotal at all.
-                                                    dblSub = CDec(.Fields("Gross Valuation").Value.ToString) - CDec(.Fields("Retention Value").Value.ToString)
-                                                    objMone.AddAmount(New Altova.Types.SchemaDecimal(dblSub))
+                                                    decSub = CDec(.Fields("Gross Valuation").Value.ToString) - CDec(.Fields("Retention Value").Value.ToString)
+                                                    objMone.AddAmount(New Altova.Types.SchemaDecimal(decSub))
                                                     objJobConfig.GetIssuedForms.GetInterimCertificateAt(lngCount).AddSubTotal(objMone)
                                                 End If
                                             End If
@@ -378,8 +378,8 @@ Partial Public Module modConvert
                                             'SubTotal
                                             If ISDBNull(.Fields("Gross Valuation")) = False And ISDBNull(.Fields("Retention Value")) = False Then
                                                 If IsNumeric(.Fields("Gross Valuation").Value.ToString) And IsNumeric(.Fields("Retention Value").Value.ToString) Then
-                                                    dblSub = CDec(.Fields("Gross Valuation").Value.ToString) - CDec(.Fields("Retention Value").Value.ToString)
-                                                    objMone.AddAmount(New Altova.Types.SchemaDecimal(CStr(dblSub)))
+                                                    decSub = CDec(.Fields("Gross Valuation").Value.ToString) - CDec(.Fields("Retention Value").Value.ToString)
+                                                    objMone.AddAmount(New Altova.Types.SchemaDecimal(CStr(decSub)))
 
                                                 End If
                                             End If

@@ -22,9 +22,9 @@ Partial Public Module modConvert
         Dim objCurrentIssuedForms As FormLibType
         Dim objCurrentDraftForms As FormLibType
         ' This index is reused by every issued and draft loop in the method.
-        Dim objCount As Integer
+        Dim intCount As Integer
         Dim objCurrentContractType As ContractType
-        Dim objDoFromIssued As Boolean
+        Dim blnDoFromIssued As Boolean
 
         Try
             objCurrentContractType = objCurrentContractDOM.GetProject().GetContract()
@@ -53,11 +53,11 @@ Partial Public Module modConvert
                         ' The certificate lookup guards GetIsICIssued. A certificate number that
                         ' CInt cannot convert throws here and the row is skipped by the Catch
                         ' below.
-                        objDoFromIssued = False
+                        blnDoFromIssued = False
                         If HasICWithThisNumber(objCurrentContractType, CInt(.Fields("Interim Certificate Number").Value.ToString())) = True Then
-                            objDoFromIssued = GetIsICIssued(objCurrentContractType, .Fields("Interim Certificate Number").Value.ToString())
+                            blnDoFromIssued = GetIsICIssued(objCurrentContractType, .Fields("Interim Certificate Number").Value.ToString())
                         End If
-                        If objDoFromIssued = True Then
+                        If blnDoFromIssued = True Then
                             ' Only one statement is kept per interim certificate. A certificate
                             ' with several retention rows yields several joined rows, so the first
                             ' row builds the statement and each later row only refreshes its issue
@@ -132,10 +132,10 @@ Partial Public Module modConvert
                     Try
                         'Many retentions in every certificate
 
-                        For objCount = 0 To objCurrentContractType.GetIssuedForms().GetStatementOfRetentionCount() - 1
+                        For intCount = 0 To objCurrentContractType.GetIssuedForms().GetStatementOfRetentionCount() - 1
                             ' Sequence number and certificate number are compared as text, so "7"
                             ' and "07" do not match and that row is added to no issued statement.
-                            If objCurrentContractType.GetIssuedForms().GetStatementOfRetentionAt(objCount).GetSeqNumber().ToString() = objRecordSet.Fields("Certificate Number").Value.ToString() Then
+                            If objCurrentContractType.GetIssuedForms().GetStatementOfRetentionAt(intCount).GetSeqNumber().ToString() = objRecordSet.Fields("Certificate Number").Value.ToString() Then
                                 'Add half retention percentage
                                 'Used for setting the certificat half retension releace date
                                 If ISDBNull(objRecordSet.Fields("Half Retention")) = False Then
@@ -143,7 +143,7 @@ Partial Public Module modConvert
                                     ' non-numeric value leaves its element out rather than
                                     ' throwing and losing the rest of the row.
                                     If IsNumeric(.Fields("Half Retention").Value.ToString()) = True Then
-                                        objCurrentContractType.GetIssuedForms().GetStatementOfRetentionAt(objCount).AddHalfRetentionPercentage(New Altova.Types.SchemaDecimal(.Fields("Half Retention").Value.ToString()))
+                                        objCurrentContractType.GetIssuedForms().GetStatementOfRetentionAt(intCount).AddHalfRetentionPercentage(New Altova.Types.SchemaDecimal(.Fields("Half Retention").Value.ToString()))
 
                                     End If
                                 End If
@@ -151,7 +151,7 @@ Partial Public Module modConvert
                                 If ISDBNull(objRecordSet.Fields("Full Retention")) = False Then
                                     If IsNumeric(.Fields("Full Retention").Value.ToString()) = True Then
 
-                                        objCurrentContractType.GetIssuedForms().GetStatementOfRetentionAt(objCount).AddFullRetentionPercentage(New Altova.Types.SchemaDecimal(.Fields("Full Retention").Value.ToString()))
+                                        objCurrentContractType.GetIssuedForms().GetStatementOfRetentionAt(intCount).AddFullRetentionPercentage(New Altova.Types.SchemaDecimal(.Fields("Full Retention").Value.ToString()))
 
                                     End If
                                 End If
@@ -235,26 +235,26 @@ Partial Public Module modConvert
                                 ' The item is added to every issued statement with this number.
                                 ' The draft loop below also runs, so a number present in both
                                 ' libraries gets the item in each.
-                                objCurrentContractType.GetIssuedForms().GetStatementOfRetentionAt(objCount).AddRetention(objRetention)
+                                objCurrentContractType.GetIssuedForms().GetStatementOfRetentionAt(intCount).AddRetention(objRetention)
                             End If
                         Next
 
-                        For objCount = 0 To objCurrentContractType.GetDraftForms().GetStatementOfRetentionCount() - 1
+                        For intCount = 0 To objCurrentContractType.GetDraftForms().GetStatementOfRetentionCount() - 1
                             ' This is the draft counterpart of the issued loop above, with the
                             ' same text match on sequence number.
-                            If objCurrentContractType.GetDraftForms().GetStatementOfRetentionAt(objCount).GetSeqNumber().ToString() = objRecordSet.Fields("Certificate Number").Value.ToString() Then
+                            If objCurrentContractType.GetDraftForms().GetStatementOfRetentionAt(intCount).GetSeqNumber().ToString() = objRecordSet.Fields("Certificate Number").Value.ToString() Then
                                 'Add half retention percentage
                                 'Used for setting the certificat half retension releace date
                                 If ISDBNull(objRecordSet.Fields("Half Retention")) = False Then
                                     If IsNumeric(.Fields("Half Retention").Value.ToString()) = True Then
-                                        objCurrentContractType.GetDraftForms().GetStatementOfRetentionAt(objCount).AddHalfRetentionPercentage(New Altova.Types.SchemaDecimal(.Fields("Half Retention").Value.ToString()))
+                                        objCurrentContractType.GetDraftForms().GetStatementOfRetentionAt(intCount).AddHalfRetentionPercentage(New Altova.Types.SchemaDecimal(.Fields("Half Retention").Value.ToString()))
 
                                     End If
                                 End If
 
                                 If ISDBNull(objRecordSet.Fields("Full Retention")) = False Then
                                     If IsNumeric(.Fields("Full Retention").Value.ToString()) = True Then
-                                        objCurrentContractType.GetDraftForms().GetStatementOfRetentionAt(objCount).AddFullRetentionPercentage(New Altova.Types.SchemaDecimal(.Fields("Full Retention").Value.ToString()))
+                                        objCurrentContractType.GetDraftForms().GetStatementOfRetentionAt(intCount).AddFullRetentionPercentage(New Altova.Types.SchemaDecimal(.Fields("Full Retention").Value.ToString()))
 
                                     End If
                                 End If
@@ -327,7 +327,7 @@ Partial Public Module modConvert
                                         objRetention.AddRetAmount(objMonVal)
                                     End If
                                 End If
-                                objCurrentContractType.GetDraftForms().GetStatementOfRetentionAt(objCount).AddRetention(objRetention)
+                                objCurrentContractType.GetDraftForms().GetStatementOfRetentionAt(intCount).AddRetention(objRetention)
                             End If
                         Next
 
@@ -363,7 +363,7 @@ Partial Public Module modConvert
         Dim objCurrentNotificationToNFC As NotificationToNSCType
         Dim objCurrentIssuedForms As FormLibType
         Dim objCurrentDraftForms As FormLibType
-        Dim objCount As Integer
+        Dim intCount As Integer
 
         Try
 
@@ -425,10 +425,10 @@ Partial Public Module modConvert
 
                                 Dim objCurrentNSCPayment As NSCPaymentType
 
-                                For objCount = 0 To objCurrentContractType.GetIssuedForms().GetNotificationToNSCCount() - 1
+                                For intCount = 0 To objCurrentContractType.GetIssuedForms().GetNotificationToNSCCount() - 1
                                     ' Payments are matched to forms by comparing the draft number
                                     ' with the certificate number as text.
-                                    If objCurrentContractType.GetIssuedForms().GetNotificationToNSCAt(objCount).GetDraftNumber().ToString() = objRecordSet.Fields("Certificate Number").Value.ToString() AndAlso .Fields("Status").Value.ToString() = STR_ISSUED Then
+                                    If objCurrentContractType.GetIssuedForms().GetNotificationToNSCAt(intCount).GetDraftNumber().ToString() = objRecordSet.Fields("Certificate Number").Value.ToString() AndAlso .Fields("Status").Value.ToString() = STR_ISSUED Then
                                         objCurrentNSCPayment = New NSCPaymentType
 
                                         If ISDBNull(objRecordSet.Fields("Sub-Contract")) = False Then
@@ -457,14 +457,14 @@ Partial Public Module modConvert
                                             objCurrentNSCPayment.AddInterimCertNo(New Altova.Types.SchemaString(CStr(CInt(.Fields("Previous Certificate").Value.ToString()))))
 
                                         End If
-                                        objCurrentContractType.GetIssuedForms().GetNotificationToNSCAt(objCount).AddNSCPayment(objCurrentNSCPayment)
+                                        objCurrentContractType.GetIssuedForms().GetNotificationToNSCAt(intCount).AddNSCPayment(objCurrentNSCPayment)
                                     End If
                                 Next
 
                                 ' This is the draft counterpart of the issued loop above. A row
                                 ' adds a payment only to forms in the library for its own Status.
-                                For objCount = 0 To objCurrentContractType.GetDraftForms().GetNotificationToNSCCount() - 1
-                                    If objCurrentContractType.GetDraftForms().GetNotificationToNSCAt(objCount).GetDraftNumber().ToString() = objRecordSet.Fields("Certificate Number").Value.ToString() AndAlso .Fields("Status").Value.ToString() = STR_DRAFT Then
+                                For intCount = 0 To objCurrentContractType.GetDraftForms().GetNotificationToNSCCount() - 1
+                                    If objCurrentContractType.GetDraftForms().GetNotificationToNSCAt(intCount).GetDraftNumber().ToString() = objRecordSet.Fields("Certificate Number").Value.ToString() AndAlso .Fields("Status").Value.ToString() = STR_DRAFT Then
                                         objCurrentNSCPayment = New NSCPaymentType
                                         If ISDBNull(objRecordSet.Fields("Sub-Contract")) = False Then
                                             objCurrentNSCPayment.AddNSCID(New Altova.Types.SchemaString(.Fields("Sub-Contract").Value.ToString()))
@@ -485,7 +485,7 @@ Partial Public Module modConvert
                                             objCurrentNSCPayment.AddInterimCertNo(New Altova.Types.SchemaString(CStr(CInt(.Fields("Previous Certificate").Value.ToString()))))
 
                                         End If
-                                        objCurrentContractType.GetDraftForms().GetNotificationToNSCAt(objCount).AddNSCPayment(objCurrentNSCPayment)
+                                        objCurrentContractType.GetDraftForms().GetNotificationToNSCAt(intCount).AddNSCPayment(objCurrentNSCPayment)
                                     End If
                                 Next
 
