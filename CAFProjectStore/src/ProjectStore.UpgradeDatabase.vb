@@ -510,8 +510,8 @@ Partial Public Class ProjectStore
         Next
 
         Dim fsUpgradeLogFile As New FileStream(strPath & "UpgradeTo1_2.log", FileMode.Append, FileAccess.Write)
-        Dim strWriterLog As New StreamWriter(fsUpgradeLogFile)
-        With strWriterLog
+        Dim swUpgradeLogFile As New StreamWriter(fsUpgradeLogFile)
+        With swUpgradeLogFile
             .WriteLine("Job ID : " & strJobID)
             .WriteLine("Job Ref: " & strJobRef)
             .WriteLine("Job Title: " & strJobTitle)

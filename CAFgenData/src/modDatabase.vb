@@ -20,13 +20,13 @@ Public Module modDatabase
     ''' </summary>
     Function BrowseToDataSource(ByRef strBrowsedTo As String, ByVal bCreate As Boolean) As Boolean
 
-        Dim SFD As New FolderBrowserDialog
+        Dim FBD As New FolderBrowserDialog
         Dim FileD As New OpenFileDialog
 
         Dim strFilename As String
 
         If bCreate = True Then
-            With SFD
+            With FBD
                 .Description = "Please choose a folder to create the " & ProductName & " data store in."
                 If .ShowDialog() = DialogResult.OK Then
                     ' A trailing "\" is only present for roots such as "C:\". Example: "C:\"
