@@ -389,7 +389,7 @@ Partial Public Class ProjectStore
                 .Fill(projectAndFormRepairData)
             End With
             ' insert into specific table 
-            Dim recprd As Xml.XmlNode
+            Dim xmlForm As Xml.XmlNode
             Dim strFORMCODE = ""
             Dim strFormTitle = ""
             Dim strformno = ""
@@ -398,11 +398,11 @@ Partial Public Class ProjectStore
             ' rebuilt here from the XML, with draft forms given STR_DRAFT and issued forms
             ' given STR_ISSUED.
             If projType.GetContract().HasDraftForms Then
-                For Each recprd In projType.GetContract().GetDraftForms().getDOMNode().ChildNodes
+                For Each xmlForm In projType.GetContract().GetDraftForms().getDOMNode().ChildNodes
                     Dim row As DataRow = projectAndFormRepairData.NewRow
                     row(STR_DBFIELDNAME_PROJECTID) = strProjectID
                     row(STR_DBFIELDNAME_FORMSTATUS) = STR_DRAFT
-                    SetFormDetails(recprd, strFormRef, strFORMCODE, strFormTitle, strformno, strdateCreated, False)
+                    SetFormDetails(xmlForm, strFormRef, strFORMCODE, strFormTitle, strformno, strdateCreated, False)
                     row("FormRef") = strFormRef
                     row(STR_NODE_FORM_CODE) = strFORMCODE
                     row("FormTitle") = strFormTitle
@@ -412,11 +412,11 @@ Partial Public Class ProjectStore
                 Next
             End If
             If projType.GetContract().HasIssuedForms Then
-                For Each recprd In projType.GetContract().GetIssuedForms().getDOMNode().ChildNodes
+                For Each xmlForm In projType.GetContract().GetIssuedForms().getDOMNode().ChildNodes
                     Dim row As DataRow = projectAndFormRepairData.NewRow
                     row(STR_DBFIELDNAME_PROJECTID) = strProjectID
                     row(STR_DBFIELDNAME_FORMSTATUS) = STR_ISSUED
-                    SetFormDetails(recprd, strFormRef, strFORMCODE, strFormTitle, strformno, strdateCreated, False)
+                    SetFormDetails(xmlForm, strFormRef, strFORMCODE, strFormTitle, strformno, strdateCreated, False)
                     row("FormRef") = strFormRef
                     row(STR_NODE_FORM_CODE) = strFORMCODE
                     row("FormTitle") = strFormTitle

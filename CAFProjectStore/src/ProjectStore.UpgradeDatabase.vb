@@ -406,12 +406,12 @@ Partial Public Class ProjectStore
                     ' status and the project ID.
                     If projectDOM.GetContract.HasDraftForms Then
                         Dim elementsFordraftForms As XmlNodeList = projectDOM.GetContract.GetDraftForms.getDOMNode.ChildNodes
-                        Dim nodeUAEForm As XmlNode
-                        For Each nodeUAEForm In elementsFordraftForms
+                        Dim nodeForm As XmlNode
+                        For Each nodeForm In elementsFordraftForms
                             rowProjectForms = datProjectForms.NewRow
                             rowProjectForms.Item(STR_DBFIELDNAME_PROJECTID) = rowsProjects.Item(i).Item(STR_DBFIELDNAME_ID)
                             rowProjectForms.Item(STR_DBFIELDNAME_FORMSTATUS) = STR_DRAFT
-                            Me.SetFormDetails(nodeUAEForm, strNodeFormRef, strNodeFormCode, strNodeFormTitle, strNodeFormNumber, strNodeFormCreatedDate, False)
+                            Me.SetFormDetails(nodeForm, strNodeFormRef, strNodeFormCode, strNodeFormTitle, strNodeFormNumber, strNodeFormCreatedDate, False)
                             rowProjectForms.Item("FormRef") = strNodeFormRef
                             rowProjectForms.Item(STR_NODE_FORM_CODE) = strNodeFormCode
                             rowProjectForms.Item("FormTitle") = strNodeFormTitle
@@ -423,12 +423,12 @@ Partial Public Class ProjectStore
 
                     If projectDOM.GetContract.HasIssuedForms Then
                         Dim elementsForIssuedForms As XmlNodeList = projectDOM.GetContract.GetIssuedForms.getDOMNode.ChildNodes
-                        Dim nodeUAEForm As XmlNode
-                        For Each nodeUAEForm In elementsForIssuedForms
+                        Dim nodeForm As XmlNode
+                        For Each nodeForm In elementsForIssuedForms
                             rowProjectForms = datProjectForms.NewRow
                             rowProjectForms.Item(STR_DBFIELDNAME_PROJECTID) = rowsProjects.Item(i).Item(STR_DBFIELDNAME_ID)
                             rowProjectForms.Item(STR_DBFIELDNAME_FORMSTATUS) = STR_ISSUED
-                            Me.SetFormDetails(nodeUAEForm, strNodeFormRef, strNodeFormCode, strNodeFormTitle, strNodeFormNumber, strNodeFormCreatedDate, False)
+                            Me.SetFormDetails(nodeForm, strNodeFormRef, strNodeFormCode, strNodeFormTitle, strNodeFormNumber, strNodeFormCreatedDate, False)
                             rowProjectForms.Item("FormRef") = strNodeFormRef
                             rowProjectForms.Item(STR_NODE_FORM_CODE) = strNodeFormCode
                             rowProjectForms.Item("FormTitle") = strNodeFormTitle
