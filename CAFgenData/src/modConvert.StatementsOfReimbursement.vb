@@ -148,7 +148,7 @@ Partial Public Module modConvert
 
                         Try
 
-                            For intCurrentSORCounter = CInt(0) To objContract.GetIssuedForms().GetStatementOfReimbursementCount() - 1
+                            For intCurrentSORCounter = 0 To objContract.GetIssuedForms().GetStatementOfReimbursementCount() - 1
 
                                 ' Statements are matched by their sequence number as text against
                                 ' the certificate number, so both must use the same formatting.
@@ -220,7 +220,7 @@ Partial Public Module modConvert
 
                             ' The same row is checked against draft statements too, so a
                             ' certificate number present in both lists gets the entry in both.
-                            For intCurrentSORCounter = CInt(0) To objContract.GetDraftForms().GetStatementOfReimbursementCount() - 1
+                            For intCurrentSORCounter = 0 To objContract.GetDraftForms().GetStatementOfReimbursementCount() - 1
 
                                 If objContract.GetDraftForms().GetStatementOfReimbursementAt(intCurrentSORCounter).GetSeqNumber().ToString() = .Fields("Certificate Number").Value.ToString() Then
 
