@@ -18,7 +18,7 @@ Partial Public Class ProjectStore
         ' makes the ToString call throw. Every check below compares this text with = against the
         ' role-name constants. A role that matches none of the excluded names falls through to the
         ' GetHowMany counts everywhere.
-        strRole = DirectCast(objRoleForm.GetRole(), Altova.Types.SchemaString).ToString()
+        strRole = objRoleForm.GetRole().ToString()
 
         'Jobseeker forms per role. Always add except to Subcontractor and Clerk of works
         If strRole = CAFgenConsts.modPublicValues.STR_ROLENAME_SUBCONTRACTOR Then

@@ -311,7 +311,7 @@ Partial Public Module modConvert
         ' The upper bound is read once before the loop, and a job team with no members adds no
         ' entries.
         For i = 0 To objContractDOM.GetProject.GetContract.GetJobTeam.GetTeamMemberCount - 1
-            strRole = DirectCast(objContractDOM.GetProject.GetContract.GetJobTeam.GetTeamMemberAt(i).GetCompanyRole, Altova.Types.SchemaString).ToString
+            strRole = objContractDOM.GetProject.GetContract.GetJobTeam.GetTeamMemberAt(i).GetCompanyRole.ToString
             If IsRoleJobCritical(strRole) Then
                 objIssued = New IssuedToType
                 objIssued.AddCompany(objContractDOM.GetProject.GetContract.GetJobTeam.GetTeamMemberAt(i))
@@ -326,7 +326,7 @@ Partial Public Module modConvert
             If objForm.GetIsConvertedForm.Value = True AndAlso objForm.GetIsIssued.Value = True Then
                 objIssued = New IssuedToType
                 objIssued.AddCompany(objContractDOM.GetProject.GetContract.GetIssuer)
-                objIssued.AddHowMany(New Altova.Types.SchemaLong(CLng(GetHowManyForconvert(objContractDOM, DirectCast(objContractDOM.GetProject.GetContract.GetIssuer.GetCompanyRole, Altova.Types.SchemaString).ToString, objForm))))
+                objIssued.AddHowMany(New Altova.Types.SchemaLong(CLng(GetHowManyForconvert(objContractDOM, objContractDOM.GetProject.GetContract.GetIssuer.GetCompanyRole.ToString, objForm))))
                 objIssued.AddIsSend(New Altova.Types.SchemaBoolean(True))
                 objForm.addissuedTo(objIssued)
             End If
