@@ -363,7 +363,7 @@ Partial Public Class ProjectStore
     ''' <param name="Issuer"></param>
     Public Sub PullInDemoJobs(ByVal strResourcePath As String, ByVal cmd As OleDbCommand, ByRef Issuer As CaltaDor.ContactType)
         Try
-            Dim lngTotal As Integer
+            Dim intFile As Integer
             Dim i, j, k As Integer
             Dim asFiles() As String
             Dim s As String = strResourcePath
@@ -384,13 +384,13 @@ Partial Public Class ProjectStore
                 If asFiles Is Nothing Then
                     Exit Sub
                 Else
-                    For lngTotal = 0 To asFiles.Length - 1
+                    For intFile = 0 To asFiles.Length - 1
                         ' Each file has its own Try, so a file that cannot be read or parsed is
                         ' skipped silently and the remaining files are still imported. An
                         ' unreadable file makes ReadFromTextFile return Nothing, and LoadXml then
                         ' throws.
                         Try
-                            Dim strPath As String = asFiles(lngTotal)
+                            Dim strPath As String = asFiles(intFile)
                             'First load up the demo projects
                             Dim strDemoXML As String = ReadFromTextFile(strPath)
                             dom = New XmlDocument

@@ -130,7 +130,7 @@ Partial Public Module modPublicValues
         Dim bGoodPath As Boolean
         Dim Idx As Integer
         ' Numbering starts at 2 because the bare job reference counts as the first folder.
-        Dim lngNext As Integer = 2
+        Dim intNext As Integer = 2
         ' The job reference is cleaned before comparison so that it matches the folder names that
         ' earlier calls produced with the same cleaning.
         strJobRef = ReplaceIllegalPathName(strJobRef)
@@ -143,8 +143,8 @@ Partial Public Module modPublicValues
                 ' the job reference do not count as matches.
                 Dim astrTempStrings() As String = Split(strDirectories(Idx), "\")
                 If astrTempStrings(astrTempStrings.Length - 1) = strJobRef & strAddString Then
-                    strAddString = " (" & CStr(lngNext) & ")"
-                    lngNext = lngNext + 1
+                    strAddString = " (" & CStr(intNext) & ")"
+                    intNext = intNext + 1
                     bGoodPath = False
                 End If
             Next

@@ -29,7 +29,7 @@ Partial Public Module modConvert
             Dim objIssuedFormsLib As FormLibType
             Dim objDraftFormsLib As FormLibType
 
-            Dim lngCount As Integer
+            Dim intCount As Integer
             Dim objJobConfig As CaltaDor.ContractType
 
             Dim objVAT As CaltaDor.VATType
@@ -146,8 +146,8 @@ Partial Public Module modConvert
                                     ' Number reads as an empty string. A row updates only the
                                     ' matching forms in the library for its own Status, issued or
                                     ' draft.
-                                    For lngCount = 0 To objJobConfig.GetIssuedForms.GetInterimCertificateCount - 1
-                                        If objJobConfig.GetIssuedForms.GetInterimCertificateAt(lngCount).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString AndAlso .Fields("Status").Value.ToString = STR_ISSUED Then
+                                    For intCount = 0 To objJobConfig.GetIssuedForms.GetInterimCertificateCount - 1
+                                        If objJobConfig.GetIssuedForms.GetInterimCertificateAt(intCount).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString AndAlso .Fields("Status").Value.ToString = STR_ISSUED Then
 
 
                                             ' ISSMS 47 asks that the date be arbitary,
@@ -158,7 +158,7 @@ Partial Public Module modConvert
                                                 ' Date Cancelled, taken as text with no date
                                                 ' parsing, is what becomes the final date of
                                                 ' payment; a null leaves it unset.
-                                                objJobConfig.GetIssuedForms.GetInterimCertificateAt(lngCount).AddFinalDateOfPayment(New Altova.Types.SchemaString(.Fields("Date Cancelled").Value.ToString))
+                                                objJobConfig.GetIssuedForms.GetInterimCertificateAt(intCount).AddFinalDateOfPayment(New Altova.Types.SchemaString(.Fields("Date Cancelled").Value.ToString))
 
                                             End If
 
@@ -196,7 +196,7 @@ Partial Public Module modConvert
                                                 objVAT.AddAltProvisions(New Altova.Types.SchemaBoolean(False))
                                             End If
 
-                                            objJobConfig.GetIssuedForms.GetInterimCertificateAt(lngCount).AddVAT(objVAT)
+                                            objJobConfig.GetIssuedForms.GetInterimCertificateAt(intCount).AddVAT(objVAT)
 
 
                                             'Gross Valuation
@@ -207,7 +207,7 @@ Partial Public Module modConvert
                                                 If IsNumeric(.Fields("Gross Valuation").Value.ToString) Then
                                                     objMone = New CaltaDor.MonetaryValueType
                                                     objMone.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Gross Valuation").Value.ToString))
-                                                    objJobConfig.GetIssuedForms.GetInterimCertificateAt(lngCount).AddGrossValuation(objMone)
+                                                    objJobConfig.GetIssuedForms.GetInterimCertificateAt(intCount).AddGrossValuation(objMone)
                                                 End If
                                             End If
 
@@ -217,7 +217,7 @@ Partial Public Module modConvert
                                                 If IsNumeric(.Fields("Retention Value").Value.ToString) Then
                                                     objMone = New CaltaDor.MonetaryValueType
                                                     objMone.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Retention Value").Value.ToString))
-                                                    objJobConfig.GetIssuedForms.GetInterimCertificateAt(lngCount).AddRetentionAmount(objMone)
+                                                    objJobConfig.GetIssuedForms.GetInterimCertificateAt(intCount).AddRetentionAmount(objMone)
                                                 End If
                                             End If
 
@@ -232,13 +232,13 @@ Partial Public Module modConvert
                                                     ' SubTotal at all.
                                                     decSub = CDec(.Fields("Gross Valuation").Value.ToString) - CDec(.Fields("Retention Value").Value.ToString)
                                                     objMone.AddAmount(New Altova.Types.SchemaDecimal(decSub))
-                                                    objJobConfig.GetIssuedForms.GetInterimCertificateAt(lngCount).AddSubTotal(objMone)
+                                                    objJobConfig.GetIssuedForms.GetInterimCertificateAt(intCount).AddSubTotal(objMone)
                                                 End If
                                             End If
 
                                             'Valuation Date
                                             If ISDBNull(.Fields("Valuation Date")) = False Then
-                                                objJobConfig.GetIssuedForms.GetInterimCertificateAt(lngCount).AddValuationDate(New Altova.Types.SchemaString(.Fields("Valuation Date").Value.ToString))
+                                                objJobConfig.GetIssuedForms.GetInterimCertificateAt(intCount).AddValuationDate(New Altova.Types.SchemaString(.Fields("Valuation Date").Value.ToString))
                                             End If
 
                                             'Paymnet Block
@@ -300,14 +300,14 @@ Partial Public Module modConvert
                                             End If
                                             ' The payment block is attached even when every field
                                             ' feeding it was null.
-                                            objJobConfig.GetIssuedForms.GetInterimCertificateAt(lngCount).AddPayment(objPayme)
+                                            objJobConfig.GetIssuedForms.GetInterimCertificateAt(intCount).AddPayment(objPayme)
 
                                         End If
-                                    Next lngCount
+                                    Next intCount
                                     ' ISInSite 690
                                     ' Add data for Draft form
-                                    For lngCount = 0 To objJobConfig.GetDraftForms.GetInterimCertificateCount - 1
-                                        If objJobConfig.GetDraftForms.GetInterimCertificateAt(lngCount).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString AndAlso .Fields("Status").Value.ToString = STR_DRAFT Then
+                                    For intCount = 0 To objJobConfig.GetDraftForms.GetInterimCertificateCount - 1
+                                        If objJobConfig.GetDraftForms.GetInterimCertificateAt(intCount).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString AndAlso .Fields("Status").Value.ToString = STR_DRAFT Then
 
 
                                             ' ISSMS 47 asks that the date be arbitary,
@@ -315,7 +315,7 @@ Partial Public Module modConvert
 
                                             If ISDBNull(.Fields("Date Cancelled")) = False Then
 
-                                                objJobConfig.GetDraftForms.GetInterimCertificateAt(lngCount).AddFinalDateOfPayment(New Altova.Types.SchemaString(.Fields("Date Cancelled").Value.ToString))
+                                                objJobConfig.GetDraftForms.GetInterimCertificateAt(intCount).AddFinalDateOfPayment(New Altova.Types.SchemaString(.Fields("Date Cancelled").Value.ToString))
 
                                             End If
 
@@ -347,7 +347,7 @@ Partial Public Module modConvert
                                                 objVAT.AddAltProvisions(New Altova.Types.SchemaBoolean(False))
                                             End If
 
-                                            objJobConfig.GetDraftForms.GetInterimCertificateAt(lngCount).AddVAT(objVAT)
+                                            objJobConfig.GetDraftForms.GetInterimCertificateAt(intCount).AddVAT(objVAT)
 
 
                                             'Gross Valuation
@@ -355,7 +355,7 @@ Partial Public Module modConvert
                                                 If IsNumeric(.Fields("Gross Valuation").Value.ToString) Then
                                                     objMone = New CaltaDor.MonetaryValueType
                                                     objMone.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Gross Valuation").Value.ToString))
-                                                    objJobConfig.GetDraftForms.GetInterimCertificateAt(lngCount).AddGrossValuation(objMone)
+                                                    objJobConfig.GetDraftForms.GetInterimCertificateAt(intCount).AddGrossValuation(objMone)
                                                 End If
                                             End If
 
@@ -365,7 +365,7 @@ Partial Public Module modConvert
                                                 If IsNumeric(.Fields("Retention Value").Value.ToString) Then
                                                     objMone = New CaltaDor.MonetaryValueType
                                                     objMone.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Retention Value").Value.ToString))
-                                                    objJobConfig.GetDraftForms.GetInterimCertificateAt(lngCount).AddRetentionAmount(objMone)
+                                                    objJobConfig.GetDraftForms.GetInterimCertificateAt(intCount).AddRetentionAmount(objMone)
                                                 End If
                                             End If
 
@@ -383,11 +383,11 @@ Partial Public Module modConvert
 
                                                 End If
                                             End If
-                                            objJobConfig.GetDraftForms.GetInterimCertificateAt(lngCount).AddSubTotal(objMone)
+                                            objJobConfig.GetDraftForms.GetInterimCertificateAt(intCount).AddSubTotal(objMone)
 
                                             'Valuation Date
                                             If ISDBNull(.Fields("Valuation Date")) = False Then
-                                                objJobConfig.GetDraftForms.GetInterimCertificateAt(lngCount).AddValuationDate(New Altova.Types.SchemaString(.Fields("Valuation Date").Value.ToString))
+                                                objJobConfig.GetDraftForms.GetInterimCertificateAt(intCount).AddValuationDate(New Altova.Types.SchemaString(.Fields("Valuation Date").Value.ToString))
                                             End If
 
 
@@ -440,10 +440,10 @@ Partial Public Module modConvert
                                             If ISDBNull(.Fields("Serial Number")) = False Then
                                                 objPayme.AddSerialNumber(New Altova.Types.SchemaString(.Fields("Serial Number").Value.ToString))
                                             End If
-                                            objJobConfig.GetDraftForms.GetInterimCertificateAt(lngCount).AddPayment(objPayme)
+                                            objJobConfig.GetDraftForms.GetInterimCertificateAt(intCount).AddPayment(objPayme)
 
                                         End If
-                                    Next lngCount
+                                    Next intCount
                                 Catch ex As Exception
 
                                 End Try
@@ -487,7 +487,7 @@ Partial Public Module modConvert
             Dim objIssuedFormsLib As FormLibType
             Dim objDraftFormsLib As FormLibType
 
-            Dim lngCount As Integer
+            Dim intCount As Integer
             Dim objJobConfig As CaltaDor.ContractType
 
 
@@ -587,29 +587,29 @@ Partial Public Module modConvert
                                     ' the row's Certificate Number. Items follow recordset order,
                                     ' and rows identical in every column are folded by DISTINCT, so
                                     ' such a direction appears once.
-                                    For lngCount = 0 To objJobConfig.GetIssuedForms.GetClerkOfWorksDirectionCount - 1
-                                        If objJobConfig.GetIssuedForms.GetClerkOfWorksDirectionAt(lngCount).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString AndAlso .Fields("Status").Value.ToString = STR_ISSUED Then
+                                    For intCount = 0 To objJobConfig.GetIssuedForms.GetClerkOfWorksDirectionCount - 1
+                                        If objJobConfig.GetIssuedForms.GetClerkOfWorksDirectionAt(intCount).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString AndAlso .Fields("Status").Value.ToString = STR_ISSUED Then
                                             If ISDBNull(.Fields("Direction")) = False Then
                                                 objItem = New CaltaDor.ItemType
 
                                                 objItem.AddDesc(New Altova.Types.SchemaString(.Fields("Direction").Value.ToString))
 
-                                                objJobConfig.GetIssuedForms.GetClerkOfWorksDirectionAt(lngCount).AddItems(objItem)
+                                                objJobConfig.GetIssuedForms.GetClerkOfWorksDirectionAt(intCount).AddItems(objItem)
 
                                             End If
                                         End If
-                                    Next lngCount
+                                    Next intCount
 
-                                    For lngCount = 0 To objJobConfig.GetDraftForms.GetClerkOfWorksDirectionCount - 1
-                                        If objJobConfig.GetDraftForms.GetClerkOfWorksDirectionAt(lngCount).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString AndAlso .Fields("Status").Value.ToString = STR_DRAFT Then
+                                    For intCount = 0 To objJobConfig.GetDraftForms.GetClerkOfWorksDirectionCount - 1
+                                        If objJobConfig.GetDraftForms.GetClerkOfWorksDirectionAt(intCount).GetSeqNumber.ToString = .Fields("Certificate Number").Value.ToString AndAlso .Fields("Status").Value.ToString = STR_DRAFT Then
                                             If ISDBNull(.Fields("Direction")) = False Then
                                                 objItem = New CaltaDor.ItemType
                                                 objItem.AddDesc(New Altova.Types.SchemaString(.Fields("Direction").Value.ToString))
-                                                objJobConfig.GetDraftForms.GetClerkOfWorksDirectionAt(lngCount).AddItems(objItem)
+                                                objJobConfig.GetDraftForms.GetClerkOfWorksDirectionAt(intCount).AddItems(objItem)
 
                                             End If
                                         End If
-                                    Next lngCount
+                                    Next intCount
 
                                 Catch ex As Exception
 
