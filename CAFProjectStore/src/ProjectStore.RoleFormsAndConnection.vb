@@ -366,8 +366,7 @@ Partial Public Class ProjectStore
 
     Public Function IsConnected() As Boolean
         ' Only Open counts; any other connection state reports False.
-        Dim blnIsConnected As Boolean = OleDbConnection1.State = ConnectionState.Open
-        Return blnIsConnected
+        Return OleDbConnection1.State = ConnectionState.Open
     End Function
 
     <CLSCompliant(False)>
