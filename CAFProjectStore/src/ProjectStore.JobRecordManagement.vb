@@ -580,22 +580,22 @@ Partial Public Class ProjectStore
         Try
 
             'Add in form of contract type MW 16 plus the forms against the project.
-            Dim xmlTempDoc As New CaltaDor.ContractFormType
+            Dim objContractForm As New CaltaDor.ContractFormType
 
             ' Every new job gets an MW 16 contract form with these seven standard forms. They are
             ' added to the caller's project object before the save, and they remain there even if
             ' the save fails.
-            xmlTempDoc.AddFormOfContractType(New CaltaDor.FormOfContractType("MW 16"))
-            xmlTempDoc.AddForm(BuildFormDesc(STR_FORMCODE_CERTIFICATE_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_MW16, STR_FORMNAME_CERTIFICATE_OF_MAKING_GOOD, 0))
-            xmlTempDoc.AddForm(BuildFormDesc(STR_FORMCODE_ARCHITECTS_INSTRUCTION_MW16, STR_FORMNAME_ACA_INSTRUCTION, 0))
-            xmlTempDoc.AddForm(BuildFormDesc(STR_FORMCODE_CERTIFICATE_FOR_PROGRESS_PAYMENT_MW16, STR_FORMNAME_INTERIM_CERTIFICATE_SHORT, 0))
-            xmlTempDoc.AddForm(BuildFormDesc(STR_FORMCODE_FINAL_CERTIFICATE_MW16, STR_FORMNAME_FINAL_CERTIFICATE, 0))
-            xmlTempDoc.AddForm(BuildFormDesc(STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_MW16, STR_FORMNAME_PRACTICAL_COMPLETION, 0))
-            xmlTempDoc.AddForm(BuildFormDesc(STR_FORMCODE_CERTIFICATE_OF_NON_COMPLETION_MW16, STR_FORMNAME_NON_COMPLETION, 0))
-            xmlTempDoc.AddForm(BuildFormDesc(STR_FORMCODE_ADJUSTMENT_TO_COMPLETION_DATE_MW16, STR_FORMNAME_ADJUSTMENT_TO_COMPLETION_DATE, 0))
+            objContractForm.AddFormOfContractType(New CaltaDor.FormOfContractType("MW 16"))
+            objContractForm.AddForm(BuildFormDesc(STR_FORMCODE_CERTIFICATE_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_MW16, STR_FORMNAME_CERTIFICATE_OF_MAKING_GOOD, 0))
+            objContractForm.AddForm(BuildFormDesc(STR_FORMCODE_ARCHITECTS_INSTRUCTION_MW16, STR_FORMNAME_ACA_INSTRUCTION, 0))
+            objContractForm.AddForm(BuildFormDesc(STR_FORMCODE_CERTIFICATE_FOR_PROGRESS_PAYMENT_MW16, STR_FORMNAME_INTERIM_CERTIFICATE_SHORT, 0))
+            objContractForm.AddForm(BuildFormDesc(STR_FORMCODE_FINAL_CERTIFICATE_MW16, STR_FORMNAME_FINAL_CERTIFICATE, 0))
+            objContractForm.AddForm(BuildFormDesc(STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_MW16, STR_FORMNAME_PRACTICAL_COMPLETION, 0))
+            objContractForm.AddForm(BuildFormDesc(STR_FORMCODE_CERTIFICATE_OF_NON_COMPLETION_MW16, STR_FORMNAME_NON_COMPLETION, 0))
+            objContractForm.AddForm(BuildFormDesc(STR_FORMCODE_ADJUSTMENT_TO_COMPLETION_DATE_MW16, STR_FORMNAME_ADJUSTMENT_TO_COMPLETION_DATE, 0))
 
 
-            project.GetContract.AddContractForm(xmlTempDoc)
+            project.GetContract.AddContractForm(objContractForm)
 
             newProjectTransaction = Me.OleDbConnection1.BeginTransaction
 
