@@ -33,8 +33,8 @@ Partial Public Module modConvert
             Dim objJobConfig As CaltaDor.ContractType
 
             Dim objVAT As CaltaDor.VATType
-            Dim objMone As CaltaDor.MonetaryValueType
-            Dim objPayme As CaltaDor.PaymentType
+            Dim objMonetaryValue As CaltaDor.MonetaryValueType
+            Dim objPayment As CaltaDor.PaymentType
             Dim Words As String
             Dim decSub As Decimal
 
@@ -138,7 +138,7 @@ Partial Public Module modConvert
                                     objVAT = New CaltaDor.VATType
 
 
-                                    objMone = Nothing
+                                    objMonetaryValue = Nothing
 
                                     ' Every row is matched against every issued certificate by
                                     ' comparing the sequence number and the Certificate Number as
@@ -183,9 +183,9 @@ Partial Public Module modConvert
                                                         End If
                                                         If ISDBNull(.Fields("VAT Amount")) = False Then
                                                             If IsNumeric(.Fields("VAT Amount").Value.ToString) Then
-                                                                objMone = New CaltaDor.MonetaryValueType
-                                                                objMone.AddAmount(New Altova.Types.SchemaDecimal(.Fields("VAT Amount").Value.ToString))
-                                                                objVAT.AddVATAmount(objMone)
+                                                                objMonetaryValue = New CaltaDor.MonetaryValueType
+                                                                objMonetaryValue.AddAmount(New Altova.Types.SchemaDecimal(.Fields("VAT Amount").Value.ToString))
+                                                                objVAT.AddVATAmount(objMonetaryValue)
                                                             End If
                                                         End If
                                                         objVAT.AddAltProvisions(New Altova.Types.SchemaBoolean(True))
@@ -205,9 +205,9 @@ Partial Public Module modConvert
                                                 ' non-numeric text leaves that element out rather
                                                 ' than reaching SchemaDecimal.
                                                 If IsNumeric(.Fields("Gross Valuation").Value.ToString) Then
-                                                    objMone = New CaltaDor.MonetaryValueType
-                                                    objMone.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Gross Valuation").Value.ToString))
-                                                    objJobConfig.GetIssuedForms.GetInterimCertificateAt(intCount).AddGrossValuation(objMone)
+                                                    objMonetaryValue = New CaltaDor.MonetaryValueType
+                                                    objMonetaryValue.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Gross Valuation").Value.ToString))
+                                                    objJobConfig.GetIssuedForms.GetInterimCertificateAt(intCount).AddGrossValuation(objMonetaryValue)
                                                 End If
                                             End If
 
@@ -215,24 +215,24 @@ Partial Public Module modConvert
                                             'Retention Value
                                             If ISDBNull(.Fields("Retention Value")) = False Then
                                                 If IsNumeric(.Fields("Retention Value").Value.ToString) Then
-                                                    objMone = New CaltaDor.MonetaryValueType
-                                                    objMone.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Retention Value").Value.ToString))
-                                                    objJobConfig.GetIssuedForms.GetInterimCertificateAt(intCount).AddRetentionAmount(objMone)
+                                                    objMonetaryValue = New CaltaDor.MonetaryValueType
+                                                    objMonetaryValue.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Retention Value").Value.ToString))
+                                                    objJobConfig.GetIssuedForms.GetInterimCertificateAt(intCount).AddRetentionAmount(objMonetaryValue)
                                                 End If
                                             End If
 
                                             'SubTotal
                                             If ISDBNull(.Fields("Gross Valuation")) = False And ISDBNull(.Fields("Retention Value")) = False Then
                                                 If IsNumeric(.Fields("Gross Valuation").Value.ToString) And IsNumeric(.Fields("Retention Value").Value.ToString) Then
-                                                    objMone = New CaltaDor.MonetaryValueType
+                                                    objMonetaryValue = New CaltaDor.MonetaryValueType
                                                     ' SubTotal is Gross Valuation less Retention Value
                                                     ' in Decimal, e.g. 12500.00 - 625.00 = 11875.00. It
                                                     ' is added only when both fields are non-null and
                                                     ' numeric, so a certificate missing either has no
                                                     ' SubTotal at all.
                                                     decSub = CDec(.Fields("Gross Valuation").Value.ToString) - CDec(.Fields("Retention Value").Value.ToString)
-                                                    objMone.AddAmount(New Altova.Types.SchemaDecimal(decSub))
-                                                    objJobConfig.GetIssuedForms.GetInterimCertificateAt(intCount).AddSubTotal(objMone)
+                                                    objMonetaryValue.AddAmount(New Altova.Types.SchemaDecimal(decSub))
+                                                    objJobConfig.GetIssuedForms.GetInterimCertificateAt(intCount).AddSubTotal(objMonetaryValue)
                                                 End If
                                             End If
 
@@ -242,31 +242,31 @@ Partial Public Module modConvert
                                             End If
 
                                             'Paymnet Block
-                                            objPayme = New CaltaDor.PaymentType
+                                            objPayment = New CaltaDor.PaymentType
 
                                             ' The previous certificate amount is always added.
                                             ' When Previous Value is null or not numeric it is
                                             ' this empty MonetaryValueType with no amount.
-                                            objMone = New CaltaDor.MonetaryValueType
+                                            objMonetaryValue = New CaltaDor.MonetaryValueType
 
                                             'Previous Certificate Amount
                                             If ISDBNull(.Fields("Previous Value")) = False Then
                                                 If IsNumeric(.Fields("Previous Value").Value.ToString) Then
-                                                    objMone = New CaltaDor.MonetaryValueType
-                                                    objMone.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Previous Value").Value.ToString))
+                                                    objMonetaryValue = New CaltaDor.MonetaryValueType
+                                                    objMonetaryValue.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Previous Value").Value.ToString))
                                                 End If
                                             End If
-                                            objPayme.AddPrevCertAmount(objMone)
+                                            objPayment.AddPrevCertAmount(objMonetaryValue)
 
                                             'Net Payment
                                             If ISDBNull(.Fields("Net Amount")) = False Then
                                                 If IsNumeric(.Fields("Net Amount").Value.ToString) Then
-                                                    objMone = New CaltaDor.MonetaryValueType
-                                                    objMone.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Net Amount").Value.ToString))
+                                                    objMonetaryValue = New CaltaDor.MonetaryValueType
+                                                    objMonetaryValue.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Net Amount").Value.ToString))
                                                     ' Net payment, unlike the previous amount, is left
                                                     ' out entirely when the field is null or not
                                                     ' numeric.
-                                                    objPayme.AddNetPayment(objMone)
+                                                    objPayment.AddNetPayment(objMonetaryValue)
                                                 End If
                                             End If
 
@@ -291,16 +291,16 @@ Partial Public Module modConvert
                                             If ISDBNull(.Fields("Amount Line 3")) = False Then
                                                 Words = Words & .Fields("Amount Line 3").Value.ToString
                                             End If
-                                            objPayme.AddNetPaymentWords(New Altova.Types.SchemaString(Words))
+                                            objPayment.AddNetPaymentWords(New Altova.Types.SchemaString(Words))
                                             ' ------------------------------------
 
                                             'Serial Number
                                             If ISDBNull(.Fields("Serial Number")) = False Then
-                                                objPayme.AddSerialNumber(New Altova.Types.SchemaString(.Fields("Serial Number").Value.ToString))
+                                                objPayment.AddSerialNumber(New Altova.Types.SchemaString(.Fields("Serial Number").Value.ToString))
                                             End If
                                             ' The payment block is attached even when every field
                                             ' feeding it was null.
-                                            objJobConfig.GetIssuedForms.GetInterimCertificateAt(intCount).AddPayment(objPayme)
+                                            objJobConfig.GetIssuedForms.GetInterimCertificateAt(intCount).AddPayment(objPayment)
 
                                         End If
                                     Next intCount
@@ -334,9 +334,9 @@ Partial Public Module modConvert
                                                         End If
                                                         If ISDBNull(.Fields("VAT Amount")) = False Then
                                                             If IsNumeric(.Fields("VAT Amount").Value.ToString) Then
-                                                                objMone = New CaltaDor.MonetaryValueType
-                                                                objMone.AddAmount(New Altova.Types.SchemaDecimal(.Fields("VAT Amount").Value.ToString))
-                                                                objVAT.AddVATAmount(objMone)
+                                                                objMonetaryValue = New CaltaDor.MonetaryValueType
+                                                                objMonetaryValue.AddAmount(New Altova.Types.SchemaDecimal(.Fields("VAT Amount").Value.ToString))
+                                                                objVAT.AddVATAmount(objMonetaryValue)
                                                             End If
                                                         End If
                                                         objVAT.AddAltProvisions(New Altova.Types.SchemaBoolean(True))
@@ -353,9 +353,9 @@ Partial Public Module modConvert
                                             'Gross Valuation
                                             If ISDBNull(.Fields("Gross Valuation")) = False Then
                                                 If IsNumeric(.Fields("Gross Valuation").Value.ToString) Then
-                                                    objMone = New CaltaDor.MonetaryValueType
-                                                    objMone.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Gross Valuation").Value.ToString))
-                                                    objJobConfig.GetDraftForms.GetInterimCertificateAt(intCount).AddGrossValuation(objMone)
+                                                    objMonetaryValue = New CaltaDor.MonetaryValueType
+                                                    objMonetaryValue.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Gross Valuation").Value.ToString))
+                                                    objJobConfig.GetDraftForms.GetInterimCertificateAt(intCount).AddGrossValuation(objMonetaryValue)
                                                 End If
                                             End If
 
@@ -363,9 +363,9 @@ Partial Public Module modConvert
                                             'Retention Value
                                             If ISDBNull(.Fields("Retention Value")) = False Then
                                                 If IsNumeric(.Fields("Retention Value").Value.ToString) Then
-                                                    objMone = New CaltaDor.MonetaryValueType
-                                                    objMone.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Retention Value").Value.ToString))
-                                                    objJobConfig.GetDraftForms.GetInterimCertificateAt(intCount).AddRetentionAmount(objMone)
+                                                    objMonetaryValue = New CaltaDor.MonetaryValueType
+                                                    objMonetaryValue.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Retention Value").Value.ToString))
+                                                    objJobConfig.GetDraftForms.GetInterimCertificateAt(intCount).AddRetentionAmount(objMonetaryValue)
                                                 End If
                                             End If
 
@@ -374,16 +374,16 @@ Partial Public Module modConvert
                                             ' is null or not numeric; otherwise it is Gross
                                             ' Valuation less Retention Value, e.g. 12500.00 -
                                             ' 625.00 = 11875.00.
-                                            objMone = New CaltaDor.MonetaryValueType
+                                            objMonetaryValue = New CaltaDor.MonetaryValueType
                                             'SubTotal
                                             If ISDBNull(.Fields("Gross Valuation")) = False And ISDBNull(.Fields("Retention Value")) = False Then
                                                 If IsNumeric(.Fields("Gross Valuation").Value.ToString) And IsNumeric(.Fields("Retention Value").Value.ToString) Then
                                                     decSub = CDec(.Fields("Gross Valuation").Value.ToString) - CDec(.Fields("Retention Value").Value.ToString)
-                                                    objMone.AddAmount(New Altova.Types.SchemaDecimal(CStr(decSub)))
+                                                    objMonetaryValue.AddAmount(New Altova.Types.SchemaDecimal(CStr(decSub)))
 
                                                 End If
                                             End If
-                                            objJobConfig.GetDraftForms.GetInterimCertificateAt(intCount).AddSubTotal(objMone)
+                                            objJobConfig.GetDraftForms.GetInterimCertificateAt(intCount).AddSubTotal(objMonetaryValue)
 
                                             'Valuation Date
                                             If ISDBNull(.Fields("Valuation Date")) = False Then
@@ -392,27 +392,27 @@ Partial Public Module modConvert
 
 
                                             'Paymnet Block
-                                            objPayme = New CaltaDor.PaymentType
+                                            objPayment = New CaltaDor.PaymentType
 
                                             ' As in the issued block, the previous certificate
                                             ' amount is always added, empty when Previous Value is
                                             ' null or not numeric.
-                                            objMone = New CaltaDor.MonetaryValueType
+                                            objMonetaryValue = New CaltaDor.MonetaryValueType
 
                                             'Previous Certificate Amount
                                             If ISDBNull(.Fields("Previous Value")) = False Then
                                                 If IsNumeric(.Fields("Previous Value").Value.ToString) Then
-                                                    objMone.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Previous Value").Value.ToString))
+                                                    objMonetaryValue.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Previous Value").Value.ToString))
                                                 End If
                                             End If
-                                            objPayme.AddPrevCertAmount(objMone)
+                                            objPayment.AddPrevCertAmount(objMonetaryValue)
 
                                             'Net Payment
                                             If ISDBNull(.Fields("Net Amount")) = False Then
                                                 If IsNumeric(.Fields("Net Amount").Value.ToString) Then
-                                                    objMone = New CaltaDor.MonetaryValueType
-                                                    objMone.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Net Amount").Value.ToString))
-                                                    objPayme.AddNetPayment(objMone)
+                                                    objMonetaryValue = New CaltaDor.MonetaryValueType
+                                                    objMonetaryValue.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Net Amount").Value.ToString))
+                                                    objPayment.AddNetPayment(objMonetaryValue)
                                                 End If
                                             End If
 
@@ -433,14 +433,14 @@ Partial Public Module modConvert
                                             If ISDBNull(.Fields("Amount Line 3")) = False Then
                                                 Words = Words & .Fields("Amount Line 3").Value.ToString
                                             End If
-                                            objPayme.AddNetPaymentWords(New Altova.Types.SchemaString(Words))
+                                            objPayment.AddNetPaymentWords(New Altova.Types.SchemaString(Words))
 
 
                                             'Serial Number
                                             If ISDBNull(.Fields("Serial Number")) = False Then
-                                                objPayme.AddSerialNumber(New Altova.Types.SchemaString(.Fields("Serial Number").Value.ToString))
+                                                objPayment.AddSerialNumber(New Altova.Types.SchemaString(.Fields("Serial Number").Value.ToString))
                                             End If
-                                            objJobConfig.GetDraftForms.GetInterimCertificateAt(intCount).AddPayment(objPayme)
+                                            objJobConfig.GetDraftForms.GetInterimCertificateAt(intCount).AddPayment(objPayment)
 
                                         End If
                                     Next intCount
