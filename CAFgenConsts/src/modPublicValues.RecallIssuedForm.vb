@@ -155,7 +155,7 @@ Partial Public Module modPublicValues
     Public Function RecallLastIssuedForm(ByVal objContract As ContractType, ByVal enuFormType As FormType) As Object
 
         Dim intIndex As Integer
-        Dim objJob As Object = Nothing
+        Dim objRecalledForm As Object = Nothing
         Dim objIssuedForm As Object = Nothing
 
 
@@ -206,26 +206,26 @@ Partial Public Module modPublicValues
                         ' removal, because after the removal that index no longer holds it. The
                         ' same get, remove, strip, add order is used in every case below.
                         intIndex = .GetIssuedForms.GetArchitectsInstructionCount - 1
-                        objJob = .GetIssuedForms.GetArchitectsInstructionAt(intIndex)
+                        objRecalledForm = .GetIssuedForms.GetArchitectsInstructionAt(intIndex)
                         .GetIssuedForms.RemoveArchitectsInstructionAt(intIndex)
 
                         'remove form level attributes 
-                        RemoveIssuedFormAttributes(objJob, enuFormType)
+                        RemoveIssuedFormAttributes(objRecalledForm, enuFormType)
 
-                        .GetDraftForms.AddArchitectsInstruction(objJob)
+                        .GetDraftForms.AddArchitectsInstruction(objRecalledForm)
 
                     Case FormType.ClerkDirectionJCT, _
                     FormType.ClerkDirectionSBC05, _
                     FormType.ClerkDirectionSBCSCOT05
 
                         intIndex = .GetIssuedForms.GetClerkOfWorksDirectionCount - 1
-                        objJob = .GetIssuedForms.GetClerkOfWorksDirectionAt(intIndex)
+                        objRecalledForm = .GetIssuedForms.GetClerkOfWorksDirectionAt(intIndex)
                         .GetIssuedForms.RemoveClerkOfWorksDirectionAt(intIndex)
 
                         'remove form level attributes 
-                        RemoveIssuedFormAttributes(objJob, enuFormType)
+                        RemoveIssuedFormAttributes(objRecalledForm, enuFormType)
 
-                        .GetDraftForms.AddClerkOfWorksDirection(objJob)
+                        .GetDraftForms.AddClerkOfWorksDirection(objRecalledForm)
 
                     Case FormType.InterimMW05, _
                     FormType.InterimSBC05, _
@@ -251,13 +251,13 @@ Partial Public Module modPublicValues
 
 
                         intIndex = .GetIssuedForms.GetInterimCertificateCount - 1
-                        objJob = .GetIssuedForms.GetInterimCertificateAt(intIndex)
+                        objRecalledForm = .GetIssuedForms.GetInterimCertificateAt(intIndex)
                         .GetIssuedForms.RemoveInterimCertificateAt(intIndex)
 
                         'remove form level attributes 
-                        RemoveIssuedFormAttributes(objJob, enuFormType)
+                        RemoveIssuedFormAttributes(objRecalledForm, enuFormType)
 
-                        .GetDraftForms.AddInterimCertificate(objJob)
+                        .GetDraftForms.AddInterimCertificate(objRecalledForm)
 
                         ' The retention statement goes back with the interim certificate. The
                         ' count guard lets an interim certificate be recalled when there is no
@@ -290,32 +290,32 @@ Partial Public Module modPublicValues
                     ' Each of the three NSC types below maps to its own collection.
                     Case FormType.Notification
                         intIndex = .GetIssuedForms.GetNotificationToNSCCount - 1
-                        objJob = .GetIssuedForms.GetNotificationToNSCAt(intIndex)
+                        objRecalledForm = .GetIssuedForms.GetNotificationToNSCAt(intIndex)
                         .GetIssuedForms.RemoveNotificationToNSCAt(intIndex)
 
                         'remove form level attributes 
-                        RemoveIssuedFormAttributes(objJob, enuFormType)
+                        RemoveIssuedFormAttributes(objRecalledForm, enuFormType)
 
-                        .GetDraftForms.AddNotificationToNSC(objJob)
+                        .GetDraftForms.AddNotificationToNSC(objRecalledForm)
 
                     Case FormType.FailToProof
                         intIndex = .GetIssuedForms.GetFailureToProvideProofOfPaymentToNSCCount - 1
-                        objJob = .GetIssuedForms.GetFailureToProvideProofOfPaymentToNSCAt(intIndex)
+                        objRecalledForm = .GetIssuedForms.GetFailureToProvideProofOfPaymentToNSCAt(intIndex)
                         .GetIssuedForms.RemoveFailureToProvideProofOfPaymentToNSCAt(intIndex)
 
                         'remove form level attributes 
-                        RemoveIssuedFormAttributes(objJob, enuFormType)
+                        RemoveIssuedFormAttributes(objRecalledForm, enuFormType)
 
-                        .GetDraftForms.AddFailureToProvideProofOfPaymentToNSC(objJob)
+                        .GetDraftForms.AddFailureToProvideProofOfPaymentToNSC(objRecalledForm)
                     Case FormType.FailToComplete
                         intIndex = .GetIssuedForms.GetFailureToCompleteNSCWorksCount - 1
-                        objJob = .GetIssuedForms.GetFailureToCompleteNSCWorksAt(intIndex)
+                        objRecalledForm = .GetIssuedForms.GetFailureToCompleteNSCWorksAt(intIndex)
                         .GetIssuedForms.RemoveFailureToCompleteNSCWorksAt(intIndex)
 
                         'remove form level attributes 
-                        RemoveIssuedFormAttributes(objJob, enuFormType)
+                        RemoveIssuedFormAttributes(objRecalledForm, enuFormType)
 
-                        .GetDraftForms.AddFailureToCompleteNSCWorks(objJob)
+                        .GetDraftForms.AddFailureToCompleteNSCWorks(objRecalledForm)
 
                     ' Final statements, including the contractor's DB05 final statement, share the
                     ' FinalCertificate collection with the final certificates.
@@ -342,13 +342,13 @@ Partial Public Module modPublicValues
                     FormType.FinalStatementDB16
 
                         intIndex = .GetIssuedForms.GetFinalCertificateCount - 1
-                        objJob = .GetIssuedForms.GetFinalCertificateAt(intIndex)
+                        objRecalledForm = .GetIssuedForms.GetFinalCertificateAt(intIndex)
                         .GetIssuedForms.RemoveFinalCertificateAt(intIndex)
 
                         'remove form level attributes 
-                        RemoveIssuedFormAttributes(objJob, enuFormType)
+                        RemoveIssuedFormAttributes(objRecalledForm, enuFormType)
 
-                        .GetDraftForms.AddFinalCertificate(objJob)
+                        .GetDraftForms.AddFinalCertificate(objRecalledForm)
 
                     Case FormType.NonCompletionJCT, _
                         FormType.NonCompletionIFC, _
@@ -374,13 +374,13 @@ Partial Public Module modPublicValues
 
 
                         intIndex = .GetIssuedForms.GetCertificateOfNonCompletionCount - 1
-                        objJob = .GetIssuedForms.GetCertificateOfNonCompletionAt(intIndex)
+                        objRecalledForm = .GetIssuedForms.GetCertificateOfNonCompletionAt(intIndex)
                         .GetIssuedForms.RemoveCertificateOfNonCompletionAt(intIndex)
 
                         'remove form level attributes 
-                        RemoveIssuedFormAttributes(objJob, enuFormType)
+                        RemoveIssuedFormAttributes(objRecalledForm, enuFormType)
 
-                        .GetDraftForms.AddCertificateOfNonCompletion(objJob)
+                        .GetDraftForms.AddCertificateOfNonCompletion(objRecalledForm)
 
                     Case FormType.SectionCompletionSBC05, _
                         FormType.SectionCompletionSBCSCOT05, _
@@ -398,13 +398,13 @@ Partial Public Module modPublicValues
                         ' CertificateOfPracticalCompletion. A new section completion type must be
                         ' added here to reach the right collection.
                         intIndex = .GetIssuedForms.GetPracticalCompletionNSCWorksCount - 1
-                        objJob = .GetIssuedForms.GetPracticalCompletionNSCWorksAt(intIndex)
+                        objRecalledForm = .GetIssuedForms.GetPracticalCompletionNSCWorksAt(intIndex)
                         .GetIssuedForms.RemovePracticalCompletionNSCWorksAt(intIndex)
 
                         'remove form level attributes 
-                        RemoveIssuedFormAttributes(objJob, enuFormType)
+                        RemoveIssuedFormAttributes(objRecalledForm, enuFormType)
 
-                        .GetDraftForms.AddPracticalCompletionNSCWorks(objJob)
+                        .GetDraftForms.AddPracticalCompletionNSCWorks(objRecalledForm)
 
                     Case FormType.CompletionCertificateOther, _
                         FormType.PracticalCompletionJCT, _
@@ -430,13 +430,13 @@ Partial Public Module modPublicValues
                         FormType.PracticalCompletionDB16
 
                         intIndex = .GetIssuedForms.GetCertificateOfPracticalCompletionCount - 1
-                        objJob = .GetIssuedForms.GetCertificateOfPracticalCompletionAt(intIndex)
+                        objRecalledForm = .GetIssuedForms.GetCertificateOfPracticalCompletionAt(intIndex)
                         .GetIssuedForms.RemoveCertificateOfPracticalCompletionAt(intIndex)
 
                         'remove form level attributes 
-                        RemoveIssuedFormAttributes(objJob, enuFormType)
+                        RemoveIssuedFormAttributes(objRecalledForm, enuFormType)
 
-                        .GetDraftForms.AddCertificateOfPracticalCompletion(objJob)
+                        .GetDraftForms.AddCertificateOfPracticalCompletion(objRecalledForm)
 
                     Case FormType.MakingGoodDefect, _
                         FormType.MakingGoodDefectSBC05, _
@@ -461,13 +461,13 @@ Partial Public Module modPublicValues
                     FormType.MakingGoodDefectDB16
 
                         intIndex = .GetIssuedForms.GetCertificateOfCompletionOfMakingGoodDefectsCount - 1
-                        objJob = .GetIssuedForms.GetCertificateOfCompletionOfMakingGoodDefectsAt(intIndex)
+                        objRecalledForm = .GetIssuedForms.GetCertificateOfCompletionOfMakingGoodDefectsAt(intIndex)
                         .GetIssuedForms.RemoveCertificateOfCompletionOfMakingGoodDefectsAt(intIndex)
 
                         'remove form level attributes 
-                        RemoveIssuedFormAttributes(objJob, enuFormType)
+                        RemoveIssuedFormAttributes(objRecalledForm, enuFormType)
 
-                        .GetDraftForms.AddCertificateOfCompletionOfMakingGoodDefects(objJob)
+                        .GetDraftForms.AddCertificateOfCompletionOfMakingGoodDefects(objRecalledForm)
 
                     ' Extension of time and adjustment to completion date types all use the
                     ' RevisionToCompletionDate collection. The DB05 section variant has its own
@@ -495,13 +495,13 @@ Partial Public Module modPublicValues
                     FormType.AdjustmentToCompletionDateDB16
 
                         intIndex = .GetIssuedForms.GetRevisionToCompletionDateCount - 1
-                        objJob = .GetIssuedForms.GetRevisionToCompletionDateAt(intIndex)
+                        objRecalledForm = .GetIssuedForms.GetRevisionToCompletionDateAt(intIndex)
                         .GetIssuedForms.RemoveRevisionToCompletionDateAt(intIndex)
 
                         'remove form level attributes 
-                        RemoveIssuedFormAttributes(objJob, enuFormType)
+                        RemoveIssuedFormAttributes(objRecalledForm, enuFormType)
 
-                        .GetDraftForms.AddRevisionToCompletionDate(objJob)
+                        .GetDraftForms.AddRevisionToCompletionDate(objRecalledForm)
 
                     Case FormType.PartialPossessionJCT, _
                         FormType.PartialPossessionSBC05, _
@@ -517,25 +517,25 @@ Partial Public Module modPublicValues
                     FormType.PartialPossessionDB16
 
                         intIndex = .GetIssuedForms.GetPartialPossessionByEmployerCount - 1
-                        objJob = .GetIssuedForms.GetPartialPossessionByEmployerAt(intIndex)
+                        objRecalledForm = .GetIssuedForms.GetPartialPossessionByEmployerAt(intIndex)
                         .GetIssuedForms.RemovePartialPossessionByEmployerAt(intIndex)
 
                         'remove form level attributes 
-                        RemoveIssuedFormAttributes(objJob, enuFormType)
+                        RemoveIssuedFormAttributes(objRecalledForm, enuFormType)
 
-                        .GetDraftForms.AddPartialPossessionByEmployer(objJob)
+                        .GetDraftForms.AddPartialPossessionByEmployer(objRecalledForm)
 
                     ' Only this one type uses the RevisionToCompletionDateSection collection.
                     Case FormType.RevisionToCompletionDateSectionDB05
 
                         intIndex = .GetIssuedForms.GetRevisionToCompletionDateSectionCount - 1
-                        objJob = .GetIssuedForms.GetRevisionToCompletionDateSectionAt(intIndex)
+                        objRecalledForm = .GetIssuedForms.GetRevisionToCompletionDateSectionAt(intIndex)
                         .GetIssuedForms.RemoveRevisionToCompletionDateSectionAt(intIndex)
 
                         'remove form level attributes 
-                        RemoveIssuedFormAttributes(objJob, enuFormType)
+                        RemoveIssuedFormAttributes(objRecalledForm, enuFormType)
 
-                        .GetDraftForms.AddRevisionToCompletionDateSection(objJob)
+                        .GetDraftForms.AddRevisionToCompletionDateSection(objRecalledForm)
 
 
                 End Select
@@ -564,7 +564,7 @@ Partial Public Module modPublicValues
             End If
 
 
-            Return objJob
+            Return objRecalledForm
 
         Catch ex As Exception
             ' Any exception returns Nothing. Steps already done before the failure are not
