@@ -342,7 +342,7 @@ Partial Public Module modConvert
                         Dim objSelected As New ContractConditionsType
 
                         ' This is always 14. No job field feeds it.
-                        objSelected.AddPeriodFinalDateOfPayment(New SchemaInt(14))
+                        objSelected.AddPeriodFinalDateOfPayment(New SchemaInt(INT_PERIOD_FINALPAYMENT_PAYMENTCERTS))
 
 
                         ' Each date has its own Try, so one bad date does not lose the others or
