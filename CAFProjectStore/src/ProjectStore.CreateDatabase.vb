@@ -308,13 +308,13 @@ Partial Public Class ProjectStore
             'Write the DOMs into them
             RaiseEvent UpgradeDatabaseStatusReport("Creating issuer...", intNumberOfSteps)
 
-            Dim strRole As String
+            Dim strContent As String
             Dim strID As String
 
             Try
                 'NOTE:  Need to create the issuer BEFORE any information about the issuer in the Role Forms table can be added
                 strID = objIssuer.GetGlobalID.ToString
-                strRole = objIssuer.getDOMNode().OuterXml.ToString
+                strContent = objIssuer.getDOMNode().OuterXml.ToString
                 CreateIssuer(objIssuer, cmd.Transaction)
 
             Catch objException As Exception
@@ -356,15 +356,15 @@ Partial Public Class ProjectStore
                     Dim objNewCaltaDorType As New CaltaDor.CaltaDorType
                     objNewCaltaDorType.AddForm(objNewDOM.GetFormAt(intIndex))
                     strID = objNewCaltaDorType.GetForm.GetFormCode.ToString
-                    strRole = objNewCaltaDorType.getDOMNode().OuterXml.ToString
+                    strContent = objNewCaltaDorType.getDOMNode().OuterXml.ToString
                     Dim XMLDocument As New Xml.XmlDocument
                     'this could be optimized...?
-                    XMLDocument.LoadXml(strRole)
+                    XMLDocument.LoadXml(strContent)
                     Dim objForm = New CaltaDor.FormDescriptor(XMLDocument.DocumentElement.FirstChild)
 
                     FormDataRow = FormDataTable.NewRow
                     FormDataRow.Item(STR_DBFIELDNAME_ID) = strID
-                    FormDataRow.Item(STR_DBFIELDNAME_CONTENT) = strRole
+                    FormDataRow.Item(STR_DBFIELDNAME_CONTENT) = strContent
 
                     ' Both values start empty, so the row gets empty strings if
                     ' GetContractTypeAndShortFormCode leaves them unset.
@@ -423,11 +423,11 @@ Partial Public Class ProjectStore
                     ' The contract form ID is its form-of-contract type, which must fit the
                     ' 20-character ID column.
                     strID = objNewCaltaDorType.GetContractForm.GetFormOfContractType.ToString
-                    strRole = objNewCaltaDorType.getDOMNode().OuterXml.ToString
+                    strContent = objNewCaltaDorType.getDOMNode().OuterXml.ToString
 
                     ContractFormDataRow = ContractFormDataTable.NewRow
                     ContractFormDataRow.Item(STR_DBFIELDNAME_ID) = strID
-                    ContractFormDataRow.Item(STR_DBFIELDNAME_CONTENT) = strRole
+                    ContractFormDataRow.Item(STR_DBFIELDNAME_CONTENT) = strContent
                     ContractFormDataTable.Rows.Add(ContractFormDataRow)
 
                 Next
@@ -473,11 +473,11 @@ Partial Public Class ProjectStore
 
                     objNewCaltaDorType.AddGlobalInstructionItemType(objNewDOM.GetGlobalInstructionItemTypeAt(intIndex))
                     strID = objNewCaltaDorType.GetGlobalInstructionItemType.ToString
-                    strRole = objNewCaltaDorType.getDOMNode().OuterXml.ToString
+                    strContent = objNewCaltaDorType.getDOMNode().OuterXml.ToString
 
                     InstructionTypesDataRow = InstructionTypesDataTable.NewRow
                     InstructionTypesDataRow.Item(STR_DBFIELDNAME_ID) = strID
-                    InstructionTypesDataRow.Item(STR_DBFIELDNAME_CONTENT) = strRole
+                    InstructionTypesDataRow.Item(STR_DBFIELDNAME_CONTENT) = strContent
                     InstructionTypesDataTable.Rows.Add(InstructionTypesDataRow)
 
                 Next
@@ -527,11 +527,11 @@ Partial Public Class ProjectStore
                     ' The Role Forms ID is the role name. The IsCustom updates after the demo jobs
                     ' match on these same names.
                     strID = objNewCaltaDorType.GetRoleForm.GetRole.ToString
-                    strRole = objNewCaltaDorType.getDOMNode().OuterXml.ToString
+                    strContent = objNewCaltaDorType.getDOMNode().OuterXml.ToString
 
                     dtrRoleForm = dtbRoleForms.NewRow
                     dtrRoleForm.Item(STR_DBFIELDNAME_ID) = strID
-                    dtrRoleForm.Item(STR_DBFIELDNAME_CONTENT) = strRole
+                    dtrRoleForm.Item(STR_DBFIELDNAME_CONTENT) = strContent
                     ' Every standard role form starts as not custom. Only the two updates below
                     ' change that.
                     dtrRoleForm.Item(STR_DBISCUSTOM) = 0
