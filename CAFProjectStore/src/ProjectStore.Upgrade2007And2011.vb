@@ -209,8 +209,8 @@ Partial Public Class ProjectStore
     ''' </summary>
     Private Function MergeRoles(ByVal role As String, ByVal UserroleForm As CaltaDor.RoleFormType, ByVal QUAVOVEXRoleForm As CaltaDor.RoleFormType) As CaltaDor.RoleFormType
         Dim i As Integer
-        Dim v As Integer
-        v = 0
+        Dim intQUAVOVEXHowMany As Integer
+        intQUAVOVEXHowMany = 0
 
         With QUAVOVEXRoleForm
             ' This comparison is case-sensitive, so a custom role that matched its standard role
@@ -223,10 +223,10 @@ Partial Public Class ProjectStore
                 Dim QUAVOVEXExists As Boolean
                 For i = 0 To intQUAVOVEXFormCount 'Run through the QUAVOVEX roles
                     QUAVOVEXExists = False
-                    v = CInt(QUAVOVEXRoleForm.GetFormAt(i).GetHowMany.Value)
+                    intQUAVOVEXHowMany = CInt(QUAVOVEXRoleForm.GetFormAt(i).GetHowMany.Value)
                     For j As Integer = 0 To intUserFormCount  'Run through teh User roles
                         If QUAVOVEXRoleForm.GetFormAt(i).GetFormCode.ToString = UserroleForm.GetFormAt(j).GetFormCode.ToString Then 'Are they the same form? If not go to the next
-                            If CInt(UserroleForm.GetFormAt(j).GetHowMany.Value) >= v Then 'Yes, user is same or greater Keep
+                            If CInt(UserroleForm.GetFormAt(j).GetHowMany.Value) >= intQUAVOVEXHowMany Then 'Yes, user is same or greater Keep
                                 QUAVOVEXExists = True
                                 Exit For
                             Else 'no, so replace
@@ -236,7 +236,7 @@ Partial Public Class ProjectStore
                                     'move the useres How many count
                                     UserroleForm.GetFormAt(j).RemoveHowMany()
                                 End If
-                                UserroleForm.GetFormAt(j).AddHowMany(New Altova.Types.SchemaLong(v))
+                                UserroleForm.GetFormAt(j).AddHowMany(New Altova.Types.SchemaLong(intQUAVOVEXHowMany))
                                 QUAVOVEXExists = True
                                 Exit For
                             End If
