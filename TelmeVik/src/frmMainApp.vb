@@ -117,7 +117,7 @@ Partial Public Class frmMain
             objConditions.AddHalfRetention(New CaltaDor.HalfRetentionType(halfRetention))
             objConditions.AddRetentionBond(New Altova.Types.SchemaBoolean(False))
             objConditions.AddIsPeriodic(New Altova.Types.SchemaBoolean(True))
-            objConditions.AddPeriodFinalDateOfPayment(New Altova.Types.SchemaInt(14))
+            objConditions.AddPeriodFinalDateOfPayment(New Altova.Types.SchemaInt(INT_PERIOD_FINALPAYMENT_PAYMENTCERTS))
 
             objContract.AddContractConditions(objConditions)
             ' The same "2016" revision is passed to UcCAF1.Filter below, so keep the two values in
