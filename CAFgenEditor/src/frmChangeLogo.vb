@@ -116,15 +116,15 @@ Public Class frmChangeLogo
             ' 50, so the ratio is 50/200 and the result is 50x25. For 80x300 the ratio is 50/300,
             ' giving 13x50.
             Dim iDiffHeight As Int32 = iCurWidth - intWidth ' if true, then resize using height, else use width
-            Dim sngRatio As Double
+            Dim dblRatio As Double
             If iCurHeight - intHeight > iDiffHeight Then
-                sngRatio = intHeight / iCurHeight
+                dblRatio = intHeight / iCurHeight
             Else
-                sngRatio = intWidth / iCurWidth
+                dblRatio = intWidth / iCurWidth
             End If
 
-            iCurWidth = CInt(iCurWidth * sngRatio)
-            iCurHeight = CInt(iCurHeight * sngRatio)
+            iCurWidth = CInt(iCurWidth * dblRatio)
+            iCurHeight = CInt(iCurHeight * dblRatio)
         End If
 
         Dim myCallback As Image.GetThumbnailImageAbort

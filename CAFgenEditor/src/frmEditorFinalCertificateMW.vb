@@ -192,27 +192,27 @@ Public Class frmEditorFinalCertificateMW
             .lblCertificateNumberLabel.Visible = False
         End With
 
-        Dim dblContractSum As Decimal = m_clsData.FinalContractSum
-        txtFldContractSumAdjusted.Text = FormatValue(dblContractSum)
+        Dim decContractSum As Decimal = m_clsData.FinalContractSum
+        txtFldContractSumAdjusted.Text = FormatValue(decContractSum)
 
-        Dim dblAmountPreviouslyCertified As Decimal
+        Dim decAmountPreviouslyCertified As Decimal
         If Version.ToUpper = "2011" Then
             Dim prevCertAmount As String = m_clsData.GetPrevCertAmount()
             ' Unissued forms, or issued ones with no stored figure, recompute the previous total
             ' from the contract. Otherwise the figure stored at issue is kept so the issued
             ' certificate does not change.
             If Not m_clsData.IsFormIssued OrElse String.IsNullOrEmpty(prevCertAmount) Then
-                dblAmountPreviouslyCertified = m_clsData.LastGrossDeductionAfterReimbursement
+                decAmountPreviouslyCertified = m_clsData.LastGrossDeductionAfterReimbursement
             Else
-                dblAmountPreviouslyCertified = CDec(prevCertAmount)
+                decAmountPreviouslyCertified = CDec(prevCertAmount)
             End If
         Else
-            dblAmountPreviouslyCertified = m_clsData.GetTotalCertifiedAmountInJob()
+            decAmountPreviouslyCertified = m_clsData.GetTotalCertifiedAmountInJob()
         End If
         ' This is the last accepted value; the LostFocus handler passes it to
         ' ValidateValueWithDefault.
-        m_AmountPreviouslyCertified = dblAmountPreviouslyCertified
-        txtFldAmountPreviouslyCertified.Text = FormatValue(dblAmountPreviouslyCertified)
+        m_AmountPreviouslyCertified = decAmountPreviouslyCertified
+        txtFldAmountPreviouslyCertified.Text = FormatValue(decAmountPreviouslyCertified)
         m_blnIsVATApplied = m_clsData.IsVATApplied
         ' The VAT footer is shown only when the contract applies VAT.
         pnlBottom.Visible = m_blnIsVATApplied
@@ -247,12 +247,12 @@ Public Class frmEditorFinalCertificateMW
     ''' </summary>
     Private Sub RecalculateSum()
         Dim amount As Decimal
-        Dim dblAmount1 As Decimal = CDec(txtFldContractSumAdjusted.Text)
-        Dim dblAmount2 As Decimal = CDec(txtFldAmountPreviouslyCertified.Text)
-        If dblAmount2 = Math.Abs(dblAmount2) Then
-            amount = dblAmount1 - dblAmount2
+        Dim decAmount1 As Decimal = CDec(txtFldContractSumAdjusted.Text)
+        Dim decAmount2 As Decimal = CDec(txtFldAmountPreviouslyCertified.Text)
+        If decAmount2 = Math.Abs(decAmount2) Then
+            amount = decAmount1 - decAmount2
         Else
-            amount = dblAmount1 + dblAmount2
+            amount = decAmount1 + decAmount2
         End If
 
         ' Only the magnitude is shown; the direction is carried by ToContractor/ToEmployer. In the

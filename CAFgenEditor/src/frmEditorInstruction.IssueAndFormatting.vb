@@ -186,7 +186,7 @@ Partial Public Class frmEditorInstruction
 
     Private Sub IssueForm()
         'Get the nbr of this instruction, if it exists
-        Dim lngNumber As Integer
+        Dim intNumber As Integer
         Dim strReason As String
 
         'Before issuing the form, always save it first
@@ -194,8 +194,8 @@ Partial Public Class frmEditorInstruction
         strReason = ShowIssueReasonInputBox(m_objCP)
 
         'Call clsCAFgenData issue method and get the issue nbr
-        lngNumber = CInt(m_clsData.DraftNo)
-        m_clsData.IssueForm(m_enuFormType, lngNumber, m_objProjectStore, strReason)
+        intNumber = CInt(m_clsData.DraftNo)
+        m_clsData.IssueForm(m_enuFormType, intNumber, m_objProjectStore, strReason)
 
     End Sub
 

@@ -135,10 +135,10 @@ Public Class frmEditorInterimSBC16
 
     Private Sub SetData()
         Dim strSummary As [String] = m_clsData.FormVersion
-        Dim dblPreviousReimbursement As Decimal
-        Dim dblPreviousCertAmount As Decimal
+        Dim decPreviousReimbursement As Decimal
+        Dim decPreviousCertAmount As Decimal
         Dim intInstructionNo As Integer
-        Dim dblPaymentNoticesAmount As Decimal
+        Dim decPaymentNoticesAmount As Decimal
 
         
         With UcPaymentHeader1
@@ -243,13 +243,13 @@ Public Class frmEditorInterimSBC16
         txtFldRetention.Caption = FormatValue(0)
 
         ''Get the Reimbursed Amount
-        dblPreviousReimbursement = m_clsData.GetPreviousReimbursement(True, Nothing, False, Nothing)
-        dblPreviousCertAmount = m_clsData.GetPreviousCertAmount(intInstructionNo)
-        dblPaymentNoticesAmount = m_clsData.GetPaymentNoticesAmount
+        decPreviousReimbursement = m_clsData.GetPreviousReimbursement(True, Nothing, False, Nothing)
+        decPreviousCertAmount = m_clsData.GetPreviousCertAmount(intInstructionNo)
+        decPaymentNoticesAmount = m_clsData.GetPaymentNoticesAmount
         With UcPaymentBodyTop1
-            .Reimbursement = FormatValue(dblPreviousReimbursement)
-            .PreviousCertified = FormatValue(dblPreviousCertAmount)
-            .PaymentNotices = FormatValue(dblPaymentNoticesAmount)
+            .Reimbursement = FormatValue(decPreviousReimbursement)
+            .PreviousCertified = FormatValue(decPreviousCertAmount)
+            .PaymentNotices = FormatValue(decPaymentNoticesAmount)
         End With
         m_blnHasVAT = m_clsData.IsVATApplied(False)
         RecalculateSum()
@@ -289,12 +289,12 @@ Public Class frmEditorInterimSBC16
 
         ' The amounts are read back from the display text, so whatever the labels show is what
         ' gets saved.
-        Dim dblGrossVal As Decimal = CDec(txtFldGrossValuation.Text)
-        Dim dblRetention As Decimal = CDec(txtFldRetention.Caption)
-        Dim dblReimbursement As Decimal = CDec(UcPaymentBodyTop1.Reimbursement)
-        Dim dblAmountDue As Decimal = CDec(UcPaymentBodyBottom1.NetAmount)
+        Dim decGrossVal As Decimal = CDec(txtFldGrossValuation.Text)
+        Dim decRetention As Decimal = CDec(txtFldRetention.Caption)
+        Dim decReimbursement As Decimal = CDec(UcPaymentBodyTop1.Reimbursement)
+        Dim decAmountDue As Decimal = CDec(UcPaymentBodyBottom1.NetAmount)
 
-        Dim dblPaymentNotices As Decimal = CDec(UcPaymentBodyTop1.PaymentNotices)
+        Dim decPaymentNotices As Decimal = CDec(UcPaymentBodyTop1.PaymentNotices)
 
         Dim strFinalPaymentDate As String = ""
         ' A picker whose CustomFormat is a single space is displayed blank, and an empty date
@@ -318,8 +318,8 @@ Public Class frmEditorInterimSBC16
 
         Dim decLessSublet As Decimal = CDec(UcPaymentBodyTop1.SubTotal2)
 
-        m_clsData.SaveInterimFormJCT(strValuationDate, dblGrossVal, dblRetention, dblReimbursement, dblAmountDue, _
-                                     strSchemeName, "", strFinalPaymentDate, dblPaymentNotices, _
+        m_clsData.SaveInterimFormJCT(strValuationDate, decGrossVal, decRetention, decReimbursement, decAmountDue, _
+                                     strSchemeName, "", strFinalPaymentDate, decPaymentNotices, _
                                      "", strFinalPaymentDate, strIssueDate, strValuationDate, _
                                        decLessSublet, UcPaymentHeader1.lblFinalPayment2011.Text, decPreviousCertified)
         ' The result is always True once the save call returns, and any failure surfaces as an
@@ -369,7 +369,7 @@ Public Class frmEditorInterimSBC16
             decNet = CDec(UcPaymentBodyTop1.PaymentNotices)
         End If
         ''SumCert
-        Dim dblNetAmount As Decimal = decSumSub - (decLessPrevCert + decNet)
+        Dim decNetAmount As Decimal = decSumSub - (decLessPrevCert + decNet)
 
         ''Middle Top Box with Sub-total
         ''Output Values
@@ -381,8 +381,8 @@ Public Class frmEditorInterimSBC16
         End With
 
         With UcPaymentBodyBottom1
-            .NetAmount = FormatValue(dblNetAmount)
-            .AmountInWords = m_clsData.GetAmountInWords(dblNetAmount, False)
+            .NetAmount = FormatValue(decNetAmount)
+            .AmountInWords = m_clsData.GetAmountInWords(decNetAmount, False)
         End With
     End Sub
 #End Region

@@ -60,7 +60,7 @@ Partial Public Class frmEditorJobDetails
 
             Dim objPrac As CaltaDor.PracCompType
             Dim objSection As CaltaDor.SectionType
-            Dim sngAmount As Decimal
+            Dim decAmount As Decimal
 
             Dim objNSC As ucNSCInProgress
             Dim objSection2 As ucSectionInProgress
@@ -128,8 +128,8 @@ Partial Public Class frmEditorJobDetails
                     ' The adjusted contract sum is the contract sum plus estimated additions minus
                     ' estimated omissions. For example, 250000 + 12000 - 4500 = 257500. Decimal
                     ' keeps this currency arithmetic exact.
-                    sngAmount = Me.m_objContract.GetContractConditions.GetContractSum.GetAmount().Value + CDec(.txtTotEstAdditions.Text) - CDec(.txtTotEstOmmissions.Text)
-                    objMonetaryValue.AddAmount(New Altova.Types.SchemaDecimal(sngAmount.ToString))
+                    decAmount = Me.m_objContract.GetContractConditions.GetContractSum.GetAmount().Value + CDec(.txtTotEstAdditions.Text) - CDec(.txtTotEstOmmissions.Text)
+                    objMonetaryValue.AddAmount(New Altova.Types.SchemaDecimal(decAmount.ToString))
 
                     objFormLib.GetArchitectsInstruction.AddAdjustedContractSum(objMonetaryValue)
 

@@ -696,7 +696,7 @@ Public Class frmEditorRevisionToCompletion16
     Private Sub SetSectionsList()
         m_lbxSectionList = New ListBox
         Try
-            Dim lngSectionListIndex As Integer
+            Dim intSectionListIndex As Integer
             Dim strSections() As String = m_clsData.GetContractSections()
             If strSections Is Nothing Then
                 ReDim strSections(1)
@@ -716,9 +716,9 @@ Public Class frmEditorRevisionToCompletion16
                     Dim strItem As String = m_clsData.SectionNo
                     ' Items have the form "number | text". The item whose part before "|" matches
                     ' the saved section number is preselected.
-                    For lngSectionListIndex = 0 To strSections.GetUpperBound(0)
-                        If Trim(Split(strSections(lngSectionListIndex), "|")(0)) = strItem Then
-                            .SelectedItem = strSections(lngSectionListIndex)
+                    For intSectionListIndex = 0 To strSections.GetUpperBound(0)
+                        If Trim(Split(strSections(intSectionListIndex), "|")(0)) = strItem Then
+                            .SelectedItem = strSections(intSectionListIndex)
                             Exit For
                         End If
                     Next

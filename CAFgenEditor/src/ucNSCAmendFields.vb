@@ -112,7 +112,7 @@ Public Class ucNSCAmendFields
 
     Private Sub AllMonetaryTextBoxes_LostFocus(ByVal sender As Object, _
                                           ByVal e As System.EventArgs) Handles txtAdvancePayment.LostFocus
-        Dim dblNewValue As Decimal
+        Dim decNewValue As Decimal
 
         ' Non-numeric input is reset to 0.00, coloured as a validation error, and leaves without
         ' raising Dirty.
@@ -123,8 +123,8 @@ Public Class ucNSCAmendFields
             Exit Sub
         End If
 
-        dblNewValue = CDec(sender.Text)
-        sender.Text = FormatValue(dblNewValue)
+        decNewValue = CDec(sender.Text)
+        sender.Text = FormatValue(decNewValue)
 
         'Change colour back, in case we'd been hunting for errors
         sender.backcolor = System.Drawing.Color.White
