@@ -115,9 +115,9 @@ Public Class frmChangeLogo
             ' 50 by more is scaled to exactly 50. For example, 200x100 gives excesses of 150 and
             ' 50, so the ratio is 50/200 and the result is 50x25. For 80x300 the ratio is 50/300,
             ' giving 13x50.
-            Dim iDiffHeight As Int32 = iCurWidth - intWidth ' if true, then resize using height, else use width
+            Dim iDiffWidth As Int32 = iCurWidth - intWidth ' if true, then resize using height, else use width
             Dim dblRatio As Double
-            If iCurHeight - intHeight > iDiffHeight Then
+            If iCurHeight - intHeight > iDiffWidth Then
                 dblRatio = intHeight / iCurHeight
             Else
                 dblRatio = intWidth / iCurWidth

@@ -227,7 +227,7 @@ Public Class frmEditorExtensionOfTime16
         'returns true if saved
         'returns false if not saved
 
-        Dim strCarry As String = String.Empty
+        Dim strReasons As String = String.Empty
 
         Dim strExtensionDate As String
         Dim isSection As Boolean
@@ -283,11 +283,11 @@ Public Class frmEditorExtensionOfTime16
         ' On failure the form is still saved, but with an empty extension date. A rejected date is
         ' never stored, and the other fields are kept.
         If blnFail Then
-            m_clsData.SaveExtensionOfTimeForm("", isSection, sectionNum, strCarry, m_isMW)
+            m_clsData.SaveExtensionOfTimeForm("", isSection, sectionNum, strReasons, m_isMW)
             Return False
         End If
 
-        m_clsData.SaveExtensionOfTimeForm(strExtensionDate, isSection, sectionNum, strCarry, m_isMW)
+        m_clsData.SaveExtensionOfTimeForm(strExtensionDate, isSection, sectionNum, strReasons, m_isMW)
 
         Return True
 
@@ -313,7 +313,7 @@ Public Class frmEditorExtensionOfTime16
     Private Function IssueForm() As Boolean
 
         Dim strCurrentDate As String
-        Dim strCarry As String
+        Dim strIssueReason As String
         Dim strPreviousCompletionDate As String
         Dim isSection As Boolean
         Dim sectionNum As String
@@ -335,14 +335,14 @@ Public Class frmEditorExtensionOfTime16
         ' The previous completion date was read before saving. It is recorded as the original date
         ' before the revised date is written to the job or section.
         If SaveForm() Then
-            strCarry = ShowIssueReasonInputBox(m_objCP)
+            strIssueReason = ShowIssueReasonInputBox(m_objCP)
             m_clsData.SetExtensionOfTimeOriginalCompletionDate(strPreviousCompletionDate)
             If UcExtensionOfTime1.WorksTicked Then
                 m_clsData.SetCompletionDateRevisedOfJob(strCurrentDate)
             Else
                 m_clsData.SetCompletionDateRevisedOfSection(sectionNum, strCurrentDate)
             End If
-            m_clsData.IssueForm(m_enuFormType, m_clsData.InstructionNo, Nothing, strCarry, "")
+            m_clsData.IssueForm(m_enuFormType, m_clsData.InstructionNo, Nothing, strIssueReason, "")
             UcPaymentHeader1.IssueDate = m_clsData.GetIssueDate(clsCAFgenData.DateType.LongDate)
             ' After issuing, both controls are reloaded in the issued state, so the notice cannot
             ' be edited any further.

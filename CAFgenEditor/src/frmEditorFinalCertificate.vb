@@ -379,12 +379,12 @@ Public Class frmEditorFinalCertificate
             AmntPrevCertified = m_clsData.GetTotalCertifiedAmountInJob
         Else
             If strFormVersion = "2011" Then
-                Dim dummy As String = m_clsData.GetPrevCertAmount
+                Dim strPrevCertAmount As String = m_clsData.GetPrevCertAmount
                 Dim prevCertAmount As Decimal
                 ' A draft always recomputes from the latest interim figures. An issued form keeps
                 ' the saved figure, unless that figure is empty. CDec parses the saved text with
                 ' the current culture.
-                If (Not m_clsData.IsFormIssued) OrElse String.IsNullOrEmpty(dummy) Then
+                If (Not m_clsData.IsFormIssued) OrElse String.IsNullOrEmpty(strPrevCertAmount) Then
                     Dim prevReimbursementAmount As Decimal = m_clsData.LastReimbursementAmount
                     Dim prevGrossDeduction As Decimal = m_clsData.LastGrossDeductionAfterReimbursement
                     Dim prevAdvPayment As Decimal = m_clsData.AdvancePayment
@@ -394,7 +394,7 @@ Public Class frmEditorFinalCertificate
                         prevCertAmount = prevGrossDeduction + prevReimbursementAmount
                     End If
                 Else
-                    prevCertAmount = CDec(dummy)
+                    prevCertAmount = CDec(strPrevCertAmount)
                 End If
                 AmntPrevCertified = prevCertAmount
             Else

@@ -316,12 +316,12 @@ Public Class frmEditorInterimSBC16
 
         Dim decPreviousCertified As Decimal = CType(UcPaymentBodyTop1.PreviousCertified, Decimal)
 
-        Dim decLessSublet As Decimal = CDec(UcPaymentBodyTop1.SubTotal2)
+        Dim decSubTotal2 As Decimal = CDec(UcPaymentBodyTop1.SubTotal2)
 
         m_clsData.SaveInterimFormJCT(strValuationDate, decGrossVal, decRetention, decReimbursement, decAmountDue, _
                                      strSchemeName, "", strFinalPaymentDate, decPaymentNotices, _
                                      "", strFinalPaymentDate, strIssueDate, strValuationDate, _
-                                       decLessSublet, UcPaymentHeader1.lblFinalPayment2011.Text, decPreviousCertified)
+                                       decSubTotal2, UcPaymentHeader1.lblFinalPayment2011.Text, decPreviousCertified)
         ' The result is always True once the save call returns, and any failure surfaces as an
         ' exception.
         blnSuccess = True
@@ -354,14 +354,12 @@ Public Class frmEditorInterimSBC16
         Dim decSumSub As Decimal
         Dim decLessPrevCert As Decimal
         Dim decNet As Decimal = 0
-        Dim decLessSublet As Decimal
+        Dim decReimbursement As Decimal
 
         ''Top Box
         decNetVal = CDec(txtFldGrossValuation.Text) - CDec(Me.txtFldRetention.Caption)
-        ' Despite its name, decLessSublet holds the reimbursement amount, and SaveForm stores
-        ' SubTotal2 under the same name.
-        decLessSublet = CDec(UcPaymentBodyTop1.Reimbursement)
-        decSumSub = decNetVal - decLessSublet
+        decReimbursement = CDec(UcPaymentBodyTop1.Reimbursement)
+        decSumSub = decNetVal - decReimbursement
         decLessPrevCert = UcPaymentBodyTop1.PreviousCertified
 
         'If ADDITIONS to Previous Certified is not blank then we need to add these to the previous certified value

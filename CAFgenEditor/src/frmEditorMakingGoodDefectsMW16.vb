@@ -129,8 +129,8 @@ Public Class frmEditorMakingGoodDefectsMW16
         ' This replaces the designer's wording at run time.
         txtCertificate3.Text = "the Contractor's obligation to make good any defects, shrinkages or other faults which have appeared within the Rectification Period and have been notified to the Contractor"
 
-        Dim m_strMakingGoodDefectsDetails As String = m_clsData.GetMakingGoodDefectsDetailsMW
-        MakingGoodDate = m_strMakingGoodDefectsDetails
+        Dim strMakingGoodDefectsDetails As String = m_clsData.GetMakingGoodDefectsDetailsMW
+        MakingGoodDate = strMakingGoodDefectsDetails
 
     End Sub
 

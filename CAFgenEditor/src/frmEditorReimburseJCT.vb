@@ -691,9 +691,9 @@ Public Class frmEditorReimburseJCT
       End If
      
     End If
-    Dim ckillPicker As New ucPickerList
-    ckillPicker.DisposeAll()
-    ckillPicker.InstanceCheckerDispose()
+    Dim objPickList As New ucPickerList
+    objPickList.DisposeAll()
+    objPickList.InstanceCheckerDispose()
   End Sub
 
 #Region " Calculations "
