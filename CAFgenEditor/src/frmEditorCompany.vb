@@ -205,7 +205,7 @@ Public Class frmEditorCompany
 
             If m_objCompany.HasCompanyRole Then
                 For i = 0 To m_objCompany.GetCompanyRoleCount - 1
-                    Dim role As String = CType(m_objCompany.GetCompanyRoleAt(i), Altova.Types.SchemaString).ToString
+                    Dim role As String = m_objCompany.GetCompanyRoleAt(i).ToString
                     ' List.Contains compares case-sensitively, unlike the = comparisons in this
                     ' file under Option Compare Text.
                     If Not checkedRoles.Contains(role) Then
@@ -218,13 +218,13 @@ Public Class frmEditorCompany
 
             If m_objCompany.HasPostalAddress Then
                 If m_objCompany.GetPostalAddress.HasTelephoneNumber Then
-                    txtTelephone.Text = CType(m_objCompany.GetPostalAddress.GetTelephoneNumber, Altova.Types.SchemaString).ToString
+                    txtTelephone.Text = m_objCompany.GetPostalAddress.GetTelephoneNumber.ToString
                 End If
                 If m_objCompany.GetPostalAddress.HasFaxNumber Then
-                    txtFax.Text = CType(m_objCompany.GetPostalAddress.GetFaxNumber, Altova.Types.SchemaString).ToString
+                    txtFax.Text = m_objCompany.GetPostalAddress.GetFaxNumber.ToString
                 End If
                 If m_objCompany.GetPostalAddress.HasPostCode Then
-                    txtPostCode.Text = CType(m_objCompany.GetPostalAddress.GetPostCode, Altova.Types.SchemaString).ToString
+                    txtPostCode.Text = m_objCompany.GetPostalAddress.GetPostCode.ToString
                 End If
 
                 If m_objCompany.GetPostalAddress.HasAddressLine Then
@@ -273,7 +273,7 @@ Public Class frmEditorCompany
     ''' </summary>
     Public Function DoesCompanyHaveRole(ByVal strRole As String) As Boolean
         For i = 0 To m_objCompany.GetCompanyRoleCount - 1
-            If CType(m_objCompany.GetCompanyRoleAt(i), Altova.Types.SchemaString).ToString = strRole Then
+            If m_objCompany.GetCompanyRoleAt(i).ToString = strRole Then
                 Return True
             End If
         Next
@@ -316,7 +316,7 @@ Public Class frmEditorCompany
             For i As Integer = 0 To Math.Min(m_tblTable.Rows.Count, m_objCompany.GetContactCount) - 1
                 Dim cont As CaltaDor.ContactType = m_objCompany.GetContactAt(i)
                 If m_tblTable.Rows(i).Item("TelephoneNumber").ToString = "" AndAlso cont.HasPostalAddress AndAlso cont.GetPostalAddress.HasTelephoneNumber Then
-                    m_tblTable.Rows(i).Item("TelephoneNumber") = CType(cont.GetPostalAddress.GetTelephoneNumber, Altova.Types.SchemaString).ToString
+                    m_tblTable.Rows(i).Item("TelephoneNumber") = cont.GetPostalAddress.GetTelephoneNumber.ToString
                 End If
             Next
 

@@ -259,8 +259,8 @@ Public Class frmEditorFinalCertificateMW16
         LoadTheme(m_objCP)
         With UcPaymentHeader1
             .SerialNo = m_clsData.SerialNo
-            .IssueDate = CStr(m_clsData.GetIssueDate(clsCAFgenData.DateType.LongDate))
-            .FinalDate = CStr(m_clsData.GetDueDate(clsCAFgenData.DateType.LongDate))
+            .IssueDate = m_clsData.GetIssueDate(clsCAFgenData.DateType.LongDate)
+            .FinalDate = m_clsData.GetDueDate(clsCAFgenData.DateType.LongDate)
         End With
     End Sub
     ''' <summary>
@@ -366,12 +366,12 @@ Public Class frmEditorFinalCertificateMW16
 
     Public Sub UpdateCompaniesOnInterface()
         With UcPaymentHeader1
-            .IssuerName = CStr(m_clsData.Issuer)
-            .IssuerAdd = CStr(m_clsData.GetFormAddress(AddressType.IssuedBy))
-            .EmployerName = CStr(m_clsData.EmployerName)
-            .EmployerAdd = CStr(m_clsData.GetFormAddress(AddressType.Employer))
-            .ContractorName = CStr(m_clsData.ContractorName)
-            .ContractorAdd = CStr(m_clsData.GetFormAddress(AddressType.Contractor))
+            .IssuerName = m_clsData.Issuer
+            .IssuerAdd = m_clsData.GetFormAddress(AddressType.IssuedBy)
+            .EmployerName = m_clsData.EmployerName
+            .EmployerAdd = m_clsData.GetFormAddress(AddressType.Employer)
+            .ContractorName = m_clsData.ContractorName
+            .ContractorAdd = m_clsData.GetFormAddress(AddressType.Contractor)
         End With
     End Sub
 

@@ -194,7 +194,7 @@ Partial Public Class frmEditorInstruction
         strReason = ShowIssueReasonInputBox(m_objCP)
 
         'Call clsCAFgenData issue method and get the issue nbr
-        intNumber = CInt(m_clsData.DraftNo)
+        intNumber = m_clsData.DraftNo
         m_clsData.IssueForm(m_enuFormType, intNumber, m_objProjectStore, strReason)
 
     End Sub

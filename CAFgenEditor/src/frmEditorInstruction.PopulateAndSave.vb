@@ -795,7 +795,7 @@ Partial Public Class frmEditorInstruction
 
         Dim objPS As DataTable = m_objProjectStore.GetInstructionItemTypes
 
-        Dim dataTableDDLV As DataTable = DirectCast(m_objProjectStore.GetInstructionItemTypes, DataTable)
+        Dim dataTableDDLV As DataTable = m_objProjectStore.GetInstructionItemTypes
 
         ' A new item starts at 0.00 addition and 0.00 omission, so the totals do not change
         ' and no RecalculateSum is needed here.

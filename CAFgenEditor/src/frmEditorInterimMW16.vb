@@ -201,7 +201,7 @@ Public Class frmEditorInterimMW16
 
         ' The argument to this recalculation is not what drives it; the figures come from the body
         ' control.
-        RecalculateSum(CDec(CDec(UcPaymentBodyMW1.GrossValuation) - CDec(UcPaymentBodyMW1.PaymentNotices)))
+        RecalculateSum(CDec(UcPaymentBodyMW1.GrossValuation) - CDec(UcPaymentBodyMW1.PaymentNotices))
 
     End Sub
 

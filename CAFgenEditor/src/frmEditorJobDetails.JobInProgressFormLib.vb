@@ -192,7 +192,7 @@ Partial Public Class frmEditorJobDetails
                     If objFormLib.HasRevisionToCompletionDate = False Then
                         ' For a contract form of type "OTHER" no contract form is searched. A
                         ' generic descriptor is built instead, with a fresh GUID as its reference.
-                        If CType(Me.m_objContract.GetContractForm.GetFormOfContractType, Altova.Types.SchemaString).ToString = "OTHER" Then
+                        If Me.m_objContract.GetContractForm.GetFormOfContractType.ToString = "OTHER" Then
                             objFormDescriptor = New CaltaDor.FormDescriptor
                             objFormDescriptor.AddFormCode(New Altova.Types.SchemaString(CAFgenConsts.modPublicValues.STR_FORMCODE_REVISION_TO_COMPLETION_DATE_GENERIC))
                             objFormDescriptor.AddFormTitle(New Altova.Types.SchemaString(CAFgenConsts.modPublicValues.STR_FORMNAME_REVISION_TO_COMPLETION_DATE))
@@ -309,7 +309,7 @@ Partial Public Class frmEditorJobDetails
                     If objFormLib.HasStatementOfReimbursement = False Then
                         ' Same "OTHER" rule as for the revision to completion date. The generic
                         ' reimbursement descriptor gets its own new GUID.
-                        If CType(Me.m_objContract.GetContractForm.GetFormOfContractType, Altova.Types.SchemaString).ToString = "OTHER" Then
+                        If Me.m_objContract.GetContractForm.GetFormOfContractType.ToString = "OTHER" Then
                             objFormDescriptor = New CaltaDor.FormDescriptor
                             objFormDescriptor.AddFormCode(New Altova.Types.SchemaString(CAFgenConsts.modPublicValues.STR_FORMCODE_REIMBURSEMENT_GENERIC))
                             objFormDescriptor.AddFormTitle(New Altova.Types.SchemaString(CAFgenConsts.modPublicValues.STR_FORMNAME_STATEMENT_OF_REIMBURSEMENT))
@@ -437,7 +437,7 @@ Partial Public Class frmEditorJobDetails
                         ' Unlike the main contract, there is no check for an existing RTCD form
                         ' here. A form is inserted for every section marked with a revised date,
                         ' and the section is then attached to the last entry.
-                        If CType(Me.m_objContract.GetContractForm.GetFormOfContractType, Altova.Types.SchemaString).ToString = "OTHER" Then
+                        If Me.m_objContract.GetContractForm.GetFormOfContractType.ToString = "OTHER" Then
                             objFormDescriptor = New CaltaDor.FormDescriptor
                             objFormDescriptor.AddFormCode(New Altova.Types.SchemaString(CAFgenConsts.modPublicValues.STR_FORMCODE_REVISION_TO_COMPLETION_DATE_GENERIC))
                             objFormDescriptor.AddFormTitle(New Altova.Types.SchemaString(CAFgenConsts.modPublicValues.STR_FORMNAME_REVISION_TO_COMPLETION_DATE))

@@ -208,7 +208,7 @@ Partial Public Class frmEditorJobDetails
                 ' The job in progress details cannot be edited while any draft form exists. An
                 ' empty draft-forms node means there are none, so the check falls through to the
                 ' save prompt.
-                If CType(m_objContract.GetDraftForms, Altova.Node).getDOMNode.ChildNodes.Count = 0 Then
+                If m_objContract.GetDraftForms.getDOMNode.ChildNodes.Count = 0 Then
                     'No draft forms
                 Else
                     'Draft forms present
@@ -554,7 +554,7 @@ Partial Public Class frmEditorJobDetails
                     txtWorksDesc.Text = m_objContract.GetWorks().GetNotes().ToString()
                 End If
 
-                If CBool(m_objContract.GetWorks().HasPostalAddress) Then
+                If m_objContract.GetWorks().HasPostalAddress Then
                     If m_objContract.GetWorks.GetPostalAddress.HasPostCode Then
                         txtWorksPostCode.Text = m_objContract.GetWorks.GetPostalAddress.GetPostCode().ToString()
                     End If

@@ -207,7 +207,7 @@ Public Class frmEditorReimburseJCT
           ReDim REIM(0)
 
           REIM(0).AdvancePayment = m_clsData.AdvancePaymentMainContractor(Nothing)
-          REIM(0).PreviousReimbursement = CDec(m_clsData.GetTotalReimbursementOfAdvancePaymentForJIP("Main"))
+          REIM(0).PreviousReimbursement = m_clsData.GetTotalReimbursementOfAdvancePaymentForJIP("Main")
           REIM(0).ContratorID = "Main"
           REIM(0).ContractorName = "Main Contractor"
         Else

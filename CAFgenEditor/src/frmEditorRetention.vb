@@ -212,7 +212,7 @@ Public Class frmEditorRetention
             objCP = New ColourPalette()
         End If
         m_objCP = objCP
-        Me.BackColor = Color.FromArgb(CInt(128), CInt(128), CInt(128))
+        Me.BackColor = Color.FromArgb(128, 128, 128)
         Dim blnIsIssued As Boolean = m_clsData.IsFormIssued
         ' Issued forms have their items and deduction boxes disabled here, but nothing re-enables
         ' them for a form that is not issued.

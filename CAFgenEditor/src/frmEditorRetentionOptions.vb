@@ -137,8 +137,8 @@ Public Class frmEditorRetentionOptions
     Private Sub SetCurrency()
 
         If m_objContract.HasCurrency Then
-            Me.lblPoundGroup1.Text = CAFgenConsts.modPublicValues.GetCurrencySymbol(CType(m_objContract.GetCurrency, Altova.Types.SchemaString).Value)
-            Me.lblPoundGroup2.Text = CAFgenConsts.modPublicValues.GetCurrencySymbol(CType(m_objContract.GetCurrency, Altova.Types.SchemaString).Value)
+            Me.lblPoundGroup1.Text = CAFgenConsts.modPublicValues.GetCurrencySymbol(m_objContract.GetCurrency.Value)
+            Me.lblPoundGroup2.Text = CAFgenConsts.modPublicValues.GetCurrencySymbol(m_objContract.GetCurrency.Value)
         Else
             ' Without a contract currency the labels fall back to the pound sign.
             Me.lblPoundGroup1.Text = "£"

@@ -34,7 +34,7 @@ Public Class frmEditorSectionalComp
         If m_objContract.HasCurrency Then
             ' This recomputes the symbol from the contract, replacing any value set by
             ' CurrencyChanged before Load.
-            m_strCurrency = modPublicValues.GetCurrencySymbol(DirectCast(m_objContract.GetCurrency(), Altova.Types.SchemaString).Value)
+            m_strCurrency = modPublicValues.GetCurrencySymbol(m_objContract.GetCurrency().Value)
         Else
             m_strCurrency = "£"
         End If
@@ -277,7 +277,7 @@ Public Class frmEditorSectionalComp
         End If
         loadTheme(m_objCP)
         If m_objContract.HasCurrency Then
-            m_strCurrency = modPublicValues.GetCurrencySymbol(DirectCast(m_objContract.GetCurrency(), Altova.Types.SchemaString).Value)
+            m_strCurrency = modPublicValues.GetCurrencySymbol(m_objContract.GetCurrency().Value)
         Else
             m_strCurrency = "£"
         End If

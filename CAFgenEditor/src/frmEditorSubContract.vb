@@ -64,7 +64,7 @@ Public Partial Class frmEditorSubContract
             ' Load runs after the constructor, so rows built in InitializeCustom were given an
             ' empty currency. Only rows added later, or a call to CurrencyChanged, receive this
             ' value. "£" is used when the contract names no currency.
-            m_strCurrency = GetCurrencySymbol(CType(m_objContract.GetCurrency, Altova.Types.SchemaString).Value)
+            m_strCurrency = GetCurrencySymbol(m_objContract.GetCurrency.Value)
 
         Else
 

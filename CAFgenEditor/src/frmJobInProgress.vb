@@ -309,7 +309,7 @@ Public Class frmJobInProgress
             ' The job-in-progress forms node is copied into a standalone XmlDocument. Each child
             ' of its root is expected to have a Form child with a FormCode attribute, and a
             ' SeqNumber child holding the number.
-            xmlDoc.LoadXml(CType(m_objContract.GetJobInProgressForms, Altova.Node).getDOMNode().OuterXml)
+            xmlDoc.LoadXml(m_objContract.GetJobInProgressForms.getDOMNode().OuterXml)
 
             ' The first entry whose FormCode matches wins; later duplicates are ignored.
             For i = 0 To xmlDoc.DocumentElement.ChildNodes.Count - 1
@@ -459,11 +459,11 @@ Public Class frmJobInProgress
     Private Sub SetMonetarySymbols()
         ' Without a contract currency, the symbols fall back to £, matching the designer text.
         If m_objContract.HasCurrency Then
-            lblMonetarySymbol1.Text = CAFgenConsts.modPublicValues.GetCurrencySymbol(CType(m_objContract.GetCurrency(), Altova.Types.SchemaString).Value)
-            lblMonetarySymbol2.Text = CAFgenConsts.modPublicValues.GetCurrencySymbol(CType(m_objContract.GetCurrency(), Altova.Types.SchemaString).Value)
-            lblMonetarySymbol3.Text = CAFgenConsts.modPublicValues.GetCurrencySymbol(CType(m_objContract.GetCurrency(), Altova.Types.SchemaString).Value)
-            lblMonetarySymbol4.Text = CAFgenConsts.modPublicValues.GetCurrencySymbol(CType(m_objContract.GetCurrency(), Altova.Types.SchemaString).Value)
-            lblMonetarySymbol5.Text = CAFgenConsts.modPublicValues.GetCurrencySymbol(CType(m_objContract.GetCurrency(), Altova.Types.SchemaString).Value)
+            lblMonetarySymbol1.Text = CAFgenConsts.modPublicValues.GetCurrencySymbol(m_objContract.GetCurrency().Value)
+            lblMonetarySymbol2.Text = CAFgenConsts.modPublicValues.GetCurrencySymbol(m_objContract.GetCurrency().Value)
+            lblMonetarySymbol3.Text = CAFgenConsts.modPublicValues.GetCurrencySymbol(m_objContract.GetCurrency().Value)
+            lblMonetarySymbol4.Text = CAFgenConsts.modPublicValues.GetCurrencySymbol(m_objContract.GetCurrency().Value)
+            lblMonetarySymbol5.Text = CAFgenConsts.modPublicValues.GetCurrencySymbol(m_objContract.GetCurrency().Value)
         Else
             lblMonetarySymbol1.Text = "£"
             lblMonetarySymbol2.Text = "£"

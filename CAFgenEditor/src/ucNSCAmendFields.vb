@@ -105,7 +105,7 @@ Public Class ucNSCAmendFields
         Dim CAFdata As New clsCAFgenData(m_objContract, Nothing, False)
         ' Loaded here rather than in the constructor, so until Load runs the minimum stays zero
         ' and no entry is rejected for being too low.
-        m_decTotReimbursementAdvPayment = CDec(FormatValue(CDec(CAFdata.GetTotalReimbursementOfAdvancePaymentForJIP(m_objNSC.GetReference.ToString))))
+        m_decTotReimbursementAdvPayment = CDec(FormatValue(CAFdata.GetTotalReimbursementOfAdvancePaymentForJIP(m_objNSC.GetReference.ToString)))
         CAFdata = Nothing
 
     End Sub
