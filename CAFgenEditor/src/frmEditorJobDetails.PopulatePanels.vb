@@ -27,7 +27,7 @@ Partial Public Class frmEditorJobDetails
             txtVATRate.Text = 20D
             ' These defaults of a 20 VAT rate and a 14 day payment period stay in place when the
             ' XML has no value for them.
-            txtPeriodFinalPayment.Text = 14
+            txtPeriodFinalPayment.Text = INT_PERIOD_FINALPAYMENT_PAYMENTCERTS
             m_bPrevPeriodFinalPaymentForPaymentCertsWarningNeeded = True
 
             'populate list boxes
@@ -124,7 +124,7 @@ Partial Public Class frmEditorJobDetails
                 ' other stored value clears it.
                 If m_objContract.GetContractConditions.HasPeriodFinalDateOfPayment Then
                     txtPeriodFinalPayment.Text = m_objContract.GetContractConditions.GetPeriodFinalDateOfPayment.ToString
-                    If CDbl(txtPeriodFinalPayment.Text) = 14 Then
+                    If CDbl(txtPeriodFinalPayment.Text) = INT_PERIOD_FINALPAYMENT_PAYMENTCERTS Then
                         m_bPrevPeriodFinalPaymentForPaymentCertsWarningNeeded = True
                     Else
                         m_bPrevPeriodFinalPaymentForPaymentCertsWarningNeeded = False

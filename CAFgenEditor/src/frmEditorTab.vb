@@ -514,9 +514,9 @@ Partial Public Class frmEditorTab
     ''' <summary>0 for the certificate tab, 1 retention, 2 reimbursement (CAFgenConsts EditorTab order).</summary>
     Private Function CurrentEditorTab() As Integer
         If m_objStatement IsNot Nothing AndAlso tabEditors.SelectedTab Is m_objStatement.Parent Then
-            Return If(TypeOf m_objStatement Is frmEditorRetention, 1, 2)
+            Return If(TypeOf m_objStatement Is frmEditorRetention, EditorTab.RetentionTab, EditorTab.ReimbursementTab)
         End If
-        Return 0
+        Return EditorTab.InterimTab
     End Function
 
     ''' <summary>
