@@ -564,19 +564,19 @@ Public Class frmEditorFinalCertificate
         Dim DOM As String = CType((CType(m_clsData.Form, Object)).GetDOMNode, System.Xml.XmlElement).OuterXml
         Dim xmlDocForm As New System.Xml.XmlDocument
         xmlDocForm.LoadXml(DOM)
-        Dim UpadatedForm As New CaltaDor.FinalCertificateType(xmlDocForm)
+        Dim UpdatedForm As New CaltaDor.FinalCertificateType(xmlDocForm)
 
         ' The copy has no project store. m_clsData is swapped in only for SaveForm and then
         ' restored.
         Dim clsUpdatedData As New clsCAFgenData(contract, Nothing, False)
-        clsUpdatedData.Form = UpadatedForm
+        clsUpdatedData.Form = UpdatedForm
         m_clsData = clsUpdatedData
         ' Issued forms are returned as an unchanged copy.
         If Not m_clsData.IsFormIssued Then SaveForm()
         m_clsData = clsStoredData
         '-----------------------------------------------------------------------------------
 
-        Return UpadatedForm
+        Return UpdatedForm
     End Function
 
     Public Sub UpdateCompaniesOnInterface()

@@ -365,17 +365,17 @@ Public Class frmEditorFinalCertificateIFC
   ''' <returns>Whether or not the form is valid</returns>
   Public Function ValidateForm(ByRef strMessage As String) As Boolean
 
-    Dim blnIsValide As Boolean = True
+    Dim blnIsValid As Boolean = True
 
     If m_clsData.FormVersion = "2011" Then
       ' Under version 2011 the final date picker holds the due date, and a blank one blocks issue.
       If UcPaymentHeader1.dpFinalDate.CustomFormat = " " Then
-        blnIsValide = False
+        blnIsValid = False
         strMessage = String.Format("You must select a Due Date to issue this form.{0}To correct this, choose a Due Date and try again.", Environment.NewLine)
       End If
     End If
 
-    Return blnIsValide
+    Return blnIsValid
   End Function
 
   ''' <summary>

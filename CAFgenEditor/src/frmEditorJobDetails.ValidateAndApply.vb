@@ -15,7 +15,7 @@ Partial Public Class frmEditorJobDetails
     Public Overloads Function ValidateData(ByRef strErr As String) As Boolean
 
         ' Recreated on each call so that it only lists the controls that failed this run.
-        InVaildFields = New List(Of Control)
+        InvalidFields = New List(Of Control)
 
         Try
             Dim bAns = True
@@ -27,7 +27,7 @@ Partial Public Class frmEditorJobDetails
             If (cboLogoOption.Text = "Custom logo" AndAlso (txtLogoLocation.Text = "Choose location..." Or txtLogoLocation.Text = "")) Then
                 DrawBorder(txtLogoLocation, Color.Red)
                 txtLogoLocation.BackColor = m_objCP.ValidationError
-                InVaildFields.Add(txtLogoLocation)
+                InvalidFields.Add(txtLogoLocation)
                 bAns = False
                 strErr &= "Please select the location of the custom logo" & vbCrLf
 
@@ -38,7 +38,7 @@ Partial Public Class frmEditorJobDetails
             If (cmdPickContractForm.Text = "OTHER" AndAlso txtOther.Text = "") Then
                 DrawBorder(txtOther, Color.Red)
                 txtOther.BackColor = m_objCP.ValidationError
-                InVaildFields.Add(txtOther)
+                InvalidFields.Add(txtOther)
                 bAns = False
                 strErr &= "Please enter a Contract Form (other)" & vbCrLf
 
@@ -49,7 +49,7 @@ Partial Public Class frmEditorJobDetails
             If (txtJobRef.Text = "") Then
                 DrawBorder(txtJobRef, Color.Red)
                 txtJobRef.BackColor = m_objCP.ValidationError
-                InVaildFields.Add(txtJobRef)
+                InvalidFields.Add(txtJobRef)
                 bAns = False
                 strErr &= "Please enter a Job Reference." & vbCrLf
 
@@ -60,7 +60,7 @@ Partial Public Class frmEditorJobDetails
             If (txtWorksShortDesc.Text = "") Then
                 DrawBorder(txtWorksShortDesc, Color.Red)
                 txtWorksShortDesc.BackColor = m_objCP.ValidationError
-                InVaildFields.Add(txtWorksShortDesc)
+                InvalidFields.Add(txtWorksShortDesc)
                 bAns = False
                 strErr &= "Please enter a Job Title." & vbCrLf
 
@@ -73,7 +73,7 @@ Partial Public Class frmEditorJobDetails
             If (TryCast(cmdPickContractForm.SelectedItem, clsComboItem)).Tag Is Nothing Then
                 DrawBorder(cmdPickContractForm, Color.Red)
                 cmdPickContractForm.BackColor = m_objCP.ValidationError
-                InVaildFields.Add(cmdPickContractForm)
+                InvalidFields.Add(cmdPickContractForm)
                 bAns = False
                 strErr &= "Please select a Contract Form." & vbCrLf
 
@@ -85,7 +85,7 @@ Partial Public Class frmEditorJobDetails
             If (cmdPickEmployer.Tag Is Nothing) Then
                 DrawBorder(cmdPickEmployer, Color.Red)
                 cmdPickEmployer.BackColor = m_objCP.ValidationError
-                InVaildFields.Add(cmdPickEmployer)
+                InvalidFields.Add(cmdPickEmployer)
                 bAns = False
                 strErr &= "Please select an Employer." & vbCrLf
 
@@ -96,7 +96,7 @@ Partial Public Class frmEditorJobDetails
             If (cmdPickContractor.Tag Is Nothing) Then
                 DrawBorder(cmdPickContractor, Color.Red)
                 cmdPickContractor.BackColor = m_objCP.ValidationError
-                InVaildFields.Add(cmdPickContractor)
+                InvalidFields.Add(cmdPickContractor)
                 bAns = False
                 strErr &= "Please select a Contractor." & vbCrLf
 
@@ -104,7 +104,7 @@ Partial Public Class frmEditorJobDetails
                 cmdPickContractor.BackColor = Color.White
             End If
 
-            ' This check marks no field and adds nothing to InVaildFields. It only clears the
+            ' This check marks no field and adds nothing to InvalidFields. It only clears the
             ' result and adds a message.
             If (CDec(txtAdvancePayment.Text) > CDec(txtContractSum.Text)) Then
                 bAns = False

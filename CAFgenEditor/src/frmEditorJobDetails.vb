@@ -131,7 +131,7 @@ Public Partial Class frmEditorJobDetails
     ''' The list is not created at declaration and is Nothing until assigned with New. Calling Add,
     ''' Clear or Count before that throws NullReferenceException.
     ''' </summary>
-    Private InVaildFields As System.Collections.Generic.List(Of System.Windows.Forms.Control)
+    Private InvalidFields As System.Collections.Generic.List(Of System.Windows.Forms.Control)
 
 #End Region
 

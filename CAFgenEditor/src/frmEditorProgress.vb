@@ -126,7 +126,7 @@ Public Class frmEditorProgress
 
     Private Sub SetData()
 
-        Dim intOut As Integer
+        Dim intInstructionNo As Integer
         Dim strVer As String = m_clsData.FormVersion
 
         'Use the Version property to display the correct upper text and label
@@ -155,10 +155,10 @@ Public Class frmEditorProgress
                 .ContractDate = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
                 .SerialNo = m_clsData.SerialNo
                 .JobReference = m_clsData.ContractReference
-                ' intOut is reused below for the previously certified amount. CInt throws if
+                ' intInstructionNo is reused below for the previously certified amount. CInt throws if
                 ' InstructionNo is not numeric.
-                intOut = CInt(m_clsData.InstructionNo)
-                .InstructionNo = intOut
+                intInstructionNo = CInt(m_clsData.InstructionNo)
+                .InstructionNo = intInstructionNo
                 .IssueDate = m_clsData.GetIssueDate(clsCAFgenData.DateType.LongDate)
                 .IsMW = True
                 .is2011Revision = True
@@ -176,7 +176,7 @@ Public Class frmEditorProgress
                 .isPenultimate(m_enuFormType, strClauseText) = blnPenultimate
                 .GrossValuation = FormatValue(m_clsData.GrossValuation)
                 .RetentionPercentage = CStr(m_clsData.RetentionPercentage)
-                .PreviousCertified = FormatValue(m_clsData.GetInterimPreviousCertifiedAmount(intOut))
+                .PreviousCertified = FormatValue(m_clsData.GetInterimPreviousCertifiedAmount(intInstructionNo))
                 Try
                     .AmountPayable = FormatValue(m_clsData.GetAmountPayable)
                 Catch ex As Exception
@@ -239,8 +239,8 @@ Public Class frmEditorProgress
                 .ContractDate = m_clsData.GetContractDate(clsCAFgenData.DateType.LongDate)
                 .SerialNo = m_clsData.SerialNo
                 .JobReference = m_clsData.ContractReference
-                intOut = CInt(m_clsData.InstructionNo)
-                .InstructionNo = intOut
+                intInstructionNo = CInt(m_clsData.InstructionNo)
+                .InstructionNo = intInstructionNo
             End With
             'End With Set data
 
@@ -252,7 +252,7 @@ Public Class frmEditorProgress
                 .isPenultimate(m_enuFormType, strClauseText) = blnPenultimate
                 .GrossValuation = FormatValue(m_clsData.GrossValuation)
                 .RetentionPercentage = CStr(m_clsData.RetentionPercentage)
-                .PreviousCertified = FormatValue(m_clsData.GetInterimPreviousCertifiedAmount2(intOut))
+                .PreviousCertified = FormatValue(m_clsData.GetInterimPreviousCertifiedAmount2(intInstructionNo))
                 .PaymentNotices = FormatValue(m_clsData.GetPaymentNoticesAmount)
 
                 Try

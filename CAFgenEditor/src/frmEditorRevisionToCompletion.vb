@@ -476,12 +476,12 @@ Public Class frmEditorRevisionToCompletion
     ''' </summary>
     Public Function SaveForm() As Boolean
 
-        Dim bolSectionNo, blnDontCheckDates As Boolean
+        Dim bolSectionTicked, blnDontCheckDates As Boolean
         Dim strSectionNo, strNewDateText, strPrevDate As String
         Dim enuState As clsCAFgenData.enuIsLaterOrWhat
         Dim blnNoDate As Boolean
 
-        bolSectionNo = SectionTicked
+        bolSectionTicked = SectionTicked
         strSectionNo = SectionNumber
         If FixedLaterTicked Then
             enuState = clsCAFgenData.enuIsLaterOrWhat.IsLater
@@ -498,7 +498,7 @@ Public Class frmEditorRevisionToCompletion
         Dim strOmissions As String = Instructions
         Dim bolReview As Boolean = ReasonOfReviewTicked
 
-        If bolSectionNo And strSectionNo = "-" Then
+        If bolSectionTicked And strSectionNo = "-" Then
             MessageBox.Show("You have not chosen a section number.", CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             blnNoDate = True
         End If
@@ -544,11 +544,11 @@ Public Class frmEditorRevisionToCompletion
         End If
 
         If blnNoDate Then
-            m_clsData.SaveRevisionToCompletionDate(bolSectionNo, strSectionNo, enuState, "", bolRelEvents, strRelEvents, bolOmissions, strOmissions, bolReview, blnDontCheckDates)
+            m_clsData.SaveRevisionToCompletionDate(bolSectionTicked, strSectionNo, enuState, "", bolRelEvents, strRelEvents, bolOmissions, strOmissions, bolReview, blnDontCheckDates)
             Return False
         End If
 
-        m_clsData.SaveRevisionToCompletionDate(bolSectionNo, strSectionNo, enuState, strNewDateText, bolRelEvents, strRelEvents, bolOmissions, strOmissions, bolReview, blnDontCheckDates)
+        m_clsData.SaveRevisionToCompletionDate(bolSectionTicked, strSectionNo, enuState, strNewDateText, bolRelEvents, strRelEvents, bolOmissions, strOmissions, bolReview, blnDontCheckDates)
         Return True
 
     End Function
@@ -625,10 +625,10 @@ Public Class frmEditorRevisionToCompletion
     ''' </summary>
     Public Function IssueForm() As Boolean
 
-        Dim bolSectionNo As Boolean, strSectionNo As String
-        bolSectionNo = SectionTicked
+        Dim bolSectionTicked As Boolean, strSectionNo As String
+        bolSectionTicked = SectionTicked
         strSectionNo = SectionNumber
-        If bolSectionNo And strSectionNo = "-" Then
+        If bolSectionTicked And strSectionNo = "-" Then
             MessageBox.Show("You have not chosen a section number.", CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             Return False
         End If
