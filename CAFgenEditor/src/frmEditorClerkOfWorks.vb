@@ -154,7 +154,7 @@ Public Class frmEditorClerkOfWorks
         End Using
     End Sub
 
-    Private Sub frmEditorInstruction_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub frmEditorClerkOfWorks_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         m_objCP = Nothing
     End Sub
 

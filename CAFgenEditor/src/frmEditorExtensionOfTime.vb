@@ -227,7 +227,7 @@ Public Class frmEditorExtensionOfTime
 
     End Sub
 
-    Private Sub frmEditorFailure_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub frmEditorExtensionOfTime_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         ' Releases the palette reference when the form closes.
         Me.m_objCP = Nothing
     End Sub

@@ -215,7 +215,7 @@ Public Class frmEditorExtensionOfTime16
         End If
     End Sub
     'Releases the colour palette when the form closes.
-    Private Sub frmEditorFailure_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub frmEditorExtensionOfTime16_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         m_objCP = Nothing
     End Sub
     'Releases the project store events when the form is destroyed; hosted on a tab, it gets no Closing.

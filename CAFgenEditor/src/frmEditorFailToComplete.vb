@@ -83,7 +83,7 @@ Public Class frmEditorFailToComplete
 	''' <param name="sender">The sender.</param>
 	''' <param name="e">The <see cref="System.ComponentModel.CancelEventArgs" /> instance containing the event data.</param>
 	''' <remarks></remarks>
-	Private Sub frmEditorFailure_Closing(ByVal sender As Object,
+	Private Sub frmEditorFailToComplete_Closing(ByVal sender As Object,
 										 ByVal e As System.ComponentModel.CancelEventArgs) _
 		Handles Me.Closing
 
@@ -96,7 +96,7 @@ Public Class frmEditorFailToComplete
 	''' Detaches the store's event handler from this form when it is destroyed. Hosted on a tab,
 	''' the form gets no Closing.
 	''' </summary>
-	Private Sub frmEditorFailure_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) _
+	Private Sub frmEditorFailToComplete_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) _
 		Handles Me.Disposed
 
 		m_ProjectStore = Nothing

@@ -186,12 +186,12 @@ Public Class frmEditorFailureToProvideProof
         End If
 
     End Sub
-    Private Sub frmEditorFailure_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub frmEditorFailureToProvideProof_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         'this routine disposes of objects created by classes outside the project
         m_objCP = Nothing
     End Sub
     'hosted on a tab the form gets no Closing, so the project store events are released when it is destroyed
-    Private Sub frmEditorFailure_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+    Private Sub frmEditorFailureToProvideProof_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
         m_ProjectStore = Nothing
     End Sub
     Public Function SaveForm() As Boolean

@@ -584,7 +584,7 @@ Public Class frmEditorInterimDB16
     ''' Release references on closing, so later calls on this form fail rather than act on stale
     ''' data.
     ''' </summary>
-    Private Sub frmEditorInterimJCT_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub frmEditorInterimDB16_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         m_objContract = Nothing
         m_clsData = Nothing
         m_enuFormType = Nothing

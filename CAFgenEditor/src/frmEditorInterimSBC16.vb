@@ -536,7 +536,7 @@ Public Class frmEditorInterimSBC16
 #End Region
 
 #Region "Reset references on close"
-    Private Sub frmEditorInterimJCT_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub frmEditorInterimSBC16_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         m_objContract = Nothing
         m_clsData = Nothing
         m_enuFormType = Nothing

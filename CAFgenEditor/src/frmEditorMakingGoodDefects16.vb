@@ -410,7 +410,7 @@ Public Class frmEditorMakingGoodDefects16
     ''' <summary>
     ''' Releases the palette reference when the form closes.
     ''' </summary>
-    Private Sub frmEditorFailure_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub frmEditorMakingGoodDefects16_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         m_objCP = Nothing
     End Sub
     Public Function SaveForm() As Boolean

@@ -126,7 +126,7 @@ Public Class frmEditorMakingGoodDefectsMW
         Me.MakingGoodDate = strDate
     End Sub
 
-    Private Sub frmEditorFailure_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub frmEditorMakingGoodDefectsMW_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         m_objCP = Nothing
     End Sub
 
@@ -259,7 +259,7 @@ Public Class frmEditorMakingGoodDefectsMW
     ''' This handles CloseUp rather than ValueChanged. Choosing the date the picker already holds
     ''' still reveals the date and marks the form dirty.
     ''' </summary>
-    Private Sub dpMakingGoodDate_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dpMakingGoodDate.CloseUp
+    Private Sub dpMakingGoodDate_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles dpMakingGoodDate.CloseUp
         Me.dpMakingGoodDate.CustomFormat = "dd MMMM yyyy"
         Me.MakeDirty()
     End Sub

@@ -139,12 +139,12 @@ Public Class frmEditorMakingGoodDefectsMW16
 #Region "Form Events"
 
     ' form is about to close, so clear references
-    Private Sub frmEditorFailure_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub frmEditorMakingGoodDefectsMW16_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         m_objCP = Nothing
     End Sub
 
     ' form is disposed by its host (it is not closed), so stop listening to the shared project store
-    Private Sub frmEditorFailure_Disposed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+    Private Sub frmEditorMakingGoodDefectsMW16_Disposed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
         m_ProjectStore = Nothing
     End Sub
 
@@ -321,7 +321,7 @@ Public Class frmEditorMakingGoodDefectsMW16
     ''' This handles CloseUp, not ValueChanged. Closing the drop-down is what switches the picker
     ''' from blank to a real date, even if the same day is picked.
     ''' </summary>
-    Private Sub dpMakingGoodDate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dpMakingGoodDate.CloseUp
+    Private Sub dpMakingGoodDate_CloseUp(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dpMakingGoodDate.CloseUp
         dpMakingGoodDate.CustomFormat = "dd MMMM yyyy"
         Me.MakeDirty()
     End Sub

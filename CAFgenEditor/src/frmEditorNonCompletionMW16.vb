@@ -218,7 +218,7 @@ Public Class frmEditorNonCompletionMW16
 
     End Function
 
-    Private Sub frmEditorNonCompletionMW_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub frmEditorNonCompletionMW16_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         m_clsData = Nothing
         m_enuFormType = Nothing
         m_objCP = Nothing

@@ -171,7 +171,7 @@ Public Class frmEditorPartialPossession
 
     End Sub
 
-    Private Sub frmEditorInstruction_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyClass.Closing
+    Private Sub frmEditorPartialPossession_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyClass.Closing
         ' Drops the palette reference when the window closes.
         m_objCP = Nothing
     End Sub

@@ -231,7 +231,7 @@ Public Class frmEditorPartialPossession16
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub frmEditorInstruction_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub frmEditorPartialPossession16_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         'Once form has been closed clean up colour palette
         m_objCP = Nothing
     End Sub

@@ -67,7 +67,7 @@ Public Class frmEditorPaymentPeriodOptions
 
 #Region "Events"
 
-    Private Sub txtCalculated_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPeriodFinalPayment.LostFocus
+    Private Sub txtPeriodFinalPayment_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPeriodFinalPayment.LostFocus
         If IsNumeric(sender.text) Then
             ' Int truncates a fractional entry, so it passes this range test and is caught by the
             ' decimal check below.

@@ -264,7 +264,7 @@ Public Class frmEditorPracticalCompletionMain
         End If
     End Sub
 
-    Private Sub frmEditorFailure_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub frmEditorPracticalCompletionMain_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         ' Drops the reference to the palette passed in by the caller.
         m_objCP = Nothing
     End Sub

@@ -268,7 +268,7 @@ Public Class frmEditorPracticalCompletionMain16
         End If
     End Sub
 
-    Private Sub frmEditorFailure_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub frmEditorPracticalCompletionMain16_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         'clean up (keeps memory free for other things)
         m_objCP = Nothing
     End Sub

@@ -455,7 +455,7 @@ Public Class frmEditorRevisionToCompletion
 
     End Sub
 
-    Private Sub frmEditorInstruction_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub frmEditorRevisionToCompletion_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
 
         m_objCP = Nothing
 
@@ -935,7 +935,7 @@ Public Class frmEditorRevisionToCompletion
     ''' Runs when the drop-down closes. Switching to a real format makes the date show once a blank
     ''' picker has been used.
     ''' </summary>
-    Private Sub cbNewDate_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbNewDate.CloseUp
+    Private Sub cbNewDate_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbNewDate.CloseUp
         cbNewDate.CustomFormat = "dd MMMM yyyy"
         RaiseEvent Dirty()
     End Sub

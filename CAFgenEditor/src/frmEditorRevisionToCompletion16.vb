@@ -333,7 +333,7 @@ Public Class frmEditorRevisionToCompletion16
     ''' Handles the user closing the form.
     ''' </summary>
     ''' -----------------------------------------------------------------------------
-    Private Sub frmEditorInstruction_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub frmEditorRevisionToCompletion16_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         m_objCP = Nothing
     End Sub
 
@@ -750,7 +750,7 @@ Public Class frmEditorRevisionToCompletion16
     End Sub
 
 
-    Private Sub cbNewDate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbNewDate.CloseUp
+    Private Sub cbNewDate_CloseUp(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbNewDate.CloseUp
         ' The picker stays blank until the user picks a date. Switching the format then shows the
         ' date, and Text stops being " ".
         cbNewDate.CustomFormat = "dd MMMM yyyy"

@@ -602,7 +602,7 @@ Public Class frmJobInProgress
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' -----------------------------------------------------------------------------
-    Private Sub lblJobDets_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblCurrentStatus.Click
+    Private Sub lblCurrentStatus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblCurrentStatus.Click
         'Select properties panel
         SetupCurrentStatusPanel()
     End Sub

@@ -61,7 +61,7 @@ Public Class ucCalendar
     ''' Handles DateSelected, which fires only on an explicit pick, not on month navigation.
     ''' DatePicked is raised before Client is cleared, so handlers can still read Client.
     ''' </summary>
-    Private Sub MonthCalendar_DateChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DateRangeEventArgs) Handles MonthCalendar.DateSelected
+    Private Sub MonthCalendar_DateSelected(ByVal sender As Object, ByVal e As System.Windows.Forms.DateRangeEventArgs) Handles MonthCalendar.DateSelected
         'fire event - date has been picked
         RaiseEvent DatePicked(MonthCalendar.SelectionStart.ToLongDateString)
 

@@ -315,7 +315,7 @@ Public Class ucExtensionOfTime
     ''' This handles CloseUp, not ValueChanged, so the date becomes visible and Dirty is raised only
     ''' when the dropdown closes.
     ''' </summary>
-    Private Sub txtfldExpiryDate_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtfldExpiryDate.CloseUp
+    Private Sub txtfldExpiryDate_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtfldExpiryDate.CloseUp
         txtfldExpiryDate.CustomFormat = "dd MMMM yyyy"
         RaiseEvent Dirty()
     End Sub

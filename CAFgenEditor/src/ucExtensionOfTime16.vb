@@ -186,7 +186,7 @@ Public Class ucExtensionOfTime16
     ''' This runs on CloseUp, so only picking from the drop-down reveals the date and marks the
     ''' panel dirty. Keyboard edits raise neither.
     ''' </summary>
-    Private Sub txtfldExpiryDate_ValueChanged(sender As Object, e As EventArgs) Handles txtfldExpiryDate.CloseUp
+    Private Sub txtfldExpiryDate_CloseUp(sender As Object, e As EventArgs) Handles txtfldExpiryDate.CloseUp
         'Again, Custom Format is set due to the use of a blank date
         txtfldExpiryDate.CustomFormat = "dd MMMM yyyy"
         RaiseEvent Dirty()

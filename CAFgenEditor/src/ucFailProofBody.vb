@@ -59,7 +59,7 @@ Public Class ucFailProofBody
         RaiseEvent ShowList(button)
     End Sub
 
-    Private Sub txtFldInterimPayment_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFldPayment.LostFocus
+    Private Sub txtFldPayment_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFldPayment.LostFocus
         ValidateValue(sender)
     End Sub
 

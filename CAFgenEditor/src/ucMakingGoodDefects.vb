@@ -281,7 +281,7 @@ Public Class ucMakingGoodDefects
     ''' Runs when the dropdown closes and switches from the blank format so the picked date becomes
     ''' visible; Dirty is raised even if the same date was picked again.
     ''' </summary>
-    Private Sub txtFldCompletionDate_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFldCompletionDate.CloseUp
+    Private Sub txtFldCompletionDate_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFldCompletionDate.CloseUp
         txtFldCompletionDate.CustomFormat = "dd MMMM yyyy"
         RaiseEvent Dirty()
     End Sub

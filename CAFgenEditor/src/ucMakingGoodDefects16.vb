@@ -300,7 +300,7 @@ Public Class ucMakingGoodDefects16
     ''' This runs on CloseUp, so picking the date already held still shows a date and marks the form
     ''' dirty.
     ''' </summary>
-    Private Sub txtFldCompletionDate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtFldCompletionDate.CloseUp
+    Private Sub txtFldCompletionDate_CloseUp(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtFldCompletionDate.CloseUp
         ' The blank format stays in place until a date is picked, and switching the format here is
         ' what shows the chosen date.
         Me.txtFldCompletionDate.CustomFormat = "dd MMMM yyyy"

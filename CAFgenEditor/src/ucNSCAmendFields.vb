@@ -94,7 +94,7 @@ Public Class ucNSCAmendFields
 
 #Region "Event procedures and functions"
 
-    Private Sub ucNSCInProgress_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ucNSCAmendFields_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LoadTheme()
         DoGreyOuts()
 

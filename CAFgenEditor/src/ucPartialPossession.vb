@@ -204,7 +204,7 @@ Public Class ucPartialPossession
     ''' This handles CloseUp, not ValueChanged, so a date picked from the drop-down shows itself
     ''' even when it matches the value already held, and Dirty is raised on every close.
     ''' </summary>
-    Private Sub cbPossessionDate_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbPossessionDate.CloseUp
+    Private Sub cbPossessionDate_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbPossessionDate.CloseUp
         cbPossessionDate.CustomFormat = "dd MMMM yyyy"
         RaiseEvent Dirty()
     End Sub

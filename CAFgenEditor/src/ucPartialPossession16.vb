@@ -179,7 +179,7 @@ Public Class ucPartialPossession16
     End Sub
 
 
-    Private Sub cbPossessionDate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbPossessionDate.CloseUp
+    Private Sub cbPossessionDate_CloseUp(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbPossessionDate.CloseUp
         ' The picker starts blank, so the visible format is applied once the user closes the
         ' calendar. Dirty is raised on every close, even if the date is unchanged.
         cbPossessionDate.CustomFormat = "dd MMMM yyyy"

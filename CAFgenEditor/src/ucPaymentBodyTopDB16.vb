@@ -180,7 +180,7 @@ Partial Public Class ucPaymentBodyTopDB16
     ''' Right-aligns the sub-total captions against pnlLeft, which fills and resizes. For example, a
     ''' width of 392 and a label width of 70 put Left at 322.
     ''' </summary>
-    Private Sub ucPaymentBodyTop_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
+    Private Sub ucPaymentBodyTopDB16_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
         lblSubTotal.Left = pnlLeft.Width - lblSubTotal.Width
         lblSubTotal2.Left = pnlLeft.Width - lblSubTotal2.Width
     End Sub

@@ -368,7 +368,7 @@ Public Class ucPaymentHeader
     ''' date is unchanged. A date typed with the keyboard raises nothing. Setting the format here
     ''' makes a blank picker show its date once picked.
     ''' </summary>
-    Private Sub dpValuationDate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dpValuationDate.CloseUp
+    Private Sub dpValuationDate_CloseUp(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dpValuationDate.CloseUp
         dpValuationDate.CustomFormat = "dd MMMM yyyy"
         RaiseEvent Dirty()
     End Sub
@@ -378,7 +378,7 @@ Public Class ucPaymentHeader
     End Sub
 
 
-    Private Sub dpIssueDate_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dpIssueDate.CloseUp
+    Private Sub dpIssueDate_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles dpIssueDate.CloseUp
         dpIssueDate.CustomFormat = "dd MMMM yyyy"
         ' IssueDateChanged is raised before Dirty, so listeners of Dirty see any follow-up from
         ' the issue date change.

@@ -368,7 +368,7 @@ Public Class ucPaymentHeader16
     ''' raises Dirty even if the same date was picked. Setting the real format here reveals a date
     ''' on a picker that was blank.
     ''' </summary>
-    Private Sub dpValuationDate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dpValuationDate.CloseUp
+    Private Sub dpValuationDate_CloseUp(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dpValuationDate.CloseUp
         dpValuationDate.CustomFormat = "dd MMMM yyyy"
         RaiseEvent Dirty()
     End Sub
@@ -380,7 +380,7 @@ Public Class ucPaymentHeader16
     ''' <summary>
     ''' Also wired to CloseUp. IssueDateChanged is raised before Dirty.
     ''' </summary>
-    Private Sub dpIssueDate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dpIssueDate.CloseUp
+    Private Sub dpIssueDate_CloseUp(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dpIssueDate.CloseUp
         dpIssueDate.CustomFormat = "dd MMMM yyyy"
 
         RaiseEvent IssueDateChanged()

@@ -120,7 +120,7 @@ Public Class ucPracticalCompletion
     ''' This handles CloseUp, not ValueChanged, so the date only becomes visible once the user
     ''' closes the drop-down.
     ''' </summary>
-    Private Sub txtFldDate_ValueChanged(sender As Object, e As EventArgs) Handles txtFldDate.CloseUp
+    Private Sub txtFldDate_CloseUp(sender As Object, e As EventArgs) Handles txtFldDate.CloseUp
         txtFldDate.CustomFormat = "dd MMMM yyyy"
         RaiseEvent Dirty()
     End Sub
