@@ -213,13 +213,13 @@ Public Class ucPickerList
             End If
 
             'Convert loc of button to screen coordinate and then to the pnl being displayed on
-            Dim he As Point
+            Dim ptButtonOnScreen As Point
 
             ' The button's Location is relative to its parent, so the conversion goes through the
             ' parent and then into the target panel's client coordinates.
-            he = objButton.Parent.PointToScreen(objButton.Location)
-            Dim hp As Point
-            hp = pnlToShowOn.PointToClient(he)
+            ptButtonOnScreen = objButton.Parent.PointToScreen(objButton.Location)
+            Dim ptButtonOnPanel As Point
+            ptButtonOnPanel = pnlToShowOn.PointToClient(ptButtonOnScreen)
 
             'Check if the pick list will fit into the screen that I am going to display it on, it will either fit
             'or it will just slide up, sideways plenty of room
@@ -252,19 +252,19 @@ Public Class ucPickerList
             Select Case enAnchor
 
                 Case ucPickerList.ButtonAnchor.BottomLeft
-                    list.Location = New Point(hp.X, hp.Y + objButton.Height)
+                    list.Location = New Point(ptButtonOnPanel.X, ptButtonOnPanel.Y + objButton.Height)
 
                 Case ucPickerList.ButtonAnchor.TopLeft
                     ' Places the list above the button, with its bottom edge on the button's top.
-                    list.Location = New Point(hp.X, hp.Y - list.Height)
+                    list.Location = New Point(ptButtonOnPanel.X, ptButtonOnPanel.Y - list.Height)
 
                 Case ucPickerList.ButtonAnchor.BottomRight
                     ' Aligns the right edges of the list and the button. For example, a button at
                     ' X=100 that is 80 wide with a 240-wide list gives X = 100 - (240 - 80) = -60.
-                    list.Location = New Point(hp.X - (list.Width - objButton.Width), hp.Y + objButton.Height)
+                    list.Location = New Point(ptButtonOnPanel.X - (list.Width - objButton.Width), ptButtonOnPanel.Y + objButton.Height)
 
                 Case ucPickerList.ButtonAnchor.TopRight
-                    list.Location = New Point(hp.X - (list.Width - objButton.Width), hp.Y - list.Height)
+                    list.Location = New Point(ptButtonOnPanel.X - (list.Width - objButton.Width), ptButtonOnPanel.Y - list.Height)
             End Select
             ' Adding the list moves it onto pnlToShowOn. Any earlier parent loses it.
             pnlToShowOn.Controls.Add(list)
