@@ -505,14 +505,14 @@ Public Class frmEditorFinalCertificate
 
         'Validations must be carried out before issuing.
         If ValidateForm(StrErrorMessage) Then
-            Dim blnIsFirstIssuedForm As Boolean
+            Dim blnIssuedFormExists As Boolean
 
             'is this the first issued form in the contract?
-            blnIsFirstIssuedForm = m_clsData.IsIssuedFormsExistInContract
+            blnIssuedFormExists = m_clsData.IsIssuedFormsExistInContract
             strIssueDate = Me.UcPaymentHeader1.IssueDate
 
             ' The extra warning is added when IsIssuedFormsExistInContract returns False.
-            If Not blnIsFirstIssuedForm Then
+            If Not blnIssuedFormExists Then
                 WarningMsg = modPublicMethods.WARNING_FIRST_ISSUED_FORM
             End If
             Dim MsgBoxResult As DialogResult = MessageBox.Show(modPublicMethods.WARNING_ISSUE & WarningMsg & vbCrLf &

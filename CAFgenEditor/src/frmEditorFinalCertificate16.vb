@@ -409,13 +409,13 @@ Public Class frmEditorFinalCertificate16
       ' Determine if any previous issued interim certificates are present
       ' so that we can warn the user
 
-      Dim blnIsFirstIssuedForm As Boolean = m_clsData.IsIssuedFormsExistInContract
+      Dim blnIssuedFormExists As Boolean = m_clsData.IsIssuedFormsExistInContract
 
       ' The issue date is passed back before the user confirms, so the caller gets it even on No.
       strIssueDate = Me.UcPaymentHeader1.IssueDate
 
       ' The first-issued warning is added when IsIssuedFormsExistInContract returns False.
-      If Not blnIsFirstIssuedForm Then
+      If Not blnIssuedFormExists Then
         strIssuedAlready = WARNING_FIRST_ISSUED_FORM
       End If
 

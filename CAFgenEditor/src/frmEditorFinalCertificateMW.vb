@@ -311,18 +311,18 @@ Public Class frmEditorFinalCertificateMW
     ''' </summary>
     ''' <remarks></remarks>
     Public Function PrepareToIssue(Optional ByRef strIssueDate As String = "") As Boolean
-        Dim blnIsFirstIssue As Boolean
+        Dim blnIssuedFormExists As Boolean
         Dim strWarning As String = ""
         Dim strMessage As String = String.Empty
 
         If ValidateForm(strMessage) = True Then
             ' False here means no form in the contract has been issued yet, which triggers the
             ' first-issue warning.
-            blnIsFirstIssue = m_clsData.IsIssuedFormsExistInContract
+            blnIssuedFormExists = m_clsData.IsIssuedFormsExistInContract
             ' The issue date is handed back even if the user then declines to issue.
             strIssueDate = UcPaymentHeader1.IssueDate
 
-            If blnIsFirstIssue = False Then
+            If blnIssuedFormExists = False Then
                 strWarning = WARNING_FIRST_ISSUED_FORM
             End If
             If MessageBox.Show(WARNING_ISSUE & strWarning & ControlChars.CrLf & "Do you want to continue?", modPublicValues.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then

@@ -444,11 +444,11 @@ Public Class frmEditorInterimIFC
             Return False
         End If
 
-        Dim blnIsFirstIssuedForm As Boolean = m_clsData.IsIssuedFormsExistInContract()
+        Dim blnIssuedFormExists As Boolean = m_clsData.IsIssuedFormsExistInContract()
 
         strIssueDate = UcPaymentHeader1.IssueDate
 
-        If Not blnIsFirstIssuedForm Then
+        If Not blnIssuedFormExists Then
             strFirstIssue = modPublicMethods.WARNING_FIRST_ISSUED_FORM
         End If
         If enuValidationResult = enuFormValidationResult.Warning Then

@@ -661,7 +661,7 @@ Public Class frmEditorInterimJCT
 
     Public Function PrepareToIssue(ByVal enuTab As EditorTab, Optional ByRef strIssueDate As String = "") As Boolean
 
-        Dim blnFirstIssued As Boolean
+        Dim blnIssuedFormExists As Boolean
         Dim strFirstIssued As String = ""
         Dim strTabName As String = ""
 
@@ -669,14 +669,14 @@ Public Class frmEditorInterimJCT
 
         If ValidateForm(strMessage) Then
 
-            blnFirstIssued = m_clsData.IsIssuedFormsExistInContract()
+            blnIssuedFormExists = m_clsData.IsIssuedFormsExistInContract()
             ' This is handed back to the caller before the user confirms, so it is set even when
             ' the user answers No.
             strIssueDate = UcPaymentHeader1.IssueDate
 
             ' When no form in the contract has been issued yet, the first-issue warning is added
             ' to the prompt.
-            If Not blnFirstIssued Then
+            If Not blnIssuedFormExists Then
                 strFirstIssued = WARNING_FIRST_ISSUED_FORM
             End If
 
