@@ -250,7 +250,7 @@ Public Class frmEditorFailToComplete
 	''' <param name="objCP">The object cp.</param>
 	''' <remarks></remarks>
 	Public Sub LoadTheme(Optional ByVal objCP As ColourPalette = Nothing)
-		Dim bEnabled As Boolean
+		Dim bIsIssued As Boolean
 
 		If objCP Is Nothing Then
 			objCP = New ColourPalette
@@ -264,7 +264,7 @@ Public Class frmEditorFailToComplete
 
 			' The issued state is passed to each control; IssueForm passes True once the form is
 			' issued.
-			bEnabled = m_clsData.IsFormIssued
+			bIsIssued = m_clsData.IsFormIssued
 
 			'Remove the date from Payment Header
 			With UcPaymentHeader1
@@ -279,10 +279,10 @@ Public Class frmEditorFailToComplete
 				.lblDraft.Visible = False
 			End With
 			' Make sure all items are refreshed and updated
-			UcNSCHeader1.LoadTheme(bEnabled, objCP, True, True)
+			UcNSCHeader1.LoadTheme(bIsIssued, objCP, True, True)
 
-			UcNSCWorks1.LoadTheme(bEnabled, objCP)
-			UcFailureToCompBody1.LoadTheme(bEnabled, objCP)
+			UcNSCWorks1.LoadTheme(bIsIssued, objCP)
+			UcFailureToCompBody1.LoadTheme(bIsIssued, objCP)
 
 		End With
 	End Sub
