@@ -159,7 +159,6 @@ Public Class frmEditorMakingGoodDefects16
 
             'Instruction Number
             Dim intInstructionNumber As Integer = m_clsData.InstructionNo
-            ' InstructionNo is an Integer even though the variable name suggests a string.
             .InstructionNo = intInstructionNumber
             .IssueDate = m_clsData.GetIssueDate(clsCAFgenData.DateType.LongDate)
 
