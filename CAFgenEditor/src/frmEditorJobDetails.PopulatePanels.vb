@@ -24,7 +24,7 @@ Partial Public Class frmEditorJobDetails
             Dim dtTimeFound As Date = Nothing
             Dim objDamages As DamagesType
             'set default values
-            txtVATRate.Text = 20D
+            txtVATRate.Text = INT_VAT_RATE
             ' These defaults of a 20 VAT rate and a 14 day payment period stay in place when the
             ' XML has no value for them.
             txtPeriodFinalPayment.Text = INT_PERIOD_FINALPAYMENT_PAYMENTCERTS
