@@ -691,11 +691,9 @@ Public Class frmEditorJobTeam
     ''' </summary>
     Private Sub DeleteTeamMember(ByVal strID As String)
         Dim i As Integer
-        Dim strTempID As String
-        strTempID = strID
         With m_colTeamMemberControls
             For i = 1 To .Count
-                If CStr(m_colTeamMemberControls(i).id) = strTempID Then
+                If CStr(m_colTeamMemberControls(i).id) = strID Then
 
                     Dim objRemoved As ucTeamMember = m_colTeamMemberControls(i)
                     m_colTeamMemberControls.Remove(i)
