@@ -514,7 +514,7 @@ Public Class ActiveReportInterim
         Dim intCertNo As Integer
 
 
-        txtFldIssuedBy.Text = m_clsData.EmployerName
+        txtFldIssuedBy.Text = m_clsData(False)
         txtFldIssuedByAdd.Text = m_clsData.GetFormAddress(AddressType.IssuedBy, False)
         txtFldEmployerName.Text = m_clsData.EmployerName
         txtFldEmployerAdd.Text = m_clsData.GetFormAddress(AddressType.Employer, False)

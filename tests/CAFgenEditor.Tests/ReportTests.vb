@@ -131,7 +131,8 @@ Public Class ReportTests
             Assert.Equal(1, h.Saves)
             Dim c As ContractType = h.Project.GetContract
             Dim ic As InterimCertificateType = c.GetDraftForms.GetInterimCertificateAt(0)
-            AssertHas(Pdf(New ActiveReportInterim(FormTypeOf(ic), ic, c, t.Store)), "Library", "Client Ltd", "Builder Ltd", "50,000.00", "2,500.00", "47,500.00")
+            ' The issuer, not the employer, in the issued-by box.
+            AssertHas(Pdf(New ActiveReportInterim(FormTypeOf(ic), ic, c, t.Store)), "Test Practice", "Library", "Client Ltd", "Builder Ltd", "50,000.00", "2,500.00", "47,500.00")
             Dim sr As StatementOfRetentionType = c.GetDraftForms.GetStatementOfRetentionAt(0)
             AssertHas(Pdf(New ActiveReportRetention(FormTypeOf(sr), sr, c, t.Store)), "Library", "50,000.00", "2,500.00")
         End Using
