@@ -381,7 +381,7 @@ Public Class ActiveReportReimburse
                 objPages(i).ForeColor = Color.Black
 
                 ' Calculate the Column Width for the Item Number and Description
-                sngXDist += objPages(i).Margins.Left
+                sngXDist = 2.125F + objPages(i).Margins.Left
 
                 ' Draw the Lines for the report
                 For j = 0 To 3

@@ -318,6 +318,35 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Reimbursement_TwoPages_ColumnRulesInPlaceOnEach()
+        Using t As New TestStore()
+            Dim id As String = PaymentEditorTests.NewJob(t, STR_CONTRACTFORM_JCT98, 10000D), c As ContractType = Nothing
+            Made(t, id, STR_FORMCODE_INTERIM_CERTIFICATE_JCT98, "InterimCertificate", Sub(h) Return)
+            Dim f As StatementOfReimbursementType = Made(t, id, STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_JCT98, "StatementOfReimbursement", Sub(h) Return, c)
+            ' Twelve sub-contractors' rows after the main contractor's run onto a second page.
+            For i As Integer = 1 To 12
+                Dim r As New ReimbursementType()
+                r.AddContractID(New Altova.Types.SchemaString("NSC" & i.ToString("000")))
+                f.AddReimbursement(r)
+            Next
+            Dim rep As New ActiveReportReimburse(FormTypeOf(f), f, c, t.Store)
+            rep.Run()
+            Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".pdf")
+            Call New Export.Pdf.PdfExport().Export(rep.Document, path)
+            ' The places where lines start on each page: the same on the second as on the first.
+            Dim starts As New List(Of String)
+            Using doc As PdfSharp.Pdf.PdfDocument = PdfSharp.Pdf.IO.PdfReader.Open(path, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
+                For Each pg As PdfSharp.Pdf.PdfPage In doc.Pages
+                    starts.Add(String.Join(" ", PdfSharp.Pdf.Content.ContentReader.ReadContent(pg).OfType(Of COperator)().Where(Function(o) o.OpCode.Name = "m").Select(Function(o) o.Operands(0).ToString()).Distinct().OrderBy(Function(x) x)))
+                Next
+            End Using
+            IO.File.Delete(path)
+            Assert.Equal(2, starts.Count)
+            Assert.Equal(starts(0), starts(1))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CompletionNoticesIC05AndIC16_DatesAndReasonsPrinted()
         Using t As New TestStore()
             Dim id As String = NoticeEditorTests.NewJob(t, STR_CONTRACTFORM_IC05), c As ContractType = Nothing, f As Object
