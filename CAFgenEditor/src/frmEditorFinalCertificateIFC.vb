@@ -423,10 +423,12 @@ Public Class frmEditorFinalCertificateIFC
 		m_clsData = objFixedData
 
     ' Issued forms are not saved, so the copy returned keeps the stored values.
-    If Not m_clsData.IsFormIssued Then SaveForm()
-
-    ' Put the live data back, so later edits and saves go to the form being edited.
-    m_clsData = objCAFgenData
+    Try
+        If Not m_clsData.IsFormIssued Then SaveForm()
+    Finally
+        ' Put the live data back, so later edits and saves go to the form being edited.
+        m_clsData = objCAFgenData
+    End Try
 
     Return _objTmp2
 

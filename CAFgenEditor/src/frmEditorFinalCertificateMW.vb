@@ -376,12 +376,14 @@ Public Class frmEditorFinalCertificateMW
         Me.m_clsData = New clsCAFgenData(contract, Nothing, False)
         Me.m_clsData.Form = certificateForm
         ' Issued forms are returned as an unmodified copy.
-        If Me.m_clsData.IsFormIssued = False Then
-            Me.SaveForm()
-        End If
-
-        'reset the real data
-        Me.m_clsData = clsDataPrevious
+        Try
+            If Me.m_clsData.IsFormIssued = False Then
+                Me.SaveForm()
+            End If
+        Finally
+            'reset the real data
+            Me.m_clsData = clsDataPrevious
+        End Try
 
         Return certificateForm
     End Function

@@ -282,4 +282,20 @@ Public Class PaymentEditorTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub FinalCertificateICAndMW_PrintFailsOnTextInSum_LaterEditStillSaved()
+        For Each pair As String() In {New String() {STR_CONTRACTFORM_IC05, STR_FORMCODE_FINAL_CERTIFICATE_IC05}, New String() {STR_CONTRACTFORM_MW05, STR_FORMCODE_FINAL_CERTIFICATE_MW05}}
+            Using t As New TestStore(), h As EditorHost = Editor(t, NewJob(t, pair(0)), pair(1))
+                Dim sum As TextBox = EditorHost.Ctl(Of TextBox)(h.Tab, "txtFldContractSumAdjusted")
+                AddHandler h.Tab.PrintForm, Sub(f As Object, blnDist As Boolean, blnRet As Boolean, blnReimb As Boolean) Exit Sub
+                sum.Text = "98000x"
+                Assert.ThrowsAny(Of Exception)(Sub() h.Tab.RaisePrintFormEvent())
+                Type(sum, "98000")
+                h.ClickSave()
+                Assert.Equal(1, h.Saves)
+                Assert.Equal(98000D, CDec(Stored(h, "FinalCertificate").GetContractSum.GetAmount.Value))
+            End Using
+        Next
+    End Sub
+
 End Class
