@@ -63,7 +63,7 @@ Public Class frmReportConfig
         'lstInterimIFC80
         For Each item In lstInterimIFC80.Items
             ' The check state is copied into StateImageIndex, 1 for checked and 0 for not. frmLoad
-            ' reads the same index back, so both places must keep this mapping.
+            ' ticks each row again from the saved print mode.
             item.StateImageIndex = IIf(item.Checked, 1, 0)
         Next
 
@@ -124,7 +124,7 @@ Public Class frmReportConfig
 
         reportInterimIFC80Item = lstInterimIFC80.Items.Add(GetInterimIFC80ReportName)
         reportInterimIFC80Item.SubItems.Add(GetReportDescription(InterimIFC80))
-        reportInterimIFC80Item.Checked = (reportInterimIFC80Item.StateImageIndex = 1)
+        reportInterimIFC80Item.Checked = (GetPrintMode(InterimIFC80) = PrintMode.PrintAuto)
         reportInterimIFC80Item.Tag = InterimIFC80
         ' Reports in PrintAuto mode are drawn blue and underlined and the rest black, so the mode
         ' shows without opening the report.
@@ -140,7 +140,7 @@ Public Class frmReportConfig
 
         reportInterimIFC84Item = lstInterimIFC84.Items.Add(GetInterimIFC84ReportName)
         reportInterimIFC84Item.SubItems.Add(GetReportDescription(InterimIFC84))
-        reportInterimIFC84Item.Checked = (reportInterimIFC84Item.StateImageIndex = 1)
+        reportInterimIFC84Item.Checked = (GetPrintMode(InterimIFC84) = PrintMode.PrintAuto)
         reportInterimIFC84Item.Tag = InterimIFC84
         If (GetPrintMode(InterimIFC84) = PrintMode.PrintAuto) Then
             reportInterimIFC84Item.ForeColor = Color.Blue
@@ -154,7 +154,7 @@ Public Class frmReportConfig
 
         reportInterimIFC98Item = lstInterimIFC98.Items.Add(GetInterimIFC98ReportName)
         reportInterimIFC98Item.SubItems.Add(GetReportDescription(InterimIFC98))
-        reportInterimIFC98Item.Checked = (reportInterimIFC98Item.StateImageIndex = 1)
+        reportInterimIFC98Item.Checked = (GetPrintMode(InterimIFC98) = PrintMode.PrintAuto)
         reportInterimIFC98Item.Tag = InterimIFC98
         If (GetPrintMode(InterimIFC98) = PrintMode.PrintAuto) Then
             reportInterimIFC98Item.ForeColor = Color.Blue
@@ -168,7 +168,7 @@ Public Class frmReportConfig
 
         reportPaylessItem = lstPayless.Items.Add(GetPaylessIFC05ReportName)
         reportPaylessItem.SubItems.Add(GetReportDescription(PaylessIFC05))
-        reportPaylessItem.Checked = (reportPaylessItem.StateImageIndex = 1)
+        reportPaylessItem.Checked = (GetPrintMode(PaylessIFC05) = PrintMode.PrintAuto)
         reportPaylessItem.Tag = PaylessIFC05
         If (GetPrintMode(PaylessIFC05) = PrintMode.PrintAuto) Then
             reportPaylessItem.ForeColor = Color.Blue
@@ -182,7 +182,7 @@ Public Class frmReportConfig
 
         reportFinalItem = lstFinal.Items.Add(GetFinalIFC05ReportName)
         reportFinalItem.SubItems.Add(GetReportDescription(FinalIFC05))
-        reportFinalItem.Checked = (reportFinalItem.StateImageIndex = 1)
+        reportFinalItem.Checked = (GetPrintMode(FinalIFC05) = PrintMode.PrintAuto)
         reportFinalItem.Tag = FinalIFC05
         If (GetPrintMode(FinalIFC05) = PrintMode.PrintAuto) Then
             reportFinalItem.ForeColor = Color.Blue
@@ -196,7 +196,7 @@ Public Class frmReportConfig
 
         reportLatentItem = lstLatent.Items.Add(GetLatentIFC98ReportName)
         reportLatentItem.SubItems.Add(GetReportDescription(LatentIFC98))
-        reportLatentItem.Checked = (reportLatentItem.StateImageIndex = 1)
+        reportLatentItem.Checked = (GetPrintMode(LatentIFC98) = PrintMode.PrintAuto)
         reportLatentItem.Tag = LatentIFC98
         If (GetPrintMode(LatentIFC98) = PrintMode.PrintAuto) Then
             reportLatentItem.ForeColor = Color.Blue

@@ -352,6 +352,9 @@ Public Class NoticeEditorTests
                 ' A report printing on its own shows as a blue row.
                 Assert.Equal(Drawing.Color.Blue, EditorHost.Ctl(Of ListView)(dlg, "lstFinal").Items(0).ForeColor)
                 Assert.Equal(Drawing.Color.Black, EditorHost.Ctl(Of ListView)(dlg, "lstLatent").Items(0).ForeColor)
+                ' The saved choice is ticked again.
+                Assert.True(EditorHost.Ctl(Of ListView)(dlg, "lstFinal").Items(0).Checked)
+                Assert.False(EditorHost.Ctl(Of ListView)(dlg, "lstLatent").Items(0).Checked)
                 EditorHost.Ctl(Of ListView)(dlg, "lstFinal").Items(0).Checked = False
                 EditorHost.Ctl(Of Button)(dlg, "btnApply").PerformClick()
             End Using
