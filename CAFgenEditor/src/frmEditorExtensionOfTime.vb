@@ -127,7 +127,7 @@ Public Class frmEditorExtensionOfTime
         With Me.UcExtensionOfTime1
             'pass flag to extofTimeform for 2011 version
             .is2011Revision = (m_clsData.FormVersion = "2011")
-            ' Section buttons are shown only for MW. Without them, the tick state and section
+            ' Section buttons are shown only for non-MW forms, and their tick state and section
             ' number come from the saved data.
             .isMW(m_enuFormType) = m_isMW
             If .isMW(m_enuFormType) = False Then
