@@ -281,15 +281,15 @@ Partial Public Module modConvert
         Next i
         '--------------------------------------------------------------------------------------
 
-        ' now add one global issuer for the DOM
-        objDOM.GetProject.GetContract.AddIssuer(objProjectStore.GlobalIssuer)
-
         '--------------------------------------------------------------------------------------
         'Get the information about the project and the contract
         '(and populate the data model with the required load of subcontracts,
         ' issued instruction and forms of application, certificates and payments)
         '--------------------------------------------------------------------------------------
         If GetProject(objOldDBConn, objDOM, objJobListing.Reference) Then
+
+            ' now add one global issuer for the DOM, ahead of any issuer GetProject found
+            objDOM.GetProject.GetContract.InsertIssuerAt(objProjectStore.GlobalIssuer, 0)
 
             '--------------------------------------------------------------------------------------
             'GET CONTRACTORS SUBCONTRACTS AND STATEMENT OF REIMBURSEMENTS
@@ -423,7 +423,7 @@ Partial Public Module modConvert
             objDOM.RemoveRoleForm()
         Next i
 
-        ' This removes every issuer on the contract, including the global issuer added before
+        ' This removes every issuer on the contract, including the global issuer added after
         ' GetProject, so the saved job carries no contract-level issuer.
         For i = 0 To objDOM.GetProject.GetContract.GetIssuerCount - 1
             objDOM.GetProject.GetContract.RemoveIssuer()
