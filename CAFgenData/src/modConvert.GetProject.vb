@@ -98,7 +98,7 @@ Partial Public Module modConvert
 
                 With rsProjects
 
-                    objContract = New CaltaDor.ContractType
+                    objContract = New CaltaDor.ContractType2
                     objContract.AddGUID(New SchemaString(GetGuid()))
                     objContract.AddLastEdited(New SchemaDateTime(Now.ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture)))
                     objContract.AddIsJobInProgress(New SchemaBoolean(False))

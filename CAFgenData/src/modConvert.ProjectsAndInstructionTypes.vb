@@ -113,7 +113,7 @@ Partial Public Module modConvert
                     objProjectTeam = Nothing
 
                     'create a contract
-                    Dim objContract As New ContractType
+                    Dim objContract As New ContractType2
 
                     'add the guid to the contract
                     objContract.AddGUID(New Altova.Types.SchemaString(GetGuid))
