@@ -645,7 +645,7 @@ Partial Public Module modConvert
                             If Not ISDBNull(.Fields("Amount Paid")) Then
                                 If IsNumeric(.Fields("Amount Paid").Value.ToString) Then
                                     objValue.AddAmount(New SchemaDecimal(.Fields("Amount Paid").Value.ToString))
-                                    objSelected.AddTotalEstimatedOmmissions(objValue)
+                                    objSelected.AddAmountCertified(objValue)
                                 End If
                             End If
 

@@ -750,7 +750,7 @@ Partial Public Module modConvert
                                 objAmountPaid.AddAmount(New Altova.Types.SchemaDecimal(.Fields("Amount Paid").Value.ToString))
 
                                 'add to the outturn
-                                objOutTurnType.AddTotalEstimatedOmmissions(objAmountPaid)
+                                objOutTurnType.AddAmountCertified(objAmountPaid)
                             End If
                         Catch objException As Exception
                             'do nothing

@@ -113,6 +113,37 @@ Public Class DataStoreAdminTests
         Assert.Equal(2, all.GetCompanyCount)
     End Sub
 
+
+    <Fact>
+    Public Sub ImportOldJobToDOM_ConvertsJobAndKeepsAmountPaid()
+        ' An old CAFgen store as frmImport opens it: an issuer and one MW 98 job, omissions 40, paid 250.
+        Dim oldPath As String = Path.Combine(m_Folder, "CAFTab.mdb")
+        CType(New ADOX.Catalog().Create(GetStandardConnectionString(oldPath)), ADODB.Connection).Close()
+        Dim old As New clsDatabaseConnection() With {.ConnectionString = GetStandardConnectionString(oldPath)}
+        old.Connect()
+        For Each sql As String In {
+            "CREATE TABLE [Job File] ([Job Reference] TEXT, [Employer] TEXT, [Contractor] TEXT, [Contract Form] TEXT, [Dummy] BIT, [Org Practical Completion] TEXT, [Ext Practical Completion] TEXT, [DLP End Date] TEXT, [Total Ommissions] CURRENCY, [Amount Paid] CURRENCY)",
+            "CREATE TABLE [Contact Addresses File] ([Company Name] TEXT, [Notes] TEXT, [Form Address 1] TEXT, [Form Address 2] TEXT, [Form Address 3] TEXT, [Post Address 1] TEXT, [Post Address 2] TEXT, [Post Address 3] TEXT, [Post Address 4] TEXT, [Post Address 5] TEXT, [Post Code] TEXT, [Telephone Number] TEXT, [FAX Number] TEXT)",
+            "CREATE TABLE [Contacts By Type] ([Company] TEXT, [Type] TEXT)",
+            "CREATE TABLE [Company Contacts] ([Company] TEXT, [Contact] TEXT, [Position] TEXT, [Salutation] TEXT, [Title] TEXT)",
+            "CREATE TABLE [Sectional Completions] ([Job Reference] TEXT)",
+            "INSERT INTO [Contact Addresses File] ([Company Name]) VALUES ('Old Practice')",
+            "INSERT INTO [Contacts By Type] VALUES ('Old Practice', 'issuer')",
+            "INSERT INTO [Job File] VALUES ('J1', NULL, NULL, 'MW 98', 0, NULL, NULL, NULL, 40, 250)"}
+            old.Execute(sql, False)
+        Next
+
+        Dim ok As Boolean
+        Dim dom As CaltaDor.CaltaDorType = modConvert.ImportOldJobToDOM(old, m_Store, New modConvert.OldDBJobListing With {.Reference = "J1"}, ok)
+        old.Disconnect()
+
+        Assert.True(ok)
+        Dim outTurn As CaltaDor.OutTurnType = dom.GetProject.GetContract.GetOutTurn
+        Assert.Equal(1, outTurn.GetTotalEstimatedOmmissionsCount)
+        Assert.Equal(40D, outTurn.GetTotalEstimatedOmmissions.GetAmount.Value)
+        Assert.Equal(250D, outTurn.GetAmountCertified.GetAmount.Value)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         m_Conn.Disconnect()
         m_Store.Disconnect()
