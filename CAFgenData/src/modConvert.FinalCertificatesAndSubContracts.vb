@@ -522,10 +522,10 @@ Partial Public Module modConvert
                                 If IsNumeric(.Fields("Contract Sum").Value.ToString) Then
                                     'create new mv object
                                     objMonetaryValue = New MonetaryValueType
+                                    'add in amount: the contract sum less omissions plus additions, a blank one counting as 0
+                                    objMonetaryValue.AddAmount(New Altova.Types.SchemaDecimal(CDec(.Fields("Contract Sum").Value.ToString) - CDec(Val(.Fields("Total Omissions").Value.ToString)) + CDec(Val(.Fields("Total Additions").Value.ToString))))
                                     'add in amount
-                                    objMonetaryValue.AddAmount(New Altova.Types.SchemaDecimal(CDec(.Fields("Contract Sum").Value.ToString) + CDec(.Fields("Total Omissions").Value.ToString) + CDec(.Fields("Total Omissions").Value.ToString)))
-                                    'add in amount
-                                    objNSC.AddNSCOmissions(objMonetaryValue)
+                                    objNSC.AddAdjustedNSCSum(objMonetaryValue)
                                 End If
                             End If
 
