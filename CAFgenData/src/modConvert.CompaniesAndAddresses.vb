@@ -477,9 +477,9 @@ Partial Public Module modConvert
 
       Do Until rsCompany.EOF
         With rsCompany
-          ' BuildCompany walks rsCompany itself, so this call reads the rows that remain from the
-          ' current position.
-          objCompany = BuildCompany(objDBConn, rsCompany, True, "")
+          ' BuildCompany reads a recordset to its end, so each company is built from its own rows,
+          ' as ImportOldContactToDom builds it, and rsCompany is left on this row.
+          objCompany = ImportOldContactToDom(objDBConn, New OldDBCompanyListing With {.CompanyName = rsCompany.Fields("Company Name").Value.ToString}).GetCompany()
           objCaltaDor.AddCompany(objCompany)
           objCompany = Nothing
           .MoveNext()
