@@ -126,9 +126,6 @@ Partial Public Class ProjectStore
                                                   STR_FORMNAME_ADJUSTMENT_TO_COMPLETION_DATE,
                                                   0))
 
-                objRoleForm.AddForm(BuildFormDesc(STR_FORMCODE_CERTIFICATE_FOR_PROGRESS_PAYMENT_MWDSCOT16,
-                                                  STR_FORMNAME_PAYMENT_NOTICE,
-                                                  0))
                 objRoleForm.AddForm(BuildFormDesc(STR_FORMCODE_CERTIFICATE_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_ICD16,
                                                   STR_FORMNAME_CERTIFICATE_OF_MAKING_GOOD,
                                                   0))
@@ -410,9 +407,6 @@ Partial Public Class ProjectStore
         objRoleForm.AddForm(BuildFormDesc(STR_FORMCODE_CERTIFICATE_OF_NON_COMPLETION_SBC16,
                                           STR_FORMNAME_NON_COMPLETION,
                                           GetHowMany(objRoleForm, STR_FORMCODE_CERTIFICATE_OF_NON_COMPLETION_SBC16)))
-        objRoleForm.AddForm(BuildFormDesc(STR_FORMCODE_FINAL_STATEMENT_DB16,
-                                          STR_FORMNAME_FINAL_STATEMENT,
-                                          GetHowMany(objRoleForm, STR_FORMCODE_FINAL_STATEMENT_DB16)))
         ' DB16 interim payment sits outside the payment If block, so the roles that get zero
         ' payment forms there still keep their stored count for this one.
         objRoleForm.AddForm(BuildFormDesc(STR_FORMCODE_INTERIM_PAYMENT_DB16,
