@@ -241,7 +241,7 @@ Partial Public Class ProjectStore
 
                 objRoleForm.AddForm(BuildFormDesc(STR_FORMCODE_CERTIFICATE_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_ICD16,
                                                   STR_FORMNAME_CERTIFICATE_OF_MAKING_GOOD,
-                                                  GetHowMany(objRoleForm, STR_FORMCODE_CERTIFICATE_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_IC11)))
+                                                  GetHowMany(objRoleForm, STR_FORMCODE_CERTIFICATE_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_IC16)))
                 objRoleForm.AddForm(BuildFormDesc(STR_FORMCODE_ARCHITECTS_INSTRUCTION_ICD16,
                                                   STR_FORMNAME_ACA_INSTRUCTION,
                                                   GetHowMany(objRoleForm, STR_FORMCODE_ARCHITECTS_INSTRUCTION_IC16)))
