@@ -165,7 +165,6 @@ Partial Public Class ProjectStore
         AddRoleFormForms2007SCOT(objRoleForm)
         AddRoleFormFormsDB05(objRoleForm)
         AddRoleFormForms2011(objRoleForm)
-        AddRoleFormForms2011(objRoleForm)
         AddRoleFormForms2011SCOT(objRoleForm)
         AddRoleFormFormsDB11(objRoleForm)
         AddRoleFormForms2016(objRoleForm)

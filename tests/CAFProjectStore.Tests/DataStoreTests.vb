@@ -36,6 +36,20 @@ Public Class DataStoreTests
         End Using
     End Sub
 
+    ''' <summary>A new store lists each form of a role once.</summary>
+    <Fact>
+    Public Sub CreateNewDatabase_RoleFormsListEachFormOnce()
+        Using t As New TestStore()
+            Dim codes As New List(Of String)
+            For Each role As CaltaDor.RoleFormType In t.Store.GetRoleFormsObjects()
+                For i As Integer = 0 To role.GetFormCount - 1
+                    codes.Add(role.GetRole.ToString & " " & role.GetFormAt(i).GetFormCode.ToString)
+                Next
+            Next
+            Assert.Empty(codes.GroupBy(Function(c) c).Where(Function(g) g.Count > 1).Select(Function(g) g.Key))
+        End Using
+    End Sub
+
     ''' <summary>A role barred from the SBC 05 reimbursement statement still lists it, with no copies.</summary>
     <Fact>
     Public Sub CreateNewDatabase_ClerkOfWorksListsSBC05ReimbursementWithNoCopies()
