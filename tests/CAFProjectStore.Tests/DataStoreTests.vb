@@ -24,15 +24,20 @@ Public Class DataStoreTests
         End Using
     End Sub
 
-    ''' <summary>A new store gives the contractor the practical completion copies of the 2011 minor works
-    ''' editions, as it does for the 2005 ones.</summary>
+    ''' <summary>A new store gives the contractor the practical completion copies of the 2011 and 2016
+    ''' editions, and the non-completion copies of DB 11, as it does for the 2005 ones.</summary>
     <Fact>
-    Public Sub CreateNewDatabase_RoleFormsCountMinorWorks11PracticalCompletion()
+    Public Sub CreateNewDatabase_RoleFormsCountLaterEditionsPracticalCompletion()
         Using t As New TestStore()
             Dim contractor As CaltaDor.RoleFormType = t.Store.GetRoleForm(STR_ROLENAME_CONTRACTOR)
-            Assert.Equal(CLng(INT_ROLECOPY_CONTRACTOR_PRACTICAL_COMPLETION), HowMany(contractor, STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_MW05))
-            Assert.Equal(CLng(INT_ROLECOPY_CONTRACTOR_PRACTICAL_COMPLETION), HowMany(contractor, STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_MW11))
-            Assert.Equal(CLng(INT_ROLECOPY_CONTRACTOR_PRACTICAL_COMPLETION), HowMany(contractor, STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_MWSCOT11))
+            For Each code As String In {STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_MW05, STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_MW11,
+                                        STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_MWSCOT11, STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_IC11,
+                                        STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_IC16, STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_SBC11,
+                                        STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_SBC16, STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_SBCSCOT05,
+                                        STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_SBCSCOT11}
+                Assert.True(CLng(INT_ROLECOPY_CONTRACTOR_PRACTICAL_COMPLETION) = HowMany(contractor, code), code)
+            Next
+            Assert.Equal(HowMany(contractor, STR_FORMCODE_NOTICE_OF_NON_COMPLETION_DB05), HowMany(contractor, STR_FORMCODE_NOTICE_OF_NON_COMPLETION_DB11))
         End Using
     End Sub
 
