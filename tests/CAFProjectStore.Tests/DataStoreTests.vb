@@ -55,6 +55,17 @@ Public Class DataStoreTests
         End Using
     End Sub
 
+    ''' <summary>Saving one of the role forms loaded together stores that role, not the last one loaded.</summary>
+    <Fact>
+    Public Sub UpdateRoleForm_StoresTheRoleGiven()
+        Using t As New TestStore()
+            Dim roles As CaltaDor.RoleFormType() = t.Store.GetRoleFormsObjects()
+            Dim first As String = roles(0).GetRole.ToString
+            t.Store.UpdateRoleForm(roles(0))
+            Assert.Equal(first, t.Store.GetRoleForm(first).GetRole.ToString)
+        End Using
+    End Sub
+
     ''' <summary>A role barred from the SBC 05 reimbursement statement still lists it, with no copies.</summary>
     <Fact>
     Public Sub CreateNewDatabase_ClerkOfWorksListsSBC05ReimbursementWithNoCopies()
