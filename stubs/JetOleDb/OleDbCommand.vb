@@ -590,8 +590,15 @@ Namespace Global.System.Data.OleDb
             Return Convert.ToInt64(GetValue(ordinal))
         End Function
 
+        ''' <summary>As in Jet, a name that a join gives more than once is named with its table too: "Table.Column".</summary>
         Public Overrides Function GetName(ByVal ordinal As Integer) As String
-            Return r.GetName(ordinal)
+            Dim name As String = r.GetName(ordinal)
+            For i As Integer = 0 To r.FieldCount - 1
+                If i <> ordinal AndAlso String.Equals(r.GetName(i), name, StringComparison.OrdinalIgnoreCase) Then
+                    Return r.GetSchemaTable().Rows(ordinal)("BaseTableName").ToString() & "." & name
+                End If
+            Next
+            Return name
         End Function
 
         Public Overrides Function GetOrdinal(ByVal name As String) As Integer
