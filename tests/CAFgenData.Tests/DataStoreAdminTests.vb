@@ -115,8 +115,9 @@ Public Class DataStoreAdminTests
 
 
     <Fact>
-    Public Sub ImportOldJobToDOM_ConvertsJobAndKeepsAmountPaid()
-        ' An old CAFgen store as frmImport opens it: an issuer and one MW 98 job, omissions 40, paid 250.
+    Public Sub ImportOldJobToDOM_ConvertsJobWithAmountPaidAndSubContract()
+        ' An old CAFgen store as frmImport opens it: an issuer and one MW 98 job, omissions 40, paid 250,
+        ' with one sub-contract of 1000 plus 30 additions and no omissions.
         Dim oldPath As String = Path.Combine(m_Folder, "CAFTab.mdb")
         CType(New ADOX.Catalog().Create(GetStandardConnectionString(oldPath)), ADODB.Connection).Close()
         Dim old As New clsDatabaseConnection() With {.ConnectionString = GetStandardConnectionString(oldPath)}
@@ -127,6 +128,9 @@ Public Class DataStoreAdminTests
             "CREATE TABLE [Contacts By Type] ([Company] TEXT, [Type] TEXT)",
             "CREATE TABLE [Company Contacts] ([Company] TEXT, [Contact] TEXT, [Position] TEXT, [Salutation] TEXT, [Title] TEXT)",
             "CREATE TABLE [Sectional Completions] ([Job Reference] TEXT)",
+            "CREATE TABLE [Sub Contracts] ([Job Reference] TEXT, [Sub Contract] TEXT, [Sub Contractor Name] TEXT, [Sub Contract Works] TEXT, [Programmed Start] TEXT, [Revised Start] TEXT, [Org Pract Compl] TEXT, [Rev Pract Compl] TEXT, [Actual Completion] TEXT, [Contract Sum] CURRENCY, [Total Additions] CURRENCY, [Total Omissions] CURRENCY)",
+            "CREATE TABLE [Statement of Reimbursement] ([Job Reference] TEXT, [Sub Contract] TEXT)",
+            "INSERT INTO [Sub Contracts] ([Job Reference], [Sub Contract], [Sub Contract Works], [Contract Sum], [Total Additions]) VALUES ('J1', 'S1', 'Roofing', 1000, 30)",
             "INSERT INTO [Contact Addresses File] ([Company Name]) VALUES ('Old Practice')",
             "INSERT INTO [Contacts By Type] VALUES ('Old Practice', 'issuer')",
             "INSERT INTO [Job File] VALUES ('J1', NULL, NULL, 'MW 98', 0, NULL, NULL, NULL, 40, 250)"}
@@ -142,6 +146,9 @@ Public Class DataStoreAdminTests
         Assert.Equal(1, outTurn.GetTotalEstimatedOmmissionsCount)
         Assert.Equal(40D, outTurn.GetTotalEstimatedOmmissions.GetAmount.Value)
         Assert.Equal(250D, outTurn.GetAmountCertified.GetAmount.Value)
+        Dim nsc As CaltaDor.NSCType = dom.GetProject.GetContract.GetNominatedSubContract
+        Assert.Equal("S1", nsc.GetReference.Value)
+        Assert.Equal(1030D, nsc.GetAdjustedNSCSum.GetAmount.Value)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
