@@ -1123,11 +1123,12 @@ Public Class ucActiveJob
     End Sub
 
     ''' <summary>
-    ''' Assumes a selected row. The active title is recorded after raising EditForm, so later
-    ''' greyouts treat this row as the open form.
+    ''' Does nothing without a selected row. The active title is recorded after raising EditForm,
+    ''' so later greyouts treat this row as the open form.
     ''' </summary>
     Private Sub mnuEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEdit.Click
 
+        If dgv.SelectedRows.Count = 0 Then Exit Sub
         Dim row As DataGridViewRow = dgv.SelectedRows(0)
         Dim strFormRef As String = row.Cells("FormRef").Value
         RaiseEvent EditForm(m_strJobID, GetFormType(row.Cells("FormCode").Value), row.Cells("FormNo").Value) '80486
@@ -1140,6 +1141,7 @@ Public Class ucActiveJob
 
 
     Private Sub mnuPrintPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPrintPreview.Click
+        If dgv.SelectedRows.Count = 0 Then Exit Sub
         Dim row As DataGridViewRow = dgv.SelectedRows(0)
         Dim strFormRef As String = row.Cells("FormRef").Value
         RaiseEvent PrintPreview(m_strJobID, GetFormType(row.Cells("FormCode").Value), row.Cells("FormNo").Value) '80486

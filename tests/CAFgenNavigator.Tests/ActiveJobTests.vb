@@ -50,6 +50,8 @@ Public Class ActiveJobTests
             ' The side menu's form filter (FilterForms) shows only forms of one title.
             uc.Populate(id, p, "Interim Certificate")
             Assert.Equal(0, dgv.Rows.Count)
+            ' Enter on the empty grid opens nothing.
+            NavStore.Raise(dgv, "OnKeyDown", New KeyEventArgs(Keys.Enter))
             uc.Populate(id, p, STR_FORMNAME_ACA_INSTRUCTION)
             Assert.Equal(2, dgv.Rows.Count)
 
