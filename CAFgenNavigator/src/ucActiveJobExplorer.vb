@@ -76,7 +76,7 @@ Public Class ucActiveJobExplorer
             Try
                 ' Failures are swallowed, so the stored count still changes when no row is
                 ' updated.
-                If dgvJobForms.RowCount > 0 Then dgvJobForms.Rows(1).Cells(1).Value = "Reports (" & value & ")"
+                If dgvCostTracking.RowCount > 1 Then dgvCostTracking.Rows(1).Cells(1).Value = "Reports (" & value & ")"
             Catch ex As Exception
 
             End Try
