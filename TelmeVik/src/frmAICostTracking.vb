@@ -374,7 +374,7 @@ Public Class frmAICostTracking
 
     Private Sub frmAICostTracking_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         SetEndEdit()
-        ' A Cancel answer neither saves nor rejects, so the edits stay in the dataset.
+        ' A Cancel answer neither saves nor rejects: the form stays open with the edits in the dataset.
         If GetIsChanged() Then
             Dim myResponse As DialogResult
             myResponse = MessageBox.Show("Save changes to Cost Tracking editor?", CAFgenConsts.modPublicValues.ProductName, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
@@ -382,6 +382,8 @@ Public Class frmAICostTracking
                 Save()
             ElseIf myResponse = DialogResult.No Then
                 m_dsCostTracking.RejectChanges()
+            Else
+                e.Cancel = True
             End If
         End If
     End Sub

@@ -306,8 +306,8 @@ Public Class MainMenuTests
     End Sub
 
     ''' <summary>Job > Edit Instruction Items Cost Tracking on the demo job: the dialog's forms are the job's two
-    ''' instructions with their items; costs entered on both items and OK: the estimated, claimed and agreed
-    ''' amounts of both are in the store, read back.</summary>
+    ''' instructions with their items; costs entered on both items, the window closed with Cancel to its save prompt
+    ''' (it stays open), and OK: the estimated, claimed and agreed amounts of both are in the store, read back.</summary>
     <Fact>
     Public Sub Job_CostTracking_InstructionsWithTheirItems_CostsSaved()
         Dim strStore As String = NewStore()
@@ -325,6 +325,8 @@ Public Class MainMenuTests
                                                        item("AddClaimed") = 900D
                                                        item("AddAgreed") = 880D
                                                    Next
+                                                   ' The window closed with the edits and Cancel answered to its save prompt: it stays open.
+                                                   f.Close()
                                                    Return WindowDriver.Click(f, "OK")
                                                End Function))
                 Assert.True(s.RunStart(), String.Join("; ", d.Seen))
