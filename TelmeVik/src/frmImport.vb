@@ -265,7 +265,7 @@ Public Class frmImport
                     If Not objCandidate Is Nothing Then
                         'this is a company converted from IRC - we've already detected it
                         objCaltaDor.GetProject.GetContract.GetJobTeam.RemoveTeamMemberAt(i)
-                        objCaltaDor.GetProject.GetContract.GetJobTeam.AddTeamMember(objCandidate)
+                        objCaltaDor.GetProject.GetContract.GetJobTeam.InsertTeamMemberAt(objCandidate, i)
 
                     Else
                         'Lets add this new converted company to the global list
