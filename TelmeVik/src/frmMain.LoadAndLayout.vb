@@ -39,7 +39,7 @@ Partial Public Class frmMain
             Dim objTagCAF As Object
             Dim i As Integer
 
-            For i = 0 To mnuJobAddForm2.DropDownItems.Count
+            For i = 0 To mnuJobAddForm2.DropDownItems.Count - 1
 
                 ' Each Tag is late bound and must expose formTitle, FormOfContractType, FormCode
                 ' and FormRef.
