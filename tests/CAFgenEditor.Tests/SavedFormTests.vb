@@ -148,6 +148,11 @@ Public Class SavedFormTests
             EditorHost.Click(h.Ctl(Of PictureBox)("pbxAddItem"))
             Dim items As List(Of SynoNia.AiItem) = EditorHost.Field(Of Microsoft.VisualBasic.Collection)(ed, "m_colAIItem").Cast(Of SynoNia.AiItem).ToList()
             Assert.Equal(3, items.Count)
+            ' The user types once the items show: each item puts its saved title in place 500 ms after it is made.
+            Do While items.Any(Function(x) EditorHost.Field(Of System.Windows.Forms.Timer)(x, "_tmrPopulate").Enabled)
+                Threading.Thread.Sleep(50)
+                Application.DoEvents()
+            Loop
             Dim titles() As String = {"Extra door", "Omit shelving", "New window"}, adds() As String = {"2500", "0", "1200"}, omits() As String = {"0", "500", "0"}
             For i As Integer = 0 To 2
                 items(i).ItemTitle = titles(i)
