@@ -18,7 +18,7 @@ Partial Public Module modConvert
         ' issued or draft row and adds it to the matching library. The second rewinds and copies
         ' section, completion dates, notes and B choice flags onto the forms whose sequence number
         ' equals the row's Certificate Number. An exception outside a single row ends the load
-        ' with a trace message, keeping whatever was added so far.
+        ' and is passed on to the caller once the recordset is closed.
         Dim objRecordset As ADODB.Recordset = Nothing
         Try
             Dim objRevisionToCompletionDate As CaltaDor.RevisionToCompletionDateType
@@ -306,6 +306,8 @@ Partial Public Module modConvert
                 objRecordset.Close()
             End If
             objRecordset = Nothing
+            'pass the error on to the caller
+            Throw
         End Try
 
 
@@ -499,6 +501,8 @@ Partial Public Module modConvert
                 objRecordset.Close()
             End If
             objRecordset = Nothing
+            'pass the error on to the caller
+            Throw
         End Try
 
 

@@ -130,15 +130,24 @@ Public Class DataStoreAdminTests
             "CREATE TABLE [Sectional Completions] ([Job Reference] TEXT)",
             "CREATE TABLE [Sub Contracts] ([Job Reference] TEXT, [Sub Contract] TEXT, [Sub Contractor Name] TEXT, [Sub Contract Works] TEXT, [Programmed Start] TEXT, [Revised Start] TEXT, [Org Pract Compl] TEXT, [Rev Pract Compl] TEXT, [Actual Completion] TEXT, [Contract Sum] CURRENCY, [Total Additions] CURRENCY, [Total Omissions] CURRENCY)",
             "CREATE TABLE [Statement of Reimbursement] ([Job Reference] TEXT, [Sub Contract] TEXT)",
+            "CREATE TABLE [Job Transactions] ([Form Reference] TEXT)",
+            "CREATE TABLE [CAFgen Form Types] ([Form Reference] TEXT, [Description] TEXT)",
+            "CREATE TABLE [Extension of time] ([Job Reference] TEXT)",
             "INSERT INTO [Sub Contracts] ([Job Reference], [Sub Contract], [Sub Contract Works], [Contract Sum], [Total Additions]) VALUES ('J1', 'S1', 'Roofing', 1000, 30)",
             "INSERT INTO [Contact Addresses File] ([Company Name]) VALUES ('Old Practice')",
             "INSERT INTO [Contacts By Type] VALUES ('Old Practice', 'issuer')",
-            "INSERT INTO [Job File] VALUES ('J1', NULL, NULL, 'MW 98', 0, NULL, NULL, NULL, 40, 250)"}
+            "INSERT INTO [Job File] VALUES ('J1', NULL, NULL, 'MW 98', 0, NULL, NULL, NULL, 40, 250)",
+            "INSERT INTO [Job File] VALUES ('J2', NULL, NULL, 'JCT 98', 0, NULL, NULL, NULL, NULL, NULL)"}
             old.Execute(sql, False)
         Next
 
         Dim ok As Boolean
         Dim dom As CaltaDor.CaltaDorType = modConvert.ImportOldJobToDOM(old, m_Store, New modConvert.OldDBJobListing With {.Reference = "J1"}, ok)
+        ' A job whose completion date revisions (JCT) or extensions of time (MW) can't be read, the
+        ' store having no such table, is reported, not imported without them.
+        Assert.Throws(Of Exception)(Sub() modConvert.ImportOldJobToDOM(old, m_Store, New modConvert.OldDBJobListing With {.Reference = "J2"}, False))
+        old.Execute("DROP TABLE [Extension of time]", False)
+        Assert.Throws(Of Exception)(Sub() modConvert.ImportOldJobToDOM(old, m_Store, New modConvert.OldDBJobListing With {.Reference = "J1"}, False))
         old.Disconnect()
 
         Assert.True(ok)
