@@ -58,8 +58,8 @@ Partial Public Module modConvert
             ' literal. The same escaping is applied to every value built into SQL below.
             rsProjects = objDBConn.Execute(stringSQL, False)
 
-            ' If no job matches strID, reading Employer here raises. The outer Catch swallows
-            ' that, nothing is added to the DOM, and the result stays True.
+            ' If no job matches strID, reading Employer here raises. The outer Catch passes that
+            ' on to the caller, and nothing is added to the DOM.
             stringSQL = "SELECT  CAF.* , CBT.[Type] " &
             "FROM [Contact Addresses File] CAF, [Contacts By Type] CBT " &
             "WHERE CAF.[Company Name] = CBT.[Company] " &
@@ -677,49 +677,51 @@ Partial Public Module modConvert
 
             End While
         Catch ex As Exception
+            'pass the error on to the caller
+            Throw
+        Finally
+            'Clear up references
+            If rsProjects IsNot Nothing Then
+                ' Cleanup runs whether or not an exception was raised above. Each recordset is
+                ' closed only if it was opened.
+                rsProjects.Close()
 
+            End If
+            rsProjects = Nothing
+
+            If rsFromAddress IsNot Nothing Then
+                rsFromAddress.Close()
+            End If
+            rsFromAddress = Nothing
+
+            If rsOldFromAddress IsNot Nothing Then
+                rsOldFromAddress.Close()
+            End If
+            rsOldFromAddress = Nothing
+
+            If rsToAddress IsNot Nothing Then
+                rsToAddress.Close()
+            End If
+            rsToAddress = Nothing
+
+            If rsOldToAddress IsNot Nothing Then
+                rsOldToAddress.Close()
+            End If
+            rsOldToAddress = Nothing
+
+            If rsWorksName IsNot Nothing Then
+                rsWorksName.Close()
+            End If
+            rsWorksName = Nothing
+
+            If rsSectionValues IsNot Nothing Then
+                rsSectionValues.Close()
+            End If
+            rsSectionValues = Nothing
         End Try
-        'Clear up references
-        If rsProjects IsNot Nothing Then
-            ' Cleanup runs whether or not an exception was swallowed above. Each recordset is
-            ' closed only if it was opened.
-            rsProjects.Close()
 
-        End If
-        rsProjects = Nothing
-
-        If rsFromAddress IsNot Nothing Then
-            rsFromAddress.Close()
-        End If
-        rsFromAddress = Nothing
-
-        If rsOldFromAddress IsNot Nothing Then
-            rsOldFromAddress.Close()
-        End If
-        rsOldFromAddress = Nothing
-
-        If rsToAddress IsNot Nothing Then
-            rsToAddress.Close()
-        End If
-        rsToAddress = Nothing
-
-        If rsOldToAddress IsNot Nothing Then
-            rsOldToAddress.Close()
-        End If
-        rsOldToAddress = Nothing
-
-        If rsWorksName IsNot Nothing Then
-            rsWorksName.Close()
-        End If
-        rsWorksName = Nothing
-
-        If rsSectionValues IsNot Nothing Then
-            rsSectionValues.Close()
-        End If
-        rsSectionValues = Nothing
-
-        ' The result is True unless some job's Contract Form was null or not recognised. Errors
-        ' are caught and swallowed, so a run that fails early still returns True.
+        ' The result is True unless some job's Contract Form was null or not recognised. An error
+        ' outside the guarded steps above reaches the caller instead.
         GetProject = isCorrectContractForm
 
     End Function

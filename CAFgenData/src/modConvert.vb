@@ -202,8 +202,8 @@ Partial Public Module modConvert
     End Function
 
     ''' <summary>
-    ''' Converts one old job into a new DOM, returning bSuccess = False when no project is found for
-    ''' the job reference.
+    ''' Converts one old job into a new DOM, returning bSuccess = False when the job's contract form
+    ''' is not recognised.
     ''' </summary>
     <CLSCompliant(False)> _
     Public Function ImportOldJobToDOM(ByVal objOldDBConn As clsDatabaseConnection, ByVal objProjectStore As CAFProjectStore.ProjectStore, ByVal objJobListing As OldDBJobListing, ByRef bSuccess As Boolean) As CaltaDorType
@@ -223,8 +223,8 @@ Partial Public Module modConvert
         Dim objInstructionItemType As InstructionItemTypeType
         Dim objRoleFormTemplate As RoleFormTemplateType
 
-        ' bSuccess is only set False when GetProject finds no project. Failures in the form import
-        ' are rethrown instead, so callers must handle both outcomes.
+        ' bSuccess is only set False when GetProject finds no recognised contract form. Failures in
+        ' GetProject and the form import are rethrown instead, so callers must handle both outcomes.
         bSuccess = True
 
         '--------------------------------------------------------------------------------------
