@@ -13,9 +13,9 @@ Partial Public Module modConvert
     Friend Sub GetAllRoleForms(ByVal objDBConn As clsDatabaseConnection, ByVal objCaltaDor As CaltaDorType)
 
         ' Any failure outside the per-row Try blocks, such as a failed query, ends the method
-        ' silently. The DOM keeps whatever was added up to that point.
+        ' and is passed on to the caller once the recordset is closed.
+        Dim objRS As ADODB.Recordset = Nothing
         Try
-            Dim objRS As ADODB.Recordset
             Dim intLoopIndex1 As Integer
             Dim objRoleForm As RoleFormType
 
@@ -198,6 +198,9 @@ Partial Public Module modConvert
             objForm = Nothing
 
         Catch ex As Exception
+            If objRS IsNot Nothing AndAlso objRS.State = ADODB.ObjectStateEnum.adStateOpen Then objRS.Close()
+            'pass the error on to the caller
+            Throw
         End Try
 
     End Sub
@@ -207,9 +210,8 @@ Partial Public Module modConvert
     ''' </summary>
     Friend Sub GetAllForms(ByVal objDBConn As clsDatabaseConnection, ByVal objCaltaDor As CaltaDorType)
 
+        Dim objRS As ADODB.Recordset = Nothing
         Try
-            Dim objRS As ADODB.Recordset
-
             objRS = objDBConn.Execute(STR_SQL_CONVERT_GET_ALLFORMS, False)
 
             Do While Not objRS.EOF
@@ -243,6 +245,9 @@ Partial Public Module modConvert
             objRS = Nothing
 
         Catch ex As Exception
+            If objRS IsNot Nothing AndAlso objRS.State = ADODB.ObjectStateEnum.adStateOpen Then objRS.Close()
+            'pass the error on to the caller
+            Throw
         End Try
 
     End Sub

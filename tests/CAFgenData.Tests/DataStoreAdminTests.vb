@@ -148,9 +148,12 @@ Public Class DataStoreAdminTests
         Assert.Throws(Of Exception)(Sub() modConvert.ImportOldJobToDOM(old, m_Store, New modConvert.OldDBJobListing With {.Reference = "J2"}, False))
         old.Execute("DROP TABLE [Extension of time]", False)
         Assert.Throws(Of Exception)(Sub() modConvert.ImportOldJobToDOM(old, m_Store, New modConvert.OldDBJobListing With {.Reference = "J1"}, False))
-        ' A job reference that isn't in the store is an error, not a successful conversion.
-        Dim getProject As Reflection.MethodInfo = GetType(modConvert).GetMethod("GetProject", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
-        Assert.ThrowsAny(Of Exception)(Sub() getProject.Invoke(Nothing, {old, New CaltaDor.CaltaDorType, "J9"}))
+        ' A job reference that isn't in the store is an error, not a successful conversion, and so is
+        ' a role or form list whose tables the store lacks.
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static
+        Assert.ThrowsAny(Of Exception)(Sub() GetType(modConvert).GetMethod("GetProject", flags).Invoke(Nothing, {old, New CaltaDor.CaltaDorType, "J9"}))
+        Assert.ThrowsAny(Of Exception)(Sub() GetType(modConvert).GetMethod("GetAllRoleForms", flags).Invoke(Nothing, {old, New CaltaDor.CaltaDorType}))
+        Assert.ThrowsAny(Of Exception)(Sub() GetType(modConvert).GetMethod("GetAllForms", flags).Invoke(Nothing, {old, New CaltaDor.CaltaDorType}))
         old.Disconnect()
 
         Assert.True(ok)
