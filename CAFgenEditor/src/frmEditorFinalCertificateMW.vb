@@ -132,10 +132,12 @@ Public Class frmEditorFinalCertificateMW
                 .txtValuationDate.Visible = False
                 .dpValuationDate.Visible = False
 
-                ' Only the 2011 layout lets the user edit the previously certified total; the
-                ' designer leaves it read-only.
-                Me.txtFldAmountPreviouslyCertified.ReadOnly = False
-                txtFldAmountPreviouslyCertified.BorderStyle = BorderStyle.FixedSingle
+                ' Only the 2011 layout lets the user edit the previously certified total, and only
+                ' before issue; the designer leaves it read-only.
+                If Not m_clsData.IsFormIssued Then
+                    Me.txtFldAmountPreviouslyCertified.ReadOnly = False
+                    txtFldAmountPreviouslyCertified.BorderStyle = BorderStyle.FixedSingle
+                End If
 
                 .is2011Revision = True
                 .IsMW = True

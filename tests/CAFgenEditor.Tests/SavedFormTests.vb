@@ -5,7 +5,8 @@ Imports CAFgenEditor
 ''' <summary>
 ''' Forms saved with their dates are opened again from the job (the pickers show the
 ''' dates); completion date notices on a job with no completion date are saved and their reports
-''' run; an instruction's items are added and deleted with the editor's own buttons.
+''' run; an issued certificate opens again with its figures locked; an instruction's items are
+''' added and deleted with the editor's own buttons.
 ''' </summary>
 Public Class SavedFormTests
 
@@ -137,6 +138,24 @@ Public Class SavedFormTests
                     End Using
                 End Using
             Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FinalCertificateMW2011_Issued_PreviouslyCertifiedLockedWhenOpenedAgain()
+        Using t As New TestStore()
+            Dim id As String = Revised(t, PaymentEditorTests.NewJob(t, STR_CONTRACTFORM_MW05), "2011")
+            Using h As EditorHost = PaymentEditorTests.Editor(t, id, STR_FORMCODE_FINAL_CERTIFICATE_MW05)
+                Assert.False(h.Ctl(Of TextBox)("txtFldAmountPreviouslyCertified").ReadOnly)
+                NoticeEditorTests.PickDate(h.Ctl(Of DateTimePicker)("dpFinalDate"), New Date(2024, 5, 31))
+                h.Answer = "Yes"
+                h.Tab.IssueForm()
+                Assert.True(h.Tab.IsReadOnly, String.Join("|", h.Messages))
+            End Using
+            ' frmMain opens the issued certificate again (after issue, or Job > Open Form).
+            Using h As New EditorHost(t, id, Function(p) p.GetContract.GetIssuedForms.GetFinalCertificateAt(0))
+                Assert.True(h.Ctl(Of TextBox)("txtFldAmountPreviouslyCertified").ReadOnly)
+            End Using
         End Using
     End Sub
 
