@@ -169,9 +169,8 @@ Public Class frmEditorFinalCertificateIFC
 
       'PAYMENT DUE DATE OR FINAL DATE OF PAYMENT
       If (m_clsData.FormVersion = "2011" Or m_clsData.FormVersion = "2014NHBC") Then
-        'heading is Final Date of payment so bring the final date of payment in final date as due date is of some
-        ' other form
-        .FinalDate = m_clsData.GetFinalDateOfPayment(clsCAFgenData.DateType.LongDate)
+        ' The picker holds the due date, as ValidateForm, IssueForm and the 2011 report take it.
+        .FinalDate = m_clsData.GetDueDate(clsCAFgenData.DateType.LongDate)
         .dpFinalDate.Visible = True
       Else
         .FinalDate = m_clsData.GetFinalDateOfPayment(clsCAFgenData.DateType.LongDate)

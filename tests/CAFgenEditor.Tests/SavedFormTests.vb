@@ -79,6 +79,17 @@ Public Class SavedFormTests
                     AssertShows(h, c.Item5, New Date(2024, 5, 31))
                 End Using
             Next
+
+            ' IC 2011 final keeping its final date of payment (28 days on) beside its due date: the picker shows the due date, as issue and the report take it.
+            id = Revised(t, PaymentEditorTests.NewJob(t, STR_CONTRACTFORM_IC05), "2011")
+            Using h As New EditorHost(t, id, Function(p)
+                                                 Dim f As FinalCertificateType = NoticeEditorTests.AddForm(t, p, STR_FORMCODE_FINAL_CERTIFICATE_IC05)
+                                                 f.RemoveDueDate() : f.AddDueDate(New Altova.Types.SchemaString(New Date(2024, 5, 31).ToShortDateString))
+                                                 f.RemoveFinalDateOfPayment() : f.AddFinalDateOfPayment(New Altova.Types.SchemaString(New Date(2024, 6, 28).ToShortDateString))
+                                                 Return f
+                                             End Function)
+                AssertShows(h, "dpFinalDate", New Date(2024, 5, 31))
+            End Using
         End Using
     End Sub
 
