@@ -19,6 +19,11 @@ Public Class ActiveReportRetention
     ''' to the report.
     ''' </summary>
     Private m_sttRetention() As modPublicMethods.sttRetentionType
+    ''' <summary>
+    ''' The name box's left as laid out, taken in DataInitialize. Detail_Format moves the box for
+    ''' the main contractor's row and puts it back here for the sub-contractors' rows.
+    ''' </summary>
+    Private m_sngContractorNameLeft As Single
 #End Region
 
 #Region "Initialise"
@@ -344,6 +349,8 @@ Public Class ActiveReportRetention
         Me.txtFldTotalPreviousCertified.DataField = "TotalPreviousInstructions"
         Me.txtFldTotalBalanceDue.DataField = "Balance"
 
+        m_sngContractorNameLeft = Me.txtFldContractorName.Left
+
     End Sub
 
 #Region "Fetch Data"
@@ -506,6 +513,8 @@ Public Class ActiveReportRetention
         ' stops this repositioning.
         If Me.txtFldContractorName.Text = "Main Contractor" Then
             Me.txtFldContractorName.Location = New System.Drawing.PointF(0.188, txtFldContractorName.Location.Y)
+        Else
+            Me.txtFldContractorName.Location = New System.Drawing.PointF(m_sngContractorNameLeft, txtFldContractorName.Location.Y)
         End If
 
         Dim decTotalRetention As Decimal

@@ -72,6 +72,23 @@ Public Class ReportTests
         Return sb.ToString
     End Function
 
+    ''' <summary>Where (points from the page's left) the run report first shows a word: the Td moves of its text block added up.</summary>
+    Private Shared Function XOf(ByVal rep As ActiveReport, ByVal word As String) As Double
+        rep.Run()
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".pdf"), x As Double, found As Double = -1
+        Call New Export.Pdf.PdfExport().Export(rep.Document, path)
+        Using doc As PdfSharp.Pdf.PdfDocument = PdfSharp.Pdf.IO.PdfReader.Open(path, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
+            For Each op As COperator In doc.Pages.Cast(Of PdfSharp.Pdf.PdfPage).SelectMany(Function(pg) PdfSharp.Pdf.Content.ContentReader.ReadContent(pg).OfType(Of COperator)())
+                If op.OpCode.Name = "BT" Then x = 0
+                If op.OpCode.Name = "Td" Then x += Double.Parse(op.Operands(0).ToString, Globalization.CultureInfo.InvariantCulture)
+                If op.OpCode.Name = "Tj" AndAlso CType(op.Operands(0), CString).Value = word Then found = x : Exit For
+            Next
+        End Using
+        IO.File.Delete(path)
+        Assert.True(found >= 0, "'" & word & "' not printed")
+        Return found
+    End Function
+
     Friend Shared Sub AssertHas(ByVal text As String, ByVal ParamArray values() As String)
         For Each v As String In values
             Assert.True(text.Contains(v), "'" & v & "' not in: " & text)
@@ -305,6 +322,11 @@ Public Class ReportTests
                      End Sub, c)
             ' The sub-contractor's balance on interim certificate 1 (issued 5 June 2024).
             AssertHas(Pdf(New ActiveReportProof(FormTypeOf(f), f, c, t.Store)), "Hall", "Builder Ltd", "Glazing Ltd", LongDate(New Date(2024, 6, 5)), "4,000.00")
+            ' The sub-contractor's name on the issued statement of retention: in its own place, alone and after the main contractor's row.
+            Dim sr As StatementOfRetentionType = c.GetIssuedForms.GetStatementOfRetentionAt(0), main As New RetentionType()
+            Dim x As Double = XOf(New ActiveReportRetention(FormTypeOf(sr), sr, c, t.Store), "Glazing")
+            main.AddContractID(New Altova.Types.SchemaString("Main")) : sr.AddRetention(main)
+            Assert.Equal(x, XOf(New ActiveReportRetention(FormTypeOf(sr), sr, c, t.Store), "Glazing"), 1)
 
             ' With an advance payment: the certificate, then the statement of reimbursement.
             id = PaymentEditorTests.NewJob(t, STR_CONTRACTFORM_JCT98, 10000D)
