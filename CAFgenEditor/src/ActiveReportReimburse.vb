@@ -108,6 +108,11 @@ Public Class ActiveReportReimburse
         ''' Loaded on the first fetch. It may be Nothing when there are no reimbursement details.
         ''' </summary>
         Private m_sttReimbursement As sttReimbursementType()
+        ''' <summary>
+        ''' The name box's left as laid out, taken in DataInitialize. Detail_Format moves the box for
+        ''' the main contractor's row and puts it back here for the sub-contractors' rows.
+        ''' </summary>
+        Private m_sngContractorNameLeft As Single
 
         ''' <summary>
         ''' InitializeReport has to run first. SetCurrency, the draft watermark and SetCustomLogo
@@ -232,6 +237,8 @@ Public Class ActiveReportReimburse
             Me.txtFldTotalPrevious.DataField = "TotalPreviousInstructions"
             Me.txtFldTotalThisReimbursement.DataField = "ThisReimbursement"
             Me.txtFldTotalCumulative.DataField = "CumulativeReimbursement"
+
+            m_sngContractorNameLeft = txtFldContractorName.Left
 
         End Sub
 
@@ -413,6 +420,8 @@ Public Class ActiveReportReimburse
             If (txtFldContractorName.Text = "Main Contractor") Then
                 ' Fixed left offset, in report units, that indents the main contractor's name.
                 txtFldContractorName.Location = New Drawing.PointF(0.188, txtFldContractorName.Location.Y)
+            Else
+                txtFldContractorName.Location = New Drawing.PointF(m_sngContractorNameLeft, txtFldContractorName.Location.Y)
             End If
 
 

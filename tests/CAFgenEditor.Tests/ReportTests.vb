@@ -327,6 +327,12 @@ Public Class ReportTests
             Dim x As Double = XOf(New ActiveReportRetention(FormTypeOf(sr), sr, c, t.Store), "Glazing")
             main.AddContractID(New Altova.Types.SchemaString("Main")) : sr.AddRetention(main)
             Assert.Equal(x, XOf(New ActiveReportRetention(FormTypeOf(sr), sr, c, t.Store), "Glazing"), 1)
+            ' And on a statement of reimbursement, whose rows print in their order.
+            Dim sor As New StatementOfReimbursementType(), nsc As New ReimbursementType(), mc As New ReimbursementType()
+            nsc.AddContractID(New Altova.Types.SchemaString("NSC001")) : sor.AddReimbursement(nsc)
+            x = XOf(New ActiveReportReimburse(GetFormType(STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_JCT98), sor, c, t.Store), "Glazing")
+            mc.AddContractID(New Altova.Types.SchemaString("Main")) : sor.InsertReimbursementAt(mc, 0)
+            Assert.Equal(x, XOf(New ActiveReportReimburse(GetFormType(STR_FORMCODE_STATEMENT_OF_REIMBURSEMENT_JCT98), sor, c, t.Store), "Glazing"), 1)
 
             ' With an advance payment: the certificate, then the statement of reimbursement.
             id = PaymentEditorTests.NewJob(t, STR_CONTRACTFORM_JCT98, 10000D)
