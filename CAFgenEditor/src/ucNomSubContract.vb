@@ -340,7 +340,6 @@ Imports VistaStyle
                 m_objNomSubContract.AddNSCSum(objMonetary)
                 If m_objNomSubContract.HasNSCWorks Then m_objNomSubContract.RemoveNSCWorks()
                 m_objNomSubContract.AddNSCWorks(New SchemaString(txtNSCWorks.Text))
-                If m_objNomSubContract.HasNSCAdvancePayment Then m_objNomSubContract.RemoveNSCAdvancePayment()
                 objMonetary = New MonetaryValueType
                 ' By the time this returns False, the reference, sub-contractor, sum and works
                 ' have already been rewritten in the document. Only the advance payment and the
@@ -350,6 +349,7 @@ Imports VistaStyle
                     txtNSCAdvancePayment.Focus()
                     Return False
                 End If
+                If m_objNomSubContract.HasNSCAdvancePayment Then m_objNomSubContract.RemoveNSCAdvancePayment()
                 objMonetary.AddAmount(New AmountType(txtNSCAdvancePayment.Text))
                 m_objNomSubContract.AddNSCAdvancePayment(objMonetary)
                 If m_objNomSubContract.HasProgrammedStartDate Then m_objNomSubContract.RemoveProgrammedStartDate()
