@@ -49,11 +49,12 @@ Public Class ucPracticalCompletion
         End Set
     End Property
     ''' <summary>
-    ''' Getter returns the picker value even while it shows blank, so an unset date reads back as
-    ''' today's date, formatted by the current culture.
+    ''' Getter returns an empty string while the picker shows blank, else the picker value,
+    ''' formatted by the current culture.
     ''' </summary>
     Friend Property CompletionDate() As String
         Get
+            If txtFldDate.CustomFormat = " " Then Return String.Empty
             Return CStr(txtFldDate.Value)
         End Get
         Set(ByVal value As String)
