@@ -503,6 +503,11 @@ Public Class CAFgen_Button
 
                 g.DrawLine(WhitePen, 0, 0, .Width - 2, 0)
                 g.DrawLine(WhitePen, 0, 0, 0, .Height - 2)
+
+                g.Dispose()
+                WhitePen.Dispose()
+                BlackPen.Dispose()
+                GrayPen.Dispose()
             End With
         Else
             ' With no padding, an issued button's label covers the whole panel, so it looks flat.
