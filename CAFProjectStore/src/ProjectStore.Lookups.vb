@@ -290,7 +290,7 @@ Partial Public Class ProjectStore
                 m_CustomRoleFormsView.Table = rolesTable
                 m_CustomRoleFormsView.RowFilter = "IsCustom=1"
             Catch ex As Exception
-                m_ProjectsTable = Nothing
+                rolesTable = Nothing
                 Throw New ProjectStoreException("Could not read job details", ex)
             End Try
 

@@ -17,6 +17,18 @@ Public Class JobTests
         End Using
     End Sub
 
+    ''' <summary>A failed read of the custom roles leaves the job list as it was, so a new job is still added to it.</summary>
+    <Fact>
+    Public Sub CreateNewJob_AfterFailedCustomRolesRead()
+        Using t As New TestStore()
+            t.Store.ExecuteScalar("ALTER TABLE [Role Forms] RENAME TO [Role Forms Away]")
+            Assert.Throws(Of ProjectStoreException)(Function() t.Store.GetCustomRoleForms)
+            t.Store.ExecuteScalar("ALTER TABLE [Role Forms Away] RENAME TO [Role Forms]")
+            Dim id As String = t.NewJob("Depot").GetProjectID.ToString
+            Assert.Contains(id, t.Store.GetProjects(ProjectStore.JobType.Normal).Cast(Of DataRowView).Select(Function(r) CStr(r("ID"))))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub CheckOutProject_LocksUntilUndone()
         Using t As New TestStore()
