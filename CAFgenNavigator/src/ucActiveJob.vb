@@ -1481,7 +1481,7 @@ Public Class ucActiveJob
     ''' </summary>
     Private Sub dgv_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dgv.KeyDown
         If e.KeyCode = Keys.Delete Then
-            If Me.IsSelectedFormDraft Then
+            If Me.IsValidFormSelected AndAlso Me.IsSelectedFormDraft Then
                 Me.mnuDelete_Click(sender, e)
             End If
         ElseIf e.KeyCode = Keys.Enter Then

@@ -50,8 +50,9 @@ Public Class ActiveJobTests
             ' The side menu's form filter (FilterForms) shows only forms of one title.
             uc.Populate(id, p, "Interim Certificate")
             Assert.Equal(0, dgv.Rows.Count)
-            ' Enter on the empty grid opens nothing.
+            ' Enter or Delete on the empty grid does nothing.
             NavStore.Raise(dgv, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+            NavStore.Raise(dgv, "OnKeyDown", New KeyEventArgs(Keys.Delete))
             uc.Populate(id, p, STR_FORMNAME_ACA_INSTRUCTION)
             Assert.Equal(2, dgv.Rows.Count)
 
