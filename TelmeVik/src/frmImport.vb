@@ -16,7 +16,8 @@ Public Class frmImport
 #Region " Class Variables "
     ''' <summary>
     ''' Set by the Cancel button and read only at the top of each loop pass, so the job or company
-    ''' already in progress always finishes before the user is asked to stop.
+    ''' already in progress always finishes before the user is asked to stop. Cleared when an
+    ''' import starts and when the user answers No.
     ''' </summary>
     Private m_bCancelImport As Boolean = False 'Caters to user cancelling an import
     Private m_objProjectStore As CAFProjectStore.ProjectStore 'The ProjectStore object reference
@@ -93,6 +94,7 @@ Public Class frmImport
             ' Last index. An empty list gives -1, so the loop does not run and the completion
             ' message still shows.
             intRowCount = lvCompanies.Items.Count - 1
+            m_bCancelImport = False
 
             For i = 0 To intRowCount
                 If m_bCancelImport Then
@@ -102,6 +104,8 @@ Public Class frmImport
                                 MessageBoxIcon.Question) = DialogResult.Yes Then
                         m_bCancelImport = True
                         Exit For
+                    Else
+                        m_bCancelImport = False
                     End If
                 End If
 
@@ -570,6 +574,7 @@ Public Class frmImport
 
         If OpenOldCAFgenDB() Then
             intRowCount = lvPickJobs.SelectedItems.Count - 1
+            m_bCancelImport = False
 
             For i = 0 To intRowCount
                 If m_bCancelImport Then
@@ -579,6 +584,8 @@ Public Class frmImport
                                 MessageBoxIcon.Question) = DialogResult.Yes Then
                         m_bCancelImport = True
                         Exit For
+                    Else
+                        m_bCancelImport = False
                     End If
                 End If
 

@@ -78,4 +78,39 @@ Public Class AddressBookAndNewJobTests
         Next
     End Sub
 
+    ''' <summary>Import all companies from an old store, Cancel clicked while the first is imported: No to "Stop import?" imports the
+    ''' rest and reports it complete; Yes stops it; the next import then runs without asking.</summary>
+    <Fact>
+    Public Sub Import_CancelAnsweredNoThenYes_AsksOnceEachAndTheNextImportRunsOn()
+        Dim strStore As String = ToolsHelpTests.NewStore("Issuer Ltd"), strOld As String = IO.Path.Combine(IO.Path.GetDirectoryName(strStore), "CAFTab.mdb")
+        Dim old As New CAFgenData.clsDatabaseConnection() With {.ConnectionString = CAFgenData.modDatabase.GetStandardConnectionString(strOld)}
+        CType(New ADOX.Catalog().Create(old.ConnectionString), ADODB.Connection).Close()
+        old.Connect()
+        For Each sql As String In {"CREATE TABLE [Contact Addresses File] ([Company Name] TEXT, [Notes] TEXT, [Form Address 1] TEXT, [Form Address 2] TEXT, [Form Address 3] TEXT, [Post Address 1] TEXT, [Post Address 2] TEXT, [Post Address 3] TEXT, [Post Address 4] TEXT, [Post Address 5] TEXT, [Post Code] TEXT, [Telephone Number] TEXT, [FAX Number] TEXT)",
+                                   "CREATE TABLE [Job File] ([Job Reference] TEXT, [Short Title] TEXT)", "CREATE TABLE [Contacts By Type] ([Company] TEXT, [Type] TEXT)",
+                                   "CREATE TABLE [Company Contacts] ([Company] TEXT, [Contact] TEXT, [Position] TEXT, [Salutation] TEXT, [Title] TEXT)",
+                                   "INSERT INTO [Contact Addresses File] ([Company Name]) VALUES ('Acme Ltd')", "INSERT INTO [Contact Addresses File] ([Company Name]) VALUES ('Bolt Ltd')"}
+            old.Execute(sql, False)
+        Next
+        old.Disconnect()
+        GetType(TelmeVik.frmMain).Assembly.GetType("TelmeVik.modPublicValues").GetField("g_strImportLocation", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, strOld)
+        Dim said As New List(Of String), answers As New Queue(Of String)({"No", "Yes"}), blnCancel As Boolean
+        Using ps As ProjectStore = ToolsHelpTests.Store(strStore), frm As New TelmeVik.frmImport(ps),
+              d As New WindowDriver(Function(f)
+                                        If f.GetType.Name <> "MessageBoxForm" Then Return True
+                                        Dim strText As String = ToolsHelpTests.MessageText(f)
+                                        If strText.Contains("Stop import?") Then said.Add("Stop") : Return WindowDriver.Click(f, If(answers.Count > 0, answers.Dequeue(), "No"))
+                                        If strText.Contains("Import c") Then said.Add(If(strText.Contains("cancelled"), "Cancelled", "Complete"))
+                                        Return WindowDriver.Click(f, "OK")
+                                    End Function)
+            frm.Show()
+            ' The Cancel button is clicked once, while the progress panel names the first company.
+            AddHandler WindowDriver.Ctl(Of Label)(frm, "lblProgressInfo").TextChanged, Sub() If blnCancel Then blnCancel = False : WindowDriver.Click(frm, "Cancel")
+            For Each blnCancel In {True, True, False}
+                WindowDriver.Ctl(Of Button)(frm, "cmdImportAllContacts").PerformClick()
+            Next
+            Assert.Equal({"Stop", "Complete", "Stop", "Cancelled", "Complete"}, said)
+        End Using
+    End Sub
+
 End Class
