@@ -246,12 +246,13 @@ Public Partial Class frmEditorSubContract
             End If
 
             ' Rows are written back in collection order. A row whose ApplyChangesToDOM returns
-            ' True has its NominatedSubContract appended to the contract.
+            ' True, or that it refused but that has its NSC name, has its NominatedSubContract
+            ' appended to the contract, so only a row with no NSC name is dropped.
             For iNSC = 1 To m_colNSCControls.Count
 
                 'Update reference
-                If m_colNSCControls.Item(iNSC).ApplyChangesToDOM(m_colNSCControls.Item(iNSC).NomSubContractRef) = True Then
-                    ' If true, this is a new NSC so add it to the DOM
+                If m_colNSCControls.Item(iNSC).ApplyChangesToDOM(m_colNSCControls.Item(iNSC).NomSubContractRef) = True Or m_colNSCControls.Item(iNSC).DirtyNominatedSubContractor IsNot Nothing Then
+                    ' If true, this NSC is kept so add it to the DOM
                     m_objContract.AddNominatedSubContract(m_colNSCControls.Item(iNSC).NominatedSubContract)
                 End If
 

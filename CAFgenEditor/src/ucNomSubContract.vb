@@ -334,9 +334,9 @@ Imports VistaStyle
                     m_objNomSubContract.GetNominatedSubContractor.RemoveCompanyRole()
                 Next
                 m_objNomSubContract.GetNominatedSubContractor.AddCompanyRole(New Role(STR_ROLENAME_SUBCONTRACTOR))
-                If m_objNomSubContract.HasNSCSum Then m_objNomSubContract.RemoveNSCSum()
                 Dim objMonetary As New MonetaryValueType
                 objMonetary.AddAmount(New AmountType(txtNSCSum.Text))
+                If m_objNomSubContract.HasNSCSum Then m_objNomSubContract.RemoveNSCSum()
                 m_objNomSubContract.AddNSCSum(objMonetary)
                 If m_objNomSubContract.HasNSCWorks Then m_objNomSubContract.RemoveNSCWorks()
                 m_objNomSubContract.AddNSCWorks(New SchemaString(txtNSCWorks.Text))

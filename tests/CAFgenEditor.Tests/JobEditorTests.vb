@@ -346,11 +346,15 @@ Public Class JobEditorTests
                 h.ClickSave()
                 Assert.Equal(1, h.Saves)
                 Assert.Equal("Lifts Ltd", h.Stored().GetContract().GetNominatedSubContractAt(0).GetNominatedSubContractor.GetCompanyName.ToString)
-                ' A negative advance payment is refused; the sub-contract keeps the one it had.
+                ' A negative advance payment is refused; the saved sub-contract keeps the one it had.
                 EditorHost.Ctl(Of TextBox)(nsc, "txtNSCAdvancePayment").Text = "-5"
                 h.ClickSave()
                 Assert.Contains(h.Messages, Function(m) m.Contains("advance payment"))
-                Assert.True(nsc.NominatedSubContract.HasNSCAdvancePayment)
+                Assert.True(h.Stored().GetContract().GetNominatedSubContractAt(0).HasNSCAdvancePayment)
+                ' So is a negative sum, and the sum it had stays.
+                EditorHost.Ctl(Of TextBox)(nsc, "txtNSCSum").Text = "-5"
+                h.ClickSave()
+                Assert.True(h.Stored().GetContract().GetNominatedSubContractAt(0).HasNSCSum)
             End Using
         End Using
     End Sub
