@@ -495,7 +495,7 @@ Partial Public Class clsCAFgenData
         SetBool(m_objForm, "ToContractor", decBalance >= 0D)
         SetText(m_objForm, "AccompanyingDocument", strAccompanyingDoc)
         SetText(m_objForm, "DueDate", strFinalDate)
-        ' The IFC final certificate's editor gives no payment text and reads its date back from here.
+        ' The IFC final certificate's editor gives no payment text and, outside 2011, reads its date back from here.
         SetText(m_objForm, "FinalDateOfPayment", If(HasFinalDateHint AndAlso strFinalDateHint IsNot Nothing, strFinalDateHint, strFinalDate))
         If Not IsFormIssued AndAlso Not String.IsNullOrEmpty(strIssueDate) Then SetText(m_objForm, "IssueDate", strIssueDate)
     End Sub
