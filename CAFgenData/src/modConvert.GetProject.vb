@@ -680,44 +680,44 @@ Partial Public Module modConvert
             'pass the error on to the caller
             Throw
         Finally
-            'Clear up references
-            If rsProjects IsNot Nothing Then
-                ' Cleanup runs whether or not an exception was raised above. Each recordset is
-                ' closed only if it was opened.
-                rsProjects.Close()
+        'Clear up references
+        If rsProjects IsNot Nothing Then
+            ' Cleanup runs whether or not an exception was raised above. Each recordset is
+            ' closed only if it was opened.
+            rsProjects.Close()
 
-            End If
-            rsProjects = Nothing
+        End If
+        rsProjects = Nothing
 
-            If rsFromAddress IsNot Nothing Then
-                rsFromAddress.Close()
-            End If
-            rsFromAddress = Nothing
+        If rsFromAddress IsNot Nothing Then
+            rsFromAddress.Close()
+        End If
+        rsFromAddress = Nothing
 
-            If rsOldFromAddress IsNot Nothing Then
-                rsOldFromAddress.Close()
-            End If
-            rsOldFromAddress = Nothing
+        If rsOldFromAddress IsNot Nothing Then
+            rsOldFromAddress.Close()
+        End If
+        rsOldFromAddress = Nothing
 
-            If rsToAddress IsNot Nothing Then
-                rsToAddress.Close()
-            End If
-            rsToAddress = Nothing
+        If rsToAddress IsNot Nothing Then
+            rsToAddress.Close()
+        End If
+        rsToAddress = Nothing
 
-            If rsOldToAddress IsNot Nothing Then
-                rsOldToAddress.Close()
-            End If
-            rsOldToAddress = Nothing
+        If rsOldToAddress IsNot Nothing Then
+            rsOldToAddress.Close()
+        End If
+        rsOldToAddress = Nothing
 
-            If rsWorksName IsNot Nothing Then
-                rsWorksName.Close()
-            End If
-            rsWorksName = Nothing
+        If rsWorksName IsNot Nothing Then
+            rsWorksName.Close()
+        End If
+        rsWorksName = Nothing
 
-            If rsSectionValues IsNot Nothing Then
-                rsSectionValues.Close()
-            End If
-            rsSectionValues = Nothing
+        If rsSectionValues IsNot Nothing Then
+            rsSectionValues.Close()
+        End If
+        rsSectionValues = Nothing
         End Try
 
         ' The result is True unless some job's Contract Form was null or not recognised. An error
