@@ -20,15 +20,15 @@ Partial Public Module modConvert
     ''' Loads every progress-payment record for the contract's reference into the contract model.
     ''' The first pass creates issued and draft interim certificates by status. The second pass
     ''' fills valuation, payment, VAT, percent payable and retention on the certificates whose
-    ''' sequence number and status match. All errors are swallowed, so the caller gets no sign of a
-    ''' failed load.
+    ''' sequence number and status match. An error on one row is swallowed; any other error is
+    ''' passed on to the caller once the recordset is closed.
     ''' </summary>
     Friend Sub GetAllProgressPaymentsForContract(ByVal objDBConn As clsDatabaseConnection, ByVal objCurrentContractDOM As CaltaDor.CaltaDorType)
 
 
+        Dim objTemp As ADODB.Recordset = Nothing
         Try
 
-            Dim objTemp As ADODB.Recordset = Nothing
             Dim objPP As CaltaDor.InterimCertificateType
             Dim objPPCollIssued As CaltaDor.FormLibType
             Dim objPPCollDraft As CaltaDor.FormLibType
@@ -539,7 +539,9 @@ Partial Public Module modConvert
             objTemp = Nothing
 
         Catch ex As Exception
-            'do nothing at the moment
+            If objTemp IsNot Nothing AndAlso objTemp.State = ADODB.ObjectStateEnum.adStateOpen Then objTemp.Close()
+            'pass the error on to the caller
+            Throw
         End Try
 
     End Sub

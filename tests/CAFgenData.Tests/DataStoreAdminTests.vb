@@ -133,6 +133,7 @@ Public Class DataStoreAdminTests
             "CREATE TABLE [Job Transactions] ([Form Reference] TEXT)",
             "CREATE TABLE [CAFgen Form Types] ([Form Reference] TEXT, [Description] TEXT)",
             "CREATE TABLE [Extension of time] ([Job Reference] TEXT)",
+            "CREATE TABLE [Interim/Progress Payment] ([Job Reference] TEXT)",
             "INSERT INTO [Sub Contracts] ([Job Reference], [Sub Contract], [Sub Contract Works], [Contract Sum], [Total Additions]) VALUES ('J1', 'S1', 'Roofing', 1000, 30)",
             "INSERT INTO [Contact Addresses File] ([Company Name]) VALUES ('Old Practice')",
             "INSERT INTO [Contacts By Type] VALUES ('Old Practice', 'issuer')",
@@ -147,6 +148,10 @@ Public Class DataStoreAdminTests
         ' store having no such table, is reported, not imported without them.
         Assert.Throws(Of Exception)(Sub() modConvert.ImportOldJobToDOM(old, m_Store, New modConvert.OldDBJobListing With {.Reference = "J2"}, False))
         old.Execute("DROP TABLE [Extension of time]", False)
+        Assert.Throws(Of Exception)(Sub() modConvert.ImportOldJobToDOM(old, m_Store, New modConvert.OldDBJobListing With {.Reference = "J1"}, False))
+        ' So is a job (MW) whose progress payments can't be read.
+        old.Execute("CREATE TABLE [Extension of time] ([Job Reference] TEXT)", False)
+        old.Execute("DROP TABLE [Interim/Progress Payment]", False)
         Assert.Throws(Of Exception)(Sub() modConvert.ImportOldJobToDOM(old, m_Store, New modConvert.OldDBJobListing With {.Reference = "J1"}, False))
         ' A job reference that isn't in the store is an error, not a successful conversion, and so is
         ' a role or form list whose tables the store lacks.
