@@ -335,10 +335,9 @@ Public Class ucPracticalCompletionBodyMain16
         RaiseEvent SectionClicked(button)
     End Sub
 
-    Private Sub txtPracticalCompletionDate_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpPracticalCompletionDate.CloseUp, dtpPracticalCompletionDate.Validated
-        ' CloseUp and Validated both switch the picker from its blank single-space format to a
-        ' visible date, so DateAchieved returns a date from then on. Validated also fires when
-        ' focus just leaves the picker, so tabbing through it fills in whatever date it holds.
+    Private Sub txtPracticalCompletionDate_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpPracticalCompletionDate.CloseUp
+        ' CloseUp switches the picker from its blank single-space format to a visible date, so
+        ' DateAchieved returns a date from then on. Tabbing through the picker leaves it blank.
         dtpPracticalCompletionDate.CustomFormat = "dd MMMM yyyy"
         RaiseEvent Dirty()
     End Sub

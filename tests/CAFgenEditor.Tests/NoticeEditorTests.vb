@@ -119,10 +119,18 @@ Public Class NoticeEditorTests
     Public Sub PracticalCompletion16_DateAndSuppliedSaved()
         Using t As New TestStore(), h As EditorHost = Editor(t, STR_CONTRACTFORM_MW16, STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_MW16)
             Dim ed As CAFgenEditor.frmEditorPracticalCompletionMain16 = h.Editor(Of CAFgenEditor.frmEditorPracticalCompletionMain16)()
-            PickDate(EditorHost.Ctl(Of DateTimePicker)(ed, "dtpPracticalCompletionDate"), New Date(2024, 12, 18))
+            ' Tabbing through the blank picker chooses no date: none is saved and the form is not changed.
+            Dim dtp As DateTimePicker = EditorHost.Ctl(Of DateTimePicker)(ed, "dtpPracticalCompletionDate")
+            dtp.Focus()
+            ed.SelectNextControl(dtp, True, True, True, True)
+            Application.DoEvents()
+            Assert.False(EditorHost.Field(Of Boolean)(h.Tab, "m_blnDirty"))
+            h.ClickSave()
+            Assert.Equal("", Draft(h, "CertificateOfPracticalCompletion").GetPracticalComp.GetDateAcheived.ToString)
+            PickDate(dtp, New Date(2024, 12, 18))
             EditorHost.Ctl(Of CheckBox)(ed, "chkSupplied").Checked = True
             h.ClickSave()
-            Assert.Equal(1, h.Saves)
+            Assert.Equal(2, h.Saves)
             Dim pc As Object = Draft(h, "CertificateOfPracticalCompletion").GetPracticalComp
             Assert.Equal(New Date(2024, 12, 18), CDate(pc.GetDateAcheived.ToString))
             Assert.True(CBool(pc.GetIsSupplied.Value))
