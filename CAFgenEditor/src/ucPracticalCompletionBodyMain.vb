@@ -403,11 +403,10 @@ Public Class ucPracticalCompletionBodyMain
     End Sub
 
     ''' <summary>
-    ''' The blank " " format stays until the drop-down closes or the picker loses validation. Either
-    ''' event shows the picked value in full and marks the document dirty, even if the user leaves
-    ''' without picking anything.
+    ''' The blank " " format stays until the drop-down closes, which shows the picked value in full
+    ''' and marks the document dirty. Tabbing through the picker leaves it blank.
     ''' </summary>
-    Private Sub txtPracticalCompletionDate_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpPracticalCompletionDate.CloseUp, dtpPracticalCompletionDate.Validated
+    Private Sub txtPracticalCompletionDate_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpPracticalCompletionDate.CloseUp
         'Set the custom format back to the default format.
         Me.dtpPracticalCompletionDate.CustomFormat = "dd MMMM yyyy"
         RaiseEvent Dirty()

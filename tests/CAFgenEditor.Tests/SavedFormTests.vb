@@ -128,7 +128,7 @@ Public Class SavedFormTests
 
     <Fact>
     Public Sub CompletionAndPossessionForms_SavedWithNoDate_OpenAgainBlank()
-        ' Each form saved with its date picker left blank (an MW 2011 practical completion first), then Job > Open Form on it.
+        ' Each form saved with its date picker tabbed through and left blank (an MW 2011 practical completion first), then Job > Open Form on it.
         Using t As New TestStore()
             For Each c As Tuple(Of String, String, String, String) In {Tuple.Create(STR_CONTRACTFORM_MW05, "2011", STR_FORMCODE_CERTIFICATE_OF_PRACTICAL_COMPLETION_MW05, "dtpPracticalCompletionDate"),
                                                                        Tuple.Create(STR_CONTRACTFORM_IC05, "2011", STR_FORMCODE_STATEMENT_OF_PARTIAL_POSSESSION_BY_EMPLOYER_IC05, "cbPossessionDate"),
@@ -136,6 +136,9 @@ Public Class SavedFormTests
                                                                        Tuple.Create(STR_CONTRACTFORM_IC16, "2016", STR_FORMCODE_CERTIFICATE_OF_COMPLETION_OF_MAKING_GOOD_DEFECTS_IC16, "txtFldCompletionDate")}
                 Dim id As String = Revised(t, NoticeEditorTests.NewJob(t, c.Item1), c.Item2)
                 Using h As New EditorHost(t, id, Function(j) NoticeEditorTests.AddForm(t, j, c.Item3))
+                    h.Ctl(Of DateTimePicker)(c.Item4).Focus()
+                    h.Ctl(Of DateTimePicker)(c.Item4).Parent.SelectNextControl(h.Ctl(Of DateTimePicker)(c.Item4), True, True, True, True)
+                    Application.DoEvents()
                     Assert.Equal(" ", h.Ctl(Of DateTimePicker)(c.Item4).CustomFormat)
                     h.ClickSave()
                     Assert.Equal(1, h.Saves)
