@@ -243,8 +243,9 @@ Public Class frmAICostTracking
     Private Sub GetCurrentRow(ByRef strFormRef As String, ByRef strItemNumber As String)
         Dim row As Xceed.Grid.DataRow
         row = Me.GridControl1.CurrentRow
-        ' A PictureRow leaves both values at "", so the later selection matches no item.
-        If Not TypeOf row Is CAFgenNavigator.PictureRow Then
+        ' No current row, or a PictureRow, leaves both values at "", so the later selection
+        ' matches no item.
+        If Not row Is Nothing AndAlso Not TypeOf row Is CAFgenNavigator.PictureRow Then
             strFormRef = CStr(row.Cells("FormRef").Value)
             strItemNumber = CStr(row.Cells("Number").Value)
         End If

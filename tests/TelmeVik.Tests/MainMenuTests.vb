@@ -307,13 +307,16 @@ Public Class MainMenuTests
 
     ''' <summary>Job > Edit Instruction Items Cost Tracking on the demo job: the dialog's forms are the job's two
     ''' instructions with their items; costs entered on both items, the window closed with Cancel to its save prompt
-    ''' (it stays open), and OK: the estimated, claimed and agreed amounts of both are in the store, read back.</summary>
+    ''' (it stays open), and OK, with no current grid row, asks nothing more: the estimated, claimed and agreed amounts
+    ''' of both are in the store, read back.</summary>
     <Fact>
     Public Sub Job_CostTracking_InstructionsWithTheirItems_CostsSaved()
         Dim strStore As String = NewStore()
         Using s As New StartBehindLicence(strStore)
             Dim forms As List(Of String) = Nothing
+            Dim intPrompts As Integer = 0
             Using d As New WindowDriver(Answer(Function(f)
+                                                   If f.GetType().Name = "MessageBoxForm" AndAlso ToolsHelpTests.MessageText(f).Contains("Save changes") Then intPrompts += 1
                                                    If f.GetType().Name <> "frmAICostTracking" OrElse forms IsNot Nothing Then Return False
                                                    ' Mono's WebBrowser has no HTML engine, so AI.htm never completes: Populate is run as its DocumentCompleted runs it.
                                                    f.GetType().GetMethod("Populate", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, Nothing)
@@ -333,6 +336,7 @@ Public Class MainMenuTests
                 OpenDemoJob(s)
                 Click(s, "mnuJobCostTracking2")
                 Assert.Equal({"1 Issued: Entrance canopy", "2 Draft: Window ironmongery"}, forms)
+                Assert.Equal(1, intPrompts)
                 ' The page the dialog navigates to ships beside the program, with the span it reads.
                 Assert.Contains("id=""spnTitle""", IO.File.ReadAllText(GlobalResourcesPath & "AI.htm"))
             End Using
