@@ -306,9 +306,9 @@ Public Class MainMenuTests
     End Sub
 
     ''' <summary>Job > Edit Instruction Items Cost Tracking on the demo job: the dialog's forms are the job's two
-    ''' instructions with their items; costs entered on both items, the window closed with Cancel to its save prompt
-    ''' (it stays open), and OK, with no current grid row, asks nothing more: the estimated, claimed and agreed amounts
-    ''' of both are in the store, read back.</summary>
+    ''' instructions with their items (the issued one's with no omission); costs entered on both items, the window closed
+    ''' with Cancel to its save prompt (it stays open), and OK, with no current grid row, asks nothing more: the estimated,
+    ''' claimed and agreed amounts of both are in the store, read back.</summary>
     <Fact>
     Public Sub Job_CostTracking_InstructionsWithTheirItems_CostsSaved()
         Dim strStore As String = NewStore()
@@ -334,6 +334,8 @@ Public Class MainMenuTests
                                                End Function))
                 Assert.True(s.RunStart(), String.Join("; ", d.Seen))
                 OpenDemoJob(s)
+                ' The issued instruction's item has an addition and no omission, as an instruction imported from CAFgen may.
+                CType(s.Field("m_objActiveProject"), CaltaDor.ProjectType).GetContract.GetIssuedForms.GetArchitectsInstructionAt(0).GetItemsAt(0).RemoveOmission()
                 Click(s, "mnuJobCostTracking2")
                 Assert.Equal({"1 Issued: Entrance canopy", "2 Draft: Window ironmongery"}, forms)
                 Assert.Equal(1, intPrompts)
