@@ -236,7 +236,7 @@ Public Class frmAICostTracking
 
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
