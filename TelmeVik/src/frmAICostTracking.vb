@@ -416,7 +416,7 @@ Public Class frmAICostTracking
     Private Sub SetEmpty(ByVal e As Xceed.Grid.LeavingEditEventArgs)
         ' Both DBNull and an empty string become Nothing, so a cleared money cell is stored empty
         ' rather than as text.
-        If IsDBNull(e.NewValue) Or e.NewValue = "" Then
+        If IsDBNull(e.NewValue) OrElse e.NewValue = "" Then
             e.NewValue = Nothing
         End If
     End Sub

@@ -308,16 +308,18 @@ Public Class MainMenuTests
     ''' <summary>Job > Edit Instruction Items Cost Tracking on the demo job: the dialog's forms are the job's two
     ''' instructions with their items (the issued one's with no omission); costs entered on both items, the window closed
     ''' with Cancel to its save prompt (it stays open), and OK, with no current grid row, asks nothing more: the estimated,
-    ''' claimed and agreed amounts of both are in the store, read back.</summary>
+    ''' claimed and agreed amounts of both are in the store, read back. A money cell left with no value is left empty.</summary>
     <Fact>
     Public Sub Job_CostTracking_InstructionsWithTheirItems_CostsSaved()
         Dim strStore As String = NewStore()
         Using s As New StartBehindLicence(strStore)
             Dim forms As List(Of String) = Nothing
             Dim intPrompts As Integer = 0
+            Dim costForm As Form = Nothing
             Using d As New WindowDriver(Answer(Function(f)
                                                    If f.GetType().Name = "MessageBoxForm" AndAlso ToolsHelpTests.MessageText(f).Contains("Save changes") Then intPrompts += 1
                                                    If f.GetType().Name <> "frmAICostTracking" OrElse forms IsNot Nothing Then Return False
+                                                   costForm = f
                                                    ' Mono's WebBrowser has no HTML engine, so AI.htm never completes: Populate is run as its DocumentCompleted runs it.
                                                    f.GetType().GetMethod("Populate", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, Nothing)
                                                    Dim ds As AICostTracking = CType(f.GetType().GetField("m_dsCostTracking", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), AICostTracking)
@@ -339,6 +341,10 @@ Public Class MainMenuTests
                 Click(s, "mnuJobCostTracking2")
                 Assert.Equal({"1 Issued: Entrance canopy", "2 Draft: Window ironmongery"}, forms)
                 Assert.Equal(1, intPrompts)
+                ' A money cell left with no value (the grid hands it DBNull) is left empty.
+                Dim leave As New Xceed.Grid.LeavingEditEventArgs(DBNull.Value)
+                costForm.GetType().GetMethod("celldataRowTemplate2OmitEstimated_LeavingEdit", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(costForm, {Nothing, leave})
+                Assert.Null(leave.NewValue)
                 ' The page the dialog navigates to ships beside the program, with the span it reads.
                 Assert.Contains("id=""spnTitle""", IO.File.ReadAllText(GlobalResourcesPath & "AI.htm"))
             End Using
