@@ -38,7 +38,9 @@ Public Class SplashScreenManager
         'starts the thread
         objThread.Start()
 
-        ' The new thread is not waited on, so the window may not exist yet when this returns.
+        ' Waits until the new thread has made the window, so that Close, Hide, UnHide and
+        ' ShowMessage find it.
+        SpinWait.SpinUntil(Function() m_objWpfWindow IsNot Nothing)
         Windows.Forms.Application.DoEvents()
 
     End Sub
