@@ -67,7 +67,7 @@ Public Structure MARGINS
         Me.BringToFront()
 
         Me.Focus()
-        Me.Opacity = 70
+        Me.Opacity = 0.7
         Timer1.Enabled = True
         Cursor = System.Windows.Forms.Cursors.WaitCursor
 
@@ -153,7 +153,7 @@ Public Structure MARGINS
     End Sub
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         If Me.Opacity < 1.0 Then
-            Me.Opacity += 10
+            Me.Opacity += 0.1
         Else
             Timer1.Enabled = False
         End If
