@@ -38,8 +38,8 @@ Public Class SplashScreenManager
         'starts the thread
         objThread.Start()
 
-        ' Waits until the new thread has made the window and its handle, so that Close, Hide, UnHide and
-        ' ShowMessage find it.
+        ' Waits until the new thread has made the window and its handle, so that Close, Hide,
+        ' UnHide and ShowMessage find it.
         SpinWait.SpinUntil(Function() m_objWpfWindow IsNot Nothing AndAlso m_objWpfWindow.IsHandleCreated)
         Windows.Forms.Application.DoEvents()
 
